@@ -1,0 +1,15 @@
+Imports Procnasa
+Imports LORVAVEX.MINETRA.CoreFoundation.CRM.Controllers
+
+Namespace CRM.EntityObjects
+    Public Class CLS_CoreBusiness_Info
+        ''' <summary>
+        ''' Column names live directly on this class as constants, not in a nested FieldName class.
+        ''' </summary>
+        Public Const Field_Id As String = "num_doc"
+        Public Const Field_CoreBusiness As String = "CoreBusiness"
+
+        Public Property Id As Integer
+        Public Property CoreBusiness As String = String.Empty
+    End Class
+End Namespace

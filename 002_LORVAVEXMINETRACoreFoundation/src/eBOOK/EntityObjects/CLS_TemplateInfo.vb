@@ -1,0 +1,17 @@
+Namespace eBook.EntityObjects
+Public Class CLS_TemplateInfo
+	''' <summary>
+	''' Only Usuario is numbered explicitly and the rest count up from it, so Interna is 6.
+	''' Inserting a member shifts every later value.
+	''' </summary>
+	Public Enum eType
+		Usuario = 0
+		ImportacionExcel
+		DeModulo
+		Mensual
+		Virtual
+		Workspace
+		Interna
+	End Enum
+End Class
+End Namespace

@@ -1,0 +1,446 @@
+Imports LORVAVEX.EVRERA.GLOBAL
+Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.EVRERA.DataAccess
+Imports System.Data.SqlClient
+Imports System.Windows.Forms
+
+Namespace eBook
+Public Module ModFunciones
+    Public Property DesignMode() As Boolean
+    Public Property REQUIRED_ADMINISTRATOR_PERMISSIONS As Boolean = False
+    ''' <summary>
+    ''' Digits pass and any other key becomes 0. Backspace (8) and Enter (13) always pass. A period
+    ''' (46) passes only while texto has no period yet, so at most one decimal point gets through.
+    ''' </summary>
+    Public Function SoloNumeros(ByVal Keyascii As Short, ByVal texto As String) As Short
+        If InStr("1234567890", Chr(Keyascii)) = 0 Then
+            SoloNumeros = 0
+        Else
+            SoloNumeros = Keyascii
+        End If
+        Select Case Keyascii
+            Case 8
+                SoloNumeros = Keyascii
+            Case 13
+                SoloNumeros = Keyascii
+            Case 46
+                If InStr(texto, ".") = 0 Then
+                    SoloNumeros = Keyascii
+                End If
+        End Select
+    End Function
+    Public Function CaracteresPermitidos(ByVal texto As String) As String
+        Dim lista As String = String.Format("1234567890.-+:,;{0}¡!¿?!#$%&/\()>...<[]{}*+_aábcdeéfghiíjklmnoópqrstuúvwxyzAÁBCDEÉFGHIÍJKLMNOÓPQRSTUÚVWXYZ", Space(1))
+        Dim Compuesto As String = String.Empty
+        For x = 1 To texto.Trim.Length
+            If InStr(lista, Mid(texto.Trim, x, 1)) Then Compuesto &= Mid(texto.Trim, x, 1)
+        Next
+        Return Compuesto
+    End Function
+    ''' <summary>
+    ''' Case-insensitive match after trimming both sides. On any error, including a Nothing
+    ''' FieldName, the message is shown and the function returns False.
+    ''' </summary>
+    Public Function isReservedName(ByVal FieldName As String) As Boolean
+        Try
+            For i As Integer = 0 To ModConfig.ReservedNames.Length - 1
+                If ModConfig.ReservedNames(i).Trim.ToUpper = FieldName.Trim.ToUpper Then Return True
+            Next
+            Return False
+        Catch ex As Exception
+            MessageBox.Show("Error (" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Function
+    ''' <summary>
+    ''' Doubles every single quote so the value can sit inside a '...' literal; other characters
+    ''' pass unchanged. Example: O'Brien becomes O''Brien. Nothing in gives Nothing out.
+    ''' </summary>
+    Public Function sqlEscape(ByVal s As String) As String
+        sqlEscape = Nothing
+        If Not s Is Nothing Then
+            Dim n As Integer = 0
+            Dim r As String = s
+
+            Do
+                n = r.IndexOf("'", n)
+                If n < 0 Then
+                    Exit Do
+                End If
+                r = r.Insert(n, "'")
+                ' Steps past both quotes, so the inserted quote is not found again and the loop
+                ' ends.
+                n = n + 2
+            Loop
+            sqlEscape = r
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Brackets the name and doubles any ']' so it stays one identifier. Example: a]b becomes
+    ''' [a]]b].
+    ''' </summary>
+    Private Function QuoteIdentifier(ByVal name As String) As String
+        Return "[" & name.Replace("]", "]]") & "]"
+    End Function
+
+    ''' <summary>
+    ''' Matches by name alone in sys.tables, so a table of that name in any schema counts. An error
+    ''' shows a message and returns False.
+    ''' </summary>
+    Public Function chkifTableExists(ByVal table_name As String) As Boolean
+        Try
+            If CInt(SqlHelper.ExecuteScalar("SELECT COUNT(*) AS Expr1 FROM sys.tables WHERE name = '" & sqlEscape(table_name) & "'", CONFIG.CONN_STRING_BOOK)) > 0 Then
+                Return True
+            End If
+            Return False
+        Catch ex As Exception
+            MessageBox.Show("Error (" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Function
+
+    Public Function reconstructEnc(ByVal sqlstatement As String, ByVal table_name As String, Book As CLS_BLOQUE) As Boolean
+        Dim Sql As String
+        Dim cmdReconstruct As SqlClient.SqlCommand
+        Dim dtReconstruct As New DataTable
+        Try
+            Dim tableIdentifier As String = QuoteIdentifier(table_name)
+
+            ' Copies the current table into "__" plus its name before anything changes it. SELECT
+            ' INTO fails if that copy already exists, and the column steps below read their column
+            ' name from this copy.
+            Sql = "SELECT * INTO " & QuoteIdentifier("__" & table_name) & " FROM " & tableIdentifier
+            SqlHelper.ExecuteNonQuery(Sql, CONFIG.CONN_STRING_BOOK)
+            ' Rebuilds the caller's statement by splitting it at the first WHERE, putting INTO and
+            ' the table in front of that WHERE, and appending WITH CHECK AND OVERRIDE. Example:
+            ' "select a from x where b = 1" becomes "SELECT A FROM X INTO [t] WHERE B = 1 WITH
+            ' CHECK AND OVERRIDE". The whole text is uppercased, literals included. A statement
+            ' without WHERE makes Mid throw, and the outer handler turns that into False.
+            Sql = Mid(sqlstatement.Trim.ToUpper, 1, InStr(sqlstatement.Trim.ToUpper, "WHERE") - 1) + " INTO " +
+                tableIdentifier & " " + Mid(sqlstatement.Trim.ToUpper, InStr(sqlstatement.Trim.ToUpper, "WHERE")) + " WITH CHECK AND OVERRIDE"
+
+            dtReconstruct.Clear()
+
+            ' Uses a separate connection with a 999-second timeout for the rebuild. A failure here
+            ' returns False at once, leaves the "__" copy in place and skips every later step.
+            Try
+                Dim SqlConnectionReconstruct As SqlConnection = New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                SqlConnectionReconstruct.Open()
+                cmdReconstruct = New SqlClient.SqlCommand
+                cmdReconstruct.Connection = SqlConnectionReconstruct
+                cmdReconstruct.CommandTimeout = 999
+                cmdReconstruct.CommandText = Sql
+                Dim adaptador_reconstruct As New SqlClient.SqlDataAdapter(cmdReconstruct)
+                adaptador_reconstruct.Fill(dtReconstruct)
+            Catch ex As Exception
+                MessageBox.Show("Error al intentar guardar la reconstrucción de la encriptación. Descripción del error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
+            End Try
+
+
+            Sql = "SELECT * FROM " & QuoteIdentifier("__" & table_name)
+            dtReconstruct = SqlHelper.ExecuteDatatable(Sql, CONFIG.CONN_STRING_BOOK)
+
+            If Not dtReconstruct Is Nothing Then
+                If dtReconstruct.Rows.Count > 0 Then
+                    ' Takes the column name from the COLUMN_NAME field of the first copied row, so
+                    ' the copy must have that column. With no rows, the column steps are skipped.
+                    Dim columnIdentifier As String = QuoteIdentifier(dtReconstruct.Rows(0).Item("COLUMN_NAME").ToString.Trim)
+                    ' The column is made VARCHAR(200), its values are converted, and only then is
+                    ' it made nullable. That order means the blank check below compares text
+                    ' against ''. Every row whose column is then NULL or empty is deleted.
+                    Sql = "ALTER TABLE " & tableIdentifier & " ALTER COLUMN " & columnIdentifier & " VARCHAR(200)"
+                    SqlHelper.ExecuteNonQuery(Sql, CONFIG.CONN_STRING_BOOK)
+
+                    Sql = "UPDATE " & tableIdentifier & " SET " & columnIdentifier & "= CONVERT(VARCHAR(200), " & columnIdentifier & ")"
+                    SqlHelper.ExecuteNonQuery(Sql, CONFIG.CONN_STRING_BOOK)
+
+                    Sql = "ALTER TABLE " & tableIdentifier & " ALTER COLUMN " & columnIdentifier & " VARCHAR(200) NULL"
+                    SqlHelper.ExecuteNonQuery(Sql, CONFIG.CONN_STRING_BOOK)
+
+                    Sql = "DELETE FROM " & tableIdentifier & " WHERE " & columnIdentifier & " Is NULL OR " &
+                        columnIdentifier & " = ''"
+                    SqlHelper.ExecuteNonQuery(Sql, CONFIG.CONN_STRING_BOOK)
+                End If
+            End If
+
+            ' Book.sqlCamposENC is appended unquoted, so it must carry both the column name and
+            ' its new type definition.
+            Sql = "ALTER TABLE " & tableIdentifier & " ALTER COLUMN " & Book.sqlCamposENC & " "
+            ' Reuses the command and open connection from the rebuild block, so this step only
+            ' works after that block succeeded.
+            cmdReconstruct.CommandText = Sql
+            Dim adaptador_retry As New SqlClient.SqlDataAdapter(cmdReconstruct)
+            dtReconstruct.Clear()
+            adaptador_retry.Fill(dtReconstruct)
+
+            Dim license As String = CONFIG.LicenseCode
+            Dim name As String = CONFIG.LicenseSerial
+
+            ' The name split below runs only for this license code and serial pair, or for this
+            ' project code. CDbl throws on a non-numeric license or project code, which ends the
+            ' rebuild with False.
+            If (CDbl(license) = 82202 And name = "online") Or (CDbl(CONFIG.ProjectCode) = 95230) Then
+                ' Splits CAMPO1 at the first space as located by DBO.INSTR, which must exist in
+                ' the book database. The part before the space goes to ACHAR and the rest to
+                ' SOBRENOMBRE, and NOMBRE takes CAMPO9 after its first comma. Only rows with an
+                ' empty SOBRENOMBRE are touched. The second statement cuts NOMBRE after its first
+                ' space, which for these rows is the leading one.
+                Sql = "UPDATE " & tableIdentifier & " SET ACHAR = SUBSTRING(CAMPO1, 1, DBO.INSTR(CAMPO1 , ' ')-1), " +
+                    "SOBRENOMBRE = SUBSTRING(CAMPO1, DBO.INSTR(CAMPO1 , ' ')+1, len(CAMPO1)-DBO.INSTR(CAMPO1 , ' ')), " +
+                    "NOMBRE = COALESCE(SUBSTRING(CAMPO9, DBO.INSTR(CAMPO9 , ',')+1, len(CAMPO9)-DBO.INSTR(CAMPO9 , ',')),'') WHERE " & tableIdentifier &
+                    ".SOBRENOMBRE IS NULL OR " & tableIdentifier & ".SOBRENOMBRE = ''; UPDATE " & tableIdentifier & " SET " & tableIdentifier &
+                    ".NOMBRE = SUBSTRING(" & tableIdentifier & ".NOMBRE, DBO.INSTR(NOMBRE , ' ')+1, len(NOMBRE)-DBO.INSTR(NOMBRE , ' ')) WHERE " & tableIdentifier & ".NOMBRE LIKE ' %'"
+                ' Runs last so that names still empty after the split get 'N.N'.
+                Sql = Sql & " ; UPDATE " & tableIdentifier & " SET NOMBRE = 'N.N'  WHERE NOMBRE IS NULL OR NOMBRE = ''"
+                SqlHelper.ExecuteNonQuery(Sql, CONFIG.CONN_STRING_BOOK)
+            End If
+            ' There is no WHERE, so every row in the table gets this book code and the current
+            ' user's initials.
+            Sql = "UPDATE " & tableIdentifier & " SET IDBook = " & Book.CVE_BLOQ & ", Usuario = '" & sqlEscape(gUsuario.Iniciales) & "'"
+            SqlHelper.ExecuteNonQuery(Sql, CONFIG.CONN_STRING_BOOK)
+            Return True
+
+        Catch ex As Exception
+            MessageBox.Show("Error al reconstruir la encriptación. Error (" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
+
+
+    End Function
+
+    ''' <summary>
+    ''' CONFIG.Read must run before the connection strings are copied. The book connection string
+    ''' comes from SystemConnectionString.
+    ''' </summary>
+    Public Sub inicializaConfig()
+        Try
+
+
+            CONFIG.Read()
+            CONFIG.CONN_STRING_SIST = CONFIG.WelraviaConnectionString
+            CONFIG.CONN_STRING_PASS = CONFIG.PassConnectionString
+            CONFIG.CONN_STRING_BOOK = CONFIG.SystemConnectionString
+
+
+        Catch ex As Exception
+            MessageBox.Show("Error (" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Public Function ModifyQuery(ByVal ReportQuery As String, ByVal ReportChain As String, ByVal dtReport As DataTable) As String
+        Dim frm = New frmRemplaceBooksinWS(ReportQuery, ReportChain, dtReport)
+        ModifyQuery = String.Empty
+        Try
+            ' The dialog opens only when the first row's ConstructByBook holds a real Boolean that
+            ' is True; DBNull fails the type check. Every other path, including an error, returns
+            ' String.Empty because the return value is set above.
+            If dtReport IsNot Nothing AndAlso dtReport.Rows.Count > 0 AndAlso GetType(Boolean).Equals(dtReport.Rows(0).Item("ConstructByBook").GetType) Then
+                If dtReport.Rows(0).Item("ConstructByBook") = True Then
+                    frm.ShowDialog()
+                    If frm.SeleccionOk AndAlso frm.QueryResult <> String.Empty Then
+                        Return frm.QueryResult
+                    End If
+                End If
+            End If
+            Return String.Empty
+        Catch ex As Exception
+            MessageBox.Show("Error (" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' An empty table does nothing. Errors only show a message, so callers get no failure signal.
+    ''' </summary>
+    Public Sub insertTabPassBook(dtTabPass As DataTable, tableName As String, bookCode As Integer)
+        Dim NameType As String = "typTabPassBook"
+        Try
+            If dtTabPass.Rows.Count > 0 Then
+                For i As Integer = 1 To dtTabPass.Rows.Count
+                    Dim dataRow As DataRow = dtTabPass.Rows(i - 1)
+                    ' VALUES has no column list, so the table's columns must be in this order:
+                    ' type tag, book code, user initials, then the row fields. Each row is its own
+                    ' round trip without a transaction. An error stops the loop, keeps the earlier
+                    ' rows and leaves the summary unchanged.
+                    SqlHelper.ExecuteNonQuery("INSERT INTO " & QuoteIdentifier(tableName) & " VALUES ('" & NameType & "'," & bookCode & ",'" & sqlEscape(gUsuario.Iniciales) & "','" &
+                        sqlEscape(dataRow.Item("IDpersona").ToString.Trim) & "','" & sqlEscape(dataRow.Item("APELLIDOPADRE").ToString.Trim) & "','" &
+                        sqlEscape(dataRow.Item("APELLIDOMADRE").ToString.Trim) & "','" & sqlEscape(dataRow.Item("APELLIDOHOMBRECASADA").ToString.Trim) & "','" &
+                        sqlEscape(dataRow.Item("NOMBRES").ToString.Trim) & "','" & sqlEscape(dataRow.Item("APELLIDOMUJERCASADA").ToString.Trim) & "','" &
+                        sqlEscape(dataRow.Item("FECHANAC").ToString.Trim) & "','" & sqlEscape(dataRow.Item("LUGARNAC").ToString.Trim) & "','" &
+                        sqlEscape(dataRow.Item("IDPERSONAS").ToString.Trim) & "')", CONFIG.CONN_STRING_BOOK)
+                Next
+                ' Sets the book's TabPassBook summary to the stored tag plus the row count.
+                ' Example: 3 rows give "typTabPassBook  personas: 3". With no matching tag row the
+                ' subquery is NULL, and under SQL Server's default null concatenation so is the
+                ' summary.
+                SqlHelper.ExecuteNonQuery("UPDATE T SET T.[TabPassBook]=((Select top 1 typTabPassBook FROM " & QuoteIdentifier(tableName) &
+                            " WHERE typTabPassBook='typTabPassBook') +'  personas: '+ '" & CStr(dtTabPass.Rows.Count) &
+                            "' )FROM Books T WHERE T.CVE_BLOQ=" & bookCode & "", CONFIG.CONN_STRING_BOOK)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("A ocurrido el siguiente error '" & ex.Message, "Error")
+            Exit Sub
+        End Try
+    End Sub
+    Public Sub insertTabPuessBook(dtTabPass As DataTable, tableName As String, bookCode As Integer)
+        Dim NameType As String = "typTabPuessBook"
+        Try
+            If dtTabPass.Rows.Count > 0 Then
+                For i As Integer = 1 To dtTabPass.Rows.Count
+                    Dim dataRow As DataRow = dtTabPass.Rows(i - 1)
+                    SqlHelper.ExecuteNonQuery("INSERT INTO " & QuoteIdentifier(tableName) & " VALUES ('" & NameType & "'," & bookCode & ",'" & sqlEscape(gUsuario.Iniciales) & "','" &
+                        sqlEscape(dataRow.Item("IDpersona").ToString.Trim) & "','" & sqlEscape(dataRow.Item("APELLIDOHOMBRECASADA").ToString.Trim) & "'," +
+                        "'" & sqlEscape(dataRow.Item("APELLIDOMUJERCASADA").ToString.Trim) & "','" & sqlEscape(dataRow.Item("NOMBRES").ToString.Trim) & "')", CONFIG.CONN_STRING_BOOK)
+                Next
+                SqlHelper.ExecuteNonQuery("UPDATE T SET T.[TabPassBook]=((Select top 1 typTabPassBook FROM " & QuoteIdentifier(tableName) &
+                            " WHERE typTabPassBook='typTabPassBook') +'  personas: '+ '" & dtTabPass.Rows.Count &
+                            "' )FROM Books T WHERE T.CVE_BLOQ=" & bookCode & "", CONFIG.CONN_STRING_BOOK)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("A ocurrido el siguiente error '" & ex.Message, "Error")
+            Exit Sub
+        End Try
+    End Sub
+
+    Public Sub updateTabPassBook(dtTabPass As DataTable, tableName As String, bookCode As Integer)
+
+        Dim NameType As String = "typTabPassBook"
+        Try
+            If dtTabPass.Rows.Count > 0 Then
+                For i As Integer = 1 To dtTabPass.Rows.Count
+                    Dim dataRowInsert As DataRow = dtTabPass.Rows(i - 1)
+                    Dim SQLUpdate As String
+                    SQLUpdate = "INSERT INTO " & QuoteIdentifier(tableName) & " VALUES ('" & NameType & "'," & bookCode & ",'" & sqlEscape(gUsuario.Iniciales) & "','" &
+                        sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("APELLIDOPADRE").ToString.Trim) & "','" &
+                        sqlEscape(dataRowInsert.Item("APELLIDOMADRE").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("APELLIDOHOMBRECASADA").ToString.Trim) & "','" &
+                        sqlEscape(dataRowInsert.Item("NOMBRES").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("APELLIDOMUJERCASADA").ToString.Trim) & "','" &
+                        sqlEscape(dataRowInsert.Item("FECHANAC").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("LUGARNAC").ToString.Trim) & "','" &
+                        sqlEscape(dataRowInsert.Item("IDPERSONAS").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("LinkOfficersToBook").ToString.Trim) & "')"
+
+                    ' Upsert keyed on IDpersona alone across the whole table, not per book.
+                    ' SQLUpdate holds the INSERT used when no row matches, so its value order must
+                    ' follow the table's column order. The trailing statement then gives rows
+                    ' without IDBook this book code.
+                    SqlHelper.ExecuteNonQuery("IF EXISTS (SELECT * FROM " & QuoteIdentifier(tableName) & " WHERE [IDpersona]='" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "') UPDATE " & QuoteIdentifier(tableName) & " SET [Usuario]='" & sqlEscape(gUsuario.Iniciales) &
+                        "',[APELLIDOPADRE]='" & sqlEscape(dataRowInsert.Item("APELLIDOPADRE").ToString.Trim) &
+                        "',[APELLIDOMADRE]='" & sqlEscape(dataRowInsert.Item("APELLIDOMADRE").ToString.Trim) &
+                        "',[APELLIDOHOMBRECASADA]='" & sqlEscape(dataRowInsert.Item("APELLIDOHOMBRECASADA").ToString.Trim) &
+                        "',[NOMBRES]='" & sqlEscape(dataRowInsert.Item("NOMBRES").ToString.Trim) &
+                        "',[APELLIDOMUJERCASADA]='" & sqlEscape(dataRowInsert.Item("APELLIDOMUJERCASADA").ToString.Trim) &
+                        "',[FECHANAC]='" & sqlEscape(dataRowInsert.Item("FECHANAC").ToString.Trim) &
+                        "',[LUGARNAC]='" & sqlEscape(dataRowInsert.Item("LUGARNAC").ToString.Trim) &
+                        "',[IDPERSONAS]='" & sqlEscape(dataRowInsert.Item("IDPERSONAS").ToString.Trim) &
+                        "',[LinkOfficersToBook]='" & sqlEscape(dataRowInsert.Item("LinkOfficersToBook").ToString.Trim) &
+                        "' WHERE [IDpersona]='" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "' IF NOT EXISTS (SELECT * FROM " & QuoteIdentifier(tableName) & " WHERE [IDpersona]='" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) & "') " & SQLUpdate &
+                        " ; UPDATE " & QuoteIdentifier(tableName) & " SET [IDBook]=" & bookCode & " WHERE [IDBook] IS NULL", CONFIG.CONN_STRING_BOOK)
+                Next
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("A ocurrido el siguiente error '" & ex.Message, "Error")
+            Exit Sub
+        End Try
+    End Sub
+
+    Public Sub updateTabPuessBook(dtTabPass As DataTable, tableName As String, bookCode As Integer)
+
+        Dim NameType As String = "typTabPuessBook"
+        Try
+            If dtTabPass.Rows.Count > 0 Then
+                For i As Integer = 1 To dtTabPass.Rows.Count
+                    Dim dataRowInsert As DataRow = dtTabPass.Rows(i - 1)
+                    Dim SQLUpdate As String
+                    SQLUpdate = "INSERT INTO " & QuoteIdentifier(tableName) & " VALUES ('" & NameType & "'," & bookCode & ",'" & sqlEscape(gUsuario.Iniciales) & "','" &
+                        sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("APELLIDOHOMBRECASADA").ToString.Trim) & "','" &
+                        sqlEscape(dataRowInsert.Item("APELLIDOMUJERCASADA").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("NOMBRES").ToString.Trim) & "')"
+
+                    ' Same upsert pattern as the passenger update, with the position columns.
+                    SqlHelper.ExecuteNonQuery("IF EXISTS (SELECT * FROM " & QuoteIdentifier(tableName) & " WHERE [IDpersona] = '" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "') UPDATE " & QuoteIdentifier(tableName) & " SET [Usuario]='" & sqlEscape(gUsuario.Iniciales) &
+                        "',[IDpersona]='" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "',[APELLIDOHOMBRECASADA]='" & sqlEscape(dataRowInsert.Item("APELLIDOHOMBRECASADA").ToString.Trim) &
+                        "',[APELLIDOMUJERCASADA]='" & sqlEscape(dataRowInsert.Item("APELLIDOMUJERCASADA").ToString.Trim) &
+                        "',[NOMBRES]='" & sqlEscape(dataRowInsert.Item("NOMBRES").ToString.Trim) &
+                        "' WHERE [IDpersona] = '" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "' IF NOT EXISTS (SELECT * FROM " & QuoteIdentifier(tableName) & " WHERE [IDpersona] = '" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) & "') " & SQLUpdate &
+                        " ; UPDATE " & QuoteIdentifier(tableName) & " SET [IDBook]=" & bookCode & " WHERE [IDBook] IS NULL", CONFIG.CONN_STRING_BOOK)
+                Next
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("A ocurrido el siguiente error '" & ex.Message, "Error")
+            Exit Sub
+        End Try
+    End Sub
+
+
+    Public Sub DeleteTabPassBook(dtTabPass As DataTable, tableName As String)
+        Try
+            If dtTabPass.Rows.Count > 0 Then
+                For i As Integer = 1 To dtTabPass.Rows.Count
+                    Dim dataRow As DataRow = dtTabPass.Rows(i - 1)
+                    ' Removes every row with this IDpersona, whatever its type tag or book.
+                    SqlHelper.ExecuteNonQuery("DELETE FROM " & QuoteIdentifier(tableName) & " WHERE [IDpersona]='" & sqlEscape(dataRow.Item("IDpersona").ToString.Trim) & "'", CONFIG.CONN_STRING_BOOK)
+                Next
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("A ocurrido el siguiente error '" & ex.Message, "Error")
+            Exit Sub
+        End Try
+    End Sub
+
+    Public Sub insertGroupsBook(dtTabPass As DataTable, tableName As String, bookCode As Integer)
+        Dim NameType As String = "typGroupsPassBook"
+        Try
+            If dtTabPass.Rows.Count > 0 Then
+                For i As Integer = 1 To dtTabPass.Rows.Count
+                    Dim dataRow As DataRow = dtTabPass.Rows(i - 1)
+                    SqlHelper.ExecuteNonQuery("INSERT INTO " & QuoteIdentifier(tableName) & " VALUES ('" & NameType & "'," & bookCode & ",'" & sqlEscape(gUsuario.Iniciales) & "','" &
+                        sqlEscape(dataRow.Item("IDpersona").ToString.Trim) & "','" & sqlEscape(dataRow.Item("IDpasajeros").ToString.Trim) & "','" &
+                        sqlEscape(dataRow.Item("ID_VIAJE").ToString.Trim) & "','" & sqlEscape(dataRow.Item("NOMBRES").ToString.Trim) & "')", CONFIG.CONN_STRING_BOOK)
+                Next
+                SqlHelper.ExecuteNonQuery("UPDATE T SET T.[TabPassBook]=((Select top 1 typTabPassBook FROM " & QuoteIdentifier(tableName) &
+                            " WHERE typTabPassBook='typTabPassBook') +'  personas: '+ '" & dtTabPass.Rows.Count &
+                            "' )FROM Books T WHERE T.CVE_BLOQ=" & bookCode & "", CONFIG.CONN_STRING_BOOK)
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("A ocurrido el siguiente error '" & ex.Message, "Error")
+            Exit Sub
+        End Try
+    End Sub
+
+    Public Sub updateGroupsBook(dtTabPass As DataTable, tableName As String, bookCode As Integer)
+        Dim NameType As String = "typGroupsPassBook"
+        Try
+            If dtTabPass.Rows.Count > 0 Then
+                For i As Integer = 1 To dtTabPass.Rows.Count
+                    Dim dataRowInsert As DataRow = dtTabPass.Rows(i - 1)
+                    Dim SQLUpdate As String
+                    SQLUpdate = "INSERT INTO " & QuoteIdentifier(tableName) & " VALUES ('" & NameType & "'," & bookCode & ",'" & sqlEscape(gUsuario.Iniciales) & "','" &
+                        sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("IDpasajeros").ToString.Trim) & "','" &
+                        sqlEscape(dataRowInsert.Item("ID_VIAJE").ToString.Trim) & "','" & sqlEscape(dataRowInsert.Item("NOMBRES").ToString.Trim) & "')"
+
+                    ' Same upsert pattern as the passenger update, with the group columns.
+                    SqlHelper.ExecuteNonQuery("IF EXISTS (SELECT * FROM " & QuoteIdentifier(tableName) & " WHERE [IDpersona]= '" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "') UPDATE " & QuoteIdentifier(tableName) & " SET [Usuario]='" & sqlEscape(gUsuario.Iniciales) &
+                        "',[IDpersona]='" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "',[IDpasajeros]='" & sqlEscape(dataRowInsert.Item("IDpasajeros").ToString.Trim) &
+                        "',[ID_VIAJE]='" & sqlEscape(dataRowInsert.Item("ID_VIAJE").ToString.Trim) &
+                        "',[NOMBRES]='" & sqlEscape(dataRowInsert.Item("NOMBRES").ToString.Trim) &
+                        "' WHERE [IDpersona]= '" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) &
+                        "' IF NOT EXISTS (SELECT * FROM " & QuoteIdentifier(tableName) & " WHERE [IDpersona]= '" & sqlEscape(dataRowInsert.Item("IDpersona").ToString.Trim) & "') " & SQLUpdate &
+                        " ; UPDATE " & QuoteIdentifier(tableName) & " SET [IDBook]=" & bookCode & " WHERE [IDBook] IS NULL", CONFIG.CONN_STRING_BOOK)
+                Next
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("A ocurrido el siguiente error '" & ex.Message, "Error")
+            Exit Sub
+        End Try
+    End Sub
+End Module
+End Namespace

@@ -1,0 +1,6 @@
+''' <summary>
+''' Without a constructor here, the DesignerGenerated partial still runs InitializeComponent.
+''' </summary>
+Public Class Form1
+
+End Class

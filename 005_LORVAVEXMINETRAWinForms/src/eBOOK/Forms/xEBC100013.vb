@@ -1,0 +1,389 @@
+Imports System.Data.SqlClient
+Imports DevExpress.LookAndFeel
+Imports DevExpress.Skins
+Imports DevExpress.UserSkins
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraReports.UI
+Imports LORVAVEX.BCP2K.Control
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
+Imports System.Data
+Imports DevExpress.Dashboard
+Imports DevExpress.Dashboard.Native
+Imports LORVAVEX.EVRERA.DataAccess
+
+Namespace eBook.Forms
+    Partial Public Class xEBC100013 : Inherits eBookGeneralRibbonForm
+
+
+#Region "Controls"
+
+    #Region "BarManager"
+
+        Friend WithEvents ImageCollection1 As DevExpress.Utils.ImageCollection
+        Friend WithEvents tsbImportScann As DevExpress.XtraBars.BarButtonItem
+        Friend WithEvents tsbNavigationFirst As DevExpress.XtraBars.BarButtonItem
+        Friend WithEvents tsbViewImportScann As DevExpress.XtraBars.BarButtonItem
+        Friend WithEvents tsbDeliver As DevExpress.XtraBars.BarButtonItem
+        Friend WithEvents tsbForeignBook As DevExpress.XtraBars.BarButtonItem
+        Friend WithEvents tsbInfoMara As DevExpress.XtraBars.BarButtonItem
+        Friend WithEvents tsbNavigationLast As DevExpress.XtraBars.BarButtonItem
+        Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+        Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+        Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolStripButton
+        Friend WithEvents ToolBarButton9 As System.Windows.Forms.ToolBarButton
+        Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+        Public Property esVista As Boolean
+            Get
+                Return _esVista
+            End Get
+            Set(value As Boolean)
+                _esVista = value
+            End Set
+        End Property
+
+        Public Property VistaNueva As Boolean
+            Get
+                Return _VistaNueva
+            End Get
+            Set(value As Boolean)
+                _VistaNueva = value
+            End Set
+        End Property
+
+        Public Property esVirtual As Boolean
+            Get
+                Return _esVirtual
+            End Get
+            Set(value As Boolean)
+                _esVirtual = value
+            End Set
+        End Property
+
+        Public Property CVE_BLOQ As Integer
+            Get
+                Return _CVE_BLOQ
+            End Get
+            Set(value As Integer)
+                _CVE_BLOQ = value
+            End Set
+        End Property
+
+        Public Property ViewTabOrder As Boolean
+            Get
+                Return _ViewTabOrder
+            End Get
+            Set(value As Boolean)
+                _ViewTabOrder = value
+            End Set
+        End Property
+
+        Public Property BePrepareForCopyTemplate As Boolean
+            Get
+                Return _BePrepareForCopyTemplate
+            End Get
+            Set(value As Boolean)
+                _BePrepareForCopyTemplate = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Load work runs once per form (bStart) and only while bEnableEvents is set. Clearing
+        ''' bEnableEvents keeps handlers fired by the control changes below from re-entering, and
+        ''' the Finally block turns events back on even after a failure.
+        ''' </summary>
+        Private Sub xEBC100013_Load(sender As Object, e As EventArgs)
+
+            If bStart = True Then
+
+                bStart = False
+
+                If bEnableEvents = True Then
+                    bEnableEvents = False
+                    Me.Cursor = Cursors.WaitCursor
+
+                    Me.FormNameBarStaticItem.Caption = Me.Name
+                    Me.UserNameBarStaticItem.Caption = String.Empty
+
+                    Try
+                        ' The form is shown before the slow loading so the progress bar and
+                        ' message can paint. Each DoEvents lets the UI repaint between steps.
+                        Me.Show()
+                        Me.Cursor = Cursors.WaitCursor
+                        tspMessage.Visible = True
+
+                        Application.DoEvents()
+
+                        Dim oBLBook As New CLS_Book
+
+                        Dim oBkI As CLS_BookInfo = oBLBook.GetBook(bookId)
+
+                        'AQUI DEBO CACHA LA PLANTILLA DESDE LA BASE DE DATOS EXTERNA
+                        Me.bLibroExterno = oBLBook.CheckAndGetExternalBookData(oBkI, cnxExterna)
+
+                        ' The template id is only taken from an external book. Otherwise
+                        ' iPlantillaId keeps whatever value it already had.
+                        If Me.bLibroExterno Then
+                            Me.iPlantillaId = oBkI.TemplateId
+                        End If
+
+                        AddHandler dgData.ColumnSequenceChanged, AddressOf Me.GridColumnStylesCollection_ColumnSequenceChanged
+
+                        dgData.DataSource = dtData
+
+                        ' The grid starts with one blank row in dtData.
+                        dtData.Rows.Add(dtData.NewRow())
+
+                        ' There are ten steps of 10 in all, which bring the bar from 0 to 100. A
+                        ' Value above the bar's Maximum throws, so check the Maximum before adding
+                        ' steps.
+                        Me.tspProgres.Value += 10
+                        tspMessage.Text = y.a(183053429)
+
+                        Application.DoEvents()
+
+                        ' A DataGridTableStyle applies only when MappingName equals the bound
+                        ' table's name.
+                        Me.TableStyle1.MappingName = dtData.TableName
+                        Me.TableStyle1.AlternatingBackColor = System.Drawing.Color.GhostWhite
+                        Me.TableStyle1.BackColor = System.Drawing.Color.GhostWhite
+                        Me.TableStyle1.ForeColor = System.Drawing.Color.MidnightBlue
+                        Me.TableStyle1.GridLineColor = System.Drawing.Color.RoyalBlue
+                        Me.TableStyle1.HeaderBackColor = System.Drawing.Color.MidnightBlue
+                        Me.TableStyle1.HeaderFont = New System.Drawing.Font(y.a(183253344), 8.0!, System.Drawing.FontStyle.Bold)
+                        Me.TableStyle1.HeaderForeColor = System.Drawing.Color.Lavender
+                        Me.TableStyle1.LinkColor = System.Drawing.Color.Teal
+                        Me.TableStyle1.SelectionBackColor = System.Drawing.Color.MediumSlateBlue
+                        Me.TableStyle1.SelectionForeColor = System.Drawing.Color.White
+                        Me.TableStyle1.AllowSorting = False
+
+                        Me.tspProgres.Value += 10
+                        dtCambios.Columns.Add(y.a(183053396), GetType(Integer))
+                        dtCambios.Columns.Add(y.a(183053473), GetType(Integer))
+                        dtCambios.Columns.Add(y.a(183053488), GetType(String))
+                        dtCambios.Columns.Add(y.a(183333437), GetType(String))
+                        dtCambios.Columns.Add(y.a(183053442), GetType(String))
+                        dtBookNeverins.Columns.Add(y.a(183451185), GetType(String))
+
+                        tspMessage.Text = y.a(183053458)
+                        Application.DoEvents()
+
+                        Me.tspProgres.Value += 10
+                        ' The shared connection must be set before the adapters, because each one
+                        ' is built on oCnxData.Connection.
+                        oCnxData.SetConnection_(cnxExterna)
+
+                        Me.tspProgres.Value += 10
+                        oAdapter.SetDataAdapter_(y.a(183053552), oCnxData.Connection)
+
+                        Me.tspProgres.Value += 10
+                        oAdapterHistory.SetDataAdapter_(y.a(183053523), oCnxData.Connection)
+
+                        Me.tspProgres.Value += 10
+                        oAdapterPropBook.SetDataAdapter_(y.a(183053619), oCnxData.Connection)
+
+                        Me.tspProgres.Value += 10
+                        oAdapterCyBook.SetDataAdapter_(y.a(183053587), oCnxData.Connection)
+
+                        tspMessage.Text = y.a(183053683)
+                        Application.DoEvents()
+
+                        ' These tables must exist before FillSchema looks them up by name.
+                        ' FillSchema copies columns and keys only, not rows, and the first table
+                        ' gets no schema here.
+                        dsDump.Tables.Add(y.a(183055538))
+                        dsDump.Tables.Add(y.a(183421528))
+                        dsDump.Tables.Add(y.a(183053644))
+                        dsDump.Tables.Add(y.a(183053657))
+
+                        Me.tspProgres.Value += 10
+                        oAdapterPropBook.DataAdapter.FillSchema(dsDump.Tables(y.a(183421528)), SchemaType.Mapped)
+                        oAdapterHistory.DataAdapter.FillSchema(dsDump.Tables(y.a(183053644)), SchemaType.Mapped)
+                        oAdapterCyBook.DataAdapter.FillSchema(dsDump.Tables(y.a(183053657)), SchemaType.Mapped)
+
+                        Me.tspProgres.Value += 10
+                        Me.tspProgres.Value += 10
+                        PrepararDatos()
+
+                        tspProgres.Visible = False
+                        Me.Cursor = Cursors.Default
+                        tsbStopWork.Visible = False
+
+                        tspMessage.Text = y.a(183053739)
+                        Application.DoEvents()
+
+                        ' dsData is replaced on every pass, so earlier rows are dropped.
+                        dsData = New DataSet(y.a(183053706))
+
+                        ' bNuevaVisualizacion is cleared at the end of this block, so the book and
+                        ' template are fetched only once.
+                        If bNuevaVisualizacion = True Then
+
+                            oAdapterBook.SetDataAdapter_(y.a(183053794), cnxExterna)
+                            oAdapterBook.DataAdapter.Fill(dsData, y.a(183053782))
+
+                            ' A positive id means the external book supplied a template. With
+                            ' none, the assistant is hidden and the user enters a key in the
+                            ' search box.
+                            If iPlantillaId > 0 Then
+                                txtSearch.Enabled = True
+                                ' The search box is enabled only while the id is placed and
+                                ' checked, and it is disabled again below.
+                                txtSearch.Text = iPlantillaId
+                                Call CheckKeyValue()
+
+                                If esVista = True Then
+                                    If VistaNueva = True Then
+                                        ' For a new view, the search and status text are cleared
+                                        ' before the template and data are loaded.
+                                        txtSearch.Text = String.Empty
+                                        txtStatus.Text = String.Empty
+
+                                        Call LoadBookTemplateVista(iPlantillaId)
+                                        Call LoadBookDataVista()
+                                    Else
+
+                                        ' The older view loads a template only when iCveBloqueo is
+                                        ' positive.
+                                        If iCveBloqueo > 0 Then
+                                            Call LoadBookTemplateVista(iCveBloqueo)
+                                        End If
+
+                                    End If
+                                End If
+
+                                txtSearch.Enabled = False
+
+                                ' Record navigation is enabled only outside virtual mode.
+                                If Me.bModoVirtual = False Then
+                                    tsbNavigationFirst.Enabled = True
+                                    tsbNavigationLast.Enabled = True
+                                    tsbNavigationQ.Enabled = True
+                                End If
+                                If Me.BePrepareForCopyTemplate = True Then
+                                    Call CopiarPlantilla()
+                                End If
+                            Else
+                                tsbAssistant.Visible = False
+                                txtSearch.Focus()
+                            End If
+
+                            bNuevaVisualizacion = False
+                        End If                      'AQUI TERMINA LO DE LA BASE EXTERNA
+
+                        tspMessage.Visible = False
+
+                        Application.DoEvents()
+                    Catch ex As Exception
+                        ' Errors are shown and not rethrown, so the form can stay open with only
+                        ' part of its data loaded.
+                        MessageBox.Show(String.Format(y.a(183050788), ex.Message))
+                    Finally
+                        SetProgramMessage(String.Empty)
+                        bEnableEvents = True
+                        Me.Cursor = Cursors.Default
+                    End Try
+
+
+                End If
+
+            End If
+
+        End Sub
+
+        ''' <summary>
+        ''' The click is hit-tested by its x offset within the button bar, using fixed pixel bands:
+        ''' 1–41, 42–83, 84–128, 129–183, 184–238 and 239–293. For example, pt.X = 100 falls in the
+        ''' third band, the institution search. A click at x ≤ 0 or x &gt; 293 does nothing. The
+        ''' bands are not derived from ButtonSize, so they must be updated by hand if the buttons
+        ''' are resized.
+        ''' </summary>
+        Private Sub xeBc10084_MouseDown(sender As Object, e As MouseEventArgs)
+
+            Dim pt As System.Drawing.Point = xeBc10084.PointToClient(Control.MousePosition)
+
+            Dim wb As Integer = xeBc10084.ButtonSize.Width
+
+            If pt.X > 0 And pt.X <= 41 Then
+                'Comando de busqueda por Nom
+
+                bCmdNom = True
+                bCmdTa = False
+                bCmdIns = False
+                bCmdMat = False
+                bCmdMoneda = False
+                bBenf = False
+
+                ' DoDragDrop blocks until the drop ends, so the button's push state only flips
+                ' after the drag is finished.
+                Me.xeBc10084.DoDragDrop(Me.BtnNom, DragDropEffects.Copy)
+                Me.BtnNom.PartialPush = Not Me.BtnNom.PartialPush
+
+            ElseIf pt.X > 41 And pt.X <= 83 Then
+
+                bCmdNom = False
+                bCmdTa = True
+                bCmdIns = False
+                bCmdMat = False
+                bCmdMoneda = False
+                bBenf = False
+
+                Me.xeBc10084.DoDragDrop(Me.BtnTa, DragDropEffects.Copy)
+                Me.BtnTa.PartialPush = Not Me.BtnTa.PartialPush
+
+            ElseIf pt.X > 83 And pt.X <= 128 Then
+
+                bCmdNom = False
+                bCmdTa = False
+                bCmdIns = True
+                bCmdMat = False
+                bCmdMoneda = False
+                bBenf = False
+
+                Me.xeBc10084.DoDragDrop(Me.BtnIns, DragDropEffects.Copy)
+                Me.BtnIns.PartialPush = Not Me.BtnIns.PartialPush
+
+            ElseIf pt.X > 128 And pt.X <= 183 Then
+
+                bCmdNom = False
+                bCmdTa = False
+                bCmdIns = False
+                bCmdMat = True
+                bCmdMoneda = False
+                bBenf = False
+
+                Me.xeBc10084.DoDragDrop(Me.BtnMat, DragDropEffects.Copy)
+                Me.BtnMat.PartialPush = Not Me.BtnMat.PartialPush
+            ElseIf pt.X > 183 And pt.X <= 238 Then
+                bCmdNom = False
+                bCmdTa = False
+                bCmdIns = False
+                bCmdMat = False
+                bCmdMoneda = True
+                bBenf = False
+
+                Me.xeBc10084.DoDragDrop(Me.BtnMon, DragDropEffects.Copy)
+                Me.BtnMon.PartialPush = Not Me.BtnMon.PartialPush
+            ElseIf pt.X > 238 And pt.X <= 293 Then
+                bCmdNom = False
+                bCmdTa = False
+                bCmdIns = False
+                bCmdMat = False
+                bCmdMoneda = False
+                bBenf = True
+
+                Me.xeBc10084.DoDragDrop(Me.BtnMon, DragDropEffects.Copy)
+                Me.BtnMat.PartialPush = Not Me.BtnMat.PartialPush
+            End If
+
+
+        End Sub
+
+
+#End Region
+#End Region
+
+    End Class
+End Namespace

@@ -1,0 +1,6 @@
+''' <summary>
+''' Tree, context menu and image list are all set up in InitializeComponent.
+''' </summary>
+Public Class frm_eBook_Tree
+
+End Class

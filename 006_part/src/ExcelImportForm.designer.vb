@@ -1,0 +1,52 @@
+Partial Public NotInheritable Class ExcelImportForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _summaryGroup As GroupBox
+    Friend WithEvents _summaryPanel As Panel
+    Friend WithEvents _summaryLabelOne As Label
+    Friend WithEvents InfoLabel As Label
+    Friend WithEvents _columnGroup As GroupBox
+    Friend WithEvents _mappingGroup As GroupBox
+    Friend WithEvents _fileNameLabel As Label
+    Friend WithEvents _fileNameBox As TextBox
+    Friend WithEvents _sheetLabel As Label
+    Friend WithEvents _browseButton As Button
+    Friend WithEvents _rangeLabel As Label
+    Friend WithEvents _rangeBox As TextBox
+    Friend WithEvents _applyButton As Button
+    Friend WithEvents _filterPanel As Panel
+    Friend WithEvents _filterGroup As GroupBox
+    Friend WithEvents _sortGroup As GroupBox
+    Friend WithEvents _sortPanel As Panel
+    Friend WithEvents _sortKeyLabel As Label
+    Friend WithEvents _sortOrderLabel As Label
+    Friend WithEvents _headerGroup As GroupBox
+    Friend WithEvents _dataGroup As GroupBox
+    Friend WithEvents _keyLabel As Label
+    Friend WithEvents _keyBox As TextBox
+    Friend WithEvents _delimiterLabel As Label
+    Friend WithEvents _delimiterBox As TextBox
+    Friend WithEvents _trimGroup As GroupBox
+    Friend WithEvents _trimBox As TextBox
+    Friend WithEvents _trimLabel As Label
+    Friend WithEvents _prefixBox As TextBox
+    Friend WithEvents _prefixLabel As Label
+    Friend WithEvents _suffixGroup As GroupBox
+    Friend WithEvents _suffixBox As TextBox
+    Friend WithEvents _suffixLabel As Label
+    Friend WithEvents _widthBox As TextBox
+    Friend WithEvents _widthLabel As Label
+    Friend WithEvents _widthGroup As GroupBox
+    Friend WithEvents _heightBox As TextBox
+    Friend WithEvents _heightLabel As Label
+    Friend WithEvents _depthBox As TextBox
+    Friend WithEvents _depthLabel As Label
+    Friend WithEvents _depthGroup As GroupBox
+    Friend WithEvents _weightBox As TextBox
+    Friend WithEvents _weightLabel As Label
+    Friend WithEvents _scaleBox As TextBox
+    Friend WithEvents _scaleLabel As Label
+    Friend WithEvents _noteLabel As Label
+    Friend WithEvents _exportButton As Button
+    Friend WithEvents PrimaryButton As Button
+End Class

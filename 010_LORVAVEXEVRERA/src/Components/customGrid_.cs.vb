@@ -1,0 +1,62 @@
+Namespace Components
+Public Class customGrid_ : Inherits DataGrid
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container
+    End Sub
+
+    Public Event GridEnterPressed_(ByVal sender As Object, ByVal e As EventArgs)
+
+    Public RowSelected As DataRow
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+
+        ' &H100 is WM_KEYDOWN, so only key-down messages are handled here.
+        If msg.Msg = &H100 Then
+            Select Case keyData
+
+                ' If DataSource is not a DataTable, there is no table style or there is no current
+                ' row, the exception is swallowed and no event is raised.
+                Case Keys.Enter
+                    Try
+                        Dim mTabla As DataTable = DataSource
+                        Dim MM = TableStyles(0).GridColumnStyles(0).MappingName
+                        ' RowSelected is set before the event, so handlers can read it.
+                        RowSelected = mTabla.Rows(CurrentRowIndex)
+                        RaiseEvent GridEnterPressed_(Me, New EventArgs())
+                    Catch
+                    End Try
+
+            End Select
+        End If
+
+        ' Enter still gets the grid's default handling.
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
+
+    Public ReadOnly Property VerticalScrollBarVisible() As Boolean
+        Get
+            Return Me.VertScrollBar.Visible
+        End Get
+    End Property
+
+
+End Class
+End Namespace

@@ -1,0 +1,7 @@
+Imports LORVAVEX.EVRERA.Classes
+
+Public Module UserContext
+
+    Public CurrentUser As CLS_USUARIO = New CLS_USUARIO()
+
+End Module
