@@ -32,16 +32,16 @@ Public NotInheritable Class CLS_GROUP
         Dim result As Integer, resultBook As Integer
 
         Dim dt As New DataTable
-        Dim d As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim d As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
         Dim sql As String
 
         Try
 
             ' The scalar returned is taken as the new grupo_id. Hours are written as 24-hour
             ' HH:mm, so 14:30:45 is stored as '14:30'.
-            result = PROCNASA.DataAccess.SqlHelper.ExecuteScalar("insert into grupos (clave, grupo, nivel , diaini, diafin, dias, horaini, horafin) " & _
+            result = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("insert into grupos (clave, grupo, nivel , diaini, diafin, dias, horaini, horafin) " & _
                                                     "values ('" & SqlText(Clave) & "','" & SqlText(Descripcion) & "'," & m_NIVEL.ToString & "," & m_DIAINI.ToString & "," & _
-                                                    m_DIAFIN.ToString & ",'" & SqlText(m_DIAS) & "','" & Format(m_HORAINI, "HH:mm") & "','" & Format(m_HORAFIN, "HH:mm") & "')", PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+                                                    m_DIAFIN.ToString & ",'" & SqlText(m_DIAS) & "','" & Format(m_HORAINI, "HH:mm") & "','" & Format(m_HORAFIN, "HH:mm") & "')", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
             resultBook = New BusinessLayer.CLS_Book().GetId(bookName)
 
@@ -72,18 +72,18 @@ Public NotInheritable Class CLS_GROUP
         Dim resultBook As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo, result As Integer
         Dim dt As New DataTable
 
-        Dim d As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim d As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
         Dim sql As String
         Try
 
             ' Rows are matched by clave, so clave itself never changes here.
-            result = PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery("UPDATE grupos " & _
+            result = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("UPDATE grupos " & _
                     "SET grupo ='" & SqlText(Descripcion) & "', nivel = " & _
                     m_NIVEL.ToString & ", diaini = " & m_DIAINI.ToString & _
                     ", diafin = " & m_DIAFIN.ToString & ", dias = '" & SqlText(m_DIAS) & _
                     "', horaini = '" & Format(m_HORAINI, "HH:mm") & "',  horafin = '" & _
-                    Format(m_HORAFIN, "HH:mm") & "' where clave ='" & SqlText(Clave) & "'", PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+                    Format(m_HORAFIN, "HH:mm") & "' where clave ='" & SqlText(Clave) & "'", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
             resultBook = New BusinessLayer.CLS_Book().GetBook(bookName)
 
@@ -108,7 +108,7 @@ Public NotInheritable Class CLS_GROUP
 
     Public Overloads Overrides Function Delete(ByVal clave As String) As Integer
         Dim strSQL As String = "DELETE FROM grupos WHERE clave = '{0}'"
-        Dim result As Integer = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format(strSQL, SqlText(clave)), PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS))
+        Dim result As Integer = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format(strSQL, SqlText(clave)), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS))
         Return result
     End Function
 
@@ -129,7 +129,7 @@ Public NotInheritable Class CLS_GROUP
 
         Try
 
-            table = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(serverSql, PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+            table = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(serverSql, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
             If Not table Is Nothing Then
                 If table.Rows.Count > 0 Then
@@ -182,7 +182,7 @@ Public NotInheritable Class CLS_GROUP
 
         Dim record As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo
         Dim table As New DataTable
-        Dim d1 As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim d1 As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
         Try
             Dim resultBook As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo

@@ -7,7 +7,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 
 
 <Serializable()> Public NotInheritable Class CLS_USUARIO
-    Inherits PROCNASA.Classes.CLS_USUARIO
+    Inherits LORVAVEX.EVRERA.Classes.CLS_USUARIO
     Private bookName As String = "PassBook"
 
     Public Sub New()
@@ -24,12 +24,12 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
         Dim ds As New DataTable
         Dim datosTab As DataTable
         Dim sql As String
-        Dim data As New CLS_DATA(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim data As New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
         Try
             Dim id As Integer = SqlHelper.ExecuteScalar("Usp_Usuarios_Insert '" & Replace(m_INICIALES, "'", "''") & "', '" & _
                                 Replace(m_NOMBRE, "'", "''") & "', '" & _
                                 Replace(m_LOGIN, "'", "''") & "', '" & _
-                                Replace(PROCNASA.Funciones.Codifica_(m_PASS), "'", "''") & "', '" & _
+                                Replace(LORVAVEX.EVRERA.Funciones.Codifica_(m_PASS), "'", "''") & "', '" & _
                                 Replace(m_EMAIL, "'", "''") & "', " & _
                                 m_PUESTO.ToString & ", " & _
                                 m_NIVEL.ToString & ", " & _
@@ -40,11 +40,11 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
                                 Format(m_HORAFIN, "T") & "', '" & _
                                 Replace(m_CODIGO, "'", "''") & "', " & _
                                 m_IdJefe & ", " & _
-                                m_UseEmail & ";", PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+                                m_UseEmail & ";", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
             If id > 0 Then
 
-                Dim q As String = "Delete GroupUser Where UserId = " & id & "; Insert GroupUser (GroupId, UserId, CreatorId) Values (" & GroupId & ", " & id & ", " & PROCNASA.GLOBAL.gUsuario.ID & ");"
-                SqlHelper.ExecuteNonQuery(q, PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+                Dim q As String = "Delete GroupUser Where UserId = " & id & "; Insert GroupUser (GroupId, UserId, CreatorId) Values (" & GroupId & ", " & id & ", " & LORVAVEX.EVRERA.GLOBAL.gUsuario.ID & ");"
+                SqlHelper.ExecuteNonQuery(q, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
             End If
 
             header = (New CLS_Book).GetBook(bookName)
@@ -72,13 +72,13 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
         Dim ds As New DataTable
         Dim datosTab As DataTable
         Dim sql As String
-        Dim data As New CLS_DATA(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim data As New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
         Try
             '<FIX 12-02-2010> Se agregan variables de Jefe y ModoNotificacion
             Dim ret As Integer = SqlHelper.ExecuteNonQuery("Usp_Usuarios_Update '" & _
               Replace(m_NOMBRE, "'", "''") & "', '" & _
                                 Replace(m_LOGIN, "'", "''") & "', '" & _
-                                Replace(PROCNASA.Funciones.Codifica_(m_PASS), "'", "''") & "', '" & _
+                                Replace(LORVAVEX.EVRERA.Funciones.Codifica_(m_PASS), "'", "''") & "', '" & _
                                 Replace(m_EMAIL, "'", "''") & "', " & _
                                 m_PUESTO.ToString & ", " & _
                                 m_NIVEL.ToString & ", " & _
@@ -90,12 +90,12 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
                                 Replace(m_CODIGO, "'", "''") & "', " & _
                                 m_IdJefe & ", " & _
                                 m_UseEmail & ", '" & _
-                                Replace(m_INICIALES, "'", "''") & "';", PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+                                Replace(m_INICIALES, "'", "''") & "';", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
             If ret > 0 Then
                 ret = ID
-                Dim q As String = "Delete GroupUser Where UserId = " & ret & "; Insert GroupUser (GroupId, UserId, CreatorId) Values (" & GroupId & ", " & ret & ", " & PROCNASA.GLOBAL.gUsuario.ID & ");"
-                SqlHelper.ExecuteNonQuery(q, PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+                Dim q As String = "Delete GroupUser Where UserId = " & ret & "; Insert GroupUser (GroupId, UserId, CreatorId) Values (" & GroupId & ", " & ret & ", " & LORVAVEX.EVRERA.GLOBAL.gUsuario.ID & ");"
+                SqlHelper.ExecuteNonQuery(q, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
             End If
 
             Dim header As CLS_BookInfo = (New CLS_Book).GetBook(bookName)
@@ -121,7 +121,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
         Dim dttable As DataTable = Nothing
         Dim row As DataRow
         Try
-            dttable = SqlHelper.ExecuteDatatable(query, PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+            dttable = SqlHelper.ExecuteDatatable(query, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
             If Not dttable Is Nothing Then
                 If dttable.Rows.Count > 0 Then
                     row = dttable.Rows(0)
@@ -129,7 +129,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
                     rslt.m_INICIALES = row.Item("Inicial")
                     rslt.m_NOMBRE = row.Item("Nombre")
                     rslt.m_LOGIN = row.Item("Login")
-                    rslt.m_PASS = PROCNASA.Funciones.Decodifica_(row.Item("Pass"))
+                    rslt.m_PASS = LORVAVEX.EVRERA.Funciones.Decodifica_(row.Item("Pass"))
                     rslt.m_EMAIL = IIf(IsDBNull(row.Item("Email")), String.Empty, row.Item("Email"))
                     rslt.m_CODIGO = IIf(IsDBNull(row.Item("Codigo")), String.Empty, row.Item("Codigo"))
                     rslt.m_PUESTO = row.Item("Puesto")
@@ -151,11 +151,11 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
                     rslt.m_VIERNES = IIf(Trim(Mid(rslt.m_DIAS, 5, 1)) = String.Empty, False, True)
                     rslt.m_SABADO = IIf(Trim(Mid(rslt.m_DIAS, 6, 1)) = String.Empty, False, True)
                     rslt.m_DOMINGO = IIf(Trim(Mid(rslt.m_DIAS, 7, 1)) = String.Empty, False, True)
-                    dttable = PROCNASA.Classes.CLS_SISTEMA.GetAllSistemas_()
+                    dttable = LORVAVEX.EVRERA.Classes.CLS_SISTEMA.GetAllSistemas_()
                     If Not (dttable Is Nothing) Then
                         For Each row In dttable.Rows
-                            If row.Item("Clave") = PROCNASA.GLOBAL.CONFIG.CLAVE_SISTEMA Then
-                                rslt.m_PERMISOS = PROCNASA.Classes.CLS_PERMISOS.GetPermisosByUserAndSystem_(row.Item("ID"), rslt.ID)
+                            If row.Item("Clave") = LORVAVEX.EVRERA.GLOBAL.CONFIG.CLAVE_SISTEMA Then
+                                rslt.m_PERMISOS = LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetPermisosByUserAndSystem_(row.Item("ID"), rslt.ID)
                                 Exit For
                             End If
                         Next
@@ -202,7 +202,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
     End Function
 
     Public Overrides Function Delete() As Integer
-        Dim data As New CLS_DATA(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim data As New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
         Dim datosTab As New DataTable
         Try
@@ -217,7 +217,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
                 ModFunciones.DeleteTabPassBook(datosTab, headerP.HeaderTableName)
             End If
 
-            ret = SqlHelper.ExecuteNonQuery(sql, PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+            ret = SqlHelper.ExecuteNonQuery(sql, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
             Me.m_PERMISOS.DeleteByUser(Me.m_ID)
             Return ret
         Catch ex As Exception
@@ -229,7 +229,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
     Public Sub UpdateBookPassBook()
 
         Dim datosTab As New DataTable
-        Dim data As New CLS_DATA(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim data As New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
         Try
             Dim headerP As CLS_BookInfo = (New CLS_Book).GetBook(bookName)
             If headerP.Id > 0 Then

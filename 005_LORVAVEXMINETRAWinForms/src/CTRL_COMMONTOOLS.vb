@@ -37,7 +37,7 @@ Public Class CTRL_COMMONTOOLS
 
     Private Sub btnCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalc.Click
         Try
-            Using Calc As New PROCNASA.Forms.Calculadora
+            Using Calc As New LORVAVEX.EVRERA.Forms.Calculadora
                 Calc.ShowDialog()
             End Using
         Catch ex As Exception
@@ -47,7 +47,7 @@ Public Class CTRL_COMMONTOOLS
 
     Private Sub btnCalend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalend.Click
         Try
-            Using Calend As New PROCNASA.Forms.Calendario
+            Using Calend As New LORVAVEX.EVRERA.Forms.Calendario
                 Calend.ShowDialog()
             End Using
         Catch ex As Exception
@@ -57,7 +57,7 @@ Public Class CTRL_COMMONTOOLS
 
     Private Sub btnMsg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMsg.Click
         Try
-            Using EmailMsg As New PROCNASA.Forms.Mensajes(gUsuario)
+            Using EmailMsg As New LORVAVEX.EVRERA.Forms.Mensajes(gUsuario)
 
                 ' MessageFormClosed is raised only after this modal dialog returns, before
                 ' disposal. If creating or showing the form throws, the event is not raised.
@@ -74,7 +74,7 @@ Public Class CTRL_COMMONTOOLS
 
     Private Sub btnQues_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQues.Click
         Try
-            Using Preg As New PROCNASA.Forms.Preguntas
+            Using Preg As New LORVAVEX.EVRERA.Forms.Preguntas
 
 
                 Preg.userInitials = gUsuario.Iniciales

@@ -107,7 +107,7 @@ Public Class SelectFilterBarEditItem
         If Not String.IsNullOrEmpty(Me.FieldTableName) AndAlso Not String.IsNullOrEmpty(Me.FieldName) Then
             '######################Mostrar la ayuda para el campo
             Dim query As String = String.Format("select distinct {0} from {1}", Me.FieldName, Me.FieldTableName)
-            Dim dt As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(query, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+            Dim dt As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(query, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                 ' This permanently replaces an empty FilterDescription with the field name.
                 If String.IsNullOrEmpty(Me.FilterDescription) Then Me.FilterDescription = Me.FieldName

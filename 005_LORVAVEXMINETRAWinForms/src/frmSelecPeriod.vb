@@ -147,7 +147,7 @@ Public Class frmSelecPeriod
             Dim nombre_tabla_cabeceras As String = book.GetBook(book_ids.id_libro_diario).HeaderTableName
             Dim dtTablaCabeceras As DataTable = Nothing
             Dim consulta As String = "SELECT * FROM " + nombre_tabla_cabeceras
-            dtTablaCabeceras = SqlHelper.ExecuteDatatable(consulta, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            dtTablaCabeceras = SqlHelper.ExecuteDatatable(consulta, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             If Not dtTablaCabeceras Is Nothing Then
                 If dtTablaCabeceras.Rows.Count > 0 Then
                     ' Takes the first row in table order with estado 'E'.

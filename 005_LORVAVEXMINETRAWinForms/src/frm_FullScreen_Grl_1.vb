@@ -5,7 +5,7 @@ Imports LORVAVEX.EVRERA
 ''' count up to date.
 ''' </summary>
 Public Class frm_FullScreen_Grl_1
-    Implements PROCNASA.Interfaces.iDocumentable
+    Implements LORVAVEX.EVRERA.Interfaces.iDocumentable
     Private bFirst As Boolean = True
     Public bInicio As Boolean = True
     Public bContinua As Boolean = True
@@ -16,12 +16,12 @@ Public Class frm_FullScreen_Grl_1
     Private tmrCheckNewBanderas As Timer
 
     ' IMPLEMENTACION DE INTERFAZ DOCUMENTABLE 
-    Public Property UrlDocumentation As String = String.Empty Implements PROCNASA.Interfaces.iDocumentable.UrlDocumentation
-    Property ProgramadorAutor As String Implements PROCNASA.Interfaces.iDocumentable.ProgramadorAutor
-    Property FechaCreacionFormulario As Date Implements PROCNASA.Interfaces.iDocumentable.FechaCreacionFormulario
-    Property DescripcionFormulario As String Implements PROCNASA.Interfaces.iDocumentable.DescripcionFormulario
-    Property ProgramadorUltimaModificacion As String Implements PROCNASA.Interfaces.iDocumentable.ProgramadorUltimaModificacion
-    Property FechaModificacionFormulario As Date Implements PROCNASA.Interfaces.iDocumentable.FechaModificacionFormulario
+    Public Property UrlDocumentation As String = String.Empty Implements LORVAVEX.EVRERA.Interfaces.iDocumentable.UrlDocumentation
+    Property ProgramadorAutor As String Implements LORVAVEX.EVRERA.Interfaces.iDocumentable.ProgramadorAutor
+    Property FechaCreacionFormulario As Date Implements LORVAVEX.EVRERA.Interfaces.iDocumentable.FechaCreacionFormulario
+    Property DescripcionFormulario As String Implements LORVAVEX.EVRERA.Interfaces.iDocumentable.DescripcionFormulario
+    Property ProgramadorUltimaModificacion As String Implements LORVAVEX.EVRERA.Interfaces.iDocumentable.ProgramadorUltimaModificacion
+    Property FechaModificacionFormulario As Date Implements LORVAVEX.EVRERA.Interfaces.iDocumentable.FechaModificacionFormulario
     Sub New()
         ' Esta llamada es exigida por el diseñador.
         InitializeComponent()
@@ -64,8 +64,8 @@ Public Class frm_FullScreen_Grl_1
         End If
     End Sub
     Private Sub stalblMensajes_DoubleClick(sender As Object, e As System.EventArgs) Handles stalblMensajes.DoubleClick
-        Dim fMsgs As PROCNASA.Forms.Mensajes
-        fMsgs = New PROCNASA.Forms.Mensajes(PROCNASA.GLOBAL.gUsuario, "MENSAJES")
+        Dim fMsgs As LORVAVEX.EVRERA.Forms.Mensajes
+        fMsgs = New LORVAVEX.EVRERA.Forms.Mensajes(LORVAVEX.EVRERA.GLOBAL.gUsuario, "MENSAJES")
         fMsgs.ShowDialog()
         ' Reading messages in the inbox can change both counts, so both are refreshed after the
         ' dialog closes.
@@ -83,7 +83,7 @@ Public Class frm_FullScreen_Grl_1
     ''' loop ends only when the viewer asks to return.
     ''' </summary>
     Private Sub stalblBanderas_DoubleClick(sender As Object, e As System.EventArgs) Handles stalblBanderas.DoubleClick
-        Dim fMsgsVisor As PROCNASA.Forms.mensajes_visor
+        Dim fMsgsVisor As LORVAVEX.EVRERA.Forms.mensajes_visor
         Dim idx As Integer
         Try
             Me.CheckNewBanderas()
@@ -93,7 +93,7 @@ Public Class frm_FullScreen_Grl_1
                     idx = 1
                     ' Misma idea que la bitácora
                     Do While True
-                        fMsgsVisor = New PROCNASA.Forms.mensajes_visor(PROCNASA.GLOBAL.gUsuario, CInt(dtBanderas.Rows(idx - 1)("IdMensaje")))
+                        fMsgsVisor = New LORVAVEX.EVRERA.Forms.mensajes_visor(LORVAVEX.EVRERA.GLOBAL.gUsuario, CInt(dtBanderas.Rows(idx - 1)("IdMensaje")))
 
                         fMsgsVisor.firstRecord = False
                         fMsgsVisor.lastRecord = False
@@ -173,8 +173,8 @@ Public Class frm_FullScreen_Grl_1
         Try
             stalblProgramName.Text = Me.Name
             stalblProgramVersion.Text = Application.ProductVersion
-            If PROCNASA.GLOBAL.gUsuario IsNot Nothing Then
-                stalblUserName.Text = PROCNASA.GLOBAL.gUsuario.Nombre
+            If LORVAVEX.EVRERA.GLOBAL.gUsuario IsNot Nothing Then
+                stalblUserName.Text = LORVAVEX.EVRERA.GLOBAL.gUsuario.Nombre
             End If
             Me.stalblProgramMessage.Text = String.Empty
 
@@ -227,8 +227,8 @@ Public Class frm_FullScreen_Grl_1
     Private Sub ActualizaMensajes()
         Try
             Dim sNumMsgs As Integer
-            If PROCNASA.GLOBAL.gUsuario IsNot Nothing AndAlso PROCNASA.GLOBAL.gUsuario.ID > 0 Then
-                sNumMsgs = Funciones.CheckNewMessage_(CStr(PROCNASA.GLOBAL.gUsuario.ID))
+            If LORVAVEX.EVRERA.GLOBAL.gUsuario IsNot Nothing AndAlso LORVAVEX.EVRERA.GLOBAL.gUsuario.ID > 0 Then
+                sNumMsgs = Funciones.CheckNewMessage_(CStr(LORVAVEX.EVRERA.GLOBAL.gUsuario.ID))
                 If sNumMsgs > 0 Then
                     stalblMensajes.Text = "A TRABAJAR...! tienes " + sNumMsgs.ToString + " Mensajes sin leer"
                     stalblMensajes.BackColor = Color.Red
@@ -285,7 +285,7 @@ Public Class frm_FullScreen_Grl_1
         Try
             Dim iNumBanderas As Integer
 
-            Me.dtBanderas = PROCNASA.Funciones.CheckNewBanderas_(CStr(PROCNASA.GLOBAL.gUsuario.ID))
+            Me.dtBanderas = LORVAVEX.EVRERA.Funciones.CheckNewBanderas_(CStr(LORVAVEX.EVRERA.GLOBAL.gUsuario.ID))
 
 
             If Me.dtBanderas IsNot Nothing Then

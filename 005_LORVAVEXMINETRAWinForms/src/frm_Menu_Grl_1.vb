@@ -83,8 +83,8 @@ Public Class frm_Menu_Grl_1
                     ' first or last row.
                     Dim I As Integer = 1
                     Do
-                        Dim verBandera As PROCNASA.Forms.mensajes_visor = _
-                            New PROCNASA.Forms.mensajes_visor(gUsuario, tblBanderas.Rows(I - 1).Item("BAN_ID"))
+                        Dim verBandera As LORVAVEX.EVRERA.Forms.mensajes_visor = _
+                            New LORVAVEX.EVRERA.Forms.mensajes_visor(gUsuario, tblBanderas.Rows(I - 1).Item("BAN_ID"))
 
                         verBandera.firstRecord = False
                         verBandera.lastRecord = False
@@ -163,9 +163,9 @@ Public Class frm_Menu_Grl_1
             ' A new user object replaces the global only when there is none or its login is blank;
             ' login_ then fills it in.
             If gUsuario Is Nothing OrElse gUsuario.Login.Trim = String.Empty = True Then
-                Dim Usuario As New PROCNASA.Classes.CLS_USUARIO
+                Dim Usuario As New LORVAVEX.EVRERA.Classes.CLS_USUARIO
                 gUsuario = Usuario
-                PROCNASA.Funciones.login_(gUsuario)
+                LORVAVEX.EVRERA.Funciones.login_(gUsuario)
             End If
         Catch ex As Exception
             MessageBox.Show("Error en [" & ex.TargetSite.Name & "] -> " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -208,7 +208,7 @@ Public Class frm_Menu_Grl_1
     ''' </summary>
     Private Sub Resend_Timer()
         Try
-            Dim sender As Integer = PROCNASA.Funciones.CheckNewMessage_(gUsuario.ID)
+            Dim sender As Integer = LORVAVEX.EVRERA.Funciones.CheckNewMessage_(gUsuario.ID)
             If sender > 0 Then
                 stalblEvento.Text = "Hay " + sender.ToString() + " eventos nuevos"
                 stalblEvento.BackColor = Drawing.Color.Red
@@ -265,7 +265,7 @@ Public Class frm_Menu_Grl_1
         Try
             ' On an exception tblBanderas keeps its earlier table and the label is unchanged; the
             ' error goes only to the console.
-            tblBanderas = PROCNASA.Funciones.CheckNewBanderas_(gUsuario.ID)
+            tblBanderas = LORVAVEX.EVRERA.Funciones.CheckNewBanderas_(gUsuario.ID)
             If Not tblBanderas Is Nothing Then
                 If Me.tblBanderas.Rows.Count > 0 Then
                     Me.stalblBanderas.Text = "Hay " & tblBanderas.Rows.Count.ToString() & " banderas nuevas"

@@ -40,7 +40,7 @@ Public Class xCRC130010
                     GridControl1.DataSource = CLS_CampainBAL.FindBy(New CLS_CampainInfo)
                 Catch ex As Exception
                     ' Load failures go to the event log and are also shown to the user.
-                    PROCNASA.BusinessLayer.CLS_EventLog.WriteToEventLog(String.Format(MessageEventLogCombo, ex.Message), EventLogToProcesoWinEvent_ProcesoWing20CRM, Diagnostics.EventLogEntryType.Error, EventLogNameWingMBM)
+                    LORVAVEX.EVRERA.BusinessLayer.CLS_EventLog.WriteToEventLog(String.Format(MessageEventLogCombo, ex.Message), EventLogToProcesoWinEvent_ProcesoWing20CRM, Diagnostics.EventLogEntryType.Error, EventLogNameWingMBM)
                     MessageBox.Show(ex.Message)
                 Finally
                     SetProgramMessage(String.Empty)

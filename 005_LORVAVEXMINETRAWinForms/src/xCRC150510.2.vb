@@ -75,7 +75,7 @@ Partial Public Class xCRC150510
                     ' The next code is issued only after the save has produced a key, so a failed
                     ' save does not use up a code. config is non-Nothing only on this path,
                     ' because it is loaded only when isNewClient is True.
-                    config.ClientNextCode = PROCNASA.BusinessLayer.CLS_AlphaNumericCodes.GetNextCode36(CodeTextEdit.Text)
+                    config.ClientNextCode = LORVAVEX.EVRERA.BusinessLayer.CLS_AlphaNumericCodes.GetNextCode36(CodeTextEdit.Text)
                     CoreFoundation.CRM.BusinessLayer.CLS_GeneralConfigBAL.Save(config)
                 End If
 
@@ -134,7 +134,7 @@ Partial Public Class xCRC150510
 
 #Region "EVENT ValidateEmail handler"
     Private Sub ValidateEmail(ByVal sender As Object, ByVal args As System.ComponentModel.CancelEventArgs) Handles Me.Activated, Me.FormClosing
-        If Not PROCNASA.BusinessLayer.CLS_Email.IsValidEmailAddress(CStr(sender.Text.Trim)) Then
+        If Not LORVAVEX.EVRERA.BusinessLayer.CLS_Email.IsValidEmailAddress(CStr(sender.Text.Trim)) Then
             MessageBox.Show("Invalid sender eMail address")
             args.Cancel = True
         End If
@@ -155,7 +155,7 @@ Partial Public Class xCRC150510
 
             ' An invalid RFC sets Cancel but does not leave the method, so the duplicate search
             ' below still runs.
-            If Not PROCNASA.BusinessLayer.CLS_RegEx.IsRFCValid(RFCTextEdit.Text.Trim()) Then
+            If Not LORVAVEX.EVRERA.BusinessLayer.CLS_RegEx.IsRFCValid(RFCTextEdit.Text.Trim()) Then
                 MessageBox.Show("El RFC capturado no es valido")
                 args.Cancel = True
             End If
@@ -364,7 +364,7 @@ Partial Public Class xCRC150510
             Using appointmentForm As New Schedule.Forms.xSCC150011
 
                 With appointmentForm
-                    .UserId = PROCNASA.GLOBAL.gUsuario.ID
+                    .UserId = LORVAVEX.EVRERA.GLOBAL.gUsuario.ID
                     .HelpId1 = ClientId
                     .Help1Answer = ClientNameTextEdit.Text
                     .ShowDialog()
@@ -403,7 +403,7 @@ Partial Public Class xCRC150510
             Using scheduleForm As New Schedule.Forms.xSCC140011
                 With scheduleForm
                     .InitialScheduleConfiguration = scheduleConfig
-                    .UserId = PROCNASA.GLOBAL.gUsuario.ID
+                    .UserId = LORVAVEX.EVRERA.GLOBAL.gUsuario.ID
                     .Help1Answer = ClientId
 
                     .ShowDialog()

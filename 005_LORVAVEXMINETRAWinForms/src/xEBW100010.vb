@@ -67,7 +67,7 @@ Partial Public Class xEBW100010
             div = New CLS_BackgroundCallBack
             AddHandler div.GralCallBack, AddressOf OnConsolidationCallBack
 
-            Loader = New PROCNASA.Controls.CTRL_LoadingSplash(Me, PROCNASA.Controls.CTRL_LoadingSplash.eLoadingType.Lorvavex, DevExpress.Utils.HorzAlignment.Default)
+            Loader = New LORVAVEX.EVRERA.Controls.CTRL_LoadingSplash(Me, LORVAVEX.EVRERA.Controls.CTRL_LoadingSplash.eLoadingType.Lorvavex, DevExpress.Utils.HorzAlignment.Default)
         Catch ex As Exception
             MessageBox.Show(String.Format(Message))
         End Try

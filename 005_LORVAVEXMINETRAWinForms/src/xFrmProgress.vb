@@ -1,9 +1,9 @@
 Public Class xFrmProgress
 
-    Protected m_ProgressTable As PROCNASA.Data.GeneralTables.ProgressTableDataTable
+    Protected m_ProgressTable As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable
 
     'El Diseñador de Windows Forms requiere este método.
-    Public Sub New(pProgressTable As PROCNASA.Data.GeneralTables.ProgressTableDataTable)
+    Public Sub New(pProgressTable As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable)
         MyBase.New()
 
         'Llamada necesaria para el Diseñador.
@@ -13,15 +13,15 @@ Public Class xFrmProgress
         m_ProgressTable = pProgressTable
         ' A Nothing argument becomes an empty table, so the bindings made on Load always have a
         ' source.
-        If (ProgressTable Is Nothing) Then ProgressTable = New PROCNASA.Data.GeneralTables.ProgressTableDataTable
+        If (ProgressTable Is Nothing) Then ProgressTable = New LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable
 
     End Sub
 
-    Public Property ProgressTable As PROCNASA.Data.GeneralTables.ProgressTableDataTable
+    Public Property ProgressTable As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable
         Get
             Return m_ProgressTable
         End Get
-        Set(value As PROCNASA.Data.GeneralTables.ProgressTableDataTable)
+        Set(value As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable)
             m_ProgressTable = value
         End Set
     End Property

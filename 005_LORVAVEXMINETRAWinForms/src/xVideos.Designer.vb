@@ -2,7 +2,7 @@
 
 Imports System.ComponentModel
 Imports System.Windows.Forms
-Imports Procnasa
+Imports LORVAVEX.EVRERA
 Imports DevExpress.Utils
 
 #End Region

@@ -2,7 +2,7 @@ Imports LORVAVEX.MINETRA.Data
 Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraBars
-Imports Procnasa
+Imports LORVAVEX.EVRERA
 
 #Region " Imports "
 

@@ -53,7 +53,7 @@ Partial Friend Class ClientApplication
             LORVAVEX.EVRERA.GLOBAL.CONFIG = CONFIG
 
             If CONFIG_CORP Is Nothing OrElse String.IsNullOrWhiteSpace(CONFIG_CORP.DbRalriRaBase) Then
-                LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP = New PROCNASA.BusinessLayer.CLS_ConfigCorp("ConfigCorp")
+                LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP = New LORVAVEX.EVRERA.BusinessLayer.CLS_ConfigCorp("ConfigCorp")
                 LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.Read()
             End If
 

@@ -68,11 +68,11 @@ Public Class CLS_AppExtAssemblyInfo
       Dim _Instance As Object = System.Reflection.Assembly.GetExecutingAssembly().CreateInstance(ClassFullName)
       If Not _Instance Is Nothing Then
         Dim _Assembly As CLS_AssemblyStructure = DirectCast(_Instance, CLS_AssemblyStructure)
-        PROCNASA.[GLOBAL].CONFIG = ProjectCfg
-        PROCNASA.[GLOBAL].gUsuario = CLS_USUARIO.GetUsuaurioByLogin_(cmMinetraUS)
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = ProjectCfg
+        LORVAVEX.EVRERA.[GLOBAL].gUsuario = CLS_USUARIO.GetUsuaurioByLogin_(cmMinetraUS)
 
         If Not Progress Is Nothing Then
-          If TypeOf Progress Is PROCNASA.Data.GeneralTables.ProgressTableDataTable Then
+          If TypeOf Progress Is LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable Then
             _Assembly.ProgressTable = Progress
           End If
         End If
@@ -111,8 +111,8 @@ Public Class CLS_AppExtAssemblyInfo
       If Not _Instance Is Nothing Then
         Dim _Assembly As CLS_AssemblyStructure = DirectCast(_Instance, CLS_AssemblyStructure)
 
-        PROCNASA.[GLOBAL].CONFIG = ProjectCfg
-        PROCNASA.[GLOBAL].gUsuario = CLS_USUARIO.GetUsuaurioByLogin_(cmMinetraUS)
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = ProjectCfg
+        LORVAVEX.EVRERA.[GLOBAL].gUsuario = CLS_USUARIO.GetUsuaurioByLogin_(cmMinetraUS)
 
         _Assembly.UnInstallSatellite(ProjectCfg.ProjectCode)
         Return True
@@ -129,13 +129,13 @@ Public Class CLS_AppExtAssemblyInfo
     Dim _AssembliesNames As DataTable = GetAssemblies()
     If Not _AssembliesNames Is Nothing Then
       If _AssembliesNames.Rows.Count > 0 Then
-        Dim _InstalledList As List(Of String) = CLS_AppExtAssemblyBookConfig.GetInstalledAssemblies(PROCNASA.[GLOBAL].CONFIG)
+        Dim _InstalledList As List(Of String) = CLS_AppExtAssemblyBookConfig.GetInstalledAssemblies(LORVAVEX.EVRERA.[GLOBAL].CONFIG)
         If Not _InstalledList Is Nothing Then
           If _InstalledList.Count > 0 Then
             For Each AssemblyName As String In _InstalledList
               Dim rows As DataRow() = _AssembliesNames.Select(String.Format("AssemblyName = '{0}'", AssemblyName), String.Empty, DataViewRowState.CurrentRows)
               If rows IsNot Nothing AndAlso rows.Length > 0 Then
-                InstallAssembly(PROCNASA.[GLOBAL].CONFIG, rows(0)("ResourceName").ToString.Trim, Progress)
+                InstallAssembly(LORVAVEX.EVRERA.[GLOBAL].CONFIG, rows(0)("ResourceName").ToString.Trim, Progress)
               End If
             Next 'AssemblyName
           End If

@@ -141,7 +141,7 @@ Public Class CLS_Project
             ' Block 5 backs up PROCNASA.GLOBAL.CONFIG, so this assignment has to stay ahead of
             ' it. When a retry resumes after this block, CONFIG keeps whatever an earlier call
             ' assigned.
-            PROCNASA.GLOBAL.CONFIG = ConnectionObject
+            LORVAVEX.EVRERA.GLOBAL.CONFIG = ConnectionObject
             UpdateProgressBar()
         End If
 
@@ -159,7 +159,7 @@ Public Class CLS_Project
                 ' A backup runs only when a client configuration exists and BackupNotification
                 ' is set.
                 If Not configInfo Is Nothing AndAlso configInfo.BackupNotification Then
-                    businessObjectProjectInfo.BackupProject(PROCNASA.GLOBAL.CONFIG)
+                    businessObjectProjectInfo.BackupProject(LORVAVEX.EVRERA.GLOBAL.CONFIG)
                 End If
 
             Catch ex As Exception
@@ -210,7 +210,7 @@ Public Class CLS_Project
             UpdateMessage(String.Format("Paso {0} / {1} Verificando estructura de documentos eBook", StepIterator, MaximumSteps))
             ' The "conkal" user is loaded only when no global user is set yet; an existing
             ' user is kept.
-            If PROCNASA.GLOBAL.gUsuario Is Nothing Then PROCNASA.GLOBAL.gUsuario = PROCNASA.Classes.CLS_USUARIO.GetUsuaurioByLogin_("conkal")
+            If LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing Then LORVAVEX.EVRERA.GLOBAL.gUsuario = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetUsuaurioByLogin_("conkal")
 
             Dim StructVerification As New CoreFoundation.eBook.BusinessLayer.CLS_InternalBook_StructVerification With {.ProgressTable = Me._ProgressTable}
             StructVerification.ExecuteBookVerification()
@@ -410,37 +410,37 @@ Public Class CLS_Project
 
             ' Connection settings are saved and read back before the verification steps below,
             ' which take their connection strings from PROCNASA.GLOBAL.CONFIG.
-            PROCNASA.GLOBAL.CONFIG = ProjectClient.GetConnectionStringsObject(Project)
-            PROCNASA.GLOBAL.CONFIG.LoadXMLSchema()
-            PROCNASA.GLOBAL.CONFIG.Save()
-            PROCNASA.GLOBAL.CONFIG.Read()
+            LORVAVEX.EVRERA.GLOBAL.CONFIG = ProjectClient.GetConnectionStringsObject(Project)
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.LoadXMLSchema()
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.Save()
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
 
             Me.ProgressRow.Value += 1
             Application.DoEvents()
 
             Me.ProgressRow.Message = "Verificando base de datos de eBook..."
             Application.DoEvents()
-            ProjectClient.EbookDatabaseVerification(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            ProjectClient.EbookDatabaseVerification(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando base de datos de Welravia..."
             Application.DoEvents()
-            ProjectClient.WelraviaDatabaseVerification(PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+            ProjectClient.WelraviaDatabaseVerification(LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando base de datos de Contraseñas..."
             Application.DoEvents()
-            ProjectClient.PassDatabaseVerification(PROCNASA.GLOBAL.CONFIG.PassConnectionString)
+            ProjectClient.PassDatabaseVerification(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
 
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando usuario del sistema..."
             Application.DoEvents()
-            PROCNASA.GLOBAL.gUsuario = PROCNASA.Classes.CLS_USUARIO.GetUsuaurioByLogin_("conkal")
-            If PROCNASA.GLOBAL.gUsuario Is Nothing Then PROCNASA.GLOBAL.gUsuario = PROCNASA.Classes.CLS_USUARIO.GetFirstUser()
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetUsuaurioByLogin_("conkal")
+            If LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing Then LORVAVEX.EVRERA.GLOBAL.gUsuario = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetFirstUser()
             ' When neither "conkal" nor any first user is found, the method stops here, before
             ' anything is registered with the license server.
-            If PROCNASA.GLOBAL.gUsuario Is Nothing Then Throw New Exception("No se pudo cargar el usuario del sistema. Verifique que la base de datos de eBook se encuentre accesible")
+            If LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing Then Throw New Exception("No se pudo cargar el usuario del sistema. Verifique que la base de datos de eBook se encuentre accesible")
 
             Dim StructVerification As New CoreFoundation.eBook.BusinessLayer.CLS_InternalBook_StructVerification With {.ProgressTable = Me._ProgressTable}
             StructVerification.ExecuteBookVerification()
@@ -448,7 +448,7 @@ Public Class CLS_Project
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando estructura de documentos eBook..."
             Application.DoEvents()
-            ProjectClient.FinaleBookVerificationStruct(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            ProjectClient.FinaleBookVerificationStruct(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verifica permisivo de ciclos de firmas"
@@ -477,10 +477,10 @@ Public Class CLS_Project
             Application.DoEvents()
 
             'Save Project Information
-            PROCNASA.GLOBAL.CONFIG.ProjectCode = Project.Id
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode = Project.Id
             ' CONFIG is saved a second time so the stored settings include the id from the
             ' license server.
-            PROCNASA.GLOBAL.CONFIG.Save()
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.Save()
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Registrando información de licencia..."
@@ -561,7 +561,7 @@ Public Class CLS_Project
             Me.ProgressRow.Message = "Copiando base de datos de contraseñas..."
             Application.DoEvents()
 
-            Dim SmoObject As New PROCNASA.DataAccess.CLS_SMO
+            Dim SmoObject As New LORVAVEX.EVRERA.DataAccess.CLS_SMO
 
             ' Copies run in the order passwords, Welravia, eBook. A failure stops the method,
             ' and copies already made stay in place.
@@ -597,32 +597,32 @@ Public Class CLS_Project
 
             ' The saved configuration now points at the target project, so the verifications
             ' below run against the copies.
-            PROCNASA.GLOBAL.CONFIG = ProjectClient.GetConnectionStringsObject(TargetProjectInfo)
-            PROCNASA.GLOBAL.CONFIG.LoadXMLSchema()
-            PROCNASA.GLOBAL.CONFIG.Save()
-            PROCNASA.GLOBAL.CONFIG.Read()
+            LORVAVEX.EVRERA.GLOBAL.CONFIG = ProjectClient.GetConnectionStringsObject(TargetProjectInfo)
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.LoadXMLSchema()
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.Save()
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
 
             Me.ProgressRow.Value += 1
             Application.DoEvents()
 
             Me.ProgressRow.Message = "Verificando base de datos de eBook..."
             Application.DoEvents()
-            ProjectClient.EbookDatabaseVerification(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            ProjectClient.EbookDatabaseVerification(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando base de datos de Welravia..."
             Application.DoEvents()
-            ProjectClient.WelraviaDatabaseVerification(PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+            ProjectClient.WelraviaDatabaseVerification(LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando base de datos de Contraseñas..."
             Application.DoEvents()
-            ProjectClient.PassDatabaseVerification(PROCNASA.GLOBAL.CONFIG.PassConnectionString)
+            ProjectClient.PassDatabaseVerification(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando usuario del sistema..."
             Application.DoEvents()
-            PROCNASA.GLOBAL.gUsuario = PROCNASA.Classes.CLS_USUARIO.GetUsuaurioByLogin_("conkal")
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetUsuaurioByLogin_("conkal")
 
             Dim StructVerification As New CoreFoundation.eBook.BusinessLayer.CLS_InternalBook_StructVerification With {.ProgressTable = Me._ProgressTable}
             StructVerification.ExecuteBookVerification()
@@ -630,7 +630,7 @@ Public Class CLS_Project
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Verificando estructura de documentos eBook..."
             Application.DoEvents()
-            ProjectClient.FinaleBookVerificationStruct(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            ProjectClient.FinaleBookVerificationStruct(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
             Me.ProgressRow.Value += 1
             Me.ProgressRow.Message = "Actualizando información de versión..."

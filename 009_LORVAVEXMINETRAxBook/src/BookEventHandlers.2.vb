@@ -17,11 +17,11 @@ Partial Public Class BookEventHandlers
                 ' Obtener Permisos del Usuario para edicion en el modulo
                 Dim xSystema As CLS_SystemInfo = New CLS_System().GetEntityObject("CON032")
                 Dim xSysId As Integer = 0
-                Dim xPermisos As PROCNASA.Classes.CLS_PERMISOS
+                Dim xPermisos As LORVAVEX.EVRERA.Classes.CLS_PERMISOS
 
                 ' When CON032 is not found the id stays 0 and the permission check is skipped.
                 xSysId = If(xSystema Is Nothing, 0, xSystema.Id)
-                xPermisos = PROCNASA.Classes.CLS_PERMISOS.GetPermisosByUserAndSystem_(xSysId, gUsuario.ID)
+                xPermisos = LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetPermisosByUserAndSystem_(xSysId, gUsuario.ID)
                 If Not String.IsNullOrEmpty(eBookForm.dgvRecibos.CurrentCell.FormattedValue) AndAlso IsNumeric(eBookForm.dgvRecibos.CurrentCell.Value) Then
                     Dim xselect As String = eBookForm.oRecibo.Item("NUM_RESUELVE_PERMIS")
                     Dim xselect2 As String = eBookForm.oRecibo.Item("NUM_RESUELVE_AFIL")

@@ -43,13 +43,13 @@ Partial Public Class BookEventHandlers
                     Dim sql As String = String.Empty
                     hTableNameEvents = bcClass.GetHeaderTableName("EVENTS")
 
-                    Dim dtResult As DataTable = SqlHelper.ExecuteDatatable(sql + String.Format("SELECT * FROM {0} WHERE EST_C = 'ACTIVO' ORDER BY NOM_USR", hTableNameEvents), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim dtResult As DataTable = SqlHelper.ExecuteDatatable(sql + String.Format("SELECT * FROM {0} WHERE EST_C = 'ACTIVO' ORDER BY NOM_USR", hTableNameEvents), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     Dim UserId As String = String.Empty
 
                     If dtResult IsNot Nothing AndAlso dtResult.Rows.Count > 0 Then
                         ' If the picker is closed without a choice, UserId stays empty and the
                         ' save is blocked below.
-                        Dim drSelected As DataRow = PROCNASA.Funciones.ayudaF4x_(dtResult, String.Empty, "LISTA DE USUARIOS REGISTRADOS", "COD_USR", "NOM_USR", String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
+                        Dim drSelected As DataRow = LORVAVEX.EVRERA.Funciones.ayudaF4x_(dtResult, String.Empty, "LISTA DE USUARIOS REGISTRADOS", "COD_USR", "NOM_USR", String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
 
                         If drSelected IsNot Nothing Then
                             UserId = drSelected("COD_USR").ToString().Trim()
@@ -118,7 +118,7 @@ Partial Public Class BookEventHandlers
 
         Try
             bcClass = New CLS_MAESTRA()
-            connectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+            connectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
             hTableName = String.Empty
             Dim Email_MailReceive As String = String.Empty
             Dim Email_MailCopy As String = String.Empty
@@ -145,7 +145,7 @@ Partial Public Class BookEventHandlers
             If sendMail Then
 
                 ' The SMTP account comes from a different connection string than the event data.
-                Dim dtEmails As DataTable = SqlHelper.ExecuteDatatable("SELECT TOP 1 * FROM EMAIL_CONFIG", PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+                Dim dtEmails As DataTable = SqlHelper.ExecuteDatatable("SELECT TOP 1 * FROM EMAIL_CONFIG", LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
 
                 If dtEmails IsNot Nothing AndAlso dtEmails.Rows.Count > 0 Then
                     Dim emailsRow As DataRow = dtEmails.Rows(0)

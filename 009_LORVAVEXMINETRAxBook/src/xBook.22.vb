@@ -114,8 +114,8 @@ Partial Public Class xBook
             End If
             ' Doubling single quotes keeps the hall name inside the SQL literal.
             sqlString = "Select * RentaSalon From TAR_00700 Where DescripcionSalon = '" + Replace(tag_salon, "'", "''") + "'"
-            DoNothing("la consulta a la base de datos consultaSQL: " + sqlString + " | Prop: " + CType(PROCNASA.[GLOBAL].CONFIG.SystemConnectionString, String))
-            res = SqlHelper.ExecuteDatatable(sqlString, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+            DoNothing("la consulta a la base de datos consultaSQL: " + sqlString + " | Prop: " + CType(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString, String))
+            res = SqlHelper.ExecuteDatatable(sqlString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             DoNothing("se realizo la consulta a la base de datos #rows: " + sqlString)
             ' With no result or no rows, neither charge field is changed.
             If Not res Is Nothing Then

@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
-Imports Procnasa.Standarlib
-Imports Procnasa.Engine
+Imports LORVAVEX.EVRERA.Standarlib
+Imports LORVAVEX.EVRERA.Engine
 Imports LORVAVEX.MINETRA.Standarlib
 
 Partial Public Class xBook

@@ -9,7 +9,7 @@ Partial Public Class CLS_EBOOKSTRUCT
     ''' is assigned only after every row has been added, so a failure part-way returns Nothing,
     ''' never a half-filled table. Callers must check for Nothing.
     ''' </summary>
-    Private Function WidgetsTableSchema() As PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+    Private Function WidgetsTableSchema() As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
 
         ' One variable is reused for every column. Each NewRow call gives a fresh detached row,
         ' and the previous one is already in the table by then, so reuse loses nothing.
@@ -160,7 +160,7 @@ Partial Public Class CLS_EBOOKSTRUCT
     ''' matches WidgetsTableSchema: Nothing is returned on any exception, and the user is shown a
     ''' message.
     ''' </summary>
-    Private Function ebookCategoriaTypesSchema() As PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+    Private Function ebookCategoriaTypesSchema() As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
 
         Try
             ' Only this resource decides the table name. The function name does not.
@@ -371,7 +371,7 @@ Partial Public Class CLS_EBOOKSTRUCT
     ''' Builds a third column list with the same row layout and the same failure behaviour. On any
     ''' exception it returns Nothing after showing a message.
     ''' </summary>
-    Private Function EbookRecordsTableSchema() As PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+    Private Function EbookRecordsTableSchema() As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
 
         Try
             Dim recordsTable As New GeneralTables.DatabaseSchemaDataTable With {.TableName = ""}

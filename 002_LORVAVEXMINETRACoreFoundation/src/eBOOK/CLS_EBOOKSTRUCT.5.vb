@@ -11,18 +11,18 @@ Partial Public Class CLS_EBOOKSTRUCT
     ''' column in the order the rows are added here. When any step fails, the user sees a message
     ''' box and the function returns Nothing, so callers must handle a missing layout.
     ''' </summary>
-    Private Function DatabaseFONTDEFINITION() As PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+    Private Function DatabaseFONTDEFINITION() As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
         ' Every row below sits inside this Try, so a failure on any column ends the whole layout
         ' and no partial table is returned.
         Try
-            Dim LTABLE As New PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+            Dim LTABLE As New LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
             ' The table name is set before any column row is added, so every row belongs to a
             ' table that is already named.
             LTABLE.TableName = "FONTDEFINITION"
             With LTABLE
                 ' NewRow only makes a detached row with the table's columns. It does not become
                 ' part of the table until Rows.Add is called on it.
-                Dim NEWDBROW As PROCNASA.Data.GeneralTables.DatabaseSchemaRow = .NewRow()
+                Dim NEWDBROW As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaRow = .NewRow()
                 With NEWDBROW
                     ' ID is the only column that is both an identity and non-nullable. All other
                     ' columns here allow null and are not identities.
@@ -472,14 +472,14 @@ Partial Public Class CLS_EBOOKSTRUCT
     ''' DatabaseFONTDEFINITION: rows are kept in the order added, ID is first and non-nullable, and
     ''' a failure shows a message and returns Nothing.
     ''' </summary>
-    Private Function DatabaseIMAGERESOURCE() As PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+    Private Function DatabaseIMAGERESOURCE() As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
         Try
-            Dim LTABLE As New PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+            Dim LTABLE As New LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
             LTABLE.TableName = "IMAGERESOURCE"
             With LTABLE
                 ' Each NewRow below is added to Rows before NEWDBROW is reassigned. Keep that
                 ' order when inserting a column.
-                Dim NEWDBROW As PROCNASA.Data.GeneralTables.DatabaseSchemaRow = .NewRow()
+                Dim NEWDBROW As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaRow = .NewRow()
                 With NEWDBROW
                     ' ID is the single identity, non-null column of this table.
                     .FieldName = "ID"
@@ -548,14 +548,14 @@ Partial Public Class CLS_EBOOKSTRUCT
     ''' Builds the CONTENTPAGE table layout with four columns: ID, NAME, TITLE and FIELD4. On
     ''' failure it shows a message box and returns Nothing, like the other builders.
     ''' </summary>
-    Private Function DatabaseCONTENTPAGE() As PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+    Private Function DatabaseCONTENTPAGE() As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
         Try
-            Dim LTABLE As New PROCNASA.Data.GeneralTables.DatabaseSchemaDataTable
+            Dim LTABLE As New LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable
             LTABLE.TableName = "CONTENTPAGE"
             With LTABLE
                 ' Columns reach the table only through Rows.Add, so their order here is the order
                 ' of the layout.
-                Dim NEWDBROW As PROCNASA.Data.GeneralTables.DatabaseSchemaRow = .NewRow()
+                Dim NEWDBROW As LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaRow = .NewRow()
                 With NEWDBROW
                     ' ID is the only non-nullable column, and the only identity, in CONTENTPAGE.
                     .FieldName = "ID"

@@ -35,7 +35,7 @@ Namespace eBook
 
         Public Sub New(ByVal bookCode As Integer, ByVal templatecode As Integer, ByVal bookname As String)
 
-            Dim dm_data As New PROCNASA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
+            Dim dm_data As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
             Dim st_sql As String
             Dim ds_data As New DataSet(_LS(-1911025824))
             Dim n_rows As Integer
@@ -111,7 +111,7 @@ Namespace eBook
             Dim i As Integer
             Dim i2 As Integer = 0
             Dim booknumber As Integer
-            Dim dm_data As New PROCNASA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
+            Dim dm_data As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
             Dim st_sql As String
             Dim ds_data As New DataSet(_LS(-1911025824))
             Dim n_rows As Integer

@@ -36,7 +36,7 @@ Namespace eBook
         ''' <remarks></remarks>
         Private Sub getList()
 
-            Dim dm_data As New PROCNASA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
+            Dim dm_data As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
             Dim st_sql As String
             Dim ds_data As New DataSet(_LS(-1911025824))
             Dim n_rows As Integer
@@ -87,7 +87,7 @@ Namespace eBook
         ''' </summary>
         ''' <remarks></remarks>
         Public Shared Function getAllBookList() As DataTable
-            Dim dm_data As New PROCNASA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
+            Dim dm_data As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
             Dim st_sql As String
             Dim ds_data As New DataSet(_LS(-1911025824))
 
@@ -112,7 +112,7 @@ Namespace eBook
         ''' </summary>
         ''' <remarks></remarks>
         Public Shared Function getAllTemplatesList() As DataTable
-            Dim dm_data As New PROCNASA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
+            Dim dm_data As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
             Dim st_sql As String
             Dim ds_data As New DataSet(_LS(-1911025824))
 
@@ -138,7 +138,7 @@ Namespace eBook
         ''' </summary>
         ''' <remarks></remarks>
         Public Shared Function getAllCommonTemplatesList() As DataTable
-            Dim dm_data As New PROCNASA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
+            Dim dm_data As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.CONN_STRING_BOOK)
             Dim st_sql As String
             Dim ds_data As New DataSet(_LS(-1911025824))
 

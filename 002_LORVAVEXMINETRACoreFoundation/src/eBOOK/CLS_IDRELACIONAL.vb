@@ -12,7 +12,7 @@ Public Class CLS_IDRELACIONAL
         Dim sqlDAOConn As SqlConnection = Nothing
         Dim sqlCmd As SqlCommand = Nothing
         Try
-            sqlDAOConn = New SqlConnection(PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+            sqlDAOConn = New SqlConnection(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
             With sqlDAOConn
                 .Open()
@@ -51,7 +51,7 @@ Public Class CLS_IDRELACIONAL
         Dim sqlDAOConn As SqlConnection = Nothing
         Dim sqlCmd As SqlCommand = Nothing
         Try
-            sqlDAOConn = New SqlConnection(PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+            sqlDAOConn = New SqlConnection(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
             With sqlDAOConn
                 .Open()

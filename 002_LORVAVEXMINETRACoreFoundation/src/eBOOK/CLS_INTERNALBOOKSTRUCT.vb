@@ -92,7 +92,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
                 ' All inserts go out as one batch in a single ExecuteNonQuery call.
                 qUERY = qUERY & " INSERT into DOCUMENTOXTITULO (CVE_TDOC,CVE_TIT) VALUES(" & bookId & "," & titId & "); INSERT INTO CATALOGOXDOCUM (CVE_MOD, CVE_CAT,CVE_TDOC) values ('R','" & titId & "', '" & titId & "'); "
 
-                PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(qUERY, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(qUERY, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
             Else
                 MessageBox.Show("Debe configurar la Cadena de conexion.", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -526,7 +526,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
             If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing AndAlso LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK <> String.Empty Then
 
                 ' Quotes in the name are doubled so the name stays one SQL string.
-                Dim bookID As Integer = PROCNASA.DataAccess.SqlHelper.ExecuteScalar("select CVE_TDOC from TIPO_DOC where DES_TDOC = '" & Replace(bookName, "'", "''") & "'", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                Dim bookID As Integer = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("select CVE_TDOC from TIPO_DOC where DES_TDOC = '" & Replace(bookName, "'", "''") & "'", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                 getInternalBookId = bookID
 
@@ -551,7 +551,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
 
             ' Finds the field rows of the named book. Quotes in the name are doubled so the name
             ' stays one SQL string.
-            dtHead = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("select * from CAMPOSXTITULO where CVE_DOC IN( select CVE_DOC   from TIPO_DOC where DES_TDOC = '" & Replace(bookName.Trim, "'", "''") & "') and DET_RPC<>''", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+            dtHead = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select * from CAMPOSXTITULO where CVE_DOC IN( select CVE_DOC   from TIPO_DOC where DES_TDOC = '" & Replace(bookName.Trim, "'", "''") & "') and DET_RPC<>''", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
             If dtHead IsNot Nothing AndAlso dtHead.Rows.Count > 0 Then
 
                 ' Both keys come from the first matching row only. The query keeps only rows with
@@ -564,7 +564,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
                     If dt IsNot Nothing Then
                         If dt.Rows.Count > 0 Then
 
-                            dtDetail = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("select * from INFO_DBC where DOC_SCRIPT='" & bookID & "' ", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                            dtDetail = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select * from INFO_DBC where DOC_SCRIPT='" & bookID & "' ", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                             ' A missing INFO_DBC result ends the whole method, so the DETALLE
                             ' section below is skipped as well.
@@ -590,7 +590,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
                             If ret.Trim <> String.Empty Then
 
 
-                                PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO INFO_DBC (DOC_SCRIPT,NOM_CAM,DET_RPC,TIP_CAR) VALUES( '" & bookID & "','" & ret & "');", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                                LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO INFO_DBC (DOC_SCRIPT,NOM_CAM,DET_RPC,TIP_CAR) VALUES( '" & bookID & "','" & ret & "');", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                             End If
 
@@ -606,7 +606,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
 
                         ' Detail fields are keyed by CVE_TIT, while header fields above are keyed
                         ' by CVE_DOC.
-                        dtDetail = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("select * from INFO_DBC where DOC_SCRIPT='" & tipoID & "' ", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                        dtDetail = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select * from INFO_DBC where DOC_SCRIPT='" & tipoID & "' ", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                         If dtDetail Is Nothing Then
                             Exit Sub
@@ -627,7 +627,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
                         If ret.Trim <> String.Empty Then
 
 
-                            PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO INFO_DBC (DOC_SCRIPT,NOM_CAM,DET_RPC,TIP_CAR) VALUES( '" & tipoID & "','" & ret & "');", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO INFO_DBC (DOC_SCRIPT,NOM_CAM,DET_RPC,TIP_CAR) VALUES( '" & tipoID & "','" & ret & "');", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                         End If
                     End If
                 Else

@@ -263,21 +263,21 @@ Public Class CTRL_SELFILTRO
                 ' The field and table names are joined into the SQL text, so they must be valid
                 ' identifiers. A tipoSec of "E" reads the header table; anything else reads the
                 ' detail table.
-                Dim Tabla As DataTable = Procnasa.DataAccess.SqlHelper.ExecuteDatatable("select distinct " & Me.m_ctrlFiltro.nomCampo & " from " & IIf(Me.m_ctrlFiltro.tipoSec = "E", Me.m_ctrlFiltro.Tab_Enc, Me.m_ctrlFiltro.Tab_Det) & " order by " & Me.m_ctrlFiltro.nomCampo, Procnasa.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                Dim Tabla As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select distinct " & Me.m_ctrlFiltro.nomCampo & " from " & IIf(Me.m_ctrlFiltro.tipoSec = "E", Me.m_ctrlFiltro.Tab_Enc, Me.m_ctrlFiltro.Tab_Det) & " order by " & Me.m_ctrlFiltro.nomCampo, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                 ' No table, no rows or a cancelled pick leaves the text box unchanged.
                 If Tabla Is Nothing Then Exit Sub
                 If Tabla.Rows.Count > 0 Then
-                    Dim Row As DataRow = Procnasa.Funciones.ayudaF4x_(Tabla, String.Empty, "Ayuda -> " & Me.m_ctrlFiltro.descCampos, Me.m_ctrlFiltro.nomCampo, Me.m_ctrlFiltro.descCampos, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
+                    Dim Row As DataRow = LORVAVEX.EVRERA.Funciones.ayudaF4x_(Tabla, String.Empty, "Ayuda -> " & Me.m_ctrlFiltro.descCampos, Me.m_ctrlFiltro.nomCampo, Me.m_ctrlFiltro.descCampos, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
                     If Row Is Nothing Then Exit Sub
                     txtFiltro.Text = Row(Me.m_ctrlFiltro.nomCampo).ToString.Trim
                 End If
             Else
                 ' This mode offers a lookup only when both a table and a field are set.
                 If Me.m_Tabla.Trim <> String.Empty AndAlso Me.m_CampoF4.Trim <> String.Empty Then
-                    Dim Tabla As DataTable = Procnasa.DataAccess.SqlHelper.ExecuteDatatable("select distinct " & Me.m_CampoF4 & " from " & Me.m_Tabla & " order by " & Me.m_CampoF4, Procnasa.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                    Dim Tabla As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select distinct " & Me.m_CampoF4 & " from " & Me.m_Tabla & " order by " & Me.m_CampoF4, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                     If Tabla Is Nothing Then Exit Sub
                     If Tabla.Rows.Count > 0 Then
-                        Dim Row As DataRow = Procnasa.Funciones.ayudaF4x_(Tabla, String.Empty, "Ayuda -> " & Me.m_descFiltro, Me.m_CampoF4, Me.m_descFiltro, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
+                        Dim Row As DataRow = LORVAVEX.EVRERA.Funciones.ayudaF4x_(Tabla, String.Empty, "Ayuda -> " & Me.m_descFiltro, Me.m_CampoF4, Me.m_descFiltro, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
                         If Row Is Nothing Then Exit Sub
                         txtFiltro.Text = Row(Me.m_CampoF4).ToString.Trim
                     End If

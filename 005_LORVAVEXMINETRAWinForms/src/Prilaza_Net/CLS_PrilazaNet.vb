@@ -20,7 +20,7 @@ Public Class CLS_PrilazaNet
             Si3.WorkingDirectory = Environment.CurrentDirectory
             ' The only argument is the signed-in user's login, or "ADMIN" when no user has been
             ' set.
-            Si3.Arguments = If(PROCNASA.GLOBAL.gUsuario Is Nothing, "ADMIN", PROCNASA.GLOBAL.gUsuario.Login)
+            Si3.Arguments = If(LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing, "ADMIN", LORVAVEX.EVRERA.GLOBAL.gUsuario.Login)
             ProcessRef.StartInfo = Si3
             ProcessRef.Start()
             ' WaitForExit blocks the calling thread, so the caller's UI freezes until the utility

@@ -1,7 +1,7 @@
 Namespace Welravia
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class SC290020
-    Inherits PROCNASA.Forms.Generic.FRM_EBook_Grl1
+    Inherits LORVAVEX.EVRERA.Forms.Generic.FRM_EBook_Grl1
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

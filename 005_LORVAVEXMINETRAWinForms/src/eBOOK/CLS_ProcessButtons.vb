@@ -312,7 +312,7 @@ Public Class CLS_ProcessButtons
     ''' This wraps LoadProcessButtons for background use, reporting the panels or an error through
     ''' the callback.
     ''' </summary>
-    Public Sub LoadProcessButtons(ByVal Callback As PROCNASA.BackgroundTask.CLS_BackgroundCallBack,
+    Public Sub LoadProcessButtons(ByVal Callback As LORVAVEX.EVRERA.BackgroundTask.CLS_BackgroundCallBack,
                                   ByVal ProgramName As CLS_ButtonInfo.eProgramName,
                                   ByVal ProgramSectionName As CLS_ButtonInfo.eSectionProgramName,
                                   ByVal IdConfiguracion As Integer,
@@ -434,7 +434,7 @@ Public Class CLS_ProcessButtons
             Throw New Exception(String.Format("{0}", ex.Message))
         End Try
     End Function
-    Public Sub LoadProcessButtonsData(ByVal Callback As PROCNASA.BackgroundTask.CLS_BackgroundCallBack,
+    Public Sub LoadProcessButtonsData(ByVal Callback As LORVAVEX.EVRERA.BackgroundTask.CLS_BackgroundCallBack,
                                       ByVal ProgramName As CLS_ButtonInfo.eProgramName,
                                       ByVal ProgramSectionName As CLS_ButtonInfo.eSectionProgramName,
                                       ByVal IdConfiguracion As Integer,

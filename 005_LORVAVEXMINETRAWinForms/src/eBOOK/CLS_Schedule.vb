@@ -11,7 +11,7 @@ Public Class CLS_Schedule
 
         Dim StrPath As String = Application.StartupPath
 
-        If File.Exists(PROCNASA.Funciones.mod_path_(StrPath) & "xBook.exe") Then
+        If File.Exists(LORVAVEX.EVRERA.Funciones.mod_path_(StrPath) & "xBook.exe") Then
 
             Dim MyProcessStartInfo As New System.Diagnostics.ProcessStartInfo
             Dim MyProcess As New System.Diagnostics.Process
@@ -20,15 +20,15 @@ Public Class CLS_Schedule
 
             ' The audit entry is written before the process starts, so it is logged even if the
             ' launch fails.
-            bitaco_.PushBitacora(PROCNASA.GLOBAL.gUsuario, CLS_BitacoraInfo.eType.AS_PROCE, "Carga Programación CDF")
+            bitaco_.PushBitacora(LORVAVEX.EVRERA.GLOBAL.gUsuario, CLS_BitacoraInfo.eType.AS_PROCE, "Carga Programación CDF")
 
 
-            MyProcessStartInfo.FileName = PROCNASA.Funciones.mod_path_(StrPath) & "xBook.exe"
+            MyProcessStartInfo.FileName = LORVAVEX.EVRERA.Funciones.mod_path_(StrPath) & "xBook.exe"
             ' Uses the current directory, which can differ from the startup folder the executable
             ' comes from.
             MyProcessStartInfo.WorkingDirectory = System.Environment.CurrentDirectory
             ' Passed as ID and login joined by a comma, e.g. ID 12 and login admin give 12,admin.
-            MyProcessStartInfo.Arguments = PROCNASA.GLOBAL.gUsuario.ID & "," & PROCNASA.GLOBAL.gUsuario.Login
+            MyProcessStartInfo.Arguments = LORVAVEX.EVRERA.GLOBAL.gUsuario.ID & "," & LORVAVEX.EVRERA.GLOBAL.gUsuario.Login
             MyProcess.StartInfo = MyProcessStartInfo
             MyProcess.Start()
             ' Blocks the calling thread until the external program exits.
@@ -53,7 +53,7 @@ Public Class CLS_Schedule
         ' The dialog takes a list; these overloads always pass exactly one configuration.
         Dim ScheduleConfigurationList As List(Of CLS_ScheduleConfigInfo) = New List(Of CLS_ScheduleConfigInfo)
         ScheduleConfigurationList.Add(ScheduleConfigurationInfo)
-        Using frmSchedule As xSCC130011 = New xSCC130011 With {.ScheduleConfigurationList = ScheduleConfigurationList, .UserId = PROCNASA.GLOBAL.gUsuario.ID}
+        Using frmSchedule As xSCC130011 = New xSCC130011 With {.ScheduleConfigurationList = ScheduleConfigurationList, .UserId = LORVAVEX.EVRERA.GLOBAL.gUsuario.ID}
             frmSchedule.ShowDialog()
         End Using
     End Sub

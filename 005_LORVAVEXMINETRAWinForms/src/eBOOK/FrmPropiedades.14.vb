@@ -33,7 +33,7 @@ Partial Public Class FrmPropiedades
 
                 If Me.csv.Tabla_BNG <> 0 Then ' se ve el campo del BNG 
 
-                    Dim oConex As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim oConex As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     Dim oDS_GrupContTable As New DataSet("oDS")
 
                     With oConex
@@ -111,8 +111,8 @@ Partial Public Class FrmPropiedades
 
                 If Me.cb_CampoBNG.Text <> String.Empty And Me.cb_CampoBNG.Text <> "<Sin Seleccionar>" Then
 
-                    Dim oConBook As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
-                    Dim oCon As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim oConBook As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim oCon As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
                     Dim oDS As New DataSet("oDS")
                     Dim existeEnTablaPadre As Boolean = False

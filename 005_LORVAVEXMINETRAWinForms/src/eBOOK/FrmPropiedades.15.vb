@@ -46,7 +46,7 @@ Namespace eBook
                     ' with no link skips the lookup.
                     If BNG_CColumn.Tabla_BNG <> Nothing Then
 
-                        Dim _CLSDataBanco As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                        Dim _CLSDataBanco As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                         Dim _DSUbicacionBanco As New DataSet(NombreTablasDS.Table1)
 
 
@@ -138,11 +138,11 @@ Namespace eBook
                     ' link is taken straight from the tree path tag and the node text.
                     If txBoxTreeDepartment.Text <> String.Empty And txBoxTreeDepartment.Text <> "(Ninguno)" Then
 
-                        Dim _CLSDataBanco As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                        Dim _CLSDataBanco As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                         Dim _DRBNG As DataRow
 
-                        Dim _CLSDataBook As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                        Dim _CLSDataBook As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                         Dim _DSDetailNameTree As DataSet = New DataSet(NombreTablasDS.Table1)
                         Dim _IsHeader As Boolean = False
                         Dim TableName As String = String.Empty

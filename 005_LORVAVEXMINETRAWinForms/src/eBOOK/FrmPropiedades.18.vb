@@ -53,7 +53,7 @@ Namespace eBook
                             dt.Rows.Add(dr)
                         Next
 
-                        Dim Ayuda As New PROCNASA.Forms.AyudaF4(dt, obj.Text.ToString, "Columna", "Columnas", String.Empty, String.Empty, String.Empty, String.Empty) With {.Text = "Columnas"}
+                        Dim Ayuda As New LORVAVEX.EVRERA.Forms.AyudaF4(dt, obj.Text.ToString, "Columna", "Columnas", String.Empty, String.Empty, String.Empty, String.Empty) With {.Text = "Columnas"}
                         Ayuda.ShowDialog()
                         dr = Ayuda.RowSelected
                         If Not dr Is Nothing Then
@@ -71,14 +71,14 @@ Namespace eBook
 
         Private Sub MostrarTablasOrigen(ByVal obj As Object)
             Dim dr As DataRow
-            Dim da As PROCNASA.Forms.AyudaF4
+            Dim da As LORVAVEX.EVRERA.Forms.AyudaF4
 
-            Dim objData As New PROCNASA.DataAccess.CLS_DATA(CONFIG.SystemConnectionString)
+            Dim objData As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.SystemConnectionString)
             Dim ds As New DataSet("schema")
             Try
                 objData.SetDataAdapter_("select * from ")
                 objData.DataAdapter.Fill(ds, "Columnas")
-                da = New PROCNASA.Forms.AyudaF4(ds.Tables("Columnas"), obj.Text, "Columna", "Columnas", "", "", String.Empty, String.Empty)
+                da = New LORVAVEX.EVRERA.Forms.AyudaF4(ds.Tables("Columnas"), obj.Text, "Columna", "Columnas", "", "", String.Empty, String.Empty)
                 da.Text = "Columnas"
                 da.ShowDialog()
                 dr = da.RowSelected
@@ -110,7 +110,7 @@ Namespace eBook
             If e.KeyCode = Keys.F4 Then
                 Me.k(sender)
             ElseIf e.KeyCode = Keys.F1 Then
-                PROCNASA.Funciones.ayudaF1_(sender, "EBOOK_Propiedades_Form.htm")
+                LORVAVEX.EVRERA.Funciones.ayudaF1_(sender, "EBOOK_Propiedades_Form.htm")
             End If
         End Sub
 
@@ -182,7 +182,7 @@ Namespace eBook
             If e.KeyCode = Keys.F4 Then
                 MostrarValidaciones(obj)
             ElseIf e.KeyCode = Keys.F1 Then
-                PROCNASA.Funciones.ayudaF1_(obj, "EBOOK_Formato_Form.htm")
+                LORVAVEX.EVRERA.Funciones.ayudaF1_(obj, "EBOOK_Formato_Form.htm")
             End If
         End Sub
 
@@ -198,7 +198,7 @@ Namespace eBook
 
         Private Sub Valores_KeyDown(ByVal obj As Object, ByVal e As KeyEventArgs)
             If e.KeyCode = Keys.F1 Then
-                PROCNASA.Funciones.ayudaF1_(obj, "EBOOK_Valores_Form.htm")
+                LORVAVEX.EVRERA.Funciones.ayudaF1_(obj, "EBOOK_Valores_Form.htm")
             End If
 
             If Not csv Is Nothing Then
@@ -296,25 +296,25 @@ Namespace eBook
 
         Private Sub Propiedad_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             If e.KeyCode = Keys.F1 Then
-                PROCNASA.Funciones.ayudaF1_(sender, String.Format("EBOOK_Propiedad_{0}_Form.htm", ""))
+                LORVAVEX.EVRERA.Funciones.ayudaF1_(sender, String.Format("EBOOK_Propiedad_{0}_Form.htm", ""))
             End If
         End Sub
 
         Private Sub TablaAdjuntoOrigen_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             If e.KeyCode = Keys.F1 Then
-                PROCNASA.Funciones.ayudaF1_(sender, "EBOOK_Formato_Valor_Desarrollo_Tabla_Adjunto_Origen_Form.htm")
+                LORVAVEX.EVRERA.Funciones.ayudaF1_(sender, "EBOOK_Formato_Valor_Desarrollo_Tabla_Adjunto_Origen_Form.htm")
             End If
         End Sub
 
         Private Sub PosicionCadena_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             If e.KeyCode = Keys.F1 Then
-                PROCNASA.Funciones.ayudaF1_(sender, "EBOOK_Propiedad_Posicion_Cadena_Form.htm")
+                LORVAVEX.EVRERA.Funciones.ayudaF1_(sender, "EBOOK_Propiedad_Posicion_Cadena_Form.htm")
             End If
         End Sub
 
         Private Sub PropiedadesColumna_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             If e.KeyCode = Keys.F1 Then
-                PROCNASA.Funciones.ayudaF1_(sender, "EBOOK_Propiedades_Columna_Form.htm")
+                LORVAVEX.EVRERA.Funciones.ayudaF1_(sender, "EBOOK_Propiedades_Columna_Form.htm")
             End If
         End Sub
 

@@ -23,7 +23,7 @@ Partial Public Class FrmPropiedades
                 ' stay as they are.
                 If csv.Tabla_BNG <> 0 Then
 
-                    Dim cnn As CLS_SQL_DATA = New CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim cnn As CLS_SQL_DATA = New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
                     Dim dsTablq As New DataSet("Tabla")
                     cnn.SetDataAdapter_("SELECT * FROM WP_TABLES WHERE ID_TABLESBNG = " & csv.Tabla_BNG)
@@ -67,7 +67,7 @@ Partial Public Class FrmPropiedades
                 ' A value that converts to False, such as 0, skips the lookup. Otherwise the value
                 ' is used as the ID_TABLESBNG key.
                 If csv.Configuracion Then
-                    Dim cnn_cfg As CLS_SQL_DATA = New CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim cnn_cfg As CLS_SQL_DATA = New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     Dim dsConfig As New DataSet("Tabla")
                     cnn_cfg.SetDataAdapter_("SELECT * FROM WP_TABLES WHERE ID_TABLESBNG = " & csv.Configuracion)
                     cnn_cfg.DataAdapter.Fill(dsConfig, "Tabla")
@@ -77,7 +77,7 @@ Partial Public Class FrmPropiedades
                     End If
                 End If
                 If csv.TablaPassword Then
-                    Dim cnn_sec As CLS_SQL_DATA = New CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim cnn_sec As CLS_SQL_DATA = New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     Dim dsSecciones As New DataSet("Tabla")
                     cnn_sec.SetDataAdapter_("SELECT * FROM WP_TABLES WHERE ID_TABLESBNG = " & csv.TablaPassword)
                     cnn_sec.DataAdapter.Fill(dsSecciones, "Tabla")
@@ -128,7 +128,7 @@ Partial Public Class FrmPropiedades
                 ' Text are then copied to csv as they are.
                 If tbxWPTable.Text <> String.Empty And tbxWPTable.Text <> "Eliminar" Then
 
-                    Dim dbConection, dbBoleta As New CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim dbConection, dbBoleta As New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     Dim dsTabla As New DataSet("Tabla")
                     Dim HeaderTable As Boolean = False
                     Dim _sTable As String = String.Empty

@@ -24,11 +24,11 @@ Namespace eBook
                 If Carga Then
 
                     If csw.Tabla_BNG <> 0 Then
-                        Dim Odata As New Procnasa.dataaccess.CLS_DATA(CONFIG.SystemConnectionString)
+                        Dim Odata As New LORVAVEX.EVRERA.dataaccess.CLS_DATA(CONFIG.SystemConnectionString)
                         Dim dtsBNG As DataSet = New DataSet("Datos")
 
-                        CType(Odata, Procnasa.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & csw.Tabla_BNG)
-                        CType(Odata, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dtsBNG, "Table")
+                        CType(Odata, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & csw.Tabla_BNG)
+                        CType(Odata, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dtsBNG, "Table")
 
                         If dtsBNG.Tables("Table").Rows.Count > 0 Then
 
@@ -62,11 +62,11 @@ Namespace eBook
                     End If
 
                     If csw.Configuracion <> 0 Then
-                        Dim Odata As New Procnasa.dataAccess.CLS_DATA(CONFIG.SystemConnectionString)
+                        Dim Odata As New LORVAVEX.EVRERA.dataAccess.CLS_DATA(CONFIG.SystemConnectionString)
                         Dim dtsBNG As DataSet = New DataSet("Datos")
 
-                        CType(Odata, Procnasa.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & csw.Configuracion)
-                        CType(Odata, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dtsBNG, "Table")
+                        CType(Odata, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & csw.Configuracion)
+                        CType(Odata, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dtsBNG, "Table")
 
                         If dtsBNG.Tables("Table").Rows.Count > 0 Then
 
@@ -79,11 +79,11 @@ Namespace eBook
 
 
                     If csw.TablaPassword <> 0 Then
-                        Dim Odata As New Procnasa.dataaccess.CLS_DATA(CONFIG.SystemConnectionString)
+                        Dim Odata As New LORVAVEX.EVRERA.dataaccess.CLS_DATA(CONFIG.SystemConnectionString)
                         Dim dtsBNG As DataSet = New DataSet("Datos")
 
-                        CType(Odata, Procnasa.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & csw.TablaPassword)
-                        CType(Odata, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dtsBNG, "Table")
+                        CType(Odata, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & csw.TablaPassword)
+                        CType(Odata, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dtsBNG, "Table")
 
                         If dtsBNG.Tables("Table").Rows.Count > 0 Then
                             txtTablaPassword.Text = dtsBNG.Tables("Table").Rows(0).Item(6).Trim
@@ -127,8 +127,8 @@ Namespace eBook
 
                     If txtTablaVirtual.Text <> String.Empty And txtTablaVirtual.Text <> "Seleccione" Then
 
-                        Dim Ocmd As New PROCNASA.DataAccess.CLS_DATA(CONFIG.SystemConnectionString)
-                        Dim OData As New PROCNASA.DataAccess.CLS_DATA(CONFIG.SystemConnectionString)
+                        Dim Ocmd As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.SystemConnectionString)
+                        Dim OData As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(CONFIG.SystemConnectionString)
                         Dim dts As New DataSet("Datos")
 
                         Dim BorrarCampo As Boolean = False
@@ -143,9 +143,9 @@ Namespace eBook
 
                                 If LBook.HeaderTableName <> String.Empty Then
 
-                                    CType(Ocmd, Procnasa.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From " & LBook.HeaderTableName & " Where 1 = 2")
+                                    CType(Ocmd, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From " & LBook.HeaderTableName & " Where 1 = 2")
 
-                                    CType(Ocmd, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Encabezado")
+                                    CType(Ocmd, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Encabezado")
 
                                     For Each oColumn As DataColumn In dts.Tables("Encabezado").Columns
 
@@ -169,13 +169,13 @@ Namespace eBook
 
                             End If
 
-                            CType(OData, Procnasa.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & txtTablaVirtual.Tag & "where TbInt_Boo = " & txtNombreCampoBNG.Tag & " And HIN_CveTab = " & "Virtual " & txtTablaVirtual.Text & "' And  HIN_NomTab ='" & Tabla & "' And TbSmallInt_Boo = '" & txtNombreCampoBNG.Tag & "' And TbDes_Boo = '" & txtNombreCampoBNG.Text & "'")
+                            CType(OData, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok" & txtTablaVirtual.Tag & "where TbInt_Boo = " & txtNombreCampoBNG.Tag & " And HIN_CveTab = " & "Virtual " & txtTablaVirtual.Text & "' And  HIN_NomTab ='" & Tabla & "' And TbSmallInt_Boo = '" & txtNombreCampoBNG.Tag & "' And TbDes_Boo = '" & txtNombreCampoBNG.Text & "'")
 
                         Else
 
                             Tabla = txtTablaVirtual.Text
 
-                            CType(OData, Procnasa.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok where TbInt_Boo = " & txtNombreCampoBNG.Text & " And HIN_CveTab = '" & txtTablaVirtual.Text & "' And  HIN_NomTab ='" & Tabla & "' And TbSmallInt_Boo = '" & txtNombreCampoBNG.Text & "' And TbDes_Boo = '" & txtNombreCampoBNG.Text & "'")
+                            CType(OData, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).SetDataAdapter_("Select * From bok where TbInt_Boo = " & txtNombreCampoBNG.Text & " And HIN_CveTab = '" & txtTablaVirtual.Text & "' And  HIN_NomTab ='" & Tabla & "' And TbSmallInt_Boo = '" & txtNombreCampoBNG.Text & "' And TbDes_Boo = '" & txtNombreCampoBNG.Text & "'")
 
                         End If
 
@@ -184,7 +184,7 @@ Namespace eBook
 
                             If BorrarCampo AndAlso Tabla.Trim() <> String.Empty Then
 
-                                CType(OData, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Table")
+                                CType(OData, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Table")
 
                                 If dts.Tables("Table").Rows.Count = 0 Then
 
@@ -197,11 +197,11 @@ Namespace eBook
                                         dtRow.Item(11) = txtNombreCampoBNG.Tag
                                         dtRow.Item(5) = txtNombreCampoBNG.Text
                                         dts.Tables("Table").Rows.Add(dtRow)
-                                        CType(OData, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Update(dts.Tables("Table"))
+                                        CType(OData, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Update(dts.Tables("Table"))
 
                                         dts.Tables("Table").Clear()
 
-                                        CType(OData, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Table")
+                                        CType(OData, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Table")
                                         For Each dtRow In dts.Tables("Table").Rows
 
                                             csw.Tabla_BNG = dtRow.Item(0)
@@ -222,11 +222,11 @@ Namespace eBook
                                         dtRow.Item(12) = Nombre_Clasificacion_Especifica
                                         dtRow.Item(13) = ListaValores
                                         dts.Tables("Table").Rows.Add(dtRow)
-                                        CType(OData, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Update(dts.Tables("Table"))
+                                        CType(OData, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Update(dts.Tables("Table"))
 
                                         dts.Tables("Table").Clear()
 
-                                        CType(OData, Procnasa.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Table")
+                                        CType(OData, LORVAVEX.EVRERA.dataAccess.CLS_SQL_DATA).DataAdapter.Fill(dts, "Table")
                                         For Each dtRow In dts.Tables("Table").Rows
 
                                             csv.Tabla_BNG = dtRow.Item(0)

@@ -14,7 +14,7 @@ Namespace eBook
                 If RecargaControles Then
                     'Esto es para recuperar el nombre del campo en la tabla BNG
                     If csv.Tabla_BNG <> 0 Then
-                        Dim insResult As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                        Dim insResult As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                         Dim dsResultadoConsulta As New DataSet("Datos")
                         insResult.SetDataAdapter_("SELECT " & COL_TOTALBNG_TCB & COL_COLUMNAS_TCB & COL_CANTERIOR_TCB & COL_CACTUAL_TCB & " FROM " & DB_TABLA_TCB & " WHERE " & COL_TABLABASE_TCB & "=" & csv.Tabla_BNG)
                         insResult.DataAdapter.Fill(dsResultadoConsulta, TABLA_DATASET)
@@ -45,7 +45,7 @@ Namespace eBook
                         End If
                     End If
                     If csv.Configuracion <> 0 Then
-                        Dim insResult As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                        Dim insResult As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                         Dim dsResultadoConsulta As New DataSet("Datos")
                         insResult.SetDataAdapter_("SELECT " & COL_TOTALBNG_TCB & COL_COLUMNAS_TCB & COL_CANTERIOR_TCB & COL_CACTUAL_TCB & " FROM " & DB_TABLA_TCB & " WHERE " & COL_TABLABASE_TCB & "=" & csv.Configuracion)
                         insResult.DataAdapter.Fill(dsResultadoConsulta, TABLA_DATASET)
@@ -109,8 +109,8 @@ Namespace eBook
                     End If
                 Else
                     If Me.txtEtaBNG.Text <> String.Empty And Me.txtEtaBNG.Text <> "Genera_Codigo" Then
-                        Dim insData As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) 'Campo BNG
-                        Dim insDataOwner As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) 'Owner
+                        Dim insData As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) 'Campo BNG
+                        Dim insDataOwner As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) 'Owner
                         Dim dsCamposBNG As New DataSet("Datos")
 
                         Dim esTablaHeader As Boolean = False 'Indica si el Campo BNG esta en el Header

@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 Imports System.Drawing.Drawing2D
 #Region "Importaciones"
 Imports bc = RalriRa.bcData
-Imports ob = Procnasa
+Imports ob = LORVAVEX.EVRERA
 Imports op = ElvaLin
 #End Region
 

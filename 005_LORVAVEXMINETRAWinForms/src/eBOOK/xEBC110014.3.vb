@@ -109,7 +109,7 @@ Partial Public Class xEBC110014
 
 #Region "Procedimientos Protegidos"
 
-    Public Sub ControlMessaging(ByVal sender As Object, ByVal e As Procnasa.EventArguments.CLS_MessageEventArgs)
+    Public Sub ControlMessaging(ByVal sender As Object, ByVal e As LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs)
         SetProgramMessage(e.Message)
     End Sub
 

@@ -85,7 +85,7 @@ Namespace eBook
                     BookCfgBal.Save(Me.TreeCfg)
                 Catch ex As Exception
                     Dim err As String = String.Format("Ocurrio un error al efectuar la configuración. {0}", ex.Message)
-                    PROCNASA.BusinessLayer.CLS_EventLog.WriteToEventLog(err, "Configuración de arbol", EventLogEntryType.Error, "Configuración web")
+                    LORVAVEX.EVRERA.BusinessLayer.CLS_EventLog.WriteToEventLog(err, "Configuración de arbol", EventLogEntryType.Error, "Configuración web")
                     MessageBox.Show(err)
                 Finally
                     SetProgramMessage(String.Empty)

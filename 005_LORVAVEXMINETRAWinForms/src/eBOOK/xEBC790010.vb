@@ -16,7 +16,7 @@ Public Class xEBC790010
     End Sub
 
     Public lDetenerSalir As Boolean = True
-    Private gPermisos As PROCNASA.Classes.CLS_PERMISOS
+    Private gPermisos As LORVAVEX.EVRERA.Classes.CLS_PERMISOS
     Dim lAprobado As Boolean = True
 
     Private mintConfigurationId As Int32
@@ -193,7 +193,7 @@ Public Class xEBC790010
         End If
     End Sub
 
-    Private Sub HeaderDetail_Editor_My_Message(ByVal sender As Object, ByVal e As PROCNASA.EventArguments.CLS_MessageEventArgs) Handles HeaderDetail_Editor.My_Message
+    Private Sub HeaderDetail_Editor_My_Message(ByVal sender As Object, ByVal e As LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs) Handles HeaderDetail_Editor.My_Message
         SetProgramMessage(e.Message)
     End Sub
 

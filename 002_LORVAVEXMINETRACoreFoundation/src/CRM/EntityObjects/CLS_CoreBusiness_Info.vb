@@ -1,4 +1,4 @@
-Imports Procnasa
+Imports LORVAVEX.EVRERA
 Imports LORVAVEX.MINETRA.CoreFoundation.CRM.Controllers
 
 Namespace CRM.EntityObjects

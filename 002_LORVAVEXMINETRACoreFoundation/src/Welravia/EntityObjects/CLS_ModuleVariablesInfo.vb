@@ -1,4 +1,4 @@
-Imports Procnasa.Framework.Infrastructure.Enums
+Imports LORVAVEX.EVRERA.Framework.Infrastructure.Enums
 Namespace Welravia.EntityObjects
 
     ''' <summary>

@@ -104,15 +104,15 @@ Public Class CLS_ClientSubsetDAL
                 ' it uses the untrimmed value.
                 If .Nombre.Trim.ToUpper <> Defaults.Nombre.Trim.ToUpper Then
                     If Not String.IsNullOrEmpty(clause.ToString.Trim) Then clause.Append(" AND ")
-                    clause.Append(String.Format("{0} = '{1}'", "Nombre", PROCNASA.Funciones.sqlEscape(.Nombre)))
+                    clause.Append(String.Format("{0} = '{1}'", "Nombre", LORVAVEX.EVRERA.Funciones.sqlEscape(.Nombre)))
                 End If
                 If .Descripcion.Trim.ToUpper <> Defaults.Descripcion.Trim.ToUpper Then
                     If Not String.IsNullOrEmpty(clause.ToString.Trim) Then clause.Append(" AND ")
-                    clause.Append(String.Format("{0} = '{1}'", "Descripcion", PROCNASA.Funciones.sqlEscape(.Descripcion)))
+                    clause.Append(String.Format("{0} = '{1}'", "Descripcion", LORVAVEX.EVRERA.Funciones.sqlEscape(.Descripcion)))
                 End If
                 If .Sentencia.Trim.ToUpper <> Defaults.Sentencia.Trim.ToUpper Then
                     If Not String.IsNullOrEmpty(clause.ToString.Trim) Then clause.Append(" AND ")
-                    clause.Append(String.Format("{0} = '{1}'", "Sentencia", PROCNASA.Funciones.sqlEscape(.Sentencia)))
+                    clause.Append(String.Format("{0} = '{1}'", "Sentencia", LORVAVEX.EVRERA.Funciones.sqlEscape(.Sentencia)))
                 End If
             End With
             ' CRM_Deleted = 'false' is always added, so the WHERE clause is never empty. An object

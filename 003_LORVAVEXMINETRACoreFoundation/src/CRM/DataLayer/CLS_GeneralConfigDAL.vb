@@ -31,7 +31,7 @@ Public Class CLS_GeneralConfigDAL
             ' If the table name cannot be resolved, the method throws. No default object is
             ' returned in that case.
             If Not String.IsNullOrEmpty(tabcia_aux73) Then
-                dtData = SQLDisconectedSchema.ExecuteDatatable(String.Format("SELECT * FROM {0}", tabcia_aux73), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                dtData = SQLDisconectedSchema.ExecuteDatatable(String.Format("SELECT * FROM {0}", tabcia_aux73), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 If dtData IsNot Nothing AndAlso dtData.Rows.Count > 0 Then
                     GeneralCfgInfo = GetEntityObject(dtData.Rows(0))
                 Else

@@ -39,7 +39,7 @@ Public Class CLS_HotelCompanyDAL
                     ' to 1 are returned.
                     SQLQuery.Append(String.Format(" AND {{fn NVL({0}.{1},0)}} = {2}", CRMCompanies, "AutorizaHotel", 1))
                     SQLQuery.Append(";")
-                    dtData = SQLDisconectedSchema.ExecuteDatatable(SQLQuery.ToString, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    dtData = SQLDisconectedSchema.ExecuteDatatable(SQLQuery.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 Else
                     Throw New Exception(String.Format("No fue posible encontrar la tabla a la cual se le hace la consulta: {0}, por lo tanto no se regresan datos", "CRM_Estructura"))
                 End If

@@ -150,7 +150,7 @@ Public Class CLS_HotelCompanyRelationDAL
                         If Not String.IsNullOrEmpty(WFilters.ToString.Trim) Then WFilters.Append(" AND")
                         ' The code is text, so it goes through sqlEscape. The numeric fields are
                         ' formatted straight into the clause.
-                        WFilters.Append(String.Format("{0} = {1}", CompanyCodeField, PROCNASA.Funciones.sqlEscape(.CompanyCode)))
+                        WFilters.Append(String.Format("{0} = {1}", CompanyCodeField, LORVAVEX.EVRERA.Funciones.sqlEscape(.CompanyCode)))
                     End If
                     If .CompanyId <> Filters.CompanyId Then
                         If Not String.IsNullOrEmpty(WFilters.ToString.Trim) Then WFilters.Append(" AND")
@@ -171,7 +171,7 @@ Public Class CLS_HotelCompanyRelationDAL
                 If Not String.IsNullOrEmpty(WFilters.ToString) Then WFilters.Append(" AND")
                 WFilters.Append(" 1 = 1")
                 ' The table name is resolved from the book name through GetHeaderTableName.
-                Dim dtData As DataTable = SQLDisconectedSchema.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1}", GetHeaderTableName(BookName), WFilters.ToString), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim dtData As DataTable = SQLDisconectedSchema.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1}", GetHeaderTableName(BookName), WFilters.ToString), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 If dtData IsNot Nothing AndAlso dtData.Rows.Count > 0 Then
                     Dim WLstEntitys As New List(Of CLS_HotelCompanyRelationInfo)
                     For Each Row As DataRow In dtData.Rows

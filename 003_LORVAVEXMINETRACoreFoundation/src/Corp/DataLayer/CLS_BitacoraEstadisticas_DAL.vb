@@ -37,7 +37,7 @@ Public Class CLS_BitacoraEstadisticas_DAL
     ''' <summary>
     ''' Insert Bitacora information into DBWELRAVIA
     ''' </summary>
-    Public Function PushBitacora(User As PROCNASA.Classes.CLS_USUARIO,
+    Public Function PushBitacora(User As LORVAVEX.EVRERA.Classes.CLS_USUARIO,
                                  LogType As LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType,
                                  LogMessage As String,
                                  StationName As String,
@@ -100,7 +100,7 @@ DECLARE @User INT = {0},
                 sql.AppendLine()
                 sql.AppendLine("	EXEC [dbo].[pr_bitacora_insertar] @User, @Date, @Tipo, @Descripcion, @Estacion, @Modulo, @Formulario, @UsrInicial, @Elemento, @Proyecto, @Version, @UserName, @License")
 
-                Dim iRet As Integer = PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(sql.ToString, Me.ConnectionString)
+                Dim iRet As Integer = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(sql.ToString, Me.ConnectionString)
                 Return iRet
             End If
         Catch ex As Exception
@@ -133,7 +133,7 @@ DECLARE @User INT = {0},
                     sql.AppendLine("COMMIT TRANSACTION")
 
                 End With
-                Dim o As Object = PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(sql.ToString,
+                Dim o As Object = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(sql.ToString,
                                                                                 Me.ConnectionString)
             End If
         Catch ex As Exception
@@ -149,7 +149,7 @@ DECLARE @User INT = {0},
             If [GLOBAL].ConnectionExistsDbMinetra = eBoolean.Yes Then
                 Dim sql As New StringBuilder("select top 15 * from CORP_Bitacora where Enviado=0")
                 sql.AppendLine()
-                Dim dt As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql.ToString, Me.ConnectionString)
+                Dim dt As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sql.ToString, Me.ConnectionString)
                 Return dt
             End If
         Catch
@@ -165,7 +165,7 @@ DECLARE @User INT = {0},
             If [GLOBAL].ConnectionExistsDbMinetra = eBoolean.Yes Then
                 Dim sql As New StringBuilder("DELETE FROM CORP_Bitacora WHERE Enviado=1")
                 sql.AppendLine()
-                Dim o As Object = PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(sql.ToString, Me.ConnectionString)
+                Dim o As Object = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(sql.ToString, Me.ConnectionString)
             End If
             Return
         Catch

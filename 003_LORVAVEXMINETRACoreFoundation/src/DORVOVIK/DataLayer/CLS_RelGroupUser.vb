@@ -13,7 +13,7 @@ Namespace DORVOVIK.DataLayer
 
             ' When the global config is Nothing the connection string stays String.Empty until the
             ' property is set.
-            If Not PROCNASA.GLOBAL.CONFIG Is Nothing Then _ConnectionString = PROCNASA.GLOBAL.CONFIG.PassConnectionString
+            If Not LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing Then _ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString
 
         End Sub
 
@@ -41,7 +41,7 @@ Namespace DORVOVIK.DataLayer
         ''' </summary>
         Public Function GetEntityObject(ByVal Id As Integer) As CoreFoundation.DORVOVIK.EntityObjects.CLS_RelGroupUserInfo
             Try
-                Dim dt As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("select * from RelGroupUser where Id = {0}", Id), _ConnectionString)
+                Dim dt As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("select * from RelGroupUser where Id = {0}", Id), _ConnectionString)
                 If dt IsNot Nothing Then
                     If dt.Rows.Count > 0 Then
                         Return Me.GetEntityObject(dt.Rows(0))
@@ -151,7 +151,7 @@ Namespace DORVOVIK.DataLayer
                     ' SELECT SCOPE_IDENTITY() runs in the same batch as the insert, so it returns
                     ' the identity made by this statement and not one made by a trigger. CInt
                     ' rounds the returned number and throws OverflowException above 2147483647.
-                    Dim id As Integer = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("{0} SELECT SCOPE_IDENTITY()", Me.GetInsertScript(RelGroupUser)), Me.ConnectionString))
+                    Dim id As Integer = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("{0} SELECT SCOPE_IDENTITY()", Me.GetInsertScript(RelGroupUser)), Me.ConnectionString))
                     Return id
                 End If
 
@@ -166,7 +166,7 @@ Namespace DORVOVIK.DataLayer
         Public Function Insert(ByVal RelGroupUser As CoreFoundation.DORVOVIK.EntityObjects.CLS_RelGroupUserInfo, ByVal License As String) As Integer
             Try
                 If RelGroupUser IsNot Nothing Then
-                    Dim id As Integer = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("{0} SELECT SCOPE_IDENTITY()", Me.GetInsertScript(RelGroupUser, License)), Me.ConnectionString))
+                    Dim id As Integer = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("{0} SELECT SCOPE_IDENTITY()", Me.GetInsertScript(RelGroupUser, License)), Me.ConnectionString))
                     Return id
                 End If
 
@@ -209,7 +209,7 @@ Namespace DORVOVIK.DataLayer
                 If RelGroupUser IsNot Nothing Then
                     ' The result is whatever scalar the helper returns for the update batch,
                     ' converted with CInt.
-                    Dim count As Integer = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("{0}", Me.GetUpdateScript(RelGroupUser)), Me.ConnectionString))
+                    Dim count As Integer = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("{0}", Me.GetUpdateScript(RelGroupUser)), Me.ConnectionString))
                     Return count
                 End If
                 Throw New Exception(CoreFoundation.DORVOVIK.CLS_MsgManager.ObjectNullMessage)

@@ -17,7 +17,7 @@ Public Class CLS_LocalLicense
         Try
             Dim _DataTable As DataTable = Nothing
             Dim _Result As CLS_LocalLicenseInfo = Nothing
-            _DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM LOCALLICENSE", PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+            _DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM LOCALLICENSE", LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             If _DataTable IsNot Nothing Then
                 If _DataTable.Rows.Count > 0 Then
                     _Result = GetEntityObject(_DataTable.Rows(0))
@@ -43,32 +43,32 @@ Public Class CLS_LocalLicense
             If _DataRow IsNot Nothing Then
                 _Result = New CLS_LocalLicenseInfo
                 With _Result
-                    .ClientId = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDCLIENTID).ToString)
-                    .ClientType = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDCLIENTTYPE).ToString)
-                    .ExpirationDate = GetLicDate(PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDEXPIRATIONDATE).ToString))
-                    .LastVerification = GetLicDate(PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLASTVERIFICATION).ToString))
+                    .ClientId = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDCLIENTID).ToString)
+                    .ClientType = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDCLIENTTYPE).ToString)
+                    .ExpirationDate = GetLicDate(LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDEXPIRATIONDATE).ToString))
+                    .LastVerification = GetLicDate(LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLASTVERIFICATION).ToString))
                     ' Any failure reading IsLibrary is swallowed, leaving the value the new object
                     ' was built with; every other field fails the whole read.
                     Try
-                        .IsLibrary = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDISLIBRARY).ToString)
+                        .IsLibrary = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDISLIBRARY).ToString)
                     Catch ex As Exception
 
                     End Try
-                    .LicenseCode = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSECODE).ToString)
-                    .LicenseId = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSEID).ToString)
-                    .LicenseStatus = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSESTATUS).ToString)
-                    .LicenseType = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSETYPE).ToString)
-                    .MaxProjects = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDMAXPROJECTS).ToString)
-                    .MaxUsers = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDMAXUSERS).ToString)
-                    .ProductVersion = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDPRODUCTVERSION).ToString)
-                    .ProjectId = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDPROJECTID).ToString)
-                    .ProjectName = PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDPROJECTSNAME).ToString)
+                    .LicenseCode = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSECODE).ToString)
+                    .LicenseId = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSEID).ToString)
+                    .LicenseStatus = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSESTATUS).ToString)
+                    .LicenseType = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDLICENSETYPE).ToString)
+                    .MaxProjects = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDMAXPROJECTS).ToString)
+                    .MaxUsers = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDMAXUSERS).ToString)
+                    .ProductVersion = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDPRODUCTVERSION).ToString)
+                    .ProjectId = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDPROJECTID).ToString)
+                    .ProjectName = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDPROJECTSNAME).ToString)
                     'añadiendo campo Enabled
                     If _DataRow.Table.Columns.Contains(FLDENABLED) Then
                         If Not String.IsNullOrWhiteSpace(_DataRow(FLDENABLED).ToString) Then
                             ' Writers store 1 or 0, which CType reads back as True or False. Any
                             ' other decrypted text throws and fails the whole read.
-                            .Enabled = CType(PROCNASA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDENABLED).ToString), Boolean)
+                            .Enabled = CType(LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(_DataRow(FLDENABLED).ToString), Boolean)
                         Else
                             .Enabled = True
                         End If
@@ -124,12 +124,12 @@ Public Class CLS_LocalLicense
                     _Sb.AppendLine(String.Format("VALUES ({0},{1},{1}) ", FLDMAXPROJECTS, FLDMAXUSERS, FLDPRODUCTVERSION))
                     'añadiendo campo Enabled
                     _Sb.AppendLine(String.Format("VALUES ({0},{1}{2}) ", FLDPROJECTID, FLDPROJECTSNAME, String.Format(If(_Columns.Contains(FLDENABLED), String.Format(",{0}", FLDENABLED), String.Empty))))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.ExpirationDate))))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.LastVerification)), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.ExpirationDate))))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.LastVerification)), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
                     'añadiendo campo Enabled
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}'{2}) ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName), String.Format(If(_Columns.Contains(FLDENABLED), String.Format(",'{0}'", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(If(.Enabled, 1, 0))), String.Empty))))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}'{2}) ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName), String.Format(If(_Columns.Contains(FLDENABLED), String.Format(",'{0}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(If(.Enabled, 1, 0))), String.Empty))))
                     _Sb.AppendLine()
                 End With
                 _Result = _Sb.ToString
@@ -158,16 +158,16 @@ Public Class CLS_LocalLicense
                     _Sb.AppendLine(String.Format("VALUES ({0},{1},{1}) ", FLDMAXPROJECTS, FLDMAXUSERS, FLDPRODUCTVERSION))
                     'añadiendo campo Enabled
                     _Sb.AppendLine(String.Format("VALUES ({0},{1}{2}) ", FLDPROJECTID, FLDPROJECTSNAME, String.Format(If(_Columns.Contains(FLDENABLED), String.Format(",{0}", FLDENABLED), String.Empty))))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.ExpirationDate))))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.LastVerification)), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.ExpirationDate))))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.LastVerification)), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}','{2}') ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
                     'añadiendo campo Enabled
-                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}'{2}) ", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId), PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName), String.Format(If(_Columns.Contains(FLDENABLED), String.Format(",'{0}'", PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(If(.Enabled, 1, 0))), String.Empty))))
+                    _Sb.AppendLine(String.Format("VALUES ('{0}','{1}'{2}) ", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName), String.Format(If(_Columns.Contains(FLDENABLED), String.Format(",'{0}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(If(.Enabled, 1, 0))), String.Empty))))
                     _Sb.AppendLine()
                 End With
 
-                PROCNASA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                 Return 1
             End If
         Catch ex As Exception
@@ -186,30 +186,30 @@ Public Class CLS_LocalLicense
                 Dim _Columns = GetColumns()
                 Dim _Sb As New StringBuilder
                 With LocalLicenseInfo
-                    _Sb.AppendLine(String.Format("UPDATE LOCALLICENSE SET {0}='{1}' ", FLDCLIENTID, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDCLIENTTYPE, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDEXPIRATIONDATE, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.ExpirationDate))))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDISLIBRARY, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0))))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLASTVERIFICATION, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.LastVerification))))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSECODE, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSEID, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSESTATUS, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSETYPE, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDMAXPROJECTS, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDMAXUSERS, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDPRODUCTVERSION, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
-                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDPROJECTID, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId)))
+                    _Sb.AppendLine(String.Format("UPDATE LOCALLICENSE SET {0}='{1}' ", FLDCLIENTID, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDCLIENTTYPE, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDEXPIRATIONDATE, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.ExpirationDate))))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDISLIBRARY, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0))))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLASTVERIFICATION, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(GetLicDate(.LastVerification))))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSECODE, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSEID, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSESTATUS, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDLICENSETYPE, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDMAXPROJECTS, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDMAXUSERS, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDPRODUCTVERSION, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
+                    _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDPROJECTID, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId)))
                     ' The row is matched on encrypted project name, so this only finds it if
                     ' Encrypt returns the same text each time for the same input.
-                    _Sb.AppendLine(String.Format("WHERE {0}='{1}' ", FLDPROJECTSNAME, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
+                    _Sb.AppendLine(String.Format("WHERE {0}='{1}' ", FLDPROJECTSNAME, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
                     If _Columns.Contains(FLDENABLED) Then
                         'añadiendo campo Enabled
-                        _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDENABLED, PROCNASA.BusinessLayer.CLS_Encryption.Encrypt(If(.Enabled, 1, 0))))
+                        _Sb.AppendLine(String.Format(",{0}='{1}' ", FLDENABLED, LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(If(.Enabled, 1, 0))))
                     End If
                     _Sb.AppendLine()
                 End With
 
-                Return CType(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString), Integer)
+                Return CType(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString), Integer)
             End If
         Catch ex As Exception
             Dim _Msg As String = String.Format("Update --> {0}", ex.Message)
@@ -228,7 +228,7 @@ Public Class CLS_LocalLicense
             Dim _Sb As New StringBuilder("DELETE FROM LOCALLICENSE")
             _Sb.AppendLine()
             _Sb.AppendLine(GetInsertString(LocalLicenseInfo))
-            PROCNASA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             ' Returns the project id, not a row count.
             Return LocalLicenseInfo.ProjectId
         Catch ex As Exception
@@ -269,7 +269,7 @@ Public Class CLS_LocalLicense
             _Sb.AppendFormat("'{0}'", LicenseInfo.ExpirationDate.ToString(CLS_SystemLibrary.fmtExpirationDate))
             _Sb.Append(")")
             'se inserta en ambas tablas GLOBALLICENSE y LICENSE por el uso del ExeName en el proceso de validación
-            Return CType(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, PROCNASA.[GLOBAL].CONFIG_CORP.DbMinetraConnectionString), Int32)
+            Return CType(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(_Sb.ToString, LORVAVEX.EVRERA.[GLOBAL].CONFIG_CORP.DbMinetraConnectionString), Int32)
         Catch ex As Exception
             Throw New Exception(String.Format("Error al tratar de guardar el valor da la licencia local en DBMinetra: {0}", ex.Message))
         End Try
@@ -289,7 +289,7 @@ Public Class CLS_LocalLicense
             Dim _Result As List(Of String) = Nothing
             ' The filter 1=2 is never true, so no licence data is read.
             Dim _Sb As New StringBuilder("SELECT * FROM LOCALLICENSE WHERE 1=2")
-            _DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(_Sb.ToString, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+            _DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(_Sb.ToString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             _Result = New List(Of String)
             For Each _Row As DataRow In _DataTable.Rows
                 ' Names are upper-cased, so the Enabled checks in the writers match only if

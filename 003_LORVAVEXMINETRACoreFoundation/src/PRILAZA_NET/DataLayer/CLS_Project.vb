@@ -335,7 +335,7 @@ Public Class CLS_Project
 
 
                 ' The attachment is stored only when a system connection string is configured.
-                If PROCNASA.GLOBAL.CONFIG IsNot Nothing AndAlso Not System.String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
+                If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing AndAlso Not System.String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
                     Dim Fattach As New eBook.DataLayer.CLS_FileAttach
                     Dim FileSystemObj As eBook.EntityObjects.CLS_FileAttachInfo = Fattach.GetFileAttach("WELRAVIA", 1, False)
                     ' Inserts only when no attachment with a positive Id exists for program
@@ -473,7 +473,7 @@ Public Class CLS_Project
 
             ' The scalar result is converted with CInt. When no scalar value comes back, CInt
             ' yields 0.
-            Dim affectedRows As Integer = CInt(SqlHelper.ExecuteScalar(q.ToString(), PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
+            Dim affectedRows As Integer = CInt(SqlHelper.ExecuteScalar(q.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
 
             Return affectedRows
         Catch ex As Exception
@@ -495,7 +495,7 @@ Public Class CLS_Project
             ' LicenseSerial is an empty string.
             q.AppendFormat("Select * From [MinetraLic].[Proyecto] Where {0}='{1}'", "LicenseSerial", If(SerialKey, String.Empty).Replace("'", "''"))
 
-            Dim tb As DataTable = SqlHelper.ExecuteDatatable(q.ToString(), PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            Dim tb As DataTable = SqlHelper.ExecuteDatatable(q.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             ' With no matching rows, an empty list is returned, never Nothing.
             If tb IsNot Nothing Then
                 If tb.Rows.Count > 0 Then

@@ -163,12 +163,12 @@ ExeConfig.Id _
     Public Function GetId(OptionType As String) As Integer
         Dim sqltxt As String = p.a(7034923)
         sqltxt = String.Format(sqltxt, sqlEscape(OptionType))
-        GetId = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(sqltxt, ConnectionString)
+        GetId = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(sqltxt, ConnectionString)
     End Function
 
     Public Function GetOptionTypeTable() As DataTable
         Dim sSql As String = p.a(7035050)
-        GetOptionTypeTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sSql, _ConnectionString)
+        GetOptionTypeTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sSql, _ConnectionString)
     End Function
 
     Public Function FindBy(Executable As CLS_OptionTypeInfo) As List(Of CLS_OptionTypeInfo)
@@ -216,7 +216,7 @@ ExeConfig.Id _
                 If Not (FindByStr.ToString.Trim = String.Empty) Then
                     FindByStr = New StringBuilder(String.Format(p.a(7035013), FindByStr.ToString))
                 End If
-                tmpDS = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(p.a(7035034), FindByStr), _ConnectionString)
+                tmpDS = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(p.a(7035034), FindByStr), _ConnectionString)
 
                 ' No matching rows gives Nothing rather than an empty list.
                 If Not (tmpDS Is Nothing) AndAlso (tmpDS.Rows.Count > 0) Then

@@ -19,8 +19,8 @@ Namespace Welravia.DataLayer
     ''' ConnectionString stays Nothing until it is set.
     ''' </summary>
     Public Sub New()
-      If PROCNASA.GLOBAL.CONFIG IsNot Nothing Then
-        ConnectionString = PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString
+      If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing Then
+        ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString
       End If
     End Sub
 
@@ -46,8 +46,8 @@ Namespace Welravia.DataLayer
       If Menu IsNot Nothing Then
         With Menu
           Return "INSERT INTO NIVMEN00 (NIVMENP0, NIVMENC0, NIVMENN0, NIVMEND0, NIVMENB0, NIVMENS0, NIVMENI0, NIVMENB1, NIVMENC1, NIVMENN1)" & _
-                 " VALUES (" & .ParentId & ",'" & PROCNASA.Funciones.sqlEscape(.Code) & "','" & PROCNASA.Funciones.sqlEscape(.OptionName) & "','" & PROCNASA.Funciones.sqlEscape(.Description) & "'," & _
-                 IIf(.IsActive, 1, 0) & "," & .SystemId & "," & .Permit & "," & IIf(.IsShortcut, 1, 0) & ",'" & PROCNASA.Funciones.sqlEscape(.ProgramCode) & "','" & PROCNASA.Funciones.sqlEscape(.UniqueName) & "')"
+                 " VALUES (" & .ParentId & ",'" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Code) & "','" & LORVAVEX.EVRERA.Funciones.sqlEscape(.OptionName) & "','" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Description) & "'," & _
+                 IIf(.IsActive, 1, 0) & "," & .SystemId & "," & .Permit & "," & IIf(.IsShortcut, 1, 0) & ",'" & LORVAVEX.EVRERA.Funciones.sqlEscape(.ProgramCode) & "','" & LORVAVEX.EVRERA.Funciones.sqlEscape(.UniqueName) & "')"
         End With
       Else
         Throw New Exception("El objeto CLS_MenuInfo no puede ser nulo.")
@@ -70,8 +70,8 @@ Namespace Welravia.DataLayer
             Return SQL.SQLDisconectedSchema.ExecuteScalar(String.Format("UPDATE NIVMEN00 SET NIVMENP0 = {0}, NIVMENC0 = '{1}', NIVMENN0 = '{2}', NIVMEND0 = '{3}', " &
                                                                         "NIVMENB0 = {4}, NIVMENS0 = {5}, NIVMENI0 = {6}, NIVMENB1 = {7}, NIVMENC1 = '{8}', NIVMENN1 = '{9}' " &
                                                                         "WHERE NIVMENI0 = {10}",
-                                                                        .ParentId, PROCNASA.Funciones.sqlEscape(.Code), PROCNASA.Funciones.sqlEscape(.OptionName), PROCNASA.Funciones.sqlEscape(.Description),
-                                                                        IIf(.IsActive, 1, 0), .SystemId, .Permit, IIf(.IsShortcut, 1, 0), PROCNASA.Funciones.sqlEscape(.ProgramCode), PROCNASA.Funciones.sqlEscape(.UniqueName), .Id), _ConnectionString)
+                                                                        .ParentId, LORVAVEX.EVRERA.Funciones.sqlEscape(.Code), LORVAVEX.EVRERA.Funciones.sqlEscape(.OptionName), LORVAVEX.EVRERA.Funciones.sqlEscape(.Description),
+                                                                        IIf(.IsActive, 1, 0), .SystemId, .Permit, IIf(.IsShortcut, 1, 0), LORVAVEX.EVRERA.Funciones.sqlEscape(.ProgramCode), LORVAVEX.EVRERA.Funciones.sqlEscape(.UniqueName), .Id), _ConnectionString)
           End With
         Else
           Throw New Exception("El objeto CLS_MenuInfo no puede ser nulo.")
@@ -223,11 +223,11 @@ Namespace Welravia.DataLayer
           With Menu
             If .Code.Trim.ToUpper <> Query.Code.Trim.ToUpper Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
-              sqlWhere.Append(String.Format("NIVMENC0 LIKE '%{0}%'", PROCNASA.Funciones.sqlEscape(.Code)))
+              sqlWhere.Append(String.Format("NIVMENC0 LIKE '%{0}%'", LORVAVEX.EVRERA.Funciones.sqlEscape(.Code)))
             End If
             If .Description.Trim.ToUpper <> Query.Description.Trim.ToUpper Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
-              sqlWhere.Append(String.Format("NIVMEND0 LIKE '%{0}%'", PROCNASA.Funciones.sqlEscape(.Description)))
+              sqlWhere.Append(String.Format("NIVMEND0 LIKE '%{0}%'", LORVAVEX.EVRERA.Funciones.sqlEscape(.Description)))
             End If
             If .Id <> Query.Id Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
@@ -239,7 +239,7 @@ Namespace Welravia.DataLayer
             End If
             If .OptionName.Trim.ToUpper <> Query.OptionName.Trim.ToUpper Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
-              sqlWhere.Append(String.Format("NIVMENN0 LIKE '%{0}%'", PROCNASA.Funciones.sqlEscape(.OptionName)))
+              sqlWhere.Append(String.Format("NIVMENN0 LIKE '%{0}%'", LORVAVEX.EVRERA.Funciones.sqlEscape(.OptionName)))
             End If
             If .Permit <> Query.Permit Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
@@ -247,11 +247,11 @@ Namespace Welravia.DataLayer
             End If
             If .ProgramCode <> Query.ProgramCode Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
-              sqlWhere.Append(String.Format("NIVMENC1 = '{0}'", PROCNASA.Funciones.sqlEscape(If(.ProgramCode, String.Empty))))
+              sqlWhere.Append(String.Format("NIVMENC1 = '{0}'", LORVAVEX.EVRERA.Funciones.sqlEscape(If(.ProgramCode, String.Empty))))
             End If
             If .ProgramCode <> Query.ProgramCode Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
-              sqlWhere.Append(String.Format("NIVMENC1 = '{0}'", PROCNASA.Funciones.sqlEscape(If(.ProgramCode, String.Empty))))
+              sqlWhere.Append(String.Format("NIVMENC1 = '{0}'", LORVAVEX.EVRERA.Funciones.sqlEscape(If(.ProgramCode, String.Empty))))
             End If
             If .SystemId <> Query.SystemId Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
@@ -259,7 +259,7 @@ Namespace Welravia.DataLayer
             End If
             If .UniqueName.Trim.ToUpper <> Query.UniqueName.Trim.ToUpper Then
               If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" AND ")
-              sqlWhere.Append(String.Format("NIVMENN1 LIKE '%{0}%'", PROCNASA.Funciones.sqlEscape(.UniqueName)))
+              sqlWhere.Append(String.Format("NIVMENN1 LIKE '%{0}%'", LORVAVEX.EVRERA.Funciones.sqlEscape(.UniqueName)))
             End If
           End With
           ' The conditions are wrapped in one parenthesised WHERE only when at least one was
@@ -302,7 +302,7 @@ Namespace Welravia.DataLayer
           ' With no shared connection, this method opens and owns its own connection and
           ' ReadCommitted transaction. Otherwise it joins the shared connection and transaction,
           ' and commit, rollback and close are left to whoever owns them.
-          If PROCNASA.DataAccess.SqlHelper.PRILAZAConnections Is Nothing Then
+          If LORVAVEX.EVRERA.DataAccess.SqlHelper.PRILAZAConnections Is Nothing Then
             Cnx = New SqlClient.SqlConnection(ConnectionString)
             Cnx.Open()
             Trx = Cnx.BeginTransaction(IsolationLevel.ReadCommitted)
@@ -390,12 +390,12 @@ Namespace Welravia.DataLayer
             ' Failures in the steps are written to the event log and not rethrown. HasError then
             ' forces the rollback above.
             HasError = True
-            PROCNASA.BusinessLayer.CLS_EventLog.WriteToEventLog(ex.Message, "CLS_NIVMEN00", EventLogEntryType.Error, "CntMenuInfo.CreateMenuItem")
+            LORVAVEX.EVRERA.BusinessLayer.CLS_EventLog.WriteToEventLog(ex.Message, "CLS_NIVMEN00", EventLogEntryType.Error, "CntMenuInfo.CreateMenuItem")
           Finally
             ' Commit happens only on an owned connection, and only when a numeric id of zero or
             ' more came back and no step failed. Any other outcome rolls back the option, its
             ' grants and its file row together.
-            If PROCNASA.DataAccess.SqlHelper.PRILAZAConnections Is Nothing Then
+            If LORVAVEX.EVRERA.DataAccess.SqlHelper.PRILAZAConnections Is Nothing Then
               If MenuCode IsNot Nothing AndAlso Not IsDBNull(MenuCode) AndAlso IsNumeric(MenuCode) AndAlso MenuCode >= 0 AndAlso Not HasError Then
                 Trx.Commit()
               Else
@@ -452,7 +452,7 @@ Namespace Welravia.DataLayer
     ''' errors propagate unwrapped.
     ''' </summary>
     Public Function DeleteSatelliteMenu(ProgramCode As String) As Boolean
-      Dim SafeCode As String = PROCNASA.Funciones.sqlEscape(If(ProgramCode, String.Empty))
+      Dim SafeCode As String = LORVAVEX.EVRERA.Funciones.sqlEscape(If(ProgramCode, String.Empty))
       Dim SQL As New StringBuilder
       ' The order matters. The security rows and variable rows find their menu ids through
       ' subqueries on NIVMEN00, so they must be deleted before the menu rows they point to.
@@ -531,7 +531,7 @@ Namespace Welravia.DataLayer
     Public Function ExistProgramCode(ProgramCode As String) As Integer
       Try
         If Not String.IsNullOrEmpty(ProgramCode) Then
-          Dim RowsAffected As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT COUNT (*) FROM NIVMEN00 WHERE (NIVMEN00.NIVMENC1 = '{0}')", PROCNASA.Funciones.sqlEscape(ProgramCode)), ConnectionString)
+          Dim RowsAffected As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT COUNT (*) FROM NIVMEN00 WHERE (NIVMEN00.NIVMENC1 = '{0}')", LORVAVEX.EVRERA.Funciones.sqlEscape(ProgramCode)), ConnectionString)
           Return RowsAffected
         End If
       Catch ex As Exception
@@ -548,7 +548,7 @@ Namespace Welravia.DataLayer
         If ListMenu IsNot Nothing AndAlso ListMenu.Count > 0 Then
           Dim ArrayIdMenu As String = String.Join(",", ListMenu.ToArray)
           Dim SQL As String = String.Format("DELETE FROM NIVMEN00 WHERE NIVMENI0 NOT IN ({0})", ArrayIdMenu)
-          PROCNASA.BusinessLayer.CLS_FileAccess.WriteTextFile("C:\Temp\StoredDelete.txt", SQL)
+          LORVAVEX.EVRERA.BusinessLayer.CLS_FileAccess.WriteTextFile("C:\Temp\StoredDelete.txt", SQL)
           SqlHelper.ExecuteNonQuery(SQL, ConnectionString)
         End If
       Catch ex As Exception

@@ -45,7 +45,7 @@ Namespace Welravia.DataLayer
                                                         IIf(.EnabledStatus, 1, 0), sqlEscape(.CreationUser), .CurrentStep,
                                                         IIf(.IsSilenceMode, 1, 0))
 
-                        insertResult = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(insertSql, Me.ConnectionString)
+                        insertResult = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(insertSql, Me.ConnectionString)
 
                     End With
 
@@ -88,7 +88,7 @@ Namespace Welravia.DataLayer
                                                         IIf(.EnabledStatus, 1, 0), sqlEscape(.CreationUser),
                                                         .CurrentStep, IIf(.IsSilenceMode, 1, 0), .Id)
 
-                        updateResult = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(updateSql, Me.ConnectionString)
+                        updateResult = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(updateSql, Me.ConnectionString)
 
                     End With
 
@@ -125,7 +125,7 @@ Namespace Welravia.DataLayer
 
                 Dim deleteSql As String = String.Format([GLOBAL].STATEMENTS.SQL_002011_DELETE_TBETUDSTASK_HDR, TaskListId)
 
-                deleteResult = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(deleteSql, Me.ConnectionString)
+                deleteResult = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(deleteSql, Me.ConnectionString)
 
             Catch ex As Exception
                 Dim msg As String = String.Format([GLOBAL].STATEMENTS.ERROR_002024_DELETE_TASKLIST_FAILS, ex.Message)
@@ -152,7 +152,7 @@ Namespace Welravia.DataLayer
 
                 Dim selectSql As String = String.Format([GLOBAL].STATEMENTS.SQL_002011_SELECT_TBETUDSTASK_HDR, TaskListId)
 
-                Dim resultData As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(selectSql, Me.ConnectionString)
+                Dim resultData As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(selectSql, Me.ConnectionString)
                 If resultData IsNot Nothing Then
 
                     If resultData.Rows.Count > 0 Then
@@ -344,7 +344,7 @@ Namespace Welravia.DataLayer
                         End If
 
                         Dim selectSql As String = [GLOBAL].STATEMENTS.SQL_05024_SELECT_FROM_TBETUDSTASK & _where
-                        Dim resultData As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(selectSql, Me.ConnectionString)
+                        Dim resultData As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(selectSql, Me.ConnectionString)
 
                         If resultData IsNot Nothing Then
                             If resultData.Rows.Count > 0 Then
@@ -470,7 +470,7 @@ Namespace Welravia.DataLayer
                         End If
 
                         Dim selectSql As String = [GLOBAL].STATEMENTS.SQL_06010_SIMPLE_HELP_SELECT_OF_TBETUDSTASK_HEADER & _where
-                        Dim resultData As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(selectSql, Me.ConnectionString)
+                        Dim resultData As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(selectSql, Me.ConnectionString)
 
                         If resultData IsNot Nothing Then
                             If resultData.Rows.Count > 0 Then
@@ -528,7 +528,7 @@ Namespace Welravia.DataLayer
                                                   [GLOBAL].STATEMENTS.DBFIELD_001007_ID, [GLOBAL].STATEMENTS.DBFIELD_003091_CODE,
                                                   [GLOBAL].STATEMENTS.DBFIELD_001021_NAME, [GLOBAL].STATEMENTS.DBFIELD_002016_DESCRIPTION)
 
-                Dim resultData As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
+                Dim resultData As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
                 result = resultData
 
             Catch ex As Exception
@@ -552,7 +552,7 @@ Namespace Welravia.DataLayer
             Try
 
                 Dim selectSql As String = [GLOBAL].STATEMENTS.SQL_004023_SELECT_TBETUDSTASK_HDR_NAME_FROM_ID & TaskList_Id
-                Dim resultData As String = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(selectSql, Me.ConnectionString)
+                Dim resultData As String = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(selectSql, Me.ConnectionString)
                 result = resultData
 
             Catch ex As Exception
@@ -580,7 +580,7 @@ Namespace Welravia.DataLayer
             Try
 
                 Dim selectSql As String = String.Format([GLOBAL].STATEMENTS.SQL_004022_SELECT_TBETUDSTASK_HDR_ID_FROM_NAME, sqlEscape(TaskList_Name))
-                Dim resultData As Integer = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(selectSql, Me.ConnectionString)
+                Dim resultData As Integer = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(selectSql, Me.ConnectionString)
                 result = resultData
 
             Catch ex As Exception

@@ -43,7 +43,7 @@ Public Class CLS_TASKLIST_LOG
     ''' Read from the global user each time an instance is created, including the fresh instance
     ''' findBy compares against.
     ''' </summary>
-    Public Property Event_User() As String = PROCNASA.GLOBAL.gUsuario.Iniciales
+    Public Property Event_User() As String = LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales
 #End Region
 
 #Region "Public Instance Functions"
@@ -56,18 +56,18 @@ Public Class CLS_TASKLIST_LOG
             Insert = SqlHelper.ExecuteScalar("insert into task_list_log (taskList_id, taskList_Name, item_Id, item_desc, item_Order, " & _
                                     "event_Type, event_Date, event_Desc, event_Result, event_User) values (" &
                                     TaskList_Id.ToString & ", '" &
-                                    PROCNASA.Funciones.sqlEscape(TaskList_Name) & "', " &
+                                    LORVAVEX.EVRERA.Funciones.sqlEscape(TaskList_Name) & "', " &
                                     Item_Id.ToString & ", '" &
-                                    PROCNASA.Funciones.sqlEscape(Item_Desc) & "', " &
+                                    LORVAVEX.EVRERA.Funciones.sqlEscape(Item_Desc) & "', " &
                                     Item_Order.ToString & ", " &
                                     Event_Type.ToString & ", " & _
                                     "'" & Event_Date &
                                     "', '" & _
-                                    PROCNASA.Funciones.sqlEscape(Event_Desc) & "', " &
+                                    LORVAVEX.EVRERA.Funciones.sqlEscape(Event_Desc) & "', " &
                                     Event_Result.ToString & ", '" &
-                                    PROCNASA.Funciones.sqlEscape(Event_User) &
+                                    LORVAVEX.EVRERA.Funciones.sqlEscape(Event_User) &
                                     "' )",
-                                    PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+                                    LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
         Catch ex As Exception
             Console.WriteLine("CLS_TASKLIST_LOG:Insert:" & ex.TargetSite.Name & ":" & ex.Message)
             Insert = -1
@@ -180,7 +180,7 @@ Public Class CLS_TASKLIST_LOG
                 If Not Cadena.Trim = String.Empty Then
                     Cadena = " WHERE" & Cadena
                 End If
-                dt = SqlHelper.ExecuteDatatable("Select * from task_list_log" & Cadena & " order by TaskList_id", PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+                dt = SqlHelper.ExecuteDatatable("Select * from task_list_log" & Cadena & " order by TaskList_id", LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
 
                 If Not dt Is Nothing Then
                     If dt.Rows.Count > 0 Then
@@ -225,7 +225,7 @@ Public Class CLS_TASKLIST_LOG
 
         Try
             ' Only the first row is used when several share this task list and date.
-            dt = SqlHelper.ExecuteDatatable("select * from task_list_log where taskList_id = " & TaskList_Id & " and event_Date = '" & Event_Date & "'", PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+            dt = SqlHelper.ExecuteDatatable("select * from task_list_log where taskList_id = " & TaskList_Id & " and event_Date = '" & Event_Date & "'", LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
                     If Not IsDBNull(dt.Rows(0).Item("TaskList_id")) Then Me.TaskList_id = dt.Rows(0).Item("TaskList_id")

@@ -36,7 +36,7 @@ Namespace eBOOK.DataLayer
 		''' <param name="TableName">nombre de la tabla</param>
 		''' <remarks></remarks>
 		Public Sub New(ByVal TableName As String)
-			Inicialize(TableName, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+			Inicialize(TableName, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 		End Sub
 		''' <summary>
 		''' Constructor

@@ -552,7 +552,7 @@ Namespace eBOOK.DataLayer
 
                     ' Only conf_report_id and nombre are selected, so the returned objects have
                     ' just Id and Nombre filled; every other property keeps its default.
-                    dt_temp = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(
+                    dt_temp = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(
                         "SELECT  conf_report_id, nombre FROM CONF_REP " & criteria, [GLOBAL].CONFIG.SystemConnectionString)
                     If dt_temp IsNot Nothing AndAlso dt_temp.Rows.Count > 0 Then
                         ' The array starts with an upper bound of -1, meaning zero elements. Each

@@ -7,7 +7,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 Namespace eBOOK.DataLayer
 Public Class CLS_Conf_Bloq
     Public Property ConnectionString As String
-    Public Property Transaction As PROCNASA.DataAccess.CLS_SqlCommandWithTransaction
+    Public Property Transaction As LORVAVEX.EVRERA.DataAccess.CLS_SqlCommandWithTransaction
 
     Public Sub New()
         If CONFIG IsNot Nothing Then
@@ -49,7 +49,7 @@ Public Class CLS_Conf_Bloq
     Public Function Insert(BookInfo As CLS_BookInfo) As Integer
         Dim rtn As Integer
         Try
-            rtn = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(GetInsertScript(BookInfo), ConnectionString))
+            rtn = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(GetInsertScript(BookInfo), ConnectionString))
 
         Catch ex As Exception
             Dim ErrMsg As String = String.Format("Insert :: Ocurrió un error al insertar el centro de gestión. Error:{0}", ex.Message)
@@ -66,7 +66,7 @@ Public Class CLS_Conf_Bloq
         Try
             If Not BookInfo Is Nothing Then
                 With BookInfo
-                    rtn = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar("UPDATE eBOOK_CONF_BLOQ
+                    rtn = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("UPDATE eBOOK_CONF_BLOQ
                                                                                 SET [NAME]='" & sqlEscape(.Name) & "',
                                                                                     [DESCRIPTION]='" & sqlEscape(.sobrenombre) & "',
                                                                                     [FULL_DESCRIPTION]='" & sqlEscape(.Description) & "',
@@ -115,7 +115,7 @@ Public Class CLS_Conf_Bloq
     Public Function Delete(BookId As Integer) As Integer
         Dim rtn As Integer
         Try
-            rtn = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar("DELETE FROM eBOOK_CONF_BLOQ WHERE ID=" & BookId & "", ConnectionString))
+            rtn = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("DELETE FROM eBOOK_CONF_BLOQ WHERE ID=" & BookId & "", ConnectionString))
         Catch ex As Exception
             Dim ErrMsg As String = "Delete :: Ocurrió un error al eliminar el centro de gestión. Error:" & ex.Message
             Console.WriteLine(ErrMsg)
@@ -157,7 +157,7 @@ Public Class CLS_Conf_Bloq
 
         Dim tbl As DataTable
         Try
-            tbl = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT *,'' AS HEADER_TABLE_NAME,'' AS DETAIL_TABLE_NAME FROM eBOOK_CONF_BLOQ WHERE ID=" & BookId, ConnectionString)
+            tbl = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT *,'' AS HEADER_TABLE_NAME,'' AS DETAIL_TABLE_NAME FROM eBOOK_CONF_BLOQ WHERE ID=" & BookId, ConnectionString)
             If Not tbl Is Nothing Then
                 If tbl.Rows.Count > 0 Then
                     Dim c_Book = GetBook(tbl.Rows(0))
@@ -182,7 +182,7 @@ Public Class CLS_Conf_Bloq
 
         Dim tbl As DataTable
         Try
-            tbl = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT *,'' AS HEADER_TABLE_NAME,'' AS DETAIL_TABLE_NAME FROM eBOOK_CONF_BLOQ WHERE [NAME]='" & If(BookName, String.Empty).Replace("'", "''") & "'", ConnectionString)
+            tbl = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT *,'' AS HEADER_TABLE_NAME,'' AS DETAIL_TABLE_NAME FROM eBOOK_CONF_BLOQ WHERE [NAME]='" & If(BookName, String.Empty).Replace("'", "''") & "'", ConnectionString)
             If Not tbl Is Nothing Then
                 If tbl.Rows.Count > 0 Then
                     Dim c_Book = GetBook(tbl.Rows(0))
@@ -365,7 +365,7 @@ Public Class CLS_Conf_Bloq
 
                     If strWhere.Trim <> String.Empty Then strWhere = " WHERE " & strWhere
 
-                    Dim Tbl As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT *,'' AS HEADER_TABLE_NAME,'' AS DETAIL_TABLE_NAME FROM eBOOK_CONF_BLOQ" & strWhere, ConnectionString)
+                    Dim Tbl As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT *,'' AS HEADER_TABLE_NAME,'' AS DETAIL_TABLE_NAME FROM eBOOK_CONF_BLOQ" & strWhere, ConnectionString)
 
                     If Not Tbl Is Nothing AndAlso Tbl.Rows.Count > 0 Then
                         Dim lst As New List(Of CLS_BookInfo)
@@ -499,7 +499,7 @@ Public Class CLS_Conf_Bloq
 
                     If strWhere.Trim <> String.Empty Then strWhere = " WHERE " & strWhere
 
-                    Dim Tbl As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT ID, NAME, TEMPLATE_ID FROM eBOOK_CONF_BLOQ" & strWhere, ConnectionString)
+                    Dim Tbl As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT ID, NAME, TEMPLATE_ID FROM eBOOK_CONF_BLOQ" & strWhere, ConnectionString)
 
                     If Not Tbl Is Nothing AndAlso Tbl.Rows.Count > 0 Then
                         Dim lst As New List(Of CLS_BookInfo)
@@ -543,14 +543,14 @@ Public Class CLS_Conf_Bloq
     Public Function GetSimpleHelpTable(Optional ConnectionString As String = "") As DataTable
         Dim sql As String = "SELECT ID, NAME, TEMPLATE_ID FROM eBOOK_CONF_BLOQ"
         If String.IsNullOrEmpty(ConnectionString) Then
-            Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
         Else
-            Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, ConnectionString)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sql, ConnectionString)
         End If
     End Function
     Public Function GetSimpleHelpTable(TemplateId As Integer) As DataTable
         Dim sql As String = String.Format("SELECT ID, NAME, TEMPLATE_ID FROM eBOOK_CONF_BLOQ WHERE TEMPLATE_ID={0}", TemplateId)
-        Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, ConnectionString)
+        Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sql, ConnectionString)
     End Function
     Public Function GetBookId(BookName As String) As Integer
         Dim rtn As Integer
@@ -558,7 +558,7 @@ Public Class CLS_Conf_Bloq
         If Not String.IsNullOrEmpty(BookName) Then
             Dim strSQL = String.Format("SELECT ID FROM eBOOK_CONF_BLOQ WHERE [NAME]='{0}'", sqlEscape(BookName.Trim))
             If Transaction Is Nothing Then
-                rtn = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(strSQL, IIf(String.IsNullOrEmpty(ConnectionString), CONFIG.SystemConnectionString, ConnectionString)))
+                rtn = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(strSQL, IIf(String.IsNullOrEmpty(ConnectionString), CONFIG.SystemConnectionString, ConnectionString)))
             Else
                 rtn = CInt(Me.Transaction.ExecuteScalar(strSQL))
             End If
@@ -573,7 +573,7 @@ Public Class CLS_Conf_Bloq
         Dim rtn As Integer
 
         If Not String.IsNullOrEmpty(BookName) Then
-            rtn = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT ID FROM eBOOK_CONF_BLOQ WHERE [NAME]='{0}'", sqlEscape(BookName.Trim)), pConnectionString))
+            rtn = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT ID FROM eBOOK_CONF_BLOQ WHERE [NAME]='{0}'", sqlEscape(BookName.Trim)), pConnectionString))
         Else
             Throw New Exception("GetBookId :: El nombre del libro es requerido para poder obtener el identificador del mismo.")
         End If
@@ -583,7 +583,7 @@ Public Class CLS_Conf_Bloq
 
     Public Function GetNextAvailableBookId() As Integer
         Dim sql As String = "SELECT MAX(ID) FROM eBOOK_CONF_BLOQ"
-        Return CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(sql, ConnectionString)) + 1
+        Return CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(sql, ConnectionString)) + 1
     End Function
 
     Public Function GetNumDocFromFilter(BookId As Integer, FilterString As String) As Integer
@@ -591,7 +591,7 @@ Public Class CLS_Conf_Bloq
         If String.IsNullOrEmpty(headerTableName) Then
             Throw New Exception(String.Format("GetNumDocFromFilter :: No esta definida la tabla de detalle del libro '{0}'", BookId))
         End If
-        Return CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT COUNT(*) AS NumDoc FROM {0} WHERE 1=1 {1}", headerTableName, FilterString), ConnectionString))
+        Return CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT COUNT(*) AS NumDoc FROM {0} WHERE 1=1 {1}", headerTableName, FilterString), ConnectionString))
     End Function
 End Class
 End Namespace

@@ -16,7 +16,7 @@ Namespace eBOOK.DataLayer
             If ReportInfo.Name.Trim() = String.Empty Then
                 Throw New Exception("El nombre del reporte no puede ser vacío")
             Else
-                Dim spExist As Integer = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT COUNT(*) AS Existe FROM sys.procedures WHERE name='usp_RPT_{0}'", ReportInfo.Name.Replace("'", "''")), Me.ConnectionString))
+                Dim spExist As Integer = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT COUNT(*) AS Existe FROM sys.procedures WHERE name='usp_RPT_{0}'", ReportInfo.Name.Replace("'", "''")), Me.ConnectionString))
 
                 If spExist = 1 Then
                     Throw New Exception(String.Format("El reporte nombre {0} ya existe", ReportInfo.Name.Trim()))
@@ -32,7 +32,7 @@ Namespace eBOOK.DataLayer
             Try
                 Dim Result As Integer
 
-                Result = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("usp_RPT_ClearQuestions {0}", ReportInfo.Id), Me.ConnectionString))
+                Result = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("usp_RPT_ClearQuestions {0}", ReportInfo.Id), Me.ConnectionString))
 
                 Return Result
             Catch ex As Exception
@@ -51,7 +51,7 @@ Namespace eBOOK.DataLayer
         Public Function UpdateBaseStoredProcedure(ReportInfo As CLS_ReportInfo) As Boolean
 
             Dim Obtiene_Num_Usuario As String = String.Format("usp_GET_Execution_NumUsu {0}", ReportInfo.Id)
-            Dim DT As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(Obtiene_Num_Usuario, Me.ConnectionString)
+            Dim DT As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(Obtiene_Num_Usuario, Me.ConnectionString)
             Dim sParam As New StringBuilder()
             Dim spCRUD As String = ""
 
@@ -91,7 +91,7 @@ Namespace eBOOK.DataLayer
 
             Obtiene_Num_Usuario = "SELECT COUNT(*) FROM INFORMATION_SCHEMA.ROUTINES WHERE ROUTINE_TYPE = 'PROCEDURE' AND SPECIFIC_SCHEMA = 'dbo' AND SPECIFIC_NAME = '" & SPBaseName & ReportInfo.Name.Trim().ToUpper().Replace("'", "''") & "'"
 
-            If (CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Obtiene_Num_Usuario, Me.ConnectionString)) = 1) Then
+            If (CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(Obtiene_Num_Usuario, Me.ConnectionString)) = 1) Then
                 spCRUD = String.Format("ALTER PROCEDURE [dbo].[{0}{1}]", SPBaseName, ReportInfo.Name.Trim().ToUpper().Replace("]", "]]"))
             Else
                 spCRUD = String.Format("CREATE PROCEDURE [dbo].[{0}{1}]", SPBaseName, ReportInfo.Name.Trim().ToUpper().Replace("]", "]]"))
@@ -121,9 +121,9 @@ Namespace eBOOK.DataLayer
             'ni cerrar la conexion
             Dim cn As Data.SqlClient.SqlConnection = Nothing
             Dim tran As Data.SqlClient.SqlTransaction
-            If PROCNASA.DataAccess.SqlHelper.PRILAZAConnections IsNot Nothing Then
+            If LORVAVEX.EVRERA.DataAccess.SqlHelper.PRILAZAConnections IsNot Nothing Then
                 Dim PRILAZAConnectionTran As Tuple(Of Data.SqlClient.SqlConnection, Data.SqlClient.SqlTransaction) = _
-                   PROCNASA.DataAccess.SqlHelper.GetPRILAZAConnections(Me.ConnectionString)
+                   LORVAVEX.EVRERA.DataAccess.SqlHelper.GetPRILAZAConnections(Me.ConnectionString)
                 cn = PRILAZAConnectionTran.Item1
                 tran = PRILAZAConnectionTran.Item2
             Else
@@ -145,7 +145,7 @@ Namespace eBOOK.DataLayer
                 End Using
                 ReportInfo.StoredProcedure = String.Format("{0}{1}", SPBaseName, ReportInfo.Name.Trim().ToUpper())
             Finally
-                If PROCNASA.DataAccess.SqlHelper.PRILAZAConnections Is Nothing Then
+                If LORVAVEX.EVRERA.DataAccess.SqlHelper.PRILAZAConnections Is Nothing Then
                     'Hacer el Roll back Entity Object
                     If Result >= 0 Then
                         tran.Commit()
@@ -178,11 +178,11 @@ Namespace eBOOK.DataLayer
             End If
 
             If (String.Compare(ReportInfo.Description, TmpOBJ.Description, True) <> 0) Then
-                Report_findBy = String.Concat(Report_findBy, String.Format(" AND CONVERT(text,S.description) LIKE '%{0}%' ", PROCNASA.Funciones.sqlEscape(ReportInfo.Description)))
+                Report_findBy = String.Concat(Report_findBy, String.Format(" AND CONVERT(text,S.description) LIKE '%{0}%' ", LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.Description)))
             End If
 
             If (ReportInfo.ReportType <> TmpOBJ.ReportType) Then
-                Report_findBy = String.Concat(Report_findBy, " AND S.ReportType=" & PROCNASA.Funciones.sqlEscape(CStr(ReportInfo.ReportType)) & "%' ")
+                Report_findBy = String.Concat(Report_findBy, " AND S.ReportType=" & LORVAVEX.EVRERA.Funciones.sqlEscape(CStr(ReportInfo.ReportType)) & "%' ")
             End If
 
             If (ReportInfo.ReporteX <> TmpOBJ.ReporteX) Then
@@ -193,7 +193,7 @@ Namespace eBOOK.DataLayer
                 Report_findBy = String.Concat(Report_findBy, String.Format(" AND S.SP LIKE '%{0}%' ", Replace(ReportInfo.StoredProcedure, "'", "''")))
             End If
 
-            Dim dt As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("{0}", Report_findBy), Me.ConnectionString)
+            Dim dt As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("{0}", Report_findBy), Me.ConnectionString)
 
             Dim reports As New List(Of CLS_ReportInfo)
 
@@ -247,11 +247,11 @@ Namespace eBOOK.DataLayer
                     '* Ejemplo de una BUsqueda con LIKE en el modo general sin tomar en cuenta mayúsculas/minúsculas
                     '*/
                     If (String.Compare(Report.Description, TmpOBJ.Description, True) <> 0) Then
-                        Report_findBy = String.Concat(Report_findBy, String.Format(" AND S.description LIKE '%{0}%' ", PROCNASA.Funciones.sqlEscape(Report.Description)))
+                        Report_findBy = String.Concat(Report_findBy, String.Format(" AND S.description LIKE '%{0}%' ", LORVAVEX.EVRERA.Funciones.sqlEscape(Report.Description)))
                     End If
 
                     If (Report.ReportType <> TmpOBJ.ReportType) Then
-                        Report_findBy = String.Concat(Report_findBy, " AND S.ReportType=" & PROCNASA.Funciones.sqlEscape(CStr(Report.ReportType)) & "%' ")
+                        Report_findBy = String.Concat(Report_findBy, " AND S.ReportType=" & LORVAVEX.EVRERA.Funciones.sqlEscape(CStr(Report.ReportType)) & "%' ")
                     End If
 
                     If (Report.ReporteX <> TmpOBJ.ReporteX) Then
@@ -278,7 +278,7 @@ Namespace eBOOK.DataLayer
                         Report_findBy = " Where 1 = 1 "
                     End If
 
-                    dataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("Select S.Id_REP,S.name_Rep from App.Conf_Reportes S " & Report_findBy, Me.ConnectionString)
+                    dataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("Select S.Id_REP,S.name_Rep from App.Conf_Reportes S " & Report_findBy, Me.ConnectionString)
 
 
                     If ((dataTable IsNot Nothing) AndAlso (dataTable.Rows.Count > 0)) Then
@@ -315,9 +315,9 @@ Namespace eBOOK.DataLayer
             Dim spName As String
             Dim text As String
             Try
-                spName = SPBaseName & ReportName.Trim().ToUpper & "_" & PROCNASA.GLOBAL.gUsuario.Iniciales
+                spName = SPBaseName & ReportName.Trim().ToUpper & "_" & LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales
 
-                dtResult = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Concat("usp_DBO_ExistsSP_Rep '" & Replace(spName, "'", "''") & "'", ""), Me.ConnectionString)
+                dtResult = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Concat("usp_DBO_ExistsSP_Rep '" & Replace(spName, "'", "''") & "'", ""), Me.ConnectionString)
 
                 If (Not dtResult Is Nothing) AndAlso (dtResult.Rows.Count > 0) Then
                     text = "Alter Procedure App.[" & spName.Replace("]", "]]") & "] "
@@ -325,7 +325,7 @@ Namespace eBOOK.DataLayer
                     text = "Create Procedure App.[" & spName.Replace("]", "]]") & "] "
                 End If
 
-                PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat("-- Archivo Reporte de " & CStr(Now()) & Chr(13), "-----------------------------------------------------------------------------------" & Chr(13)), "-----------------------------------------------------------------------------------" & Chr(13)), Chr(13)), text), "(" & Chr(13) & "-- Parametros del Filtro" & Chr(13)), ")" & Chr(13) & " AS "), ReportQuery, Chr(13)), Chr(13)), ";"), ConnectionString)
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(String.Concat("-- Archivo Reporte de " & CStr(Now()) & Chr(13), "-----------------------------------------------------------------------------------" & Chr(13)), "-----------------------------------------------------------------------------------" & Chr(13)), Chr(13)), text), "(" & Chr(13) & "-- Parametros del Filtro" & Chr(13)), ")" & Chr(13) & " AS "), ReportQuery, Chr(13)), Chr(13)), ";"), ConnectionString)
                 Result = spName
 
             Catch err As Exception
@@ -337,7 +337,7 @@ Namespace eBOOK.DataLayer
         End Function
 
         Public Function GetSimpleHelpTable() As DataTable
-            Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_DirectorioReportes", Me.ConnectionString)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_DirectorioReportes", Me.ConnectionString)
 
         End Function
 
@@ -345,7 +345,7 @@ Namespace eBOOK.DataLayer
             Try
                 Dim Result As Integer
 
-                Result = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("usp_DBO_clearReportFileAttach {0}", IdReport), Me.ConnectionString))
+                Result = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("usp_DBO_clearReportFileAttach {0}", IdReport), Me.ConnectionString))
 
                 Return Result
             Catch ex As Exception
@@ -361,13 +361,13 @@ Namespace eBOOK.DataLayer
                 dtTabEstDat = New DataTable("TabEst.Textuales")
                 dtTabEstCve = New DataTable("TabEst.Claves")
 
-                dtTabEstNum = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_ListadoArchivos", Me.ConnectionString)
+                dtTabEstNum = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_ListadoArchivos", Me.ConnectionString)
                 dsTabEst.Tables.Add(dtTabEstNum)
 
-                dtTabEstDat = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_ListadoArchivos", Me.ConnectionString)
+                dtTabEstDat = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_ListadoArchivos", Me.ConnectionString)
                 dsTabEst.Tables.Add(dtTabEstDat)
 
-                dtTabEstCve = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_ListadoArchivos", Me.ConnectionString)
+                dtTabEstCve = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("usp_RPT_ListadoArchivos", Me.ConnectionString)
                 dsTabEst.Tables.Add(dtTabEstCve)
 
                 Return dsTabEst

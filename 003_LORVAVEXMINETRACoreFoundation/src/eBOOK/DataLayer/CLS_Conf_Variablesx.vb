@@ -32,7 +32,7 @@ Namespace eBOOK.DataLayer
                 ' matching row is not an error: the instance keeps its defaults, with Id still 0.
                 If IdVariable > 0 Then
                     Dim dt As DataTable
-                    dt = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM Conf_Variables where Id_Variable = " & IdVariable, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    dt = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM Conf_Variables where Id_Variable = " & IdVariable, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     If dt IsNot Nothing Then
                         If dt.Rows.Count > 0 Then
                             Dim dr As DataRow
@@ -90,7 +90,7 @@ Namespace eBOOK.DataLayer
                         "" + CStr(EnvironmentVariable) + ") " + _
                         "  SELECT SCOPE_IDENTITY()"
                 ' The scalar is converted to Integer on return, and that value is the new key.
-                Return SQLDisconectedSchema.ExecuteScalar(script, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Return SQLDisconectedSchema.ExecuteScalar(script, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             Catch ex As Exception
                 Dim msg As String
                 msg = "Error Insertando Variable " + ex.Message
@@ -113,7 +113,7 @@ Namespace eBOOK.DataLayer
                 "[HelpId]=" + CStr(HelpId) + ", " + _
                 "[EnvironmentVariable]=" + CStr(EnvironmentVariable) + _
                 " where Id_Variable = " + CStr(Id)
-                Return SQLDisconectedSchema.ExecuteScalar(script, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Return SQLDisconectedSchema.ExecuteScalar(script, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             Catch ex As Exception
                 Dim msg As String
                 msg = "Error Actualizando Variable " + ex.Message
@@ -139,7 +139,7 @@ Namespace eBOOK.DataLayer
             Try
                 ' @@ROWCOUNT reports the rows removed by the DELETE, so the result is 0 when no
                 ' row has this Id.
-                Return SQLDisconectedSchema.ExecuteScalar(GetDeleteScript() + " SELECT @@ROWCOUNT", PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Return SQLDisconectedSchema.ExecuteScalar(GetDeleteScript() + " SELECT @@ROWCOUNT", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             Catch ex As Exception
                 Dim msg As String
                 msg = "Error Borrando Variable " + ex.Message
@@ -250,7 +250,7 @@ Namespace eBOOK.DataLayer
                     ' With every field at its default there is no Where clause, so the query
                     ' returns the whole table. When no row matches, the method returns Nothing
                     ' rather than an empty list.
-                    dt = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select * from [Conf_Variables] " + script, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    dt = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select * from [Conf_Variables] " + script, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                         lst = New List(Of CLS_Conf_Variablesx)
                         For Each dr As DataRow In dt.Rows

@@ -24,8 +24,8 @@ Namespace eBOOK.DataLayer
         ''' caller sets the property.
         ''' </summary>
         Public Sub New()
-            If Not PROCNASA.GLOBAL.CONFIG Is Nothing AndAlso Not String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
-                Me.ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+            If Not LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing AndAlso Not String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
+                Me.ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
             End If
         End Sub
 

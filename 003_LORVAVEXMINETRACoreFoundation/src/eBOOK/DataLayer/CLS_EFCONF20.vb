@@ -42,7 +42,7 @@ Public Class CLS_EFCONF20
 
     Private Sub LoadDash(ByVal idTablero As Integer)
         Try
-            Dim dt As DataTable = SQLDisconectedSchema.ExecuteDatatable("CALL usp_masterdash(" & idTablero, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            Dim dt As DataTable = SQLDisconectedSchema.ExecuteDatatable("CALL usp_masterdash(" & idTablero, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                 Dim row As DataRow = dt.Rows(0)
                 If Not IsDBNull(row("MastId")) Then Id = row("MastId")
@@ -81,7 +81,7 @@ Public Class CLS_EFCONF20
         Dim result As List(Of CLS_DashBoardOperationConfig) = Nothing
         Try
             If Not String.IsNullOrEmpty(Me.NomRep20) Then
-                Dim table As DataTable = SQLDisconectedSchema.ExecuteDatatable("CALL usp_DASHBOARD_" & Me.NomRep20 & "_Init_Config", PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim table As DataTable = SQLDisconectedSchema.ExecuteDatatable("CALL usp_DASHBOARD_" & Me.NomRep20 & "_Init_Config", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 If Not table Is Nothing Then
                     If table.Rows.Count > 0 Then
                         Dim table3 As List(Of CLS_DashBoardOperationConfig) = New List(Of CLS_DashBoardOperationConfig)()
@@ -126,13 +126,13 @@ Public Class CLS_EFCONF20
         Dim seUsaUsuario As String
         Try
             sb.AppendFormat("SELECT fUsausu FROM p1vers WHERE flogi={0}", Me.Cvebloq20)
-            seUsaUsuario = SQLDisconectedSchema.ExecuteScalar(sb.ToString(), PROCNASA.GLOBAL.CONFIG.SystemConnectionString).ToString().Trim()
+            seUsaUsuario = SQLDisconectedSchema.ExecuteScalar(sb.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString).ToString().Trim()
             If Not String.IsNullOrEmpty(seUsaUsuario) Then
-                If SQLDisconectedSchema.TableExists(seUsaUsuario & "" & PROCNASA.GLOBAL.gUsuario.Iniciales, PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
-                    CreateBaseStoredProcedure(Levels, seUsaUsuario & "" & PROCNASA.GLOBAL.gUsuario.Iniciales, Me.NomRep20, "usp_DASHBOARD_" & Me.Id & "" & PROCNASA.GLOBAL.gUsuario.Iniciales)
-                    dt = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.GetTableFromStoredProcedure("usp_DASHBOARD_" & Me.Id & "" & PROCNASA.GLOBAL.gUsuario.Iniciales, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                If SQLDisconectedSchema.TableExists(seUsaUsuario & "" & LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
+                    CreateBaseStoredProcedure(Levels, seUsaUsuario & "" & LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, Me.NomRep20, "usp_DASHBOARD_" & Me.Id & "" & LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales)
+                    dt = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.GetTableFromStoredProcedure("usp_DASHBOARD_" & Me.Id & "" & LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 Else
-                    dt = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.GetTableFromStoredProcedure(Me.Procedure20, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    dt = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.GetTableFromStoredProcedure(Me.Procedure20, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 End If
             Else
                 Throw New Exception("No se encontro la tabla USUARIO")
@@ -218,7 +218,7 @@ Public Class CLS_EFCONF20
                 existeBuilder.AppendLine("CREATE PROCEDURE " & SPName & "(IN iMes VARCHAR(2))")
                 existeBuilder.AppendLine("SQL SECURITY INVOKER")
                 Dim dropOrCreate As String
-                If CInt(SQLDisconectedSchema.ExecuteScalar(existeBuilder.ToString(), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)) > 0 Then
+                If CInt(SQLDisconectedSchema.ExecuteScalar(existeBuilder.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)) > 0 Then
                     dropOrCreate = "-- DROP PROCEDURE IF EXISTS `" & SPName & "`"
                 Else
                     dropOrCreate = "DROP PROCEDURE IF EXISTS `" & SPName & "`"
@@ -408,7 +408,7 @@ Public Class CLS_EFCONF20
                 sqlBuilder.AppendLine("")
                 sqlBuilder.AppendLine()
                 sqlBuilder.AppendLine("")
-                resultadoEjecucion = SQLDisconectedSchema.ExecuteNonQuery(sqlBuilder.ToString(), PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                resultadoEjecucion = SQLDisconectedSchema.ExecuteNonQuery(sqlBuilder.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
             Else
                 MessageBox.Show("Es necesario asignar las columas al dashboard", "Dashboard", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -604,7 +604,7 @@ Public Class CLS_EFCONF20
                 filter = "WHERE (" & filter & ")"
             End If
 
-            dr = SQLDisconectedSchema.ExecuteDatatable("SELECT MastId FROM CoreBook20 " & filter, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            dr = SQLDisconectedSchema.ExecuteDatatable("SELECT MastId FROM CoreBook20 " & filter, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
             If Not dr Is Nothing AndAlso dr.Rows.Count > 0 Then
                 Dim resultado As New List(Of CLS_EFCONF20)

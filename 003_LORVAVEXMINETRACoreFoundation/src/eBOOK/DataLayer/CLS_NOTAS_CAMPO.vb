@@ -72,7 +72,7 @@ Public Class CLS_NOTAS_CAMPO
     ''' </summary>
     Private Sub _getFromDB(ByVal id As Integer)
         Try
-            Dim dtResults As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("Select * From T_Notas_Campos Where cve_nota_c = " & id, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+            Dim dtResults As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("Select * From T_Notas_Campos Where cve_nota_c = " & id, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             If dtResults IsNot Nothing Then
                 If dtResults.Rows.Count > 0 Then
                     If IsDBNull(dtResults.Rows(0)("CVE_NOTA_C")) = False Then
@@ -191,7 +191,7 @@ Public Class CLS_NOTAS_CAMPO
                     End If
 
                 End With
-                Dim dtResults As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("Select * From T_Notas_Campos " & stringSQL, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim dtResults As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("Select * From T_Notas_Campos " & stringSQL, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 If dtResults IsNot Nothing Then
                     If dtResults.Rows.Count > 0 Then
                         Resultado = {}

@@ -348,7 +348,7 @@ Namespace eBOOK.DataLayer
             Try
                 ' CInt converts whatever scalar the query returns. A value that cannot be
                 ' converted raises an error that is caught and rethrown below.
-                Dim Id_Vista As Integer = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(PROCNASA.[GLOBAL].QueryHelper.GetViewId & ViewName.Trim.Replace("'", "''") & "'", PROCNASA.[GLOBAL].CONFIG.SystemConnectionString))
+                Dim Id_Vista As Integer = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(LORVAVEX.EVRERA.[GLOBAL].QueryHelper.GetViewId & ViewName.Trim.Replace("'", "''") & "'", LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString))
                 Return Id_Vista
             Catch ex As Exception
                 Dim msg = String.Format([GLOBAL].MSG_DETAIL_GET_DATATABLE, ex.Message)

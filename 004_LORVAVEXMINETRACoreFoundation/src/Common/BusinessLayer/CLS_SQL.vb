@@ -35,7 +35,7 @@ Namespace Common.BusinessLayer
         ''' <returns>Retorna true si se creó la base de datos.</returns>
         ''' <remarks>Debe tener acceso al servidor para crear la base de datos.</remarks>
         Public Shared Function CreateDatabase(Server As String, UserName As String, Password As String, Database As String) As Boolean
-            Return PROCNASA.DataAccess.SqlHelper.CreateDatabase(Server, UserName, Password, Database)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.CreateDatabase(Server, UserName, Password, Database)
         End Function
 
         ''' <summary>

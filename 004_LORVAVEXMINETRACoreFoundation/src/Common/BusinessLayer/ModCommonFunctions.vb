@@ -20,8 +20,8 @@ Namespace Common.BusinessLayer
         ''' </summary>
         Public LorvavexSmtpServer As String = "smtp.office365.com"
         Public LorvavexSmtpPort As Integer = 587
-        Public LorvavexSmtpLogin As String = PROCNASA.BusinessLayer.CLS_Encryption.AES256_Decrypt("ENCRYPTED_SMTP_LOGIN_PLACEHOLDER")
-        Public LorvavexSmtpPass As String = PROCNASA.BusinessLayer.CLS_Encryption.AES256_Decrypt("ENCRYPTED_SMTP_PASSWORD_PLACEHOLDER")
+        Public LorvavexSmtpLogin As String = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.AES256_Decrypt("ENCRYPTED_SMTP_LOGIN_PLACEHOLDER")
+        Public LorvavexSmtpPass As String = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.AES256_Decrypt("ENCRYPTED_SMTP_PASSWORD_PLACEHOLDER")
 
 
         ''' <summary>

@@ -756,7 +756,7 @@ Namespace Prilaza_Net.BusinessLayer
 
                 ' The query runs against the central Minetra database, not against any of the
                 ' project's own databases.
-                Dim Resultado As Object = SqlHelper.ExecuteScalar(SQL.ToString, PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+                Dim Resultado As Object = SqlHelper.ExecuteScalar(SQL.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
 
                 Dim Consecutivo As Object
                 If IsDBNull(Resultado) Then
@@ -824,7 +824,7 @@ Namespace Prilaza_Net.BusinessLayer
 
                 ' ExecuteScalar returns Nothing for an INSERT without a SELECT, which converts to
                 ' 0 for ID.
-                Dim Result As Object = SqlHelper.ExecuteScalar(SQL.ToString, PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+                Dim Result As Object = SqlHelper.ExecuteScalar(SQL.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
 
                 ID = Result
 
@@ -921,7 +921,7 @@ Namespace Prilaza_Net.BusinessLayer
                 ' serial. For example, with values 3, 5 and 5, both rows with 5 are returned.
                 SQL.AppendFormat("SELECT TOP 1 WITH TIES * FROM PRO_PROYECTOKEY WHERE {0} = '{1}' ORDER BY CONSECUTIVO DESC", "PRO_SERIAL", SqlText(SerialKey))
 
-                Dim resultTable As DataTable = SqlHelper.ExecuteDatatable(SQL.ToString, PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+                Dim resultTable As DataTable = SqlHelper.ExecuteDatatable(SQL.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
 
                 If resultTable IsNot Nothing Then
                     If resultTable.Rows.Count > 0 Then

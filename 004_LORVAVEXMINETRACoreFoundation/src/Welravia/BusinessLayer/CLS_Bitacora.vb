@@ -49,26 +49,26 @@ Namespace Welravia.BusinessLayer
         ''' Main overload that the other user overloads end in. The same entry goes to the local log
         ''' and then to the statistics log.
         ''' </summary>
-        Public Overloads Function PushBitacora(ByVal User As PROCNASA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String, ByVal formName As String, ByVal element As CLS_OptionTypeInfo.eMinetraElement) As Integer
+        Public Overloads Function PushBitacora(ByVal User As LORVAVEX.EVRERA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String, ByVal formName As String, ByVal element As CLS_OptionTypeInfo.eMinetraElement) As Integer
             If CheckDeactivateLog Then Return 0
             ' Only the local log's result is returned. The result of the statistics call is
             ' ignored.
-            Dim res As Integer = hr.PushBitacora(User, LogType, LogMessage, SystemInformation.ComputerName, PROCNASA.GLOBAL.SateliteProductName, formName, element, LORVAVEX.Corp.GLOBAL.PROD_ID)
+            Dim res As Integer = hr.PushBitacora(User, LogType, LogMessage, SystemInformation.ComputerName, LORVAVEX.EVRERA.GLOBAL.SateliteProductName, formName, element, LORVAVEX.Corp.GLOBAL.PROD_ID)
             ' A project code that is not numeric is sent as 0.
-            b.PushBitacora(User, LogType, LogMessage, formName, element, CInt(If(IsNumeric(PROCNASA.GLOBAL.CONFIG.ProjectCode), PROCNASA.GLOBAL.CONFIG.ProjectCode, 0)))
+            b.PushBitacora(User, LogType, LogMessage, formName, element, CInt(If(IsNumeric(LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode), LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode, 0)))
             Return res
         End Function
 
-        Public Overloads Function PushBitacora(ByVal User As PROCNASA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String, ByVal element As CLS_OptionTypeInfo.eMinetraElement) As Integer
+        Public Overloads Function PushBitacora(ByVal User As LORVAVEX.EVRERA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String, ByVal element As CLS_OptionTypeInfo.eMinetraElement) As Integer
             Return PushBitacora(User, LogType, LogMessage, String.Empty, element)
         End Function
 
-        Public Overloads Function PushBitacora(ByVal User As PROCNASA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String, ByVal formName As String) As Integer
+        Public Overloads Function PushBitacora(ByVal User As LORVAVEX.EVRERA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String, ByVal formName As String) As Integer
             ' Passing Nothing for the element enum gives its zero value.
             Return PushBitacora(User, LogType, LogMessage, formName, Nothing)
         End Function
 
-        Public Overloads Function PushBitacora(ByVal User As PROCNASA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String) As Integer
+        Public Overloads Function PushBitacora(ByVal User As LORVAVEX.EVRERA.Classes.CLS_USUARIO, ByVal LogType As CLS_BitacoraInfo.eType, ByVal LogMessage As String) As Integer
             Return PushBitacora(User, LogType, LogMessage, String.Empty, Nothing)
         End Function
 

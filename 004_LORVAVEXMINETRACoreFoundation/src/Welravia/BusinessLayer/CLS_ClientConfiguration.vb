@@ -28,7 +28,7 @@ Namespace Welravia.BusinessLayer
         ''' <returns>Item de configuración</returns>
         Public Function GetConfig() As CLS_WelraviaConfigurationInfo
             ' The global flag decides which source the configuration is read from.
-            If PROCNASA.GLOBAL.LoadFromDbMinetra Then Return rt.GetConfigDbMinetra() Else Return rt.GetConfig()
+            If LORVAVEX.EVRERA.GLOBAL.LoadFromDbMinetra Then Return rt.GetConfigDbMinetra() Else Return rt.GetConfig()
         End Function
 
         Public Function GetConfig(ByVal UserName As String) As CLS_WelraviaConfigurationInfo

@@ -35,8 +35,8 @@ Namespace eBOOK.BusinessLayer
         Public Sub New()
             ' Without a global configuration, the connection string stays Nothing until the
             ' ConnectionString property is set.
-            If Not PROCNASA.GLOBAL.CONFIG Is Nothing Then
-                m_connectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+            If Not LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing Then
+                m_connectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
             End If
             ConfigBloq = New CLS_Conf_Bloq(m_connectionString)
         End Sub

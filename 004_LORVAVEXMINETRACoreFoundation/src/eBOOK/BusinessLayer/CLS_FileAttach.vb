@@ -100,7 +100,7 @@ Namespace eBook.BusinessLayer
                 ' A null or blank path throws before anything touches the disk. A missing file
                 ' name also throws, below.
                 If Path IsNot Nothing AndAlso Path.Trim() <> String.Empty Then
-                    Path = PROCNASA.Funciones.mod_path_(Path)
+                    Path = LORVAVEX.EVRERA.Funciones.mod_path_(Path)
                     If Not String.IsNullOrEmpty(FileAttachInfo.FileName) Then
                         If Not IO.Directory.Exists(Path) Then IO.Directory.CreateDirectory(Path)
                         ' The file name is appended to the adjusted path as it is, with no
@@ -115,7 +115,7 @@ Namespace eBook.BusinessLayer
                         'if the file doesnt exist, download it
                         If Not FileInfoInstance.Exists Then
                             FileAttachInfo.FileData = GetFileData(FileAttachInfo.ProgramSec, FileAttachInfo.IdSec)
-                            If FileAttachInfo.FileData IsNot Nothing Then PROCNASA.BusinessLayer.CLS_FileAccess.WriteFile(FullFileName, FileAttachInfo.FileData)
+                            If FileAttachInfo.FileData IsNot Nothing Then LORVAVEX.EVRERA.BusinessLayer.CLS_FileAccess.WriteFile(FullFileName, FileAttachInfo.FileData)
                             'if the file already exist, check the file size
                             'If the file is different from the file in the database, download it
                         ElseIf FileInfoInstance.Length <> FileAttachInfo.FileSize Then
@@ -124,7 +124,7 @@ Namespace eBook.BusinessLayer
                             ' an empty result leaves the old file in place, while for a missing
                             ' file only a null result skips the write.
                             FileAttachInfo.FileData = GetFileData(FileAttachInfo.ProgramSec, FileAttachInfo.IdSec)
-                            If FileAttachInfo.FileData IsNot Nothing AndAlso FileAttachInfo.FileData.Length > 0 Then PROCNASA.BusinessLayer.CLS_FileAccess.WriteFile(FullFileName, FileAttachInfo.FileData)
+                            If FileAttachInfo.FileData IsNot Nothing AndAlso FileAttachInfo.FileData.Length > 0 Then LORVAVEX.EVRERA.BusinessLayer.CLS_FileAccess.WriteFile(FullFileName, FileAttachInfo.FileData)
                         End If
                         ' The full path is returned whether the file was written or kept.
                         ReturnValue = FullFileName

@@ -84,7 +84,7 @@ Namespace eBook.BusinessLayer
                         FileInfo = New IO.FileInfo(FileFullName)
                         If FileInfo.Exists Then
                             RecordId = GetFileName(BookId:=BookId, SectionType:=SectionType, RowId:=RowId, FieldName:=FieldName)
-                            Dim data As Byte() = PROCNASA.BusinessLayer.CLS_FileAccess.GetFileAsByteArray(FileInfo.FullName)
+                            Dim data As Byte() = LORVAVEX.EVRERA.BusinessLayer.CLS_FileAccess.GetFileAsByteArray(FileInfo.FullName)
                             ' FileSize is taken from the bytes read, so it always equals
                             ' FileData.Length. ContentType is the extension with its dot.
                             FileFieldInfo = New eBook.EntityObjects.CLS_FileFieldAttachInfo With {.BookId = BookId,

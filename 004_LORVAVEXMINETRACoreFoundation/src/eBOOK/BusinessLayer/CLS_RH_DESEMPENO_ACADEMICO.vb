@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports LORVAVEX.MINETRA.CoreFoundation.Data_Layer
 Imports System.Runtime.InteropServices
-Imports Procnasa.BusinessLayer
+Imports LORVAVEX.EVRERA.BusinessLayer
 
 Namespace eBook.BusinessLayer
 ''' <summary>

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports LORVAVEX.MINETRA.CoreFoundation.Data_Layer
-Imports Procnasa.BusinessLayer
+Imports LORVAVEX.EVRERA.BusinessLayer
 
 Namespace eBook.BusinessLayer
 ''' <summary>

@@ -9,7 +9,7 @@ Imports LORVAVEX.EVRERA.BusinessLayer
 Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.EVRERA.[GLOBAL]
 Imports LORVAVEX.EVRERA
-Imports Procnasa
+Imports LORVAVEX.EVRERA
 Imports MinetraCore
 
 Namespace eBook.BusinessLayer

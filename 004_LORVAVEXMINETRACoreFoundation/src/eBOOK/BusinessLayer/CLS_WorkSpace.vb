@@ -129,8 +129,8 @@ Namespace eBook.BusinessLayer
                         ' An empty SQLStatement argument falls back to the report's own statement.
                         If (String.IsNullOrEmpty(SQLStatement)) Then SQLStatement = ReportInfo.SQLStatement
                         DataLayer.CLS_WorkSpace.BuildTable(SQLStatement, Me.OriginalWSTableName)
-                        fieldCollection = CLS_Template_Fields.GetFieldCollection(PROCNASA.DataAccess.SqlHelper.GetSchemaTable(SQLStatement, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString))
-                        PROCNASA.DataAccess.SqlHelper.DropTable(Me.OriginalWSTableName, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
+                        fieldCollection = CLS_Template_Fields.GetFieldCollection(LORVAVEX.EVRERA.DataAccess.SqlHelper.GetSchemaTable(SQLStatement, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString))
+                        LORVAVEX.EVRERA.DataAccess.SqlHelper.DropTable(Me.OriginalWSTableName, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                         Dim wsbookpermissioned As Boolean = False
                         Dim wsbookinfo As CLS_BookInfo = New CLS_BookInfo With {
                              .Name = String.Format("W_{0}", ReportInfo.Name),
@@ -156,7 +156,7 @@ Namespace eBook.BusinessLayer
                         DataLayer.CLS_WorkSpace.ReBuildTable(SQLStatement, existbook.HeaderTableName)
 
                         'RECREACION DE LOS CAMPOS PUEDE GENERAR ERROR SI EXISTEN RELACIONES(FKEY) POR EJEMPLO
-                        fieldCollection = CLS_Template_Fields.GetFieldCollection(PROCNASA.DataAccess.SqlHelper.GetSchemaTable(SQLStatement, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString))
+                        fieldCollection = CLS_Template_Fields.GetFieldCollection(LORVAVEX.EVRERA.DataAccess.SqlHelper.GetSchemaTable(SQLStatement, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString))
                         For Each tabbaks As CLS_Template_Fields In fieldCollection
                             ' Reserved field names are left out of the template fields that
                             ' replace the existing book's fields.

@@ -274,24 +274,24 @@ Namespace eBook.BusinessLayer
     Public Class CLS_InternalBook_StructVerification
 
 #Region "Atributos"
-        Protected m_ProgressTable As PROCNASA.Data.GeneralTables.ProgressTableDataTable
+        Protected m_ProgressTable As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable
 #End Region
 #Region "Constructor"
         Public Sub New()
             ' The field is always Nothing in a new instance, so a progress table is always created
             ' here.
             If ProgressTable Is Nothing Then
-                ProgressTable = New PROCNASA.Data.GeneralTables.ProgressTableDataTable
+                ProgressTable = New LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable
             End If
         End Sub
 #End Region
 
 #Region "Propiedades"
-        Public Property ProgressTable() As PROCNASA.Data.GeneralTables.ProgressTableDataTable
+        Public Property ProgressTable() As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable
             Get
                 Return m_ProgressTable
             End Get
-            Set(ByVal value As PROCNASA.Data.GeneralTables.ProgressTableDataTable)
+            Set(ByVal value As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable)
                 m_ProgressTable = value
             End Set
         End Property
@@ -329,7 +329,7 @@ Namespace eBook.BusinessLayer
                     ' Checked again because the ProgressTable setter accepts Nothing after
                     ' construction.
                     If ProgressTable Is Nothing Then
-                        ProgressTable = New PROCNASA.Data.GeneralTables.ProgressTableDataTable
+                        ProgressTable = New LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable
                     End If
 
                     ' Ensures row 0 exists, because the progress row below is always taken from
@@ -338,7 +338,7 @@ Namespace eBook.BusinessLayer
                         ProgressTable.Rows.Add(ProgressTable.NewRow)
                     End If
 
-                    Dim lProgressRow As PROCNASA.Data.GeneralTables.ProgressTableRow = CType(ProgressTable.Rows(0), PROCNASA.Data.GeneralTables.ProgressTableRow)
+                    Dim lProgressRow As LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableRow = CType(ProgressTable.Rows(0), LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableRow)
                     ' CType rounds the quotient to the nearest integer, so the steps need not add
                     ' up to Maximum: 7 books give 14 each (98 in total), 6 books give 17 each (102
                     ' in total). With no book types the division gives infinity and the conversion

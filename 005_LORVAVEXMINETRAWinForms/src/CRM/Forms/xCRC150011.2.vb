@@ -18,7 +18,7 @@ Partial Public Class xCRC150011
             Try
                 Me.bEnableEvents = False
                 Me.Cursor = Cursors.WaitCursor
-                If PROCNASA.BusinessLayer.CLS_RegEx.IsRFCValid(txtGCRFC.Text.Trim) = False Then
+                If LORVAVEX.EVRERA.BusinessLayer.CLS_RegEx.IsRFCValid(txtGCRFC.Text.Trim) = False Then
                     ' Failing the RFC pattern keeps focus in the field, but the duplicate search
                     ' below still runs on the same text.
                     MessageBox.Show("Ingrese un RFC válido")
@@ -181,7 +181,7 @@ Partial Public Class xCRC150011
                 If oScheduleConfig Is Nothing Then Throw New Exception("No ha sido creada la configuración de la agenda por defecto para CRM, comuniquese con soporte técnico")
                 Using oAppointmentDetail As New Schedule.Forms.xSCC140011
                     oAppointmentDetail.InitialScheduleConfiguration = oScheduleConfig
-                    oAppointmentDetail.UserId = PROCNASA.[GLOBAL].gUsuario.ID
+                    oAppointmentDetail.UserId = LORVAVEX.EVRERA.[GLOBAL].gUsuario.ID
                     oAppointmentDetail.Help1Answer = ClientId
                     oAppointmentDetail.ShowDialog()
                 End Using
@@ -201,7 +201,7 @@ Partial Public Class xCRC150011
                 Me.Cursor = Cursors.WaitCursor
                 If Me.Validations = False Then Exit Sub
                 Using rep As New Schedule.Forms.xSCC150011
-                    rep.UserId = PROCNASA.[GLOBAL].gUsuario.ID
+                    rep.UserId = LORVAVEX.EVRERA.[GLOBAL].gUsuario.ID
                     rep.HelpId1 = Me.ClientId
                     rep.Help1Answer = cmbProyecto.Text
                     rep.ShowDialog()

@@ -16,7 +16,7 @@ Imports LORVAVEX.EVRERA.Classes.Notifications
 Imports LORVAVEX.EVRERA.ControlsUI.FormLibraries.USUARIO
 Imports LORVAVEX.EVRERA.DataLayer
 Imports LORVAVEX.EVRERA.MainFunctions
-Imports PROCNASA.Enumeraciones.Approuve
+Imports LORVAVEX.EVRERA.Enumeraciones.Approuve
 Namespace CRM.Forms
 Partial Public Class xCRC150011
     Inherits eBookGeneralRibbonForm

@@ -47,7 +47,7 @@ Partial Public Class xPWC100011
 
             Try
                 If Txtinic.Text.Length > 0 Then
-                    Dim oCLSUSER As New CLS_User(PROCNASA.GLOBAL.CONFIG.PassConnectionString)
+                    Dim oCLSUSER As New CLS_User(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
                     Dim objUser As New CLS_UserInfo
 
                     objUser = oCLSUSER.GetUser(Txtinic.Text)
@@ -223,7 +223,7 @@ Partial Public Class xPWC100011
     Private Sub ayudaF4(ByVal Ayuda1 As Object)
         Try
             Dim Usuariof4 As DataRow
-            Usuariof4 = PROCNASA.Funciones.ayudaF4x_(CLS_USUARIO.GetAllUsuario_, CStr(Ayuda1.Lista.SelectedValue), My.Resources.CMB_ID, My.Resources.TXT_INICIALES, My.Resources.TXT_CORREO, My.Resources.TXT_INICIALES, My.Resources.TITULO_AYUDA_USUARIOS, String.Empty, String.Empty, String.Empty, String.Empty)
+            Usuariof4 = LORVAVEX.EVRERA.Funciones.ayudaF4x_(CLS_USUARIO.GetAllUsuario_, CStr(Ayuda1.Lista.SelectedValue), My.Resources.CMB_ID, My.Resources.TXT_INICIALES, My.Resources.TXT_CORREO, My.Resources.TXT_INICIALES, My.Resources.TITULO_AYUDA_USUARIOS, String.Empty, String.Empty, String.Empty, String.Empty)
             If Usuariof4 IsNot Nothing Then
                 Ayuda1.Text = Usuariof4(My.Resources.TXT_INICIALES)
             End If
@@ -255,7 +255,7 @@ Partial Public Class xPWC100011
         Dim ds As New DataSet(My.Resources.LIC_SYSTEMS)
         Try
             'Busqueda el numero de usuarios en la configuracion de pass
-            CData.SetConnection_(PROCNASA.GLOBAL.CONFIG.CONN_STRING_PASS)
+            CData.SetConnection_(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
             CData.SetDataAdapter_(My.Resources.QRY_NO_USUARIOS)
             CData.DataAdapter.Fill(ds, My.Resources.TABLE_SETTINGS)
 

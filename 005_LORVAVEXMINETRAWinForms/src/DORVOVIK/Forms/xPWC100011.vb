@@ -84,7 +84,7 @@ Partial Public Class xPWC100011
                     ' *********************************************************************************
 
                     ' Positions
-                    Dim sData As DataTable = PROCNASA.Classes.CLS_PUESTO.GetAllPuestos_
+                    Dim sData As DataTable = LORVAVEX.EVRERA.Classes.CLS_PUESTO.GetAllPuestos_
 
                     If sData IsNot Nothing Then
                         ' Sorting the DefaultView orders the list the combo shows by description.
@@ -95,7 +95,7 @@ Partial Public Class xPWC100011
                     End If
 
                     ' Group
-                    Dim mData As DataTable = PROCNASA.Classes.CLS_GROUP.GetAllGroups_
+                    Dim mData As DataTable = LORVAVEX.EVRERA.Classes.CLS_GROUP.GetAllGroups_
 
                     If mData IsNot Nothing Then
                         mData.DefaultView.Sort = FieldGrupDescripcion
@@ -115,7 +115,7 @@ Partial Public Class xPWC100011
                         Try
                             Me.txtCodigoWfc.Text = UserInitialsParm
 
-                            If PROCNASA.Classes.CLS_USUARIO.GetUsuaurioByIniciales_(Me.txtCodigoWfc.Text) IsNot Nothing Then
+                            If LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetUsuaurioByIniciales_(Me.txtCodigoWfc.Text) IsNot Nothing Then
                                 ' The focus handler is called directly because the field never
                                 ' lost focus. It gets Nothing as its EventArgs.
                                 Me.txtCodigoWfc_LostFocus(Me.txtCodigoWfc, Nothing)

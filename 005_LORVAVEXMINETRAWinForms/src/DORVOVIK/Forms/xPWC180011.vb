@@ -10,7 +10,7 @@ Public Class xPWC180011
     ''' </summary>
     Public userInitials As String
 
-    Private currentGroups As New List(Of PROCNASA.Classes.CLS_GROUP)
+    Private currentGroups As New List(Of LORVAVEX.EVRERA.Classes.CLS_GROUP)
 
     Private Sub xPWC180011_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
@@ -35,7 +35,7 @@ Public Class xPWC180011
                     ' bEnableEvents are restored even for empty initials.
                     If userInitials.Length = 0 Then Exit Sub
 
-                    Dim currentUser As PROCNASA.Classes.CLS_USUARIO = PROCNASA.Classes.CLS_USUARIO.GetUsuaurioByIniciales_(userInitials)
+                    Dim currentUser As LORVAVEX.EVRERA.Classes.CLS_USUARIO = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetUsuaurioByIniciales_(userInitials)
 
                     Me.lblUFechaInicy.Text = currentUser.Iniciales
                     Me.lblUHoraInicy.Text = currentUser.Nombre
@@ -54,7 +54,7 @@ Public Class xPWC180011
                         currentUser.GroupsIds.ForEach(
                                 Sub(gID As Integer)
 
-                                    currentGroups.Add(PROCNASA.Classes.CLS_GROUP.GetGroupById_(gID))
+                                    currentGroups.Add(LORVAVEX.EVRERA.Classes.CLS_GROUP.GetGroupById_(gID))
 
                                 End Sub
                             )
@@ -84,7 +84,7 @@ Public Class xPWC180011
 
     End Sub
 
-    Private Sub SetPermissions(currentUser As PROCNASA.Classes.CLS_USUARIO)
+    Private Sub SetPermissions(currentUser As LORVAVEX.EVRERA.Classes.CLS_USUARIO)
 
         ' All columns are untyped, and every cell holds display text such as "Si", "No" or a
         ' formatted range.
@@ -122,18 +122,18 @@ Public Class xPWC180011
 
         Try
 
-            Dim currentPuesto = PROCNASA.Classes.CLS_PUESTO.GetPuestoById_(currentUser.Puesto)
+            Dim currentPuesto = LORVAVEX.EVRERA.Classes.CLS_PUESTO.GetPuestoById_(currentUser.Puesto)
 
-            Dim currentGroup = PROCNASA.Classes.CLS_GROUP.GetGroupById_(currentUser.GroupId)
+            Dim currentGroup = LORVAVEX.EVRERA.Classes.CLS_GROUP.GetGroupById_(currentUser.GroupId)
 
-            Dim userData As PROCNASA.Classes.CLS_USUARIO = PROCNASA.Classes.CLS_USUARIO.GetUsuaurioByIniciales_(currentUser.Iniciales)
+            Dim userData As LORVAVEX.EVRERA.Classes.CLS_USUARIO = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetUsuaurioByIniciales_(currentUser.Iniciales)
 
-            Dim allSystems = PROCNASA.Classes.CLS_SISTEMA.GetAllSistemas_()
+            Dim allSystems = LORVAVEX.EVRERA.Classes.CLS_SISTEMA.GetAllSistemas_()
 
             ' The loop is 1-based, so every row access subtracts 1.
             For iSistema As Integer = 1 To allSystems.Rows.Count
 
-                Dim groupsPerm As List(Of PROCNASA.Classes.CLS_PERMISOS)
+                Dim groupsPerm As List(Of LORVAVEX.EVRERA.Classes.CLS_PERMISOS)
                 Dim systemId As String
                 Dim infoPermisos As List(Of String)
                 Dim permPos As Integer
@@ -141,18 +141,18 @@ Public Class xPWC180011
                 systemId = allSystems.Rows(iSistema - 1)("ID")
 
                 'Recuperar los permisos por Usuario para cada Sistema
-                Dim permisoUsuario As PROCNASA.Classes.CLS_PERMISOS = PROCNASA.Classes.CLS_PERMISOS.GetPermisosByUserAndSystem_(systemId, currentUser.ID)
-                Dim permisoPuesto As PROCNASA.Classes.CLS_PERMISOS = PROCNASA.Classes.CLS_PERMISOS.GetPermisosByPuestoAndSystem_(systemId, currentUser.Puesto)
-                Dim permisoGrupo As PROCNASA.Classes.CLS_PERMISOS = PROCNASA.Classes.CLS_PERMISOS.GetPermByGroupAndSystem_(systemId, currentUser.GroupId)
+                Dim permisoUsuario As LORVAVEX.EVRERA.Classes.CLS_PERMISOS = LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetPermisosByUserAndSystem_(systemId, currentUser.ID)
+                Dim permisoPuesto As LORVAVEX.EVRERA.Classes.CLS_PERMISOS = LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetPermisosByPuestoAndSystem_(systemId, currentUser.Puesto)
+                Dim permisoGrupo As LORVAVEX.EVRERA.Classes.CLS_PERMISOS = LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetPermByGroupAndSystem_(systemId, currentUser.GroupId)
 
                 'Permisos que aplican a un sistema.
-                Dim sistemaPermisos As DataTable = PROCNASA.Classes.CLS_PERMISOS.GetAllPermisosBySystem_(systemId)
+                Dim sistemaPermisos As DataTable = LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetAllPermisosBySystem_(systemId)
                 ' groupsPerm is rebuilt for each system, with one entry per id in GroupsIds.
-                groupsPerm = New List(Of PROCNASA.Classes.CLS_PERMISOS)
+                groupsPerm = New List(Of LORVAVEX.EVRERA.Classes.CLS_PERMISOS)
 
                 currentUser.GroupsIds.ForEach(Sub(gID As Integer)
 
-                                                  groupsPerm.Add(PROCNASA.Classes.CLS_PERMISOS.GetPermByGroupAndSystem_(systemId, gID))
+                                                  groupsPerm.Add(LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetPermByGroupAndSystem_(systemId, gID))
 
                                               End Sub)
 

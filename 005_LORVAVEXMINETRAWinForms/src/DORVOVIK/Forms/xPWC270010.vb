@@ -89,7 +89,7 @@ Public Class xPWC270010
 
                     If userId > 0 Then
 
-                        Dim userObject As PROCNASA.Classes.CLS_USUARIO = PROCNASA.Classes.CLS_USUARIO.GetUserById_(userId)
+                        Dim userObject As LORVAVEX.EVRERA.Classes.CLS_USUARIO = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetUserById_(userId)
 
                         If userObject IsNot Nothing Then
 
@@ -135,7 +135,7 @@ Public Class xPWC270010
 
             If userId > 0 Then
 
-                Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(PROCNASA.GLOBAL.CONFIG.PassConnectionString)
+                Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
 
                 Dim _clsUserInfo As CoreFoundation.DORVOVIK.EntityObjects.CLS_UserInfo = New CoreFoundation.DORVOVIK.EntityObjects.CLS_UserInfo
 
@@ -179,7 +179,7 @@ Public Class xPWC270010
 
             Dim Initials = GridView.GetFocusedRowCellDisplayText(GridColumnIniciales).ToString()
 
-            Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(PROCNASA.GLOBAL.CONFIG.PassConnectionString)
+            Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
 
             Dim _clsUserInfo As CoreFoundation.DORVOVIK.EntityObjects.CLS_UserInfo = New CoreFoundation.DORVOVIK.EntityObjects.CLS_UserInfo
 
@@ -224,7 +224,7 @@ Public Class xPWC270010
 
                 Dim Initials = GridView.GetFocusedRowCellDisplayText(GridColumnIniciales).ToString()
 
-                Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(PROCNASA.GLOBAL.CONFIG.PassConnectionString)
+                Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
 
                 Dim _clsUserInfo As CoreFoundation.DORVOVIK.EntityObjects.CLS_UserInfo = New CoreFoundation.DORVOVIK.EntityObjects.CLS_UserInfo
 

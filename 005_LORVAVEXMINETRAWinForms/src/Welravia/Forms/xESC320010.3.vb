@@ -23,14 +23,14 @@ Partial Public Class xESC320010
             ' An empty value keeps the culture format already set globally, so a configuration
             ' only overrides the values it carries.
             If Not String.IsNullOrEmpty(pclsConfigInfo.CultureFormat) Then
-                PROCNASA.GLOBAL.Customization.CultureFormat = pclsConfigInfo.CultureFormat
+                LORVAVEX.EVRERA.GLOBAL.Customization.CultureFormat = pclsConfigInfo.CultureFormat
             End If
             If Not String.IsNullOrEmpty(pclsConfigInfo.Theme) Then
-                PROCNASA.GLOBAL.Customization.Theme = pclsConfigInfo.Theme
+                LORVAVEX.EVRERA.GLOBAL.Customization.Theme = pclsConfigInfo.Theme
             End If
             ' Runs even when both values were empty, reapplying the current settings. Any failure
             ' is rethrown as a new exception carrying only the message.
-            PROCNASA.GLOBAL.Customization.Apply()
+            LORVAVEX.EVRERA.GLOBAL.Customization.Apply()
         Catch ex As Exception
             '16 : Ocurrió el siguiente error: {0}
             Throw New Exception(String.Format(VIS_MSG_000016_01, ex.Message))

@@ -516,7 +516,7 @@ Public Class BookHeaderXtraUserControl
         End Try
 
     End Sub
-    Private Sub DisplayMessage(sender As Object, e As PROCNASA.EventArguments.CLS_MessageEventArgs)
+    Private Sub DisplayMessage(sender As Object, e As LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs)
         DisplayMessage(e.Message)
     End Sub
     ''' <summary>

@@ -280,8 +280,8 @@ Partial Public Class BuildFilterXtraUserControl
         ' A help table plus field name takes precedence. Otherwise the help selected by
         ' FieldHelpId is shown, and nothing happens when it is 0.
         If (Not String.IsNullOrEmpty(Me.HelpTableName)) AndAlso (Not String.IsNullOrEmpty(Me.FieldName)) Then
-            Dim tbHelp As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0} from {1}", Me.FieldName, Me.HelpTableName),
-            PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+            Dim tbHelp As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0} from {1}", Me.FieldName, Me.HelpTableName),
+            LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             If (Not tbHelp Is Nothing) AndAlso (tbHelp.Rows.Count > 0) Then
                 If String.IsNullOrEmpty(Me.FieldDescription) Then
                     Me.FieldDescription = Me.FieldName

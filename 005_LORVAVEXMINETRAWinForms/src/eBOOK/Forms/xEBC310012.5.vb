@@ -22,7 +22,7 @@ Partial Public Class xEBC310012
 #End Region
 
 #Region "Vistas"
-    Private ea, fa, ga, ha As PROCNASA.DataAccess.CLS_DATA
+    Private ea, fa, ga, ha As LORVAVEX.EVRERA.DataAccess.CLS_DATA
 #End Region
 
 #End Region
@@ -264,14 +264,14 @@ Partial Public Class xEBC310012
 
                     ' pa has its single quotes doubled because it is inlined into a SQL string
                     ' literal. ma is an Integer and is formatted as a bare number.
-                    PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("UPDATE xEDA_TB_TABLERO SET PD_NOMBRE_SP = '{0}{1}' WHERE ID_TABLERO = {2}", CLS_TABLEROCONTROL.SPBASENAME, Replace(pa, "'", "''"), ma), PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                    LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("UPDATE xEDA_TB_TABLERO SET PD_NOMBRE_SP = '{0}{1}' WHERE ID_TABLERO = {2}", CLS_TABLEROCONTROL.SPBASENAME, Replace(pa, "'", "''"), ma), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                     ' The four tables are saved only after the procedure has been generated and
                     ' its name recorded.
-                    DirectCast(ea, PROCNASA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(aa)
-                    DirectCast(fa, PROCNASA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(ba)
-                    DirectCast(ga, PROCNASA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(ca)
-                    DirectCast(ha, PROCNASA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(da)
+                    DirectCast(ea, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(aa)
+                    DirectCast(fa, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(ba)
+                    DirectCast(ga, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(ca)
+                    DirectCast(ha, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Update(da)
 
                     ' DialogResult is set before Dispose so that a caller showing this form
                     ' modally gets OK.
@@ -396,7 +396,7 @@ Partial Public Class xEBC310012
 
             'variablestemp [ EN ESTE PUNTO CONTIENE LAS OPCIONES DISPONIBLES PARA EL USUARIO ]
 
-            rowvariable = PROCNASA.Funciones.ayudaF4x_(variablestemp, String.Empty, xColumna_COMPLETO, xColumna_COMPLETO, xColumna_COMPLETO, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
+            rowvariable = LORVAVEX.EVRERA.Funciones.ayudaF4x_(variablestemp, String.Empty, xColumna_COMPLETO, xColumna_COMPLETO, xColumna_COMPLETO, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
 
             ' When no row comes back, neither the control nor the grid cell is changed.
             If Not rowvariable Is Nothing Then

@@ -52,7 +52,7 @@ Partial Public Class xEBC340010
                 ' so MostrarTablero would bind whatever it held before.
                 If niveles <> String.Empty Then
 
-                    CurrentData = New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    CurrentData = New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     CurrentData.SetDataAdapter_(y.a(183083939) + niveles)
                     _CurrentTable = New DataTable(y.a(183062325))
 
@@ -179,7 +179,7 @@ Partial Public Class xEBC340010
                 ' user is warned and loading stops.
                 If _TableroEncuentros <> String.Empty Then
                     Dim sql As String = y.a(183083939) & _TableroEncuentros & y.a(183083209)
-                    _Tablero = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    _Tablero = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sql, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 Else
                     MessageBox.Show(y.a(183083228), y.a(183314614), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     _Loading = False
@@ -231,7 +231,7 @@ Partial Public Class xEBC340010
 
             If idArea > 0 Then
 
-                dtDatas = DataAccess.SqlHelper.ExecuteDatatable(y.a(183083398) & idArea, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                dtDatas = DataAccess.SqlHelper.ExecuteDatatable(y.a(183083398) & idArea, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 For Each arrowrs In dtDatas.Rows
 
                     ' Rows with an empty date column are skipped entirely.

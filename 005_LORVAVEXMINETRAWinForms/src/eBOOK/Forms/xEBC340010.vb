@@ -147,7 +147,7 @@ Namespace eBook.Forms
                     Dim query As String = "SELECT DIRECCION_NOMBRE, DIRECCION_NOMBRE,DESCRIPCION_ITEM FROM " & objBookInfo.HeaderTableName & " WHERE HABILITADO = 1 ORDER BY 2"
 
 
-                    tablaDirecciones = SqlHelper.ExecuteDatatable(query, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                    tablaDirecciones = SqlHelper.ExecuteDatatable(query, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 End If
 

@@ -13,7 +13,7 @@ Namespace eBook.Forms
 #Region "Declarations"
         Private txtArchivo As System.Windows.Forms.TextBox
         Private grpArchivo As DevExpress.XtraEditors.GroupControl
-        Dim sqlHandler As PROCNASA.DataAccess.CLS_DATA
+        Dim sqlHandler As LORVAVEX.EVRERA.DataAccess.CLS_DATA
 #End Region
 
 #Region "Private Methods"
@@ -35,9 +35,9 @@ Namespace eBook.Forms
 
                 Dim res As Boolean = False
 
-                CType(sqlHandler, PROCNASA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM ebBOOK_XE WHERE pk_xe = " & pk_obj)
+                CType(sqlHandler, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM ebBOOK_XE WHERE pk_xe = " & pk_obj)
                 Dim dt As New DataTable("ebBOOK_XE")
-                CType(sqlHandler, PROCNASA.DataAccess.CLS_SQL_DATA).DataAdapter.Fill(dt)
+                CType(sqlHandler, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Fill(dt)
                 If dt.Rows.Count > 0 Then
                     ' A null or blank stage id skips the stage lookups and falls through to the
                     ' "object not found" message below.
@@ -46,9 +46,9 @@ Namespace eBook.Forms
                         dt.Rows(0)(ebBOOK_XE.Table_Manager.ID_XE_ETAPA_DIAGNOSTICO).ToString.Trim <> _
                                    String.Empty Then
 
-                        CType(sqlHandler, PROCNASA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM ebXE_ETAPA_DIAGNOSTICO WHERE pk_Id_xe_etapa_diagnostico = " & dt.Rows(0)(ebBOOK_XE.Table_Manager.ID_XE_ETAPA_DIAGNOSTICO).ToString.Trim)
+                        CType(sqlHandler, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM ebXE_ETAPA_DIAGNOSTICO WHERE pk_Id_xe_etapa_diagnostico = " & dt.Rows(0)(ebBOOK_XE.Table_Manager.ID_XE_ETAPA_DIAGNOSTICO).ToString.Trim)
                         Dim dt1 As New DataTable("ebXE_ETAPA_DIAGNOSTICO")
-                        CType(sqlHandler, PROCNASA.DataAccess.CLS_SQL_DATA).DataAdapter.Fill(dt1)
+                        CType(sqlHandler, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Fill(dt1)
                         If dt1.Rows.Count = 0 Then
                             MessageBox.Show("No se encontró la etapa de diágnostico xe referida a este objeto.", _
                                             "MINETRA - " & LORVAVEX.EVRERA.MinetraSettings.LogicalName, _
@@ -58,9 +58,9 @@ Namespace eBook.Forms
 
 
                         ' OBTENER VALIDACIONES
-                        CType(sqlHandler, PROCNASA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM ebXE_VALIDACIONES WHERE (Id_xe_et_diag = " & dt.Rows(0)(ebBOOK_XE.Table_Manager.ID_XE_ETAPA_DIAGNOSTICO).ToString.Trim & ")")
+                        CType(sqlHandler, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM ebXE_VALIDACIONES WHERE (Id_xe_et_diag = " & dt.Rows(0)(ebBOOK_XE.Table_Manager.ID_XE_ETAPA_DIAGNOSTICO).ToString.Trim & ")")
                         Dim dt2 As New DataTable("ebXE_VALIDACIONES")
-                        CType(sqlHandler, PROCNASA.DataAccess.CLS_SQL_DATA).DataAdapter.Fill(dt2)
+                        CType(sqlHandler, LORVAVEX.EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Fill(dt2)
                         If dt2.Rows.Count > 0 Then
                             For Each fmod_row In dt2.Rows
 

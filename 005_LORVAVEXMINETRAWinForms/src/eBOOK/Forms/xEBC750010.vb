@@ -60,7 +60,7 @@ Namespace eBook.Forms
                 Cursor = Cursors.WaitCursor
                 Try
                     Using windowForm As New xEBC750011()
-                        windowForm.ProcessInfo = DirectCast(PROCNASA.BusinessLayer.CLS_Reflection.CopyPropertyValues(ProcessInfo),
+                        windowForm.ProcessInfo = DirectCast(LORVAVEX.EVRERA.BusinessLayer.CLS_Reflection.CopyPropertyValues(ProcessInfo),
                             CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_ButtonInfo)
                         ' The new-button dialog gets the object from CopyPropertyValues with Id
                         ' forced to 0, never ProcessInfo itself. ProcessInfo remains the filter

@@ -272,12 +272,12 @@ Public Class xEBC820020
 
 #Region "Propiedades"
 
-    Public Property Permissions() As PROCNASA.Classes.CLS_PERMISOS
+    Public Property Permissions() As LORVAVEX.EVRERA.Classes.CLS_PERMISOS
         Get
             ' Permissions are looked up once per form instance for the current login and the
             ' screen key "EBC820020", then cached in Permisos.
-            If Me.Permisos Is Nothing AndAlso PROCNASA.[GLOBAL].gUsuario IsNot Nothing Then
-                Me.Permisos = PROCNASA.Classes.CLS_PERMISOS.GetPermissions(PROCNASA.[GLOBAL].gUsuario.Login, "EBC820020")
+            If Me.Permisos Is Nothing AndAlso LORVAVEX.EVRERA.[GLOBAL].gUsuario IsNot Nothing Then
+                Me.Permisos = LORVAVEX.EVRERA.Classes.CLS_PERMISOS.GetPermissions(LORVAVEX.EVRERA.[GLOBAL].gUsuario.Login, "EBC820020")
             End If
 
             ' With no logged-in user, or a lookup that returns Nothing, an empty CLS_PERMISOS is
@@ -288,7 +288,7 @@ Public Class xEBC820020
 
             Return Me.Permisos
         End Get
-        Set(ByVal value As PROCNASA.Classes.CLS_PERMISOS)
+        Set(ByVal value As LORVAVEX.EVRERA.Classes.CLS_PERMISOS)
             ' Assigning Nothing clears the cache, so the next read repeats the lookup.
             Me.Permisos = value
         End Set

@@ -25,7 +25,7 @@ Partial Public Class xEBC870011
           Dim _bal As New CLS_Book
           Dim _bookInfo As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = _bal.GetBook(BookLookUpEdit.EditValue)
 
-          Dim _cx As String = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+          Dim _cx As String = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
 
           ' IIf evaluates both result expressions before choosing, so both help-table calls run
           ' every time; an exception from either one goes to the catch below.

@@ -12,7 +12,7 @@ Imports DevExpress.XtraGrid.Views.BandedGrid
 Imports DevExpress.XtraEditors.ViewInfo
 Imports DevExpress.XtraEditors.Repository
 Imports MinetraLogic
-Imports Procnasa
+Imports LORVAVEX.EVRERA
 Imports RalriRa
 Imports MinetraCore.MinetraModules
 Imports MinetraCore.MinetraFunctions

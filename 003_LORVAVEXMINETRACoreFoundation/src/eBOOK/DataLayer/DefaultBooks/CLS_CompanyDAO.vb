@@ -73,7 +73,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 TableName = Functions.GetHeaderTableName(BookName)
 
                 If Not String.IsNullOrEmpty(TableName) Then
-                    DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0}", TableName), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0}", TableName), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
                     If Not DataTable Is Nothing Then
                         ' Only the first row is mapped; any further rows are ignored. Nothing is
@@ -202,8 +202,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     ' Next number is the highest Company_ID plus one, or 1 when the table is empty
                     ' (ISNULL gives 0); with a maximum of 41 this returns 42. Nothing is reserved,
                     ' so two calls before an insert return the same number.
-                    GetDocumentNumber = CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT ISNULL(MAX(Company_ID), 0) + 1 " + ControlChars.NewLine + _
-                                                                                "FROM {0}", TableName), PROCNASA.GLOBAL.CONFIG.SystemConnectionString))
+                    GetDocumentNumber = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT ISNULL(MAX(Company_ID), 0) + 1 " + ControlChars.NewLine + _
+                                                                                "FROM {0}", TableName), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString))
                 Else
                     ' Unlike GetEntityObject, an empty table name raises an error here rather than
                     ' returning a default.

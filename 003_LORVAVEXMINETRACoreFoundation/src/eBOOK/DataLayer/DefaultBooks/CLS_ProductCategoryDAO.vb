@@ -13,8 +13,8 @@ Public Class CLS_ProductCategoryDAO
 #Region "Constructors"
     Public Sub New()
 
-        If (PROCNASA.GLOBAL.CONFIG IsNot Nothing) AndAlso (Not String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString)) Then
-            ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+        If (LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing) AndAlso (Not String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)) Then
+            ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
         End If
     End Sub
 
@@ -38,7 +38,7 @@ Public Class CLS_ProductCategoryDAO
             Dim MaestraTable As String = (New CLS_MAESTRA() With {.ConnectionString = ConnectionString}).GetHeaderTableName("eProductCategory")
             Dim CategoryTable As DataTable
             If (MaestraTable IsNot Nothing) AndAlso (MaestraTable.Trim() <> String.Empty) Then
-                CategoryTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1} = {2}", MaestraTable, "eProductCategoryId", Id), ConnectionString)
+                CategoryTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1} = {2}", MaestraTable, "eProductCategoryId", Id), ConnectionString)
                 If (CategoryTable IsNot Nothing) AndAlso (CategoryTable.Rows.Count > 0) Then
                     CategoryInfo = GetEntityObject(CategoryTable.Rows(0))
                 End If
@@ -244,7 +244,7 @@ Public Class CLS_ProductCategoryDAO
                     Dim CategoriesDataTable As DataTable = SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1} ORDER BY {2}", CategoriesTable,
                                                                                                       CombinatoriaString.ToString(),
                                                                                                       "eProductCategoryName"
-                                                                                                      ), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                                                                                                      ), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
                     If (CategoriesDataTable IsNot Nothing) AndAlso (CategoriesDataTable.Rows.Count > 0) Then
                         CategoriesList = New List(Of CLS_ProductCategoryInfo)

@@ -17,9 +17,9 @@ Namespace eBOOK.DataLayer.DefaultBooks
         ''' it is called.
         ''' </summary>
         Public Sub New()
-            If PROCNASA.GLOBAL.CONFIG IsNot Nothing Then
-                If Not String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
-                    ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+            If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing Then
+                If Not String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
+                    ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
                 End If
             End If
         End Sub
@@ -62,7 +62,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             ClsData = New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
             Table = ClsData.GetHeaderTableName(BookName)
             If Not String.IsNullOrEmpty(Table) Then
-                Dim ExistingData As DataTable = SqlHelper.ExecuteDatatable(String.Format(Sql, Table, eProducto.Fields.clave.ToString(), PROCNASA.Funciones.sqlEscape(Clave)), Me.ConnectionString)
+                Dim ExistingData As DataTable = SqlHelper.ExecuteDatatable(String.Format(Sql, Table, eProducto.Fields.clave.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(Clave)), Me.ConnectionString)
                 If ExistingData IsNot Nothing AndAlso ExistingData.Rows.Count > 0 Then
                     Producto = GetEntityObject(ExistingData.Rows(0))
                 End If
@@ -255,7 +255,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         ' default only in letter case adds no condition.
                         If String.Compare(.Code, [Default].Code, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.clave.ToString(), PROCNASA.Funciones.sqlEscape(.Code))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.clave.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.Code))
                         End If
                         If .CurrencyId <> [Default].CurrencyId Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
@@ -265,11 +265,11 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         End If
                         If String.Compare(.Description, [Default].Description, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.descrip.ToString(), PROCNASA.Funciones.sqlEscape(.Description))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.descrip.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.Description))
                         End If
                         If String.Compare(.Name, [Default].Name, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.nombre.ToString(), PROCNASA.Funciones.sqlEscape(.Name))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.nombre.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.Name))
                         End If
                         If .Price <> [Default].Price Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
@@ -281,33 +281,33 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         End If
                         If String.Compare(.AccountNumber, [Default].AccountNumber, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Cta.ToString(), PROCNASA.Funciones.sqlEscape(.AccountNumber))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Cta.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.AccountNumber))
                         End If
                         If String.Compare(.BarCode, [Default].BarCode, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.upc.ToString(), PROCNASA.Funciones.sqlEscape(.BarCode))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.upc.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.BarCode))
                         End If
                         If String.Compare(.MeasureUnit, [Default].MeasureUnit, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Unidad.ToString(), PROCNASA.Funciones.sqlEscape(.MeasureUnit))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Unidad.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.MeasureUnit))
                         End If
                         If String.Compare(.FactorConversion, [Default].FactorConversion, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.FConv.ToString(), PROCNASA.Funciones.sqlEscape(.FactorConversion))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.FConv.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.FactorConversion))
                         End If
 
 
                         If String.Compare(.ClaveIngrediente, [Default].ClaveIngrediente, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ClvIng.ToString(), PROCNASA.Funciones.sqlEscape(.ClaveIngrediente))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ClvIng.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.ClaveIngrediente))
                         End If
                         If String.Compare(.RFCProveedor, [Default].RFCProveedor, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RFCProveedor.ToString(), PROCNASA.Funciones.sqlEscape(.RFCProveedor))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RFCProveedor.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.RFCProveedor))
                         End If
                         If String.Compare(.RazonSocialProveedor, [Default].RazonSocialProveedor, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RazonSocialProveedor.ToString(), PROCNASA.Funciones.sqlEscape(.RazonSocialProveedor))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RazonSocialProveedor.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.RazonSocialProveedor))
                         End If
 
 
@@ -325,14 +325,14 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         End If
                         If .AfectaExistencia <> [Default].AfectaExistencia Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.AfectaExistencia.ToString(), PROCNASA.Funciones.sqlEscape(.AfectaExistencia))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.AfectaExistencia.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.AfectaExistencia))
                         End If
                         ' VB's = operator treats Nothing and an empty string as equal. A filter of
                         ' String.Empty therefore behaves like an unset property and adds no
                         ' condition.
                         If Not (.ObjetoImpuesto = [Default].ObjetoImpuesto) Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ObjetoImpuesto.ToString(), PROCNASA.Funciones.sqlEscape(.ObjetoImpuesto))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ObjetoImpuesto.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.ObjetoImpuesto))
                         End If
                     End With
                     ' 1=1 closes the clause so WHERE is never empty. With no conditions every
@@ -342,7 +342,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Where.Append("1=1")
                     ' Each row is mapped through GetEntityObject(Row), so the column rules
                     ' described there apply to every result.
-                    Dim Table As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Sql, TableHeader, Where, eProducto.Fields.nombre.ToString()), Me.ConnectionString)
+                    Dim Table As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Sql, TableHeader, Where, eProducto.Fields.nombre.ToString()), Me.ConnectionString)
                     If Table IsNot Nothing AndAlso Table.Rows.Count > 0 Then
                         list = New List(Of EntityObjects.DefaultBooks.CLS_ProductInfo)
                         For Each Row As DataRow In Table.Rows
@@ -382,7 +382,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         End If
                         If String.Compare(.Code, [Default].Code, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.clave.ToString(), PROCNASA.Funciones.sqlEscape(.Code))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.clave.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.Code))
                         End If
                         If .CurrencyId <> [Default].CurrencyId Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
@@ -390,11 +390,11 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         End If
                         If String.Compare(.Description, [Default].Description, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.descrip.ToString(), PROCNASA.Funciones.sqlEscape(.Description))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.descrip.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.Description))
                         End If
                         If String.Compare(.Name, [Default].Name, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.nombre.ToString(), PROCNASA.Funciones.sqlEscape(.Name))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.nombre.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.Name))
                         End If
                         If .Price <> [Default].Price Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
@@ -406,33 +406,33 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         End If
                         If String.Compare(.AccountNumber, [Default].AccountNumber, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Cta.ToString(), PROCNASA.Funciones.sqlEscape(.AccountNumber))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Cta.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.AccountNumber))
                         End If
                         If String.Compare(.BarCode, [Default].BarCode, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.upc.ToString(), PROCNASA.Funciones.sqlEscape(.BarCode))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.upc.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.BarCode))
                         End If
                         If String.Compare(.MeasureUnit, [Default].MeasureUnit, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Unidad.ToString(), PROCNASA.Funciones.sqlEscape(.MeasureUnit))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.Unidad.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.MeasureUnit))
                         End If
                         If String.Compare(.FactorConversion, [Default].FactorConversion, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.FConv.ToString(), PROCNASA.Funciones.sqlEscape(.FactorConversion))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.FConv.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.FactorConversion))
                         End If
 
 
                         If String.Compare(.ClaveIngrediente, [Default].ClaveIngrediente, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ClvIng.ToString(), PROCNASA.Funciones.sqlEscape(.ClaveIngrediente))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ClvIng.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.ClaveIngrediente))
                         End If
                         If String.Compare(.RFCProveedor, [Default].RFCProveedor, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RFCProveedor.ToString(), PROCNASA.Funciones.sqlEscape(.RFCProveedor))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RFCProveedor.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.RFCProveedor))
                         End If
                         If String.Compare(.RazonSocialProveedor, [Default].RazonSocialProveedor, True) <> 0 Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RazonSocialProveedor.ToString(), PROCNASA.Funciones.sqlEscape(.RazonSocialProveedor))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.RazonSocialProveedor.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.RazonSocialProveedor))
                         End If
 
 
@@ -450,11 +450,11 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         End If
                         If .AfectaExistencia <> [Default].AfectaExistencia Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.AfectaExistencia.ToString(), PROCNASA.Funciones.sqlEscape(.AfectaExistencia))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.AfectaExistencia.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.AfectaExistencia))
                         End If
                         If Not (.ObjetoImpuesto = [Default].ObjetoImpuesto) Then
                             If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
-                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ObjetoImpuesto.ToString(), PROCNASA.Funciones.sqlEscape(.ObjetoImpuesto))
+                            Where.AppendFormat("{0} = '{1}'", eProducto.Fields.ObjetoImpuesto.ToString(), LORVAVEX.EVRERA.Funciones.sqlEscape(.ObjetoImpuesto))
                         End If
                     End With
                     If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
@@ -513,7 +513,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Dim TableName As String = Functions.GetHeaderTableName(BookName)
             Dim DataTable As System.Data.DataTable = Nothing
             If Not String.IsNullOrEmpty(TableName) Then
-                DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(SqlQuery,
+                DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(SqlQuery,
                                                                                          eProducto.Fields.clave.ToString(),
                                                                                          eProducto.Fields.nombre.ToString(),
                                                                                          eProducto.Fields.cve_tipo.ToString(),
@@ -546,7 +546,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         ' Each code is escaped, quoted and joined with commas. For codes A1 and B2
                         ' this gives clave IN('A1','B2') when escaping leaves them unchanged.
                         ' Duplicate codes still match each row only once.
-                        Element = String.Format("'{0}'", PROCNASA.Funciones.sqlEscape(Element))
+                        Element = String.Format("'{0}'", LORVAVEX.EVRERA.Funciones.sqlEscape(Element))
                         Elements &= If(String.IsNullOrEmpty(Elements), Element, "," & Element)
                     Next
                     ' An empty CodeList leaves Elements empty, so no IN condition is added. The
@@ -557,7 +557,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     If Not Where.ToString().Trim() = String.Empty Then Where.Append(" AND ")
                     Where.Append("1=1")
                     ' Results are ordered by clave, not by the order of CodeList.
-                    Dim Table As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Sql, TableHeader, Where, eProducto.Fields.clave.ToString()), Me.ConnectionString)
+                    Dim Table As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Sql, TableHeader, Where, eProducto.Fields.clave.ToString()), Me.ConnectionString)
                     If Table IsNot Nothing AndAlso Table.Rows.Count > 0 Then
                         For Each Row As DataRow In Table.Rows
                             List.Add(New EntityObjects.DefaultBooks.CLS_ProductInfo With {.Code = CStr(Row(eProducto.Fields.clave.ToString()))})
@@ -594,7 +594,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     sbScript.AppendLine(String.Format("create index producto_num_doc_clave_idx on {0} ({1},{2})", TableHeaderName, "id_prod".ToString, "clave".ToString))
                     ' 900 is passed to ExecuteNonQuery as the command timeout value for this
                     ' script.
-                    PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(sbScript.ToString, ConnectionString, 900)
+                    LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(sbScript.ToString, ConnectionString, 900)
                     Return True
                 End If
             Catch ex As Exception

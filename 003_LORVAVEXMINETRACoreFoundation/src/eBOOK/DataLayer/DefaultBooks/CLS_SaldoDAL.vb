@@ -89,7 +89,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Dim count As Integer = 0
             ' Counts the columns information_schema reports under the procedure's name; quotes are
             ' doubled so the name stays one string literal.
-            Dim dataTableC As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("select column_name, table_name, data_type FROM information_schema.columns where table_name='" + If(Sp_BalanzaComprobacion, String.Empty).Replace("'", "''") + "'", [GLOBAL].CONFIG.SystemConnectionString)
+            Dim dataTableC As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("select column_name, table_name, data_type FROM information_schema.columns where table_name='" + If(Sp_BalanzaComprobacion, String.Empty).Replace("'", "''") + "'", [GLOBAL].CONFIG.SystemConnectionString)
             If dataTableC IsNot Nothing Then count = dataTableC.Rows.Count
             Dim ht = New Hashtable
             ht.Add("mes", Mes)
@@ -105,14 +105,14 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 ht.Add("TE_Clave", String.Empty)
             End If
             ' An empty or Nothing name falls back to sp_SaldoporCuenta.
-            Return PROCNASA.DataAccess.SqlHelper.GetTableFromStoredProcedure(CStr(IIf(Sp_BalanzaComprobacion = String.Empty, "sp_SaldoporCuenta", String.Format("{0}", Sp_BalanzaComprobacion))), ht, [GLOBAL].CONFIG.SystemConnectionString)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.GetTableFromStoredProcedure(CStr(IIf(Sp_BalanzaComprobacion = String.Empty, "sp_SaldoporCuenta", String.Format("{0}", Sp_BalanzaComprobacion))), ht, [GLOBAL].CONFIG.SystemConnectionString)
         End Function
 
         Public Function BalanzaDeComprobacionCierre(ByVal Mes As Integer, ByVal Anio As Integer) As DataTable
             Dim ht As New Hashtable
             ht.Add("mes", Mes)
             ht.Add("anio", Anio)
-            Return PROCNASA.DataAccess.SqlHelper.GetTableFromStoredProcedure("sp_BalanzaComprobacionCierre", ht, [GLOBAL].CONFIG.SystemConnectionString)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.GetTableFromStoredProcedure("sp_BalanzaComprobacionCierre", ht, [GLOBAL].CONFIG.SystemConnectionString)
         End Function
 
         Public Function GetSaldosInvert(ByVal BookName As String, ByVal anioPoliza As Integer)
@@ -123,7 +123,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
 
             ' Uses this instance's ConnectionString, while the balance methods read the global
             ' config directly.
-            Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
 
         End Function
 

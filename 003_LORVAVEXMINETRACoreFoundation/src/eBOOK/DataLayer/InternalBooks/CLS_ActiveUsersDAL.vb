@@ -24,8 +24,8 @@ Namespace eBook.DataLayer.InternalBooks
         Public Sub New()
             ' When the global connection string is blank, ConnectionString stays Nothing and must
             ' be set before any call.
-            If Not String.IsNullOrWhiteSpace(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
-                ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+            If Not String.IsNullOrWhiteSpace(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
+                ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
             End If
         End Sub
 

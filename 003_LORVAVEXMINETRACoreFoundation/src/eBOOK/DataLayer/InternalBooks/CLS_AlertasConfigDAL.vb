@@ -25,8 +25,8 @@ Namespace eBOOK.DataLayer.InternalBooks
         Public Sub New()
             ' ConnectionString stays Nothing when the global config or its connection string is
             ' missing. Callers can still set the property afterwards.
-            If Not PROCNASA.GLOBAL.CONFIG Is Nothing AndAlso Not String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
-                Me.ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+            If Not LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing AndAlso Not String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
+                Me.ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
             End If
         End Sub
 
@@ -49,7 +49,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     Throw New Exception(String.Format("Error: No fue posible generar el nombre de la tabla (Book: {0})", "eAviso"))
                 End If
 
-                Dim dtb As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE ID = {1}", headerTable, Id), Me.ConnectionString)
+                Dim dtb As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE ID = {1}", headerTable, Id), Me.ConnectionString)
                 If Not dtb Is Nothing AndAlso dtb.Rows.Count > 0 Then
                     objBook = Me.GetEntityObject(dtb.Rows(0))
                 End If
@@ -77,7 +77,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 
                 ' Single quotes are doubled so a title such as it's is sent as 'it''s' and stays
                 ' inside the string literal.
-                Dim dtb As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1} = '{2}'", headerTable, "Titulo", Replace(Titulo, "'", "''")), Me.ConnectionString)
+                Dim dtb As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1} = '{2}'", headerTable, "Titulo", Replace(Titulo, "'", "''")), Me.ConnectionString)
                 If Not dtb Is Nothing AndAlso dtb.Rows.Count > 0 Then
                     objBook = Me.GetEntityObject(dtb.Rows(0))
                 End If
@@ -132,7 +132,7 @@ Namespace eBOOK.DataLayer.InternalBooks
             Dim headerTable As String = (New CLS_MAESTRA With {.ConnectionString = ConnectionString}).GetHeaderTableName("eAviso")
             Dim strHeaderTable As String = headerTable
             If Not String.IsNullOrEmpty(strHeaderTable) Then
-                value = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT ID FROM {0} WHERE {1} = '{2}'",
+                value = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT ID FROM {0} WHERE {1} = '{2}'",
                                                                                     strHeaderTable, "Titulo", Replace(titulo, "'", "''")), Me.ConnectionString)
                 Return value
             Else
@@ -215,8 +215,8 @@ Namespace eBOOK.DataLayer.InternalBooks
             ' When the table name cannot be resolved, nothing is deleted and 0 is returned without
             ' an error.
             If Not String.IsNullOrEmpty(strHeaderTable) Then
-                value = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1} = {2}",
-                        strHeaderTable, "ID", AvisoId), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                value = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1} = {2}",
+                        strHeaderTable, "ID", AvisoId), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             End If
             Return value
         End Function
@@ -231,14 +231,14 @@ Namespace eBOOK.DataLayer.InternalBooks
         Public Function GetSimpleHelpTable() As DataTable
             Dim headerTable As String = (New CLS_MAESTRA With {.ConnectionString = ConnectionString}).GetHeaderTableName("eAviso")
             Dim strHeaderTable As String = headerTable
-            Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0}, {1}, {2} FROM {3}",
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0}, {1}, {2} FROM {3}",
                     "ID", "Titulo", "Valor", strHeaderTable), Me.ConnectionString)
         End Function
         Public Function GetActiveAlerts() As DataTable
             Dim headerTable As String = (New CLS_MAESTRA With {.ConnectionString = ConnectionString}).GetHeaderTableName("eAviso")
             Dim strHeaderTable As String = headerTable
             ' Only rows with Activo = 1 are returned, ordered by Valor (placeholder {2}).
-            Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0}, {1}, {2} FROM {3} WHERE (((Activo)=1)) ORDER BY {2}",
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0}, {1}, {2} FROM {3} WHERE (((Activo)=1)) ORDER BY {2}",
                     "ID", "Titulo", "Valor", strHeaderTable), Me.ConnectionString)
         End Function
 
@@ -255,7 +255,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 Dim testaviso As New CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_AlertasConfigInfo
                 Dim headerTable As String = (New CLS_MAESTRA With {.ConnectionString = ConnectionString}).GetHeaderTableName("eAviso")
                 If Not String.IsNullOrEmpty(headerTable) Then
-                    Dim dtbAvisos As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE Activo=1", headerTable), Me.ConnectionString)
+                    Dim dtbAvisos As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE Activo=1", headerTable), Me.ConnectionString)
                     Dim avisoobject As CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_AlertasConfigInfo
 
                     If Not dtbAvisos Is Nothing AndAlso dtbAvisos.Rows.Count > 0 Then

@@ -15,10 +15,10 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' </summary>
         Public Shared Function GetSimpleHelpTable() As DataTable
             Try
-                Dim headerTable As String = Functions.GetHeaderTableName("Anios", PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim headerTable As String = Functions.GetHeaderTableName("Anios", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 ' GROUP BY on the single column Anio collapses repeated years into one row each.
-                Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0} FROM {1} GROUP BY {0} ORDER BY {0}",
-                            "Anio", headerTable, "Anio"), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT {0} FROM {1} GROUP BY {0} ORDER BY {0}",
+                            "Anio", headerTable, "Anio"), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             Catch ex As Exception
                 Dim msg As String = String.Format("Error obteniendo Ayuda / Descripcion: ({0})", ex.Message)
                 Console.WriteLine(msg)

@@ -13,13 +13,13 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' </summary>
         Public Shared Function GetSimpleHelpTable(ByVal idfiltro As Integer) As DataTable
             Try
-                Dim headerTable As String = Functions.GetHeaderTableName("AyudaTablerosCrystal", PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim headerTable As String = Functions.GetHeaderTableName("AyudaTablerosCrystal", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 Dim strHeaderTable As String = headerTable
                 If Not String.IsNullOrEmpty(strHeaderTable) Then
                     ' idfiltro is an Integer, so it is placed in the SQL unquoted. MENU_ORDEN sets
                     ' the order in which the entries are listed.
-                    Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM  {0} WHERE AyudaId = {1} ORDER BY {2}",
-                            strHeaderTable, idfiltro, "MENU_ORDEN "), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM  {0} WHERE AyudaId = {1} ORDER BY {2}",
+                            strHeaderTable, idfiltro, "MENU_ORDEN "), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 Else
                     ' This message is rewrapped by the Catch below, so callers see it inside
                     ' "Error obteniendo Ayuda".

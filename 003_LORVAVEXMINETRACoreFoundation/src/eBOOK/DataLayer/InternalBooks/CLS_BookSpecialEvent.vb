@@ -188,7 +188,7 @@ Public Class CLS_BookSpecialEvent
                         End If
                         ' Delegate names match by prefix. For example, "Calc" also finds
                         ' "CalcTotals".
-                        sb.Append(String.Format("{0} like '{1}%' ", xBookDelegateNameField, PROCNASA.Funciones.sqlEscape(r1.xBookDelegateName)))
+                        sb.Append(String.Format("{0} like '{1}%' ", xBookDelegateNameField, LORVAVEX.EVRERA.Funciones.sqlEscape(r1.xBookDelegateName)))
                     End If
                     r2 = Nothing
                     If sb.ToString.Trim <> String.Empty Then

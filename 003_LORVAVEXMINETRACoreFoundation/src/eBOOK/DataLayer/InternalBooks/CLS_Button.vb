@@ -31,7 +31,7 @@ Public Class CLS_Button
                 If HeaderTable.Trim = String.Empty Then Return Nothing
                 ' The Id is formatted straight into FIND_ENTITYOBJECT_BY_CLAUSE together with the
                 ' Id column name.
-                Dim HeaderDT As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(FIND_ENTITYOBJECT_BY_CLAUSE, HeaderTable, enumeradores.CamposGenerales.Id, Id), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim HeaderDT As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(FIND_ENTITYOBJECT_BY_CLAUSE, HeaderTable, enumeradores.CamposGenerales.Id, Id), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 If HeaderDT IsNot Nothing Then
                     If HeaderDT.Rows.Count > 0 Then
                         ' Only the first row is mapped. Any further rows with the same Id are
@@ -63,13 +63,13 @@ Public Class CLS_Button
                 sSql.AppendLine(String.Format(FIND_ALL_ENTITYOBJECTS_BY, HeaderTable))
                 ' Nothing for program, section or prompt becomes "". The clause is still added, so
                 ' a missing value filters on an empty value instead of being skipped.
-                sSql.AppendLine(String.Format(Constants.AndWhereClause, enumeradores.Minetra_FieldNames.Clase_Programa, PROCNASA.Funciones.sqlEscape(If(ProgramName, String.Empty))))
-                sSql.AppendLine(String.Format(Constants.AndWhereClause, enumeradores.Minetra_FieldNames.Clase_SeccionPrograma, PROCNASA.Funciones.sqlEscape(If(SectionName, String.Empty))))
-                sSql.AppendLine(String.Format(Constants.AndWhereClause, enumeradores.Minetra_FieldNames.Etiqueta, PROCNASA.Funciones.sqlEscape(If(Prompt, String.Empty))))
+                sSql.AppendLine(String.Format(Constants.AndWhereClause, enumeradores.Minetra_FieldNames.Clase_Programa, LORVAVEX.EVRERA.Funciones.sqlEscape(If(ProgramName, String.Empty))))
+                sSql.AppendLine(String.Format(Constants.AndWhereClause, enumeradores.Minetra_FieldNames.Clase_SeccionPrograma, LORVAVEX.EVRERA.Funciones.sqlEscape(If(SectionName, String.Empty))))
+                sSql.AppendLine(String.Format(Constants.AndWhereClause, enumeradores.Minetra_FieldNames.Etiqueta, LORVAVEX.EVRERA.Funciones.sqlEscape(If(Prompt, String.Empty))))
                 ' Ordering by Id makes the row picked below depend on Id order when several
                 ' buttons share the same program, section and label.
                 sSql.AppendLine(String.Format(Constants.Clausula_OrderBy, enumeradores.CamposGenerales.Id))
-                Dim HeaderDT As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sSql.ToString, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim HeaderDT As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sSql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 If HeaderDT IsNot Nothing Then
                     If HeaderDT.Rows.Count > 0 Then
                         Result = GetEntityObject(HeaderDT.Rows.Item(0))
@@ -176,7 +176,7 @@ Public Class CLS_Button
         Dim MasterTableName As String = tmpDal.GetHeaderTableName(BookName)
         ' The statement runs through ExecuteDatatable and its result is discarded. True comes back
         ' whether or not a row matched, and database errors propagate uncaught.
-        PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Constants.DELETE_ROW_BY_CLAUSE, MasterTableName, Id), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Constants.DELETE_ROW_BY_CLAUSE, MasterTableName, Id), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
         Return True
     End Function
     ''' <summary>
@@ -280,12 +280,12 @@ Public Class CLS_Button
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
                             ' Every user-supplied text passes through sqlEscape before it is
                             ' formatted into the statement.
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Descripcion, PROCNASA.Funciones.sqlEscape(.Description)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Descripcion, LORVAVEX.EVRERA.Funciones.sqlEscape(.Description)))
                         End If
                         If String.Compare(.ExeFullPath, criteriosPrevios.ExeFullPath, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.RutaCompleta, PROCNASA.Funciones.sqlEscape(.ExeFullPath)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.RutaCompleta, LORVAVEX.EVRERA.Funciones.sqlEscape(.ExeFullPath)))
                         End If
                         ' Numeric properties are compared by plain equality. Id and Order use the
                         ' FIELDEQUAL template, while every text field uses the FIELDLIKE template.
@@ -302,61 +302,61 @@ Public Class CLS_Button
                         If String.Compare(.ProgramName, criteriosPrevios.ProgramName, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Clase_Programa, PROCNASA.Funciones.sqlEscape(.ProgramName)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Clase_Programa, LORVAVEX.EVRERA.Funciones.sqlEscape(.ProgramName)))
                         End If
                         If String.Compare(.ProgramSectionName, criteriosPrevios.ProgramSectionName, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Clase_SeccionPrograma, PROCNASA.Funciones.sqlEscape(.ProgramSectionName)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Clase_SeccionPrograma, LORVAVEX.EVRERA.Funciones.sqlEscape(.ProgramSectionName)))
                         End If
                         If String.Compare(.Prompt, criteriosPrevios.Prompt, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Etiqueta, PROCNASA.Funciones.sqlEscape(.Prompt)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Etiqueta, LORVAVEX.EVRERA.Funciones.sqlEscape(.Prompt)))
                         End If
                         If String.Compare(.StoredProcedure, criteriosPrevios.StoredProcedure, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Procedimiento_Almacenado, PROCNASA.Funciones.sqlEscape(.StoredProcedure)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Procedimiento_Almacenado, LORVAVEX.EVRERA.Funciones.sqlEscape(.StoredProcedure)))
                         End If
                         If String.Compare(.IconPath, criteriosPrevios.IconPath, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.RutaIcono, PROCNASA.Funciones.sqlEscape(.IconPath)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.RutaIcono, LORVAVEX.EVRERA.Funciones.sqlEscape(.IconPath)))
                         End If
                         If String.Compare(.ExeParameters, criteriosPrevios.ExeParameters, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Parametros, PROCNASA.Funciones.sqlEscape(.ExeParameters)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Parametros, LORVAVEX.EVRERA.Funciones.sqlEscape(.ExeParameters)))
                         End If
                         If String.Compare(.OptionTypeId, criteriosPrevios.OptionTypeId, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.IdTipoOpcion, PROCNASA.Funciones.sqlEscape(.OptionTypeId)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.IdTipoOpcion, LORVAVEX.EVRERA.Funciones.sqlEscape(.OptionTypeId)))
                         End If
                         ' MinetraOptionType is turned into text with CStr and escaped, then goes
                         ' through the FIELDLIKE template like the text fields.
                         If .MinetraOptionType = criteriosPrevios.MinetraOptionType Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.TipoOpcion, PROCNASA.Funciones.sqlEscape(CStr(.MinetraOptionType))))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.TipoOpcion, LORVAVEX.EVRERA.Funciones.sqlEscape(CStr(.MinetraOptionType))))
                         End If
                         ' IdConfiguracion follows the same path: CStr, then sqlEscape, then the
                         ' FIELDLIKE template.
                         If .IdConfiguracion = criteriosPrevios.IdConfiguracion Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Id_Configuraciones, PROCNASA.Funciones.sqlEscape(CStr(.IdConfiguracion))))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Id_Configuraciones, LORVAVEX.EVRERA.Funciones.sqlEscape(CStr(.IdConfiguracion))))
                         End If
                         If String.Compare(.GroupKey, criteriosPrevios.GroupKey, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Clase_Estructura, PROCNASA.Funciones.sqlEscape(.GroupKey)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Clase_Estructura, LORVAVEX.EVRERA.Funciones.sqlEscape(.GroupKey)))
                         End If
                         If String.Compare(.Code, criteriosPrevios.Code, True) = 0 Then
                         Else
                             If sSql.ToString.Trim <> String.Empty Then sSql.Append(" AND ")
-                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Codigo, PROCNASA.Funciones.sqlEscape(.Code)))
+                            sSql.Append(String.Format(FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE, enumeradores.Minetra_FieldNames.Codigo, LORVAVEX.EVRERA.Funciones.sqlEscape(.Code)))
                         End If
                     End With
                     If sSql.ToString.Trim <> String.Empty Then
@@ -365,7 +365,7 @@ Public Class CLS_Button
                     sSql.Append(String.Format(Constants.Clausula_OrderBy, enumeradores.CamposGenerales.Id))
                     ' The filter text and the Orden column name are formatted into
                     ' FIND_ENTITYOBJECT_BY_CLAUSE after the table name.
-                    Dim HeaderDT As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(FIND_ENTITYOBJECT_BY_CLAUSE, HeaderTable, sSql.ToString, enumeradores.CamposGenerales.Orden), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                    Dim HeaderDT As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(FIND_ENTITYOBJECT_BY_CLAUSE, HeaderTable, sSql.ToString, enumeradores.CamposGenerales.Orden), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     If HeaderDT IsNot Nothing Then
                         If HeaderDT.Rows.Count > 0 Then
                             Dim lstLibros As New System.Collections.Generic.List(Of CLS_ButtonInfo)
@@ -402,7 +402,7 @@ Public Class CLS_Button
             Dim HeaderTable As String = GetHeaderTableName(BookName)
             If Not String.IsNullOrWhiteSpace(HeaderTable) Then
                 ' Nothing as the code becomes "" before escaping, so the lookup still runs.
-                Dim HeaderDT As Object = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format(FIND_ID_BY_CLAUSE, HeaderTable, PROCNASA.Funciones.sqlEscape(If(Code, String.Empty))), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Dim HeaderDT As Object = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format(FIND_ID_BY_CLAUSE, HeaderTable, LORVAVEX.EVRERA.Funciones.sqlEscape(If(Code, String.Empty))), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 If HeaderDT IsNot Nothing Then
                     If Not IsDBNull(HeaderDT) Then
                         ' The scalar is converted implicitly to Integer. A value that cannot
@@ -431,11 +431,11 @@ Public Class CLS_Button
             ' The format arguments are, in order: table, IdConfiguracion, escaped section name, Id
             ' and escaped prompt. Nothing for the text values becomes "". The table name is not
             ' checked here, unlike in the other lookups.
-            sSql.AppendFormat(FIND_ID_IN_PROGRAM_AND_SECTION_GROUPED, HeaderTable, ProcessInfo.IdConfiguracion, PROCNASA.Funciones.sqlEscape(If(ProcessInfo.ProgramSectionName, String.Empty)), ProcessInfo.Id, PROCNASA.Funciones.sqlEscape(If(ProcessInfo.Prompt, String.Empty)))
+            sSql.AppendFormat(FIND_ID_IN_PROGRAM_AND_SECTION_GROUPED, HeaderTable, ProcessInfo.IdConfiguracion, LORVAVEX.EVRERA.Funciones.sqlEscape(If(ProcessInfo.ProgramSectionName, String.Empty)), ProcessInfo.Id, LORVAVEX.EVRERA.Funciones.sqlEscape(If(ProcessInfo.Prompt, String.Empty)))
             ' The scalar is passed through CDec and then Convert.ToInt32. A Nothing result becomes
             ' 0, while a DBNull result fails CDec and ends in the catch. Convert.ToInt32 rounds a
             ' decimal to the nearest even integer: 12.5 gives 12 and 13.5 gives 14.
-            Result = System.Convert.ToInt32(CDec(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(sSql.ToString, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)))
+            Result = System.Convert.ToInt32(CDec(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(sSql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)))
             Return Result
         Catch ex As Exception
             Dim ErrorMensaje As String = String.Format("ERROR: ""{0}"".", ex.Message)

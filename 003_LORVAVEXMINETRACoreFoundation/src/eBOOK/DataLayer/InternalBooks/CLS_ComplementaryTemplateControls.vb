@@ -18,7 +18,7 @@ Public Class CLS_ComplementaryTemplateControls
         ' ConnectionString is taken from the global configuration only when both the configuration
         ' and its system connection string are present; otherwise it stays Nothing until set by
         ' the caller.
-        If PROCNASA.GLOBAL.CONFIG Is Nothing = False AndAlso String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) = False Then ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+        If LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing = False AndAlso String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) = False Then ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
     End Sub
 
     Public Function GetEntityObject(ByVal Id As Integer) As EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo
@@ -114,8 +114,8 @@ Public Class CLS_ComplementaryTemplateControls
                     Dim USR As String = String.Empty
                     ' USR stays empty unless a current user with a non-blank login exists; in that
                     ' case the user's initials are stored.
-                    If PROCNASA.GLOBAL.gUsuario Is Nothing = False Then
-                        If PROCNASA.GLOBAL.gUsuario.Login.Trim <> String.Empty Then USR = PROCNASA.GLOBAL.gUsuario.Iniciales
+                    If LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing = False Then
+                        If LORVAVEX.EVRERA.GLOBAL.gUsuario.Login.Trim <> String.Empty Then USR = LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales
                     End If
                     ' Both table names must be non-blank before any SQL is built.
                     If TableName.Trim = String.Empty OrElse DetailTableName.Trim = String.Empty Then
@@ -175,8 +175,8 @@ Public Class CLS_ComplementaryTemplateControls
                     Dim TableName As String = TableInfo.Rows(0).Item("nombre_unicad").ToString.Trim
                     Dim DetailTableName As String = TableInfo.Rows(0).Item("Nombre_fisico").ToString.Trim
                     Dim USR As String = String.Empty
-                    If PROCNASA.GLOBAL.gUsuario Is Nothing = False Then
-                        If PROCNASA.GLOBAL.gUsuario.Login.Trim <> String.Empty Then USR = PROCNASA.GLOBAL.gUsuario.Iniciales
+                    If LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing = False Then
+                        If LORVAVEX.EVRERA.GLOBAL.gUsuario.Login.Trim <> String.Empty Then USR = LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales
                     End If
                     If TableName.Trim = String.Empty OrElse DetailTableName.Trim = String.Empty Then
                         Console.WriteLine("No se puede obtener el nombre físico del libro (" & BookName & ")")

@@ -18,8 +18,8 @@ Public Class CLS_ContactDirectoryConfigDAL
     Public Sub New()
         ' If the global configuration is missing or has an empty connection string,
         ' ConnectionString stays Nothing and must be set before any query.
-        If PROCNASA.GLOBAL.CONFIG IsNot Nothing AndAlso Not String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
-            Me.ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+        If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing AndAlso Not String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
+            Me.ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
         End If
     End Sub
 
@@ -117,7 +117,7 @@ Public Class CLS_ContactDirectoryConfigDAL
         Dim Tabla = MaestraDAL.GetHeaderTableName(CLS_ContactDirectoryConfigDAL.BookName)
         ' When the table name cannot be resolved, nothing is deleted and 0 is returned.
         If Not String.IsNullOrEmpty(Tabla) Then
-            Result = SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1} = {2}", Tabla, "Id", ConfigurationID), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            Result = SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1} = {2}", Tabla, "Id", ConfigurationID), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
         End If
         Return Result
     End Function

@@ -90,10 +90,10 @@ Public Class CLS_DatabaseConnection
 
                     Dim sb As New System.Text.StringBuilder
                     sb.AppendLine(String.Format("Select * from {0}", HeaderTable))
-                    sb.AppendLine(String.Format("where {0}='{1}'", "ProgramName", PROCNASA.Funciones.sqlEscape(ProgramName)))
+                    sb.AppendLine(String.Format("where {0}='{1}'", "ProgramName", LORVAVEX.EVRERA.Funciones.sqlEscape(ProgramName)))
                     ' Ordering by Id and taking the first row means that, when the same program
                     ' and section appear more than once, the entry with the lowest Id wins.
-                    sb.AppendLine(String.Format("and {0}='{1}' order by {2}", "ProgramSectionName", PROCNASA.Funciones.sqlEscape(SectionName), "Id"))
+                    sb.AppendLine(String.Format("and {0}='{1}' order by {2}", "ProgramSectionName", LORVAVEX.EVRERA.Funciones.sqlEscape(SectionName), "Id"))
 
                     dt = MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(sb.ToString(), MasterConnString)
 
@@ -226,7 +226,7 @@ Public Class CLS_DatabaseConnection
                     ' se selecciona el driver a usar
                     Select Case .DatabaseType
                         Case MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DatabaseConnectionInfo.eDatabaseType.MySQL
-                            result = PROCNASA.DataAccess.SqlHelper.BuildSQLConnectionString(.Server, .UserName, .Password, .Database)
+                            result = LORVAVEX.EVRERA.DataAccess.SqlHelper.BuildSQLConnectionString(.Server, .UserName, .Password, .Database)
                     End Select
                 End With
             Else
@@ -269,35 +269,35 @@ Public Class CLS_DatabaseConnection
                     With ConnString
                         If .Database.Trim.ToUpper() <> EOCrit.Database.Trim.ToUpper() Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "Database", PROCNASA.Funciones.sqlEscape(.Database)))
+                            Criteria.Append(String.Format("{0} = '{1}'", "Database", LORVAVEX.EVRERA.Funciones.sqlEscape(.Database)))
                         End If
                         If .DatabaseType <> EOCrit.DatabaseType Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "DatabaseType", PROCNASA.Funciones.sqlEscape(CStr(.DatabaseType))))
+                            Criteria.Append(String.Format("{0} = '{1}'", "DatabaseType", LORVAVEX.EVRERA.Funciones.sqlEscape(CStr(.DatabaseType))))
                         End If
                         If .Id <> EOCrit.Id Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "Id", PROCNASA.Funciones.sqlEscape(CStr(.Id))))
+                            Criteria.Append(String.Format("{0} = '{1}'", "Id", LORVAVEX.EVRERA.Funciones.sqlEscape(CStr(.Id))))
                         End If
                         If .Password.Trim.ToUpper() <> EOCrit.Password.Trim.ToUpper() Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "Password", PROCNASA.Funciones.sqlEscape(.Password)))
+                            Criteria.Append(String.Format("{0} = '{1}'", "Password", LORVAVEX.EVRERA.Funciones.sqlEscape(.Password)))
                         End If
                         If .ProgramName.Trim.ToUpper() <> EOCrit.ProgramName.Trim.ToUpper() Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "ProgramName", PROCNASA.Funciones.sqlEscape(.ProgramName)))
+                            Criteria.Append(String.Format("{0} = '{1}'", "ProgramName", LORVAVEX.EVRERA.Funciones.sqlEscape(.ProgramName)))
                         End If
                         If .ProgramSectionName.Trim.ToUpper() <> EOCrit.ProgramSectionName.Trim.ToUpper() Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "ProgramSectionName", PROCNASA.Funciones.sqlEscape(.ProgramSectionName)))
+                            Criteria.Append(String.Format("{0} = '{1}'", "ProgramSectionName", LORVAVEX.EVRERA.Funciones.sqlEscape(.ProgramSectionName)))
                         End If
                         If .Server.Trim.ToUpper() <> EOCrit.Server.Trim.ToUpper() Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "Server", PROCNASA.Funciones.sqlEscape(.Server)))
+                            Criteria.Append(String.Format("{0} = '{1}'", "Server", LORVAVEX.EVRERA.Funciones.sqlEscape(.Server)))
                         End If
                         If .UserName.Trim.ToUpper() <> EOCrit.UserName.Trim.ToUpper() Then
                             If Criteria.ToString.Trim <> String.Empty Then Criteria.Append(" AND ")
-                            Criteria.Append(String.Format("{0} = '{1}'", "UserName", PROCNASA.Funciones.sqlEscape(.UserName)))
+                            Criteria.Append(String.Format("{0} = '{1}'", "UserName", LORVAVEX.EVRERA.Funciones.sqlEscape(.UserName)))
                         End If
                     End With
 

@@ -21,10 +21,10 @@ Namespace eBOOK.DataLayer.InternalBooks
 
         Public Sub New()
             ' Si existe una configuración global, se utiliza como predeterminada
-            If PROCNASA.GLOBAL.CONFIG IsNot Nothing AndAlso Not String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.SystemConnectionString) Then
+            If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing AndAlso Not String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) Then
                 ' If there is no global configuration, ConnectionString stays Nothing until the
                 ' caller sets it.
-                ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
+                ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
             End If
         End Sub
         ''' <summary>

@@ -22,9 +22,9 @@ Public Class CLS_PolicyFieldConfigDAL
     Sub New()
         ' If the global config is missing or its string is empty, ConnectionString stays unset,
         ' and every query in this class then runs without a connection.
-        If PROCNASA.[GLOBAL].CONFIG IsNot Nothing Then
-            If Not String.IsNullOrEmpty(PROCNASA.[GLOBAL].CONFIG.SystemConnectionString) Then
-                Me.ConnectionString = PROCNASA.[GLOBAL].CONFIG.SystemConnectionString
+        If LORVAVEX.EVRERA.[GLOBAL].CONFIG IsNot Nothing Then
+            If Not String.IsNullOrEmpty(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString) Then
+                Me.ConnectionString = LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString
             End If
         End If
     End Sub

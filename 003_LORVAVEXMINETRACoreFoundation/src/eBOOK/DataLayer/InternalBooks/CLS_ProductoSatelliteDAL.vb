@@ -11,10 +11,10 @@ Public Class CLS_ProductoSatelliteDAL
 
     Sub New()
         Me.m_Table = String.Empty
-        If PROCNASA.GLOBAL.CONFIG Is Nothing = False Then
-            If String.IsNullOrEmpty(PROCNASA.GLOBAL.CONFIG.DbSystem) = False Then
-                Me.m_ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
-                Dim cls As New PROCNASA.DATALAYER.CLS_MAESTRA
+        If LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing = False Then
+            If String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.DbSystem) = False Then
+                Me.m_ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+                Dim cls As New LORVAVEX.EVRERA.DATALAYER.CLS_MAESTRA
                 Me.m_Table = cls.GetHeaderTableName(BookName)
             End If
         End If
@@ -196,7 +196,7 @@ Public Class CLS_ProductoSatelliteDAL
     End Function
     Public Function GetEntityObjectRow(ByVal Id As Integer) As DataRow
         Try
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModCommon.QUERY_SELECTROW, m_Table, Id), PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModCommon.QUERY_SELECTROW, m_Table, Id), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
                     Dim BookInfo As DataRow = dt.Rows(0)
@@ -215,8 +215,8 @@ Public Class CLS_ProductoSatelliteDAL
             sql.AppendFormat(ModCommon.CMD_SELECT_ROW_TABLE, BookName)
             sql.AppendFormat(ModCommon.CMD_WHERE_VALUE, FN_PRODUCTOS.NOMBRE, Name)
             sql.AppendFormat(ModCommon.CMD_WHERE_PROJECT_ID_VALUE, ProjectId)
-            sql.AppendFormat(ModCommon.CMD_WHERE_LICENSE_VALUE, PROCNASA.GLOBAL.CONFIG.LicenseSerial)
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(sql.ToString(), PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            sql.AppendFormat(ModCommon.CMD_WHERE_LICENSE_VALUE, LORVAVEX.EVRERA.GLOBAL.CONFIG.LicenseSerial)
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable(sql.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
                     Dim BookInfo As CLS_ProductoSatelliteInfo = GetEntityObject(dt.Rows(0))
@@ -234,8 +234,8 @@ Public Class CLS_ProductoSatelliteDAL
                                       ByVal License As String) As Integer
         Try
             Dim sql As New StringBuilder
-            sql.AppendFormat(ModCommon.CMD_SELECT_MAXIMO_ID, BookName, License, PROCNASA.GLOBAL.CONFIG.ProjectCode)
-            Dim id = SqlHelper.ExecuteScalar(sql.ToString, PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            sql.AppendFormat(ModCommon.CMD_SELECT_MAXIMO_ID, BookName, License, LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode)
+            Dim id = SqlHelper.ExecuteScalar(sql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             Dim NewId
             If IsDBNull(id) Then
                 NewId = 1
@@ -279,7 +279,7 @@ Public Class CLS_ProductoSatelliteDAL
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, License)
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_LAST, SateliteInfo.License)
             sql.Append(")"c)
-            SqlHelper.ExecuteScalar(sql.ToString(), PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            SqlHelper.ExecuteScalar(sql.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             Return NewId
         Catch ex As Exception
             Throw New Exception(String.Format(My.Resources.ERR_PRODUCTO_DAL_SAVE, ex.Message))
@@ -305,7 +305,7 @@ Public Class CLS_ProductoSatelliteDAL
             sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION_EQUAL, FN_PRODUCTOS.LICENCIA, SateliteInfo.License)
             sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION_EQUAL_AND, SateliteInfo.Id, License, ProjectId)
 
-            Dim n As Integer = CInt(SqlHelper.ExecuteScalar(sql.ToString(), PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
+            Dim n As Integer = CInt(SqlHelper.ExecuteScalar(sql.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
             Return n
         Catch ex As Exception
             Throw New Exception(String.Format(My.Resources.ERR_LICENSETYPE_DAL_INSERT, ex.Message))
@@ -316,7 +316,7 @@ Public Class CLS_ProductoSatelliteDAL
         Try
             Dim sql As New StringBuilder
             sql.AppendFormat(ModCommon.CMD_DELETE_FROM_TABLE_WHERE, BookName, Id)
-            Dim n As Integer = CInt(SqlHelper.ExecuteScalar(sql.ToString, PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
+            Dim n As Integer = CInt(SqlHelper.ExecuteScalar(sql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
             Return n
         Catch ex As Exception
             Throw New Exception(String.Format(My.Resources.ERR_LICENSETYPE_DAL_DELETE, ex.Message))
@@ -325,7 +325,7 @@ Public Class CLS_ProductoSatelliteDAL
 
     Public Function GetProductosTable() As DataTable
         Try
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModCommon.QUERY_SELECTTABLE, BookName), PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModCommon.QUERY_SELECTTABLE, BookName), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
                     Return dt
@@ -346,14 +346,14 @@ Public Class CLS_ProductoSatelliteDAL
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Date.Now.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, CDate(Status.FechaInicio).ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, CDate(Date.Now).ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, If(Not PROCNASA.GLOBAL.gUsuario Is Nothing, PROCNASA.GLOBAL.gUsuario.Iniciales, String.Empty))
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, If(Not LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing, LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, String.Empty))
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.TipoObjeto)
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.Column)
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.Campo)
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.ValorAnterior)
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUES_CLOSE, Status.Valor)
             sql.Append(ModCommon.CMD_INSERT_INTO_CLOSE)
-            Dim k As Integer = SqlHelper.ExecuteNonQuery(sql.ToString, PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            Dim k As Integer = SqlHelper.ExecuteNonQuery(sql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             Return k
         Catch ex As Exception
             Throw New Exception(String.Format(ModMensajesExceptions.ENTERR_INSERTANDO_REGISTROS_BITACORA, ex.Message))

@@ -28,9 +28,9 @@ Namespace eBOOK.DataLayer.InternalBooks
 #Region " Public Methods "
 
 		Public Sub New()
-			If Procnasa.GLOBAL.CONFIG Is Nothing = False _
-			  AndAlso String.IsNullOrEmpty(Procnasa.GLOBAL.CONFIG.SystemConnectionString) = False Then
-				Me.ConnectionString = Procnasa.GLOBAL.CONFIG.SystemConnectionString
+			If LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing = False _
+			  AndAlso String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString) = False Then
+				Me.ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
 			End If
 		End Sub
 
@@ -326,14 +326,14 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_TIPO_ACTIVIDAD", PROCNASA.Funciones.sqlEscape(.ActivityTypeName)))
+								Filter.Append(String.Format("{0}={1}", "AGE_TIPO_ACTIVIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.ActivityTypeName)))
 							End If
 
 							If .AssignedUser.Trim.ToUpper <> ExistingEntity.AssignedUser.Trim.ToUpper Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_USR_ASIGNADO", PROCNASA.Funciones.sqlEscape(.AssignedUser)))
+								Filter.Append(String.Format("{0}={1}", "AGE_USR_ASIGNADO", LORVAVEX.EVRERA.Funciones.sqlEscape(.AssignedUser)))
 							End If
 
 							If .CancelationDate <> ExistingEntity.CancelationDate Then
@@ -347,7 +347,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_COMENTARIO", PROCNASA.Funciones.sqlEscape(.Comment)))
+								Filter.Append(String.Format("{0}={1}", "AGE_COMENTARIO", LORVAVEX.EVRERA.Funciones.sqlEscape(.Comment)))
 							End If
 
 							If .EndDate <> ExistingEntity.EndDate Then
@@ -368,7 +368,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_AY1", PROCNASA.Funciones.sqlEscape(.Help1)))
+								Filter.Append(String.Format("{0}={1}", "AGE_AY1", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help1)))
 							End If
 
 							If .HelpId1 <> ExistingEntity.HelpId1 Then
@@ -382,7 +382,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_AY2", PROCNASA.Funciones.sqlEscape(.Help2)))
+								Filter.Append(String.Format("{0}={1}", "AGE_AY2", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help2)))
 							End If
 
 							If .HelpId2 <> ExistingEntity.HelpId2 Then
@@ -396,7 +396,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_AY3", PROCNASA.Funciones.sqlEscape(.Help3)))
+								Filter.Append(String.Format("{0}={1}", "AGE_AY3", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help3)))
 							End If
 
 							If .HelpId3 <> ExistingEntity.HelpId3 Then
@@ -410,7 +410,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_ALTA_PRIORIDAD", PROCNASA.Funciones.sqlEscape(.HighPriority)))
+								Filter.Append(String.Format("{0}={1}", "AGE_ALTA_PRIORIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.HighPriority)))
 							End If
 
 							If .Id <> ExistingEntity.Id Then
@@ -473,21 +473,21 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_SUBTIPO_ACTIVIDAD", PROCNASA.Funciones.sqlEscape(.SubActivityTypeName)))
+								Filter.Append(String.Format("{0}={1}", "AGE_SUBTIPO_ACTIVIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.SubActivityTypeName)))
 							End If
 
 							If .Supervisor.Trim.ToUpper <> ExistingEntity.Supervisor.Trim.ToUpper Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_USR_Supervisor", PROCNASA.Funciones.sqlEscape(.Supervisor)))
+								Filter.Append(String.Format("{0}={1}", "AGE_USR_Supervisor", LORVAVEX.EVRERA.Funciones.sqlEscape(.Supervisor)))
 							End If
 
 							If String.Compare(.ScheduleConfigCode, ExistingEntity.ScheduleConfigCode, True) <> 0 Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGC_PK_Clave", PROCNASA.Funciones.sqlEscape(.ScheduleConfigCode)))
+								Filter.Append(String.Format("{0}={1}", "AGC_PK_Clave", LORVAVEX.EVRERA.Funciones.sqlEscape(.ScheduleConfigCode)))
 							End If
 						End With
 
@@ -586,7 +586,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 				   Format(ReferenceDate, "dd/MM/yyyy"), "AGC_PK_Clave", EscapeSqlText(ScheduleCode))
 			End If
 
-			Dim CurrentRecordCount As Object = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Query, Me.ConnectionString)
+			Dim CurrentRecordCount As Object = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(Query, Me.ConnectionString)
 			Dim ResultedValue As Integer
 			If CurrentRecordCount Is Nothing = False Then
 				ResultedValue = CType(CurrentRecordCount, Integer)
@@ -806,7 +806,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 					Query &= String.Format("WHERE AGC_PK_Clave='{0}'", EscapeSqlText(ScheduleConfig.Code), UserLogin)
 
 				Next
-				oReturn = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(Query, Me.ConnectionString)
+				oReturn = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(Query, Me.ConnectionString)
 			Catch ex As Exception
 				Throw New Exception(String.Format("GetAppointments: {0}", ex.Message))
 			End Try

@@ -24,12 +24,12 @@ Namespace eBook.DataLayer.InternalBooks
             Dim dt As DataTable = Nothing, HeaderTable As String
             Try
                 ' Get table definitions
-                HeaderTable = GetHeaderTableName(PROCNASA.NombresLibros.iTriggersSQL)
+                HeaderTable = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
 
                 ' Check table name
                 If (Not (String.IsNullOrEmpty(HeaderTable))) Then
                     ' Populate the table
-                    dt = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.SelWithAllData_Simple, HeaderTable), PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                    dt = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.SelWithAllData_Simple, HeaderTable), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                 End If
             Catch ex As Exception
                 Throw New Exception(ex.Message)
@@ -55,15 +55,15 @@ Namespace eBook.DataLayer.InternalBooks
 
                     ' Populate the Integer Keys, Strings, and other fields (except fkeys and objects)
                     With CLS_TriggersSQL_Info
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.Id)) Then .Id = Row(PROCNASA.NombresColumnas.Id)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.Name)) Then .Name = Row(PROCNASA.NombresColumnas.Name)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.Description)) Then .Description = Row(PROCNASA.NombresColumnas.Description)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.Code)) Then .Code = Row(PROCNASA.NombresColumnas.Code)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.TriggerScript)) Then .TriggerScript = Row(PROCNASA.NombresColumnas.TriggerScript)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.BookNameTrigger)) Then .BookNameTrigger = Row(PROCNASA.NombresColumnas.BookNameTrigger)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.IsTriggerInserted)) Then .IsTriggerInserted = Row(PROCNASA.NombresColumnas.IsTriggerInserted)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.IsTriggerUpdated)) Then .IsTriggerUpdated = Row(PROCNASA.NombresColumnas.IsTriggerUpdated)
-                        If Not IsDBNull(Row(PROCNASA.NombresColumnas.IsTriggerDeleted)) Then .IsTriggerDeleted = Row(PROCNASA.NombresColumnas.IsTriggerDeleted)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Id)) Then .Id = Row(LORVAVEX.EVRERA.NombresColumnas.Id)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Name)) Then .Name = Row(LORVAVEX.EVRERA.NombresColumnas.Name)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Description)) Then .Description = Row(LORVAVEX.EVRERA.NombresColumnas.Description)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Code)) Then .Code = Row(LORVAVEX.EVRERA.NombresColumnas.Code)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.TriggerScript)) Then .TriggerScript = Row(LORVAVEX.EVRERA.NombresColumnas.TriggerScript)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger)) Then .BookNameTrigger = Row(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted)) Then .IsTriggerInserted = Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated)) Then .IsTriggerUpdated = Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated)
+                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted)) Then .IsTriggerDeleted = Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted)
                     End With
 
 
@@ -71,7 +71,7 @@ Namespace eBook.DataLayer.InternalBooks
                 End If
 
             Catch ex As Exception
-                Dim msg As String = String.Format(PROCNASA.Errors.GenericErrorEntityInfo, ex.Message)
+                Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
                 Console.WriteLine(msg)
                 Throw New Exception(msg)
             End Try
@@ -89,14 +89,14 @@ Namespace eBook.DataLayer.InternalBooks
 
                 Dim DTable As DataTable
 
-                HeaderTable = GetHeaderTableName(PROCNASA.NombresLibros.iTriggersSQL)
+                HeaderTable = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
                 If (Not (String.IsNullOrEmpty(Code))) Then
 
 
                     ' Check table name
                     If (Not (String.IsNullOrEmpty(HeaderTable))) Then
                         ' Execute Command
-                        DTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.SelWithWhereFromColumn, HeaderTable, PROCNASA.NombresColumnas.Code, Code.Replace("'", "''")), PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                        DTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.SelWithWhereFromColumn, HeaderTable, LORVAVEX.EVRERA.NombresColumnas.Code, Code.Replace("'", "''")), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                         ' Iterate
                         If (Not (DTable Is Nothing)) Then
@@ -106,12 +106,12 @@ Namespace eBook.DataLayer.InternalBooks
                             End If
                         End If
                     Else
-                        Throw New Exception(String.Format(PROCNASA.Errors.BookAccessErrorTableNotFound, HeaderTable))
+                        Throw New Exception(String.Format(LORVAVEX.EVRERA.Errors.BookAccessErrorTableNotFound, HeaderTable))
                     End If
                 End If
 
             Catch ex As Exception
-                Dim msg As String = String.Format(PROCNASA.Errors.GenericErrorEntityInfo, ex.Message)
+                Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
                 Console.WriteLine(msg)
                 Throw New Exception(msg)
             End Try
@@ -132,14 +132,14 @@ Namespace eBook.DataLayer.InternalBooks
 
                 Dim DTable As DataTable
 
-                HeaderTable = GetHeaderTableName(PROCNASA.NombresLibros.iTriggersSQL)
+                HeaderTable = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
                 If (Id > 0) Then
 
 
                     ' Check table name
                     If (Not (String.IsNullOrEmpty(HeaderTable))) Then
                         ' Execute Command
-                        DTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Sel_With_Id, HeaderTable, Id), PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                        DTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Sel_With_Id, HeaderTable, Id), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                         ' Iterate
                         If (Not (DTable Is Nothing)) Then
@@ -149,12 +149,12 @@ Namespace eBook.DataLayer.InternalBooks
                             End If
                         End If
                     Else
-                        Throw New Exception(String.Format(PROCNASA.Errors.BookAccessErrorTableNotFound, HeaderTable))
+                        Throw New Exception(String.Format(LORVAVEX.EVRERA.Errors.BookAccessErrorTableNotFound, HeaderTable))
                     End If
                 End If
 
             Catch ex As Exception
-                Dim msg As String = String.Format(PROCNASA.Errors.GenericErrorEntityInfo, ex.Message)
+                Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
                 Console.WriteLine(msg)
                 Throw New Exception(msg)
             End Try
@@ -169,8 +169,8 @@ Namespace eBook.DataLayer.InternalBooks
         Public Shared Function GetSimpleHelpTable_TriggersBDDSQL() As DataTable
             Dim dt As DataTable = Nothing
             Try
-                If Not String.IsNullOrEmpty(GetHeaderTableName(PROCNASA.NombresLibros.iTriggersSQL)) Then
-                    dt = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.All_Simple, PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                If Not String.IsNullOrEmpty(GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)) Then
+                    dt = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.All_Simple, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                 End If
             Catch ex As Exception
                 Throw New Exception(ex.Message)
@@ -192,21 +192,21 @@ Namespace eBook.DataLayer.InternalBooks
 
                 With TriggersSQLInfo
 
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
-                    fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
+                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
 
                 End With
-                Id = InsertinBook(PROCNASA.NombresLibros.iTriggersSQL, fValues, Nothing)
+                Id = InsertinBook(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL, fValues, Nothing)
 
 
             Catch ex As Exception
-                Dim msg As String = String.Format(PROCNASA.Errors.GenericErrorEntityInfo, ex.Message)
+                Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
                 Console.WriteLine(msg)
                 Throw New Exception(msg)
             End Try
@@ -226,23 +226,23 @@ Namespace eBook.DataLayer.InternalBooks
 
                     With TriggersSQLInfo
 
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
-                        fValues.Add(New CLS_FieldValues(PROCNASA.NombresColumnas.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
+                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
 
                     End With
-                    res = UpdateinBook(PROCNASA.NombresLibros.iTriggersSQL, fValues, Nothing, TriggersSQLInfo.Id)
+                    res = UpdateinBook(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL, fValues, Nothing, TriggersSQLInfo.Id)
 
                 End If
 
 
             Catch ex As Exception
-                Dim msg As String = String.Format(PROCNASA.Errors.GenericErrorEntityInfo, ex.Message)
+                Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
                 Console.WriteLine(msg)
                 Throw New Exception(msg)
             End Try
@@ -259,18 +259,18 @@ Namespace eBook.DataLayer.InternalBooks
             Dim res As Integer
             Try
                 ' Get table definitions
-                Dim HeaderTable As String = GetHeaderTableName(PROCNASA.NombresLibros.iTriggersSQL)
+                Dim HeaderTable As String = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
 
                 ' Check table name
                 If (Not (String.IsNullOrEmpty(HeaderTable))) Then
                     ' Delete the record
-                    res = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Delete_With_Id, HeaderTable, Id), PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                    res = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Delete_With_Id, HeaderTable, Id), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                 Else
-                    Throw New Exception(String.Format(PROCNASA.Errors.BookAccessErrorTableNotFound, PROCNASA.NombresLibros.iTriggersSQL))
+                    Throw New Exception(String.Format(LORVAVEX.EVRERA.Errors.BookAccessErrorTableNotFound, LORVAVEX.EVRERA.NombresLibros.iTriggersSQL))
                 End If
             Catch ex As Exception
-                Dim msg As String = String.Format(PROCNASA.Errors.GenericErrorEntityInfo, ex.Message)
+                Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
                 Console.WriteLine(msg)
                 Throw New Exception(msg)
             End Try
@@ -291,57 +291,57 @@ Namespace eBook.DataLayer.InternalBooks
                 Dim sql As StringBuilder ' SQL Sentence to execute.
                 Dim verb As String = String.Empty ' String to fix the CREATE or ALTER word
 
-                Dim BD_Triggers() As DataRow = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Sel_TriggersBDD, PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK).Select(PROCNASA.NombresColumnas.TriggerName + " = '" + TriggersSQLInfo.Name + "' AND " + PROCNASA.NombresColumnas.BookNameTrigger + " = '" + HeaderTable + "'")
+                Dim BD_Triggers() As DataRow = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Sel_TriggersBDD, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK).Select(LORVAVEX.EVRERA.NombresColumnas.TriggerName + " = '" + TriggersSQLInfo.Name + "' AND " + LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger + " = '" + HeaderTable + "'")
                 If (BD_Triggers Is Nothing) Then
-                    verb = String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.CreateTriggerSpe, TriggersSQLInfo.Name.Trim.ToUpper)
+                    verb = String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.CreateTriggerSpe, TriggersSQLInfo.Name.Trim.ToUpper)
                 Else
                     If (BD_Triggers.Length > 0) Then
-                        verb = String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.AlterTrigger, TriggersSQLInfo.Name.Trim.ToUpper)
+                        verb = String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.AlterTrigger, TriggersSQLInfo.Name.Trim.ToUpper)
                     Else
-                        verb = String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.CreateTriggerSpe, TriggersSQLInfo.Name.Trim.ToUpper)
+                        verb = String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.CreateTriggerSpe, TriggersSQLInfo.Name.Trim.ToUpper)
                     End If
 
                 End If
 
 
-                sql = New StringBuilder(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.PrintStartingMsg)
+                sql = New StringBuilder(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.PrintStartingMsg)
                 sql.AppendLine()
 
-                sql.AppendLine(String.Format(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Print_Date, Now))
-                sql.AppendLine(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Go)
-                sql.AppendLine(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.AutoInc)
+                sql.AppendLine(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Print_Date, Now))
+                sql.AppendLine(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Go)
+                sql.AppendLine(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.AutoInc)
                 sql.AppendLine(verb)
-                sql.AppendLine("ON " + HeaderTable + PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.filterIUD)
+                sql.AppendLine("ON " + HeaderTable + LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.filterIUD)
                 Dim typeOfTrigger As String = String.Empty
                 Dim flagIsAnother As Boolean = False
                 If (TriggersSQLInfo.IsTriggerInserted = 1) Then
-                    typeOfTrigger += PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Insert
+                    typeOfTrigger += LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Insert
                     flagIsAnother = True
                 End If
                 If (TriggersSQLInfo.IsTriggerUpdated = 1) Then
                     If flagIsAnother Then
-                        typeOfTrigger += PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Comma
+                        typeOfTrigger += LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Comma
                     End If
-                    typeOfTrigger += PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.UPDATE
+                    typeOfTrigger += LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.UPDATE
                     flagIsAnother = True
                 End If
                 If (TriggersSQLInfo.IsTriggerDeleted = 1) Then
                     If flagIsAnother Then
-                        typeOfTrigger += PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Comma
+                        typeOfTrigger += LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Comma
                     End If
-                    typeOfTrigger += PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Delete
+                    typeOfTrigger += LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Delete
                     flagIsAnother = True
                 End If
-                sql.AppendLine(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.InternalIUD + typeOfTrigger)
+                sql.AppendLine(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.InternalIUD + typeOfTrigger)
 
-                sql.AppendLine(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.AS_)
-                sql.AppendLine(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Begin)
+                sql.AppendLine(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.AS_)
+                sql.AppendLine(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Begin)
                 sql.Append(TriggersSQLInfo.TriggerScript)
                 sql.AppendLine()
-                sql.AppendLine(PROCNASA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.End)
+                sql.AppendLine(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.End)
 
                 ' Define the updated record
-                Using cnx As New SqlConnection(PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                Using cnx As New SqlConnection(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                     cnx.Open()
                     Dim trans As SqlTransaction = cnx.BeginTransaction(IsolationLevel.ReadCommitted)
 
@@ -366,7 +366,7 @@ Namespace eBook.DataLayer.InternalBooks
                 End Using
 
             Catch ex As Exception
-                Dim msg As String = String.Format(PROCNASA.Errors.GenericErrorEntityInfo, ex.Message)
+                Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
                 Console.WriteLine(msg)
                 Throw New Exception(msg)
             End Try
@@ -379,7 +379,7 @@ Namespace eBook.DataLayer.InternalBooks
 
         Public Shared Function UpdateFieldTriggerScript() As Integer
             Try
-                Dim Result As Integer = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(PROCNASA.DataAccess.SqlSentences.Sp_Alt_iTriggersSQL.UpdateFieldScriptBefore, PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                Dim Result As Integer = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Alt_iTriggersSQL.UpdateFieldScriptBefore, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                 Return Result
             Catch ex As Exception
                 Dim ErrorResult As Integer = 0

@@ -34,10 +34,10 @@ Namespace eBOOK.DataLayer.InternalBooks
             ' If there is no global config, or its system connection string is null or empty,
             ' ConnectionString stays Nothing. The caller must then set the property before calling
             ' any method.
-            If PROCNASA.[GLOBAL].CONFIG IsNot Nothing Then
-                If Not String.IsNullOrEmpty(PROCNASA.[GLOBAL].CONFIG.SystemConnectionString) Then
+            If LORVAVEX.EVRERA.[GLOBAL].CONFIG IsNot Nothing Then
+                If Not String.IsNullOrEmpty(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString) Then
                     'if .config has default connection at System level, assign it!
-                    ConnectionString = PROCNASA.[GLOBAL].CONFIG.SystemConnectionString
+                    ConnectionString = LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString
                 End If
             End If
         End Sub
@@ -64,7 +64,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     ' Id is an Integer, so the formatted text holds only digits and an optional
                     ' minus sign. Only the first row is mapped. When no row matches, the method
                     ' returns Nothing rather than throwing, so callers must check the result.
-                    Dim oDataTable As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * from {0} WHERE Id = {1}", TableName, Id), ConnectionString)
+                    Dim oDataTable As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * from {0} WHERE Id = {1}", TableName, Id), ConnectionString)
                     If oDataTable IsNot Nothing AndAlso oDataTable.Rows.Count > 0 Then
                         entityobject = GetEntityObject(oDataTable.Rows(0))
                     End If
@@ -102,7 +102,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     ' Single quotes are doubled so the key stays inside the SQL literal, e.g. ab'c
                     ' is sent as 'ab''c'. Only the first matching row is used, and no match
                     ' returns Nothing.
-                    Dim oDataTable As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * from {0} WHERE {1} = '{2}'", TableName, "Clave", Replace(Code, "'", "''")), ConnectionString)
+                    Dim oDataTable As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * from {0} WHERE {1} = '{2}'", TableName, "Clave", Replace(Code, "'", "''")), ConnectionString)
                     If oDataTable IsNot Nothing AndAlso oDataTable.Rows.Count > 0 Then
                         entityobject = GetEntityObject(oDataTable.Rows(0))
                     End If
@@ -185,7 +185,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 ' ExecuteScalar gives Nothing when no row has this Clave, and CInt(Nothing) is 0,
                 ' so an unknown key returns 0 rather than an error. This method has no Try block,
                 ' so its exceptions reach callers without the class prefix.
-                Return CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT Iden from {0} WHERE {1} = '{2}'", TableName, "Clave", Replace(Code, "'", "''")), ConnectionString))
+                Return CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT Iden from {0} WHERE {1} = '{2}'", TableName, "Clave", Replace(Code, "'", "''")), ConnectionString))
             Else
                 Throw New Exception(String.Format("No existe ninguna tabla asociada al libro {0}", BookName))
             End If
@@ -311,7 +311,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     ' The sort uses the raw Iden column, not the text alias, so record 10 follows
                     ' record 9 instead of record 1.
                     sQuery.AppendLine(String.Format("ORDER BY {0}", "Iden"))
-                    Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sQuery.ToString(), ConnectionString)
+                    Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sQuery.ToString(), ConnectionString)
                 Else
                     Throw New Exception(String.Format("No existe ninguna tabla asociada al libro {0}", BookName))
                 End If
@@ -335,7 +335,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 Dim tableName As String = (New CLS_MAESTRA() With {.ConnectionString = ConnectionString}).GetHeaderTableName(IntegradorBookId)
                 If Not String.IsNullOrEmpty(tableName) Then
                     'If table name is valid obtains the records of this table
-                    _dtViews = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0}", tableName), ConnectionString)
+                    _dtViews = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0}", tableName), ConnectionString)
                 Else
                     'TableName must be valid
                     Throw New Exception(String.Format("No existe ninguna tabla asociada al libro {0}", BookName))
@@ -373,7 +373,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     sQueryAux.AppendLine(String.Format("FROM {0}", TableName))
                     sQueryAux.AppendLine(String.Format("ORDER BY {0}", "Iden"))
                     sQueryAux = Nothing
-                    Return PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sQuery.ToString(), ConnectionString)
+                    Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(sQuery.ToString(), ConnectionString)
                 Else
                     Throw New Exception(String.Format("No existe ninguna tabla asociada al libro {0}", BookName))
                 End If

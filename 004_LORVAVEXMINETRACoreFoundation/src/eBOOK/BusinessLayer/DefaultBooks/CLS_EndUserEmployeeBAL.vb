@@ -244,7 +244,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 With _Book
                     .ActualFolio = 1
                     .InitialFolio = 1
-                    .LastUser = PROCNASA.GLOBAL.gUsuario.Login
+                    .LastUser = LORVAVEX.EVRERA.GLOBAL.gUsuario.Login
                     .Name = BookName
                     .HeaderTableName = BookName
                     .Description = "Libro de Directorio de Empleados"

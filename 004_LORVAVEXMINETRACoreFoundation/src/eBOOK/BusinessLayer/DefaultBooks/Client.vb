@@ -1299,7 +1299,7 @@ Namespace eBOOK.BusinessLayer.DefaultBooks
                     .ActualFolio = 1
                     .InitialFolio = 1
                     ' The creating user is taken from the globally logged-in user.
-                    .LastUser = PROCNASA.[GLOBAL].gUsuario.Login
+                    .LastUser = LORVAVEX.EVRERA.[GLOBAL].gUsuario.Login
                     .Name = BookName
                     .Description = conLibroClientes
                     .HeaderTableName = BookName 'Esto hará que las tablas tengan un nombre
@@ -1356,7 +1356,7 @@ Namespace eBOOK.BusinessLayer.DefaultBooks
         ''' The caller's transaction is passed straight through. Nothing here commits it or rolls it
         ''' back.
         ''' </summary>
-        Public Function FindBy(ByVal Client As eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo, ByVal Transaction As PROCNASA.DataAccess.CLS_SqlCommandWithTransaction) As List(Of eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo)
+        Public Function FindBy(ByVal Client As eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo, ByVal Transaction As LORVAVEX.EVRERA.DataAccess.CLS_SqlCommandWithTransaction) As List(Of eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo)
             Dim objCte As List(Of eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo) = Nothing
             Try
                 objCte = _DAL.FindBy(Client, Transaction)
@@ -1379,7 +1379,7 @@ Namespace eBOOK.BusinessLayer.DefaultBooks
                 ' PROCNASA.[GLOBAL].CONFIG, not this instance's ConnectionString. A result of
                 ' Nothing, as opposed to DBNull, means the key column was not found and raises
                 ' conNoSeEncontroCampoFK.
-                Dim cNextKey = Common.DataLayer.DataAccess.SQL.SQLFunctions.GetLastAssignedKey(conSAT_CLIENTE, conCVEINT, conCVEINT_TXT, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                Dim cNextKey = Common.DataLayer.DataAccess.SQL.SQLFunctions.GetLastAssignedKey(conSAT_CLIENTE, conCVEINT, conCVEINT_TXT, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 If cNextKey IsNot Nothing Then
                     ' A DBNull key returns the fixed starting code conCatalogoComercioSATDatos

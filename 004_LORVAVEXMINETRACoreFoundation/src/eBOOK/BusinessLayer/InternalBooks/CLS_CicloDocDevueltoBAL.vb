@@ -138,7 +138,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 Dim result As Boolean
                 ' The batch returns 1 or 0, which CBool turns into True or False. Any error is
                 ' rethrown as a plain Exception carrying only its message.
-                result = CBool(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(sb.ToString, Me.ConnectionString))
+                result = CBool(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(sb.ToString, Me.ConnectionString))
 
                 Return result
             Catch ex As Exception
@@ -195,7 +195,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 strScript = strScript.Replace("<<TB_DOC_USUARIO_CARGOS_DET>>", tblDocUsuarioCargoDetalle)
 
                 ' The whole adapted script runs as one batch on the book's connection.
-                PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(strScript, Me.ConnectionString)
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(strScript, Me.ConnectionString)
 
             Catch ex As Exception
             End Try

@@ -454,7 +454,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 ' be assigned above this line, because the stamp reads them back from the record.
                 ' Two calls within the same minute with the same values produce the same
                 ' plaintext.
-                .FirmaEncriptada = Procnasa.BusinessLayer.CLS_Encryption.Encrypt(String.Format("{0}+{1}+{2}+{3}", .DocId, .Iniciales, .Ciclo, Date.Now.ToString("dd-MM-yyyy_HH:mm")))
+                .FirmaEncriptada = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(String.Format("{0}+{1}+{2}+{3}", .DocId, .Iniciales, .Ciclo, Date.Now.ToString("dd-MM-yyyy_HH:mm")))
                 .Cancelada = cancelar
                 If cancelar = 1 Then
                     .FechaCancelacion = Date.Now

@@ -427,7 +427,7 @@ Public Class CLS_ScheduleUserBookConfigurationBAL
             ' Only the existence of a row matters here, so TOP 1 is enough. Any existing row leads
             ' to an update and an empty table leads to an insert. CreateInitialCatalog runs the
             ' same query, so both methods agree on what "empty" means.
-            Dim dt As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT TOP 1 * FROM " & m_BookInfo.HeaderTableName & ResourceStrings2.Lookup(889404292), PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+            Dim dt As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT TOP 1 * FROM " & m_BookInfo.HeaderTableName & ResourceStrings2.Lookup(889404292), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
                     ' Save never inserts while a row exists, so once the table holds a row every
@@ -492,12 +492,12 @@ Public Class CLS_ScheduleUserBookConfigurationBAL
             m_BookInfo = m_Book_BAL.GetBook(m_BookName)
 
             ''' Look if exits the colors added in the exceltable.
-            Dim dt As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT TOP 1 * FROM " & m_BookInfo.HeaderTableName & ResourceStrings2.Lookup(889404292), PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+            Dim dt As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT TOP 1 * FROM " & m_BookInfo.HeaderTableName & ResourceStrings2.Lookup(889404292), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
             If Not dt Is Nothing Then
                 If dt.Rows.Count = 0 Then
 
                     ''' Insert the first line for the default user (and other elements).
-                    PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO " & m_BookInfo.HeaderTableName & " (iEmisor, iLastName, iFirstName, iDefaultUser, iSignatureUser, iSignatureUserName, iBCB, iLCB, iBCTB, iLCTB, iBCPB, iLCPB, iBCPFB, iLCPFB, iBCNB, iLCNB, iBCPRB, iLCPRB, iBCRB, iLCRB) SELECT iEmisor, 'Default', 'User', 1 AS iDefaultUser, 0 AS iSignatureUser, '', iBCB, iLCB, iBCTB, iLCTB, iBCPB, iLCPB, iBCPFB, iLCPFB, iBCNB, iLCNB, iBCPRB, iLCPRB, iBCRB, iLCRB FROM iUser WHERE ID = 1", PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                    LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO " & m_BookInfo.HeaderTableName & " (iEmisor, iLastName, iFirstName, iDefaultUser, iSignatureUser, iSignatureUserName, iBCB, iLCB, iBCTB, iLCTB, iBCPB, iLCPB, iBCPFB, iLCPFB, iBCNB, iLCNB, iBCPRB, iLCPRB, iBCRB, iLCRB) SELECT iEmisor, 'Default', 'User', 1 AS iDefaultUser, 0 AS iSignatureUser, '', iBCB, iLCB, iBCTB, iLCTB, iBCPB, iLCPB, iBCPFB, iLCPFB, iBCNB, iLCNB, iBCPRB, iLCPRB, iBCRB, iLCRB FROM iUser WHERE ID = 1", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                 End If
 

@@ -185,7 +185,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 SqlStatement.AppendLine(String.Format("UPDATE {0} SET {1} = 'O'", TableName, "iDigitalizador_Doctos_Bajas_TV"))
                 SqlStatement.AppendLine(" ")
 
-                SQLDisconectedSchema.ExecuteNonQuery(SqlStatement.ToString(), PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                SQLDisconectedSchema.ExecuteNonQuery(SqlStatement.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             Catch ex As Exception
                 Throw ex
             End Try

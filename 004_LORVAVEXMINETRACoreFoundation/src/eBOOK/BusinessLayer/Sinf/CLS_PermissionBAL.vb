@@ -75,7 +75,7 @@ Namespace eBook.BusinessLayer.Sinf
 
                 If (Not EntitySystemInfo Is Nothing) Then
                     If (EntitySystemInfo.Id > 0) Then
-                        _Result = CLS_PERMISOS.GetAllPerms_(EntitySystemInfo.Id, PROCNASA.GLOBAL.gUsuario.ID, PROCNASA.GLOBAL.gUsuario.Puesto, PROCNASA.GLOBAL.gUsuario.GroupId)
+                        _Result = CLS_PERMISOS.GetAllPerms_(EntitySystemInfo.Id, LORVAVEX.EVRERA.GLOBAL.gUsuario.ID, LORVAVEX.EVRERA.GLOBAL.gUsuario.Puesto, LORVAVEX.EVRERA.GLOBAL.gUsuario.GroupId)
                     End If
                 End If
 
