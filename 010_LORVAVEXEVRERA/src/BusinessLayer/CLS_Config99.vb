@@ -540,7 +540,7 @@ Namespace BusinessLayer
         ''' </summary>
         Private Function XmlGetValue(ByVal section As String, ByVal key As String, ByVal defaultValue As String) As String
 
-            Dim nd As XmlNode = doc.SelectSingleNode(section & "/" & key & "/")
+            Dim nd As XmlNode = doc.SelectSingleNode(XmlPath(section, key))
 
             If Not nd Is Nothing Then
                 Return nd.Attributes("value").InnerText
@@ -553,13 +553,20 @@ Namespace BusinessLayer
         ''' </summary>
         Private Sub XmlSetValue(ByVal section As String, ByVal key As String, ByVal value As String)
 
-            Dim nd As XmlNode = doc.SelectSingleNode(section & "/" & key & "/")
+            Dim nd As XmlNode = doc.SelectSingleNode(XmlPath(section, key))
 
             If Not nd Is Nothing Then
                 nd.Attributes("value").InnerText = value
             End If
 
         End Sub
+        ''' <summary>
+        ''' LoadXMLSchema writes the "config" keys under config/authentication and the "license"
+        ''' keys under config/license.
+        ''' </summary>
+        Private Shared Function XmlPath(ByVal section As String, ByVal key As String) As String
+            Return "config/" & If(section = "config", "authentication", section) & "/" & key
+        End Function
         Public Function Copy() As CLS_Config99
             Return CType(CLS_Reflection.CopyPropertyValues(Me), CLS_Config99)
         End Function

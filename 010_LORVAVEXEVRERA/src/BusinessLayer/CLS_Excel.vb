@@ -772,9 +772,9 @@ Public Class CLS_Excel
                 ' Only an exact, lowercase ".xlsx" extension loads as Xlsx. Every other extension,
                 ' ".XLSX" included, is loaded as Xls.
                 If Path.GetExtension(FileName).Equals(".xlsx") Then
-                    workbook.LoadDocument(fileStream, DocumentFormat.Xlsx)
+                    workbook.LoadDocument(fileStream, DevExpress.Spreadsheet.DocumentFormat.Xlsx)
                 Else
-                    workbook.LoadDocument(fileStream, DocumentFormat.Xls)
+                    workbook.LoadDocument(fileStream, DevExpress.Spreadsheet.DocumentFormat.Xls)
                 End If
 
                 For Sheet As Integer = 0 To workbook.Worksheets.Count - 1

@@ -101,7 +101,7 @@ Public Class CLS_Numeric
                 Case Is < 2000
                     Result &= "mil " & Num2Text(value Mod 1000)
                 Case Is < 1000000
-                    Result &= Num2Text(Int(value \ 1000)) & "mil"
+                    Result &= Num2Text(Int(value \ 1000)) & " mil"
                     ' The Long remainder is used as a Boolean, so the trailing part is added only
                     ' when it is nonzero.
                     If value Mod 1000 Then Result &= " " & Num2Text(value Mod 1000)

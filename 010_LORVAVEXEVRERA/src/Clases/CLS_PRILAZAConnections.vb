@@ -29,9 +29,9 @@ Public Class CLS_PRILAZAConnections
 
             ' Transactions begin only after all three connections have opened, so a failed Open
             ' leaves no transaction started.
-            Me.TransactionEbook = Me.ConnectionEbook.BeginTransaction(Data.IsolationLevel.ReadCommitted)
-            Me.TransactionWelravia = Me.ConnectionWelravia.BeginTransaction(Data.IsolationLevel.ReadCommitted)
-            Me.TransactionPassword = Me.ConnectionPassword.BeginTransaction(Data.IsolationLevel.ReadCommitted)
+            Me.TransactionEbook = Me.ConnectionEbook.BeginTransaction(System.Data.IsolationLevel.ReadCommitted)
+            Me.TransactionWelravia = Me.ConnectionWelravia.BeginTransaction(System.Data.IsolationLevel.ReadCommitted)
+            Me.TransactionPassword = Me.ConnectionPassword.BeginTransaction(System.Data.IsolationLevel.ReadCommitted)
         Catch Ex As Exception
             ' Only the inner message is kept; the original exception type and stack trace do not
             ' reach callers.

@@ -35,7 +35,7 @@ Public Class CLS_ITEM_PERMITS
         Return If(Item Is Nothing, False, True)
     End Function
     Public Function SavePermissions(GroupCode As String) As Integer
-        Return SavePermissions(GroupCode, GLOBAL.CONFIG.PassConnectionString)
+        Return SavePermissions(GroupCode, [GLOBAL].CONFIG.PassConnectionString)
     End Function
 
     ''' <summary>
@@ -82,7 +82,7 @@ Public Class CLS_ITEM_PERMITS
     End Function
 
     Public Shared Function GetMenuOptionGroupPermissions(GroupCode As String) As List(Of CLS_ITEM_INFO)
-        Return GetMenuOptionGroupPermissions(GroupCode, GLOBAL.CONFIG.PassConnectionString)
+        Return GetMenuOptionGroupPermissions(GroupCode, [GLOBAL].CONFIG.PassConnectionString)
     End Function
     ''' <summary>
     ''' Every returned item has Permit set to True, because rows exist only for permitted items. A
@@ -119,7 +119,7 @@ Public Class CLS_ITEM_PERMITS
     End Function
 
     Public Shared Function GetMenuOptionPermissions(UserLogin As String, ItemType As String, OptionKey As String) As CLS_ITEM_PERMITS
-        Return GetMenuOptionPermissions(UserLogin, ItemType, OptionKey, GLOBAL.CONFIG.PassConnectionString)
+        Return GetMenuOptionPermissions(UserLogin, ItemType, OptionKey, [GLOBAL].CONFIG.PassConnectionString)
     End Function
 
     ''' <summary>
@@ -153,7 +153,7 @@ Public Class CLS_ITEM_PERMITS
         Return GetMenuOptionPermissionsTable(gUsuario.Login, ItemType, OptionKey)
     End Function
     Public Shared Function GetMenuOptionPermissionsTable(UserLogin As String, ItemType As String, OptionKey As String) As DataTable
-        Return GetMenuOptionPermissionsTable(UserLogin, ItemType, OptionKey, GLOBAL.CONFIG.PassConnectionString)
+        Return GetMenuOptionPermissionsTable(UserLogin, ItemType, OptionKey, [GLOBAL].CONFIG.PassConnectionString)
     End Function
     ''' <summary>
     ''' The three arguments are assigned to VARCHAR(50) variables, so SQL Server cuts longer values

@@ -244,7 +244,7 @@ Public Class AyudaF4
                     .NullText = String.Empty
                     .HeaderText = Header
                     ' Enter inside this column's edit box reruns the search.
-                    AddHandler .EnterDown, AddressOf Me.Buscar
+                    AddHandler .EnterDown, Sub() Me.Buscar(Me, EventArgs.Empty)
                 End With
                 Me.tableStyle.GridColumnStyles.Add(columnaGrid)
             End If

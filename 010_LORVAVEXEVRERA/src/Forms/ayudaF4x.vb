@@ -65,10 +65,14 @@ Partial Public Class ayudaF4x
             Me.mFiltro = Value
         End Set
     End Property
-    Public ReadOnly Property Campo1() As String
+    Public Property Campo1() As String
         Get
             Return Me.mCampo1
         End Get
+        Set(ByVal Value As String)
+            Me.mCampo1 = Value
+            Me.mCampos(0) = Value
+        End Set
     End Property
     Public Property Titulo1() As String
         Get
@@ -80,10 +84,14 @@ Partial Public Class ayudaF4x
             Me.mTitulos(0) = Value
         End Set
     End Property
-    Public ReadOnly Property Campo2() As String
+    Public Property Campo2() As String
         Get
             Return Me.mCampo2
         End Get
+        Set(ByVal Value As String)
+            Me.mCampo2 = Value
+            Me.mCampos(1) = Value
+        End Set
     End Property
     Public Property Titulo2() As String
         Get
@@ -94,10 +102,14 @@ Partial Public Class ayudaF4x
             Me.mTitulos(1) = Value
         End Set
     End Property
-    Public ReadOnly Property Campo3() As String
+    Public Property Campo3() As String
         Get
             Return Me.mCampo3
         End Get
+        Set(ByVal Value As String)
+            Me.mCampo3 = Value
+            Me.mCampos(2) = Value
+        End Set
     End Property
     Public Property Titulo3() As String
         Get
@@ -108,10 +120,14 @@ Partial Public Class ayudaF4x
             Me.mTitulos(2) = Value
         End Set
     End Property
-    Public ReadOnly Property Campo4() As String
+    Public Property Campo4() As String
         Get
             Return Me.mCampo4
         End Get
+        Set(ByVal Value As String)
+            Me.mCampo4 = Value
+            Me.mCampos(3) = Value
+        End Set
     End Property
     Public Property Titulo4() As String
         Get

@@ -90,10 +90,13 @@ Public Class ayudaF4x__CxC
         End Set
     End Property
 
-    Public ReadOnly Property Campo1() As String
+    Public Property Campo1() As String
         Get
             Return vcampo1
         End Get
+        Set(ByVal Value As String)
+            vcampo1 = Value
+        End Set
     End Property
 
     Public Property Titulo1() As String
@@ -106,10 +109,13 @@ Public Class ayudaF4x__CxC
         End Set
     End Property
 
-    Public ReadOnly Property Campo2() As String
+    Public Property Campo2() As String
         Get
             Return vcampo2
         End Get
+        Set(ByVal Value As String)
+            vcampo2 = Value
+        End Set
     End Property
 
     Public Property Titulo2() As String
@@ -122,10 +128,13 @@ Public Class ayudaF4x__CxC
         End Set
     End Property
 
-    Public ReadOnly Property Campo3() As String
+    Public Property Campo3() As String
         Get
             Return vcampo3
         End Get
+        Set(ByVal Value As String)
+            vcampo3 = Value
+        End Set
     End Property
 
     Public Property Titulo3() As String
@@ -138,10 +147,13 @@ Public Class ayudaF4x__CxC
         End Set
     End Property
 
-    Public ReadOnly Property Campo4() As String
+    Public Property Campo4() As String
         Get
             Return vcampo4
         End Get
+        Set(ByVal Value As String)
+            vcampo4 = Value
+        End Set
     End Property
 
     Public Property Titulo4() As String
@@ -154,10 +166,13 @@ Public Class ayudaF4x__CxC
         End Set
     End Property
     Private vcampo5 As String
-    Public ReadOnly Property Campo5() As String
+    Public Property Campo5() As String
         Get
             Return vcampo5
         End Get
+        Set(ByVal Value As String)
+            vcampo5 = Value
+        End Set
     End Property
     Private ftituloc5 As String
     Public Property Titulo5() As String
@@ -170,10 +185,13 @@ Public Class ayudaF4x__CxC
         End Set
     End Property
     Private vcampo6 As String
-    Public ReadOnly Property Campo6() As String
+    Public Property Campo6() As String
         Get
             Return vcampo6
         End Get
+        Set(ByVal Value As String)
+            vcampo6 = Value
+        End Set
     End Property
     Private ftituloc6 As String
     Public Property Titulo6() As String

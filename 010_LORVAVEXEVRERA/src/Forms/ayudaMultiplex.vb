@@ -39,10 +39,13 @@ Public Class ayudaMultiplex
     End Property
 
     Private _campo1 As String = String.Empty
-    Public ReadOnly Property Campo1() As String
+    Public Property Campo1() As String
         Get
             Return _campo1
         End Get
+        Set(ByVal Value As String)
+            _campo1 = Value
+        End Set
     End Property
 
     Private _titulo1 As String = String.Empty
@@ -58,10 +61,13 @@ Public Class ayudaMultiplex
     End Property
 
     Private _campo2 As String = String.Empty
-    Public ReadOnly Property Campo2() As String
+    Public Property Campo2() As String
         Get
             Return _campo2
         End Get
+        Set(ByVal Value As String)
+            _campo2 = Value
+        End Set
     End Property
     Private _titulo2 As String = String.Empty
     Public Property Titulo2() As String
@@ -76,10 +82,13 @@ Public Class ayudaMultiplex
 
 
     Private _campo3 As String = String.Empty
-    Public ReadOnly Property Campo3() As String
+    Public Property Campo3() As String
         Get
             Return _campo3
         End Get
+        Set(ByVal Value As String)
+            _campo3 = Value
+        End Set
     End Property
     Private _titulo3 As String = String.Empty
     Public Property Titulo3() As String
@@ -94,10 +103,13 @@ Public Class ayudaMultiplex
 
 
     Private _campo4 As String = String.Empty
-    Public ReadOnly Property Campo4() As String
+    Public Property Campo4() As String
         Get
             Return _campo4
         End Get
+        Set(ByVal Value As String)
+            _campo4 = Value
+        End Set
     End Property
     Private _titulo4 As String = String.Empty
     Public Property Titulo4() As String

@@ -1,0 +1,80 @@
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BusinessLayer
+
+''' <summary>
+''' Jobs of the base library LORVAVEX.EVRERA (part 010) that need no database.
+''' </summary>
+Public Class EvreraTests
+
+    <Fact>
+    Public Sub Codifica_AesForm_RoundTrips()
+        Dim encoded As String = Funciones.Codifica_("Clave#2026 ñ")
+        Assert.NotEqual("Clave#2026 ñ", encoded)
+        Assert.True(Funciones.IsBase64String(encoded))
+        Assert.Equal("Clave#2026 ñ", Funciones.Decodifica_(encoded))
+    End Sub
+
+    <Fact>
+    Public Sub Codifica_OldShiftedForm_RoundTrips()
+        Dim encoded As String = Funciones.Codifica_("Clave1", True)
+        ' Reversed, then shifted by 121, 122, ... by position.
+        Assert.Equal(Chr(Asc("1"c) + 121), encoded(0))
+        Assert.Equal(Chr(Asc("C"c) + 126), encoded(5))
+        Assert.Equal("Clave1", Funciones.Decodifica_(encoded))
+    End Sub
+
+    <Fact>
+    Public Sub IsRFCValid_TakesFourLettersSixDigitsThreeCharacters()
+        Assert.True(CLS_RegEx.IsRFCValid(" GODE561231GR8 "))
+        Assert.False(CLS_RegEx.IsRFCValid("GOD561231GR8"))
+        Assert.False(CLS_RegEx.IsRFCValid("GODE5612A1GR8"))
+    End Sub
+
+    <Fact>
+    Public Sub ClabeCheckDigit_ComparesLastDigitWithWeightedSum()
+        Dim banco As New CLS_Banco
+        Assert.Equal(7, banco.DigitoVerificadorClabeRGSP("032180000118359710".ToCharArray()))
+        Assert.True(banco.EsDigitoVerificadorClabeCorrecto("032180000118359717".ToCharArray()))
+        Assert.False(banco.EsDigitoVerificadorClabeCorrecto("032180000118359718".ToCharArray()))
+        Assert.Throws(Of ArgumentException)(Function() banco.EsDigitoVerificadorClabeCorrecto("0321800001".ToCharArray()))
+    End Sub
+
+    <Fact>
+    Public Sub Num2Text_WritesSpanishWords()
+        Assert.Equal("trescientos cuarenta y cinco", CLS_Numeric.Num2Text(345))
+        Assert.Equal("dos mil quinientos", CLS_Numeric.Num2Text(2500))
+        Assert.Equal("menos un millón cien", CLS_Numeric.Num2Text(-1000100))
+    End Sub
+
+    <Fact>
+    Public Sub Config99_WritesItsFileAndReadsItBack()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "evrera-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim file As String = Nothing
+        Try
+            Dim written As New CLS_Config99("Config", folder)
+            written.Server = "SRV1"
+            written.Username = "usr"
+            written.Password = "pwd"
+            written.DbSystem = "SISTEMA"
+            written.DbPass = "PASS"
+            written.ProjectCode = "P01"
+            written.Read() ' no file yet: writes one from the current values
+
+            file = written.ConfigFileName
+            Assert.True(IO.File.Exists(file))
+            Assert.DoesNotContain("SRV1", IO.File.ReadAllText(file))
+
+            Dim read As New CLS_Config99("Config", folder)
+            read.Read()
+            Assert.Equal("SRV1", read.Server)
+            Assert.Equal("usr", read.Username)
+            Assert.Equal("P01", read.ProjectCode)
+            Assert.Equal("Data Source=SRV1;User Id=usr;Password=pwd;Initial Catalog=SISTEMA", read.SystemConnectionString)
+        Finally
+            If file IsNot Nothing AndAlso IO.File.Exists(file) Then IO.File.Delete(file)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+End Class
