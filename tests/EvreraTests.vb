@@ -77,4 +77,53 @@ Public Class EvreraTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Save2ExcelFile_WritesTableThatReadsBack()
+        Dim dt As New DataTable("Ventas")
+        dt.Columns.Add("Cliente", GetType(String))
+        dt.Columns.Add("Importe", GetType(Double))
+        dt.Rows.Add("Ana", 12.5)
+        dt.Rows.Add("Luis", 3)
+        Dim file As String = Path.Combine(Path.GetTempPath(), "evrera-" & Guid.NewGuid().ToString("N") & ".xls")
+        Try
+            Assert.Equal(0, CLS_Excel.Save2ExcelFile(dt, file))
+
+            Dim back As DataTable = CLS_Excel.GetExcelDataSet(file).Tables(0)
+            Assert.Equal({"Cliente", "Importe"}, back.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName))
+            Assert.Equal(2, back.Rows.Count)
+            Assert.Equal("Luis", back.Rows(1)("Cliente"))
+            Assert.Equal(12.5, CDbl(back.Rows(0)("Importe")))
+        Finally
+            If IO.File.Exists(file) Then IO.File.Delete(file)
+        End Try
+    End Sub
+
+End Class
+
+''' <summary>
+''' Jobs of part 010 that read and write SQL Server, run against the SQL Server stand-in (stubs/SqlServer) that
+''' .ci/run starts on port SQLSERVER_PORT (default 14330).
+''' </summary>
+Public Class EvreraSqlServerTests
+
+    <Fact>
+    Public Sub CopyDatabase_CopiesTablesRowsAndIdentity()
+        Dim server As String = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSERVER_PORT"), "14330")
+        Dim source As String = "CopySrc" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim target As String = "CopyDst" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        DataAccess.SqlHelper.CreateDatabase(server, "sa", "sa", source)
+        Dim sourceCs As String = DataAccess.SqlHelper.BuildSQLConnectionString(server, "sa", "sa", source)
+        DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE [dbo].[Cliente] (ID int IDENTITY(1,1) NOT NULL PRIMARY KEY, Nombre nvarchar(50) NOT NULL, Saldo decimal(18,2) NULL)", sourceCs)
+        DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO Cliente (Nombre, Saldo) VALUES ('Ana', 10.5)", sourceCs)
+        DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO Cliente (Nombre, Saldo) VALUES ('Luis', NULL)", sourceCs)
+
+        Assert.True(New DataAccess.CLS_SMO().CopyDatabase(New DataAccess.EntityObjects.CLS_SQLConnectionInfo(server, "sa", "sa", source),
+                                                          New DataAccess.EntityObjects.CLS_SQLConnectionInfo(server, "sa", "sa", target)))
+
+        Dim targetCs As String = DataAccess.SqlHelper.BuildSQLConnectionString(server, "sa", "sa", target)
+        DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO Cliente (Nombre) VALUES ('Eva')", targetCs)
+        Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable("SELECT ID, Nombre, Saldo FROM Cliente ORDER BY ID", targetCs)
+        Assert.Equal({"1 Ana 10.5", "2 Luis ", "3 Eva "}, dt.Rows.Cast(Of DataRow)().Select(Function(r) String.Format(Globalization.CultureInfo.InvariantCulture, "{0} {1} {2}", r(0), r(1), If(IsDBNull(r(2)), "", CDec(r(2)).ToString("0.##", Globalization.CultureInfo.InvariantCulture)))))
+    End Sub
+
 End Class

@@ -154,7 +154,7 @@ Public Class CLS_Excel
         Try
             If dt IsNot Nothing AndAlso (Not String.IsNullOrEmpty(FullFileName)) Then
                 Dim book = SpreadsheetGear.Factory.GetWorkbook()
-                Dim sheet = book.Worksheets("SP3")
+                Dim sheet = book.Worksheets(0)
                 Dim range = sheet.Cells("A1")
                 If AllText Then
                     range.CopyFromDataTable(dt, SpreadsheetGear.Data.SetDataFlags.AllText)
