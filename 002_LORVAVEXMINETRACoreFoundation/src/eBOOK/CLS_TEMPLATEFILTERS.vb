@@ -487,7 +487,7 @@ Public Class CLS_TEMPLATEFILTERS
 
             If Not dtFilterEnc Is Nothing Then
                 If dtFilterEnc.Rows.Count > 0 AndAlso Not dtFilterDet Is Nothing AndAlso dtFilterDet.Rows.Count > 0 Then
-                    Dim aRows() As DataRow = dtFilterDet.Select("SECUENCIA", String.Empty, Data.DataViewRowState.CurrentRows)
+                    Dim aRows() As DataRow = dtFilterDet.Select("SECUENCIA", String.Empty, System.Data.DataViewRowState.CurrentRows)
                     If aRows.Length > 0 Then
                         Dim fImp As frmInputTemplateFilters = New frmInputTemplateFilters
                         Dim filterCount = dtFilterDet.Rows.Count - 1
@@ -580,7 +580,7 @@ Public Class CLS_TEMPLATEFILTERS
                 If dtFilterEnc.Rows.Count > 0 AndAlso Not dtFilterDet Is Nothing AndAlso dtFilterDet.Rows.Count > 0 Then
                     Dim aRows() As DataRow
                     If Not arrParams Is Nothing AndAlso arrParams.Count > 0 Then
-                        aRows = dtFilterDet.Select("SECUENCIA", String.Empty, Data.DataViewRowState.CurrentRows)
+                        aRows = dtFilterDet.Select("SECUENCIA", String.Empty, System.Data.DataViewRowState.CurrentRows)
                         If aRows.Length > 0 Then
                             For i = 0 To aRows.Length - 1
                                 If i <= arrParams.Count - 1 Then
@@ -592,7 +592,7 @@ Public Class CLS_TEMPLATEFILTERS
                             Next
                         End If
                     End If
-                    aRows = dtFilterDet.Select("SECUENCIA", String.Empty, Data.DataViewRowState.CurrentRows)
+                    aRows = dtFilterDet.Select("SECUENCIA", String.Empty, System.Data.DataViewRowState.CurrentRows)
                     If aRows.Length > 0 Then
                         Dim fImp As frmInputTemplateFilters = New frmInputTemplateFilters
                         Dim filterCount = dtFilterDet.Rows.Count - 1

@@ -280,7 +280,7 @@ Public Class CTRL_FILTRO
         ' Offers the names of the eVariable enum, in declaration order.
         Dim EnvironmentVariables = [Enum].GetNames(GetType(LORVAVEX.MINETRA.CoreFoundation.Common.EntityObjects.CLS_EnvironmentVariables.eVariable))
 
-        For Each val In EnvironmentVariables
+        For Each val As String In EnvironmentVariables
             Me.EnvironmentVariablesComboBoxEdit.Properties.Items.Add(val)
         Next
     End Sub

@@ -9,7 +9,7 @@ Namespace eBook
 ''' blank.
 ''' </summary>
 Public Class frmInputReportQuestions
-    Inherits FRM_EBook_Grl1
+    Inherits LORVAVEX.EVRERA.Forms.Generic.FRM_EBook_Grl1
 
 #Region "Variables Privadas"
     Private m_objReport As CLS_Reportes

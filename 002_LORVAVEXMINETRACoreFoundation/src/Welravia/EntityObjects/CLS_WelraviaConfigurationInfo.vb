@@ -76,6 +76,7 @@ Public Class CLS_WelraviaConfigurationInfo
         Public Const OptionTypeId As String = "OptionTypeId"
         Public Const UserName As String = "UserName"
         Public Const CultureFormat As String = "CultureFormat"
+        Public Const Theme As String = "Theme"
 
         ''' <summary>
         ''' The matching BitacoraDays and BitacoraStorage properties start at -1 rather than 0. Any

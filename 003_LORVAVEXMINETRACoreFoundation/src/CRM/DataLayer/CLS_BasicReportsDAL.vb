@@ -34,9 +34,9 @@ Namespace CRM.DataLayer
                 Dim statusTable As String
                 Dim controlTable As String
 
-                headerTable = Functions.GetHeaderTableName(Constants.Table.Header)
-                statusTable = Functions.GetHeaderTableName(Constants.Table.Status)
-                controlTable = Functions.GetHeaderTableName(Constants.Table.Control)
+                headerTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Header)
+                statusTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Status)
+                controlTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Control)
 
                 ' Tables are checked in order, so only the first missing one is reported. Every
                 ' name is checked before any SQL text is built, so an empty name never reaches the
@@ -86,9 +86,9 @@ Namespace CRM.DataLayer
                 Dim statusTable As String
                 Dim controlTable As String
 
-                headerTable = Functions.GetHeaderTableName(Constants.Table.Header)
-                statusTable = Functions.GetHeaderTableName(Constants.Table.Status)
-                controlTable = Functions.GetHeaderTableName(Constants.Table.Control)
+                headerTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Header)
+                statusTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Status)
+                controlTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Control)
 
                 If String.IsNullOrEmpty(headerTable) Then
                     Throw New Exception(String.Format(msg5353_Falta_tabla, Constants.Table.Header))
@@ -129,9 +129,9 @@ Namespace CRM.DataLayer
                 Dim statusTable As String
                 Dim controlTable As String
 
-                headerTable = Functions.GetHeaderTableName(Constants.Table.Header)
-                statusTable = Functions.GetHeaderTableName(Constants.Table.Status)
-                controlTable = Functions.GetHeaderTableName(Constants.Table.Control)
+                headerTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Header)
+                statusTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Status)
+                controlTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Control)
 
                 If String.IsNullOrEmpty(headerTable) Then
                     Throw New Exception(String.Format(msg5353_Falta_tabla, Constants.Table.Header))
@@ -181,11 +181,11 @@ Namespace CRM.DataLayer
                 Dim contactTable As String
                 Dim contactTypeTable As String
 
-                companyTable = Functions.GetHeaderTableName(Constants.Table.Company)
-                statusTable = Functions.GetHeaderTableName(Constants.Table.Status)
-                controlTable = Functions.GetHeaderTableName(Constants.Table.Control)
-                contactTable = Functions.GetHeaderTableName(Constants.Table.Contact)
-                contactTypeTable = Functions.GetHeaderTableName(Constants.Table.ContactType)
+                companyTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Company)
+                statusTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Status)
+                controlTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Control)
+                contactTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Contact)
+                contactTypeTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.ContactType)
 
 
                 If String.IsNullOrEmpty(companyTable) Then
@@ -222,7 +222,7 @@ Namespace CRM.DataLayer
 
                 ' Any scalar other than 1 counts as the view being absent and leads to CREATE. A
                 ' result that CInt cannot convert throws and ends up in the Catch below.
-                exists = CInt(SQL.SQLDisconectedSchema.ExecuteScalar(strLoad.ToString, SystemConnectionString)) = 1
+                exists = CInt(SQL.SQLDisconectedSchema.ExecuteScalar(strLoad.ToString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)) = 1
 
                 ' CREATE fails when the view already exists, and ALTER fails when it does not. The
                 ' keyword follows the check so this method can run again on the same database.
@@ -253,7 +253,7 @@ Namespace CRM.DataLayer
 
                 ' This runs the view statement on the system connection instead of returning a
                 ' script. The caller gets the ExecuteNonQuery result as text.
-                Return CStr(SQL.SQLDisconectedSchema.ExecuteNonQuery(strMain.ToString, SystemConnectionString))
+                Return CStr(SQL.SQLDisconectedSchema.ExecuteNonQuery(strMain.ToString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString))
             Catch ex As Exception
                 Dim msgError As String = String.Format(msg5351_ErrorBase, ex.Message)
                 Console.WriteLine(msgError)
@@ -272,9 +272,9 @@ Namespace CRM.DataLayer
                 Dim statusTable As String
                 Dim controlTable As String
 
-                headerTable = Functions.GetHeaderTableName(Constants.Table.Header)
-                statusTable = Functions.GetHeaderTableName(Constants.Table.Status)
-                controlTable = Functions.GetHeaderTableName(Constants.Table.Control)
+                headerTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Header)
+                statusTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Status)
+                controlTable = eBOOK.DataLayer.Functions.GetHeaderTableName(Constants.Table.Control)
 
                 If String.IsNullOrEmpty(headerTable) Then
                     Throw New Exception(String.Format(msg5353_Falta_tabla, Constants.Table.Header))

@@ -9,7 +9,7 @@ Public Class CLS_ClientSubsetDAL
     Shared Function GetEntityObject(ByVal Id As Integer) As CLS_ClientSubsetInfo
         Try
             ' Definir el nombre del header table name
-            Dim headertable As String = Functions.GetHeaderTableName(BookName)
+            Dim headertable As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If String.IsNullOrEmpty(headertable) Then Throw New Exception($"GetheadertableName devuelve un valor nulo, no se pudo obtener el nombre del header table name para el libro {BookName}")
             Dim dt As DataTable = DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE ID = {1}", headertable, Id), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             ' When no row has this Id, the function falls through and returns Nothing.
@@ -53,7 +53,7 @@ Public Class CLS_ClientSubsetDAL
                 FieldValues.Add(New CLS_FieldValues("Sentencia", .Sentencia, ModEnums.FieldType.Texto))
                 ' No Id is sent, so the value for the new row comes from the book insert. The
                 ' result is whatever InsertinBook returns.
-                Return Functions.InsertinBook(BookName, FieldValues, Nothing)
+                Return eBOOK.DataLayer.Functions.InsertinBook(BookName, FieldValues, Nothing)
             End With
         Catch ex As Exception
             Dim msg As String = String.Format("Error en el momento de insertar el objeto " & BookName & " : {0}.", ex.Message)
@@ -73,7 +73,7 @@ Public Class CLS_ClientSubsetDAL
                 FieldValues.Add(New CLS_FieldValues("Sentencia", .Sentencia, ModEnums.FieldType.Texto))
                 ' The row to change is identified by .Id. Id is also sent in the field list
                 ' alongside the three text columns.
-                Return Functions.UpdateinBook(BookName, FieldValues, Nothing, .Id)
+                Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, FieldValues, Nothing, .Id)
             End With
         Catch ex As Exception
             Dim msg As String = String.Format("Error en el momento de actualizar el objeto " & BookName & " : {0}.", ex.Message)
@@ -85,7 +85,7 @@ Public Class CLS_ClientSubsetDAL
     Shared Function FindBy(ByVal ViewConfig As CLS_ClientSubsetInfo) As List(Of CLS_ClientSubsetInfo)
         Try
             If ViewConfig Is Nothing Then Throw New Exception($"El objeto que se va a utilizar para buscar esta vació.")
-            Dim headertable As String = Functions.GetHeaderTableName(BookName)
+            Dim headertable As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             ' A missing header table name returns Nothing here, where the other lookups throw.
             ' Callers must handle Nothing.
             If String.IsNullOrEmpty(headertable) Then Return Nothing
@@ -142,7 +142,7 @@ Public Class CLS_ClientSubsetDAL
     Shared Function GetSimpleReport() As DataTable
         Try
             ' Validar el nombre  de la tabla del libro
-            Dim headertable As String = Functions.GetHeaderTableName(BookName)
+            Dim headertable As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If String.IsNullOrEmpty(headertable) Then Throw New Exception($"GetheadertableName devuelve un valor nulo, no se pudo obtener el nombre del header table name para el libro {BookName}")
 
             Dim sQry As New System.Text.StringBuilder
@@ -163,7 +163,7 @@ Public Class CLS_ClientSubsetDAL
     Shared Function GetSimpleHelpTable() As DataTable
         Try
             ' Validar el nombre  de la tabla del libro
-            Dim headertable As String = Functions.GetHeaderTableName(BookName)
+            Dim headertable As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If String.IsNullOrEmpty(headertable) Then Throw New Exception($"GetheadertableName devuelve un valor nulo, no se pudo obtener el nombre del header table name para el libro {BookName}")
 
             Dim sQry As New System.Text.StringBuilder
@@ -185,10 +185,10 @@ Public Class CLS_ClientSubsetDAL
     Function GetDefaultViewQuery() As String
         Dim ret As String = String.Empty
         Try
-            Dim MAIN_TABLE As String = Functions.GetHeaderTableName("iCRM_Clients")
-            Dim CLIENT_SUBSET_RELASIONS_TABLE As String = Functions.GetHeaderTableName("iCRM_ClientSubsetRelation")
+            Dim MAIN_TABLE As String = eBOOK.DataLayer.Functions.GetHeaderTableName("iCRM_Clients")
+            Dim CLIENT_SUBSET_RELASIONS_TABLE As String = eBOOK.DataLayer.Functions.GetHeaderTableName("iCRM_ClientSubsetRelation")
             ' This literal is the same value as BookName.
-            Dim CLIENT_SUBSET_TABLE As String = Functions.GetHeaderTableName("iCRM_ClientSubset")
+            Dim CLIENT_SUBSET_TABLE As String = eBOOK.DataLayer.Functions.GetHeaderTableName("iCRM_ClientSubset")
             ' If any of the three table names cannot be resolved, the result is an empty string
             ' rather than an exception.
             If Not String.IsNullOrEmpty(MAIN_TABLE) AndAlso Not String.IsNullOrEmpty(CLIENT_SUBSET_RELASIONS_TABLE) AndAlso Not String.IsNullOrEmpty(CLIENT_SUBSET_TABLE) Then

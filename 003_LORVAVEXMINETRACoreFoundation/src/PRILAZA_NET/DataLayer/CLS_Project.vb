@@ -312,7 +312,7 @@ Public Class CLS_Project
             ' all logo storage is skipped.
             If IO.File.Exists("Files\LogoBlack.jpg") Then
 
-                Dim studer As New CLS_CONFIG99
+                Dim studer As New Welravia.DataLayer.CLS_CONFIG99
                 studer.ConnectionString = ConnectionString
                 Dim logoFileData As Byte()
                 logoFileData = studer.GetLogoFileData()

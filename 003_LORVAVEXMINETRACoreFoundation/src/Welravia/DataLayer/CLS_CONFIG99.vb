@@ -115,7 +115,7 @@ Namespace Welravia.DataLayer
                         ' rather than Nothing.
                         .ClientName = Row(ConfigurationColumns.ClientName).ToString.Trim
                         .ClientAddress = Row(ConfigurationColumns.ClientAddress).ToString.Trim
-                        .RazonSocial = Row(ConfigurationColumns.RazonSocial).ToString.Trim
+                        .RazonSocial = Row(ConfigurationColumns.CompanyName).ToString.Trim
                         ' ImageName and LogoFileName are assigned only when non-blank, so a blank
                         ' column leaves the property at the value a new object starts with.
                         If Row(ConfigurationColumns.ImageName).ToString.Trim <> String.Empty Then
@@ -126,15 +126,15 @@ Namespace Welravia.DataLayer
                         ' harm here because reading a DBNull cell does not throw.
                         .SmtpPort = IIf(Not IsDBNull(Row(ConfigurationColumns.SmtpPort)), Row(ConfigurationColumns.SmtpPort), 0)
                         .SmtpLogin = Row(ConfigurationColumns.SmtpLogin).ToString.Trim
-                        .SmtpPass = Row(ConfigurationColumns.SmtpPass).ToString.Trim
+                        .SmtpPass = Row(ConfigurationColumns.SmtpPassword).ToString.Trim
                         ' Flag columns stored as text count as true only when they hold exactly
                         ' "S"; null, "N" or a lowercase "s" give False.
                         .SmtpSSL = Not IsDBNull(Row(ConfigurationColumns.SmtpSSL)) AndAlso Row(ConfigurationColumns.SmtpSSL) = "S"
-                        .AdministratorEmail = Row(ConfigurationColumns.AdministratorEmail).ToString.Trim
+                        .AdministratorEmail = Row(ConfigurationColumns.AdminEmail).ToString.Trim
                         ' BackupNotification is stored as a number, and only 1 counts as true.
                         ' This matches the 1 or 0 written by Insert and Update.
                         .BackupNotification = Not IsDBNull(Row(ConfigurationColumns.BackupNotification)) AndAlso Row(ConfigurationColumns.BackupNotification) = 1
-                        .BackupNotificationDays = IIf(Not IsDBNull(Row(ConfigurationColumns.BackupNotificationDays)), Row(ConfigurationColumns.BackupNotificationDays), 0)
+                        .BackupNotificationDays = IIf(Not IsDBNull(Row(ConfigurationColumns.BackupDays)), Row(ConfigurationColumns.BackupDays), 0)
                         .BackupDirectory = Row(ConfigurationColumns.BackupDirectory).ToString.Trim
                         ' A null BackupFrecuency becomes an empty string and CInt then throws, so
                         ' the whole row fails to load. The cast to the enum does not check that
@@ -150,7 +150,7 @@ Namespace Welravia.DataLayer
                         .ProxyPort = IIf(Not IsDBNull(Row(ConfigurationColumns.ProxyPort)), Row(ConfigurationColumns.ProxyPort), 80)
                         .ProxyDomain = Row(ConfigurationColumns.ProxyDomain).ToString.Trim
                         .ProxyLogin = Row(ConfigurationColumns.ProxyLogin).ToString.Trim
-                        .ProxyPass = Row(ConfigurationColumns.ProxyPass).ToString.Trim
+                        .ProxyPass = Row(ConfigurationColumns.ProxyPassword).ToString.Trim
                         ' As with BackupFrecuency, a null or non-numeric OptionTypeId makes the
                         ' whole read fail.
                         .OptionTypeId = CInt(Row(ConfigurationColumns.OptionTypeId).ToString.Trim)
@@ -212,19 +212,19 @@ Namespace Welravia.DataLayer
                         ' unset. The blank test runs on the untrimmed text, and the decryption
                         ' runs on the trimmed text. A decryption failure is rethrown through the
                         ' Catch below with the prefixed message.
-                        If Not String.IsNullOrWhiteSpace(Row(ConfigurationColumns.SmtpPass).ToString) Then
-                            .SmtpPass = CLS_Encryption.AES256_Decrypt(Row(ConfigurationColumns.SmtpPass).ToString.Trim)
+                        If Not String.IsNullOrWhiteSpace(Row(ConfigurationColumns.SmtpPassword).ToString) Then
+                            .SmtpPass = CLS_Encryption.AES256_Decrypt(Row(ConfigurationColumns.SmtpPassword).ToString.Trim)
                         End If
                         .SmtpSSL = Not IsDBNull(Row(ConfigurationColumns.SmtpSSL)) AndAlso Row(ConfigurationColumns.SmtpSSL) = "S"
-                        .AdministratorEmail = Row(ConfigurationColumns.AdministratorEmail).ToString.Trim
+                        .AdministratorEmail = Row(ConfigurationColumns.AdminEmail).ToString.Trim
 
                         .IsProxy = Not IsDBNull(Row(ConfigurationColumns.IsProxy)) AndAlso Row(ConfigurationColumns.IsProxy) = "S"
                         .ProxyServer = Row(ConfigurationColumns.ProxyServer).ToString.Trim
                         .ProxyPort = IIf(Not IsDBNull(Row(ConfigurationColumns.ProxyPort)), Row(ConfigurationColumns.ProxyPort), 80)
                         .ProxyDomain = Row(ConfigurationColumns.ProxyDomain).ToString.Trim
                         .ProxyLogin = Row(ConfigurationColumns.ProxyLogin).ToString.Trim
-                        If Not String.IsNullOrWhiteSpace(Row(ConfigurationColumns.ProxyPass).ToString) Then
-                            .ProxyPass = CLS_Encryption.AES256_Decrypt(Row(ConfigurationColumns.ProxyPass).ToString.Trim)
+                        If Not String.IsNullOrWhiteSpace(Row(ConfigurationColumns.ProxyPassword).ToString) Then
+                            .ProxyPass = CLS_Encryption.AES256_Decrypt(Row(ConfigurationColumns.ProxyPassword).ToString.Trim)
                         End If
                     End With
                     result = configurationInfo
@@ -277,7 +277,7 @@ Namespace Welravia.DataLayer
                     ' that transaction is assigned to the command.
                     configurationCommand.Transaction = connectionTransaction.Item2
                 End If
-                configurationCommand.CommandType = Data.CommandType.Text
+                configurationCommand.CommandType = System.Data.CommandType.Text
                 ' The four optional columns are spliced in through {0}-{3} for the column list and
                 ' {4}-{7} for the values. Each pair uses the same test, so a name and its
                 ' placeholder always appear together. For example, with Image set, LogoFileData
@@ -289,15 +289,15 @@ Namespace Welravia.DataLayer
                 configurationCommand.CommandText = String.Format("INSERT INTO " & TableNames.Configurations & " (" &
                                                                 ConfigurationColumns.ClientName & "," &
                                                                 ConfigurationColumns.ClientAddress & "," &
-                                                                ConfigurationColumns.RazonSocial & "," &
+                                                                ConfigurationColumns.CompanyName & "," &
                                                                 ConfigurationColumns.ImageName & "," &
                                                                 ConfigurationColumns.SmtpServer & "," &
                                                                 ConfigurationColumns.SmtpPort & "," &
                                                                 ConfigurationColumns.SmtpLogin & "," &
-                                                                ConfigurationColumns.SmtpPass & "," &
-                                                                ConfigurationColumns.AdministratorEmail & "," &
+                                                                ConfigurationColumns.SmtpPassword & "," &
+                                                                ConfigurationColumns.AdminEmail & "," &
                                                                 ConfigurationColumns.BackupNotification & "," &
-                                                                ConfigurationColumns.BackupNotificationDays & "," &
+                                                                ConfigurationColumns.BackupDays & "," &
                                                                 ConfigurationColumns.BackupDirectory & "," &
                                                                 ConfigurationColumns.BackupFrecuency & "," &
                                                                 ConfigurationColumns.SmtpSSL & "," &
@@ -305,7 +305,7 @@ Namespace Welravia.DataLayer
                                                                 ConfigurationColumns.ProxyPort & "," &
                                                                 ConfigurationColumns.ProxyDomain & "," &
                                                                 ConfigurationColumns.ProxyLogin & "," &
-                                                                ConfigurationColumns.ProxyPass & "," &
+                                                                ConfigurationColumns.ProxyPassword & "," &
                                                                 ConfigurationColumns.IsProxy & "," &
                                                                 ConfigurationColumns.IsTraining & "," &
                                                                 ConfigurationColumns.LastProductionProjectId & "," &
@@ -317,15 +317,15 @@ Namespace Welravia.DataLayer
                                                                 "{0}{1}{2}{3}) VALUES (@" &
                                                                 ConfigurationColumns.ClientName & ",@" &
                                                                 ConfigurationColumns.ClientAddress & ",@" &
-                                                                ConfigurationColumns.RazonSocial & ",@" &
+                                                                ConfigurationColumns.CompanyName & ",@" &
                                                                 ConfigurationColumns.ImageName & ",@" &
                                                                 ConfigurationColumns.SmtpServer & ",@" &
                                                                 ConfigurationColumns.SmtpPort & ",@" &
                                                                 ConfigurationColumns.SmtpLogin & ",@" &
-                                                                ConfigurationColumns.SmtpPass & ",@" &
-                                                                ConfigurationColumns.AdministratorEmail & ",@" &
+                                                                ConfigurationColumns.SmtpPassword & ",@" &
+                                                                ConfigurationColumns.AdminEmail & ",@" &
                                                                 ConfigurationColumns.BackupNotification & ",@" &
-                                                                ConfigurationColumns.BackupNotificationDays & ",@" &
+                                                                ConfigurationColumns.BackupDays & ",@" &
                                                                 ConfigurationColumns.BackupDirectory & ",@" &
                                                                 ConfigurationColumns.BackupFrecuency & ",@" &
                                                                 ConfigurationColumns.SmtpSSL & ",@" &
@@ -333,7 +333,7 @@ Namespace Welravia.DataLayer
                                                                 ConfigurationColumns.ProxyPort & ",@" &
                                                                 ConfigurationColumns.ProxyDomain & ",@" &
                                                                 ConfigurationColumns.ProxyLogin & ",@" &
-                                                                ConfigurationColumns.ProxyPass & ",@" &
+                                                                ConfigurationColumns.ProxyPassword & ",@" &
                                                                 ConfigurationColumns.IsProxy & ",@" &
                                                                 ConfigurationColumns.IsTraining & ",@" &
                                                                 ConfigurationColumns.LastProductionProjectId & ",@" &
@@ -343,11 +343,11 @@ Namespace Welravia.DataLayer
                                                                 ConfigurationColumns.Theme & ",@" &
                                                                 ConfigurationColumns.LogoFileName &
                                                                 "{4}{5}{6}{7})",
-                                                                If(ConfigurationInfo.Image IsNot Nothing, "," & ConfigurationColumns.Image, String.Empty),
+                                                                If(ConfigurationInfo.Image IsNot Nothing, "," & ConfigurationColumns.ImageBytes, String.Empty),
                                                                 If(ConfigurationInfo.LogoFileData IsNot Nothing, "," & ConfigurationColumns.LogoFileData, String.Empty),
                                                                 If(ConfigurationInfo.BitacoraDays >= 0, "," & ConfigurationColumns.BitacoraDays, String.Empty),
                                                                 If(ConfigurationInfo.BitacoraStorage >= 0, "," & ConfigurationColumns.BitacoraStorage, String.Empty),
-                                                                If(ConfigurationInfo.Image IsNot Nothing, ",@" & ConfigurationColumns.Image, String.Empty),
+                                                                If(ConfigurationInfo.Image IsNot Nothing, ",@" & ConfigurationColumns.ImageBytes, String.Empty),
                                                                 If(ConfigurationInfo.LogoFileData IsNot Nothing, ",@" & ConfigurationColumns.LogoFileData, String.Empty),
                                                                 If(ConfigurationInfo.BitacoraDays >= 0, ",@" & ConfigurationColumns.BitacoraDays, String.Empty),
                                                                 If(ConfigurationInfo.BitacoraStorage >= 0, ",@" & ConfigurationColumns.BitacoraStorage, String.Empty)
@@ -358,18 +358,18 @@ Namespace Welravia.DataLayer
                 ' have no effect because those types are fixed length.
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ClientName), SqlDbType.NVarChar, 150, ConfigurationColumns.ClientName))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ClientAddress), SqlDbType.NVarChar, 150, ConfigurationColumns.ClientAddress))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.RazonSocial), SqlDbType.NVarChar, 150, ConfigurationColumns.RazonSocial))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.CompanyName), SqlDbType.NVarChar, 150, ConfigurationColumns.CompanyName))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ImageName), SqlDbType.NVarChar, 150, ConfigurationColumns.ImageName))
                 ' The Image and LogoFileData parameters are added only under the same Nothing test
                 ' that added their placeholders to the statement.
-                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.Image), SqlDbType.VarBinary, Integer.MaxValue, ConfigurationColumns.Image))
+                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ImageBytes), SqlDbType.VarBinary, Integer.MaxValue, ConfigurationColumns.ImageBytes))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpServer), SqlDbType.NVarChar, 100, ConfigurationColumns.SmtpServer))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpPort), SqlDbType.Int, 100, ConfigurationColumns.SmtpPort))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpLogin), SqlDbType.NVarChar, 50, ConfigurationColumns.SmtpLogin))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpPass), SqlDbType.NVarChar, 50, ConfigurationColumns.SmtpPass))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.AdministratorEmail), SqlDbType.NVarChar, 300, ConfigurationColumns.AdministratorEmail))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpPassword), SqlDbType.NVarChar, 50, ConfigurationColumns.SmtpPassword))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.AdminEmail), SqlDbType.NVarChar, 300, ConfigurationColumns.AdminEmail))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupNotification), SqlDbType.Int, 100, ConfigurationColumns.BackupNotification))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupNotificationDays), SqlDbType.Int, 100, ConfigurationColumns.BackupNotificationDays))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupDays), SqlDbType.Int, 100, ConfigurationColumns.BackupDays))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupDirectory), SqlDbType.NVarChar, 100, ConfigurationColumns.BackupDirectory))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupFrecuency), SqlDbType.Int, 100, ConfigurationColumns.BackupFrecuency))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpSSL), SqlDbType.Bit, 100, ConfigurationColumns.SmtpSSL))
@@ -380,7 +380,7 @@ Namespace Welravia.DataLayer
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyPort), SqlDbType.Int, 100, ConfigurationColumns.ProxyPort))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyDomain), SqlDbType.NVarChar, 100, ConfigurationColumns.ProxyDomain))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyLogin), SqlDbType.NVarChar, 50, ConfigurationColumns.ProxyLogin))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyPass), SqlDbType.NVarChar, 50, ConfigurationColumns.ProxyPass))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyPassword), SqlDbType.NVarChar, 50, ConfigurationColumns.ProxyPassword))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.IsTraining), SqlDbType.Bit, 100, ConfigurationColumns.IsTraining))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.LastProductionProjectId), SqlDbType.Int, 100, ConfigurationColumns.LastProductionProjectId))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.OptionTypeId), SqlDbType.Int, 100, ConfigurationColumns.OptionTypeId))
@@ -394,17 +394,17 @@ Namespace Welravia.DataLayer
 
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ClientName)).Value = ConfigurationInfo.ClientName
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ClientAddress)).Value = ConfigurationInfo.ClientAddress
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.RazonSocial)).Value = ConfigurationInfo.RazonSocial
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.CompanyName)).Value = ConfigurationInfo.RazonSocial
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ImageName)).Value = ConfigurationInfo.ImageName
-                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.Image)).Value = ConfigurationInfo.Image
+                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ImageBytes)).Value = ConfigurationInfo.Image
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpServer)).Value = ConfigurationInfo.SmtpServer
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpPort)).Value = ConfigurationInfo.SmtpPort
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpLogin)).Value = ConfigurationInfo.SmtpLogin
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpPass)).Value = ConfigurationInfo.SmtpPass
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.AdministratorEmail)).Value = ConfigurationInfo.AdministratorEmail
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpPassword)).Value = ConfigurationInfo.SmtpPass
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.AdminEmail)).Value = ConfigurationInfo.AdministratorEmail
                 ' Stored as 1 or 0 to match the "= 1" test used when reading.
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupNotification)).Value = IIf(ConfigurationInfo.BackupNotification, 1, 0)
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupNotificationDays)).Value = ConfigurationInfo.BackupNotificationDays
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupDays)).Value = ConfigurationInfo.BackupNotificationDays
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupDirectory)).Value = ConfigurationInfo.BackupDirectory
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupFrecuency)).Value = ConfigurationInfo.BackupFrecuency
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpSSL)).Value = ConfigurationInfo.SmtpSSL
@@ -414,7 +414,7 @@ Namespace Welravia.DataLayer
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyPort)).Value = ConfigurationInfo.ProxyPort
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyDomain)).Value = ConfigurationInfo.ProxyDomain
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyLogin)).Value = ConfigurationInfo.ProxyLogin
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyPass)).Value = ConfigurationInfo.ProxyPass
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyPassword)).Value = ConfigurationInfo.ProxyPass
 
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.IsTraining)).Value = ConfigurationInfo.IsTraining
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.LastProductionProjectId)).Value = ConfigurationInfo.LastProductionProjectId
@@ -481,7 +481,7 @@ Namespace Welravia.DataLayer
                 If connectionTransaction IsNot Nothing Then
                     configurationCommand.Transaction = connectionTransaction.Item2
                 End If
-                configurationCommand.CommandType = Data.CommandType.Text
+                configurationCommand.CommandType = System.Data.CommandType.Text
                 ' The optional SET items follow the same rule as in Insert. Image and LogoFileData
                 ' are rewritten only when not Nothing, and BitacoraDays and BitacoraStorage only
                 ' when 0 or more. A Nothing or negative value therefore keeps what the row already
@@ -490,15 +490,15 @@ Namespace Welravia.DataLayer
                 configurationCommand.CommandText = String.Format("UPDATE " & TableNames.Configurations & " SET " &
                                                                             ConfigurationColumns.ClientName & " = @" & ConfigurationColumns.ClientName & ", " &
                                                                             ConfigurationColumns.ClientAddress & " = @" & ConfigurationColumns.ClientAddress & ", " &
-                                                                            ConfigurationColumns.RazonSocial & " = @" & ConfigurationColumns.RazonSocial & ", " &
+                                                                            ConfigurationColumns.CompanyName & " = @" & ConfigurationColumns.CompanyName & ", " &
                                                                             ConfigurationColumns.ImageName & " = @" & ConfigurationColumns.ImageName & ", " &
                                                                             ConfigurationColumns.SmtpServer & " = @" & ConfigurationColumns.SmtpServer & ", " &
                                                                             ConfigurationColumns.SmtpPort & " = @" & ConfigurationColumns.SmtpPort & ", " &
                                                                             ConfigurationColumns.SmtpLogin & " = @" & ConfigurationColumns.SmtpLogin & ", " &
-                                                                            ConfigurationColumns.SmtpPass & " = @" & ConfigurationColumns.SmtpPass & ", " &
-                                                                            ConfigurationColumns.AdministratorEmail & " = @" & ConfigurationColumns.AdministratorEmail & ", " &
+                                                                            ConfigurationColumns.SmtpPassword & " = @" & ConfigurationColumns.SmtpPassword & ", " &
+                                                                            ConfigurationColumns.AdminEmail & " = @" & ConfigurationColumns.AdminEmail & ", " &
                                                                             ConfigurationColumns.BackupNotification & " = @" & ConfigurationColumns.BackupNotification & ", " &
-                                                                            ConfigurationColumns.BackupNotificationDays & " = @" & ConfigurationColumns.BackupNotificationDays & ", " &
+                                                                            ConfigurationColumns.BackupDays & " = @" & ConfigurationColumns.BackupDays & ", " &
                                                                             ConfigurationColumns.BackupDirectory & " = @" & ConfigurationColumns.BackupDirectory & ", " &
                                                                             ConfigurationColumns.BackupFrecuency & " = @" & ConfigurationColumns.BackupFrecuency & ", " &
                                                                             ConfigurationColumns.SmtpSSL & " = @" & ConfigurationColumns.SmtpSSL & ", " &
@@ -508,7 +508,7 @@ Namespace Welravia.DataLayer
                                                                             ConfigurationColumns.ProxyPort & " = @" & ConfigurationColumns.ProxyPort & ", " &
                                                                             ConfigurationColumns.ProxyDomain & " = @" & ConfigurationColumns.ProxyDomain & ", " &
                                                                             ConfigurationColumns.ProxyLogin & " = @" & ConfigurationColumns.ProxyLogin & ", " &
-                                                                            ConfigurationColumns.ProxyPass & " = @" & ConfigurationColumns.ProxyPass & ", " &
+                                                                            ConfigurationColumns.ProxyPassword & " = @" & ConfigurationColumns.ProxyPassword & ", " &
                                                                             ConfigurationColumns.IsTraining & " = @" & ConfigurationColumns.IsTraining & ", " &
                                                                             ConfigurationColumns.LastProductionProjectId & " = @" & ConfigurationColumns.LastProductionProjectId & ", " &
                                                                             ConfigurationColumns.OptionTypeId & " = @" & ConfigurationColumns.OptionTypeId & ", " &
@@ -516,7 +516,7 @@ Namespace Welravia.DataLayer
                                                                             ConfigurationColumns.CultureFormat & " = @" & ConfigurationColumns.CultureFormat & ", " &
                                                                             ConfigurationColumns.Theme & " = @" & ConfigurationColumns.Theme &
                                                                             "{0}{1}{2}{3} WHERE " & ConfigurationColumns.Id & " = {4}",
-                                                                            IIf(ConfigurationInfo.Image IsNot Nothing, ", " & ConfigurationColumns.Image & " = @" & ConfigurationColumns.Image, String.Empty),
+                                                                            IIf(ConfigurationInfo.Image IsNot Nothing, ", " & ConfigurationColumns.ImageBytes & " = @" & ConfigurationColumns.ImageBytes, String.Empty),
                                                                             IIf(ConfigurationInfo.LogoFileData IsNot Nothing, ", " & ConfigurationColumns.LogoFileData & " = @" & ConfigurationColumns.LogoFileData, String.Empty),
                                                                             If(ConfigurationInfo.BitacoraDays >= 0, ", " & ConfigurationColumns.BitacoraDays & " = @" & ConfigurationColumns.BitacoraDays, String.Empty),
                                                                             If(ConfigurationInfo.BitacoraStorage >= 0, ", " & ConfigurationColumns.BitacoraStorage & " = @" & ConfigurationColumns.BitacoraStorage, String.Empty),
@@ -525,16 +525,16 @@ Namespace Welravia.DataLayer
 
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ClientName), SqlDbType.NVarChar, 150, ConfigurationColumns.ClientName))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ClientAddress), SqlDbType.NVarChar, 150, ConfigurationColumns.ClientAddress))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.RazonSocial), SqlDbType.NVarChar, 150, ConfigurationColumns.RazonSocial))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.CompanyName), SqlDbType.NVarChar, 150, ConfigurationColumns.CompanyName))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ImageName), SqlDbType.NVarChar, 150, ConfigurationColumns.ImageName))
-                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.Image), SqlDbType.VarBinary, Integer.MaxValue, ConfigurationColumns.Image))
+                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ImageBytes), SqlDbType.VarBinary, Integer.MaxValue, ConfigurationColumns.ImageBytes))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpServer), SqlDbType.NVarChar, 100, ConfigurationColumns.SmtpServer))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpPort), SqlDbType.Int, 100, ConfigurationColumns.SmtpPort))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpLogin), SqlDbType.NVarChar, 50, ConfigurationColumns.SmtpLogin))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpPass), SqlDbType.NVarChar, 50, ConfigurationColumns.SmtpPass))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.AdministratorEmail), SqlDbType.NVarChar, 300, ConfigurationColumns.AdministratorEmail))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpPassword), SqlDbType.NVarChar, 50, ConfigurationColumns.SmtpPassword))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.AdminEmail), SqlDbType.NVarChar, 300, ConfigurationColumns.AdminEmail))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupNotification), SqlDbType.Int, 100, ConfigurationColumns.BackupNotification))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupNotificationDays), SqlDbType.Int, 100, ConfigurationColumns.BackupNotificationDays))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupDays), SqlDbType.Int, 100, ConfigurationColumns.BackupDays))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupDirectory), SqlDbType.NVarChar, 100, ConfigurationColumns.BackupDirectory))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.BackupFrecuency), SqlDbType.Int, 100, ConfigurationColumns.BackupFrecuency))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.SmtpSSL), SqlDbType.Bit, 100, ConfigurationColumns.SmtpSSL))
@@ -546,7 +546,7 @@ Namespace Welravia.DataLayer
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyPort), SqlDbType.Int, 100, ConfigurationColumns.ProxyPort))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyDomain), SqlDbType.NVarChar, 100, ConfigurationColumns.ProxyDomain))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyLogin), SqlDbType.NVarChar, 50, ConfigurationColumns.ProxyLogin))
-                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyPass), SqlDbType.NVarChar, 50, ConfigurationColumns.ProxyPass))
+                configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.ProxyPassword), SqlDbType.NVarChar, 50, ConfigurationColumns.ProxyPassword))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.IsTraining), SqlDbType.Bit, 100, ConfigurationColumns.IsTraining))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.LastProductionProjectId), SqlDbType.Int, 100, ConfigurationColumns.LastProductionProjectId))
                 configurationCommand.Parameters.Add(New SqlParameter(String.Format("@{0}", ConfigurationColumns.OptionTypeId), SqlDbType.Int, 100, ConfigurationColumns.OptionTypeId))
@@ -558,16 +558,16 @@ Namespace Welravia.DataLayer
 
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ClientName)).Value = ConfigurationInfo.ClientName
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ClientAddress)).Value = ConfigurationInfo.ClientAddress
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.RazonSocial)).Value = ConfigurationInfo.RazonSocial
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.CompanyName)).Value = ConfigurationInfo.RazonSocial
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ImageName)).Value = ConfigurationInfo.ImageName
-                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.Image)).Value = ConfigurationInfo.Image
+                If ConfigurationInfo.Image IsNot Nothing Then configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ImageBytes)).Value = ConfigurationInfo.Image
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpServer)).Value = ConfigurationInfo.SmtpServer
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpPort)).Value = ConfigurationInfo.SmtpPort
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpLogin)).Value = ConfigurationInfo.SmtpLogin
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpPass)).Value = ConfigurationInfo.SmtpPass
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.AdministratorEmail)).Value = ConfigurationInfo.AdministratorEmail
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpPassword)).Value = ConfigurationInfo.SmtpPass
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.AdminEmail)).Value = ConfigurationInfo.AdministratorEmail
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupNotification)).Value = IIf(ConfigurationInfo.BackupNotification, 1, 0)
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupNotificationDays)).Value = ConfigurationInfo.BackupNotificationDays
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupDays)).Value = ConfigurationInfo.BackupNotificationDays
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupDirectory)).Value = ConfigurationInfo.BackupDirectory
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.BackupFrecuency)).Value = ConfigurationInfo.BackupFrecuency
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.SmtpSSL)).Value = ConfigurationInfo.SmtpSSL
@@ -577,7 +577,7 @@ Namespace Welravia.DataLayer
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyPort)).Value = ConfigurationInfo.ProxyPort
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyDomain)).Value = ConfigurationInfo.ProxyDomain
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyLogin)).Value = ConfigurationInfo.ProxyLogin
-                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyPass)).Value = ConfigurationInfo.ProxyPass
+                configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.ProxyPassword)).Value = ConfigurationInfo.ProxyPass
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.IsTraining)).Value = ConfigurationInfo.IsTraining
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.LastProductionProjectId)).Value = ConfigurationInfo.LastProductionProjectId
                 configurationCommand.Parameters(String.Format("@{0}", ConfigurationColumns.OptionTypeId)).Value = ConfigurationInfo.OptionTypeId
@@ -622,11 +622,11 @@ Namespace Welravia.DataLayer
         Public Function GetImageData() As Byte()
             Dim result As Byte() = Nothing
             Try
-                Dim table = SqlHelper.ExecuteDatatable("SELECT TOP(1) " & ConfigurationColumns.Image & " FROM " & TableNames.Configurations, Me.ConnectionString)
+                Dim table = SqlHelper.ExecuteDatatable("SELECT TOP(1) " & ConfigurationColumns.ImageBytes & " FROM " & TableNames.Configurations, Me.ConnectionString)
                 If table IsNot Nothing Then
                     If table.Rows.Count > 0 Then
-                        If Not IsDBNull(table.Rows(0)(ConfigurationColumns.Image)) Then
-                            Dim imageData = CType(table.Rows(0)(ConfigurationColumns.Image), Byte())
+                        If Not IsDBNull(table.Rows(0)(ConfigurationColumns.ImageBytes)) Then
+                            Dim imageData = CType(table.Rows(0)(ConfigurationColumns.ImageBytes), Byte())
                             result = imageData
                         End If
                     End If

@@ -20,35 +20,35 @@ Public Class CLS_BOOK_GLOBALVARS
     ''' <summary>
     ''' Indicates the Id of the variable.
     ''' </summary>
-    <ComponentModel.Category("Datos")> _
-        <ComponentModel.Description("Indicates the Id of the variable.")> _
-        <ComponentModel.DesignOnly(False)> _
-        <ComponentModel.Bindable(False)> _
-        <ComponentModel.Browsable(False)> _
-        <ComponentModel.ReadOnly(True)> _
+    <System.ComponentModel.Category("Datos")> _
+        <System.ComponentModel.Description("Indicates the Id of the variable.")> _
+        <System.ComponentModel.DesignOnly(False)> _
+        <System.ComponentModel.Bindable(False)> _
+        <System.ComponentModel.Browsable(False)> _
+        <System.ComponentModel.ReadOnly(True)> _
         Public Property Id As Integer
 
     ''' <summary>
     ''' Indicates the book where the variable is located.
     ''' </summary>
-    <ComponentModel.ReadOnly(True)> _
-    <ComponentModel.Browsable(False)> _
-    <ComponentModel.Description("Indicates the book where the variable is located.")> _
-    <ComponentModel.Category("Datos")> _
-    <ComponentModel.Bindable(False)> _
-    <ComponentModel.DesignOnly(False)> _
+    <System.ComponentModel.ReadOnly(True)> _
+    <System.ComponentModel.Browsable(False)> _
+    <System.ComponentModel.Description("Indicates the book where the variable is located.")> _
+    <System.ComponentModel.Category("Datos")> _
+    <System.ComponentModel.Bindable(False)> _
+    <System.ComponentModel.DesignOnly(False)> _
     Public Property BOOK_Id As Integer
 
 
     ''' <summary>
     ''' Indicates the name of the variable.
     ''' </summary>
-    <ComponentModel.Description("Indicates the name of the variable.")> _
-        <ComponentModel.ReadOnly(True)> _
-        <ComponentModel.Category("Datos")> _
-        <ComponentModel.DesignOnly(False)> _
-        <ComponentModel.Browsable(False)> _
-        <ComponentModel.Bindable(False)> _
+    <System.ComponentModel.Description("Indicates the name of the variable.")> _
+        <System.ComponentModel.ReadOnly(True)> _
+        <System.ComponentModel.Category("Datos")> _
+        <System.ComponentModel.DesignOnly(False)> _
+        <System.ComponentModel.Browsable(False)> _
+        <System.ComponentModel.Bindable(False)> _
         Public Property Book_Field As String = String.Empty
 
     ''' <summary>

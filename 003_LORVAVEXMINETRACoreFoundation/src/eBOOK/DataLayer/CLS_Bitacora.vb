@@ -16,7 +16,7 @@ Namespace eBOOK.DataLayer
             Try
 
                 ' Id is an Integer, so only digits reach the SQL text.
-                dt = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format("select * from bitacora where idr = {0}", Id), SystemConnectionString)
+                dt = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format("select * from bitacora where idr = {0}", Id), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 If Not dt Is Nothing Then
                     ' If no row matches, the method returns Nothing. When several rows match, only
@@ -121,7 +121,7 @@ Namespace eBOOK.DataLayer
 
                     ' If the scalar call yields Nothing, the implicit conversion to Integer gives
                     ' 0.
-                    Dim idr As Integer = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(String.Format("{0}", GetInsertScript(Bitacora)), SystemConnectionString)
+                    Dim idr As Integer = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(String.Format("{0}", GetInsertScript(Bitacora)), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                     Return idr
                 Else
@@ -174,7 +174,7 @@ Namespace eBOOK.DataLayer
 
                 If Bitacora Is Nothing = False Then
 
-                    Dim Id As Integer = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(String.Format("{0}", GetUpdateScript(Bitacora)), SystemConnectionString)
+                    Dim Id As Integer = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(String.Format("{0}", GetUpdateScript(Bitacora)), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                     Return Id
                 Else

@@ -13,7 +13,7 @@ Namespace eBOOK.DataLayer
 
         Public Shared Function isReservedName(ByVal FieldName As String) As Boolean
             Try
-                Dim Ids() As String = Functions.ReservedNames
+                Dim Ids() As String = ModConfig.ReservedNames
 
                 For i As Integer = 0 To Ids.Length - 1
                     ' Both sides are trimmed and compared in upper case, so " codigo" matches
@@ -42,7 +42,7 @@ Namespace eBOOK.DataLayer
 
                     ' The result is the row count of the header table. The brackets allow a table
                     ' name that contains spaces.
-                    Dim DT As DataTable = SqlHelper.ExecuteDatatable(String.Format("Select count(*) as Cantidad From [{0}]", HeaderTableName), SystemConnectionString)
+                    Dim DT As DataTable = SqlHelper.ExecuteDatatable(String.Format("Select count(*) as Cantidad From [{0}]", HeaderTableName), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                     If Not DT Is Nothing Then
 
@@ -107,7 +107,7 @@ Namespace eBOOK.DataLayer
                     sSQL.AppendLine("Else '0'")
                     sSQL.AppendLine("End as Cantidad")
 
-                    Dim Exists As Boolean = CInt(Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(sSQL.ToString(), SystemConnectionString)) = 1
+                    Dim Exists As Boolean = CInt(Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(sSQL.ToString(), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)) = 1
                     Return Exists
 
                 Else

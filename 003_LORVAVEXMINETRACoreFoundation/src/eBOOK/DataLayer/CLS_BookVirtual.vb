@@ -143,7 +143,7 @@ Public Class CLS_BookVirtual
                                                 UCase(f1) = p.a(7021356) Or UCase(f1) = p.a(7021312) Or UCase(f1) = p.a(7021330) Or
                                                 UCase(f1) = p.a(7021340) Or UCase(f1) = p.a(7021417) OrElse UCase(f1) = p.a(7021431) OrElse
                                                 UCase(f1) = p.a(7021379) OrElse UCase(f1) = p.a(7021356) OrElse UCase(f1) = p.a(7021390) Then
-                                                If Not Functions.isReservedName(fieldName) Then
+                                                If Not CLS_Book.isReservedName(fieldName) Then
                                                     If Me.findCol(fieldName, columnsSchema) Then
                                                         If Not IsDBNull(dr(p.a(7021407))) AndAlso (UCase(f1) = p.a(7020598) Or UCase(f1) = p.a(7020556) Or UCase(f1) = p.a(7020605) Or UCase(f1) = p.a(7020701)) Then
                                                             If IsNumeric(dr(p.a(7021407))) AndAlso CInt(dr(p.a(7021407))) >= -1 Then

@@ -32,7 +32,7 @@ Namespace eBOOK.DataLayer
             Dim DT_CONFIG As DataTable
             Dim dr As DataRow
             Try
-                DT_CONFIG = SQLDisconectedSchema.ExecuteDatatable("Select * from NIVELED_CONFIG where ID = " & Id & "", SystemConnectionString)
+                DT_CONFIG = SQLDisconectedSchema.ExecuteDatatable("Select * from NIVELED_CONFIG where ID = " & Id & "", LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                 If Not DT_CONFIG Is Nothing Then
                     If DT_CONFIG.Rows.Count() > 0 Then
                         dr = DT_CONFIG.Rows(0)
@@ -133,7 +133,7 @@ Namespace eBOOK.DataLayer
                             where = "WHERE " & where
                         End If
 
-                        DT_DOCUMENTOS = SQLDisconectedSchema.ExecuteDatatable("Select *  from NIVELED_CONFIG " & where & " order by ORDEN", SystemConnectionString)
+                        DT_DOCUMENTOS = SQLDisconectedSchema.ExecuteDatatable("Select *  from NIVELED_CONFIG " & where & " order by ORDEN", LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                         If Not DT_DOCUMENTOS Is Nothing AndAlso DT_DOCUMENTOS.Rows.Count > 0 Then
                             Dim LSTCol As List(Of CLS_CONF_NIVEL) = New List(Of CLS_CONF_NIVEL)
                             For Each FILA As DataRow In DT_DOCUMENTOS.Rows

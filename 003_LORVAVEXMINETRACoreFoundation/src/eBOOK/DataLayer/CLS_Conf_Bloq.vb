@@ -218,8 +218,8 @@ Public Class CLS_Conf_Bloq
                 If Not IsDBNull(Row("ACTUAL_FOLIO")) Then .ActualFolio = CInt(Row("ACTUAL_FOLIO"))
 
                 Select Case Row("STATUS").ToString.Trim.ToUpper
-                    Case "ACTIVO" : .Status = CLS_BookInfo.eStatus.bsActivo
-                    Case "CERRADO" : .Status = CLS_BookInfo.eStatus.bsCerrado
+                    Case "ACTIVO" : .Status = CLS_BookInfo.eStatus.Active
+                    Case "CERRADO" : .Status = CLS_BookInfo.eStatus.Inactive
                 End Select
                 .LastUser = Row("LAST_USER").ToString.Trim
                 If Not IsDBNull(Row("LAST_MODIFICATION")) Then .LastModification = CDate(Row("LAST_MODIFICATION"))

@@ -303,7 +303,7 @@ Partial Public Class CLS_HELP
                 End If
 
                 If .Status <> HelpDefault.Status Then
-                    sFilters = sFilters & ("  AND Status = '" & IIf(.Status = CLS_TabEstInfo.eStatus.Activo, "1", "0") & "'")
+                    sFilters = sFilters & ("  AND Status = '" & IIf(.Status = CLS_TabEstInfo.eStatus.Active, "1", "0") & "'")
                 End If
 
                 If .Id <> HelpDefault.Id Then

@@ -40,7 +40,7 @@ Namespace eBook.DataLayer
                                                                       sqlEscape(.Header5),
                                                                       sqlEscape(.Header6),
                                                                       .MultipleBookId,
-                                                                      IIf(.Status = CLS_TabEstInfo.eStatus.Activo, "S", "N"),
+                                                                      IIf(.Status = CLS_TabEstInfo.eStatus.Active, "S", "N"),
                                                                       .FilterId), ConnectionString))
                 End With
             End If
@@ -70,7 +70,7 @@ Namespace eBook.DataLayer
                                                         "Cabecera5='" + sqlEscape(.Header5) + "', " &
                                                         "Cabecera6='" + sqlEscape(.Header6) + "', " &
                                                         "IdRefFirma=" & .MultipleBookId & ", " &
-                                                        "Activo='" & IIf(.Status = CLS_TabEstInfo.eStatus.Activo, "S", "N") & "', " &
+                                                        "Activo='" & IIf(.Status = CLS_TabEstInfo.eStatus.Active, "S", "N") & "', " &
                                                         "FiltroId=" & .FilterId &
                                                         " Where Id = " & .Id, ConnectionString))
                 End With
@@ -157,7 +157,7 @@ Namespace eBook.DataLayer
                     End If
 
                     If Row("Activo").ToString.Trim = "N" Then
-                        .Status = CLS_TabEstInfo.eStatus.Inactivo
+                        .Status = CLS_TabEstInfo.eStatus.Inactive
                     End If
 
                     If Not IsDBNull(Row("FiltroId")) Then

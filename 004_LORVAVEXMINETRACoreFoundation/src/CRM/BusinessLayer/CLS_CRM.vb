@@ -291,7 +291,7 @@ Public Class CLS_CRM
             _Book.LastUser = LORVAVEX.EVRERA.GLOBAL.gUsuario.Login
             _Book.Name = Minetra.My.Resources.Welravia.TextPreference '"Preferencias" 
             _Book.Description = Minetra.My.Resources.Welravia.PreferencesDescription '"Descripcion a presentar en Preferencias de correo electronico" 
-            _Book.Status = CoreFoundation.eBook.EntityObjects.CLS_BookInfo.eStatus.Activo 'Estado Activo o Inactivo
+            _Book.Status = CoreFoundation.eBook.EntityObjects.CLS_BookInfo.eStatus.Active 'Estado Activo o Inactivo
 
             _listaSecciones = New eBOOK.BusinessLayer.CLS_Template_Field_Collection
             ' Definicion de las Secciones
@@ -450,7 +450,7 @@ Public Class CLS_CRM
             ' They stay the same in every language.
             _Book.Name = "Persona"
             _Book.Description = "Persona contacto"
-            _Book.Status = CoreFoundation.eBook.EntityObjects.CLS_BookInfo.eStatus.Activo 'Estado Activo o Inactivo
+            _Book.Status = CoreFoundation.eBook.EntityObjects.CLS_BookInfo.eStatus.Active 'Estado Activo o Inactivo
 
             _listaSecciones = New eBOOK.BusinessLayer.CLS_Template_Field_Collection
             ' Definicion de las Secciones

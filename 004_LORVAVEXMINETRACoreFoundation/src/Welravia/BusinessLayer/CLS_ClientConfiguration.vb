@@ -11,7 +11,7 @@ Namespace Welravia.BusinessLayer
     ''' files the UI can display, and restores them from the database when they are missing.
     ''' </summary>
     Public Class CLS_ClientConfiguration
-        Dim rt As New CLS_CONFIG99
+        Dim rt As New DataLayer.CLS_CONFIG99
 
         Public Property ConnectionString As String
             Get

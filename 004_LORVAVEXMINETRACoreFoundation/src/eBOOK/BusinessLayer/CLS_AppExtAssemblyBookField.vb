@@ -8,7 +8,7 @@ Public Class CLS_AppExtAssemblyBookField
 
     Public Property BookField() As String = String.Empty
 
-    Public Property SectionType() As Mod_Enums.eSectionType
+    Public Property SectionType() As eBOOK.DataLayer.ModEnums.eSectionType
 
     Public Property FieldDocumentation() As String = String.Empty
 

@@ -9,7 +9,6 @@ Imports LORVAVEX.EVRERA.BusinessLayer
 Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.EVRERA.[GLOBAL]
 Imports LORVAVEX.EVRERA
-Imports LORVAVEX.EVRERA
 Imports MinetraCore
 
 Namespace eBook.BusinessLayer

@@ -1558,7 +1558,7 @@ Partial Public Class CLS_Template_Fields
     ''' <param name="LetterIndex">Indice de la letra que se le asignara al campo</param>
     ''' <returns>Campo con la configuracion adecuada</returns>
     ''' <remarks></remarks>
-    Public Shared Function GetFieldConfiguration(ByVal Column As DataColumn, ByVal Section As Mod_Enums.eSectionType, ByVal LetterIndex As Integer) As CLS_Template_Fields
+    Public Shared Function GetFieldConfiguration(ByVal Column As DataColumn, ByVal Section As eBOOK.DataLayer.ModEnums.eSectionType, ByVal LetterIndex As Integer) As CLS_Template_Fields
         ' LetterIndex is passed ByVal, so the increment below does not reach the caller. Callers
         ' must advance the index themselves for each numeric column.
         Try
@@ -1579,7 +1579,7 @@ Partial Public Class CLS_Template_Fields
                     .Length = 50
                 End If
                 ' Any section other than Encabezado is stored as "D".
-                If Section = Mod_Enums.eSectionType.Encabezado Then
+                If Section = eBOOK.DataLayer.ModEnums.eSectionType.Encabezado Then
                     .SectionType = "E"c
                 Else
                     .SectionType = "D"c

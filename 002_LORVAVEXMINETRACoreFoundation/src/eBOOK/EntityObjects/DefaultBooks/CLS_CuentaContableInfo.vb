@@ -45,6 +45,7 @@ Namespace eBook.EntityObjects.DefaultBooks
             Public Const TextoNivel8 As String = "TextoNivel8"
             Public Const EsDolares As String = "EsDolares"
             Public Const CveCtaComplementaria As String = "CveCtaComplementaria"
+            Public Const Desc_Depto As String = "Desc_Depto"
         End Class
 
         ''' <summary>

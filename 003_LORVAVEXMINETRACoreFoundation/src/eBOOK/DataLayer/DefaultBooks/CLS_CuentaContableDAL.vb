@@ -38,34 +38,34 @@ Namespace eBook.DataLayer.DefaultBooks
                 If Cuenta IsNot Nothing Then
                     Dim Fields As New List(Of CoreFoundation.Common.DataLayer.CLS_FieldValues)
                     With Cuenta
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.CveCtaContable, .CveCtaContable, FieldType.Clave))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Descripcion, .Descripcion, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TipoCuenta, .TipoCuenta, FieldType.Numero))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.NivelSum, .NivelSum, FieldType.Numero))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.CategoriaCuenta, .CategoriaCuenta, FieldType.Clave))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.CveCtaEquivalencia, .CveCtaEquivalencia, FieldType.Clave))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.CodAgrupacionSAT, .CodAgrupacionSAT, FieldType.Clave))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.CodigoBancoSAT, .CodigoBancoSAT, FieldType.Clave))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.CtaBeneficiario, .CtaBeneficiario, FieldType.Clave))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.IdCuentaPadre, .IdCuentaPadre, FieldType.Numero))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel1, .Nivel1, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel2, .Nivel2, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel3, .Nivel3, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel4, .Nivel4, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel5, .Nivel5, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel6, .Nivel6, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel7, .Nivel7, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.Nivel8, .Nivel8, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel1, .TextoNivel1, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel2, .TextoNivel2, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel3, .TextoNivel3, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel4, .TextoNivel4, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel5, .TextoNivel5, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel6, .TextoNivel6, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel7, .TextoNivel7, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.TextoNivel8, .TextoNivel8, FieldType.Texto))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.EsDolares, .EsDolares, FieldType.SiNo))
-                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.CveCtaComplementaria, .CveCtaComplementaria, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable, .CveCtaContable, FieldType.Clave))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Descripcion, .Descripcion, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TipoCuenta, .TipoCuenta, FieldType.Numero))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.NivelSum, .NivelSum, FieldType.Numero))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CategoriaCuenta, .CategoriaCuenta, FieldType.Clave))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaEquivalencia, .CveCtaEquivalencia, FieldType.Clave))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CodAgrupacionSAT, .CodAgrupacionSAT, FieldType.Clave))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CodigoBancoSAT, .CodigoBancoSAT, FieldType.Clave))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CtaBeneficiario, .CtaBeneficiario, FieldType.Clave))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.IdCuentaPadre, .IdCuentaPadre, FieldType.Numero))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel1, .Nivel1, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel2, .Nivel2, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel3, .Nivel3, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel4, .Nivel4, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel5, .Nivel5, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel6, .Nivel6, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel7, .Nivel7, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel8, .Nivel8, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel1, .TextoNivel1, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel2, .TextoNivel2, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel3, .TextoNivel3, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel4, .TextoNivel4, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel5, .TextoNivel5, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel6, .TextoNivel6, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel7, .TextoNivel7, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel8, .TextoNivel8, FieldType.Texto))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.EsDolares, .EsDolares, FieldType.SiNo))
+                        Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaComplementaria, .CveCtaComplementaria, FieldType.Texto))
 
                     End With
                     Return eBOOK.DataLayer.Functions.SaveBook(IIf(BookId > 0, BookId, BookName), Fields, Nothing, ConnectionString)
@@ -88,7 +88,7 @@ Namespace eBook.DataLayer.DefaultBooks
             Try
                 Dim strHeaderTableName As String = Functions.GetHeaderTableName(IIf(BookId > 0, BookId, BookName), ConnectionString)
                 Dim res As DataTable = SqlHelper.ExecuteDatatable( _
-                    String.Format("Select * From {0} Where {1} = '{2}'", strHeaderTableName, FieldName.CveCtaContable, SqlText(CveCtaContable)), ConnectionString)
+                    String.Format("Select * From {0} Where {1} = '{2}'", strHeaderTableName, eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable, SqlText(CveCtaContable)), ConnectionString)
                 If res IsNot Nothing AndAlso res.Rows.Count > 0 Then
                     CLinfo = getInfo(res.Rows(0))
                 End If
@@ -109,7 +109,7 @@ Namespace eBook.DataLayer.DefaultBooks
             Try
                 Dim strHeaderTableName As String = Functions.GetHeaderTableName(IIf(BookId > 0, BookId, BookName), CONFIG.SystemConnectionString)
                 Dim res As DataTable = SqlHelper.ExecuteDatatable( _
-                    String.Format("Select * From {0} Where {1} = {2}", strHeaderTableName, FieldName.Id, Id), CONFIG.SystemConnectionString)
+                    String.Format("Select * From {0} Where {1} = {2}", strHeaderTableName, eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Id, Id), CONFIG.SystemConnectionString)
                 If res IsNot Nothing AndAlso res.Rows.Count > 0 Then
                     CLinfo = getInfo(res.Rows(0))
                 End If
@@ -132,49 +132,49 @@ Namespace eBook.DataLayer.DefaultBooks
                 If DataRow IsNot Nothing Then
                     CLinfo = New EntityObjects.DefaultBooks.CLS_CuentaContableInfo
                     With CLinfo
-                        If Not IsDBNull(DataRow.Item(FieldName.Id)) Then
-                            .Id = CInt(DataRow.Item(FieldName.Id))
+                        If Not IsDBNull(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Id)) Then
+                            .Id = CInt(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Id))
                         End If
 
-                        .CveCtaContable = DataRow.Item(FieldName.CveCtaContable).ToString
+                        .CveCtaContable = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString
 
-                        .Descripcion = DataRow.Item(FieldName.Descripcion).ToString
-                        If Not IsDBNull(DataRow.Item(FieldName.TipoCuenta)) Then
-                            .TipoCuenta = CShort(DataRow.Item(FieldName.TipoCuenta))
+                        .Descripcion = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Descripcion).ToString
+                        If Not IsDBNull(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TipoCuenta)) Then
+                            .TipoCuenta = CShort(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TipoCuenta))
                         End If
-                        If Not IsDBNull(DataRow.Item(FieldName.NivelSum)) Then
-                            .NivelSum = CShort(DataRow.Item(FieldName.NivelSum))
+                        If Not IsDBNull(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.NivelSum)) Then
+                            .NivelSum = CShort(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.NivelSum))
                         End If
-                        .CategoriaCuenta = DataRow.Item(FieldName.CategoriaCuenta).ToString
-                        .CveCtaEquivalencia = DataRow.Item(FieldName.CveCtaEquivalencia).ToString
-                        .CodAgrupacionSAT = DataRow.Item(FieldName.CodAgrupacionSAT).ToString
-                        .CodigoBancoSAT = DataRow.Item(FieldName.CodigoBancoSAT).ToString
-                        .CtaBeneficiario = DataRow.Item(FieldName.CtaBeneficiario).ToString.Trim
-                        .Nivel1 = DataRow.Item(FieldName.Nivel1).ToString
-                        .Nivel2 = DataRow.Item(FieldName.Nivel2).ToString
-                        .Nivel3 = DataRow.Item(FieldName.Nivel3).ToString
-                        .Nivel4 = DataRow.Item(FieldName.Nivel4).ToString
-                        .Nivel5 = DataRow.Item(FieldName.Nivel5).ToString
-                        .Nivel6 = DataRow.Item(FieldName.Nivel6).ToString
-                        .Nivel7 = DataRow.Item(FieldName.Nivel7).ToString
-                        .Nivel8 = DataRow.Item(FieldName.Nivel8).ToString
-                        .TextoNivel1 = DataRow.Item(FieldName.TextoNivel1).ToString
-                        .TextoNivel2 = DataRow.Item(FieldName.TextoNivel2).ToString
-                        .TextoNivel3 = DataRow.Item(FieldName.TextoNivel3).ToString
-                        .TextoNivel4 = DataRow.Item(FieldName.TextoNivel4).ToString
-                        .TextoNivel5 = DataRow.Item(FieldName.TextoNivel5).ToString
-                        .TextoNivel6 = DataRow.Item(FieldName.TextoNivel6).ToString
-                        .TextoNivel7 = DataRow.Item(FieldName.TextoNivel7).ToString
-                        .TextoNivel8 = DataRow.Item(FieldName.TextoNivel8).ToString
+                        .CategoriaCuenta = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CategoriaCuenta).ToString
+                        .CveCtaEquivalencia = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaEquivalencia).ToString
+                        .CodAgrupacionSAT = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CodAgrupacionSAT).ToString
+                        .CodigoBancoSAT = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CodigoBancoSAT).ToString
+                        .CtaBeneficiario = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CtaBeneficiario).ToString.Trim
+                        .Nivel1 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel1).ToString
+                        .Nivel2 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel2).ToString
+                        .Nivel3 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel3).ToString
+                        .Nivel4 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel4).ToString
+                        .Nivel5 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel5).ToString
+                        .Nivel6 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel6).ToString
+                        .Nivel7 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel7).ToString
+                        .Nivel8 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Nivel8).ToString
+                        .TextoNivel1 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel1).ToString
+                        .TextoNivel2 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel2).ToString
+                        .TextoNivel3 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel3).ToString
+                        .TextoNivel4 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel4).ToString
+                        .TextoNivel5 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel5).ToString
+                        .TextoNivel6 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel6).ToString
+                        .TextoNivel7 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel7).ToString
+                        .TextoNivel8 = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TextoNivel8).ToString
 
-                        If Not IsDBNull(DataRow.Item(FieldName.IdCuentaPadre)) Then
-                            .IdCuentaPadre = CInt(DataRow.Item(FieldName.IdCuentaPadre).ToString)
+                        If Not IsDBNull(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.IdCuentaPadre)) Then
+                            .IdCuentaPadre = CInt(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.IdCuentaPadre).ToString)
                         End If
-                        If Not IsDBNull(DataRow.Item(FieldName.EsDolares)) Then
-                            .EsDolares = CBool(DataRow.Item(FieldName.EsDolares).ToString)
+                        If Not IsDBNull(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.EsDolares)) Then
+                            .EsDolares = CBool(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.EsDolares).ToString)
                         End If
-                        If Not IsDBNull(DataRow.Item(FieldName.CveCtaComplementaria)) Then
-                            .CveCtaComplementaria = DataRow.Item(FieldName.CveCtaComplementaria).ToString
+                        If Not IsDBNull(DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaComplementaria)) Then
+                            .CveCtaComplementaria = DataRow.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaComplementaria).ToString
                         End If
                     End With
                 Else
@@ -222,7 +222,7 @@ Namespace eBook.DataLayer.DefaultBooks
             Dim strHeaderTableName As String = Functions.GetHeaderTableName(BookId, ConnectionString)
 
             Return If(Not String.IsNullOrEmpty(strHeaderTableName), SqlHelper.ExecuteDatatable( _
-                   String.Format("Select * From {0} Where {1} is Not Null ", strHeaderTableName, FieldName.NivelSum), ConnectionString), Nothing)
+                   String.Format("Select * From {0} Where {1} is Not Null ", strHeaderTableName, eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.NivelSum), ConnectionString), Nothing)
 
         End Function
 
@@ -231,10 +231,10 @@ Namespace eBook.DataLayer.DefaultBooks
             '2016/08/02-se verifica si la cuenta Contable Padre Existe
             If Not String.IsNullOrEmpty(strHeaderTableName) Then
                 Dim res As DataTable = SqlHelper.ExecuteDatatable(
-                    String.Format("Select * From {0} Where {1} = '{2}'", strHeaderTableName, FieldName.CveCtaContable, SqlText(CtaPadre)), ConnectionString)
+                    String.Format("Select * From {0} Where {1} = '{2}'", strHeaderTableName, eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable, SqlText(CtaPadre)), ConnectionString)
                 If res IsNot Nothing AndAlso res.Rows.Count > 0 Then
                     Return SqlHelper.ExecuteDatatable(
-                   String.Format("Select * From {0} Where {1} = '{2}'", strHeaderTableName, FieldName.IdCuentaPadre, res.Rows(0).Item(ColumnName.Id)), ConnectionString)
+                   String.Format("Select * From {0} Where {1} = '{2}'", strHeaderTableName, eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.IdCuentaPadre, res.Rows(0).Item(ColumnName.Id)), ConnectionString)
                 End If
             End If
             Return Nothing
@@ -243,7 +243,7 @@ Namespace eBook.DataLayer.DefaultBooks
         Public Function GetCuentaByDescripcion(ByVal Descripcion As String) As DataTable
             Dim strHeaderTableName As String = Functions.GetHeaderTableName(BookName, ConnectionString)
             Return If(Not String.IsNullOrEmpty(strHeaderTableName), SqlHelper.ExecuteDatatable(
-                   String.Format("Select * From {0} Where {1} like '%{2}%'", strHeaderTableName, FieldName.Descripcion, SqlText(Descripcion)), ConnectionString), Nothing)
+                   String.Format("Select * From {0} Where {1} like '%{2}%'", strHeaderTableName, eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Descripcion, SqlText(Descripcion)), ConnectionString), Nothing)
 
         End Function
 
@@ -325,7 +325,7 @@ Namespace eBook.DataLayer.DefaultBooks
                                 'Buscar en las Relaciones de Cuentas que no existan esas cuentas Contables a borrar
                                 If dtCuentaRelacCtasDeptoBancaria.Rows.Count > 0 Then
                                     'NOTA:Este query es específico y en ocaciones no procede estrictamente en el sistema pues no se asegura que la DESCRIPCION sea el campo al centi de la tabla
-                                    strSelect += String.Format("Desde el Departamento '{0}' en el que se encuentra relacionada la Cuenta: '{1}'", dtCuentaRelacCtasDeptoBancaria.Rows(0)(FieldName.Desc_Depto).ToString, SqlText(CveCtaContable))
+                                    strSelect += String.Format("Desde el Departamento '{0}' en el que se encuentra relacionada la Cuenta: '{1}'", dtCuentaRelacCtasDeptoBancaria.Rows(0)(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Desc_Depto).ToString, SqlText(CveCtaContable))
                                     If i < (dtRelCtasDepto.Rows.Count - 1) Then
                                         strSelect += vbNewLine
                                     End If
@@ -338,7 +338,7 @@ Namespace eBook.DataLayer.DefaultBooks
                                 'CONTAR Movimientos (Desde el campo de Movimiento)
                                 If dtMovimientosCtasDeptoMaster.Rows.Count > 0 Then
                                     'NOTA:Este query es específico y en ocaciones no procede estrictamente en el sistema pues no se asegura que la DESCRIPCION sea el campo al centi de la tabla
-                                    strRelacCtasDepto += String.Format("Desde el Departamento '{0}' en el que se encuentra relacionada la Cuenta: '{1}'", dtMovimientosCtasDeptoMaster.Rows(0)(FieldName.Desc_Depto).ToString, SqlText(CveCtaContable))
+                                    strRelacCtasDepto += String.Format("Desde el Departamento '{0}' en el que se encuentra relacionada la Cuenta: '{1}'", dtMovimientosCtasDeptoMaster.Rows(0)(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Desc_Depto).ToString, SqlText(CveCtaContable))
 
                                     If i < (dtRelCtasDepto.Rows.Count - 1) Then
                                         strRelacCtasDepto += vbNewLine
@@ -436,7 +436,7 @@ Namespace eBook.DataLayer.DefaultBooks
                 dt = SqlHelper.ExecuteDatatable("Select IdCuentaPadre From " + strHeaderTableName + String.Format(" Where CveCtaContable = '{0}' and Nivel{1} = '{0}'", SqlText(CveCtaContable), Nivel) + " and IdCuentaPadre is not null order by id", CONFIG.SystemConnectionString)
                 If dt IsNot Nothing Then
                     If dt.Rows.Count > 0 Then
-                        strPadre = dt.Rows(0)(FieldName.CveCtaContable).ToString.Trim
+                        strPadre = dt.Rows(0)(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim
                     End If
                 End If
 
@@ -481,13 +481,13 @@ Namespace eBook.DataLayer.DefaultBooks
                 For Each row As DataRow In Rows
                     sb.Clear()
                     If Not Me.IsEmptyRow(row) Then
-                        sb.AppendLine(String.Format("Merge into {0} as A using (Select Id From {1} Where CveCtaContable = '{2}') as B on 1 = 0", strqry, header, SqlText(row.Item(FieldName.CveCtaContable).ToString.Trim)))
-                        sb.AppendLine(String.Format("When not matched and B.Id is not null then insert (IdCuentaContable, CveCtaDeDepto) Values (B.Id, '{1}');", header, SqlText(row.Item(FieldName.CveCtaContable).ToString.Trim)))
+                        sb.AppendLine(String.Format("Merge into {0} as A using (Select Id From {1} Where CveCtaContable = '{2}') as B on 1 = 0", strqry, header, SqlText(row.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim)))
+                        sb.AppendLine(String.Format("When not matched and B.Id is not null then insert (IdCuentaContable, CveCtaDeDepto) Values (B.Id, '{1}');", header, SqlText(row.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim)))
                         SqlHelper.ExecuteNonQuery(sb.ToString, ConnectionString)
                     Else
                         '2016/08/24
-                        sb.AppendLine(String.Format("declare @Id0 int", header, SqlText(row.Item(FieldName.CveCtaContable).ToString.Trim)))
-                        sb.AppendLine(String.Format("select @Id0 = Id from {0} where CveCtaContable = '{1}'", header, SqlText(row.Item(FieldName.CveCtaContable).ToString.Trim)))
+                        sb.AppendLine(String.Format("declare @Id0 int", header, SqlText(row.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim)))
+                        sb.AppendLine(String.Format("select @Id0 = Id from {0} where CveCtaContable = '{1}'", header, SqlText(row.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim)))
 
                         sb.AppendLine("declare @Id int")
 
@@ -495,7 +495,7 @@ Namespace eBook.DataLayer.DefaultBooks
                         sb.AppendLine("Select top 0 * Into #tmpTableTCta From eRelacCuentaDepto")
                         sb.AppendLine(String.Format("Insert Into #tmpTableTCta (IdCuentaContable) Values ({0})", BookRelacionCuentaDepto))
 
-                        sb.AppendLine(String.Format("select @Id= Id  from {0} where IdCuentaContable ={1} and CveCtaDeDepto='{2}'", header, BookRelacionCuentaDepto, SqlText(row.Item(FieldName.CveCtaContable).ToString.Trim)))
+                        sb.AppendLine(String.Format("select @Id= Id  from {0} where IdCuentaContable ={1} and CveCtaDeDepto='{2}'", header, BookRelacionCuentaDepto, SqlText(row.Item(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim)))
 
                         '2016/08/24
                         sb.AppendLine(String.Format("update #tmpTableTCta set IdCuentaContable = @Id0 where IdCuentaContable = {0}", BookRelacionCuentaDepto))
@@ -562,7 +562,7 @@ Namespace eBook.DataLayer.DefaultBooks
                 dt = SqlHelper.ExecuteDatatable(strQuery, CONFIG.SystemConnectionString)
                 If dt IsNot Nothing Then
                     If dt.Rows.Count > 0 Then
-                        strPadre = dt.Rows(0)(FieldName.CveCtaContable).ToString.Trim
+                        strPadre = dt.Rows(0)(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim
                     End If
                 End If
                 Return strPadre

@@ -67,7 +67,7 @@ Public Class Visit
         Try
             Dim HdrTBl As String = GetHeaderTableName(BookName)
             If Not HdrTBl Is Nothing AndAlso HdrTBl.Trim <> String.Empty Then
-                Dim dt As DataTable = ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE Id = {1}", HdrTBl, Id), SystemConnectionString)
+                Dim dt As DataTable = ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE Id = {1}", HdrTBl, Id), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                 ' If the table name is blank or no row matches, the fields stay as they were and
                 ' no error is raised.
                 If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
@@ -153,7 +153,7 @@ Public Class Visit
                     ' The in-force condition is always added, so the WHERE clause is never empty
                     ' even when no field is filled in.
                     Filters.Append(VigenteWhereCond)
-                    Dim dt As DataTable = ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1}", Header, Filters), SystemConnectionString)
+                    Dim dt As DataTable = ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1}", Header, Filters), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                     If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                         Dim list As New List(Of Visit)
                         For Each Row As DataRow In dt.Rows

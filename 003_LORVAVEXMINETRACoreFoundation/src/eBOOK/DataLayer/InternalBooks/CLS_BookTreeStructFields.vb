@@ -19,7 +19,7 @@ Public Class CLS_BookTreeStructFields
         Try
             TableName = GetHeaderTableName(BookName)
             If Not String.IsInterned(TableName) Then
-                DtResults = LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format(Ctes.SQLSELECTFROMTABLECONDITION, TableName, Ctes.ID, Id), SystemConnectionString)
+                DtResults = LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format(Ctes.SQLSELECTFROMTABLECONDITION, TableName, Ctes.ID, Id), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                 If Not DtResults Is Nothing Then
                     ' Only the first row is used; with no rows the result stays Nothing.
                     If DtResults.Rows.Count > 0 Then FieldCfgInfo = GetEntityObject(DtResults.Rows(0))
@@ -177,7 +177,7 @@ Public Class CLS_BookTreeStructFields
                 Miquery.Append(String.Format(Ctes.SQLISDELETEOPT, Ctes.ID))
 
                 ' Results come back ordered by the field order column.
-                DtResults = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Ctes.SQLSELECTFROMTABLEWHERECONDITION, TableName, Miquery.ToString, Ctes.FIELDORDER), SystemConnectionString)
+                DtResults = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(Ctes.SQLSELECTFROMTABLEWHERECONDITION, TableName, Miquery.ToString, Ctes.FIELDORDER), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 ' With no matching rows the method returns Nothing rather than an empty list, so
                 ' callers must check for Nothing.
@@ -217,7 +217,7 @@ Public Class CLS_BookTreeStructFields
             TableName = Functions.GetHeaderTableName(BookName)
             If String.IsNullOrEmpty(TableName) Then Throw New Exception(String.Format(Ctes.MSGNOTABLEFOUND, TableName))
 
-            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format(Ctes.SQLUPDATETABLESIMPLECOND, TableName, Ctes.TREECFGID, TreeCfgId), SystemConnectionString)
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format(Ctes.SQLUPDATETABLESIMPLECOND, TableName, Ctes.TREECFGID, TreeCfgId), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             res = True
 
         Catch ex As Exception

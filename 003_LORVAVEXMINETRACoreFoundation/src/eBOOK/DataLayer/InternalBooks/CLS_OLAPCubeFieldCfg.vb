@@ -38,7 +38,7 @@ Public Class CLS_OLAPCubeFieldCfg
             HeaderTableName = GetHeaderTableName(BookName)
             If Not String.IsNullOrEmpty(HeaderTableName) Then
                 ' Id is a Long formatted as a number, so the filter needs no quoting.
-                DT = ExecuteDatatable(String.Format("select * from {0} where {1}={2}", HeaderTableName, Fields.Id, Id), SystemConnectionString)
+                DT = ExecuteDatatable(String.Format("select * from {0} where {1}={2}", HeaderTableName, Fields.Id, Id), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 If DT IsNot Nothing Then
 
@@ -250,7 +250,7 @@ Public Class CLS_OLAPCubeFieldCfg
                 End If
                 SQL.Append(String.Format("({0} is null)", Fields.Id))
 
-                DT = ExecuteDatatable(String.Format("select * from {0} where {1}", HeaderTableName, SQL.ToString), SystemConnectionString)
+                DT = ExecuteDatatable(String.Format("select * from {0} where {1}", HeaderTableName, SQL.ToString), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 If DT IsNot Nothing Then
 

@@ -48,10 +48,10 @@ Namespace eBOOK.DataLayer.InternalBooks
 				End If
 
 				If String.IsNullOrEmpty(TableName) = False Then
-					Dim DataTable As Data.DataTable = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable( _
+					Dim DataTable As System.Data.DataTable = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable( _
 					  String.Format("Select *From {0} Where {1}={2}", TableName, "AGE_PK_CODIGO", Id), Me.ConnectionString)
 					If Not DataTable Is Nothing AndAlso DataTable.Rows.Count > 0 Then
-						Dim Row As Data.DataRow = DataTable.Rows(0)
+						Dim Row As System.Data.DataRow = DataTable.Rows(0)
 						oReturn = Me.GetEntityObject(Row)
 					End If
 				End If
@@ -62,7 +62,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 			Return oReturn
 		End Function
 
-		Public Function GetEntityObject(ByVal Row As Data.DataRow) As eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo
+		Public Function GetEntityObject(ByVal Row As System.Data.DataRow) As eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo
 			Try
 				Dim oReturn As New eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo
 				If Row Is Nothing = False Then
@@ -497,7 +497,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 						Filter.Append(String.Format("{0}>0 AND {1}='{2}'", _
 						  "AGE_PK_CODIGO", "AGC_PK_Clave", EscapeSqlText(ScheduleCode)))
 
-						Dim Table As Data.DataTable = _
+						Dim Table As System.Data.DataTable = _
 							  Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable( _
 							  String.Format("SELECT *FROM {0} WHERE {1}", _
 									  TableName, _
@@ -505,7 +505,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 
 						If Table Is Nothing = False AndAlso Table.Rows.Count > 0 Then
 							oReturn = New List(Of eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo)
-							For Each CurrentRow As Data.DataRow In Table.Rows
+							For Each CurrentRow As System.Data.DataRow In Table.Rows
 								oReturn.Add(Me.GetEntityObject(CurrentRow))
 							Next
 						End If
@@ -523,8 +523,8 @@ Namespace eBOOK.DataLayer.InternalBooks
 			Return oReturn
 		End Function
 
-		Public Function GetSimpleReport(ByVal PredefinedFilter As String) As Data.DataTable
-			Dim Table As Data.DataTable = Nothing
+		Public Function GetSimpleReport(ByVal PredefinedFilter As String) As System.Data.DataTable
+			Dim Table As System.Data.DataTable = Nothing
 			Dim oMaestra As New CLS_MAESTRA
 			oMaestra.ConnectionString = Me.ConnectionString
 			Dim TableName As String

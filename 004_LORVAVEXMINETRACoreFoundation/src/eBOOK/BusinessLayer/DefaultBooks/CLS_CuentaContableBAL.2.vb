@@ -1,6 +1,5 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 
-Imports p = LORVAVEX.EVRERA.DataAccess.SqlHelper
 
 Namespace eBook.BusinessLayer.DefaultBooks
     Partial Public Class CLS_CuentaContableBAL
@@ -396,7 +395,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 Dim HeaderTable As String = DataLayer.Functions.GetHeaderTableName(BookName)
                 ' Lists the grouping codes from the resolved table, using the not-deleted query
                 ' and the sequence criterion in this order.
-                Dim result As DataTable = p.ExecuteDatatable(TCATALOG_NOT_DELETED_QUERY & HeaderTable & TAPPLY_NUMSEQUENCE_CRITERIA, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
+                Dim result As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(TCATALOG_NOT_DELETED_QUERY & HeaderTable & TAPPLY_NUMSEQUENCE_CRITERIA, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 Return result
 
@@ -414,7 +413,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 ' string literal, and a Nothing code is sent as an empty string. The
                 ' closing-parenthesis criterion must come right after the code, because the query
                 ' constants are pieces of one statement joined in this order.
-                Dim Result As DataTable = p.ExecuteDatatable(TCATALOG_NOT_DELETED_QUERY & HeaderTable & TAPPLY_NUMSEQUENCE_CRITERIA & TCODIGO_AGRUPADOR_CRITERIA & If(CodigoAgrupadorSAT, String.Empty).Replace("'", "''") & TAPPLY_CLOSING_PARENTHESIS_CRITERIA, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
+                Dim Result As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(TCATALOG_NOT_DELETED_QUERY & HeaderTable & TAPPLY_NUMSEQUENCE_CRITERIA & TCODIGO_AGRUPADOR_CRITERIA & If(CodigoAgrupadorSAT, String.Empty).Replace("'", "''") & TAPPLY_CLOSING_PARENTHESIS_CRITERIA, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
                 ' A Nothing table counts as not found. Any matching row counts as found, so
                 ' duplicate codes still return True.

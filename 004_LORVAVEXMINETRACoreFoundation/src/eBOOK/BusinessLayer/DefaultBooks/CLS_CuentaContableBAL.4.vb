@@ -66,7 +66,7 @@ Partial Public Class CLS_CuentaContableBAL
                     ' Ties the lookup code to the book id; for example, a book with Id 12 gives
                     ' "CLS_CUENTA_BAL12".
                     header.Code = "CLS_CUENTA_BAL" & contableBookInfo.Id.ToString
-                    header.Status = CLS_TabEstInfo.eStatus.Activo
+                    header.Status = CLS_TabEstInfo.eStatus.Active
 
                     ' The filter is found or saved first so that its id is stored in the header.
                     ' The help saved next then points at a filter that already exists.
@@ -187,7 +187,7 @@ Partial Public Class CLS_CuentaContableBAL
                     header.Header4 = "Activo"
                     header.TableName = contableBookInfo.HeaderTableName
                     header.Code = "CLS_CUENTA_BAL" & contableBookInfo.Id.ToString
-                    header.Status = CLS_TabEstInfo.eStatus.Activo
+                    header.Status = CLS_TabEstInfo.eStatus.Active
 
                     ' Uses the instance filter overload, whose template id is taken from the book
                     ' named here.
@@ -299,7 +299,7 @@ Partial Public Class CLS_CuentaContableBAL
                     header.Header4 = "Activo"
                     header.TableName = contableBookInfo.HeaderTableName
                     header.Code = "CLS_CUENTA_BAL" & contableBookInfo.Id.ToString
-                    header.Status = CLS_TabEstInfo.eStatus.Activo
+                    header.Status = CLS_TabEstInfo.eStatus.Active
 
                     header.FilterId = GetFilter_CuentasCapitalNivel8()
                     helpId = estadarBal.Save(header)
@@ -422,7 +422,7 @@ Partial Public Class CLS_CuentaContableBAL
                     header.Header4 = "Activo"
                     header.TableName = contableBookInfo.HeaderTableName
                     header.Code = "CLS_CUENTA_BAL" & contableBookInfo.Id.ToString
-                    header.Status = CLS_TabEstInfo.eStatus.Activo
+                    header.Status = CLS_TabEstInfo.eStatus.Active
 
                     ' No FilterId is set, so this lookup lists every account, active or not.
                     helpId = estadarBal.Save(header)
@@ -482,7 +482,7 @@ Partial Public Class CLS_CuentaContableBAL
                     header.Header4 = "Activo"
                     header.TableName = contableBookInfo.HeaderTableName
                     header.Code = "CLS_CUENTA_BAL" & contableBookInfo.Id.ToString
-                    header.Status = CLS_TabEstInfo.eStatus.Activo
+                    header.Status = CLS_TabEstInfo.eStatus.Active
 
                     ' No FilterId is set, so inactive accounts are listed as well.
                     helpId = estadarBal.Save(header)
@@ -554,7 +554,7 @@ Partial Public Class CLS_CuentaContableBAL
                     header.Header4 = "Activo"
                     header.TableName = flujoBookInfo.HeaderTableName
                     header.Code = "CLS_CUENTA_BAL" & flujoBookInfo.Id.ToString
-                    header.Status = CLS_TabEstInfo.eStatus.Activo
+                    header.Status = CLS_TabEstInfo.eStatus.Active
 
                     ' The lookup lives on the cash-flow book's table, but its filter is found or
                     ' created by the name of the account book passed in. CuentaBookInfo must be
@@ -613,7 +613,7 @@ Partial Public Class CLS_CuentaContableBAL
                     ' The prefix is the same one used for the account lookups, and only the flow
                     ' book's id tells them apart.
                     header.Code = "CLS_CUENTA_BAL" & flujoBookInfo.Id.ToString
-                    header.Status = CLS_TabEstInfo.eStatus.Activo
+                    header.Status = CLS_TabEstInfo.eStatus.Active
 
                     ' No FilterId is set, so every cash-flow account is listed.
                     helpId = estadarBal.Save(header)

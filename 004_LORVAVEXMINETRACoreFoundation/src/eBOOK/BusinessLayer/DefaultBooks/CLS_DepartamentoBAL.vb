@@ -168,7 +168,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         _Tab.Header2 = sColName
                         _Tab.TableName = _BookInfo.HeaderTableName
                         _Tab.Code = "TAB_EST_" & _BookInfo.Id.ToString
-                        _Tab.Status = EntityObjects.CLS_TabEstInfo.eStatus.Activo
+                        _Tab.Status = EntityObjects.CLS_TabEstInfo.eStatus.Active
                         Return _Help.Save(_Tab)
                     End If
                 End If
@@ -204,7 +204,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         ' Both department helps get the same Code. For example, book Id 12 gives
                         ' "TAB_EST_12" for each. Only Description tells them apart in FindBy.
                         _Tab.Code = "TAB_EST_" & _BookInfo.Id.ToString
-                        _Tab.Status = EntityObjects.CLS_TabEstInfo.eStatus.Activo
+                        _Tab.Status = EntityObjects.CLS_TabEstInfo.eStatus.Active
                         ' Limits this help with the account catalogue's level-8 filter, matching
                         ' the indent 8 given to seeded child departments.
                         _Tab.FilterId = CLS_CuentaContableBAL.GetFilter_CuentaNivel8()

@@ -117,7 +117,7 @@ Public Class CLS_EmployeeBAL
             BookInfo.Description = "eEmployee"
             ' The book's Name, Description and HeaderTableName all use the same "eEmployee" text.
             BookInfo.HeaderTableName = "eEmployee"
-            BookInfo.Status = CLS_BookInfo.eStatus.Activo
+            BookInfo.Status = CLS_BookInfo.eStatus.Active
 
             Dim TemplateInfo As CLS_Template = New CLS_Template
             TemplateInfo.Description = "eEmployee"
@@ -842,7 +842,7 @@ Public Class CLS_EmployeeBAL
             SubSet.AllowNew = False
             SubSet.Code = m_DefaultSubsetCode
             SubSet.Title = "eEmployee"
-            SubSet.SourceType = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.books
+            SubSet.SourceType = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Book
             Dim BALBook As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book()
             ' SourceId is stored exactly as GetId returns it. If the book is not registered yet,
             ' the subset is still saved with that value.

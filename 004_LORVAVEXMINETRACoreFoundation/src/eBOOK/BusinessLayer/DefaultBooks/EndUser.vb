@@ -848,7 +848,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
                 Dim oCLS_BOOK As New CLS_Book
                 Dim Id As Integer = oCLS_BOOK.GetId(ResourceStrings2.Lookup(889351836))
-                Dim EndUserDetailTable As String = Functions.GetHeaderTableName(ResourceStrings2.Lookup(889351836))
+                Dim EndUserDetailTable As String = eBOOK.DataLayer.Functions.GetHeaderTableName(ResourceStrings2.Lookup(889351836))
                 ' Solo si el libro existe (Id > 0)
                 If Id > 0 Then
                     Dim CLS_TAB_EST_DAL As New eBook.DataLayer.CLS_HELP

@@ -592,7 +592,7 @@ se tomará como dirección de correo la que se coloque como principal."
                 oBook.Name = "eEndUser"
                 oBook.HeaderTableName = "eEndUser"
                 oBook.Description = "Libro para el control de usuarios finales o clientes"
-                oBook.Status = CLS_BookInfo.eStatus.Activo
+                oBook.Status = CLS_BookInfo.eStatus.Active
                 oBook.IsInternalBook = True
                 'Plantilla de libro
                 oTemplate.Description = "eEndUser"
@@ -755,7 +755,7 @@ se tomará como dirección de correo la que se coloque como principal."
             Try
                 Dim sql As New CLS_Book
                 Dim bookId = sql.GetId(BookName)
-                Dim headerName = Functions.GetHeaderTableName(BookName)
+                Dim headerName = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
                 If bookId > 0 Then
                     Dim oHelp As New CLS_HELP
                     Dim oTabEst As New CLS_TabEstInfo

@@ -157,7 +157,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 Throw ex
             End Try
         End Sub
-        Public Overloads Function Save() As Integer Implements IInternalBook.Save
+        Public Overloads Function Save() As Integer
             Try
                 ' An instance built with New() has no data object yet, so one is created here.
                 ' With Id still 0, this leads to an Insert.
@@ -207,7 +207,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Replaces any data object loaded for this instance. A later Save copies the current
         ''' properties into this new object.
         ''' </summary>
-        Public Function DeleteAssemblyInformation(ByVal ProgramCode As String) As Boolean Implements IInternalBook.DeleteAssemblyInformation
+        Public Function DeleteAssemblyInformation(ByVal ProgramCode As String) As Boolean
             Me.m_AssemblyBookCfg = New DataLayer.CLS_AppExtAssemblyBookConfig
             Return Me.m_AssemblyBookCfg.DeleteAssemblyInformation(ProgramCode)
         End Function

@@ -3,7 +3,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 
 Namespace eBook.BusinessLayer.InternalBooks
     Public Class CLS_BookSpecialEvent
-        Implements BusinessLayer.IInternalBook
+        Implements BusinessLayer.InternalBooks.IInternalBook
         Public Const m_FixedTableName As Boolean = True
 
         ''' <summary>

@@ -38,7 +38,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             End Get
         End Property
 
-        Property ConnectionString As String Implements IInternalBook.ConnectionString
+        Property ConnectionString As String
             Get
                 Return FBT.ConnectionString
             End Get
@@ -47,7 +47,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             End Set
         End Property
 
-        Public Function GetEntityObject(Id As Integer) As CLS_BookTreeStructCfgInfo Implements IInternalBook.GetEntityObject
+        Public Function GetEntityObject(Id As Integer) As CLS_BookTreeStructCfgInfo
             Return FBT.GetEntityObject(Id)
         End Function
 
@@ -133,7 +133,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             End Try
         End Function
 
-        Public Function Delete(Id As Integer) As Boolean Implements IInternalBook.Delete
+        Public Function Delete(Id As Integer) As Boolean
             Return FBT.Delete(Id)
         End Function
 
@@ -176,7 +176,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     Filter.Header3 = TreeCfg.FieldCfg(2).FieldDescription
                 End If
 
-                Filter.Status = CLS_TabEstInfo.eStatus.Activo
+                Filter.Status = CLS_TabEstInfo.eStatus.Active
                 ' The lookup table reads from the header table of the book that owns the setting.
                 Filter.TableName = BookDesc.HeaderTableName
                 Return Help.Insert(Filter)

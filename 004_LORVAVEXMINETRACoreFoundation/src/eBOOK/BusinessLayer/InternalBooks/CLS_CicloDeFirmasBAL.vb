@@ -33,7 +33,7 @@ Public Class CLS_CicloDeFirmasBAL
     ''' Only oDataAccess receives this value. The CLS_SubSet, CLS_ReportBAL, CLS_MAESTRA and
     ''' CLS_Book objects created in other methods are not given it.
     ''' </summary>
-    Public Property ConnectionString() As String Implements IInternalBook.ConnectionString
+    Public Property ConnectionString() As String
         Get
             Return Me.oDataAccess.ConnectionString
         End Get
@@ -42,22 +42,22 @@ Public Class CLS_CicloDeFirmasBAL
         End Set
     End Property
 
-    Public Function GetEntityObject(ByVal Row As DataRow) As CLS_CicloDeFirmasInfo Implements IInternalBook.GetEntityObject
+    Public Function GetEntityObject(ByVal Row As DataRow) As CLS_CicloDeFirmasInfo
         Return Me.oDataAccess.GetEntityObject(Row)
     End Function
 
-    Public Function GetEntityObject() As DataTable Implements IInternalBook.GetEntityObject
+    Public Function GetEntityObject() As DataTable
         Return Me.oDataAccess.GetEntityObject()
     End Function
 
-    Public Function GetEntityObject(ByVal Id As Integer) As CLS_CicloDeFirmasInfo Implements IInternalBook.GetEntityObject
+    Public Function GetEntityObject(ByVal Id As Integer) As CLS_CicloDeFirmasInfo
         Return Me.oDataAccess.GetEntityObject(Id)
     End Function
-    Public Function GetEntityObject(ByVal Code As String) As CLS_CicloDeFirmasInfo Implements IInternalBook.GetEntityObject
+    Public Function GetEntityObject(ByVal Code As String) As CLS_CicloDeFirmasInfo
         Return Me.oDataAccess.GetEntityObject(Code)
     End Function
 
-    Public Function Save(ByVal CicloDeFirmasInfo As CLS_CicloDeFirmasInfo) As Integer Implements IInternalBook.Save
+    Public Function Save(ByVal CicloDeFirmasInfo As CLS_CicloDeFirmasInfo) As Integer
         ' Id 0 marks a new cycle and returns the inserted Id. Any other Id updates the row and
         ' returns the same Id.
         If Not CicloDeFirmasInfo Is Nothing AndAlso CicloDeFirmasInfo.Id = 0 Then
@@ -75,7 +75,7 @@ Public Class CLS_CicloDeFirmasBAL
         Return CicloInfo.Id
     End Function
 
-    Public Function Delete(ByVal Id As Integer) As Integer Implements IInternalBook.Delete
+    Public Function Delete(ByVal Id As Integer) As Integer
         Return Me.oDataAccess.Delete(Id)
     End Function
 

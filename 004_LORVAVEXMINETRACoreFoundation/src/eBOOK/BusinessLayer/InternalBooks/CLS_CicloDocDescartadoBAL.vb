@@ -122,7 +122,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Obtiene el nombre del libro
         ''' </summary>
-        Public ReadOnly Property BookName() As String Implements BusinessLayer.IInternalBook.BookName
+        Public ReadOnly Property BookName() As String Implements BusinessLayer.InternalBooks.IInternalBook.BookName
             Get
                 Return m_BookName
             End Get
@@ -131,7 +131,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Obtiene la descripción del libro
         ''' </summary>
-        Public ReadOnly Property BookDescription() As String Implements BusinessLayer.IInternalBook.BookDescription
+        Public ReadOnly Property BookDescription() As String Implements BusinessLayer.InternalBooks.IInternalBook.BookDescription
             Get
                 Return m_BookDescription
             End Get
@@ -140,7 +140,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Obtiene la versión del libro
         ''' </summary>
-        Public ReadOnly Property Version() As String Implements BusinessLayer.IInternalBook.Version
+        Public ReadOnly Property Version() As String Implements BusinessLayer.InternalBooks.IInternalBook.Version
             Get
                 Return m_Version
             End Get
@@ -149,7 +149,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Obtiene la instruccion de que si la tabla del libro tendrà el mismo nombre o no
         ''' </summary>
-        Public ReadOnly Property FixedHeaderTable() As Boolean Implements BusinessLayer.IInternalBook.FixedHeaderTable
+        Public ReadOnly Property FixedHeaderTable() As Boolean Implements BusinessLayer.InternalBooks.IInternalBook.FixedHeaderTable
             Get
                 Return m_FixedTableName
             End Get
@@ -159,7 +159,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Obtiene la estructura que tendrán los campos de las plantillas o documentos
         ''' creados con este tipo de objeto.
         ''' </summary>
-        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements BusinessLayer.IInternalBook.GetTemplateFieldStruct
+        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements BusinessLayer.InternalBooks.IInternalBook.GetTemplateFieldStruct
             'Inicializamos la colección
             Dim objItems As New CLS_Template_Field_Collection
 

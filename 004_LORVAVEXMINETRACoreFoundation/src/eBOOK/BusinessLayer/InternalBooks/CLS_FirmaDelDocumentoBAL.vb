@@ -23,7 +23,7 @@ Namespace eBook.BusinessLayer.InternalBooks
 
         Public Const m_FixedTableName As Boolean = True
 
-        Public Property ConnectionString As String Implements IInternalBook.ConnectionString
+        Public Property ConnectionString As String
             Get
                 Return m_CoreServiceDAL.ConnectionString
             End Get
@@ -98,7 +98,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Registers the insert (trigger = 0) or update trigger for this book and returns the new
         ''' trigger record Id, or 0.
         ''' </summary>
-        Public Function CreateDefaultTrigger_A(trigger As Integer) As Integer Implements IInternalBook.CreateDefaultTrigger_A
+        Public Function CreateDefaultTrigger_A(trigger As Integer) As Integer
 
             Try
 

@@ -20,7 +20,7 @@ Public Class CLS_GruposFirmantesBAL
     ''' The connection string lives only on the DAL instance this object owns; the property stores
     ''' nothing of its own.
     ''' </summary>
-    Public Property ConnectionString As String Implements IInternalBook.ConnectionString
+    Public Property ConnectionString As String
         Get
             Return m_GruposFirmantesDAL.ConnectionString
         End Get
@@ -39,7 +39,7 @@ Public Class CLS_GruposFirmantesBAL
     ''' <summary>
     '''     Obtiene una tabla en blanco
     ''' </summary>
-    Public Function GetEntityObject() As DataTable Implements IInternalBook.GetEntityObject
+    Public Function GetEntityObject() As DataTable
         Return m_GruposFirmantesDAL.GetEntityObject
     End Function
 

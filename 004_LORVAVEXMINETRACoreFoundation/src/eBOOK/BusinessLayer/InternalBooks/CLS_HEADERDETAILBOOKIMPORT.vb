@@ -22,7 +22,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             LoadData(Config)
         End Sub
 
-        Public Property Id As Integer Implements IInternalBook.Id
+        Public Property Id As Integer
 
         ''' <summary>
         ''' Libro Cabecera
@@ -74,12 +74,12 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' The leading and trailing spaces are part of the returned value. Trimming them changes
         ''' the name callers receive.
         ''' </summary>
-        Public ReadOnly Property BookName As String
+        Public ReadOnly Property BookName As String Implements IInternalBook.BookName
             Get
                 Return " MODIFY_CABECERA_DETALLE_ENT_DEVOLUCION "
             End Get
         End Property
-        Public ReadOnly Property BookDescription As String
+        Public ReadOnly Property BookDescription As String Implements IInternalBook.BookDescription
             Get
                 Return " MODIFICAR CABECERA-DETALLE-ENTRADA-DEVOLUCION "
             End Get

@@ -34,7 +34,7 @@ Public Class CLS_IntegradorConfigBAL
         End Get
     End Property
 
-    Public ReadOnly Property BookName() As String
+    Public ReadOnly Property BookName() As String Implements IInternalBook.BookName
         Get
             ' This literal matches m_BookName. If one is changed, change the other too, or callers
             ' using the constant and the property will disagree.
@@ -42,7 +42,7 @@ Public Class CLS_IntegradorConfigBAL
         End Get
     End Property
 
-    Public ReadOnly Property BookDescription() As String
+    Public ReadOnly Property BookDescription() As String Implements IInternalBook.BookDescription
         Get
             ' This literal matches m_BookDescription and must be changed together with it.
             Return "Configuracion de Integrador"

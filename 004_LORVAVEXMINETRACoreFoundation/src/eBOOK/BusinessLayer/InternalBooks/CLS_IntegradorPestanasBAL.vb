@@ -54,7 +54,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' This class has no field of its own for the connection string. Set it before any data
         ''' call so the data layer has one.
         ''' </summary>
-        Property ConnectionString As String Implements IInternalBook.ConnectionString
+        Property ConnectionString As String
             Get
                 Return m_BaseLayer.ConnectionString
             End Get

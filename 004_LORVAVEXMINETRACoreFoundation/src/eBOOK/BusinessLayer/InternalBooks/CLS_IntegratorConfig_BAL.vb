@@ -60,7 +60,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
 #End Region
 
 #Region "Funciones"
-		Public Function GetBookStructure(ByVal AssemblyName As String) As eBook.BusinessLayer.CLS_BookStructure Implements eBook.BusinessLayer.InternalBooks.IInternalBook.GetBookStructure
+		Public Function GetBookStructure(ByVal AssemblyName As String) As eBook.BusinessLayer.CLS_BookStructure
 
 			Try
 
@@ -93,7 +93,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
 		''' Builds the form layout as a single column at X=5, all fields 112 wide. The list order is
 		''' the on-screen and tab order.
 		''' </summary>
-		Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection
+		Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
 			Dim LsTmpFld As New CLS_Template_Field_Collection
 			Dim TmpFld As New CLS_Template_Fields
 			' Id leaves TabIndex unset, so every later TabIndex counts up from the default value

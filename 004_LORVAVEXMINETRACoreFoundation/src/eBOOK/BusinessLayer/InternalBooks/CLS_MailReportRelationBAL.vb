@@ -56,7 +56,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             End Get
         End Property
 
-        Property ConnectionString As String Implements IInternalBook.ConnectionString
+        Property ConnectionString As String
             Get
                 Return m_ConnectionString
             End Get

@@ -35,7 +35,7 @@ Namespace eBook.BusinessLayer.InternalBooks
 
 #Region "FUNCIONES"
 
-        Property ConnectionString As String Implements IInternalBook.ConnectionString
+        Property ConnectionString As String
             Get
                 Return m_BaseLayer.ConnectionString
             End Get

@@ -110,7 +110,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             End Try
         End Function
 
-        Public Function FindBy(ByVal FieldCfgInfo As CLS_OLAPCubeFieldsCfgInfo) As System.Collections.Generic.List(Of CLS_OLAPCubeFieldsCfgInfo) Implements IInternalBook.FindBy
+        Public Function FindBy(ByVal FieldCfgInfo As CLS_OLAPCubeFieldsCfgInfo) As System.Collections.Generic.List(Of CLS_OLAPCubeFieldsCfgInfo)
             Return LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.InternalBooks.CLS_OLAPCubeFieldCfg.FindBy(FieldCfgInfo)
         End Function
 

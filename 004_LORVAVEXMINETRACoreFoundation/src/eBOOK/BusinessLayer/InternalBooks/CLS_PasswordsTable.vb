@@ -109,7 +109,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' when none is found. It returns 0 when the book id is not positive. Errors come back as a
         ''' new Exception that carries only the prefixed message.
         ''' </summary>
-        Public Function GetOrCreateHelp() As Integer Implements IInternalBook.GetOrCreateHelp
+        Public Function GetOrCreateHelp() As Integer
             Dim l_id As Integer
             Try
                 Dim m_oBook As New CLS_Book

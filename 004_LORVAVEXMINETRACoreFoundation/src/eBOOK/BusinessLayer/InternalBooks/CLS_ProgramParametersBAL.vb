@@ -60,7 +60,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' </summary>
         ''' <param name="Row">Row válida</param>
         ''' <returns>Objeto con las propiedades cargadas o nothing si la row no es válida</returns>
-        Public Function GetEntityObjects(ByVal Row As DataRow) As CLS_ProgramParametersInfo Implements IInternalBook.GetEntityObjects
+        Public Function GetEntityObjects(ByVal Row As DataRow) As CLS_ProgramParametersInfo
             Return ClsProgramParameters.GetEntityObjects(Row)
         End Function
 
@@ -69,7 +69,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' </summary>
         ''' <param name="Id">Identificador único a cargar</param>
         ''' <returns>Objeto con las propiedades cargadas o nothing si el Id no se ha encontrado.</returns>
-        Public Function GetEntityObjects(ByVal Id As Integer) As CLS_ProgramParametersInfo Implements IInternalBook.GetEntityObjects
+        Public Function GetEntityObjects(ByVal Id As Integer) As CLS_ProgramParametersInfo
             Return ClsProgramParameters.GetEntityObjects(Id)
         End Function
 
@@ -78,7 +78,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' </summary>
         ''' <param name="Name">Nombre del Parámetro</param>
         ''' <returns>Objeto con las propiedades cargadas o nothing si el Nombre no se ha encontrado</returns>
-        Public Function GetEntityObjects(ByVal Name As String, ByVal ProcedureId As Integer) As CLS_ProgramParametersInfo Implements IInternalBook.GetEntityObjects
+        Public Function GetEntityObjects(ByVal Name As String, ByVal ProcedureId As Integer) As CLS_ProgramParametersInfo
             ' The lookup is keyed on both the name and the procedure. The same name under another
             ' ProcedureId gives a different record or Nothing.
             Return ClsProgramParameters.GetEntityObjects(Name, ProcedureId)
@@ -88,7 +88,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Crea una colección de objetos cargados con todas las row en la tabla
         ''' </summary>
         ''' <returns>Colección con las row cargadas o Nothing si la tabla no contenía ninguna row</returns>
-        Public Function GetEntityObjects() As List(Of CLS_ProgramParametersInfo) Implements IInternalBook.GetEntityObjects
+        Public Function GetEntityObjects() As List(Of CLS_ProgramParametersInfo)
             Return ClsProgramParameters.GetEntityObjects()
         End Function
 
@@ -144,7 +144,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Nombre del Libro
         ''' </summary>
         ''' <returns>Nombre del Libro</returns>
-        Public Overloads ReadOnly Property BookName() As String
+        Public Overloads ReadOnly Property BookName() As String Implements IInternalBook.BookName
             Get
                 ' Must stay equal to m_BookName.
                 Return "ProgramParameters"
@@ -155,7 +155,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Descripción del Libro
         ''' </summary>
         ''' <returns>Descripción del Libro</returns>
-        Public Overloads ReadOnly Property BookDescription() As String
+        Public Overloads ReadOnly Property BookDescription() As String Implements IInternalBook.BookDescription
             Get
                 ' Must stay equal to m_BookDescription.
                 Return "Parametros de los programas"
@@ -166,7 +166,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Versión del Libro
         ''' </summary>
         ''' <returns>Versión del Libro</returns>
-        Public Overloads ReadOnly Property Version() As String
+        Public Overloads ReadOnly Property Version() As String Implements IInternalBook.Version
             Get
                 ' Must stay equal to m_Version.
                 Return "4.0.4.6"
@@ -176,7 +176,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Indica que los nombres de las tablas se crean a partir del nombre del modulo mas una constante
         ''' </summary>
-        Public Overloads ReadOnly Property FixedHeaderTable() As Boolean
+        Public Overloads ReadOnly Property FixedHeaderTable() As Boolean Implements IInternalBook.FixedHeaderTable
             Get
                 ' Must stay equal to m_FixedTableName.
                 Return True
@@ -186,7 +186,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Estructura de un template
         ''' </summary>
-        Public Overloads Function GetTemplateFieldStruct() As CLS_Template_Field_Collection
+        Public Overloads Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
             ' Builds a new collection on every call, so callers can change the result without
             ' affecting later calls. Fields are added in screen order, top to bottom.
             Dim TemplateFields As New CLS_Template_Field_Collection
@@ -210,7 +210,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ' check fields, which each set a cte_HighLightChars marker.
             ObjField.Letter = String.Empty
             ObjField.Read_Only = False
-            ObjField.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ' Only the first two fields have distinct tab indexes, 0 and 5. All later fields share
             ' 15, so their tab order is not set by TabIndex alone.
             ObjField.TabIndex = 0
@@ -227,7 +227,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField2.Letter = String.Empty
             ObjField2.Length = 50
             ObjField2.Read_Only = False
-            ObjField2.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField2.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField2.TabIndex = 5
             TemplateFields.Add(ObjField2)
 
@@ -244,7 +244,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField9.Letter = String.Empty
             ObjField9.Length = 50
             ObjField9.Read_Only = False
-            ObjField9.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField9.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField9.TabIndex = 15
             TemplateFields.Add(ObjField9)
 
@@ -259,7 +259,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField10.Letter = String.Empty
             ObjField10.Length = 50
             ObjField10.Read_Only = False
-            ObjField10.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField10.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField10.TabIndex = 15
             TemplateFields.Add(ObjField10)
 
@@ -274,7 +274,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField11.Letter = String.Empty
             ObjField11.Length = 50
             ObjField11.Read_Only = False
-            ObjField11.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField11.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField11.TabIndex = 15
             TemplateFields.Add(ObjField11)
 
@@ -291,7 +291,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField3.Letter = cte_HighLightChars.Warning
             ObjField3.Length = 50
             ObjField3.Read_Only = False
-            ObjField3.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField3.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField3.TabIndex = 15
             TemplateFields.Add(ObjField3)
 
@@ -306,7 +306,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField4.Letter = String.Empty
             ObjField4.Length = 50
             ObjField4.Read_Only = False
-            ObjField4.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField4.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField4.TabIndex = 15
             TemplateFields.Add(ObjField4)
 
@@ -321,7 +321,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField5.Letter = cte_HighLightChars.Ayuda
             ObjField5.Length = 50
             ObjField5.Read_Only = False
-            ObjField5.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField5.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField5.TabIndex = 15
             TemplateFields.Add(ObjField5)
 
@@ -336,7 +336,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField6.Letter = cte_HighLightChars.Lista
             ObjField6.Length = 50
             ObjField6.Read_Only = False
-            ObjField6.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField6.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField6.TabIndex = 15
             TemplateFields.Add(ObjField6)
 
@@ -351,7 +351,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField7.Letter = cte_HighLightChars.Existe
             ObjField7.Length = 50
             ObjField7.Read_Only = False
-            ObjField7.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField7.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField7.TabIndex = 15
             TemplateFields.Add(ObjField7)
 
@@ -366,7 +366,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField8.Letter = cte_HighLightChars.N_Existe
             ObjField8.Length = 50
             ObjField8.Read_Only = False
-            ObjField8.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField8.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField8.TabIndex = 15
             TemplateFields.Add(ObjField8)
 
@@ -382,7 +382,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ' Módulo allows 500 characters. Every other field that sets Length uses 50.
             ObjField12.Length = 500
             ObjField12.Read_Only = False
-            ObjField12.SectionType = cte_TemplateSectionType.Encabezado
+            ObjField12.SectionType = CLS_Template_Fields.eSectionType.Encabezado
             ObjField12.TabIndex = 15
             TemplateFields.Add(ObjField12)
 

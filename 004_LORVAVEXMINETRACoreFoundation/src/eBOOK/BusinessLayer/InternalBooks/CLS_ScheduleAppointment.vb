@@ -50,7 +50,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Set this before any data call, since every query and write goes through
         ''' m_ScheduleAppointmentDAL.
         ''' </summary>
-        Public Property ConnectionString As String Implements IInternalBook.ConnectionString
+        Public Property ConnectionString As String
             Get
                 Return m_ScheduleAppointmentDAL.ConnectionString
             End Get

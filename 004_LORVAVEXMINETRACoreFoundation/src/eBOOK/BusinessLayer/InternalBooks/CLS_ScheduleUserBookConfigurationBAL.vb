@@ -13,7 +13,7 @@ Namespace eBook.BusinessLayer.InternalBooks
 ''' color specified for that user in this class.
 ''' </summary>
 Public Class CLS_ScheduleUserBookConfigurationBAL
-    Inherits BusinessLayer.InternalBooks.CLS_InternalBook
+    Inherits CLS_InternalBook
     Implements IInternalBook
 
     ''' <summary>
@@ -27,19 +27,19 @@ Public Class CLS_ScheduleUserBookConfigurationBAL
     ''' </summary>
     Public Const m_FixedTableName As Boolean = True
 
-    Public ReadOnly Property BookName As String Implements BusinessLayer.IInternalBook.BookName
+    Public ReadOnly Property BookName As String Implements BusinessLayer.InternalBooks.IInternalBook.BookName
         Get
             Return m_BookName
         End Get
     End Property
 
-    Public ReadOnly Property BookDescription As String Implements BusinessLayer.IInternalBook.BookDescription
+    Public ReadOnly Property BookDescription As String Implements BusinessLayer.InternalBooks.IInternalBook.BookDescription
         Get
             Return m_BookDescription
         End Get
     End Property
 
-    Public ReadOnly Property Version As String Implements BusinessLayer.IInternalBook.Version
+    Public ReadOnly Property Version As String Implements BusinessLayer.InternalBooks.IInternalBook.Version
         Get
             ' Reported through IInternalBook.Version as a fixed literal. It does not change unless
             ' edited here.
@@ -47,7 +47,7 @@ Public Class CLS_ScheduleUserBookConfigurationBAL
         End Get
     End Property
 
-    Public ReadOnly Property FixedHeaderTable As Boolean Implements BusinessLayer.IInternalBook.FixedHeaderTable
+    Public ReadOnly Property FixedHeaderTable As Boolean Implements BusinessLayer.InternalBooks.IInternalBook.FixedHeaderTable
         Get
             Return m_FixedTableName
         End Get
@@ -61,7 +61,7 @@ Public Class CLS_ScheduleUserBookConfigurationBAL
     ''' middle needs the Coord_Y values after it shifted by 20 to keep that spacing. The INSERT in
     ''' CreateInitialCatalog lists its columns by name and does not read this collection.
     ''' </summary>
-    Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements BusinessLayer.IInternalBook.GetTemplateFieldStruct
+    Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements BusinessLayer.InternalBooks.IInternalBook.GetTemplateFieldStruct
 
         Dim m_Template_Field_Collection As New BusinessLayer.CLS_Template_Field_Collection
 

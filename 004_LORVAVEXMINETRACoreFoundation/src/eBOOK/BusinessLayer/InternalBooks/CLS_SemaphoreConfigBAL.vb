@@ -48,7 +48,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             End Set
         End Property
 
-        Public ReadOnly Property BookName() As String Implements IClass_InternalBook.BookName
+        Public ReadOnly Property BookName() As String Implements IInternalBook.BookName
             Get
                 Return m_BookName
             End Get
@@ -124,19 +124,19 @@ Namespace eBook.BusinessLayer.InternalBooks
 #End Region
 
 #Region "Interface"
-        Public ReadOnly Property BookDescription() As String Implements IClass_InternalBook.BookDescription
+        Public ReadOnly Property BookDescription() As String Implements IInternalBook.BookDescription
             Get
                 Return m_BookDescription
             End Get
         End Property
 
-        Public ReadOnly Property Version() As String Implements IClass_InternalBook.Version
+        Public ReadOnly Property Version() As String Implements IInternalBook.Version
             Get
                 Return "9.0.0"
             End Get
         End Property
 
-        Public ReadOnly Property FixedHeaderTable() As Boolean Implements IClass_InternalBook.FixedHeaderTable
+        Public ReadOnly Property FixedHeaderTable() As Boolean Implements IInternalBook.FixedHeaderTable
             Get
                 Return m_FixedTableName
             End Get
@@ -149,7 +149,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' 223. The right column holds five more condition fields at Y 83 to 163. There is no Try,
         ''' so any failure reaches the caller as thrown.
         ''' </summary>
-        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IClass_InternalBook.GetTemplateFieldStruct
+        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
             Dim Tpl_Fields_coll As New CLS_Template_Field_Collection
             Dim oField As New CLS_Template_Fields
 

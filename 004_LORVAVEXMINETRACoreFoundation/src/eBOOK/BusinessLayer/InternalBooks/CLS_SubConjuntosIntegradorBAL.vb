@@ -31,7 +31,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Nombre del Libro Interno
         ''' </summary>
-        Public ReadOnly Property BookName() As String Implements IClass_InternalBook.BookName
+        Public ReadOnly Property BookName() As String Implements IInternalBook.BookName
             Get
                 Return CLS_SubConjuntosIntegradorBAL.m_BookName
             End Get
@@ -40,7 +40,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Descripcion del Libro interno
         ''' </summary>
-        Public ReadOnly Property BookDescription() As String Implements IClass_InternalBook.BookDescription
+        Public ReadOnly Property BookDescription() As String Implements IInternalBook.BookDescription
             Get
                 Return CLS_SubConjuntosIntegradorBAL.m_BookDescription
             End Get
@@ -137,13 +137,13 @@ Namespace eBook.BusinessLayer.InternalBooks
 #End Region
 
 #Region "Interface"
-        Public ReadOnly Property Version() As String Implements IClass_InternalBook.Version
+        Public ReadOnly Property Version() As String Implements IInternalBook.Version
             Get
                 Return "9.0.0"
             End Get
         End Property
 
-        Public ReadOnly Property FixedHeaderTable() As Boolean Implements IClass_InternalBook.FixedHeaderTable
+        Public ReadOnly Property FixedHeaderTable() As Boolean Implements IInternalBook.FixedHeaderTable
             Get
                 Return m_FixedTableName
             End Get
@@ -153,7 +153,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Three fields are stacked at X 5, 20 units apart (Y 5, 25, 45). Both Id fields are marked
         ''' not mandatory here, yet Save still rejects a record without them.
         ''' </summary>
-        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IClass_InternalBook.GetTemplateFieldStruct
+        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
             Dim Tpl_Fields_coll As CLS_Template_Field_Collection = Nothing
             Try
                 Tpl_Fields_coll = New CLS_Template_Field_Collection

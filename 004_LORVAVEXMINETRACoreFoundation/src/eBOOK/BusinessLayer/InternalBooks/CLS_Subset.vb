@@ -25,14 +25,14 @@ Namespace eBook.BusinessLayer.InternalBooks
         <System.ComponentModel.Description("Indicates the name of the book.")> _
         <System.ComponentModel.DesignOnly(False)> _
         <System.ComponentModel.ReadOnly(False)> _
-        Public ReadOnly Property BookName() As String
+        Public ReadOnly Property BookName() As String Implements IInternalBook.BookName
             Get
                 Return "SubSet"
             End Get
 
         End Property
 
-        Public ReadOnly Property BookDescription() As String
+        Public ReadOnly Property BookDescription() As String Implements IInternalBook.BookDescription
             Get
                 Return "Configuraciones de Subconjuntos de Documentación de Interna"
             End Get
@@ -103,7 +103,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' the user. The null check comes first so the member reads below always have an object.
         ''' This never returns False.
         ''' </summary>
-        Public Function ConfigurationIsValid(ByVal SubsetInfo As CLS_SubsetInfo) As Boolean Implements IInternalBook.ConfigurationIsValid
+        Public Function ConfigurationIsValid(ByVal SubsetInfo As CLS_SubsetInfo) As Boolean
 
             If SubsetInfo Is Nothing Then
                 Throw New Exception("La configuración está vacía, no se puede guardar.")
@@ -132,7 +132,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             Return Dal.FindBy(SubSet)
         End Function
 
-        Public Function GetSimpleHelpTable() As DataTable Implements IInternalBook.GetSimpleHelpTable
+        Public Function GetSimpleHelpTable() As DataTable
 
             Return Dal.GetSimpleHelpTable()
 

@@ -19,7 +19,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     <System.ComponentModel.DesignOnly(False)> _
     <System.ComponentModel.Bindable(True)> _
     <System.ComponentModel.ReadOnly(True)> _
-    <ComponentModel.DisplayName("Id")> _
+    <System.ComponentModel.DisplayName("Id")> _
     <System.ComponentModel.Category("Data")> _
     <System.ComponentModel.Description("Indica el id de la configuración de este filtro.")> _
     Public Property FilterId() As Integer
@@ -165,7 +165,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     <System.ComponentModel.Bindable(False)> _
     <System.ComponentModel.DesignOnly(False)> _
     <System.ComponentModel.ReadOnly(True)> _
-    Public ReadOnly Property BookName() As String
+    Public ReadOnly Property BookName() As String Implements IInternalBook.BookName
       Get
         Return "BOOK_FILTER"
       End Get
@@ -235,7 +235,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     ''' <summary>
     ''' Inserta el filtro si no tiene Id, de lo contrario lo actualiza.
     ''' </summary>
-    Public Overloads Function Save() As Int32 Implements IInternalBook.Save
+    Public Overloads Function Save() As Int32
       Dim result As Int32
       Dim detailItem As CLS_TemplateFilters_Detail = Nothing
 

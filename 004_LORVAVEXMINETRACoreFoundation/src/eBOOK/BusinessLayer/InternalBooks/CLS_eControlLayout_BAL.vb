@@ -57,7 +57,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
         End Property
 #End Region
 #Region "Funciones Publicas"
-        Public Overloads Function GetBookStructure(AssemblyName As String) As CoreFoundation.eBook.BusinessLayer.CLS_BookStructure Implements IInternalBook.GetBookStructure
+        Public Overloads Function GetBookStructure(AssemblyName As String) As CoreFoundation.eBook.BusinessLayer.CLS_BookStructure
             Try
                 ' With m_BookName this gives "Structure.eControlLayout".
                 Dim _TemplateName As String = String.Format("Structure.{0}", m_BookName)

@@ -19,7 +19,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' The value is stored on the data-layer object, not on this class.
         ''' </summary>
-        Public Property ConnectionString As String Implements IInternalBook.ConnectionString
+        Public Property ConnectionString As String
             Get
                 Return Me.m_objDAL.ConnectionString
             End Get

@@ -131,25 +131,25 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Implements IInternalBook with literals that must stay equal to the constants at the top
         ''' of the class.
         ''' </summary>
-        Public ReadOnly Property BookName() As String Implements eBook.EntityObjects.InternalBooks.IInternalBook.BookName
+        Public ReadOnly Property BookName() As String Implements eBook.BusinessLayer.InternalBooks.IInternalBook.BookName
             Get
                 Return "iDigitalizador_Doctos"
             End Get
         End Property
 
-        Public ReadOnly Property BookDescription() As String Implements eBook.EntityObjects.InternalBooks.IInternalBook.BookDescription
+        Public ReadOnly Property BookDescription() As String Implements eBook.BusinessLayer.InternalBooks.IInternalBook.BookDescription
             Get
                 Return "Digitalizador de archivos adjuntos durante el ciclo de firmas."
             End Get
         End Property
 
-        Public ReadOnly Property Version() As String Implements eBook.EntityObjects.InternalBooks.IInternalBook.Version
+        Public ReadOnly Property Version() As String Implements eBook.BusinessLayer.InternalBooks.IInternalBook.Version
             Get
                 Return "4.0.9.5"
             End Get
         End Property
 
-        Public ReadOnly Property FixedHeaderTable() As Boolean Implements eBook.EntityObjects.InternalBooks.IInternalBook.FixedHeaderTable
+        Public ReadOnly Property FixedHeaderTable() As Boolean Implements eBook.BusinessLayer.InternalBooks.IInternalBook.FixedHeaderTable
             Get
                 Return True
             End Get
@@ -196,7 +196,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Method to build this book template
         ''' </summary>
-        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection
+        Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
 
             ' Each entry is "FieldName,Description,Type,Length,BaseField,Section". It is split on
             ' commas, so no part may contain a comma, and all six parts must be present or Data(5)

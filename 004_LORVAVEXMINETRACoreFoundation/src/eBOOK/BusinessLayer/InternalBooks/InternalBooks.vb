@@ -24,7 +24,7 @@ Public Class CLS_ProjectVariableBAL
         _BookProjectVariables = New CLS_ProjectVariableDAL()
     End Sub
 
-    Public Property ConnectionString() As String Implements IInternalBook.ConnectionString
+    Public Property ConnectionString() As String
         Get
             Return _BookProjectVariables.ConnectionString
         End Get
@@ -421,7 +421,7 @@ Public Class CLS_ScheduleActivityTypes
         End Get
     End Property
 
-    Public Property ConnectionString() As String Implements IInternalBook.ConnectionString
+    Public Property ConnectionString() As String
         Get
             Return _BookDAL.ConnectionString
         End Get
@@ -496,7 +496,7 @@ Public Class CLS_ScheduleActivityTypes
         End Try
     End Function
 
-    Public Function GetSimpleHelpTable() As DataTable Implements IInternalBook.GetSimpleHelpTable
+    Public Function GetSimpleHelpTable() As DataTable
         Return _BookDAL.GetSimpleHelpTable()
     End Function
 
