@@ -665,4 +665,47 @@ Partial Class CTRL_ButtonConfig
 
     End Sub
 
+    Friend WithEvents components As System.ComponentModel.Container
+    Friend WithEvents ConfiguracionGeneralLayoutControl As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents cbLoadAs As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents cbStartNewColumn As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents cbIsInsertionColumn As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents btnImagePath As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents cbVariableType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtKeyDescription As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents btnVariableAlias As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents txtUIButtonID As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents btnNavigationAction As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents cbNavigationForms As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCustomID As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents cbButtonShapes As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCaption As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents cbItemStyle As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtLegend As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cbObjectValue As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtFilterColumn As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ButtonConfigGeneralDataGroup As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents tbObjectValue As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbKeyDescription As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbNavigationModule As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbButtonStyle As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbLoadAs As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ConfiguracionEspecificaTabbedGroup As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents tlpConfiguracionEspecifica As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbItemStyle As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbCaptionText As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbButtonShapes As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbUIButtonID As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbVariableAlias As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbImage As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbCaption As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbIsFilterColumn As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbIsInsertionColumn As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents tlpFalseGridColumns As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tlpTrueGridColumns As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tbStartsNewColumn As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents Barra As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents tbTag As DevExpress.XtraLayout.LayoutControlItem
 End Class

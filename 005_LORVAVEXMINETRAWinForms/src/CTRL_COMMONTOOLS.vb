@@ -129,6 +129,6 @@ Public Class CTRL_COMMONTOOLS
     ''' </summary>
     Public Property keyNames As String() = New String() {My.Resources.MNU_ALT_N, My.Resources.ALT_A, My.Resources.ALT_B, My.Resources.ALT_C, My.Resources.ALT_CTRL_P, My.Resources.ALT_D, My.Resources.ALT_E, My.Resources.ALT_M}
 
-    Public Property keyDescriptions As String() = New String() {My.Resources.NEW_AGENDA, My.Resources.AT, My.Resources.SB, My.Resources.FORM, My.Resources.PRINT_PAGE, My.Resources.MINETRA_HELP, My.Resources.QUICK_START_GUIDE, My.Resources.MESSAGES}
+    Public Property keyDescriptions As String() = New String() {My.Resources.NEW_AGENDA, My.Resources.AT, My.Resources.SB, My.Resources.FORM, My.Resources.PRINT_PAGE, My.Resources.MINETRA_HELP, My.Resources.QUICK_START_GUIDE, My.Resources.Resources.MESSAGES}
 
 End Class

@@ -85,7 +85,7 @@ Public Class eBookGeneralRibbonForm
         End If
         If e.Control AndAlso e.KeyCode = Keys.P Then
             ' xESC350010 is shown modally for this form and disposed when it closes.
-            Using c As New xESC350010 With {.ActiveForm = Me}
+            Using c As New xESC350010 With {.oDocumentable = Me}
                 c.ShowDialog()
             End Using
         End If
@@ -121,7 +121,7 @@ Public Class eBookGeneralRibbonForm
                 textoForma = Me.Text
             End If
         End If
-        Bitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.WindowsCreated, textoForma, Me.Name, Me.ElementType)
+        Bitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.Form, textoForma, Me.Name, Me.ElementType)
     End Sub
     Private Sub BarButtonItem5LargeAndSmallClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) _
         Handles BarButtonItem5LargeAndSmall.ItemClick

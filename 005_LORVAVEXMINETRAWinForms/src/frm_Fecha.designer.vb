@@ -64,7 +64,7 @@ Partial Class frm_Fecha
         Me.btn_ok.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btn_ok.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btn_ok.Font = New System.Drawing.Font(Global.y.a(183252349), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btn_ok.Image = Global.p.l()
+        Me.btn_ok.Image = Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.accept
         Me.btn_ok.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btn_ok.Location = New System.Drawing.Point(110, 79)
         Me.btn_ok.Name = Global.y.a(183247452)
@@ -78,7 +78,7 @@ Partial Class frm_Fecha
         Me.btn_cancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btn_cancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btn_cancel.Font = New System.Drawing.Font(Global.y.a(183252349), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btn_cancel.Image = Global.p.j()
+        Me.btn_cancel.Image = Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.cancel
         Me.btn_cancel.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btn_cancel.Location = New System.Drawing.Point(228, 79)
         Me.btn_cancel.Name = Global.y.a(183304758)

@@ -24,7 +24,6 @@ Partial Public Class xCRC150510
 #End Region
 
 #Region "CLASS PROPERTIES"
-    Public Property ClientId As Integer
 #End Region
 
 #Region "EVENT SaveClientBarItem_ItemClick handler"

@@ -14,7 +14,6 @@ Partial Public Class xCRC150510
     Private _MacroProcessId As Integer
     Private _TemplateId As Integer
     Private SendEmail As Boolean
-    Public Property ClientId As Integer
 
     Private Sub btnCORRER_eBook_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs)
 

@@ -4,10 +4,6 @@ Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 #Region "Objetos Y Variables"
 
 Friend WithEvents y As DevExpress.XtraEditors.TextEdit
-''' <summary>
-''' Greater than zero opens an existing client; otherwise the form starts a new record.
-''' </summary>
-Property ClientId As Integer
 #End Region
 
 

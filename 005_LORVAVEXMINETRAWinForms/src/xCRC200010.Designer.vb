@@ -9,7 +9,7 @@ Imports DevExpress.Utils
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xCRC200010
-    Inherits MinetraBaseXtraForm1
+    Inherits MinetraGeneralXtraForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -21,7 +21,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports LORVAVEX.CORE
 Public Class xCRC200010
 
-    Inherits MinetraBaseXtraForm1
+    Inherits MinetraGeneralXtraForm
 #Region " Declaraciones "
     ''' <summary>
     ''' Stored only in the status bar caption, so reading returns whatever was last shown.

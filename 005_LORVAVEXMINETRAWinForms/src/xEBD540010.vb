@@ -350,4 +350,5 @@ Partial Public Class xEBD540010
 #End Region
 
 
+    Friend WithEvents FirmaDeDoc As CLS_FIrmaDeDocumento
 End Class

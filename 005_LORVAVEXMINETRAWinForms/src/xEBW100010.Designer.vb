@@ -722,4 +722,44 @@ Partial Class xEBW100010
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents AddressColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents ExtenderTreeListColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents DescrizioneColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents ExtenderTreeListColumn1 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents UtenteDigitaleColumn As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents ExtenderTreeListColumn2 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents DescrizioneColumn2 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents ExtenderTreeListColumn3 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents WizardControl As DevExpress.XtraWizard.WizardControl
+    Friend WithEvents IntroTextBox As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents SelectSoggettoWizardPage1 As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents SoggettoGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ProgressRelazioniRapporto3WizardPage1 As DevExpress.XtraWizard.CompletionWizardPage
+    Friend WithEvents IntroProgressTextBox As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents ProgressWizardPage2 As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents AttributoCheckEdit2 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TreeList5 As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents LayoutControlGroup4 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents SoggettoConRelazioneWizardPage2 As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents LayoutControl4 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents AttributoCheckEdit4 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TreeList8 As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents TreeListColumn11 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents TreeListColumn12 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents TreeList7 As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents TreeListColumn9 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents TreeListColumn10 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents LayoutControlGroup6 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SelectRelazioneWizardPage3 As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents RelazioneGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridColumn3 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn4 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemProgressBar2 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Friend WithEvents GridColumn5 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemButtonEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents SceltaPercorsoWizardPage4 As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents DescrizioneCustomPageMemoEdit As DevExpress.XtraEditors.MemoEdit
 End Class

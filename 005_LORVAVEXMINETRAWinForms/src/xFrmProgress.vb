@@ -31,7 +31,7 @@ Public Class xFrmProgress
         ' Bindings are made once, to the table held at Load; assigning another table later does
         ' not rebind.
         lblMessage.DataBindings.Add("Text", ProgressTable, "Message")
-        ProgressBarControl1.DataBindings.Add("EditValue", ProgressTable, "Percent")
+        ProgressBarControl1.DataBindings.Add("EditValue", ProgressTable, "Value")
 
     End Sub
 End Class

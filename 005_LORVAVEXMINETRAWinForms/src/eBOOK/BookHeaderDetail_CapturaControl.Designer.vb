@@ -559,5 +559,43 @@ Partial Class BookHeaderDetail_CapturaControl
 
     End Sub
 
+    Friend WithEvents Panel1 As DevExpress.XtraEditors.XtraScrollableControl
+    Friend WithEvents PanelControl3 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents SEHasta As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents SEFolio As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents SEEjercicio As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents Labe As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents sbAbre1Lib As System.Windows.Forms.Button
+    Friend WithEvents sbAbreLibDes As System.Windows.Forms.Button
+    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents PanelControl7 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents btBorrar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btAgregar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Grid_Libros As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvLibros As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GroupControl2 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents XtraScrollableControl1 As DevExpress.XtraEditors.XtraScrollableControl
+    Friend WithEvents PanelControl4 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents btBuscar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ImageCollection1 As DevExpress.Utils.ImageCollection
+    Friend WithEvents ButtonBorrar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ButtonActualizar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ButtonAgregar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents GroupControl3 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents XtraScrollableControl2 As DevExpress.XtraEditors.XtraScrollableControl
+    Friend WithEvents PanelControl5 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents Label11v As System.Windows.Forms.Label
+    Friend WithEvents btnBorrarAnexo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnActualizarAnexo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnAgregarAnexo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btAbrirArchivoAnexo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton3 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents teArchivoAnexo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents meDescripcionAnexo As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents Label1v As System.Windows.Forms.Label
 End Class
 End Namespace

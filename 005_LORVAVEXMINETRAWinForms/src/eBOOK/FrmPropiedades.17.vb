@@ -100,9 +100,6 @@ Partial Public Class FrmPropiedades
         End If
 
     End Sub 'ayuda a resolver campo depen indicativo
-    Private Shared Function TextoSql(ByVal valor As Object) As String
-        Return CStr(valor).Trim.Replace("'", "''")
-    End Function 'literal de texto para consulta
     Private Sub OnKeyDownSustituir(ByVal a As Object, ByVal b As KeyEventArgs)
         If b.KeyCode = Keys.F4 Then
             ayudaF4(a)

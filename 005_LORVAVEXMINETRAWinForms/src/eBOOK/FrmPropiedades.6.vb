@@ -280,11 +280,6 @@ Partial Public Class FrmPropiedades
         End Try
     End Sub
 
-    Private Function TextoSQL(ByVal valor As Object) As String
-        ' Doubles single quotes so the value can sit inside a SQL string literal, e.g. a'b becomes
-        ' a''b. Nothing becomes an empty string.
-        Return Replace(CStr(valor & String.Empty), "'", "''")
-    End Function
 
 End Class
 End Namespace

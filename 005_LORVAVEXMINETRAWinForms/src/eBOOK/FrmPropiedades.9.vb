@@ -283,13 +283,6 @@ Partial Public Class FrmPropiedades
 
     End Sub
 
-    ''' <summary>
-    ''' Single quotes are doubled so the value fits inside a SQL string literal, e.g. O'Brien
-    ''' becomes O''Brien. Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function TextoSql(ByVal valor As Object) As String
-        Return Convert.ToString(valor).Replace("'", "''")
-    End Function
 #End Region
 #End Region
 End Class

@@ -586,5 +586,6 @@ Namespace eBook
         End Sub
 #End Region
 
+    Friend WithEvents XtraMinetraToolBar1 As XtraMinetraToolBar
     End Class
 End Namespace

@@ -1,6 +1,6 @@
 Namespace eBook
 Partial Class xEBC110014
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  
@@ -639,5 +639,32 @@ Partial Class xEBC110014
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents GeneralLargeImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents LabelControl1 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents DefaultDetailBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup2 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RefreshBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents EmailBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ConsultarDetalleBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ActualizarServidorBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup3 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents PDFBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PrintBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SavePDFRecordBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents CrearBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ActualizarBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ListarBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ConsultarBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SaveLocalBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SaveServerBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RepositoryItemProgressBar2 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Friend WithEvents RichEditKeyboard1 As LORVAVEX.MINETRA.WinForms.XtraMinetraToolBar
 End Class
 End Namespace

@@ -238,6 +238,7 @@ Namespace eBook
 
 #End Region
 
+    Friend WithEvents NewBookFieldsXtraUC As BookFieldsXtraUserControl
     End Class
 
 End Namespace

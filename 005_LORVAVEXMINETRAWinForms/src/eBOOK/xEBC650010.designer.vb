@@ -1101,5 +1101,37 @@ Partial Public Class xEBC650010
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents WizardControl As DevExpress.XtraWizard.WizardControl
+    Friend WithEvents DatoPrincipalesAgente As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents DatosPrincipalesAgentes As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LookUpEdit2 As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ComboBoxEdit3 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents Root As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents EmptySpaceItem6 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents ConfiguracionGeneralProgramacionWWPage As DevExpress.XtraWizard.CompletionWizardPage
+    Friend WithEvents ResumenConfiguracionWWPage As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton2 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents GroupControl2 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents ConfiguracionGeneralAgenciaWWPage As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents SpinEdit1 As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents CheckedListBoxControl1 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEdit3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem18 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem19 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem20 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem21 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ConfiguracionGeneralOrdenTrabajoWWPage As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents GroupControl3 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents CheckEdit7 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents Root1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents EmptySpaceItem11 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem2122 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem16 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem2124 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem2125 As DevExpress.XtraLayout.EmptySpaceItem
 End Class
 End Namespace

@@ -704,5 +704,56 @@ Namespace eBook
 
         End Sub
 
+    Friend WithEvents wizardControl_Wizard As DevExpress.XtraWizard.WizardControl
+    Friend WithEvents xWizardPage_Identification As DevExpress.XtraWizard.WelcomeWizardPage
+    Friend WithEvents xWizardPage_Criterias As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents xGroupControl_EditCriterias As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents xButton_DropCriterias As System.Windows.Forms.Button
+    Friend WithEvents xButton_SelectAllCriterias As System.Windows.Forms.Button
+    Friend WithEvents xButton_UnSelectAllCriterias As System.Windows.Forms.Button
+    Friend WithEvents xButton_AddCriterias As System.Windows.Forms.Button
+    Friend WithEvents xPanel1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents xGroupBox_ComponentsTree As System.Windows.Forms.GroupBox
+    Friend WithEvents xTreeView_ComponentsTree As System.Windows.Forms.TreeView
+    Friend WithEvents xLabel_SactSelect As System.Windows.Forms.Label
+    Friend WithEvents xTreeView_Sacts As System.Windows.Forms.TreeView
+    Friend WithEvents xLabel_ComponentsTreeSelect As System.Windows.Forms.Label
+    Friend WithEvents xPanel2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents xGroupBox_ProjectTreeGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents xTreeView_Disciplines As System.Windows.Forms.TreeView
+    Friend WithEvents xPanel3 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents xTextEdit_Summary As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents xLabelControl_Summary As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents xWizardPage_Finalize As DevExpress.XtraWizard.CompletionWizardPage
+    Friend WithEvents xWizardPage_Generate As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents xGroupControl_GenerateTitles As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents xButton_MInMsOut As System.Windows.Forms.Button
+    Friend WithEvents xButton_MOutMsIn As System.Windows.Forms.Button
+    Friend WithEvents xButton_UnSelectAllSheets As System.Windows.Forms.Button
+    Friend WithEvents xButton_SelectAllSheets As System.Windows.Forms.Button
+    Friend WithEvents xButton_DropSheet As System.Windows.Forms.Button
+    Friend WithEvents xButton_SheetIn As System.Windows.Forms.Button
+    Friend WithEvents xButton_SheetOut As System.Windows.Forms.Button
+    Friend WithEvents xButton_AddSheets As System.Windows.Forms.Button
+    Friend WithEvents xPanel4 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents xGroupBox_SheetsAviable As System.Windows.Forms.GroupBox
+    Friend WithEvents xTreeView_TitlesAvailables As System.Windows.Forms.TreeView
+    Friend WithEvents xTreeView_SheetsAvailables As System.Windows.Forms.TreeView
+    Friend WithEvents xLabel_Sheets As System.Windows.Forms.Label
+    Friend WithEvents xLabel_SheetsAvilables As System.Windows.Forms.Label
+    Friend WithEvents xTreeView_EspecialitiesAvailables As System.Windows.Forms.TreeView
+    Friend WithEvents xLabel_EspecialitiesAvailables As System.Windows.Forms.Label
+    Friend WithEvents xTreeView_SheetsSelecteds As System.Windows.Forms.TreeView
+    Friend WithEvents xLabel_SheetsSeletected As System.Windows.Forms.Label
+    Friend WithEvents xPanel5 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents xGroupBox_ResultGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents xTreeView_ReportResult As System.Windows.Forms.TreeView
+    Friend WithEvents xGroupBox_OtherGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents xTreeView_OtherResult As System.Windows.Forms.TreeView
+    Friend WithEvents xWizardPage_Description As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents xTextEdit_Edition As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents xLabelControl_Edition As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents xTextEdit_ReportName As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents xLabelControl_FacilityName As DevExpress.XtraEditors.LabelControl
     End Class
 End Namespace

@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 
 Namespace CRM.Forms
 Partial Class xCRC150011
-    Inherits LORVAVEX.MINETRA.WinForms.Commons.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem

@@ -1554,5 +1554,62 @@ Partial Public Class xCRC150011
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents UcMotivoDefecto As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents UcTipoComponente As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents UcSistema As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents UcAsunto As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents NumeroRef As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcUsuarioAtencion As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents UcMoneda As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents UcOperador As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents ButtonGrabar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonEliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BtnImprimir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LayoutControl3 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents UcFase As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents UcFechaOut As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcFechaIng As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents BtnBuscar As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcNotas As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcNumeroHist As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcCantidad As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcTituloDefecto As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcDefect As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcFechaEndTV As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcEstado As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem7B As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents Grid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents tcEstado As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents tcAgencia As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents tcFecha As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents tcHora As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents tcDescripcion As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents tcPedido As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents tcPedidoEnviado As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SplitterControl2 As DevExpress.XtraEditors.SplitterControl
+    Friend WithEvents UcProveedorCode As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcProveedorEnviar As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents UcFechaFinMerma As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcFechaMerma As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcNumeroFormatoMerma As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents UcMotivoMerma As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup2B As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem164 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem161 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem163 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem165 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem166 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem160 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem167 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem168 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ButtonAtender As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonCerrar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GeneralImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents BotonImportExcelShipment As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ButtonDeleteImportation As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BotonStopImportShipment As DevExpress.XtraBars.BarButtonItem
 End Class
 End Namespace

@@ -1,7 +1,7 @@
 Namespace Common.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class SimpleDateSelection
-    Inherits LORVAVEX.MINETRA.WinForms.Common.Forms.MinetraGeneralXtraForm
+    Inherits LORVAVEX.MINETRA.WinForms.MinetraGeneralXtraForm
 
     'Form esta anulando el método Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -14,7 +14,7 @@ Public Class xProxyConfig
                 StatusMinetraXtraStatusBar.FormName = Me.Name
 
                 Try
-                    Me.ProxyConfigurationXtraUserControl1.ProxyServerTextBox.Focus()
+                    Me.ProxyConfigurationXtraUserControl1.txtProxyName.Focus()
 
                 Catch ex As Exception
                     MessageBox.Show(String.Format("Error inesperado al abrir el formulario. {0}", ex.Message))
@@ -38,7 +38,7 @@ Public Class xProxyConfig
 
             Try
                 ' Only a null or empty server blocks applying; text of spaces alone is accepted.
-                If Not String.IsNullOrEmpty(Me.ProxyConfigurationXtraUserControl1.ProxyServerTextBox.Text) Then
+                If Not String.IsNullOrEmpty(Me.ProxyConfigurationXtraUserControl1.txtProxyName.Text) Then
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     Me.Close()
                 Else
@@ -47,7 +47,7 @@ Public Class xProxyConfig
                     ' The button's DialogResult is OK, which would close the dialog; resetting it
                     ' to None keeps the dialog open after the warning.
                     Me.DialogResult = Windows.Forms.DialogResult.None
-                    Me.ProxyConfigurationXtraUserControl1.ProxyServerTextBox.Focus()
+                    Me.ProxyConfigurationXtraUserControl1.txtProxyName.Focus()
 
                 End If
 

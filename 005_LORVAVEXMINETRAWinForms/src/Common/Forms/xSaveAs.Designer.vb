@@ -1,7 +1,7 @@
 Namespace Common.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xSaveAs
-    Inherits LORVAVEX.MINETRA.WinForms.Common.Core.MinetraGeneralXtraForm
+    Inherits LORVAVEX.MINETRA.WinForms.MinetraGeneralXtraForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

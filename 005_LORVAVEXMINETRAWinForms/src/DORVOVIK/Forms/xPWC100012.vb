@@ -33,7 +33,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
 
 Namespace DORVOVIK.Forms
     Partial Public Class xPWC100012
-        Inherits LORVAVEX.EVRERA.WinForms.Forms.eBookGeneralRibbonForm
+        Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
         Private y As System.Windows.Forms.Button
         Friend WithEvents za As System.Windows.Forms.Label

@@ -1,6 +1,6 @@
 Namespace DORVOVIK.Forms
 Partial Class xPWC110011
-    Inherits LORVAVEX.MINETRA.WinForms.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents MainPanel As System.Windows.Forms.Panel
     Friend WithEvents MainTabControl As System.Windows.Forms.TabControl

@@ -3,7 +3,7 @@ Imports DevExpress.XtraNavBar
 Namespace DORVOVIK.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xPWC260010
-    Inherits LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _

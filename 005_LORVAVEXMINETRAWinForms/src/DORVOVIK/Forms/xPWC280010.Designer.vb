@@ -3,7 +3,7 @@ Imports DevExpress.XtraBars
 Namespace DORVOVIK.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xPWC280010
-    Inherits LORVAVEX.MINETRA.WinForms.Common.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _

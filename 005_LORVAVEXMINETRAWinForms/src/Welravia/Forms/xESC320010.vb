@@ -8,7 +8,7 @@ Imports System.IO
 
 Namespace Welravia.Forms
 Partial Public Class xESC320010
-    Inherits LORVAVEX.MINETRA.WinForms.GeneralControls.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents EmptySpaceItem As DevExpress.XtraLayout.EmptySpaceItem
     Friend WithEvents LayoutControlItem As DevExpress.XtraLayout.LayoutControlItem

@@ -3,7 +3,7 @@ Imports DevExpress.XtraBars
 
 Namespace Welravia.Forms
 Partial Class xESR100010
-    Inherits LORVAVEX.MINETRA.WinForms.Common.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

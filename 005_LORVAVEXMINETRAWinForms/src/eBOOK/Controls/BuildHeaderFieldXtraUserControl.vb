@@ -115,7 +115,7 @@ Public Class BuildHeaderFieldXtraUserControl
     ''' This property hides the inherited Hide method by name, so Me.Hide on this type reads or sets
     ''' the flag and does not hide the control.
     ''' </summary>
-    Public Property Hide As Boolean
+    Public Property Hide As Boolean Implements iField.Hide
     Public Property ActualizaChecka() As Boolean Implements iField.ActualizaChecka
     Public Property HourType() As Boolean Implements iField.HourType
 #End Region
@@ -135,10 +135,10 @@ Public Class BuildHeaderFieldXtraUserControl
     Public Property Length() As Integer Implements iField.Length
 
     Public Property Letter() As String Implements iField.Letter
-    Public Property LinkToBook() As Integer Implements iField.LingToBook
-    Public Property UseColor() As Boolean
+    Public Property LinkToBook() As Integer Implements iField.LinkToBook
+    Public Property UseColor() As Boolean Implements iField.UseColor
 
-    Public Property LinkToBookName() As String Implements iField.LingToBookName
+    Public Property LinkToBookName() As String Implements iField.LinkToBookName
 
     Public Property MultiLine() As Boolean Implements iField.MultiLine
 
@@ -179,7 +179,7 @@ Public Class BuildHeaderFieldXtraUserControl
     ''' Shadows the control's Width: it reads and writes only the default-value box. MyBase.Width is
     ''' the widget's outer width.
     ''' </summary>
-    Public Property Width() As Integer
+    Public Property Width() As Integer Implements iField.Width
         Get
             Return Me.DefaultValueMemoEdit.Width
         End Get

@@ -683,5 +683,54 @@ Partial Class CTRL_ScheduleViewer
 
     End Sub
 
+    Friend WithEvents components As System.ComponentModel.Container
+    Friend WithEvents schedulerControl As DevExpress.XtraScheduler.SchedulerControl
+    Friend WithEvents schedulerDataStorage1 As DevExpress.XtraScheduler.SchedulerDataStorage
+    Friend WithEvents ribbonControl As DevExpress.XtraBars.Ribbon.RibbonControl
+    Friend WithEvents openScheduleItem As DevExpress.XtraScheduler.UI.OpenScheduleItem
+    Friend WithEvents saveScheduleItem As DevExpress.XtraScheduler.UI.SaveScheduleItem
+    Friend WithEvents printPreviewItem As DevExpress.XtraScheduler.UI.PrintPreviewItem
+    Friend WithEvents printItem As DevExpress.XtraScheduler.UI.PrintItem
+    Friend WithEvents printPageSetupItem As DevExpress.XtraScheduler.UI.PrintPageSetupItem
+    Friend WithEvents newAppointmentItem As DevExpress.XtraScheduler.UI.NewAppointmentItem
+    Friend WithEvents newRecurringAppointmentItem As DevExpress.XtraScheduler.UI.NewRecurringAppointmentItem
+    Friend WithEvents navigateViewBackwardItem As DevExpress.XtraScheduler.UI.NavigateViewBackwardItem
+    Friend WithEvents navigateViewForwardItem As DevExpress.XtraScheduler.UI.NavigateViewForwardItem
+    Friend WithEvents gotoTodayItem As DevExpress.XtraScheduler.UI.GotoTodayItem
+    Friend WithEvents viewZoomInItem As DevExpress.XtraScheduler.UI.ViewZoomInItem
+    Friend WithEvents viewZoomOutItem As DevExpress.XtraScheduler.UI.ViewZoomOutItem
+    Friend WithEvents switchToDayViewItem As DevExpress.XtraScheduler.UI.SwitchToDayViewItem
+    Friend WithEvents switchToWorkWeekViewItem As DevExpress.XtraScheduler.UI.SwitchToWorkWeekViewItem
+    Friend WithEvents switchToWeekViewItem As DevExpress.XtraScheduler.UI.SwitchToWeekViewItem
+    Friend WithEvents switchToFullWeekViewItem As DevExpress.XtraScheduler.UI.SwitchToFullWeekViewItem
+    Friend WithEvents switchToMonthViewItem As DevExpress.XtraScheduler.UI.SwitchToMonthViewItem
+    Friend WithEvents switchToTimelineViewItem As DevExpress.XtraScheduler.UI.SwitchToTimelineViewItem
+    Friend WithEvents switchToGanttViewItem As DevExpress.XtraScheduler.UI.SwitchToGanttViewItem
+    Friend WithEvents switchToAgendaViewItem As DevExpress.XtraScheduler.UI.SwitchToAgendaViewItem
+    Friend WithEvents groupByNoneItem As DevExpress.XtraScheduler.UI.GroupByNoneItem
+    Friend WithEvents groupByDateItem As DevExpress.XtraScheduler.UI.GroupByDateItem
+    Friend WithEvents groupByResourceItem As DevExpress.XtraScheduler.UI.GroupByResourceItem
+    Friend WithEvents switchTimeScalesItem As DevExpress.XtraScheduler.UI.SwitchTimeScalesItem
+    Friend WithEvents changeScaleWidthItem As DevExpress.XtraScheduler.UI.ChangeScaleWidthItem
+    Friend WithEvents repositorySpinEdit As DevExpress.XtraEditors.Repository.RepositoryItemSpinEdit
+    Friend WithEvents switchTimeScalesCaptionItem1 As DevExpress.XtraScheduler.UI.SwitchTimeScalesCaptionItem
+    Friend WithEvents repositoryItemDuration1 As DevExpress.XtraScheduler.UI.RepositoryItemDuration
+    Friend WithEvents barButtonItem25 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barButtonItem26 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barButtonItem27 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barButtonItem28 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents contextRibbonPage As DevExpress.XtraScheduler.UI.CalendarToolsRibbonPageCategory
+    Friend WithEvents actionsRibbonPageGroup1 As DevExpress.XtraScheduler.UI.ActionsRibbonPageGroup
+    Friend WithEvents optionsRibbonPageGroup1 As DevExpress.XtraScheduler.UI.OptionsRibbonPageGroup
+    Friend WithEvents changeFeedColorsItem As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents dateNavigator As DevExpress.XtraScheduler.DateNavigator
+    Friend WithEvents layoutControl As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents Root As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents layoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents layoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents splitterItem1 As DevExpress.XtraLayout.SplitterItem
+    Friend WithEvents dockManager As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents schedulerBarController1 As DevExpress.XtraScheduler.UI.SchedulerBarController
+    Friend WithEvents scheduleTimer As System.Windows.Forms.Timer
 End Class
 End Namespace

@@ -6,7 +6,7 @@ Imports LORVAVEX.MINETRA.WinForms.Common.Classes
 
 Namespace eBook.Forms
 Public Class TriggersMinetra
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Public Property TriggersSQLInfo As CLS_TriggersSQL_Info
 

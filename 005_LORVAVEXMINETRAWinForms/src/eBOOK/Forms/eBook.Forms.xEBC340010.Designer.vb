@@ -607,5 +607,45 @@ Partial Class xEBC340010
 
     End Sub
 
+    Friend WithEvents Panel39 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_GridneLinhas As System.Windows.Forms.Label
+    Friend WithEvents InsertContendorGroup As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents ViewGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView6 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents Designacao As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents repItmBtnEd_Designacao As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents TagWork As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents TagSOV As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents repItmTxtEd_TagSOV As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents TI As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents TIRep As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents TipoContentor As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents repItmPrilaza_Selecao As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents NumeroMateriais As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents repItmBtnEd_ContentorM As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents PesoBruto As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepItmTxt_PesoLiquido As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents PesoEstimado As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemTextEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents PesoStep1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PesoStep2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents OperacaoMontagem As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents LinhasSelecionados As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepItmBtnEd_SelecionaLinhas As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents GB_InfoPessoal As System.Windows.Forms.Label
+    Friend WithEvents gpBox_Chave As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents PrilazaBx_MarcaAll As System.Windows.Forms.CheckBox
+    Friend WithEvents lbl_NrLinhas As System.Windows.Forms.Label
+    Friend WithEvents pb_Progress As System.Windows.Forms.ProgressBar
+    Friend WithEvents LstBx_ToDestiny As System.Windows.Forms.ListBox
+    Friend WithEvents LstBx_FromOri As System.Windows.Forms.ListBox
+    Friend WithEvents RibbonPage_RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup_Group1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents ToolBarButton_Adcionar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup_Group4 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents ToolBarButton_Remover As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents GeneralImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents waitFrm As DevExpress.XtraSplashScreen.SplashScreenManager
+    Friend WithEvents EmptySpaceMenuContextStrip As System.Windows.Forms.ContextMenuStrip
 End Class
 End Namespace

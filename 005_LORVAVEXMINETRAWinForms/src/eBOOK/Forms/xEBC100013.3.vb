@@ -20,8 +20,6 @@ Namespace eBook.Forms
         Private ColumnaSeleccionada As Integer
         Private esDobleClick As Boolean
         Private RotationCheck As Boolean
-        Public Property esVista As Boolean
-        Public Property esVirtual As Boolean
 
 #End Region
 

@@ -21,31 +21,31 @@ Partial Public Class xEBC100013
                 actualizarHojasExcel()
             End If
 
-            P_WRN.Text = y.a(183051544)
+            P_WRN.Text = Global.y.a(183051544)
             Application.DoEvents()
 
             If txt_nombre.Text = String.Empty Then
-                MessageBox.Show(y.a(183051641), y.a(183240714), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(Global.y.a(183051641), Global.y.a(183240714), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 txt_nombre.Focus()
                 Exit Sub
             End If
 
             If Not bNuevaPlantilla Then
                 If CLS_PLANTILLA.prilazaIfTemplateExists(txt_nombre.Text.Trim) Then
-                    MessageBox.Show(y.a(183051695), y.a(183240714), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(Global.y.a(183051695), Global.y.a(183240714), MessageBoxButtons.OK, MessageBoxIcon.Information)
                     txt_nombre.Focus()
                     Exit Sub
                 End If
             End If
 
             If tab_pLayout.TabPages(0).Controls.Count = 0 Then
-                MessageBox.Show(y.a(183051767), y.a(183240714), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(Global.y.a(183051767), Global.y.a(183240714), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
 
             Dim sX1234 As String = validarCamposEje()
             If sX1234 <> String.Empty Then
-                MessageBox.Show(String.Format(y.a(183048718), sX1234), y.a(183403545), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(String.Format(Global.y.a(183048718), sX1234), Global.y.a(183403545), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
 
@@ -61,7 +61,7 @@ Partial Public Class xEBC100013
 
             ' Actualizando
             If Not bNuevaPlantilla Then
-                P_WRN.Text = y.a(183048792)
+                P_WRN.Text = Global.y.a(183048792)
                 Application.DoEvents()
 
                 If Not CLS_Datos_Plantilla Is Nothing Then
@@ -91,22 +91,22 @@ Partial Public Class xEBC100013
                     CLS_Datos_Plantilla.Save()
                 End If
 
-                P_WRN.Text = y.a(183048892)
+                P_WRN.Text = Global.y.a(183048892)
                 Application.DoEvents()
-                grabarEstructuraTablas(CInt(dts_Ds.Tables(y.a(183052186)).Rows(0).Item(y.a(183056490))))
+                grabarEstructuraTablas(CInt(dts_Ds.Tables(Global.y.a(183052186)).Rows(0).Item(Global.y.a(183056490))))
 
-                P_WRN.Text = y.a(183048860)
+                P_WRN.Text = Global.y.a(183048860)
                 Application.DoEvents()
                 If Not bNuevoExcel Then
                     actualizarBD() 'Llamado al método que actualiza la base de datos
                 End If
-                MessageBox.Show(y.a(183048903), y.a(183049011), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                MessageBox.Show(Global.y.a(183048903), Global.y.a(183049011), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Else
                 ' Insertando un nuevo libro
                 intTemplateId = insertarNuevoExcel()
                 CLS_CONFIGIMPORTEXCEL.replaceConfigInfo(intTemplateId, dataSonfig)
                 CLS_EXCEL_IMPORT_CNF.replaceConfigInfo(intTemplateId, dts_sheetSonfig)
-                MessageBox.Show(y.a(183048968) & intTemplateId, y.a(183049011), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(Global.y.a(183048968) & intTemplateId, Global.y.a(183049011), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 lngx = txt_nombre.Text.Trim
 
             End If
@@ -130,7 +130,7 @@ Partial Public Class xEBC100013
                     If Not bNuevaPlantilla Then
                         If intTemplateId > 0 Then
                             If Not lngx = String.Empty Then
-                                If MessageBox.Show(y.a(183049080), y.a(183245817), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                If MessageBox.Show(Global.y.a(183049080), Global.y.a(183245817), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
                                     ' Presentación del formulario de configuración de consultas
                                     Dim fX As New EC200020 With {.Book_Description = lngx}
@@ -150,7 +150,7 @@ Partial Public Class xEBC100013
                 Dispose()
             End If
         Catch ex As Exception
-            MessageBox.Show(String.Format(y.a(183049128), ex.TargetSite.Name.Trim, ex.Message), y.a(183282555), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(String.Format(Global.y.a(183049128), ex.TargetSite.Name.Trim, ex.Message), Global.y.a(183282555), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             P_WRN.Visible = False
             Me.Cursor = Cursors.Default
@@ -168,14 +168,14 @@ Partial Public Class xEBC100013
         Try
             Try
                 ' Actualizando: (Secction) Configuración de Tablas
-                CType(Ds_Adp, DataAccess.CLS_SQL_DATA).DataAdapter.Update(dts_Ds.Tables(y.a(183421528)))
+                CType(Ds_Adp, DataAccess.CLS_SQL_DATA).DataAdapter.Update(dts_Ds.Tables(Global.y.a(183421528)))
 
-                CType(Ds_adp_Grid, DataAccess.CLS_SQL_DATA).DataAdapter.Update(dts_Ds.Tables(y.a(183053644)))
+                CType(Ds_adp_Grid, DataAccess.CLS_SQL_DATA).DataAdapter.Update(dts_Ds.Tables(Global.y.a(183053644)))
 
-                CType(Ds_adp_DataXlm, DataAccess.CLS_SQL_DATA).DataAdapter.Update(dts_Ds.Tables(y.a(183053657)))
+                CType(Ds_adp_DataXlm, DataAccess.CLS_SQL_DATA).DataAdapter.Update(dts_Ds.Tables(Global.y.a(183053657)))
 
             Catch ex As Exception
-                MessageBox.Show(y.a(183049108) + ex.Message + y.a(183049189), y.a(183282555), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                MessageBox.Show(Global.y.a(183049108) + ex.Message + Global.y.a(183049189), Global.y.a(183282555), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
 
             End Try
 
@@ -240,7 +240,7 @@ Partial Public Class xEBC100013
             Next
 
         Catch ex As Exception
-            MessageBox.Show(String.Format(y.a(183049155), ex.Message), y.a(183282555), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            MessageBox.Show(String.Format(Global.y.a(183049155), ex.Message), Global.y.a(183282555), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -249,36 +249,36 @@ Partial Public Class xEBC100013
         Dim dtx As DataTable
 
         Try
-            xstr = y.a(183048229) & dts_Ds.Tables(y.a(183052186)).Rows(0).Item(y.a(183056490))
+            xstr = Global.y.a(183048229) & dts_Ds.Tables(Global.y.a(183052186)).Rows(0).Item(Global.y.a(183056490))
             dtx = SqlHelper.ExecuteDatatable(xstr, sLog)
             Dim drModelo As DataRow
             If Not dtx Is Nothing Then
                 If dtx.Rows.Count > 0 Then
 
-                    xstr = String.Format(y.a(183048323), dtx.Rows(0).Item(y.a(183027033)).ToString.Trim, dtx.Rows(0).Item(y.a(183027115)).ToString.Trim)
+                    xstr = String.Format(Global.y.a(183048323), dtx.Rows(0).Item(Global.y.a(183027033)).ToString.Trim, dtx.Rows(0).Item(Global.y.a(183027115)).ToString.Trim)
                     Objdt_ModeloTablas = SqlHelper.ExecuteDatatable(xstr, sLog)
 
                     If Not Objdt_ModeloTablas Is Nothing Then
-                        Dim drCambio() As DataRow = dtCambios.Select(y.a(183048503), String.Empty, DataViewRowState.CurrentRows)
+                        Dim drCambio() As DataRow = dtCambios.Select(Global.y.a(183048503), String.Empty, DataViewRowState.CurrentRows)
                         Dim drFila As DataRow
                         Dim z As Integer
                         For z = 0 To drCambio.Length - 1
                             drFila = drCambio(z)
-                            If Not drFila.Item(y.a(183053488)).ToString.Trim = String.Empty AndAlso Not drFila.Item(y.a(183053442)).ToString.Trim = String.Empty Then
-                                If ExisteCampo(drFila.Item(y.a(183053442)).ToString.Trim) Then
-                                    Select Case drFila.Item(y.a(183053488)).ToString.Trim.ToUpper
-                                        Case y.a(183307476)
+                            If Not drFila.Item(Global.y.a(183053488)).ToString.Trim = String.Empty AndAlso Not drFila.Item(Global.y.a(183053442)).ToString.Trim = String.Empty Then
+                                If ExisteCampo(drFila.Item(Global.y.a(183053442)).ToString.Trim) Then
+                                    Select Case drFila.Item(Global.y.a(183053488)).ToString.Trim.ToUpper
+                                        Case Global.y.a(183307476)
                                             For Each drModelo In dtx.Rows
-                                                xstr = y.a(183048452) & drModelo.Item(y.a(183027033)).ToString.Trim & y.a(183048472) & drFila.Item(y.a(183053442)).ToString.Trim & y.a(183252991)
+                                                xstr = Global.y.a(183048452) & drModelo.Item(Global.y.a(183027033)).ToString.Trim & Global.y.a(183048472) & drFila.Item(Global.y.a(183053442)).ToString.Trim & Global.y.a(183252991)
                                                 SqlHelper.ExecuteNonQuery(xstr, sLog)
-                                                Contador_Campos(drFila.Item(y.a(183053442)).ToString.Trim)
+                                                Contador_Campos(drFila.Item(Global.y.a(183053442)).ToString.Trim)
                                             Next
 
-                                        Case y.a(183328360)
+                                        Case Global.y.a(183328360)
                                             For Each drModelo In dtx.Rows
-                                                xstr = y.a(183048452) & drModelo.Item(y.a(183027115)).ToString.Trim & y.a(183048472) & drFila.Item(y.a(183053442)).ToString.Trim & y.a(183252991)
+                                                xstr = Global.y.a(183048452) & drModelo.Item(Global.y.a(183027115)).ToString.Trim & Global.y.a(183048472) & drFila.Item(Global.y.a(183053442)).ToString.Trim & Global.y.a(183252991)
                                                 SqlHelper.ExecuteNonQuery(xstr, sLog)
-                                                Contador_Campos(drFila.Item(y.a(183053442)).ToString.Trim)
+                                                Contador_Campos(drFila.Item(Global.y.a(183053442)).ToString.Trim)
                                             Next
 
                                     End Select
@@ -298,7 +298,7 @@ Partial Public Class xEBC100013
                             For Each objControl In ObjPageExcelT.Controls
                                 If GetType(CLS_Controles).Equals(objControl.GetType) AndAlso objControl.ID_Datos = 0 AndAlso Not ExisteCampo(objControl.Nombre) Then
                                     For Each drModelo In dtx.Rows
-                                        agregarCampoTabla(objControl, drModelo.Item(y.a(183027033)).ToString.Trim)
+                                        agregarCampoTabla(objControl, drModelo.Item(Global.y.a(183027033)).ToString.Trim)
                                     Next
                                 End If
                             Next
@@ -308,7 +308,7 @@ Partial Public Class xEBC100013
                         For Each lnxTextBoxColumn In TableStyle1.GridColumnStyles
                             If lnxTextBoxColumn.ID_Datos = 0 AndAlso Not ExisteCampo(lnxTextBoxColumn.Nombre) Then
                                 For Each drModelo In dtx.Rows
-                                    agregarCampoTabla(lnxTextBoxColumn, drModelo.Item(y.a(183027115)).ToString.Trim)
+                                    agregarCampoTabla(lnxTextBoxColumn, drModelo.Item(Global.y.a(183027115)).ToString.Trim)
                                 Next
                             End If
                         Next
@@ -319,15 +319,15 @@ Partial Public Class xEBC100013
                                 If GetType(CLS_Controles).Equals(objControl.GetType) Then
                                     objControlTmp = CType(objControl, CLS_Controles)
                                     If objControlTmp.ID_Datos <> 0 Then
-                                        If objControlTmp.TipoCampo = y.a(183282184) OrElse objControlTmp.TipoCampo = y.a(183282273) Then
+                                        If objControlTmp.TipoCampo = Global.y.a(183282184) OrElse objControlTmp.TipoCampo = Global.y.a(183282273) Then
                                             If objControlTmp.CambiaLongitud AndAlso objControlTmp.Longitud > 0 AndAlso
                                                Not objControlTmp.Nombre = String.Empty AndAlso ExisteCampo(objControlTmp.Nombre.ToString.Trim) Then
                                                 ' Actualizar en la tabla de Datos
                                                 For Each drFila In dtx.Rows
-                                                    xstr = y.a(183048452) & drFila.Item(y.a(183027033)).ToString.Trim &
-                                                           y.a(183048562) & objControlTmp.Nombre.ToString.Trim & y.a(183048517) &
-                                                           If(objControlTmp.Longitud > 4000, y.a(183048539), objControlTmp.Longitud) &
-                                                           y.a(183306183)
+                                                    xstr = Global.y.a(183048452) & drFila.Item(Global.y.a(183027033)).ToString.Trim &
+                                                           Global.y.a(183048562) & objControlTmp.Nombre.ToString.Trim & Global.y.a(183048517) &
+                                                           If(objControlTmp.Longitud > 4000, Global.y.a(183048539), objControlTmp.Longitud) &
+                                                           Global.y.a(183306183)
                                                     SqlHelper.ExecuteNonQuery(xstr, sLog)
                                                 Next
                                             End If
@@ -341,14 +341,14 @@ Partial Public Class xEBC100013
                         For Each lnxTextBoxColumn In TableStyle1.GridColumnStyles
                             'Si tiene ID_Datos diferente de Cero Entonces es update, pues se recuperó de la BD
                             If lnxTextBoxColumn.ID_Datos <> 0 Then
-                                If lnxTextBoxColumn.TipoCampo = y.a(183282184) OrElse lnxTextBoxColumn.TipoCampo = y.a(183282273) Then
+                                If lnxTextBoxColumn.TipoCampo = Global.y.a(183282184) OrElse lnxTextBoxColumn.TipoCampo = Global.y.a(183282273) Then
                                     If lnxTextBoxColumn.CambiaLongitud AndAlso lnxTextBoxColumn.Longitud > 0 AndAlso
                                        Not lnxTextBoxColumn.Nombre = String.Empty AndAlso ExisteCampo(lnxTextBoxColumn.Nombre.ToString.Trim) Then
                                         For Each drFila In dtx.Rows
-                                            xstr = y.a(183048452) & drFila.Item(y.a(183027115)).ToString.Trim & y.a(183048562) &
-                                                   lnxTextBoxColumn.Nombre.ToString.Trim & y.a(183048517) &
-                                                   If(lnxTextBoxColumn.Longitud > 4000, y.a(183048539), lnxTextBoxColumn.Longitud) &
-                                                   y.a(183306183)
+                                            xstr = Global.y.a(183048452) & drFila.Item(Global.y.a(183027115)).ToString.Trim & Global.y.a(183048562) &
+                                                   lnxTextBoxColumn.Nombre.ToString.Trim & Global.y.a(183048517) &
+                                                   If(lnxTextBoxColumn.Longitud > 4000, Global.y.a(183048539), lnxTextBoxColumn.Longitud) &
+                                                   Global.y.a(183306183)
                                             SqlHelper.ExecuteNonQuery(xstr, sLog)
                                         Next
                                     End If
@@ -360,7 +360,7 @@ Partial Public Class xEBC100013
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(y.a(183048609) & ex.TargetSite.Name & y.a(183282541) & ex.Message, y.a(183282555), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Global.y.a(183048609) & ex.TargetSite.Name & Global.y.a(183282541) & ex.Message, Global.y.a(183282555), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -696,5 +696,47 @@ Partial Class xEBC100013
 
     End Sub
 
+    Friend WithEvents ContextMenu2 As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents DataGrid1 As ECsoft.Windows.Forms.DataGridEx
+    Friend WithEvents ImageList3 As System.Windows.Forms.ImageList
+    Friend WithEvents btnAceptar As System.Windows.Forms.Button
+    Friend WithEvents Splitter8 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox3 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents Panel2 As System.Windows.Forms.TabControl
+    Friend WithEvents Splitter7 As System.Windows.Forms.Splitter
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents ToolBarButtonNewEstimate As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButtonDeleteOI As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButtonApplyOI As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolStripOI As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblOIEstimado As System.Windows.Forms.Label
+    Friend WithEvents ToolBarButtonOpen As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButtonSave As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtJulioInicio As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtAlcance As System.Windows.Forms.TextBox
+    Friend WithEvents txtObjetivo As System.Windows.Forms.Label
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBarButtonApplyDates As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ImageList4 As System.Windows.Forms.ImageList
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents RibbonPage3 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup3 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarButtonItem39 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem_RegOI As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem_GEO As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem16 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem_OI_AUTHORIZED As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem_OI_UNDER_EXEC As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem23 As DevExpress.XtraBars.BarButtonItem
 End Class
 End Namespace

@@ -140,7 +140,7 @@ Namespace eBook.Forms
                         ' Value above the bar's Maximum throws, so check the Maximum before adding
                         ' steps.
                         Me.tspProgres.Value += 10
-                        tspMessage.Text = y.a(183053429)
+                        tspMessage.Text = Global.y.a(183053429)
 
                         Application.DoEvents()
 
@@ -152,7 +152,7 @@ Namespace eBook.Forms
                         Me.TableStyle1.ForeColor = System.Drawing.Color.MidnightBlue
                         Me.TableStyle1.GridLineColor = System.Drawing.Color.RoyalBlue
                         Me.TableStyle1.HeaderBackColor = System.Drawing.Color.MidnightBlue
-                        Me.TableStyle1.HeaderFont = New System.Drawing.Font(y.a(183253344), 8.0!, System.Drawing.FontStyle.Bold)
+                        Me.TableStyle1.HeaderFont = New System.Drawing.Font(Global.y.a(183253344), 8.0!, System.Drawing.FontStyle.Bold)
                         Me.TableStyle1.HeaderForeColor = System.Drawing.Color.Lavender
                         Me.TableStyle1.LinkColor = System.Drawing.Color.Teal
                         Me.TableStyle1.SelectionBackColor = System.Drawing.Color.MediumSlateBlue
@@ -160,14 +160,14 @@ Namespace eBook.Forms
                         Me.TableStyle1.AllowSorting = False
 
                         Me.tspProgres.Value += 10
-                        dtCambios.Columns.Add(y.a(183053396), GetType(Integer))
-                        dtCambios.Columns.Add(y.a(183053473), GetType(Integer))
-                        dtCambios.Columns.Add(y.a(183053488), GetType(String))
-                        dtCambios.Columns.Add(y.a(183333437), GetType(String))
-                        dtCambios.Columns.Add(y.a(183053442), GetType(String))
-                        dtBookNeverins.Columns.Add(y.a(183451185), GetType(String))
+                        dtCambios.Columns.Add(Global.y.a(183053396), GetType(Integer))
+                        dtCambios.Columns.Add(Global.y.a(183053473), GetType(Integer))
+                        dtCambios.Columns.Add(Global.y.a(183053488), GetType(String))
+                        dtCambios.Columns.Add(Global.y.a(183333437), GetType(String))
+                        dtCambios.Columns.Add(Global.y.a(183053442), GetType(String))
+                        dtBookNeverins.Columns.Add(Global.y.a(183451185), GetType(String))
 
-                        tspMessage.Text = y.a(183053458)
+                        tspMessage.Text = Global.y.a(183053458)
                         Application.DoEvents()
 
                         Me.tspProgres.Value += 10
@@ -176,32 +176,32 @@ Namespace eBook.Forms
                         oCnxData.SetConnection_(cnxExterna)
 
                         Me.tspProgres.Value += 10
-                        oAdapter.SetDataAdapter_(y.a(183053552), oCnxData.Connection)
+                        oAdapter.SetDataAdapter_(Global.y.a(183053552), oCnxData.Connection)
 
                         Me.tspProgres.Value += 10
-                        oAdapterHistory.SetDataAdapter_(y.a(183053523), oCnxData.Connection)
+                        oAdapterHistory.SetDataAdapter_(Global.y.a(183053523), oCnxData.Connection)
 
                         Me.tspProgres.Value += 10
-                        oAdapterPropBook.SetDataAdapter_(y.a(183053619), oCnxData.Connection)
+                        oAdapterPropBook.SetDataAdapter_(Global.y.a(183053619), oCnxData.Connection)
 
                         Me.tspProgres.Value += 10
-                        oAdapterCyBook.SetDataAdapter_(y.a(183053587), oCnxData.Connection)
+                        oAdapterCyBook.SetDataAdapter_(Global.y.a(183053587), oCnxData.Connection)
 
-                        tspMessage.Text = y.a(183053683)
+                        tspMessage.Text = Global.y.a(183053683)
                         Application.DoEvents()
 
                         ' These tables must exist before FillSchema looks them up by name.
                         ' FillSchema copies columns and keys only, not rows, and the first table
                         ' gets no schema here.
-                        dsDump.Tables.Add(y.a(183055538))
-                        dsDump.Tables.Add(y.a(183421528))
-                        dsDump.Tables.Add(y.a(183053644))
-                        dsDump.Tables.Add(y.a(183053657))
+                        dsDump.Tables.Add(Global.y.a(183055538))
+                        dsDump.Tables.Add(Global.y.a(183421528))
+                        dsDump.Tables.Add(Global.y.a(183053644))
+                        dsDump.Tables.Add(Global.y.a(183053657))
 
                         Me.tspProgres.Value += 10
-                        oAdapterPropBook.DataAdapter.FillSchema(dsDump.Tables(y.a(183421528)), SchemaType.Mapped)
-                        oAdapterHistory.DataAdapter.FillSchema(dsDump.Tables(y.a(183053644)), SchemaType.Mapped)
-                        oAdapterCyBook.DataAdapter.FillSchema(dsDump.Tables(y.a(183053657)), SchemaType.Mapped)
+                        oAdapterPropBook.DataAdapter.FillSchema(dsDump.Tables(Global.y.a(183421528)), SchemaType.Mapped)
+                        oAdapterHistory.DataAdapter.FillSchema(dsDump.Tables(Global.y.a(183053644)), SchemaType.Mapped)
+                        oAdapterCyBook.DataAdapter.FillSchema(dsDump.Tables(Global.y.a(183053657)), SchemaType.Mapped)
 
                         Me.tspProgres.Value += 10
                         Me.tspProgres.Value += 10
@@ -211,18 +211,18 @@ Namespace eBook.Forms
                         Me.Cursor = Cursors.Default
                         tsbStopWork.Visible = False
 
-                        tspMessage.Text = y.a(183053739)
+                        tspMessage.Text = Global.y.a(183053739)
                         Application.DoEvents()
 
                         ' dsData is replaced on every pass, so earlier rows are dropped.
-                        dsData = New DataSet(y.a(183053706))
+                        dsData = New DataSet(Global.y.a(183053706))
 
                         ' bNuevaVisualizacion is cleared at the end of this block, so the book and
                         ' template are fetched only once.
                         If bNuevaVisualizacion = True Then
 
-                            oAdapterBook.SetDataAdapter_(y.a(183053794), cnxExterna)
-                            oAdapterBook.DataAdapter.Fill(dsData, y.a(183053782))
+                            oAdapterBook.SetDataAdapter_(Global.y.a(183053794), cnxExterna)
+                            oAdapterBook.DataAdapter.Fill(dsData, Global.y.a(183053782))
 
                             ' A positive id means the external book supplied a template. With
                             ' none, the assistant is hidden and the user enters a key in the
@@ -279,7 +279,7 @@ Namespace eBook.Forms
                     Catch ex As Exception
                         ' Errors are shown and not rethrown, so the form can stay open with only
                         ' part of its data loaded.
-                        MessageBox.Show(String.Format(y.a(183050788), ex.Message))
+                        MessageBox.Show(String.Format(Global.y.a(183050788), ex.Message))
                     Finally
                         SetProgramMessage(String.Empty)
                         bEnableEvents = True

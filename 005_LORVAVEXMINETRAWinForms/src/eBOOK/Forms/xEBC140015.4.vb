@@ -13,7 +13,6 @@ Namespace eBOOK.Forms
 #End Region
 
 #Region " Propiedades "
-    Public Property Book As System.Int32
 
 
 #End Region
@@ -340,5 +339,6 @@ Namespace eBOOK.Forms
 #End Region
 
 
+    Friend WithEvents mnxGridOpciones As ContextMenu
   End Class
 End Namespace

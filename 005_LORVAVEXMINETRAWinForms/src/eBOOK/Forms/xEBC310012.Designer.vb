@@ -729,5 +729,55 @@ Partial Class xEBC310012
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents ImageListT As System.Windows.Forms.ImageList
+    Friend WithEvents contextButtonImageList As System.Windows.Forms.ImageList
+    Friend WithEvents ContextButtonMenu As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItemContextButton As System.Windows.Forms.MenuItem
+    Friend WithEvents pnlMenu As System.Windows.Forms.Panel
+    Friend WithEvents gbInstrument As System.Windows.Forms.GroupBox
+    Friend WithEvents btnChangeDescriptionT As System.Windows.Forms.Button
+    Friend WithEvents btnAddClassificationT As System.Windows.Forms.Button
+    Friend WithEvents lblCountSheets As System.Windows.Forms.Label
+    Friend WithEvents btnAccept As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents grdItems As System.Windows.Forms.DataGrid
+    Friend WithEvents btnChangeClassificationT As System.Windows.Forms.Button
+    Friend WithEvents btnAddItem As System.Windows.Forms.Button
+    Friend WithEvents gbSubCategoryInstrument As System.Windows.Forms.GroupBox
+    Friend WithEvents grdSubCategoryInstrument As System.Windows.Forms.DataGrid
+    Friend WithEvents dgsSubCategoryInstrument As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents tvSubCategoryInstrument As System.Windows.Forms.TreeView
+    Friend WithEvents btnAddSubCategoryInstrument As System.Windows.Forms.Button
+    Friend WithEvents btnChangeSubCategoryInstrument As System.Windows.Forms.Button
+    Friend WithEvents gbLevelInstrument As System.Windows.Forms.GroupBox
+    Friend WithEvents lblInstrumentT As System.Windows.Forms.Label
+    Friend WithEvents PanelT As System.Windows.Forms.Panel
+    Friend WithEvents lblTDocument As System.Windows.Forms.Label
+    Friend WithEvents lbTables As System.Windows.Forms.ListBox
+    Friend WithEvents dgsT As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents grdT As System.Windows.Forms.DataGrid
+    Friend WithEvents dgsTSub2 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents dgTSub2 As System.Windows.Forms.DataGrid
+    Friend WithEvents lvFiguresT As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnChangeTableInstrumentR As System.Windows.Forms.Button
+    Friend WithEvents btnTitleT As System.Windows.Forms.Label
+    Friend WithEvents btnCancelT As System.Windows.Forms.Button
+    Friend WithEvents btnAddT As System.Windows.Forms.Button
+    Friend WithEvents gbTable As System.Windows.Forms.GroupBox
+    Friend WithEvents grdItemsT As System.Windows.Forms.DataGrid
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents tvTables As System.Windows.Forms.TreeView
+    Friend WithEvents btnChangeT As System.Windows.Forms.Button
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents pgcItemsT As System.Windows.Forms.TreeView
+    Friend WithEvents btnChangeInstrumentR As System.Windows.Forms.Button
+    Friend WithEvents btnAddInstrumentR As System.Windows.Forms.Button
+    Friend WithEvents lvUserDefinedR As System.Windows.Forms.GroupBox
+    Friend WithEvents lblTTableName As System.Windows.Forms.Label
+    Friend WithEvents PanelBottomTB As System.Windows.Forms.Panel
+    Friend WithEvents lblTstatus As System.Windows.Forms.Label
+    Friend WithEvents lstErrors As System.Windows.Forms.ListBox
 End Class
 End Namespace

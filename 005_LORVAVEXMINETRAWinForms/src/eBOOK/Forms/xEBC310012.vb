@@ -5,7 +5,7 @@ Imports LORVAVEX.EVRERA.DataAccess
 
 Namespace eBook.Forms
 Partial Public Class xEBC310012
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents TreeView3 As System.Windows.Forms.TreeView
     Friend WithEvents bbiExpand As System.Windows.Forms.Button

@@ -11,7 +11,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace eBook.Forms
     Partial Class xEBC320011
-        Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
+        Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
         'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
         'Se puede modificar usando el Diseñador de Windows Forms.  
@@ -581,5 +581,43 @@ Namespace eBook.Forms
             Me.ResumeLayout(False)
 
         End Sub
+    Friend WithEvents GridFaltantes As System.Windows.Forms.Panel
+    Friend WithEvents lblFaltantes As System.Windows.Forms.Label
+    Friend WithEvents GrupoDatosFaltantes As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ClaveFaltante As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents btnEditarFaltantes As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents claveEliminaSustituye As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents descripcionFaltante As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents memoDescripcion As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents codigoSustituto As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents btnPartidaSustituye As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents libreUsoFaltante As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents cheLibreUsoFaltante As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents ubicacionRepositorio As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents btnVerPrecio As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents precio As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents txtUnidadMedidaVer As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents unidadMedida As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents txtCantidadVer As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents origen As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents conexionNodo As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents lblAdvertencia As System.Windows.Forms.Label
+    Friend WithEvents GrupoPagina As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents chbResaltar As System.Windows.Forms.CheckBox
+    Friend WithEvents lblPagina As System.Windows.Forms.Label
+    Friend WithEvents barProgreso As System.Windows.Forms.ProgressBar
+    Friend WithEvents lstVistaPrevia As System.Windows.Forms.ListBox
+    Friend WithEvents lstPaginas As System.Windows.Forms.ListBox
+    Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup4 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarButtonItem9 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroupRibbonActions As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarButtonItemRibbonHelp As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnExportar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnCompExternos As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     End Class
 End Namespace

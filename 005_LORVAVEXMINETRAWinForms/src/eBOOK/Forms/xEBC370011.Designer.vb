@@ -787,5 +787,25 @@ Partial Class xEBC370011
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents Button4 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents Button6 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents TxtEditorial As System.Windows.Forms.TextBox
+    Friend WithEvents TxtFuente As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents TxtTitulo As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.Label
+    Friend WithEvents CmdAceptar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CmdCancelar As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip2 As System.Windows.Forms.Label
+    Friend WithEvents TxtAnioLimite As System.Windows.Forms.TextBox
+    Friend WithEvents TxtHoras As System.Windows.Forms.TextBox
+    Friend WithEvents TxtFechaReferencias As System.Windows.Forms.TextBox
+    Friend WithEvents TxtEdicion As System.Windows.Forms.TextBox
+    Friend WithEvents GroupControl5 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents ToolTip3 As System.Windows.Forms.Label
+    Friend WithEvents cmbDivision As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupControl6 As DevExpress.XtraEditors.GroupControl
 End Class
 End Namespace

@@ -35,30 +35,30 @@ Namespace eBOOK.Forms
 
                         ' Two field names open the signatures and two open the document image. Any
                         ' other column falls through to editing the document.
-                        If GridView1.FocusedColumn.FieldName = y.a(183440123) Then
+                        If GridView1.FocusedColumn.FieldName = Global.y.a(183440123) Then
                             mm_Mostrar_FirmasBarBtn.PerformClick()
                             Exit Sub
-                        ElseIf GridView1.FocusedColumn.FieldName = y.a(183437329) Then
+                        ElseIf GridView1.FocusedColumn.FieldName = Global.y.a(183437329) Then
                             mm_Mostrar_FirmasBarBtn.PerformClick()
                             Exit Sub
-                        ElseIf GridView1.FocusedColumn.FieldName = y.a(183442818) Then
+                        ElseIf GridView1.FocusedColumn.FieldName = Global.y.a(183442818) Then
                             mm_ImagenTramite_BarBtn.PerformClick()
                             Exit Sub
-                        ElseIf GridView1.FocusedColumn.FieldName = y.a(183442828) Then
+                        ElseIf GridView1.FocusedColumn.FieldName = Global.y.a(183442828) Then
                             mm_ImagenTramite_BarBtn.PerformClick()
                             Exit Sub
                         End If
                     Else
-                        If GridView1.FocusedColumn.FieldName = y.a(183440123) Then
+                        If GridView1.FocusedColumn.FieldName = Global.y.a(183440123) Then
                             mm_Mostrar_FirmasBarBtn.PerformClick()
                             Exit Sub
-                        ElseIf GridView1.FocusedColumn.FieldName = y.a(183437329) Then
+                        ElseIf GridView1.FocusedColumn.FieldName = Global.y.a(183437329) Then
                             mm_Mostrar_FirmasBarBtn.PerformClick()
                             Exit Sub
-                        ElseIf GridView1.FocusedColumn.FieldName = y.a(183442818) Then
+                        ElseIf GridView1.FocusedColumn.FieldName = Global.y.a(183442818) Then
                             mm_ImagenTramite_BarBtn.PerformClick()
                             Exit Sub
-                        ElseIf GridView1.FocusedColumn.FieldName = y.a(183442828) Then
+                        ElseIf GridView1.FocusedColumn.FieldName = Global.y.a(183442828) Then
                             mm_ImagenTramite_BarBtn.PerformClick()
                             Exit Sub
                         End If
@@ -67,7 +67,7 @@ Namespace eBOOK.Forms
                     m_Subset.EditObject()
 
                 Catch ex As Exception
-                    MessageBox.Show(String.Format(y.a(183437453), ex.Message))
+                    MessageBox.Show(String.Format(Global.y.a(183437453), ex.Message))
                 Finally
                     Me.Cursor = Cursors.Default
                     bEnableEvents = True
@@ -96,7 +96,7 @@ Namespace eBOOK.Forms
                         If gruposFirmantesInfo IsNot Nothing Then
                             ' A null or whitespace group description adds an empty string in its
                             ' place.
-                            txtNombreGridCaption = String.Format(y.a(183437559), m_SubsetInfo.Title.Trim(), If(Not IsDBNull(gruposFirmantesInfo.Descripcion) AndAlso Not String.IsNullOrWhiteSpace(gruposFirmantesInfo.Descripcion), gruposFirmantesInfo.Descripcion, String.Empty))
+                            txtNombreGridCaption = String.Format(Global.y.a(183437559), m_SubsetInfo.Title.Trim(), If(Not IsDBNull(gruposFirmantesInfo.Descripcion) AndAlso Not String.IsNullOrWhiteSpace(gruposFirmantesInfo.Descripcion), gruposFirmantesInfo.Descripcion, String.Empty))
                             ' The combined caption replaces Title, so a later call formats from
                             ' this result rather than from the bare title.
                             m_SubsetInfo.Title = txtNombreGridCaption

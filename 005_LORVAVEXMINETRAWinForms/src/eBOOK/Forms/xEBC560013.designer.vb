@@ -5,7 +5,7 @@ Imports DevExpress.Utils
 
 Namespace eBOOK.Forms
 Partial Class xEBC560013
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
@@ -832,5 +832,47 @@ Partial Class xEBC560013
 
     End Sub
 
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridControl2 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
+    Friend WithEvents BtnAyuda As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarDockControl1 As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents BarDockControl2 As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents BarDockControl3 As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents BarDockControl4 As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarLargeButtonItem
+    Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup6 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarButtonItem7 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem8 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem13 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup2 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents btnHelpTutorials As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnHelpGuiAnaliticaFre As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnHelpNews As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnHelpHelpDesk As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnSalir As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnHelpGuides As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnHelpFAQs As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnRecordsNavigatorDelete As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnEliminar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnEditar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnNuevo As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BtnRefrescar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup5 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BtnAdjuntarArchivos As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem22 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem23 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup4 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonPageGroup3 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarButtonItem9 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem10 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem11 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnContextualTabHelp As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BtnProveedores As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BaseLayoutManager As DevExpress.XtraSplashScreen.SplashScreenManager
+    Friend WithEvents WaitTimer As System.Windows.Forms.Timer
+    Friend WithEvents GeneralBGW As System.ComponentModel.BackgroundWorker
 End Class
 End Namespace

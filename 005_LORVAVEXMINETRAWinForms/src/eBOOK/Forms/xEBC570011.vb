@@ -278,7 +278,7 @@ Public Class xEBC570011
         Try
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
-            Me.SetProgramMessage(Messages.EXPORT_TO_EXCEL)
+            Me.SetProgramMessage(My.Resources.Messages.EXPORT_TO_EXCEL)
             ' DoEvents lets the status message paint before the export blocks the UI thread.
             Application.DoEvents()
             Common.Classes.CLS_Excel.ExportAndOpenExcelFile(Me.GridControl1)
@@ -304,14 +304,14 @@ Public Class xEBC570011
                     Me.Cursor = Cursors.WaitCursor
                     Me.FormNameBarStaticItem.Caption = Me.Name
                     Me.GridView1.ShowFindPanel()
-                    Me.SetProgramMessage(Messages.RETRIEVE_THE_DATA)
+                    Me.SetProgramMessage(My.Resources.Messages.RETRIEVE_THE_DATA)
                     ' If the email template book is missing, the user sees the licence message and
                     ' the form closes without loading data.
                     If (New BusinessLayer.CLS_Book).ChkifBookExists((New BusinessLayer.InternalBooks.CLS_EmailTemplate).BookName) Then
                         Me.ListTemplate()
                     Else
                         ' Me.Close inside Activated still runs the Finally block below.
-                        MessageBox.Show(Messages.LICENSE_NOT_EXIST)
+                        MessageBox.Show(My.Resources.Messages.LICENSE_NOT_EXIST)
                         Me.Close()
                     End If
                 Catch ex As Exception
@@ -336,9 +336,9 @@ Public Class xEBC570011
             Try
                 Me.GridView1.ShowPrintPreview()
             Catch ex2 As Global.System.Exception
-                ' The print error text is inserted into Messages.PRINT_MESSAGE through
+                ' The print error text is inserted into My.Resources.Messages.PRINT_MESSAGE through
                 ' String.Format.
-                MessageBox.Show(String.Format(Messages.PRINT_MESSAGE, ex2.Message))
+                MessageBox.Show(String.Format(My.Resources.Messages.PRINT_MESSAGE, ex2.Message))
             Finally
                 ' The status message is cleared even though this handler never sets it.
                 Me.SetProgramMessage(String.Empty)

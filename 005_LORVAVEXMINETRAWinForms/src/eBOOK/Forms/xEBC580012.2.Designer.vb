@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors
 
 Namespace eBook.Forms
 Partial Class xEBC580012
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents splitContainer As DevExpress.XtraEditors.SplitContainerControl
     Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl

@@ -703,5 +703,48 @@ Partial Class xEBC580012
 
     End Sub
 
+    Friend WithEvents lscDevExpressControl As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents DxLayoutControl As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents prilazaCommentOfPrecPanel As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents CHCommentOfFollowPanel As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents prilazaCommentOfProjMngrPanel As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtSubset As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents prilazaComment As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents cmnSubset As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents prilazaCustomer As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents prilazaRegistry As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents prilazaCountry As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ScbRefresh As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents prilazaTypology As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents prilazaContractType As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents cmnTypology As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents cmnContract As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents cmbStatus As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtRegistryToSearch As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lyTicketInfoLayout As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents SearchOptionLayout As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lyCmbTicketId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyCmbDateFrom As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lysrcCustomer As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lysrcCountry As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lysrcGMT As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lysrcTypology As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lysrcContract As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptyLayout As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lysbRefresh As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyPrilazaCommentOfProjMngr As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyPrilazaCommentOfFollow As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyPrilazaCommentOfPrec As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SearchLayout As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lyTxtRegistryToSearch As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyCmbStatus As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyCmnContract As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lyTxtSubset As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RibbonImageCollectionLarge As DevExpress.Utils.ImageCollection
+    Friend WithEvents eBookRibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents btnResearch As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents txtSrcTxtSub As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents lytxtSearchAloneSubset As DevExpress.XtraLayout.LayoutControlItem
 End Class
 End Namespace

@@ -1023,5 +1023,54 @@ Partial Class xEBC580013
 
     End Sub
 
+    Friend WithEvents TextEdit13 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ButtonEdit6 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents TextEdit3 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ButtonEdit2 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents TextEdit19 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit10 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit17 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEdit22 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ButtonEdit17 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents TextEdit24 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit21 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit2 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit16 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEdit20 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ButtonEdit1 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents ButtonEdit3 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents ComboBoxEdit8 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents TextEdit7 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ComboBoxEdit7 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents ButtonEdit14 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents ButtonEdit15 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents ButtonEdit16 As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents Root As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents Bank As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents CustomerId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents BranchId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AccountId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents MCC As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents BankId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents BankName As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents TypeId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmittingDate As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RefId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ExpirationDate As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents StateId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents GroupControl1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents AnnualInterest As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AnashKeyId As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents GroupControl3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents RemainingDeadline As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SameCurrencyInterest As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ReadingDate As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SubsetConfigXtraUserControl1 As LORVAVEX.MINETRA.WinForms.eBook.UserControls.SubsetConfigXtraUserControl
+    Friend WithEvents GridControlImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents AddDocumentButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SaveAndGoBackButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents CancelButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SaveButton As DevExpress.XtraBars.BarButtonItem
 End Class
 End Namespace

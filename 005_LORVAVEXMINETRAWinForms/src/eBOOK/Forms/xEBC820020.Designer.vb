@@ -1,7 +1,7 @@
 Namespace eBOOK.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBC820020
-    Inherits LORVAVEX.MINETRA.WinForms.Common.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Windows Form Designer generated code "
     'Form class overrides dispose to clean up the component list.

@@ -864,5 +864,48 @@ Partial Class xEBC850010
 
 #End Region
 
+    Friend WithEvents SplitterControl2 As DevExpress.XtraEditors.SplitterControl
+    Friend WithEvents PanelControlDatos As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents AddToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DeleteToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents XtraTabControl1 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage1 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents GridControlCycles As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewCycles As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents MilestoneGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemLookUpEditParentCycle As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents RepositoryItemCheckEditIsMilestone As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents LayoutControl2 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents TextEditDescripcion As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CheckEditFinished As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TextEditReview As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEditOutputs As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEditSchedulingBase As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEditLimits As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEditInputs As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEditDuration As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup5 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlDescripcion As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlFinished As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ToolStripFilters As System.Windows.Forms.ToolStrip
+    Friend WithEvents FiltersToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ApplyFiltersToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GeneralImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents RibbonPageGroup4 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents EliminarBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItemReload As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonPrint As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ExportRibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarButtonExportToHtml As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonExportToPdf As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroupConfiguration As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents MinetraToolServiceReference1 As LORVAVEX.MINETRA.CoreFoundation.MinetraToolService.Service1
 End Class
 End Namespace

@@ -157,5 +157,6 @@ Partial Public Class xEBC850010
             End Try
         End If
     End Sub
+    Friend WithEvents CreatesClaveFieldsList As List(Of String)
 End Class
 End Namespace

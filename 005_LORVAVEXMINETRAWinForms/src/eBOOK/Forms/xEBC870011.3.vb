@@ -11,7 +11,6 @@ Namespace eBook.Forms
 
 #Region "Propiedades"
 
-        Public Property AdditionalConfigBook As CLS_IntegradorConfigInfo
 
 
 #End Region

@@ -1032,5 +1032,57 @@ Partial Class xEBC870011
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents bbiSave As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents EmptySpaceItem16 As DevExpress.XtraLayout.SimpleLabelItem
+    Friend WithEvents EmptySpaceItem17 As DevExpress.XtraLayout.SimpleLabelItem
+    Friend WithEvents teDecalques As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents teObservacao As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents teTagGrua As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents teNumEgrcs As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents teCodigoSKH As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents teEntregaPrevista As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents lblTagGrua As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblNumEgrcs As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblObservacao As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblCodigoSKH As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblEntregaPrevista As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents luFuncionario4 As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luFuncionario3 As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luFuncionario2 As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luFuncionario1 As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luDetalheOficina As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luDetalheQA As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luFuncionario As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luGoaizamentoLogistica As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luUtilizador As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luEstado As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents teMarcacao As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents teNome As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents teFamilia As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cbTag As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents meCaracteristica As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents luTipoEquipamento As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents luFerramenta4 As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Root As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem19 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SimpleLabelItem8 As DevExpress.XtraLayout.SimpleLabelItem
+    Friend WithEvents LayoutControlItem23 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem24 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem20 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem18 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem21 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem22 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem31 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem32 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem36 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem37 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem18 As DevExpress.XtraLayout.SimpleLabelItem
+    Friend WithEvents EmptySpaceItem19 As DevExpress.XtraLayout.SimpleLabelItem
+    Friend WithEvents teCaracteristicas As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LayoutControlItem71 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SimpleSeparator4 As DevExpress.XtraLayout.SimpleSeparator
 End Class
 End Namespace

@@ -5,8 +5,8 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Imports LORVAVEX.MINETRA.WinForms.Common.Classes
 Imports DevExpress.XtraBars.ItemClickEventArgs
 Imports DevExpress.XtraBars
-Imports y=LORVAVEX.MINETRA.WinForms.Common.Resources.Functions
-Imports p=LORVAVEX.MINETRA.WinForms.xBook.My.Resources.uiFunctions
+Imports yFunctions=LORVAVEX.MINETRA.WinForms.Common.Resources.Functions
+Imports pFunctions=LORVAVEX.MINETRA.WinForms.xBook.My.Resources.uiFunctions
 
 Namespace eBook.Forms
 Public Class xEBC880010

@@ -1,7 +1,7 @@
 Namespace eBook.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBD180010
-    Inherits LORVAVEX.MINETRA.CoreFoundation.Generic.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer

@@ -524,5 +524,57 @@ Partial Class xEBD200010
 
 #End Region
 
+    Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents bbiAdd As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiUpdate As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiDelete As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiValidate As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiSave As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiPrint As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiExcel As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiPdf As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiFilter As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bsiSelect As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents bbiSelectAll As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiSelectClear As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiSelectConf As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bsiFilter As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents bbiFilterApply As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiFilterClear As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiCont As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiExpand As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiProjection As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiOptions As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bsiChangeStart As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents bbiMoveUp As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiMoveDown As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bsiModify As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents bbiAccept As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiCancel As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiChange As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiDetail As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiNavigate As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup8 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents bbiClause As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiContent As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents bbiPreAward As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents grd As DevExpress.XtraGrid.GridControl
+    Friend WithEvents grv As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents grcCount As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents grcMeasure As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents grcMeasureUD As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents grcMeasureD As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents grcTitle1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemLookUpEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents grcTitle2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemLookUpEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents grcTitle3 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemLookUpEdit3 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents grcTitle4 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemLookUpEdit4 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents grcTitle5 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemLookUpEdit5 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents ImageCollection1 As DevExpress.Utils.ImageCollection
+    Friend WithEvents SplashScreenManager1 As DevExpress.XtraSplashScreen.SplashScreenManager
 End Class
 End Namespace

@@ -115,6 +115,17 @@ Partial Class xEBD460010
         End If
     End Sub
 
+    ''' <summary>
+    ''' Counts down the seconds set by StartReloadTimer; at zero the timer stops and the dashboard
+    ''' data is loaded again (DashboardLoaded then starts the next countdown).
+    ''' </summary>
+    Private Sub ReloadDataTimer_Tick(sender As Object, e As EventArgs) Handles ReloadDataTimer.Tick
+        ReloadCountdown -= 1
+        If ReloadCountdown > 0 Then Exit Sub
+        ReloadDataTimer.Stop()
+        LoadData()
+    End Sub
+
     Public Sub LoadData()
         Dim parameterValue As String
         Dim dashboardXml As XDocument

@@ -1,6 +1,6 @@
 Namespace eBOOK.Forms
 Partial Class xEBD480010
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents MapEuropeBarItem1 As DevExpress.DashboardWin.Bars.MapEuropeBarItem
 

@@ -1,7 +1,7 @@
 Namespace eBOOK.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBD560010
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer

@@ -1,6 +1,6 @@
 Namespace eBOOK.Forms
 Partial Class xEBD620010
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents LC_Button_29531 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents LC_Button_29532 As DevExpress.XtraEditors.SimpleButton

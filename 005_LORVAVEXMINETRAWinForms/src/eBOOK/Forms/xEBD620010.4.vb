@@ -55,13 +55,13 @@ Namespace eBOOK.Forms
 
                     If TCCheck_Apt_Start_Isdaily.Checked Then
 
-                        .AptStartDateTimeOfDay = TimeEdit_Apt_Start_Time.Time.ToString(y.a(183263502))
+                        .AptStartDateTimeOfDay = TimeEdit_Apt_Start_Time.Time.ToString(Global.y.a(183263502))
 
                     End If
 
                     If TCCheck_Apt_End_Isdaily.Checked Then
 
-                        .AptEndDateTimeOfDay = TimeEdit_Apt_End_Time.Time.ToString(y.a(183263502))
+                        .AptEndDateTimeOfDay = TimeEdit_Apt_End_Time.Time.ToString(Global.y.a(183263502))
 
                     End If
 
@@ -145,7 +145,7 @@ Namespace eBOOK.Forms
                 End With
 
             Catch ex As Exception
-                Throw New Exception(String.Format(y.a(182992847), ex.Message))
+                Throw New Exception(String.Format(Global.y.a(182992847), ex.Message))
             End Try
         End Sub
 
@@ -161,18 +161,18 @@ Namespace eBOOK.Forms
                 With tblRet
                     Dim Prop_ As System.Reflection.PropertyInfo() = _Source.GetType().GetProperties()
 
-                    .Columns.Add(y.a(183489740), GetType(String)).Caption = y.a(183489788)
-                    .Columns.Add(y.a(183366205), GetType(String)).Caption = y.a(183490133)
-                    .Columns.Add(y.a(183304509), GetType(String)).Caption = y.a(183489795)
-                    .Columns.Add(y.a(183490318), GetType(Boolean)).Caption = y.a(183455978)
-                    .Columns.Add(y.a(183333421), GetType(Object)).Caption = y.a(183333437)
+                    .Columns.Add(Global.y.a(183489740), GetType(String)).Caption = Global.y.a(183489788)
+                    .Columns.Add(Global.y.a(183366205), GetType(String)).Caption = Global.y.a(183490133)
+                    .Columns.Add(Global.y.a(183304509), GetType(String)).Caption = Global.y.a(183489795)
+                    .Columns.Add(Global.y.a(183490318), GetType(Boolean)).Caption = Global.y.a(183455978)
+                    .Columns.Add(Global.y.a(183333421), GetType(Object)).Caption = Global.y.a(183333437)
 
                     For i As Integer = 0 To Prop_.Length - 1
                         Dim pi As System.Reflection.PropertyInfo = Prop_(i)
                         ' Properties with this name suffix get no row. So they are neither shown
                         ' nor written back, because GetValueFrom_Mapping skips properties without
                         ' a row.
-                        If pi.Name.EndsWith(y.a(183378039), StringComparison.OrdinalIgnoreCase) Then Continue For
+                        If pi.Name.EndsWith(Global.y.a(183378039), StringComparison.OrdinalIgnoreCase) Then Continue For
 
                         Dim descuptionAtr = CType(pi.GetCustomAttributes(GetType(DisplayNameAttribute), False), DisplayNameAttribute())
                         ' Falls back to the property name when there is no DisplayNameAttribute.
@@ -191,7 +191,7 @@ Namespace eBOOK.Forms
                 End With
                 Return tblRet
             Catch ex As Exception
-                Throw New Exception(String.Format(y.a(182991911), ex.Message))
+                Throw New Exception(String.Format(Global.y.a(182991911), ex.Message))
             End Try
 
         End Function
@@ -208,17 +208,17 @@ Namespace eBOOK.Forms
 
                 For index As Integer = 0 To Prop_.Length - 1
                     Dim pi As System.Reflection.PropertyInfo = Prop_(index)
-                    Dim pRow = MAP_.Select(String.Format(y.a(182991874), pi.Name))
+                    Dim pRow = MAP_.Select(String.Format(Global.y.a(182991874), pi.Name))
                     If pRow IsNot Nothing Then
                         If pRow.Length > 0 Then
-                            Dim Val_ As String = pRow(0)(y.a(183304509)).ToString()
+                            Dim Val_ As String = pRow(0)(Global.y.a(183304509)).ToString()
                             pi.SetValue(_Source, Val_, Nothing)
                         End If
                     End If
                 Next
 
             Catch ex As Exception
-                Throw New Exception(String.Format(y.a(182991897), ex.Message))
+                Throw New Exception(String.Format(Global.y.a(182991897), ex.Message))
             End Try
 
         End Sub
@@ -232,14 +232,14 @@ Namespace eBOOK.Forms
             Try
                 If _Data IsNot Nothing AndAlso _Data.Rows.Count > 0 Then
                     For Each pRow As DataRow In _Data.Rows
-                        If _Fields Is Nothing OrElse _Fields.GetField(pRow(y.a(183304509)).ToString(), "E"c) Is Nothing Then
-                            pRow(y.a(183304509)) = String.Empty
+                        If _Fields Is Nothing OrElse _Fields.GetField(pRow(Global.y.a(183304509)).ToString(), "E"c) Is Nothing Then
+                            pRow(Global.y.a(183304509)) = String.Empty
                         End If
                     Next
                 End If
 
             Catch ex As Exception
-                Throw New Exception(String.Format(y.a(182991989), ex.Message))
+                Throw New Exception(String.Format(Global.y.a(182991989), ex.Message))
             End Try
 
         End Sub
@@ -249,13 +249,13 @@ Namespace eBOOK.Forms
         ''' when the item has no row and when its value is blank or whitespace.
         ''' </summary>
         Private Sub ValidateMandatoryMap(ByVal _Map As Object, ByVal _Item As String)
-            Dim pRow As DataRow() = TryCast(_Map, DataTable).Select(String.Format(y.a(182991874), _Item))
+            Dim pRow As DataRow() = TryCast(_Map, DataTable).Select(String.Format(Global.y.a(182991874), _Item))
             If pRow IsNot Nothing AndAlso pRow.Length > 0 Then
-                If String.IsNullOrWhiteSpace(pRow(0)(y.a(183304509)).ToString()) Then
-                    Throw New Exception(String.Format(y.a(182992007), pRow(0)(y.a(183366205)).ToString()))
+                If String.IsNullOrWhiteSpace(pRow(0)(Global.y.a(183304509)).ToString()) Then
+                    Throw New Exception(String.Format(Global.y.a(182992007), pRow(0)(Global.y.a(183366205)).ToString()))
                 End If
             Else
-                Throw New Exception(String.Format(y.a(182991958), _Item))
+                Throw New Exception(String.Format(Global.y.a(182991958), _Item))
             End If
 
         End Sub
@@ -267,9 +267,9 @@ Namespace eBOOK.Forms
         Private Sub LoadSchedulerResources()
             Dim Dt_Resources As New DataTable
             With Dt_Resources
-                .Columns.Add(y.a(183251657))
-                .Columns.Add(y.a(182992107))
-                .Columns.Add(y.a(182992117), GetType(Image))
+                .Columns.Add(Global.y.a(183251657))
+                .Columns.Add(Global.y.a(182992107))
+                .Columns.Add(Global.y.a(182992117), GetType(Image))
 
                 Dim img As System.Drawing.Image = Nothing
                 ' One shared image is used for every resource, and only when either resource
@@ -288,37 +288,37 @@ Namespace eBOOK.Forms
                     img = New Bitmap(My.Resources.Appointment, size)
                 End If
 
-                .Rows.Add(1, y.a(182992065), img)
-                .Rows.Add(2, y.a(182992080), img)
-                .Rows.Add(3, y.a(182992163), img)
+                .Rows.Add(1, Global.y.a(182992065), img)
+                .Rows.Add(2, Global.y.a(182992080), img)
+                .Rows.Add(3, Global.y.a(182992163), img)
 
-                Sch_Storage_Eventos.Resources.Mappings.Id = y.a(183251657)
-                Sch_Storage_Eventos.Resources.Mappings.Caption = y.a(182992107)
-                Sch_Storage_Eventos.Resources.Mappings.Image = y.a(182992117)
+                Sch_Storage_Eventos.Resources.Mappings.Id = Global.y.a(183251657)
+                Sch_Storage_Eventos.Resources.Mappings.Caption = Global.y.a(182992107)
+                Sch_Storage_Eventos.Resources.Mappings.Image = Global.y.a(182992117)
 
             End With
 
             Dim Dt_Appointments As New DataTable
             With Dt_Appointments
-                .Columns.Add(y.a(183251657))
-                .Columns.Add(y.a(183251576))
-                .Columns.Add(y.a(183421346), GetType(Date))
-                .Columns.Add(y.a(183421358), GetType(Date))
-                .Columns.Add(y.a(183395656))
+                .Columns.Add(Global.y.a(183251657))
+                .Columns.Add(Global.y.a(183251576))
+                .Columns.Add(Global.y.a(183421346), GetType(Date))
+                .Columns.Add(Global.y.a(183421358), GetType(Date))
+                .Columns.Add(Global.y.a(183395656))
 
                 ' Times are relative to Now, so the preview always shows data around today. The
                 ' first appointment spans 4 hours centred on now, the second 4 days centred on
                 ' now, and the third runs from tomorrow to four days ahead. Each appointment uses
                 ' resource id 1, 2 or 3 in turn.
-                .Rows.Add(1, y.a(182992178), Now.AddHours(-2), Now.AddHours(2), 1)
-                .Rows.Add(2, y.a(182992139), Now.AddDays(-2), Now.AddDays(2), 2)
-                .Rows.Add(3, y.a(182992224), Now.AddDays(1), Now.AddDays(4), 3)
+                .Rows.Add(1, Global.y.a(182992178), Now.AddHours(-2), Now.AddHours(2), 1)
+                .Rows.Add(2, Global.y.a(182992139), Now.AddDays(-2), Now.AddDays(2), 2)
+                .Rows.Add(3, Global.y.a(182992224), Now.AddDays(1), Now.AddDays(4), 3)
 
-                Sch_Storage_Eventos.Appointments.Mappings.AppointmentId = y.a(183251657)
-                Sch_Storage_Eventos.Appointments.Mappings.Subject = y.a(183251576)
-                Sch_Storage_Eventos.Appointments.Mappings.Start = y.a(183421346)
-                Sch_Storage_Eventos.Appointments.Mappings.[End] = y.a(183421358)
-                Sch_Storage_Eventos.Appointments.Mappings.ResourceId = y.a(183395656)
+                Sch_Storage_Eventos.Appointments.Mappings.AppointmentId = Global.y.a(183251657)
+                Sch_Storage_Eventos.Appointments.Mappings.Subject = Global.y.a(183251576)
+                Sch_Storage_Eventos.Appointments.Mappings.Start = Global.y.a(183421346)
+                Sch_Storage_Eventos.Appointments.Mappings.[End] = Global.y.a(183421358)
+                Sch_Storage_Eventos.Appointments.Mappings.ResourceId = Global.y.a(183395656)
 
             End With
 
@@ -333,9 +333,9 @@ Namespace eBOOK.Forms
         Private Function GetValueFromData(ByVal Data_ As DataTable, ByVal Mapping_ As String) As String
             Dim Val_ As String = String.Empty
             If Data_ IsNot Nothing Then
-                Dim pRow As DataRow() = Data_.Select(String.Format(y.a(182991874), Mapping_))
+                Dim pRow As DataRow() = Data_.Select(String.Format(Global.y.a(182991874), Mapping_))
                 If pRow.Length > 0 Then
-                    Val_ = pRow(0)(y.a(183304509)).ToString()
+                    Val_ = pRow(0)(Global.y.a(183304509)).ToString()
                 End If
             End If
             Return Val_
@@ -350,12 +350,12 @@ Namespace eBOOK.Forms
             Dim Data As DataTable = TryCast(vGrid.GridControl.DataSource, DataTable)
             If Data IsNot Nothing Then
                 For Each pRow As DataRow In Data.Rows
-                    Dim mandatory As Boolean = pRow(y.a(183490318))
+                    Dim mandatory As Boolean = pRow(Global.y.a(183490318))
                     ' filled is True only when the row is mandatory and its value is blank after
                     ' trimming.
-                    Dim filled As Boolean = If(mandatory, (String.IsNullOrWhiteSpace(pRow(y.a(183304509)).ToString().Trim())), False)
+                    Dim filled As Boolean = If(mandatory, (String.IsNullOrWhiteSpace(pRow(Global.y.a(183304509)).ToString().Trim())), False)
                     If filled Then
-                        pRow.SetColumnError(y.a(183304509), y.a(182992249))
+                        pRow.SetColumnError(Global.y.a(183304509), Global.y.a(182992249))
                         ' The index in Data.Rows is the data source index, and GetRowHandle turns
                         ' it into the view's row handle, which can differ when sorted or filtered.
                         Dim RowHandle As Integer = vGrid.GetRowHandle(Data.Rows.IndexOf(pRow))
@@ -376,7 +376,7 @@ Namespace eBOOK.Forms
                                 Ramap_resource.SelectedTabPage = LayoutControlGroup40
                         End Select
 
-                        Throw New Exception(String.Format(y.a(182992221), pRow(y.a(183366205))))
+                        Throw New Exception(String.Format(Global.y.a(182992221), pRow(Global.y.a(183366205))))
                     End If
                 Next
             End If
@@ -403,7 +403,6 @@ Namespace eBOOK.Forms
 
             Public Property ActiveViewType As SchedulerViewType
             Public Property GroupType As SchedulerGroupType
-            Public Property OptionsView As SchedulerOptionsView
             Public Property ViewRepository As SchedulerViewRepository
 
         End Class

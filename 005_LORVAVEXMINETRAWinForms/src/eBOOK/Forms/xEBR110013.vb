@@ -10,7 +10,7 @@ Namespace eBook.Forms
 ''' SessionId before the form is shown.
 ''' </summary>
 Public Class xEBR110013
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
     ''' <summary>
     ''' Esta propiedad
     ''' </summary>

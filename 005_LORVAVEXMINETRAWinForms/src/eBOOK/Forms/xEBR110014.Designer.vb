@@ -3,7 +3,7 @@ Imports DevExpress.XtraBars
 Namespace eBook.Forms
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
     Partial Class xEBR110014
-        Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
+        Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
         'Form reemplaza a Dispose para limpiar la lista de componentes.
         <System.Diagnostics.DebuggerNonUserCode()> _

@@ -9,7 +9,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Namespace eBook.Forms
 
    Partial Public Class xEBR110014
-      Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
+      Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region " Windows Form Designer generated code "
 

@@ -1121,5 +1121,66 @@ Partial Class xEBR120011
 
     End Sub
 
+    Friend WithEvents WizardControl As DevExpress.XtraWizard.WizardControl
+    Friend WithEvents WizardPageInicio As DevExpress.XtraWizard.WelcomeWizardPage
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents SelectBookXtraUserControl1 As LORVAVEX.MINETRA.WinForms.eBook.Controls.SelectBookXtraUserControl
+    Friend WithEvents TreeList2 As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents TreeListColumn4 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents TreeList1 As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents TreeListColumn2 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents SimpleButton2 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton3 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem17 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem5 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem6 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem18 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem19 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem23 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem20 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem22 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents WizardPageFinalizar As DevExpress.XtraWizard.CompletionWizardPage
+    Friend WithEvents WizardPageRelacionados As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents GroupControl5 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents BookRelationsXtraUserControl As LORVAVEX.MINETRA.WinForms.eBook.Controls.BookRelationsXtraUserControl
+    Friend WithEvents WizardPageFiltersCriteria As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents BuildFiltersXtraUserControl1 As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BuildFiltersXtraUserControl
+    Friend WithEvents WizardPageCaracters As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents GroupControl7 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents GridControl3 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridColumn7 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn8 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn9 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn10 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents SimpleButtonPCTodos As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButtonPCUno As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButtonRCTodos As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButtonRCUno As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents WizardPageObservation As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents XtraScrollableControl1 As DevExpress.XtraEditors.XtraScrollableControl
+    Friend WithEvents MemoEdit As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents GroupControl2 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents GridControlResponsable As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewResponsable As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents LayoutControl2 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents DateEditFechaGeneracion As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents CheckEditApartirFecha As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents DateEditFechaPublicacion As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents SimpleButtonRevisionEstadosRelacionados As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents TextEditVersion As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem21 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem7 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem10 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents EmptySpaceItem11 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem24 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem25 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem26 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem27 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ReportsDataSet1 As ReportsDataSet
 End Class
 End Namespace

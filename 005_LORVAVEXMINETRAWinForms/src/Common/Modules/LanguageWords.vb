@@ -1,0 +1,22 @@
+Namespace Common.Modules
+''' <summary>
+''' Words of the generic dialogs by key (written from the callers of GET_LANGUAJE_WORD in
+''' Common/Forms/xSaveAs). An unknown key comes back as itself.
+''' </summary>
+Public Module LanguageWords
+
+    Private ReadOnly Words As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
+        {"SaveHeader", "Guardar como"},
+        {"ErrorHeader", "Error"},
+        {"SaveAsError5", "Debe escribir un nombre."},
+        {"SaveAsError6", "El nombre no puede quedar vacío."},
+        {"SaveAsMessage5", "Escriba un nombre y vuelva a intentarlo."}}
+
+    Public Function GET_LANGUAJE_WORD(ByVal key As String) As String
+        Dim word As String = Nothing
+        If key IsNot Nothing AndAlso Words.TryGetValue(key, word) Then Return word
+        Return key
+    End Function
+
+End Module
+End Namespace

@@ -1,0 +1,95 @@
+Imports System.Drawing
+Imports LORVAVEX.MINETRA.WinForms
+
+''' <summary>
+''' Jobs of the forms library LORVAVEX.MINETRA.WinForms (part 005) that need no database.
+''' Each test opens a form or control of one folder under Xvfb and runs one of its jobs.
+''' </summary>
+Public Class WinFormsTests
+
+    Private Shared Function Find(Of T As Control)(owner As Control, name As String) As T
+        Return CType(owner.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ' Generic dialogs (job 118, multi-select): "Marcar todos" checks every option, "Quitar todos" clears them.
+    <Fact>
+    Public Sub SimpleMultipleHelp_MarkAllThenClearAll()
+        Using f As New frmSimpleMultipleHelp()
+            Dim list As ListView = Find(Of ListView)(f, "lsvOptions")
+            list.Items.Add("A") : list.Items.Add("B") : list.Items.Add("C")
+            f.Show()
+            Find(Of Button)(f, "btnMarcarTodos").PerformClick()
+            Assert.True(list.Items.Cast(Of ListViewItem).All(Function(i) i.Checked))
+            Find(Of Button)(f, "btnQuitarTodos").PerformClick()
+            Assert.True(list.Items.Cast(Of ListViewItem).All(Function(i) Not i.Checked))
+        End Using
+    End Sub
+
+    ' Generic dialogs (job 118, progress): the progress window shows the message and value of its progress table's row.
+    <Fact>
+    Public Sub ProgressWindow_ShowsTheRowOfItsProgressTable()
+        Dim table As New LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable()
+        Dim row = table.NewProgressTableRow()
+        row.Message = "Creando libros" : row.Value = 40 : row.Maximum = 100
+        table.Rows.Add(row)
+        Using f As New xFrmProgress(table)
+            f.Show()
+            Assert.Equal("Creando libros", Find(Of Control)(f, "lblMessage").Text)
+            Assert.Equal(40, CInt(Find(Of DevExpress.XtraEditors.ProgressBarControl)(f, "ProgressBarControl1").EditValue))
+        End Using
+    End Sub
+
+    ' Common (proxy settings): an empty port reads as 80, a numeric one as given.
+    <Fact>
+    Public Sub ProxyConfiguration_EmptyPortReadsAs80()
+        Using c As New Common.Controls.ProxyConfigurationXtraUserControl()
+            Assert.Equal(80, c.ProxyPort)
+            c.ProxyPort = 8080
+            c.ProxyServer = "proxy.local"
+            Assert.Equal(8080, c.ProxyPort)
+            Assert.Equal("proxy.local", c.ProxyServer)
+        End Using
+    End Sub
+
+    ' Common (save-as prompt): an allowed name closes the prompt with OK and hands the name back.
+    <Fact>
+    Public Sub SaveAs_AllowedNameClosesWithOk()
+        Using f As New Common.Forms.xSaveAs()
+            f.NotAllowedNames = New List(Of String) From {"Reporte"}
+            f.Show()
+            f.SelectedName = "Reporte 2"
+            Find(Of DevExpress.XtraEditors.SimpleButton)(f, "OKButtonSimpleButton").PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+            Assert.Equal("Reporte 2", f.SelectedName)
+        End Using
+    End Sub
+
+    ' eBOOK (notes box of a grid field): the box opens level with the field that called it, raised by half its height less 5.
+    <Fact>
+    Public Sub NotesBox_OpensLevelWithItsField()
+        Using owner As New Form() With {.Name = "Owner", .StartPosition = FormStartPosition.Manual, .Location = New Point(100, 200)}
+            Dim field As New TextBox() With {.Location = New Point(30, 40)}
+            owner.Controls.Add(field)
+            owner.Show()
+            Using box As New eBook.EN190011(field)
+                box.Show()
+                Assert.Equal(owner.Location.X + 30, box.Location.X)
+                Assert.Equal(CInt(40 + owner.Location.Y - box.Height / 2 + 5), box.Location.Y)
+            End Using
+        End Using
+    End Sub
+
+    ' Schedule (production schedule card): a description longer than the card is cut to fit with "...".
+    <Fact>
+    Public Sub ActivityCard_LongDescriptionIsCutToTheLabelWidth()
+        Using c As New Schedule.Controls.CTRL_ACTIVIDAD()
+            Dim label As Label = Find(Of Label)(c, "lbDescripcion")
+            Dim fits As Integer = label.Width \ 6
+            c.Descripcion = New String("x"c, fits + 10)
+            Assert.Equal(New String("x"c, fits - 3) & "...", label.Text)
+            c.Descripcion = "corta"
+            Assert.Equal("corta", label.Text)
+        End Using
+    End Sub
+
+End Class
