@@ -117,7 +117,7 @@ Partial Public NotInheritable Class ImportForm
 
   End Sub
 
-  Private Sub OnModeChanged(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub OnDataFileModeChanged(ByVal sender As Object, ByVal e As EventArgs)
     If _currentMode = 1 Then
       GetLabelSlot15().Text = "Archivo de datos"
     Else

@@ -3,7 +3,9 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Welravia
 Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.ModFunciones
 
-Partial Friend NotInheritable Class MainApplication
+Namespace My
+
+Partial Friend NotInheritable Class MyApplication
 	Inherits Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
 
 	<System.Diagnostics.DebuggerStepThrough()> _
@@ -17,7 +19,7 @@ Partial Friend NotInheritable Class MainApplication
 
 	<System.Diagnostics.DebuggerStepThrough()> _
 	Protected Overrides Sub OnCreateMainForm()
-		Me.MainForm = My.Forms.MainForm
+		Me.MainForm = My.Forms.MainCoverForm
 	End Sub
 
 	Private Sub ApplicationEvents_Shutdown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shutdown
@@ -164,3 +166,5 @@ Partial Friend NotInheritable Class MainApplication
 	End Function
 
 End Class
+
+End Namespace

@@ -21,7 +21,8 @@ Imports LORVAVEX.EVRERA.DataAccess
 Public NotInheritable Class MenuCommandRouter
     Inherits BaseMenuOptions
 
-    Sub New()
+    Sub New(ByVal MenuOptionKeys As String)
+        MyBase.New(MenuOptionKeys)
     End Sub
 
     Public Overrides Sub PerformOption()

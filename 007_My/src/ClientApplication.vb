@@ -8,7 +8,9 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.DataLayer
 Imports LORVAVEX.EVRERA.Entityobjects
 Imports LORVAVEX.EVRERA.BackgroundTask
 
-Partial Friend Class ClientApplication
+Namespace My
+
+Partial Friend Class MyApplication
     Inherits Global.Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
 
     Dim bgTask As CLS_BackgroundCallBack
@@ -24,7 +26,7 @@ Partial Friend Class ClientApplication
 
     <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
     Protected Overrides Sub OnCreateMainForm()
-        Me.MainForm = My.Forms.FrmPrincipal
+        Me.MainForm = My.Forms.MainMenuForm
     End Sub
 
     Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
@@ -235,3 +237,5 @@ Partial Friend Class ClientApplication
     End Sub
 
 End Class
+
+End Namespace

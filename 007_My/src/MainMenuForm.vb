@@ -617,7 +617,7 @@ Partial Public NotInheritable Class MainMenuForm
                 ElseIf iError <> 0 Then
                     If iError >= 1 AndAlso iError <= 21 Then
                         Dim Message As New NoticeForm
-                        Message.MessageLabel.Text = ResourceStrings.GetString(-389316830)
+                        Message.lTitle.Text = ResourceStrings.GetString(-389316830)
                         Message.ShowDialog(Me)
                         Message.Dispose()
                     Else
