@@ -17,4 +17,41 @@ Public Class CoreFoundationTests
         Assert.True(CBool(classes.Rows(1)("AllowNull")))
     End Sub
 
+    ' Provisioning creates a project's eBook database from the structure that eBook.CLS_EBOOKSTRUCT.getTableStruct
+    ' builds: every table or none, the EBOOK_FILE table last. (A failing builder shows a MessageBox, which
+    ' waits under Xvfb: a broken build of the structure hangs this test instead of failing it.)
+    <Fact>
+    Public Sub EbookTableStruct_BuildsEveryTableWithEbookFileLast()
+        Dim ds As DataSet = LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_EBOOKSTRUCT.getTableStruct()
+
+        Assert.NotNull(ds)
+        Assert.Equal(27, ds.Tables.Count)
+        Dim file As DataTable = ds.Tables(26)
+        Assert.Equal("EBOOK_FILE", file.TableName)
+        Assert.Equal("EFI_ID", file.Rows(0)("FieldName"))
+        Assert.Equal(file.Rows.Count, ds.Tables("EBOOK_FILE_STG").Rows.Count)
+    End Sub
+
+    ' Before an Excel import the chosen file is checked: an .xls is accepted only when it opens as a workbook
+    ' (through the SpreadsheetGear stand-in); a file that isn't one, or another extension, is refused.
+    <Fact>
+    Public Sub ExcelImportFileCheck_AcceptsOnlyAWorkbookThatOpens()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim book As String = Path.Combine(dir, "import.xls")
+            Dim wb = SpreadsheetGear.Factory.GetWorkbook()
+            wb.Worksheets(0).Cells(0, 0).Value = "NUM_DOC"
+            wb.SaveAs(book, SpreadsheetGear.FileFormat.Excel8)
+            Dim notABook As String = Path.Combine(dir, "notes.xls")
+            File.WriteAllText(notABook, "not a workbook")
+
+            Assert.True(LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_EXCEL_SUPPORT_DATA.isValidExcelOrDbfFile(book))
+            Assert.False(LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_EXCEL_SUPPORT_DATA.isValidExcelOrDbfFile(notABook))
+            Assert.False(LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_EXCEL_SUPPORT_DATA.isValidExcelOrDbfFile(Path.ChangeExtension(book, ".csv")))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class

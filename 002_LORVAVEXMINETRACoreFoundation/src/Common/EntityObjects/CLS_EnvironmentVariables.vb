@@ -17,6 +17,8 @@ Public Class CLS_EnvironmentVariables
 
         MesProcesoSinf
         AnioProcesoSinf
+        TitlesCollection
+        SectionsCollection
 
     End Enum
 

@@ -40,6 +40,8 @@ Public Class CLS_BitacoraInfo
         Prilaza_Version
         Bitacora
         Form
+        LicensingExpiration
+        CREATE
     End Enum
 #End Region
 

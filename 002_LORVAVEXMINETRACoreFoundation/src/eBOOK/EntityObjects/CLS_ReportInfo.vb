@@ -28,6 +28,7 @@ Namespace eBook.EntityObjects
             ReportesDeUsuario
             ReportesDeLosModulos
             ReportesInternos
+            GridReport
         End Enum
         ''' <summary>
         ''' Column names do not always follow the property names. For example, IdMailHelp maps to

@@ -312,9 +312,9 @@ Namespace eBook.DataLayer
                     If sqlStatement.Trim() = String.Empty Then
                         ' No quotes are added around this value here; the text comes straight from
                         ' sqlEscape.
-                        sqlStatement = sqlStatement + String.Format(" [Version] = {0}", LORVAVEX.EVRERA.BusinessLayer.ModFunciones.sqlEscape(Template.Version))
+                        sqlStatement = sqlStatement + String.Format(" [Version] = {0}", LORVAVEX.EVRERA.Funciones.sqlEscape(Template.Version))
                     Else
-                        sqlStatement = sqlStatement + String.Format(" AND [Version] = {0}", LORVAVEX.EVRERA.BusinessLayer.ModFunciones.sqlEscape(Template.Version))
+                        sqlStatement = sqlStatement + String.Format(" AND [Version] = {0}", LORVAVEX.EVRERA.Funciones.sqlEscape(Template.Version))
                     End If
                 End If
                 If sqlStatement.Trim() <> String.Empty Then
@@ -437,9 +437,9 @@ Namespace eBook.DataLayer
                 End If
                 If String.Compare(Template.Version, NullEntity.Version, True) <> 0 Then
                     If sqlStatement.Trim() = String.Empty Then
-                        sqlStatement = sqlStatement + String.Format(" [Version] = {0}", LORVAVEX.EVRERA.BusinessLayer.ModFunciones.sqlEscape(Template.Version))
+                        sqlStatement = sqlStatement + String.Format(" [Version] = {0}", LORVAVEX.EVRERA.Funciones.sqlEscape(Template.Version))
                     Else
-                        sqlStatement = sqlStatement + String.Format(" AND [Version] = {0}", LORVAVEX.EVRERA.BusinessLayer.ModFunciones.sqlEscape(Template.Version))
+                        sqlStatement = sqlStatement + String.Format(" AND [Version] = {0}", LORVAVEX.EVRERA.Funciones.sqlEscape(Template.Version))
                     End If
                 End If
                 ' The filters come in a different order than in FindBy. This changes only the

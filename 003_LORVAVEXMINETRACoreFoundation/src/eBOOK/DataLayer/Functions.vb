@@ -47,7 +47,7 @@ Namespace eBOOK.DataLayer
         ''' The columns of a table, without rows.
         ''' </summary>
         Public Function getTableSchema(ByVal TableName As String, Optional ByVal ConnectionString As String = Nothing) As DataTable
-            Return GetSimpleQueryTable({"TOP 0 *"}, TableName, Nothing, ConnectionString)
+            Return GetSimpleQueryTable({"TOP 0 *"}, TableName, String.Empty, ConnectionString)
         End Function
 
         ''' <summary>
@@ -62,6 +62,31 @@ Namespace eBOOK.DataLayer
             Dim dt As New DataTable(TableName)
             Using cn As New SqlConnection(Maestra(ConnectionString).ConnectionString)
                 Using da As New SqlDataAdapter(sql.ToString, cn)
+                    da.Fill(dt)
+                End Using
+            End Using
+            Return dt
+        End Function
+
+        ''' <summary>The rows of TableName that meet the filters, each value sent as a parameter.</summary>
+        Public Function GetSimpleQueryTable(ByVal Fields() As String, ByVal TableName As String, ByVal Filters() As CLS_GENERAL_FILTER, Optional ByVal ConnectionString As String = Nothing) As DataTable
+            Dim sql As New StringBuilder("SELECT ")
+            sql.Append(If(Fields Is Nothing OrElse Fields.Length = 0, "*", String.Join(", ", Fields)))
+            sql.Append(" FROM ").Append(TableName)
+            Dim cmd As New SqlCommand
+            Dim i As Integer = 0
+            For Each f As CLS_GENERAL_FILTER In If(Filters, New CLS_GENERAL_FILTER() {})
+                If f Is Nothing Then Continue For
+                sql.Append(If(i = 0, " WHERE ", If(f.JoinOperator = CLS_GENERAL_FILTER.JoinFilterOperator.Or, " OR ", " AND ")))
+                sql.AppendFormat("[{0}] {1} @f{2}", f.FieldName, f.SqlOperator(), i)
+                cmd.Parameters.AddWithValue("@f" & i, If(f.Value, DBNull.Value))
+                i += 1
+            Next
+            Dim dt As New DataTable(TableName)
+            Using cn As New SqlConnection(Maestra(ConnectionString).ConnectionString)
+                cmd.CommandText = sql.ToString
+                cmd.Connection = cn
+                Using da As New SqlDataAdapter(cmd)
                     da.Fill(dt)
                 End Using
             End Using

@@ -278,7 +278,6 @@ Public Class CLS_LicenseServiceProxy
                             Next
                             ListResult = LocalList
                         Else
-                            serv = Nothing
                         End If
                     End Using
                 Case eActiveService.Minetra_Mx
@@ -296,7 +295,6 @@ Public Class CLS_LicenseServiceProxy
                             Next
                             ListResult = LocalList
                         Else
-                            serv = Nothing
                         End If
                     End Using
             End Select
@@ -547,7 +545,6 @@ Public Class CLS_LicenseServiceProxy
                     ActiveService = eActiveService.Minetra_Com_Mx
                     Return ActiveService
                 Else
-                    serv = Nothing
                 End If
             End Using
         Catch
@@ -567,7 +564,6 @@ Public Class CLS_LicenseServiceProxy
                     ActiveService = eActiveService.Minetra_Mx
                     Return ActiveService
                 Else
-                    serv = Nothing
                 End If
             End Using
         Catch
@@ -677,7 +673,7 @@ Public Class CLS_LicenseServiceProxy
                             .Server = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(myresult.Server),
                             .UserName = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(myresult.UserName),
                             .Password = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(myresult.Password),
-                            .DatabaseType = CLS_DatabaseConnectionInfo.eDatabaseType.SqlSever,
+                            .DatabaseType = CLS_DatabaseConnectionInfo.eDatabaseType.SQL,
                             .ProgramName = "Prilaza.Net",
                             .ProgramSectionName = "minetraconnection"
                         }
@@ -694,7 +690,7 @@ Public Class CLS_LicenseServiceProxy
                             .Server = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(myresult.Server),
                             .UserName = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(myresult.UserName),
                             .Password = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(myresult.Password),
-                            .DatabaseType = CLS_DatabaseConnectionInfo.eDatabaseType.SqlSever,
+                            .DatabaseType = CLS_DatabaseConnectionInfo.eDatabaseType.SQL,
                             .ProgramName = "Prilaza.Net",
                             .ProgramSectionName = "minetraconnection"
                         }
@@ -855,11 +851,11 @@ Public Class CLS_LicenseServiceProxy
         Dim mvarResult As Boolean
         If Not LicenseInfo Is Nothing Then
             'Verificar si está renovada.
-            If LicenseInfo.Status = CLS_LicenseInfo.eStatus.StopByExpiration Then
+            If LicenseInfo.Status = CLS_LicenseInfo.eStatus.Expired Then
                 Throw New Exception("La licencia ha expirado. Por favor renueve su licencia para continuar con su proceso.")
             End If
 
-            ' Runs after the local status check, so a license already marked StopByExpiration is
+            ' Runs after the local status check, so a license already marked Expired is
             ' refused without contacting the service. Any non-empty text returned is thrown as the
             ' error message. With ActiveService at Ninguno the result is Nothing and only the
             ' local check applies.

@@ -221,7 +221,7 @@ Public Class CLS_Book_Document
             ' The header and detail changes are written by Update in one step. result2 holds the
             ' number of the last header row negated, and that number goes into the log entry.
             result = Update()
-            Dim Bitacora As New CLS_Bitacora
+            Dim Bitacora As New Welravia.BusinessLayer.CLS_Bitacora
             Bitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.CREATE, String.Format("se elimino el Documento:{0}", result2), CLS_OptionTypeInfo.eMinetraElement.BOOK)
             Return result
         Catch ex As Exception
@@ -353,7 +353,7 @@ Public Class CLS_Book_Document
                                 Catch
 
                                 End Try
-                                Dim Bitacora As New CLS_Bitacora
+                                Dim Bitacora As New Welravia.BusinessLayer.CLS_Bitacora
                                 Bitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.CREATE, String.Format("Se agrego el documento del libro {0}, No_Doc {1}.", Book_.Name, cve_doc), CLS_OptionTypeInfo.eMinetraElement.BOOK)
                                 result = cve_doc
                                 Return result

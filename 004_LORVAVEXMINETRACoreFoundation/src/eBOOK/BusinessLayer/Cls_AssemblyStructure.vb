@@ -106,7 +106,7 @@ Public MustInherit Class CLS_AssemblyStructure
                             ' These values are forced on every run, whether the book is new or
                             ' already exists. .Template must not be Nothing here.
                             .Book.IsForModule = True
-                            .Template.TemplateType = EntityObjects.CLS_TemplateInfo.eType.eBookModule
+                            .Template.TemplateType = EntityObjects.CLS_TemplateInfo.eType.DeModulo
                             .Book.ModuleName = GetAssemblyName()
                             .Book.MandatoryParameters = ModuleBook.MandatoryParameters
                             .Book.MandatoryProcess = ModuleBook.MandatoryProcess

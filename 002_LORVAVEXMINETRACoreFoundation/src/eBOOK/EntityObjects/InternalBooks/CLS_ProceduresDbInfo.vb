@@ -3,6 +3,8 @@ Namespace eBook.EntityObjects.InternalBooks
     ''' A stored procedure a user can run. Values are stored as set, with no validation.
     ''' </summary>
     Public Class CLS_ProceduresDbInfo
+        ''' <summary>The procedures book (its DAL reads its tables by this name).</summary>
+        Public Const BookName As String = "ProceduresDb"
 
 #Region "Definiciones"
         Public Class DataBaseFieldNames

@@ -402,16 +402,16 @@ Namespace eBook.BusinessLayer.InternalBooks
                     ' A SourceType outside these three cases also leaves the result as an empty
                     ' string.
                     Select Case complementaryControl.SourceType
-                        Case CLS_ComplementaryTemplateControlInfo.eControlSourceTypes.BookSelection
+                        Case CLS_ComplementaryTemplateControlInfo.eControlSourceTypes.Book
                             funcRes = (New CLS_Book()).GetBookName(complementaryControl.SourceId)
                             Exit Select
-                        Case CLS_ComplementaryTemplateControlInfo.eControlSourceTypes.ViewSelection
+                        Case CLS_ComplementaryTemplateControlInfo.eControlSourceTypes.View
                             ' The view is loaded by its Id in the constructor, and its Description
                             ' is used as the source name.
                             Dim viewInfo As New CLS_View(complementaryControl.SourceId)
                             funcRes = viewInfo.Description
                             Exit Select
-                        Case CLS_ComplementaryTemplateControlInfo.eControlSourceTypes.ReportSelection
+                        Case CLS_ComplementaryTemplateControlInfo.eControlSourceTypes.Report
                             Dim reportBal As New CLS_ReportBAL()
                             funcRes = reportBal.GetReportName(complementaryControl.SourceId)
                             Exit Select
