@@ -92,4 +92,46 @@ Public Class WinFormsTests
         End Using
     End Sub
 
+    ' DORVOVIK (change password, Alt+L): the new password typed twice must match; matching entries pass.
+    <Fact>
+    Public Sub ChangePassword_NewPasswordsMustMatch()
+        Using f As New DORVOVIK.Forms.xChangePassword() With {.UserLogin = "ADMIN"}
+            Assert.Equal("Las nuevas contraseñas ingresadas no coinciden", f.ValidateEntries("vieja", "nueva1", "nueva2"))
+            Assert.Equal(String.Empty, f.ValidateEntries("vieja", "nueva1", "nueva1"))
+        End Using
+    End Sub
+
+    ' Welravia (form documentation, opened from every ribbon form): the sources grid shows the documented form.
+    <Fact>
+    Public Sub FormDocumentation_ShowsTheDocumentedForm()
+        LORVAVEX.EVRERA.GLOBAL.CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
+        LORVAVEX.EVRERA.GLOBAL.ConnectionExistsDbMinetra = LORVAVEX.EVRERA.CLS_ENUMERATORS.eBoolean.NO
+        Try
+            Using documented As New eBookGeneralRibbonForm() With {.DescripcionFormulario = "Captura de pólizas"}
+                Using f As New Welravia.Forms.xESC350010()
+                    GetType(Welravia.Forms.xESC350010).GetProperty("oDocumentable", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, documented)
+                    f.Show()
+                    Assert.Same(documented, Find(Of DevExpress.XtraVerticalGrid.PropertyGridControl)(f, "GridControlSources").SelectedObject)
+                End Using
+            End Using
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.ConnectionExistsDbMinetra = LORVAVEX.EVRERA.CLS_ENUMERATORS.eBoolean.NONE
+        End Try
+    End Sub
+
+    ' CRM (base window of the CRM screens): on load the status bar shows the signed-in user's name.
+    <Fact>
+    Public Sub CrmWindow_StatusBarShowsTheSignedInUser()
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Nombre = "Ana Torres"}
+        Try
+            Using f As New xCRC200010()
+                f.Show()
+                Assert.Equal("Ana Torres", f.UserNameBarStaticItem.Caption)
+            End Using
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+    End Sub
+
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class XtraMinetraToolBar
+Partial Public Class XtraMinetraToolBar
     Inherits DevExpress.XtraEditors.XtraUserControl
 
     'UserControl reemplaza a Dispose para limpiar la lista de componentes.

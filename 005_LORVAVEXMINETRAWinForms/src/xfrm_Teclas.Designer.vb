@@ -7,6 +7,8 @@ Partial Class xfrm_Teclas
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xfrm_Teclas))
+        Me.lcg_MainTree = New DevExpress.XtraLayout.LayoutControlGroup()
+        Me.lci_MainRibbon = New DevExpress.XtraLayout.LayoutControlItem()
         Me.LayoutControl3 = New DevExpress.XtraLayout.LayoutControl()
         Me.PanelControl1 = New DevExpress.XtraEditors.PanelControl()
         Me.SBCliente = New DevExpress.XtraEditors.SimpleButton()
@@ -100,7 +102,7 @@ Partial Class xfrm_Teclas
         Me.LinkLabel20 = New System.Windows.Forms.LinkLabel()
         Me.LabelControl27 = New DevExpress.XtraEditors.LabelControl()
         Me.SB_POTUR = New DevExpress.XtraEditors.SimpleButton()
-        Me.LB_MatFin = New DevExpress.XtraEditors.SimpleButton()
+        Me.SB_MatFin = New DevExpress.XtraEditors.SimpleButton()
         Me.LinkLabel36 = New System.Windows.Forms.LinkLabel()
         Me.LinkLabel37 = New System.Windows.Forms.LinkLabel()
         Me.SB_Fact = New DevExpress.XtraEditors.SimpleButton()
@@ -966,7 +968,7 @@ Partial Class xfrm_Teclas
         Me.PanelControl3.Controls.Add(Me.LinkLabel20)
         Me.PanelControl3.Controls.Add(Me.LabelControl27)
         Me.PanelControl3.Controls.Add(Me.SB_POTUR)
-        Me.PanelControl3.Controls.Add(Me.LB_MatFin)
+        Me.PanelControl3.Controls.Add(Me.SB_MatFin)
         Me.PanelControl3.Controls.Add(Me.LinkLabel36)
         Me.PanelControl3.Controls.Add(Me.LinkLabel37)
         Me.PanelControl3.Controls.Add(Me.SB_Fact)
@@ -1216,13 +1218,13 @@ Partial Class xfrm_Teclas
         '
         'LB_MatFin
         '
-        Me.LB_MatFin.ImageIndex = 15
-        Me.LB_MatFin.ImageList = Me.ImageCollection11
-        Me.LB_MatFin.ImageLocation = DevExpress.XtraEditors.ImageLocation.MiddleCenter
-        Me.LB_MatFin.Location = New System.Drawing.Point(111, 275)
-        Me.LB_MatFin.Name = "LB_MatFin"
-        Me.LB_MatFin.Size = New System.Drawing.Size(42, 23)
-        Me.LB_MatFin.TabIndex = 47
+        Me.SB_MatFin.ImageIndex = 15
+        Me.SB_MatFin.ImageList = Me.ImageCollection11
+        Me.SB_MatFin.ImageLocation = DevExpress.XtraEditors.ImageLocation.MiddleCenter
+        Me.SB_MatFin.Location = New System.Drawing.Point(111, 275)
+        Me.SB_MatFin.Name = "LB_MatFin"
+        Me.SB_MatFin.Size = New System.Drawing.Size(42, 23)
+        Me.SB_MatFin.TabIndex = 47
         '
         'LinkLabel36
         '
@@ -1750,6 +1752,7 @@ Partial Class xfrm_Teclas
     Friend WithEvents LinkLabel25 As System.Windows.Forms.LinkLabel
     Friend WithEvents LabelControl29 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LB_matfin As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents SB_MatFin As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents LB_facgraf As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents LB_cin As DevExpress.XtraEditors.LabelControl
     Friend WithEvents LinkLabel31 As System.Windows.Forms.LinkLabel

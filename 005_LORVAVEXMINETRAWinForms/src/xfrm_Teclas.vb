@@ -11,7 +11,7 @@ Partial Public Class xfrm_Teclas
     Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
     Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
     Friend WithEvents lci_MainRibbon As DevExpress.XtraLayout.LayoutControlItem
-    Friend WithEvents lcg_DocTree As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lcg_MainTree As DevExpress.XtraLayout.LayoutControlGroup
     Friend WithEvents lci_Tecla As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents lci_Proyecto As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents imcParSystem_32 As DevExpress.Utils.ImageCollection
@@ -92,7 +92,7 @@ Partial Public Class xfrm_Teclas
             bEnableEvents = False
             Cursor = Cursors.WaitCursor
             Try
-                Dim objForm As New xCalculadora
+                Dim objForm As New LORVAVEX.EVRERA.Forms.Calculadora
                 ' Under an MDI host the calculator opens as a non-modal child. Without one it
                 ' opens modally, and this handler returns only after it closes.
                 If Not MdiParent Is Nothing Then

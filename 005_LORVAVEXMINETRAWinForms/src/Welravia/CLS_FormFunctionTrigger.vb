@@ -167,7 +167,7 @@ Public Class CLS_FormFunctionTrigger
                 ' registramos en bitácora.
                 Dim clsBitacora As New CLS_Bitacora
                 ' Logged before the process starts, so a failed start still leaves an entry.
-                clsBitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.Ejecucion, y.a(183353053))
+                clsBitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.Execute, y.a(183353053))
 
                 strARG.FileName = IO.Path.Combine(StartPath, y.a(183353042))
                 strARG.WorkingDirectory = Environment.CurrentDirectory
@@ -198,7 +198,7 @@ Public Class CLS_FormFunctionTrigger
 
                 ' registramos en bitácora.
                 Dim clsBitacora As New CLS_Bitacora
-                clsBitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.Ejecucion, y.a(183353204))
+                clsBitacora.PushBitacora(gUsuario, CLS_BitacoraInfo.eType.Execute, y.a(183353204))
 
 
                 strARG.FileName = IO.Path.Combine(StartPath, y.a(183321212))

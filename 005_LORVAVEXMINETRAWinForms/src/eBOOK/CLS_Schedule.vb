@@ -20,7 +20,7 @@ Public Class CLS_Schedule
 
             ' The audit entry is written before the process starts, so it is logged even if the
             ' launch fails.
-            bitaco_.PushBitacora(LORVAVEX.EVRERA.GLOBAL.gUsuario, CLS_BitacoraInfo.eType.AS_PROCE, "Carga Programación CDF")
+            bitaco_.PushBitacora(LORVAVEX.EVRERA.GLOBAL.gUsuario, CLS_BitacoraInfo.eType.Process, "Carga Programación CDF")
 
 
             MyProcessStartInfo.FileName = LORVAVEX.EVRERA.Funciones.mod_path_(StrPath) & "xBook.exe"

@@ -42,7 +42,7 @@ Partial Public Class xEBC110014
 #End Region
 
 #Region "Procedimientos Privados"
-    Private Sub btnCancelarDocumento_Click(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles txtNumDoc.DoubleClick, txtNumDoc.KeyDown
+    Private Sub btnCancelarDocumento_Click(ByVal sender As Object, ByVal e As EventArgs) Handles txtNumDoc.DoubleClick, txtNumDoc.KeyDown
         ' bEnableEvents blocks re-entry while the dialog is open. This handler runs on
         ' double-click and on every key-down in txtNumDoc, and the Finally block turns the flag
         ' back on.

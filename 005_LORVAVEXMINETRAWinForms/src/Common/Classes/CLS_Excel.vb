@@ -522,7 +522,7 @@ Namespace Common.Classes
                         With .Item(0, c)
                             .ColumnWidth = 0
                             .Locked = True
-                            .EntireColumn.Borders.LineStyle = LineStyle.Double
+                            .EntireColumn.Borders.LineStyle = SpreadsheetGear.LineStyle.Double
                             .EntireColumn.Borders.Color = Color.LightGray
                             .EntireColumn.Interior.Color = Color.LightYellow
                         End With

@@ -1,6 +1,6 @@
 Namespace Welravia.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class xESC100013
+Partial Public Class xESC100013
     Inherits eBookGeneralRibbonForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
