@@ -19,6 +19,8 @@ Public Class CLS_EnvironmentVariables
         AnioProcesoSinf
         TitlesCollection
         SectionsCollection
+        ProductUsersAllowed
+        SqlLicensedServerName
 
     End Enum
 

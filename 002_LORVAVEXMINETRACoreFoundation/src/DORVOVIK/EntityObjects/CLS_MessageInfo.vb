@@ -7,6 +7,7 @@ Namespace DORVOVIK.EntityObjects
         Public Enum eMessageType
             Message
             Flag
+            Email
         End Enum
         ''' <summary>
         ''' Read is 0, so a new instance starts as Read rather than New.
@@ -14,6 +15,9 @@ Namespace DORVOVIK.EntityObjects
         Public Enum eStatus
             Read
             [New]
+            ''' <summary>Names the data layer (DORVOVIK CLS_Message) stores the two states under.</summary>
+            Readed = Read
+            NeedReadConfirmation = [New]
         End Enum
 #End Region
         Public Class FieldName

@@ -1,4 +1,4 @@
-Namespace Welravia.EntityObjects
+﻿Namespace Welravia.EntityObjects
 ''' <summary>
 ''' One activity log entry. FieldName gives the column behind each property.
 ''' </summary>
@@ -42,6 +42,18 @@ Public Class CLS_BitacoraInfo
         Form
         LicensingExpiration
         CREATE
+        Abrir
+        Acciones_de_Usuario
+        View
+        ModuleAccess
+        DashboardReal
+        EBOOKUA
+        AS_PROCE
+        USER_ACTION = Acciones_de_Usuario
+        SATELLITE = Satellites
+        Ejecucion = Execute
+        eProcess = Process
+        CONFIGURATION = SystemConfiguration
     End Enum
 #End Region
 

@@ -8,6 +8,10 @@ Namespace Welravia.DataLayer
 
         Public Property ConnectionString As String
 
+        ''' <summary>Empty data object, as CLS_ModuleVariablesBAL creates it.</summary>
+        Sub New()
+        End Sub
+
         Sub New(ModuleVariablesInfo As EntityObjects.CLS_ModuleVariablesInfo)
             fillObject(ModuleVariablesInfo)
         End Sub

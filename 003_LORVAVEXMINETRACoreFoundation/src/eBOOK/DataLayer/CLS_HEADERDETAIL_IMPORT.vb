@@ -20,6 +20,10 @@ Partial Public Class CLS_HEADERDETAIL_IMPORT
     ''' The object is filled from the database on construction, so this throws under the same
     ''' conditions as GetConfig.
     ''' </summary>
+    ''' <summary>Empty configuration (FindBy compares filters against one).</summary>
+    Public Sub New()
+    End Sub
+
     Public Sub New(Id As Integer)
         GetConfig(Id)
     End Sub

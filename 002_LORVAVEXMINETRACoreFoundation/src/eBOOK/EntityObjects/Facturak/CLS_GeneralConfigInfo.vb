@@ -28,6 +28,7 @@ Public Class CLS_GeneralConfigInfo
         FacturaInteligente = 5
         FactureHoy = 6
         InvoiceOne = 7
+        Digifact = 8
     End Enum
 
     Public Enum eCxC_IdProcesoDeContabilizacion

@@ -9,6 +9,7 @@ Public Class CLS_DatabaseConnectionInfo
     ''' </summary>
     Public Enum eDatabaseType
         SQL
+        MySQL
     End Enum
 
 #Region "Atributos"

@@ -35,6 +35,8 @@ Namespace eBook.EntityObjects.InternalBooks
         Enum eStatus
             Inactivo = 0
             Activo = 1
+            ''' <summary>A policy whose status reads PUBLICADO (CLS_PolicyDAL): an active one.</summary>
+            Published = Activo
         End Enum
 
 #End Region

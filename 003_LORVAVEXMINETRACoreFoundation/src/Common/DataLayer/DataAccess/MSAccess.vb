@@ -66,7 +66,6 @@ Namespace Common.DataLayer.DataAccess
                         Return Result
                     Else
                         Connection.Close()
-                        Connection = Nothing
                     End If
                 End Using
             Catch ex As Exception

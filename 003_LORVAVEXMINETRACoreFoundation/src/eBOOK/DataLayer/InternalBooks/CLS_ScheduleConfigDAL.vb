@@ -16,6 +16,8 @@ Namespace eBook.DataLayer.InternalBooks
 #Region "Members"
 
         Public Const BookName As String = "iScheduleConfig"
+        ''' <summary>The name the queries below look the book up by: the same book.</summary>
+        Private Const ObjectName As String = BookName
 
 #End Region
 

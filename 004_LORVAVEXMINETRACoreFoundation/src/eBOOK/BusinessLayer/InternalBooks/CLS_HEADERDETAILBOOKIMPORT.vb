@@ -14,6 +14,10 @@ Namespace eBook.BusinessLayer.InternalBooks
         Private m_DetailFieldRelations As List(Of CLS_FIELDRELATION)
         Private m_SourceRelationships As List(Of CLS_FIELDRELATION)
 
+        ''' <summary>Empty instance (FindBy compares filters against one).</summary>
+        Public Sub New()
+        End Sub
+
         Public Sub New(Id As Integer)
             LoadData(Id)
         End Sub
