@@ -134,4 +134,25 @@ Public Class WinFormsTests
         End Try
     End Sub
 
+    ' Common (export of a grid to Excel): only visible rows and columns go to the file; the count of rows written is returned.
+    <Fact>
+    Public Sub GridExport_WritesTheVisibleRowsToTheFile()
+        Dim table As New DataTable()
+        table.Columns.Add("Code") : table.Columns.Add("Secret")
+        table.Rows.Add("A1", "x") : table.Rows.Add("B2", "y")
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xls")
+        Using f As New Form(), grid As New DataGridView()
+            f.Controls.Add(grid)
+            grid.DataSource = table
+            f.Show()
+            grid.Columns("Secret").Visible = False
+            Try
+                Assert.Equal(2, LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.Export2ExcelFile(grid, file))
+                Assert.True(IO.File.Exists(file))
+            Finally
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+
 End Class

@@ -193,7 +193,7 @@ Public Class frmEspiritBooks
 
             If oCnfDoc Is Nothing Then
                 Dim intIndex As Integer = 0
-                Dim oTemplate As New CLS_Template(bookName)
+                Dim oTemplate As New CoreFoundation.eBook.BusinessLayer.CLS_Template(bookName)
 
                 ' An Id of 0 means no template has this name. A new CLS_CONF_DOC is inserted and
                 ' the id returned by Insert is used. Otherwise the existing template's id is
@@ -318,7 +318,7 @@ Public Class frmEspiritBooks
 
                 ' The template is loaded by its stored id. An Id above 0 means it exists, and only
                 ' then is it updated and rebuilt.
-                Dim oTemplate As New CLS_Template(oCnfDoc.TemplateId)
+                Dim oTemplate As New CoreFoundation.eBook.BusinessLayer.CLS_Template(oCnfDoc.TemplateId)
 
                 If oTemplate IsNot Nothing AndAlso oTemplate.Id > 0 Then
 
@@ -343,7 +343,7 @@ Public Class frmEspiritBooks
     ''' "&lt;HeaderTableName&gt;$user_defined_value" (section E) and
     ''' "&lt;DetailTableName&gt;$user_defined_value" (section D).
     ''' </summary>
-    Private Sub BuildTemplate(ByVal template As CLS_Template, ByVal oCnfDoc As CLS_BookInfo)
+    Private Sub BuildTemplate(ByVal template As CoreFoundation.eBook.BusinessLayer.CLS_Template, ByVal oCnfDoc As CLS_BookInfo)
 
         Dim oTemplateCoreS As CLS_Template_Fields
         Dim sCampo As String

@@ -20,7 +20,7 @@ Namespace DORVOVIK.Forms
         Private dt_Grupos_Sistema As DataTable
         Private dt_Combo_Grupos_Total As DataTable
 
-        Private _seg As CLS_ENUMERATORS.eSecurityLevel
+        Private _seg As LORVAVEX.EVRERA.CLS_ENUMERATORS.eSecurityLevel
 
         Private Sub FindUserByInit()
             Dim usrADTmp As CLS_ADUser_Info = Nothing

@@ -54,10 +54,10 @@ Partial Public Class xPWC110011
         Call Dispose()
     End Sub
     Private Sub ActivarTodos_Click(sender As Object, e As EventArgs)
-        Call MarcarTodos(tcPermisos, True)
+        Call MarcarTodos(tbPHSheet, True)
     End Sub
     Private Sub DesactivarTodos_Click(sender As Object, e As EventArgs)
-        Call MarcarTodos(tcPermisos, False)
+        Call MarcarTodos(tbPHSheet, False)
     End Sub
     Private Sub prilazaPermisoA_CheckedChanged(sender As Object, e As EventArgs)
         Dim prilaza As CheckBox
@@ -110,7 +110,7 @@ Partial Public Class xPWC110011
                     ' The id picks the tab page and the check box on it, 20 per page; id 43 gives
                     ' page 2, box 3. An id beyond the pages throws, and the catch below skips the
                     ' remaining rows.
-                    Dim m_prilaza As CheckBox = CType(CType(tcPermisos.Controls.Item(iCheckId \ 20), TabPage).Controls.Item(iCheckId Mod 20), CheckBox)
+                    Dim m_prilaza As CheckBox = CType(CType(tbPHSheet.Controls.Item(iCheckId \ 20), TabPage).Controls.Item(iCheckId Mod 20), CheckBox)
                     m_prilaza.Text = CType(m_r.Item(y.a(183269470)), String)
                     ' The CheckedChanged handler reads this Tag as the index into m_Permisos.
                     m_prilaza.Tag = iCheckId
@@ -132,7 +132,7 @@ Partial Public Class xPWC110011
                 For iCont As Integer = 0 To 99
                     If m_Permisos(iCont) Then
                         iIndice = iCont
-                        CType(CType(tcPermisos.Controls.Item(iIndice \ 20), TabPage).Controls.Item(iIndice Mod 20), CheckBox).Checked = m_Permisos(iCont)
+                        CType(CType(tbPHSheet.Controls.Item(iIndice \ 20), TabPage).Controls.Item(iIndice Mod 20), CheckBox).Checked = m_Permisos(iCont)
                     End If
                 Next
             End If
