@@ -12,7 +12,7 @@ Partial Class eBookGeneralRibbonForm
     End Sub
 
     'Requerido por el Diseñador de Windows Forms
-    Private components As System.ComponentModel.IContainer
+    Protected components As System.ComponentModel.IContainer
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  

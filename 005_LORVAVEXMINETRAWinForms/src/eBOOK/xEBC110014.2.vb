@@ -164,7 +164,7 @@ Namespace eBook
                         Me.FormNameBarStaticItem.Caption = Me.Name
                         Me.XtraMinetraToolBar1 = New XtraMinetraToolBar
 
-                        Me.BitacoraBAL = New CLS_Bitacora
+                        Me.BitacoraBAL = New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
 
                         Me.LoadSessionVariables()
                         Me.LoadBookConfig()

@@ -27,7 +27,7 @@ Partial Public Class xEBC110014
     Public tbcEncabezado As DevExpress.XtraTab.XtraTabControl
     Protected tbpPrincipal As DevExpress.XtraTab.XtraTabPage
     Protected objCRM As CLS_CRM
-    Protected BitacoraBAL As CLS_Bitacora
+    Protected BitacoraBAL As CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
     ''' <summary>
     ''' This is the template whose pages and complementary controls build the header.
     ''' </summary>

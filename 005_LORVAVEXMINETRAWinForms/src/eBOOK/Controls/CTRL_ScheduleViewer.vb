@@ -137,11 +137,11 @@ Partial Public Class CTRL_ScheduleViewer
         ' Reentrancy guard: the action runs only while _isRefresh is True. Finally sets it True
         ' again whether the action succeeds, fails or leaves early.
         If Me._isRefresh Then
-            Me._isRefresh = False : Dim _Document As CLS_Book_Document
+            Me._isRefresh = False : Dim _Document As CoreFoundation.eBook.BusinessLayer.CLS_Book_Document
             Try
                 Dim _Row As DataRow = Nothing
                 If Row Is Nothing Then
-                    _Document = New CLS_Book_Document(Me._BookInfo)
+                    _Document = New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(Me._BookInfo)
                     If _Scheduler.SelectedAppointments.Count <= 0 Then
                         ' This appointment is only used to build a row for the process. This
                         ' method never adds it to storage.

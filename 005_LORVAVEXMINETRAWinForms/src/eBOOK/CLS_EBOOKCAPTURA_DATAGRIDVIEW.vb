@@ -1,0 +1,28 @@
+' Written for the build from its callers (xEBC110014 and CTRL_BookCapture): the capture screen's detail grid.
+' LoadColumns makes one column per visible detail template field and binds the detail table.
+Namespace eBook
+Public Class CLS_EBOOKCAPTURA_DATAGRIDVIEW
+    Inherits DataGridView
+
+    Public Property Fields As CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
+    Public Property DocumentUI As CLS_Book_Document
+    Public Property BookId As Integer
+
+    Public Sub LoadColumns(ByVal Detail As DataTable)
+        AutoGenerateColumns = False
+        Columns.Clear()
+        If Fields IsNot Nothing Then
+            For Each f As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields In Fields
+                If f.Hide OrElse (Detail IsNot Nothing AndAlso Not Detail.Columns.Contains(f.FieldName)) Then Continue For
+                Dim col As New DataGridViewTextBoxColumn()
+                col.Name = f.FieldName
+                col.DataPropertyName = f.FieldName
+                col.HeaderText = f.Description
+                col.ReadOnly = f.Read_Only
+                Columns.Add(col)
+            Next
+        End If
+        DataSource = Detail
+    End Sub
+End Class
+End Namespace
