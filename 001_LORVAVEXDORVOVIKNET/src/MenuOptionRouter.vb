@@ -7,6 +7,10 @@ Imports csWinForms = LORVAVEX.MINETRA.WinForms
 Public NotInheritable Class MenuOptionRouter
     Inherits BaseMenuOptions
 
+    Public Sub New(ByVal MenuOptionKeys As String)
+        MyBase.New(MenuOptionKeys)
+    End Sub
+
 #Region " Implementación de la interface "
     Public Overrides Sub PerformOption()
         ' Keys are trimmed and upper-cased, so " pwc100011" matches the same case as "PWC100011".

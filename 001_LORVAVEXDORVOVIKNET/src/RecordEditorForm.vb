@@ -83,7 +83,7 @@ Public NotInheritable Class RecordEditorForm
 
 #Region " Grabar "
 
-    Private Sub CmdGrabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdEliminar.Click
+    Private Sub CmdGrabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdGrabar.Click
 
         Try
 
@@ -96,7 +96,7 @@ Public NotInheritable Class RecordEditorForm
             Dim dtrLocal As DataRow()
             Dim drwLocal As DataRow
 
-            dtrLocal = dtbLocal.Select("COD_CLIPRV COLLATE Modern_Spanish_CI_AS = '" & txtCOD_CLIPRV.Text & "'")
+            dtrLocal = dtbLocal.Select("COD_CLIPRV = '" & txtCOD_CLIPRV.Text & "'")
 
             If dtrLocal.Length > 0 Then
 
@@ -137,7 +137,7 @@ Public NotInheritable Class RecordEditorForm
 
 #Region " Eliminar "
 
-    Private Sub cmdEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdGrabar.Click
+    Private Sub cmdEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdEliminar.Click
 
         Try
 
@@ -157,7 +157,7 @@ Public NotInheritable Class RecordEditorForm
                 Dim dtrLocal As DataRow()
                 Dim drwLocal As DataRow
 
-                dtrLocal = dtbLocal.Select("COD_CLIPRV COLLATE Modern_Spanish_CI_AS = '" & txtCOD_CLIPRV.Text & "'")
+                dtrLocal = dtbLocal.Select("COD_CLIPRV = '" & txtCOD_CLIPRV.Text & "'")
 
                 ' When no row matches, nothing is marked and Update sends no command.
                 If dtrLocal.Length > 0 Then
@@ -214,7 +214,7 @@ Public NotInheritable Class RecordEditorForm
                     Dim dtrLocal As DataRow()
                     Dim drwLocal As DataRow
 
-                    dtrLocal = dtbLocal.Select("COD_CLIPRV COLLATE Modern_Spanish_CI_AS = '" & txtCOD_CLIPRV.Text & "'")
+                    dtrLocal = dtbLocal.Select("COD_CLIPRV = '" & txtCOD_CLIPRV.Text & "'")
 
                     If dtrLocal.Length > 0 Then
 

@@ -95,7 +95,7 @@ Partial Public NotInheritable Class SystemMaintenanceForm
                 dr_Nueva.Item("estacion") = Me.txtEstacion.Text
 
                 Me.ds.Tables(0).Rows.Add(dr_Nueva)
-                Dim usuario As LORVAVEX.DORVOVIK_NET.CLS_USUARIO = LORVAVEX.DORVOVIK_NET.CLS_USUARIO.GetByLogin(gUsuario)
+                Dim usuario As LORVAVEX.DORVOVIK_NET.CLS_USUARIO = LORVAVEX.DORVOVIK_NET.CLS_USUARIO.GetByLogin(gUsuario.Login)
 
                 ' The log call is made only when the current login resolves to a user.
                 If Not usuario Is Nothing Then

@@ -1,0 +1,64 @@
+Imports System.Reflection
+
+''' <summary>
+''' Program 001 DORVOVIK.NET against the SQL Server stand-in (SqlServerFixture: Config.xml for SQLSERVER_PORT).
+''' </summary>
+Public Class DorvovikTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly _passCs As String
+
+    Public Sub New(ByVal fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        _passCs = LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString
+        ' The connections as the start (StartupModule.m_ValidarLocation) sets them before it opens an option.
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_SIST = LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS = _passCs
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+    End Sub
+
+    <Fact>
+    Public Sub Start_NoLicenceRegistered_RefusesBeforeSignIn()
+        ' The program's own start (its entry point, StartupModule.Main), as `mono DORVOVIK.NET.exe login pwd` runs it.
+        Dim entry As MethodInfo = GetType(LORVAVEX.DORVOVIK_NET.MenuOptionRouter).Assembly.EntryPoint
+        Dim seen = ProgramRunner.Run(Sub() entry.Invoke(Nothing, New Object() {New String() {"admin", "admin"}}), stopAtFirstMessage:=True)
+        Assert.StartsWith("No existe una licencia registrada", seen(0))
+    End Sub
+
+    <Theory>
+    <InlineData("PWC100011", "xPWC100011")>
+    <InlineData("pwc100012 ", "RecordEditorForm")>
+    <InlineData("PWC100013", "SystemMaintenanceForm")>
+    <InlineData("PWC120011", "xPWC120011")>
+    <InlineData("PWC170011", "xPWC170011")>
+    <InlineData("ESC150011", "xESC150011")>
+    Public Sub CommandLineKey_OpensItsForm(ByVal key As String, ByVal form As String)
+        Dim seen = ProgramRunner.Run(Sub() Call New LORVAVEX.DORVOVIK_NET.MenuOptionRouter(key).PerformOption())
+        Assert.Contains(form, seen)
+    End Sub
+
+    <Fact>
+    Public Sub CommandLineKey_Unknown_SaysNotAvailable()
+        Dim seen = ProgramRunner.Run(Sub() Call New LORVAVEX.DORVOVIK_NET.MenuOptionRouter("Pregunta 5").PerformOption())
+        Assert.Equal({"Opcion no disponible"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub RecordEditor_Grabar_SavesTheCode()
+        Dim code = "C" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('PARAM_UPLPV') IS NULL CREATE TABLE [dbo].[PARAM_UPLPV] ([COD_CLIPRV] NVARCHAR(20) NOT NULL PRIMARY KEY, [NOM_CLIPRV] NVARCHAR(100) NULL, [OBSERVACIONES] NVARCHAR(200) NULL)", _passCs)
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.DORVOVIK_NET.RecordEditorForm
+                    f.Show()
+                    f.Controls.Find("txtCOD_CLIPRV", True)(0).Text = code
+                    f.Controls.Find("txtNOM_CLIPRV", True)(0).Text = "Cliente"
+                    DirectCast(f.Controls.Find("CmdGrabar", True)(0), Button).PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"Datos almacenados en el Servidor."}, seen)
+        Assert.Equal("Cliente", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT NOM_CLIPRV FROM PARAM_UPLPV WHERE COD_CLIPRV = '" & code & "'", _passCs)))
+    End Sub
+
+End Class

@@ -1,0 +1,100 @@
+Imports System.Reflection
+Imports System.Threading
+
+' Mono's WinForms crashes (SIGSEGV in its drawing) when windows of two threads run at once, and the programs share
+' LORVAVEX.EVRERA.GLOBAL.CONFIG: the test classes run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs a program's code on an STA thread of its own, with a timer that reads and closes every message box
+''' (Mono's MessageBoxForm, its text in msgbox_text) and every window the code opens as a dialog, so no run waits for a hand;
+''' what it saw is returned in order (a message's text, a window's type name).
+''' The programs end the process (End) after a refusal: stopAtFirstMessage aborts the thread once the first
+''' message is read, before the code reaches End.
+''' </summary>
+Friend Module ProgramRunner
+    Public Function Run(ByVal work As Action, Optional ByVal stopAtFirstMessage As Boolean = False) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim handled As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
+        Dim tick As EventHandler = Nothing
+        tick = Sub(sender, e)
+                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                       ' Application.OpenForms holds every thread's windows: only this run's count.
+                       If f.InvokeRequired OrElse Not f.Visible Then Continue For
+                       If f.GetType().Name = "MessageBoxForm" Then
+                           ' Closed again on each tick until it goes: a window under a box, or still loading, stays open at first.
+                           f.Close()
+                           If Not handled.Add(f) Then Continue For
+                           seen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                           If stopAtFirstMessage AndAlso seen.Count = 1 Then
+                               ' Mono's timer that throws out of its Tick stays busy and never ticks again: a new one
+                               ' closes the messages that the code's Catch blocks show on the way out.
+                               StartTimer(tick)
+                               Thread.CurrentThread.Abort()
+                           End If
+                       ElseIf f.Modal Then
+                           If handled.Add(f) Then seen.Add(f.GetType().Name)
+                           f.Close()
+                       End If
+                   Next
+               End Sub
+        Dim worker As New Thread(
+            Sub()
+                StartTimer(tick)
+                Try
+                    work()
+                Catch ex As ThreadAbortException
+                    Thread.ResetAbort()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        worker.SetApartmentState(ApartmentState.STA)
+        worker.Start()
+        Assert.True(worker.Join(120000), "the program's code did not return")
+        If failure IsNot Nothing Then Throw New Exception("the program's code failed: " & failure.ToString(), failure)
+        Return seen
+    End Function
+
+    Private Sub StartTimer(ByVal tick As EventHandler)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 250}
+        AddHandler timer.Tick, tick
+        timer.Start()
+    End Sub
+End Module
+
+''' <summary>
+''' Program 011, the report launcher: its Main (LaunchModule, reached as the program's entry point) against the SQL
+''' Server stand-in. Its strings are hidden (ResourceStrings.a returns String.Empty): its messages are empty, and the
+''' session-id prefix, empty, matches every argument, so arguments that reach the sign-in carry "=<n>".
+''' </summary>
+Public Class ReportLauncherTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly _entry As MethodInfo = GetType(UserContext).Assembly.EntryPoint
+    Private ReadOnly _config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99
+
+    Public Sub New(ByVal fixture As SqlServerFixture)
+        ' LaunchModule.Config reads <StartupPath>\Config<hidden>.xml: pointed at the stand-in's file instead.
+        _config = DirectCast(_entry.DeclaringType.GetField("Config").GetValue(Nothing), LORVAVEX.EVRERA.BusinessLayer.CLS_Config99)
+        _config.ConfigFileName = fixture.ConfigFile
+    End Sub
+
+    <Fact>
+    Public Sub Main_NoArguments_ReadsConfigurationAndShowsItsNotice()
+        Dim seen = ProgramRunner.Run(Sub() _entry.Invoke(Nothing, New Object() {New String() {}}))
+        Assert.Equal(1, seen.Count)
+        Assert.Same(_config, LORVAVEX.EVRERA.GLOBAL.CONFIG)
+        Assert.Contains("Initial Catalog=Pass", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS, StringComparison.OrdinalIgnoreCase)
+    End Sub
+
+    <Fact>
+    Public Sub Main_WrongLogin_RefusesTheSignIn()
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = Nothing
+        Dim seen = ProgramRunner.Run(Sub() _entry.Invoke(Nothing, New Object() {New String() {"nobody=1", "wrong=1", "5=1", "x=1"}}), stopAtFirstMessage:=True)
+        Assert.Equal({""}, seen)
+        Assert.Null(LORVAVEX.EVRERA.GLOBAL.gUsuario)
+    End Sub
+
+End Class
