@@ -47,6 +47,16 @@ Public Class SqlServerJobsTests
     End Sub
 
     <Fact>
+    Public Sub FirstRunClientConfigurationHasNoClientName()
+        ' 006's start (MainCoverForm.DefaultCilent) reads the first Configuration row and opens the client setup
+        ' when its client name is blank: the shipped first-run state.
+        Dim info = New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration().GetConfig()
+        Assert.NotNull(info)
+        Assert.Equal(String.Empty, info.ClientName)
+        Assert.True(info.Id > 0)
+    End Sub
+
+    <Fact>
     Public Sub SqlHelperStoresAndReadsBack()
         Dim table = "T" & Guid.NewGuid().ToString("N")
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE [dbo].[" & table & "] (ID int IDENTITY(1,1) PRIMARY KEY, Name nvarchar(50), Amount money)", _cs)

@@ -1,6 +1,7 @@
-' Writes Config.xml, the programs' connection settings (CLS_Config99: System, Pass and Welravia databases on one
-' server), through CLS_Config99 itself so that its Read takes the file back.
+' Writes the programs' settings file (CLS_Config99: System, Pass and Welravia databases on one server, and the
+' project they make up), through CLS_Config99 itself so that its Read takes the file back.
 '   mono WriteConfig.exe SERVER FILE [USER PASSWORD]     e.g. WriteConfig.exe 127.0.0.1,14330 /path/Config.xml
+' FILE is the name the program reads: Config.xml (007, 001), "eBook 5.2.xml" (006).
 Module Program
     Function Main(args As String()) As Integer
         If args.Length < 2 Then
@@ -16,6 +17,11 @@ Module Program
         cfg.UsernamePassword = user : cfg.PasswordPassword = password : cfg.ServerPassword = server
         cfg.UsernameWelravia = user : cfg.PasswordWelravia = password : cfg.ServerWelravia = server
         cfg.DbSystem = "System" : cfg.DbPass = "Pass" : cfg.DbWelravia = "Welravia"
+        ' The project these three databases make up (007 ends at its start when ProjectName is blank): named after
+        ' its eBook database, as master.sql creates it; code 1, the number CLS_Project.SaveProjectsLocal gives the
+        ' first project (ProjectCode takes the project's Id in CLS_Project.GetConnectionStringsObject).
+        ' No licence fields: no licence is made.
+        cfg.ProjectName = cfg.DbSystem : cfg.ProjectCode = "1"
         cfg.Read()
         Return 0
     End Function

@@ -1,0 +1,45 @@
+-- Welravia database: what the programs' starts read in it.
+-- Configuration: the client configuration that CoreFoundation's Welravia.DataLayer.CLS_CONFIG99 reads (GetConfig:
+-- SELECT TOP(1) * FROM Configuration) and writes (Insert/Update); columns as CLS_WelraviaConfigurationInfo.FieldName
+-- names them, typed as GetConfig(Row) reads them (the S/N flags as text) and sized as Insert's parameters.
+IF OBJECT_ID('Configuration') IS NULL
+CREATE TABLE [dbo].[Configuration] (
+    [Id] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [Nombre] NVARCHAR(150) NULL,
+    [Direccion] NVARCHAR(150) NULL,
+    [Empresa] NVARCHAR(150) NULL,
+    [NombreImg] NVARCHAR(150) NULL,
+    [Imagen] VARBINARY(MAX) NULL,
+    [SmtpServer] NVARCHAR(100) NULL,
+    [SmtpPort] INT NULL,
+    [SmtpLogin] NVARCHAR(50) NULL,
+    [SmtpPass] NVARCHAR(50) NULL,
+    [SmtpSSL] NVARCHAR(1) NULL,
+    [AdminEmail] NVARCHAR(300) NULL,
+    [RespAvisos] INT NULL,
+    [RespDias] INT NULL,
+    [RespDirect] NVARCHAR(100) NULL,
+    [BackupFrecuency] INT NOT NULL DEFAULT 0,
+    [LogoFileName] NVARCHAR(500) NULL,
+    [LogoFileData] VARBINARY(MAX) NULL,
+    [IsProxy] NVARCHAR(1) NULL,
+    [ProxyServer] NVARCHAR(100) NULL,
+    [ProxyPort] INT NULL,
+    [ProxyDomain] NVARCHAR(100) NULL,
+    [ProxyLogin] NVARCHAR(50) NULL,
+    [ProxyPass] NVARCHAR(50) NULL,
+    [IsTraining] NVARCHAR(1) NULL,
+    [LastProductionProjectId] INT NULL,
+    [OptionTypeId] INT NOT NULL DEFAULT 0,
+    [UserName] NVARCHAR(50) NULL,
+    [CultureFormat] NVARCHAR(50) NULL,
+    [Theme] NVARCHAR(100) NULL,
+    [BitacoraDays] INT NULL,
+    [BitacoraStorage] INT NULL)
+GO
+-- First run: one row with no client name. The starts read the first row without a null check (006's
+-- MainCoverForm.DefaultCilent, the client setup xESC320010 it then opens); a blank Nombre is what makes 006 open
+-- that setup. BackupFrecuency and OptionTypeId are the two columns GetConfig(Row) converts with CInt: 0 (Nunca).
+IF NOT EXISTS (SELECT Id FROM [dbo].[Configuration])
+INSERT INTO [dbo].[Configuration] ([BackupFrecuency], [OptionTypeId]) VALUES (0, 0)
+GO
