@@ -21,7 +21,7 @@ Public Class CLS_AppExtAssemblyInfo
       dt.Columns.Add("AssemblyClassFullName", GetType(String))
       dt.Columns.Add("AssemblyClassPath", GetType(String))
       dt.Columns.Add("AssemblyClassUrl", GetType(String))
-      Dim _ExportedTypes As Type() = System.Reflection.Assembly.GetExecutingAssembly().GetExportedTypes()
+      Dim _ExportedTypes As Type() = GetType(CLS_AssemblyStructure).Assembly.GetExportedTypes()
 
       If Not _ExportedTypes Is Nothing Then
         If _ExportedTypes.Length > 0 Then
@@ -30,7 +30,7 @@ Public Class CLS_AppExtAssemblyInfo
           For Each t In _Types
             If t.IsClass Then
               If GetType(CLS_AssemblyStructure).Equals(t.BaseType) Then
-                Dim _Instance As Object = System.Reflection.Assembly.GetExecutingAssembly().CreateInstance(t.FullName)
+                Dim _Instance As Object = GetType(CLS_AssemblyStructure).Assembly.CreateInstance(t.FullName)
                 If Not _Instance Is Nothing Then
                   Dim _Assembly As CLS_AssemblyStructure = DirectCast(_Instance, CLS_AssemblyStructure)
 
@@ -60,12 +60,12 @@ Public Class CLS_AppExtAssemblyInfo
 
   Public Shared Function InstallAssembly(ByVal Project As CLS_ProjectInfo ,ByVal ClassFullName As String  , ByVal Progress As Object) As Boolean
 
-       Return InstallAssembly(New CLS_Project().GetConnectionStringsObject(Project ), ClassFullName  , Progress)
+       Return InstallAssembly(New CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project().GetConnectionStringsObject(Project ), ClassFullName  , Progress)
   End Function
 
   Public Shared Function InstallAssembly(ByVal ProjectCfg As CLS_Config99 ,ByVal ClassFullName As String  , ByVal Progress As Object) As Boolean
     If Not ProjectCfg Is Nothing AndAlso Not ClassFullName Is Nothing Then
-      Dim _Instance As Object = System.Reflection.Assembly.GetExecutingAssembly().CreateInstance(ClassFullName)
+      Dim _Instance As Object = GetType(CLS_AssemblyStructure).Assembly.CreateInstance(ClassFullName)
       If Not _Instance Is Nothing Then
         Dim _Assembly As CLS_AssemblyStructure = DirectCast(_Instance, CLS_AssemblyStructure)
         LORVAVEX.EVRERA.[GLOBAL].CONFIG = ProjectCfg
@@ -102,12 +102,12 @@ Public Class CLS_AppExtAssemblyInfo
 
   Public Shared Function UninstallAssembly(ByVal Project As CLS_ProjectInfo ,ByVal ClassFullName As String  ) As Boolean
 
-       Return UninstallAssembly(New CLS_Project().GetConnectionStringsObject(Project ), ClassFullName )
+       Return UninstallAssembly(New CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project().GetConnectionStringsObject(Project ), ClassFullName )
   End Function
 
   Public Shared Function UninstallAssembly(ByVal ProjectCfg As CLS_Config99 ,ByVal ClassFullName As String  ) As Boolean
     If Not ProjectCfg Is Nothing AndAlso Not ClassFullName Is Nothing Then
-      Dim _Instance As Object = System.Reflection.Assembly.GetExecutingAssembly().CreateInstance(ClassFullName)
+      Dim _Instance As Object = GetType(CLS_AssemblyStructure).Assembly.CreateInstance(ClassFullName)
       If Not _Instance Is Nothing Then
         Dim _Assembly As CLS_AssemblyStructure = DirectCast(_Instance, CLS_AssemblyStructure)
 

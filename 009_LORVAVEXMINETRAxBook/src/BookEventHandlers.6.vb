@@ -171,7 +171,7 @@ Partial Public Class BookEventHandlers
                                 ' written as O''Neil.
                                 status = String.Empty
 
-                                status = book.GetBook(id).StatusFolio
+                                status = book.GetBook(id).ActualFolio
 
                                 ' The term id comes from the "eValue" of the first entry in
                                 ' txt_Regente.

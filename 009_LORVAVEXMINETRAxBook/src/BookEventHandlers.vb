@@ -59,7 +59,7 @@ Partial Public Class BookEventHandlers
                 Case My.Resources.Entity_Name_ComprasEnabledForReqCompra
                     ComprasEnabledForReqCompra(eBookEditForm)
                 Case My.Resources.Entity_Name_BrararaDisableControlsRecibos
-                    BrararaDisableControlsRecibos(eBookEditForm)
+                    MemberDisableControlsRecibos(eBookEditForm)
                 Case My.Resources.Entity_Name_MemberDisableControlsRecibos
                     MemberDisableControlsRecibos(eBookEditForm)
                 Case My.Resources.Entity_Name_deshavilitacamposbonoautobus

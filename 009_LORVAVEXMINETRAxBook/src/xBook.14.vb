@@ -27,7 +27,7 @@ Partial Public Class xBook
             Return True
         End Try
         '2. Objeto Encabezado
-        Dim doc As New CLS_Book_Document(New CLS_Book().GetBook(StringTable.a(-351864213))) : doc.SetNumDocto(1)
+        Dim doc As New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(New CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(StringTable.a(-351864213))) : doc.SetNumDocto(1)
         'Validacion 1: Id de la Unidad (Debe existir)
         Dim quantityU As String = CallByName(CallByName(objetoUsuario, StringTable.a(-351866351), CallType.Get), StringTable.a(-351863007), CallType.Get, StringTable.a(-351862975)).ToString().Trim
         If quantityU = String.Empty Or quantityU = StringTable.a(-351862900) Then

@@ -27,7 +27,7 @@ Partial Public Class xBook
             Case "VillBanqEventoDuracPrecio" : lReturn = VillBanqEventoDuracPrecio(Book, sender)
             Case ("NumPaquetes") : lReturn = SetNamedProperty(sender)
             Case "Totales" : lReturn = Totales(Book, sender)
-            Case "Coparmex_NoFacturar" : lReturn = Coparmex_NoFacturar(Book, sender)
+            Case "Coparmex_NoFacturar" : lReturn = Aldevia_NoFacturar(Book, sender)
             Case "ConsultarReservas" : lReturn = LookUpGridCellValue(Book, sender)
             Case "TotalAPagar" : lReturn = TotalAPagarALetra(Book, sender)
             Case "NumeroALetra" : lReturn = NumeroALetra(Book, sender)
@@ -55,7 +55,7 @@ Partial Public Class xBook
             ' The result of this routine and of SetValue is not kept, so these two cases
             ' always return True.
             Case "LeadTimeMonthsDaysUpdate" : LeadTimeMonthsDaysUpdate(Book, sender)
-            Case "SetValue" : SetValue(sender)
+            Case "SetValue" : SetNamedProperty(sender)
         End Select
         ' The result of the matched handler, or True when no handler assigned one.
         Return lReturn

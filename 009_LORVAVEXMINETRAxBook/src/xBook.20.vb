@@ -128,7 +128,7 @@ Partial Public Class xBook
                 Return True
             End Try
 
-            objBookInfo = New CLS_Book().GetBookInfo(ClientForm.BookID)
+            objBookInfo = New CLS_Book().GetBook(ClientForm.BookID)
 
             If IsNumeric(strNumero.Substring(0, 1)) Then
                 strSQL = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero, strNumero.ToString)
@@ -198,7 +198,7 @@ Partial Public Class xBook
                 Return True
             End If
 
-            objBookInfo = New CLS_Book().GetBookInfo(ClientForm.BookID)
+            objBookInfo = New CLS_Book().GetBook(ClientForm.BookID)
 
             Dim strSQL As String = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero, dgvDetalle.CurrentRow.Cells("").Value)
             dtDocumento = New DataTable

@@ -42,7 +42,7 @@ Partial Public Class xBook
                 Return True
             End Try
 
-            Dim objBOOK As New CLS_Book_Document(New CLS_Book().GetBook(StringTable.GetString(-351862953)))
+            Dim objBOOK As New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(New CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(StringTable.GetString(-351862953)))
 
             objBOOK.SetNumDocto(1)
             strIDOC = CallByName(CallByName(formDetail, StringTable.GetString(-351866351), CallType.Get), _

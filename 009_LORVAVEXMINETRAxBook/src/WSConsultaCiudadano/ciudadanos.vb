@@ -1,0 +1,12 @@
+' The name-search reply of the citizen-lookup service: the list of citizens it found.
+' Written from its one use (BusquedaPorNombreResponse.return); the service's own schema can't be had.
+Namespace WSConsultaCiudadano
+
+    <System.SerializableAttribute(),
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.registrocivil.gob.ec")>
+    Public Class ciudadanos
+
+        <System.Xml.Serialization.XmlElementAttribute("ciudadano", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>
+        Public Property ciudadano As ciudadano()
+    End Class
+End Namespace
