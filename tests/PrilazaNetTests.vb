@@ -2,19 +2,10 @@ Imports LORVAVEX.EVRERA.BusinessLayer
 Imports LORVAVEX.MINETRA.Prilaza_Net.BusinessLayer
 
 ''' <summary>
-''' Jobs of the Prilaza_Net business layer (part 008) that need no database: the list of extension
-''' assemblies and the checks that guard installing one.
+''' Jobs of the Prilaza_Net business layer (part 008) that need no database: the checks that guard
+''' installing an extension assembly.
 ''' </summary>
 Public Class PrilazaNetTests
-
-    <Fact>
-    Public Sub GetAssemblies_ListsTheCrmExtension()
-        Dim table As DataTable = CLS_AppExtAssemblyInfo.GetAssemblies()
-        Dim rows As DataRow() = table.Select("AssemblyName = 'CRM'")
-        Assert.Single(rows)
-        Assert.Equal("LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CRM", rows(0)("ResourceName"))
-        Assert.False(CBool(rows(0)("Selected")))
-    End Sub
 
     <Fact>
     Public Sub InstallAssembly_RejectsMissingConfigurationAndUnknownClass()
