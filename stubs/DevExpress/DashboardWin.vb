@@ -14,9 +14,13 @@ Namespace DevExpress.DashboardCommon
         Public Property Name As String
     End Class
 
+    Public Class DashboardItemCollection
+        Inherits List(Of DashboardItem)
+    End Class
+
     Public Class Dashboard
         Implements IDisposable
-        Public ReadOnly Property Items As New List(Of DashboardItem)
+        Public ReadOnly Property Items As New DashboardItemCollection
         Public ReadOnly Property Parameters As New ArrayList
         Public Property Title As New DashboardTitle
         Public Sub LoadFromXml(fileName As String)
@@ -47,15 +51,6 @@ Namespace DevExpress.DashboardCommon
         End Function
     End Class
 
-    Public Class DashboardTitle
-        Public Property Text As String
-        Public Property Visible As Boolean = True
-    End Class
-
-End Namespace
-
-Namespace DevExpress.DashboardWin
-
     Public Class DashboardConnectionErrorEventArgs
         Inherits EventArgs
         Public Property Handled As Boolean
@@ -71,6 +66,15 @@ Namespace DevExpress.DashboardWin
     End Class
 
     Public Delegate Sub DashboardConfigureDataConnectionEventHandler(sender As Object, e As DashboardConfigureDataConnectionEventArgs)
+
+    Public Class DashboardTitle
+        Public Property Text As String
+        Public Property Visible As Boolean = True
+    End Class
+
+End Namespace
+
+Namespace DevExpress.DashboardWin
 
     Public Class DashboardLoadedEventArgs
         Inherits EventArgs
@@ -103,8 +107,8 @@ Namespace DevExpress.DashboardWin
         Implements ISupportInitialize
         Public Event DashboardLoaded As DashboardLoadedEventHandler
         Public Event DashboardItemClick As DashboardItemMouseActionEventHandler
-        Public Event ConnectionError As DashboardConnectionErrorEventHandler
-        Public Event ConfigureDataConnection As DashboardConfigureDataConnectionEventHandler
+        Public Event ConnectionError As DevExpress.DashboardCommon.DashboardConnectionErrorEventHandler
+        Public Event ConfigureDataConnection As DevExpress.DashboardCommon.DashboardConfigureDataConnectionEventHandler
         Public Sub New()
         End Sub
         Public Sub New(container As IContainer)

@@ -213,6 +213,17 @@ Namespace DevExpress.XtraBars.Docking
             If Form IsNot Nothing Then Form.Controls.Add(p)
             Return p
         End Function
+        ''' <summary>Docks a panel made elsewhere on a side of the form and registers it with the manager.</summary>
+        Public Sub AddPanel(dock As DockingStyle, panel As DockPanel)
+            panel.DockManager = Me
+            panel.Dock = dock
+            If Not Panels.Contains(panel) Then
+                RaiseEvent RegisterDockPanel(Me, New DockPanelEventArgs(panel))
+                Panels.Add(panel)
+            End If
+            If Not RootPanels.Contains(panel) Then RootPanels.Add(panel)
+            If Form IsNot Nothing AndAlso panel.Parent IsNot Form Then Form.Controls.Add(panel)
+        End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit

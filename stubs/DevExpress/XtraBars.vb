@@ -117,6 +117,12 @@ Namespace DevExpress.XtraBars
         Public ReadOnly Property Normal As New DevExpress.Utils.AppearanceObject
         Public ReadOnly Property Pressed As New DevExpress.Utils.AppearanceObject
         Public ReadOnly Property Disabled As New DevExpress.Utils.AppearanceObject
+        ''' <summary>Gives every state the same font.</summary>
+        Public Sub SetFont(font As Font)
+            Normal.Font = font
+            Pressed.Font = font
+            Disabled.Font = font
+        End Sub
     End Class
 
     ''' <summary>A command of a bar, menu or ribbon; PerformClick raises ItemClick.</summary>

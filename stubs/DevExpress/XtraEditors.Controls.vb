@@ -135,6 +135,14 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Tag = tag
             Me.SuperTip = superTip
         End Sub
+        ' The designer's newer long form: kind, caption, width, enabled, visible, isLeft, image options, shortcut,
+        ' four appearances (normal, hovered, pressed, disabled), tool tip, tag, super tip and tool tip anchor.
+        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageOptions As EditorButtonImageOptions, shortcut As DevExpress.Utils.KeyShortcut, appearance As DevExpress.Utils.AppearanceObject, appearanceHovered As DevExpress.Utils.AppearanceObject, appearancePressed As DevExpress.Utils.AppearanceObject, appearanceDisabled As DevExpress.Utils.AppearanceObject, toolTip As String, tag As Object, superTip As DevExpress.Utils.SuperToolTip, toolTipAnchor As DevExpress.Utils.ToolTipAnchor)
+            Me.New(kind, caption, width, enabled, visible, isLeft, Nothing, Nothing, shortcut, appearance, toolTip, tag, superTip, False)
+            If imageOptions IsNot Nothing Then _ImageOptions = imageOptions
+            Me.Shortcut = shortcut
+        End Sub
+        Public Property Shortcut As DevExpress.Utils.KeyShortcut
         Public Property Kind As ButtonPredefines
         Public Property Caption As String = String.Empty
         Public Property Width As Integer = -1

@@ -1698,9 +1698,25 @@ Namespace DevExpress.XtraEditors
     End Class
 
     ''' <summary>A split container; Horizontal puts the panels side by side.</summary>
+    ''' <summary>A side of a SplitContainerControl: a panel that fills the split side and keeps an appearance.</summary>
+    Public Class SplitGroupPanel
+        Inherits PanelControl
+        Public Property ShowCaption As Boolean
+    End Class
+
     Public Class SplitContainerControl
         Inherits SplitContainer
         Private fHorizontal As Boolean = True
+        Public Sub New()
+            Panel1 = New SplitGroupPanel With {.Dock = DockStyle.Fill, .BorderStyle = BorderStyles.NoBorder}
+            Panel2 = New SplitGroupPanel With {.Dock = DockStyle.Fill, .BorderStyle = BorderStyles.NoBorder}
+            MyBase.Panel1.Controls.Add(Panel1)
+            MyBase.Panel2.Controls.Add(Panel2)
+        End Sub
+        ''' <summary>The first (left or top) side; controls added here fill the split's first panel.</summary>
+        Public Shadows ReadOnly Property Panel1 As SplitGroupPanel
+        ''' <summary>The second (right or bottom) side.</summary>
+        Public Shadows ReadOnly Property Panel2 As SplitGroupPanel
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
         Public Property Horizontal As Boolean
@@ -1951,7 +1967,7 @@ Namespace DevExpress.XtraEditors
         Public Function GetItemValue(index As Integer) As Object
             If index < 0 OrElse index >= Items.Count Then Return Nothing
             Dim it As Object = Items(index)
-            If String.IsNullOrEmpty(ValueMember) Then Return it
+            If String.IsNullOrEmpty(ValueMember) Then Return If(TypeOf it Is DevExpress.XtraEditors.Controls.CheckedListBoxItem, DirectCast(it, DevExpress.XtraEditors.Controls.CheckedListBoxItem).Value, it)
             Return DevExpress.Data.GetValue(it, ValueMember)
         End Function
     End Class
@@ -2044,6 +2060,7 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property Alignment As DevExpress.Utils.VertAlignment
         Public Property ScrollThumbStyle As ScrollThumbStyle
         Public Property Middle As Integer
+        Public Property UseParentBackground As Boolean
     End Class
 
     Public Class RepositoryItemTimeSpanEdit

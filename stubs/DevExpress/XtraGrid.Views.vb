@@ -1075,10 +1075,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property RowHeight As Integer = -1
         Public Property NewItemRowText As String
 
-        Public ReadOnly Property GroupCount As Integer
+        Private fGroupCount As Integer
+        ''' <summary>The grouped columns: those with a GroupIndex, else the first GroupCount entries of SortInfo (as the designer sets it).</summary>
+        Public Property GroupCount As Integer
             Get
-                Return Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn)().Count(Function(c) c.GroupIndex >= 0)
+                Dim n As Integer = Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn)().Count(Function(c) c.GroupIndex >= 0)
+                If n = 0 Then Return Math.Min(fGroupCount, SortInfo.Count)
+                Return n
             End Get
+            Set(value As Integer)
+                fGroupCount = Math.Max(0, value)
+            End Set
         End Property
 
         Public ReadOnly Property GroupedColumns As List(Of DevExpress.XtraGrid.Columns.GridColumn)

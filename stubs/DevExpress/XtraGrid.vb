@@ -540,6 +540,18 @@ Namespace DevExpress.XtraGrid.Columns
         Public Sub BestFit()
         End Sub
 
+        ''' <summary>The width that shows the caption and every row's text of this column whole.</summary>
+        Public Function GetBestWidth() As Integer
+            Dim font As Font = AppearanceCell.Font
+            Dim best As Integer = TextRenderer.MeasureText(If(Caption <> "", Caption, FieldName), font).Width
+            If View IsNot Nothing Then
+                For r As Integer = 0 To View.RowCount - 1
+                    best = Math.Max(best, TextRenderer.MeasureText(View.GetRowCellDisplayText(r, Me), font).Width)
+                Next
+            End If
+            Return best + 8
+        End Function
+
     End Class
 
     Public Class GridColumnCollection

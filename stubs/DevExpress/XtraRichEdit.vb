@@ -73,6 +73,61 @@ Namespace DevExpress.XtraRichEdit
         End Sub
         Public Sub Print()
         End Sub
+        Private fDocument As DevExpress.XtraRichEdit.API.Native.Document
+        ''' <summary>The control's text as a document: caret position and text insertion.</summary>
+        Public ReadOnly Property Document As DevExpress.XtraRichEdit.API.Native.Document
+            Get
+                If fDocument Is Nothing Then fDocument = New DevExpress.XtraRichEdit.API.Native.Document(Me)
+                Return fDocument
+            End Get
+        End Property
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraRichEdit.API.Native
+
+    ''' <summary>A character offset in a document.</summary>
+    Public Class DocumentPosition
+        Friend ReadOnly Document As SubDocument
+        Friend ReadOnly Offset As Integer
+        Friend Sub New(document As SubDocument, offset As Integer)
+            Me.Document = document
+            Me.Offset = offset
+        End Sub
+        Public Function ToInt() As Integer
+            Return Offset
+        End Function
+        Public Function BeginUpdateDocument() As SubDocument
+            Return Document
+        End Function
+        Public Sub EndUpdateDocument(document As SubDocument)
+        End Sub
+    End Class
+
+    ''' <summary>The text of a rich edit control.</summary>
+    Public Class SubDocument
+        Protected ReadOnly Box As RichTextBox
+        Friend Sub New(box As RichTextBox)
+            Me.Box = box
+        End Sub
+        ''' <summary>Puts text at the position and leaves the caret after it.</summary>
+        Public Sub InsertText(pos As DocumentPosition, text As String)
+            Box.Select(Math.Min(pos.Offset, Box.TextLength), 0)
+            Box.SelectedText = text
+        End Sub
+    End Class
+
+    Public Class Document
+        Inherits SubDocument
+        Friend Sub New(box As RichTextBox)
+            MyBase.New(box)
+        End Sub
+        Public ReadOnly Property CaretPosition As DocumentPosition
+            Get
+                Return New DocumentPosition(Me, Box.SelectionStart)
+            End Get
+        End Property
     End Class
 
 End Namespace
@@ -418,6 +473,11 @@ Namespace DevExpress.XtraRichEdit.UI
 
     Public Class RichEditBarController
         Inherits DevExpress.XtraBars.BarItemsController
+        Public Sub New()
+        End Sub
+        Public Sub New(container As IContainer)
+            MyBase.New(container)
+        End Sub
     End Class
 
     Public Class RtlDecreaseIndentItem

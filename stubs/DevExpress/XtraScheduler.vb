@@ -114,6 +114,19 @@ Namespace DevExpress.XtraScheduler
         Public ReadOnly Property Mappings As New ResourceMappingInfo
         Public ReadOnly Property CustomFieldMappings As New CustomFieldMappingCollection
         Public Property ColorSaving As DXColorSavingType
+        ''' <summary>One resource per row of DataSource, its Id and Caption read through Mappings.</summary>
+        Public ReadOnly Property Items As List(Of Resource)
+            Get
+                Dim list As New List(Of Resource)
+                If DataSource Is Nothing Then Return list
+                For Each row As Object In DevExpress.Data.GetList(DataSource, DataMember)
+                    list.Add(New Resource With {.Row = row,
+                        .Id = If(String.IsNullOrEmpty(Mappings.Id), Nothing, DevExpress.Data.GetValue(row, Mappings.Id)),
+                        .Caption = If(String.IsNullOrEmpty(Mappings.Caption), Nothing, Convert.ToString(DevExpress.Data.GetValue(row, Mappings.Caption)))})
+                Next
+                Return list
+            End Get
+        End Property
     End Class
 
     ''' <summary>Keeps the appointment and resource sources and mappings.</summary>
@@ -151,6 +164,55 @@ Namespace DevExpress.XtraScheduler
 
     Public Class CalendarAppearance
         Public ReadOnly Property DayCellSpecial As New DevExpress.Utils.AppearanceObject
+    End Class
+
+    Public Enum AppointmentStatusType
+        Free = 0
+        Tentative = 1
+        Busy = 2
+        OutOfOffice = 3
+        WorkingElsewhere = 4
+        Custom = 5
+    End Enum
+
+    ''' <summary>An appointment label: an id, the name shown and its menu caption.</summary>
+    Public Class AppointmentLabel
+        Public Property Id As Object
+        Public Property DisplayName As String
+        Public Property MenuCaption As String
+        Public Property Color As Color
+    End Class
+
+    Public Class AppointmentLabelCollection
+        Inherits List(Of AppointmentLabel)
+        ''' <summary>A new label named displayName, with an id no label of this collection holds yet (not yet added).</summary>
+        Public Function CreateNewLabel(displayName As String) As AppointmentLabel
+            Return New AppointmentLabel With {.Id = NextId(Me.Select(Function(l) l.Id)), .DisplayName = displayName, .MenuCaption = displayName}
+        End Function
+        Friend Shared Function NextId(ids As IEnumerable(Of Object)) As Integer
+            Dim n As Integer = 0
+            For Each id As Object In ids
+                If TypeOf id Is Integer AndAlso CInt(id) >= n Then n = CInt(id) + 1
+            Next
+            Return n
+        End Function
+    End Class
+
+    ''' <summary>An appointment status: an id, the name shown, its menu caption, type and brush.</summary>
+    Public Class AppointmentStatus
+        Public Property Id As Object
+        Public Property DisplayName As String
+        Public Property MenuCaption As String
+        Public Property Type As AppointmentStatusType = AppointmentStatusType.Custom
+        Public Property Brush As Brush
+    End Class
+
+    Public Class AppointmentStatusCollection
+        Inherits List(Of AppointmentStatus)
+        ''' <summary>A new status named displayName, with an id no status of this collection holds yet (not yet added).</summary>
+        Public Function CreateNewStatus(displayName As String) As AppointmentStatus
+            Return New AppointmentStatus With {.Id = AppointmentLabelCollection.NextId(Me.Select(Function(x) x.Id)), .DisplayName = displayName, .MenuCaption = displayName}
+        End Function
     End Class
 
     Public Class LabelStorage
@@ -495,6 +557,11 @@ Namespace DevExpress.XtraScheduler.UI
 
     Public Class SchedulerBarController
         Inherits DevExpress.XtraBars.BarItemsController
+        Public Sub New()
+        End Sub
+        Public Sub New(container As IContainer)
+            MyBase.New(container)
+        End Sub
     End Class
 
     Public Class SplitAppointmentItem
@@ -696,11 +763,45 @@ End Namespace
 
 Namespace DevExpress.XtraScheduler.UI
 
+    ''' <summary>The value of an item of a ResourcesCheckedListBoxControl: the resource it stands for.</summary>
+    Public Class ResourceCheckedListBoxItem
+        Public Sub New(resource As DevExpress.XtraScheduler.Resource)
+            Me.Resource = resource
+        End Sub
+        Public ReadOnly Property Resource As DevExpress.XtraScheduler.Resource
+        Public Overrides Function ToString() As String
+            Return Convert.ToString(Resource.Caption)
+        End Function
+    End Class
+
+    ''' <summary>Lists the resources of its scheduler's storage, one CheckedListBoxItem (value: a ResourceCheckedListBoxItem) each.</summary>
     Public Class ResourcesCheckedListBoxControl
         Inherits DevExpress.XtraEditors.CheckedListBoxControl
+        Private fScheduler As DevExpress.XtraScheduler.SchedulerControl
         Public Property CheckMode As DevExpress.XtraEditors.CheckMode
         Public Property CheckStyle As DevExpress.XtraEditors.Controls.CheckStyles
         Public Property SchedulerControl As DevExpress.XtraScheduler.SchedulerControl
+            Get
+                Return fScheduler
+            End Get
+            Set(value As DevExpress.XtraScheduler.SchedulerControl)
+                fScheduler = value
+                LoadResources()
+            End Set
+        End Property
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            LoadResources()
+        End Sub
+        Private Sub LoadResources()
+            Dim storage As DevExpress.XtraScheduler.SchedulerStorage = Nothing
+            If fScheduler IsNot Nothing Then storage = If(fScheduler.DataStorage, fScheduler.Storage)
+            If storage Is Nothing Then Return
+            Items.Clear()
+            For Each r As DevExpress.XtraScheduler.Resource In storage.Resources.Items
+                Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem(r), Convert.ToString(r.Caption)))
+            Next
+        End Sub
     End Class
 
 End Namespace

@@ -46,6 +46,7 @@ Namespace DevExpress.XtraTreeList.Nodes
                 View.SelectedImageIndex = value
             End Set
         End Property
+        Public Property StateImageIndex As Integer = -1
         Public Property Visible As Boolean = True
 
         Public ReadOnly Property Level As Integer
@@ -597,6 +598,21 @@ Namespace DevExpress.XtraTreeList
         Public Function AppendNode(nodeData As Object, parentNode As DevExpress.XtraTreeList.Nodes.TreeListNode, tag As Object) As DevExpress.XtraTreeList.Nodes.TreeListNode
             Dim n As DevExpress.XtraTreeList.Nodes.TreeListNode = AppendNode(nodeData, parentNode)
             n.Tag = tag
+            Return n
+        End Function
+
+        ''' <summary>The designer's form: values, parent node id (-1 for a root), image, selected image and state image indexes.</summary>
+        Public Function AppendNode(nodeData As Object, parentNodeId As Integer, imageIndex As Integer, selectImageIndex As Integer, stateImageIndex As Integer) As DevExpress.XtraTreeList.Nodes.TreeListNode
+            Dim n As DevExpress.XtraTreeList.Nodes.TreeListNode = AppendNode(nodeData, parentNodeId)
+            n.ImageIndex = imageIndex
+            n.SelectImageIndex = selectImageIndex
+            n.StateImageIndex = stateImageIndex
+            Return n
+        End Function
+
+        Public Function AppendNode(nodeData As Object, parentNodeId As Integer, imageIndex As Integer, selectImageIndex As Integer, stateImageIndex As Integer, checkState As CheckState) As DevExpress.XtraTreeList.Nodes.TreeListNode
+            Dim n As DevExpress.XtraTreeList.Nodes.TreeListNode = AppendNode(nodeData, parentNodeId, imageIndex, selectImageIndex, stateImageIndex)
+            n.CheckState = checkState
             Return n
         End Function
 
