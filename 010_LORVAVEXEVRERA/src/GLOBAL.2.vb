@@ -26,4 +26,15 @@ Partial Public Module [GLOBAL]
         End Get
     End Property
 
+    ''' <summary>Default parent-field name of a book tree (CLS_BookTreeStructCfgInfo.ParentFieldName).</summary>
+    Public Const ParentId As String = "ParentId"
+
+    Public NotInheritable Class APP_CONSTANT
+        ''' <summary>
+        ''' Base name of the programs' settings file: New CLS_Config99(INI_FILENAME, folder) opens
+        ''' folder\Config.xml, the file the parameterless CLS_Config99 also uses.
+        ''' </summary>
+        Public Const INI_FILENAME As String = "Config"
+    End Class
+
 End Module

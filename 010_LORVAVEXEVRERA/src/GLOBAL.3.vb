@@ -18,6 +18,13 @@ Partial Public Module [GLOBAL]
     Public Const ERR_MSG As String = "Error en "
     Public Const MSG_DETAIL As String = ": "
     Public Const MSG_DETAIL_GET_DATATABLE As String = "Error al obtener los datos: {0}"
+    ''' <summary>The templates' help list (key, description), as CLS_CONF_DOC.GetSimpleHelpTable reads it.</summary>
+    Public Const Help_Template As String = "SELECT Cve_Doc, Desc_Doc FROM conf_doc"
+    Public Const Help_Template2 As String = Help_Template
+    ''' <summary>{0} the book (Cve_Bloq) whose templates are listed.</summary>
+    Public Const HelpTemplate_PNLENC_By_Cve_Bloq As String = Help_Template & " WHERE Cve_Bloq = {0}"
+    ''' <summary>{0} the template key (Cve_Doc).</summary>
+    Public Const HelpTemplate_BK_EXTERNO_By_Cve_Doc As String = Help_Template & " WHERE Cve_Doc = {0}"
 
     Public NotInheritable Class QueryHelper
         ''' <summary>Followed by the view name and a closing quote.</summary>

@@ -25,6 +25,8 @@ Namespace BusinessLayer
         Public CONN_STRING_CFD As String = CLS_Encryption.AES256_Decrypt("ENCRYPTED_CFD_CONNECTION_STRING")
         Public PATH_STRING As String = Environment.CurrentDirectory
         Public CLAVE_SISTEMA As String = String.Empty
+        ''' <summary>Licence type (option type id) that the Welravia configuration stores; not kept in the file.</summary>
+        Public Property LicenseType As Integer
 
 #End Region
 

@@ -1,5 +1,13 @@
 Namespace BusinessLayer
 Public Class CLS_EventLog
+    ''' <summary>The source and the log that WriteToEventLog uses by default.</summary>
+    Public Const ErrorEventSource As String = "Minetra"
+    Public Const ErrorEventLogName As String = "Application"
+    ''' <summary>Log names passed as WriteToEventLog's LogName; every category goes to the default log.</summary>
+    Public NotInheritable Class ErrorCategories
+        Public Const Critical As String = ErrorEventLogName
+    End Class
+
     ''' <summary>
     ''' Permite escribir un nuevo evento dentro del log del sistema de Windows
     ''' </summary>

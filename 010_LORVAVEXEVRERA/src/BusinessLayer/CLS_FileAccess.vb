@@ -3,6 +3,15 @@ Imports System.IO
 Namespace BusinessLayer
 Public Class CLS_FileAccess
   ''' <summary>
+  ''' Asks for one existing file; returns its full name, or String.Empty when the dialog is cancelled.
+  ''' </summary>
+  Public Shared Function PerformOpenFileDialog(Filter As String, Title As String, InitialDirectory As String) As String
+    Using dlg As New System.Windows.Forms.OpenFileDialog With {.Filter = Filter, .Title = Title, .InitialDirectory = InitialDirectory}
+      If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then Return dlg.FileName
+    End Using
+    Return String.Empty
+  End Function
+  ''' <summary>
   ''' Write file with file content. FileMode.Create
   ''' </summary>
   ''' <param name="FileFullName">As string, Complete file name with path</param>

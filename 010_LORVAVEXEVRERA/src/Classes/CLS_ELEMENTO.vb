@@ -8,6 +8,11 @@ Namespace Classes
 ''' </summary>
 Public Class CLS_ELEMENTO
 
+    ''' <summary>Values of Nivel; level 1 is the one the forms let edit help and use the administrator keys.</summary>
+    Public Enum NivelSeguridad
+        Administrador = 1
+    End Enum
+
     Protected m_NIVEL As Integer
     Protected m_DIAINI As Integer
     Protected m_DIAFIN As Integer

@@ -127,6 +127,18 @@ Namespace Classes
         Public Property ADUserGUID As String = String.Empty
         Public Property IsSuperUser As Boolean
 
+        ''' <summary>
+        ''' The groups the user belongs to (SP_RECUPERAR_GROUPSIDS_BY_USERID); the user's own
+        ''' GroupsIds when that gives none.
+        ''' </summary>
+        Public ReadOnly Property GroupsInfo As List(Of CLS_GROUP)
+            Get
+                Dim ids As List(Of Integer) = CLS_GROUP.GroupsIdsByUserId(m_ID)
+                If ids.Count = 0 Then ids = GroupsIds
+                Return ids.Select(Function(id) CLS_GROUP.GetGroupById_(id)).Where(Function(g) g IsNot Nothing).ToList()
+            End Get
+        End Property
+
 #End Region
 
 #Region "Overridables"

@@ -52,6 +52,8 @@ Public Class CTRL_LoadingSplash
         LoadingImage = 0
         ProgressBar = 1
         MarqueeProgressBar = 2
+        ''' <summary>Caption and description only, with no indicator.</summary>
+        Lorvavex = 3
     End Enum
 
 #End Region

@@ -224,6 +224,8 @@ Namespace Data
                 Me.Columns.Add("AllowNull", GetType(Boolean))
                 Me.Columns.Add("IsIdentity", GetType(Boolean))
                 Me.Columns.Add("InitializeQuery", GetType(String))
+                ' Set by name (row("ISVISIBLE")) by the table definitions that hide a column.
+                Me.Columns.Add("ISVISIBLE", GetType(Boolean))
             End Sub
             Public ReadOnly Property FieldNameColumn As Global.System.Data.DataColumn
                 Get

@@ -8,6 +8,9 @@ Public Class CLS_SQLConnectionInfo
     Public Property Password As String
     Public Property Database As String
 
+    ''' <summary>For callers that fill the four properties themselves.</summary>
+    Sub New()
+    End Sub
 
     Sub New(ByVal pServer As String, ByVal pUserName As String,
             ByVal pPassword As String, ByVal pDatabase As String)
