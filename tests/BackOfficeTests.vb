@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' Program 006 BO_EBOOK (the eBook back office) against the SQL Server stand-in (SqlServerFixture): its start

@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
 
 ''' <summary>
 ''' Program 007, the Welravia client console, against the SQL Server stand-in (SqlServerFixture). Its start runs

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' Program 001 DORVOVIK.NET against the SQL Server stand-in (SqlServerFixture: Config.xml for SQLSERVER_PORT).

@@ -1,5 +1,3 @@
-Imports LORVAVEX.EVRERA
-Imports LORVAVEX.EVRERA.BusinessLayer
 
 ''' <summary>
 ''' Jobs of the base library LORVAVEX.EVRERA (part 010) that need no database.

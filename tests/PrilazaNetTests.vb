@@ -1,5 +1,3 @@
-Imports LORVAVEX.EVRERA.BusinessLayer
-Imports LORVAVEX.MINETRA.Prilaza_Net.BusinessLayer
 
 ''' <summary>
 ''' Jobs of the Prilaza_Net business layer (part 008) that need no database: the checks that guard

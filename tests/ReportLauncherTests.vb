@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
 
 ' Mono's WinForms crashes (SIGSEGV in its drawing) when windows of two threads run at once, and the programs share
 ' LORVAVEX.EVRERA.GLOBAL.CONFIG: the test classes run one after another.

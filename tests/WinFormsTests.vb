@@ -1,5 +1,3 @@
-Imports System.Drawing
-Imports LORVAVEX.MINETRA.WinForms
 
 ''' <summary>
 ''' Jobs of the forms library LORVAVEX.MINETRA.WinForms (part 005) that need no database.

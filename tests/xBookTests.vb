@@ -1,4 +1,3 @@
-Imports LORVAVEX.MINETRA.xBook
 
 ''' <summary>
 ''' Jobs of the book-scripting library LORVAVEX.MINETRA.xBook (part 009) that need no database.
@@ -52,7 +51,7 @@ Public Class xBookTests
     ''' <summary>Closes every message box the code under test opens and counts them.</summary>
     Private NotInheritable Class DialogCloser
         Implements IDisposable
-        Private ReadOnly _timer As New Timer With {.Interval = 200}
+        Private ReadOnly _timer As New System.Windows.Forms.Timer With {.Interval = 200}
         Public Shown As Integer
         Public Sub New()
             AddHandler _timer.Tick, Sub()

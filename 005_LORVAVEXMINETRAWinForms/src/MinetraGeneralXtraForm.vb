@@ -1,7 +1,6 @@
 ' The suite's plain base window (written from its callers): the forms that inherit it place their
 ' controls on it, guard their handlers with bStart and bEnableEvents, and report through its status
 ' bar StatusMinetraXtraStatusBar (form name, version, user, program message).
-Imports LORVAVEX.EVRERA
 
 Public Class MinetraGeneralXtraForm
     Inherits DevExpress.XtraEditors.XtraForm

@@ -1,7 +1,6 @@
 ' The suite's main MDI ribbon window, the base of the programs' main windows (001 MainMenuForm,
 ' 006 MainCoverForm, 007 MainMenuForm). Written from its callers: they fill the ribbon, the
 ' application menu and the image lists that this base creates, and report through its status bar.
-Imports LORVAVEX.EVRERA
 
 Public Class MinetraMainMenuRibbonMDIForm
     Inherits DevExpress.XtraBars.Ribbon.RibbonForm

@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 
 ''' <summary>
 ''' Enumerations shared by the suite (written from their callers: GLOBAL, Funciones and the

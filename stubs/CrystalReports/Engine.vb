@@ -2,7 +2,6 @@
 ' A ReportDocument keeps the report file it was loaded from, the parameter values, table logon info and data it was
 ' given, and Export writes those to a file of the asked format (see ReportWriter). It reads no .rpt layout and runs no
 ' query, so Database.Tables, Subreports and ReportDefinition.Sections hold nothing from the file.
-Imports CrystalDecisions.Shared
 
 Namespace CrystalDecisions.CrystalReports.Engine
 

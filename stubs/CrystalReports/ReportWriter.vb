@@ -1,8 +1,6 @@
 ' Stand-in for SAP Crystal Reports for .NET: what the export engine would write. The layout of a .rpt file can't be
 ' read here, so a report is written as its name, its parameters and the rows of the data it was given, in the asked
 ' format: PDF (text pages), Word (RTF, which Word opens) or Excel (XML Spreadsheet 2003, which Excel opens).
-Imports System.Xml
-Imports CrystalDecisions.Shared
 
 Namespace CrystalDecisions.CrystalReports.Engine
 

@@ -1,9 +1,5 @@
 ' Stand-in for SAP Crystal Reports for .NET (CrystalDecisions.Windows.Forms): the report viewer control. The renderer
 ' can't be had, so the viewer shows the report it holds as text (name, parameters, data rows) and prints that text.
-Imports System.Drawing
-Imports System.Drawing.Printing
-Imports CrystalDecisions.CrystalReports.Engine
-Imports WinForms = System.Windows.Forms
 
 Namespace CrystalDecisions.Windows.Forms
 

@@ -3,7 +3,6 @@
 ' ColumnStartDrag and ColumnSequenceChanging can cancel, ColumnSequenceChanged reports the columns' MappingNames.
 ' Columns are reordered in the grid's table style for the shown table (or its first one); without a table style
 ' the grid shows the data source's order and nothing is moved.
-Imports WinForms = System.Windows.Forms
 
 Namespace ECsoft.Windows.Forms
 

@@ -2,7 +2,6 @@
 ' so sending mail through Outlook can't be had. A mail item is built as the code asks (subject, body, recipients,
 ' attachments, whose files must exist); Send then fails as it does where Outlook can't be reached.
 ' Application carries the ProgId "Outlook.Application", so CreateObject finds it too.
-Imports System.Runtime.InteropServices
 
 Namespace Microsoft.Office.Interop.Outlook
 

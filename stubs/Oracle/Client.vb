@@ -1,7 +1,6 @@
 ' Stand-in for Oracle.ManagedDataAccess.Client (ODP.NET managed driver): its .NET Framework client can't be had here,
 ' so no Oracle server is ever reached. Opening a connection fails as it does when the server is unreachable
 ' (an OracleException, ORA-12541), and the callers' own error paths run. No network call is made.
-Imports System.Data.Common
 
 Namespace Oracle.ManagedDataAccess.Client
 

@@ -1,7 +1,6 @@
 ' Stand-in for the Internet Explorer WebBrowser ActiveX wrapper (AxSHDocVw.AxWebBrowser): there is no COM here, so
 ' the control is WinForms' own WebBrowser as Mono has it, with the ActiveX members the suite's code sets.
 ' OcxState (the ActiveX's saved state) is kept and not used.
-Imports System.Windows.Forms
 
 Namespace AxSHDocVw
 

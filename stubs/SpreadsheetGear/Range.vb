@@ -1,7 +1,5 @@
 ' Stand-in for SpreadsheetGear (namespace SpreadsheetGear): a range of cells and its formatting, worked through
 ' ClosedXML. Rows and columns count from 0 at the range's top left, as SpreadsheetGear's callers expect.
-Imports ClosedXML.Excel
-Imports SpreadsheetGear.Data
 
 Namespace SpreadsheetGear
 

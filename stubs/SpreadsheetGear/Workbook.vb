@@ -3,8 +3,6 @@
 ' workbook (its cell values only: no formats, hidden rows or columns). Limits of the stand-in: SaveAs writes Office
 ' Open XML whatever FileFormat is asked for, also under a .xls name (Excel opens it after a warning), and a new
 ' workbook holds one sheet named "Hoja1" (sheets added later are Hoja2, Hoja3 …).
-Imports ClosedXML.Excel
-Imports SpreadsheetGear.Data
 
 Namespace SpreadsheetGear
 

@@ -1,5 +1,4 @@
 ' Part of the SQL Server stand-in (see Program.vb): conversions between SQLite values and T-SQL typed values.
-Imports System.Globalization
 
 Public Module Conv
 

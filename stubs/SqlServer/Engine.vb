@@ -3,7 +3,6 @@
 ' DECLARE/SET/SELECT @var, EXEC of procedures, CREATE/ALTER/DROP PROCEDURE (kept as T-SQL in __procs),
 ' CREATE/DROP DATABASE, USE, BEGIN/COMMIT/ROLLBACK TRAN, SET NOCOUNT/FMTONLY/DATEFORMAT/LANGUAGE, RAISERROR;
 ' every other statement is rewritten (TSql.vb) and run by SQLite.
-Imports System.Threading
 
 Public Class SqlError
     Inherits Exception

@@ -1,6 +1,5 @@
 ' Part of the SQL Server stand-in (see Program.vb): T-SQL functions that SQLite lacks, registered with SQLite,
 ' and the choice of the TDS type that each result column is sent with.
-Imports System.Globalization
 
 Public Module Functions
 

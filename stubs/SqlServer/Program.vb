@@ -8,9 +8,6 @@
 '   mono SqlServer.exe PORT DATA_FOLDER            serve until killed
 '   mono SqlServer.exe run PORT DATABASE FILE.sql  send a script through System.Data.SqlClient (batches split on GO)
 ' With TDS_TRACE set, each statement is written to stderr as SQLite receives it.
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 
 Module Program
 

@@ -1,6 +1,5 @@
 ' Part of the SQL Server stand-in (see Program.vb): one client connection speaking TDS 7.4 ([MS-TDS]).
 ' Packets in: PRELOGIN, LOGIN7, SQLBatch, RPC, TransactionManager, Attention. Packets out: tabular results.
-Imports System.Net.Sockets
 
 Public Class TdsSession
 

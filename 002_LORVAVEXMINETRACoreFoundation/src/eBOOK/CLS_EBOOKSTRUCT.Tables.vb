@@ -1,5 +1,3 @@
-Imports System.Data
-Imports LORVAVEX.EVRERA.Data.GeneralTables
 
 Namespace eBook
 

@@ -1,4 +1,3 @@
-Imports System.Runtime.CompilerServices
 
 ' CLS_Excel calls the base library's Funciones.RemoveSpecialCharacters in extension form
 ' (name.RemoveSpecialCharacters); this module gives it that form.

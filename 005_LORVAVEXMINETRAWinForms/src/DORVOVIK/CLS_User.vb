@@ -1,5 +1,3 @@
-Imports LORVAVEX.EVRERA.Classes
-Imports LORVAVEX.EVRERA.BusinessLayer
 
 Namespace DORVOVIK.Classes
 ''' <summary>

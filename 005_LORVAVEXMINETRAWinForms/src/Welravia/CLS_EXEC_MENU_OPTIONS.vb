@@ -1,5 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
-Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 
 Namespace Welravia
 ''' <summary>

@@ -1,5 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 
 Namespace eBook
     ''' <summary>

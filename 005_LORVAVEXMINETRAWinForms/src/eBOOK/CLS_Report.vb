@@ -1,6 +1,3 @@
-Imports CrystalDecisions.CrystalReports.Engine
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 
 Namespace eBook
 ''' <summary>

@@ -1,4 +1,3 @@
-Imports DevExpress.XtraBars
 
 Namespace eBook
 ''' <summary>

@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.Components
 
 Namespace BusinessLayer
     ''' <summary>

@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.DataAccess
 
 Namespace Classes
     ''' <summary>

@@ -1,5 +1,3 @@
-Imports System.Security.Cryptography
-Imports System.Text
 
 Namespace Components
     ''' <summary>

@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.Controls
 
 Namespace Forms
     ''' <summary>

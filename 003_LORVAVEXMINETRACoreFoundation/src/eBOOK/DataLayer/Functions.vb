@@ -1,6 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Text
-Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 
 Namespace eBOOK.DataLayer
     ''' <summary>

@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Text
-Imports System.Xml
 
 ''' <summary>
 ''' Calls a method of an ASMX web service by hand-built SOAP 1.1 messages. The address of the service

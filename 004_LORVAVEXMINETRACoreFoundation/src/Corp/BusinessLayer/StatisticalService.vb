@@ -1,4 +1,3 @@
-Imports System.ServiceModel
 
 ' Client of the statistics web service that CLS_BitacoraEstadisticas_BAL sends its log batches to
 ' (written from that caller). The server itself is not to be had: the client connects to whatever

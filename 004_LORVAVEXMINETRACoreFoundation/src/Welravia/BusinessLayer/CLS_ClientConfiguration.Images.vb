@@ -1,4 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 
 Namespace Welravia.BusinessLayer
     Partial Public Class CLS_ClientConfiguration

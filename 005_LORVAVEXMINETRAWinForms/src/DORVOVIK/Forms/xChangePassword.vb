@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.Classes
 
 Namespace DORVOVIK.Forms
 ''' <summary>

@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.Classes
 Namespace DORVOVIK.Forms
 ''' <summary>
 ''' Position (puesto) editor, written from its callers (the console's menu router, the position list xPWC280010, the user form xPWC100011):

@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.Classes
 Namespace DORVOVIK.Forms
 ''' <summary>
 ''' Group editor, written from its callers (the console's menu router, the group list xPWC290010, the user forms xPWC100011 and xPWC100012):

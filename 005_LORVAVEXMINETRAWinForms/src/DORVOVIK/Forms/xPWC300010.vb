@@ -1,5 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.PRILAZA_NET.EntityObjects
-Imports LORVAVEX.MINETRA.CoreFoundation.DORVOVIK.BusinessLayer
 
 Namespace DORVOVIK.Forms
 ''' <summary>

@@ -1,4 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace Schedule.Controls
 ''' <summary>

@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.Classes
 Namespace Welravia.Forms
 ''' <summary>
 ''' Menu permissions per user: the user twin of xESC150011 (menu permissions per position), which the

@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.Classes
 Namespace Welravia.Forms
 ''' <summary>
 ''' Menu permissions per group: the group twin of xESC150011 (per position) and xESC120011 (per user),

@@ -1,4 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
 Namespace Welravia.Forms
 ''' <summary>
 ''' Ribbon configuration, written from its caller (CLS_FormFunctionTrigger.PerformRibbonConfigurationForm):

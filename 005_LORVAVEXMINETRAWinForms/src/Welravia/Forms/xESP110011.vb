@@ -1,4 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.PRILAZA_NET.EntityObjects
 Namespace Welravia.Forms
 ''' <summary>
 ''' Project switch dialog, written from its callers (007's main window and the login's project

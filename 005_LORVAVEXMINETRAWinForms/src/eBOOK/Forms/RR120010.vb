@@ -1,4 +1,3 @@
-Imports LORVAVEX.EVRERA.BusinessLayer
 
 Namespace eBook.Forms
 ''' <summary>

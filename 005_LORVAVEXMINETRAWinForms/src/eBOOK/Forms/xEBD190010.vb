@@ -1,5 +1,3 @@
-Imports LORVAVEX.EVRERA.DataAccess
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace eBook.Forms
 ''' <summary>

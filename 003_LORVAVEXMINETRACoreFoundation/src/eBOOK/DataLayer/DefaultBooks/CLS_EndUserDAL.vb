@@ -1,7 +1,3 @@
-Imports System.Text
-Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks
-Imports LORVAVEX.EVRERA.DataAccess
 
 Namespace eBOOK.DataLayer.DefaultBooks
     ''' <summary>

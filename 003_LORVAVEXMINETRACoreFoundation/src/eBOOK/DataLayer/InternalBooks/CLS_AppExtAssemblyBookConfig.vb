@@ -1,5 +1,3 @@
-Imports System.Text
-Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 
 Namespace eBOOK.DataLayer
     ''' <summary>

@@ -1,5 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
-Imports LORVAVEX.EVRERA.DataAccess
 
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>

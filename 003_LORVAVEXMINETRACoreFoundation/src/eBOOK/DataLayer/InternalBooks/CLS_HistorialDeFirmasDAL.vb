@@ -1,6 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
-Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums
 
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>

@@ -1,5 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace eBOOK.DataLayer.InternalBooks
     ''' <summary>

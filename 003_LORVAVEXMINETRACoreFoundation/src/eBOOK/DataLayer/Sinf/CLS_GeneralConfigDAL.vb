@@ -1,5 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.Sinf
-Imports LORVAVEX.EVRERA.DataAccess
 
 Namespace eBook.DataLayer.Sinf
     ''' <summary>

@@ -1,5 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
-Imports LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.InternalBooks
 
 Namespace eBook.BusinessLayer.InternalBooks
     ''' <summary>
