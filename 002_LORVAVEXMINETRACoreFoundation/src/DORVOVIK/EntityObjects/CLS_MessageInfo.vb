@@ -8,6 +8,8 @@ Namespace DORVOVIK.EntityObjects
             Message
             Flag
             Email
+            ''' <summary>A schedule notice (CLS_ScheduleAppointment) is a plain message; inferred from its use.</summary>
+            Notification = Message
         End Enum
         ''' <summary>
         ''' Read is 0, so a new instance starts as Read rather than New.
@@ -18,6 +20,9 @@ Namespace DORVOVIK.EntityObjects
             ''' <summary>Names the data layer (DORVOVIK CLS_Message) stores the two states under.</summary>
             Readed = Read
             NeedReadConfirmation = [New]
+            ''' <summary>Schedule notices: created ones wait to be read, cancelled ones count as read. Inferred from CLS_ScheduleAppointment.</summary>
+            Creado = [New]
+            Cancelado = Read
         End Enum
 #End Region
         Public Class FieldName

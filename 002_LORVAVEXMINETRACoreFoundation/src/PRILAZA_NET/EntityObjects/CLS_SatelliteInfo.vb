@@ -27,5 +27,7 @@ Namespace PRILAZA_NET.EntityObjects
         Public Property Version As String
         Public Property VerificationDate As Date
         Public Property LicenseEnabled As Boolean
+        ''' <summary>The product's description, named in CLS_LicenseVerification's messages; no column holds it.</summary>
+        Public Property Descripcion As String
     End Class
 End Namespace

@@ -10,5 +10,7 @@ Namespace eBook.BusinessLayer
         Public Const APP_BOOLEAN As String = "BLN"
         Public Const APP_LIST As String = ConstTemplateFieldTypes.g_FieldType_Basic_Combo
         Public Const APP_NO As String = "N"
+        ' The "A" Letter (CLS_RH_BENEFICIOS' plural-letter list field); value inferred from its name.
+        Public Const APP_A_ES As String = "A"
     End Module
 End Namespace

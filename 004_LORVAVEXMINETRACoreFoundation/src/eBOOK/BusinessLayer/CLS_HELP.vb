@@ -56,6 +56,11 @@ Namespace eBook.BusinessLayer
             Return Result
         End Function
 
+        ''' <summary>Inserts a new help definition and returns its Id (the data layer's Insert).</summary>
+        Public Function Insert(ByVal HelpInfo As CLS_TabEstInfo) As Integer
+            Return mDataObject.Insert(HelpInfo)
+        End Function
+
 #End Region
 
 #Region "Function"

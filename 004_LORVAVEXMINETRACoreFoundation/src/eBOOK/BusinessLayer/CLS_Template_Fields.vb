@@ -18,6 +18,12 @@ Partial Public Class CLS_Template_Fields
         Clave = 2
         Numero = 3
     End Enum
+
+    ' FieldType codes of the fixed fields that internal books lay out (CLS_Position, CLS_ProceduresDbBAL):
+    ' no special type, the book's internal code and a document title, each a plain text field. Values inferred from those uses.
+    Public Const Type_Ninguno As String = "TXT"
+    Public Const Type_eBook_InternalCode As String = "TXT"
+    Public Const Type_eBook_DocumentTitleType As String = "TXT"
 End Class
 
 

@@ -21,6 +21,11 @@ Namespace eBook.EntityObjects.InternalBooks
             InCurse = 2
             Finished = 3
             Cancelled = 4
+            ' The names CLS_ScheduleAppointment (004) decides by; REPROGRAMADA is a state of its own.
+            PROGRAMADA = Programmed
+            EJECUTADA = Finished
+            CANCELADA = Cancelled
+            REPROGRAMADA = 5
         End Enum
 
 #End Region

@@ -8,6 +8,9 @@ Namespace eBook.DataLayer.Facturak
 
         Public Property ConnectionString As String
 
+        ''' <summary>The filter of documents not yet posted to accounting (no Contabilizacion mark); inferred from its name.</summary>
+        Private Const DocumentosPorContabilizar As String = "AND ISNULL(Contabilizacion, 0) = 0"
+
 
         Public Sub New()
 

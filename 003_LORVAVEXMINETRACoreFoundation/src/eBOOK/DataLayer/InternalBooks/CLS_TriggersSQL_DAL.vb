@@ -24,7 +24,7 @@ Namespace eBook.DataLayer.InternalBooks
             Dim dt As DataTable = Nothing, HeaderTable As String
             Try
                 ' Get table definitions
-                HeaderTable = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
+                HeaderTable = GetHeaderTableName(BookName)
 
                 ' Check table name
                 If (Not (String.IsNullOrEmpty(HeaderTable))) Then
@@ -55,15 +55,15 @@ Namespace eBook.DataLayer.InternalBooks
 
                     ' Populate the Integer Keys, Strings, and other fields (except fkeys and objects)
                     With CLS_TriggersSQL_Info
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Id)) Then .Id = Row(LORVAVEX.EVRERA.NombresColumnas.Id)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Name)) Then .Name = Row(LORVAVEX.EVRERA.NombresColumnas.Name)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Description)) Then .Description = Row(LORVAVEX.EVRERA.NombresColumnas.Description)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.Code)) Then .Code = Row(LORVAVEX.EVRERA.NombresColumnas.Code)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.TriggerScript)) Then .TriggerScript = Row(LORVAVEX.EVRERA.NombresColumnas.TriggerScript)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger)) Then .BookNameTrigger = Row(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted)) Then .IsTriggerInserted = Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated)) Then .IsTriggerUpdated = Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated)
-                        If Not IsDBNull(Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted)) Then .IsTriggerDeleted = Row(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.Id)) Then .Id = Row(CLS_TriggersSQL_Info.FieldNames.Id)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.Name)) Then .Name = Row(CLS_TriggersSQL_Info.FieldNames.Name)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.Description)) Then .Description = Row(CLS_TriggersSQL_Info.FieldNames.Description)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.Code)) Then .Code = Row(CLS_TriggersSQL_Info.FieldNames.Code)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.TriggerScript)) Then .TriggerScript = Row(CLS_TriggersSQL_Info.FieldNames.TriggerScript)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.BookNameTrigger)) Then .BookNameTrigger = Row(CLS_TriggersSQL_Info.FieldNames.BookNameTrigger)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.IsTriggerInserted)) Then .IsTriggerInserted = Row(CLS_TriggersSQL_Info.FieldNames.IsTriggerInserted)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.IsTriggerUpdated)) Then .IsTriggerUpdated = Row(CLS_TriggersSQL_Info.FieldNames.IsTriggerUpdated)
+                        If Not IsDBNull(Row(CLS_TriggersSQL_Info.FieldNames.IsTriggerDeleted)) Then .IsTriggerDeleted = Row(CLS_TriggersSQL_Info.FieldNames.IsTriggerDeleted)
                     End With
 
 
@@ -89,14 +89,14 @@ Namespace eBook.DataLayer.InternalBooks
 
                 Dim DTable As DataTable
 
-                HeaderTable = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
+                HeaderTable = GetHeaderTableName(BookName)
                 If (Not (String.IsNullOrEmpty(Code))) Then
 
 
                     ' Check table name
                     If (Not (String.IsNullOrEmpty(HeaderTable))) Then
                         ' Execute Command
-                        DTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.SelWithWhereFromColumn, HeaderTable, LORVAVEX.EVRERA.NombresColumnas.Code, Code.Replace("'", "''")), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                        DTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.SelWithWhereFromColumn, HeaderTable, CLS_TriggersSQL_Info.FieldNames.Code, Code.Replace("'", "''")), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                         ' Iterate
                         If (Not (DTable Is Nothing)) Then
@@ -132,7 +132,7 @@ Namespace eBook.DataLayer.InternalBooks
 
                 Dim DTable As DataTable
 
-                HeaderTable = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
+                HeaderTable = GetHeaderTableName(BookName)
                 If (Id > 0) Then
 
 
@@ -169,7 +169,7 @@ Namespace eBook.DataLayer.InternalBooks
         Public Shared Function GetSimpleHelpTable_TriggersBDDSQL() As DataTable
             Dim dt As DataTable = Nothing
             Try
-                If Not String.IsNullOrEmpty(GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)) Then
+                If Not String.IsNullOrEmpty(GetHeaderTableName(BookName)) Then
                     dt = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.All_Simple, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                 End If
             Catch ex As Exception
@@ -192,17 +192,17 @@ Namespace eBook.DataLayer.InternalBooks
 
                 With TriggersSQLInfo
 
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
-                    fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
+                    fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
 
                 End With
-                Id = InsertinBook(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL, fValues, Nothing)
+                Id = InsertinBook(BookName, fValues, Nothing)
 
 
             Catch ex As Exception
@@ -226,17 +226,17 @@ Namespace eBook.DataLayer.InternalBooks
 
                     With TriggersSQLInfo
 
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
-                        fValues.Add(New CLS_FieldValues(LORVAVEX.EVRERA.NombresColumnas.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.Name, TriggersSQLInfo.Name, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.Description, TriggersSQLInfo.Description, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.Code, TriggersSQLInfo.Code, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.TriggerScript, TriggersSQLInfo.TriggerScript, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.BookNameTrigger, TriggersSQLInfo.BookNameTrigger, ModEnums.FieldType.Texto))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.IsTriggerInserted, TriggersSQLInfo.IsTriggerInserted, ModEnums.FieldType.Numero))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.IsTriggerUpdated, TriggersSQLInfo.IsTriggerUpdated, ModEnums.FieldType.Numero))
+                        fValues.Add(New CLS_FieldValues(CLS_TriggersSQL_Info.FieldNames.IsTriggerDeleted, TriggersSQLInfo.IsTriggerDeleted, ModEnums.FieldType.Numero))
 
                     End With
-                    res = UpdateinBook(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL, fValues, Nothing, TriggersSQLInfo.Id)
+                    res = UpdateinBook(BookName, fValues, Nothing, TriggersSQLInfo.Id)
 
                 End If
 
@@ -259,7 +259,7 @@ Namespace eBook.DataLayer.InternalBooks
             Dim res As Integer
             Try
                 ' Get table definitions
-                Dim HeaderTable As String = GetHeaderTableName(LORVAVEX.EVRERA.NombresLibros.iTriggersSQL)
+                Dim HeaderTable As String = GetHeaderTableName(BookName)
 
                 ' Check table name
                 If (Not (String.IsNullOrEmpty(HeaderTable))) Then
@@ -267,7 +267,7 @@ Namespace eBook.DataLayer.InternalBooks
                     res = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Delete_With_Id, HeaderTable, Id), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
                 Else
-                    Throw New Exception(String.Format(LORVAVEX.EVRERA.Errors.BookAccessErrorTableNotFound, LORVAVEX.EVRERA.NombresLibros.iTriggersSQL))
+                    Throw New Exception(String.Format(LORVAVEX.EVRERA.Errors.BookAccessErrorTableNotFound, BookName))
                 End If
             Catch ex As Exception
                 Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
@@ -291,7 +291,7 @@ Namespace eBook.DataLayer.InternalBooks
                 Dim sql As StringBuilder ' SQL Sentence to execute.
                 Dim verb As String = String.Empty ' String to fix the CREATE or ALTER word
 
-                Dim BD_Triggers() As DataRow = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Sel_TriggersBDD, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK).Select(LORVAVEX.EVRERA.NombresColumnas.TriggerName + " = '" + TriggersSQLInfo.Name + "' AND " + LORVAVEX.EVRERA.NombresColumnas.BookNameTrigger + " = '" + HeaderTable + "'")
+                Dim BD_Triggers() As DataRow = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.Sel_TriggersBDD, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK).Select(CLS_TriggersSQL_Info.FieldNames.Name + " = '" + TriggersSQLInfo.Name + "' AND " + CLS_TriggersSQL_Info.FieldNames.BookNameTrigger + " = '" + HeaderTable + "'")
                 If (BD_Triggers Is Nothing) Then
                     verb = String.Format(LORVAVEX.EVRERA.DataAccess.SqlSentences.Sp_Sel_iTriggersSQL.CreateTriggerSpe, TriggersSQLInfo.Name.Trim.ToUpper)
                 Else
