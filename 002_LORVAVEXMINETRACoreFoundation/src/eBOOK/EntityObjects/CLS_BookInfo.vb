@@ -9,6 +9,9 @@ Namespace eBook.EntityObjects
         Enum eStatus
             Active
             Inactive
+            ''' <summary>The Spanish names some callers use for an open (ACTIVO) book.</summary>
+            Activo = Active
+            Abierto = Active
         End Enum
         Property [Id] As Integer
         Property [Name] As String = String.Empty

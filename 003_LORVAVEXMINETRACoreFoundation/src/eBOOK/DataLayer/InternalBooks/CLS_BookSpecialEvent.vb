@@ -102,16 +102,16 @@ Public Class CLS_BookSpecialEvent
         Dim fv As New List(Of CLS_FieldValues)
         Try
             With SpecialEventInfo
-                fv.Add(New CLS_FieldValues(BookIdField, CStr(.BookId), CoreFoundation.Common.ModEnums.FieldType.Numero))
-                fv.Add(New CLS_FieldValues(ViewIdField, CStr(.ViewId), CoreFoundation.Common.ModEnums.FieldType.Numero))
+                fv.Add(New CLS_FieldValues(BookIdField, CStr(.BookId), ModEnums.FieldType.Numero))
+                fv.Add(New CLS_FieldValues(ViewIdField, CStr(.ViewId), ModEnums.FieldType.Numero))
                 ' The event type is stored as its integer value, which matches how GetEntityObject
                 ' casts it back.
-                fv.Add(New CLS_FieldValues(EventTypeIdField, CStr(CInt(.EventTypeId)), CoreFoundation.Common.ModEnums.FieldType.Numero))
-                fv.Add(New CLS_FieldValues(xBookDelegateNameField, .xBookDelegateName, CoreFoundation.Common.ModEnums.FieldType.Texto))
-                fv.Add(New CLS_FieldValues(InParameters, .InParameters, CoreFoundation.Common.ModEnums.FieldType.Texto))
-                fv.Add(New CLS_FieldValues(OutParameters, .OutParameters, CoreFoundation.Common.ModEnums.FieldType.Texto))
+                fv.Add(New CLS_FieldValues(EventTypeIdField, CStr(CInt(.EventTypeId)), ModEnums.FieldType.Numero))
+                fv.Add(New CLS_FieldValues(xBookDelegateNameField, .xBookDelegateName, ModEnums.FieldType.Texto))
+                fv.Add(New CLS_FieldValues(InParameters, .InParameters, ModEnums.FieldType.Texto))
+                fv.Add(New CLS_FieldValues(OutParameters, .OutParameters, ModEnums.FieldType.Texto))
             End With
-            Return eBOOK.Functions.InsertinBook(BookName, fv, Nothing)
+            Return Functions.InsertinBook(BookName, fv, Nothing)
         Catch ex As Exception
             Console.WriteLine(String.Format("Error {0}", ex.Message))
             Throw ex
@@ -126,11 +126,11 @@ Public Class CLS_BookSpecialEvent
         Dim fv As New List(Of CLS_FieldValues)
         Try
             With SpecialEventInfo
-                fv.Add(New CLS_FieldValues(BookIdField, CStr(.BookId), CoreFoundation.Common.ModEnums.FieldType.Numero))
-                fv.Add(New CLS_FieldValues(ViewIdField, CStr(.ViewId), CoreFoundation.Common.ModEnums.FieldType.Numero))
-                fv.Add(New CLS_FieldValues(EventTypeIdField, CStr(CInt(.EventTypeId)), CoreFoundation.Common.ModEnums.FieldType.Numero))
-                fv.Add(New CLS_FieldValues(xBookDelegateNameField, .xBookDelegateName, CoreFoundation.Common.ModEnums.FieldType.Texto))
-                Return eBOOK.Functions.UpdateinBook(BookName, fv, Nothing, .Id)
+                fv.Add(New CLS_FieldValues(BookIdField, CStr(.BookId), ModEnums.FieldType.Numero))
+                fv.Add(New CLS_FieldValues(ViewIdField, CStr(.ViewId), ModEnums.FieldType.Numero))
+                fv.Add(New CLS_FieldValues(EventTypeIdField, CStr(CInt(.EventTypeId)), ModEnums.FieldType.Numero))
+                fv.Add(New CLS_FieldValues(xBookDelegateNameField, .xBookDelegateName, ModEnums.FieldType.Texto))
+                Return Functions.UpdateinBook(BookName, fv, Nothing, .Id)
             End With
         Catch ex As Exception
             Console.WriteLine(String.Format("Error {0}", ex.Message))

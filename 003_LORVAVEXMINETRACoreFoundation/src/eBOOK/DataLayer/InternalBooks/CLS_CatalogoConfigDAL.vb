@@ -70,12 +70,12 @@ Public Class CLS_CatalogoConfigDAL
 
                 With obj
                     ' Columns holding DBNull leave the entity's default value in place.
-                    If Not IsDBNull(Row(_Name.Id)) Then : .Id = Row(_Name.Id) : End If
-                    If Not IsDBNull(Row(_Name.Code)) Then : .Code = Row(_Name.Code) : End If
-                    If Not IsDBNull(Row(_Name.Name)) Then : .Name = Row(_Name.Name) : End If
-                    If Not IsDBNull(Row(_Name.Description)) Then : .Description = Row(_Name.Description) : End If
-                    If Not IsDBNull(Row(_Name.IdCatalog)) Then : .IdCatalog = Row(_Name.IdCatalog) : End If
-                    If Not IsDBNull(Row(_Name.IdTreeConfig)) Then : .IdTreeConfig = Row(_Name.IdTreeConfig) : End If
+                    If Not IsDBNull(Row(DataBaseFieldName.Id)) Then : .Id = Row(DataBaseFieldName.Id) : End If
+                    If Not IsDBNull(Row(DataBaseFieldName.Code)) Then : .Code = Row(DataBaseFieldName.Code) : End If
+                    If Not IsDBNull(Row(DataBaseFieldName.Name)) Then : .Name = Row(DataBaseFieldName.Name) : End If
+                    If Not IsDBNull(Row(DataBaseFieldName.Description)) Then : .Description = Row(DataBaseFieldName.Description) : End If
+                    If Not IsDBNull(Row(DataBaseFieldName.IdCatalog)) Then : .IdCatalog = Row(DataBaseFieldName.IdCatalog) : End If
+                    If Not IsDBNull(Row(DataBaseFieldName.IdTreeConfig)) Then : .IdTreeConfig = Row(DataBaseFieldName.IdTreeConfig) : End If
                 End With
 
             End If
@@ -117,7 +117,7 @@ Public Class CLS_CatalogoConfigDAL
 
             ' Apostrophes are doubled so the code stays inside the SQL literal, e.g. O'Neil
             ' becomes 'O''Neil'. A Nothing code is searched as an empty string.
-            dt = SqlHelper.ExecuteDatatable(String.Format("select * from {0} where {1} = '{2}'", HeaderTableName, _Name.Code, If(Code, String.Empty).Replace("'", "''")), ConnectionString)
+            dt = SqlHelper.ExecuteDatatable(String.Format("select * from {0} where {1} = '{2}'", HeaderTableName, DataBaseFieldName.Code, If(Code, String.Empty).Replace("'", "''")), ConnectionString)
             If dt IsNot Nothing Then
                 If dt.Rows.Count > 0 Then
                     ' Only the first row is used. If a code is duplicated, the row returned
@@ -172,12 +172,12 @@ Public Class CLS_CatalogoConfigDAL
             If CatalogoConfigInfo IsNot Nothing Then
                 With CatalogoConfigInfo
                     Dim fieldValues As New List(Of CLS_FieldValues)
-                    fieldValues.Add(New CLS_FieldValues(_Name.Code, .Code, FieldType.Texto))
-                    fieldValues.Add(New CLS_FieldValues(_Name.Description, .Description, FieldType.Texto))
-                    fieldValues.Add(New CLS_FieldValues(_Name.Name, .Name, FieldType.Texto))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.Code, .Code, FieldType.Texto))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.Description, .Description, FieldType.Texto))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.Name, .Name, FieldType.Texto))
                     ' Numeric fields are passed as text and marked Numero.
-                    fieldValues.Add(New CLS_FieldValues(_Name.IdCatalog, CStr(.IdCatalog), FieldType.Numero))
-                    fieldValues.Add(New CLS_FieldValues(_Name.IdTreeConfig, CStr(.IdTreeConfig), FieldType.Numero))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.IdCatalog, CStr(.IdCatalog), FieldType.Numero))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.IdTreeConfig, CStr(.IdTreeConfig), FieldType.Numero))
                     Dim newid As Integer = InsertinBook("iCatalogoConfig", fieldValues, Nothing, ConnectionString)
                     Return newid
                 End With
@@ -202,11 +202,11 @@ Public Class CLS_CatalogoConfigDAL
             If CatalogoConfigInfo IsNot Nothing Then
                 With CatalogoConfigInfo
                     Dim fieldValues As New List(Of CLS_FieldValues)
-                    fieldValues.Add(New CLS_FieldValues(_Name.Code, .Code, FieldType.Texto))
-                    fieldValues.Add(New CLS_FieldValues(_Name.Description, .Description, FieldType.Texto))
-                    fieldValues.Add(New CLS_FieldValues(_Name.Name, .Name, FieldType.Texto))
-                    fieldValues.Add(New CLS_FieldValues(_Name.IdCatalog, CStr(.IdCatalog), FieldType.Numero))
-                    fieldValues.Add(New CLS_FieldValues(_Name.IdTreeConfig, CStr(.IdTreeConfig), FieldType.Numero))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.Code, .Code, FieldType.Texto))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.Description, .Description, FieldType.Texto))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.Name, .Name, FieldType.Texto))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.IdCatalog, CStr(.IdCatalog), FieldType.Numero))
+                    fieldValues.Add(New CLS_FieldValues(DataBaseFieldName.IdTreeConfig, CStr(.IdTreeConfig), FieldType.Numero))
                     ' The entity Id is widened to Long for the update call.
                     Dim newid As Integer = UpdateinBook("iCatalogoConfig", fieldValues, Nothing, CLng(.Id), ConnectionString)
                     Return newid

@@ -11,6 +11,16 @@ Public Class CLS_PolicyFieldConfigDAL
     ''' </summary>
     Public Const BookName As String = "dbCONF_CAPTURAScampos"
 
+    ' The book, the statements and the messages this class uses; worked out from their uses
+    ' ({0} header table, {1} column, {2} configuration id; {0} of a message is the error).
+    Private Const s000 As String = "No hay registro del que obtener la configuración del campo."
+    Private Const s001 As String = BookName
+    Private Const s002 As String = "SELECT * FROM {0} WHERE {1} = {2}"
+    Private Const s003 As String = "DELETE FROM {0} WHERE {1} = {2}"
+    Private Const s004 As String = "Error al borrar los campos de la configuración: {0}"
+    Private Const s006 As String = "Error al obtener los campos de la configuración: {0}"
+    Private Const s007 As String = "Error al leer el campo de la configuración: {0}"
+
     ''' <summary>
     ''' Obtiene o establece la conexión a la base de datos.
     ''' </summary>

@@ -649,27 +649,27 @@ Public Class CLS_eSchedulesConfig_DAL
             Dim startDate As Date = minDate
             With StartDateInfo
                 Select Case .Type
-                    Case eDateType.Database
+                    Case eDateType.BOOKFIELD
                         Try
                             startDate = GetDate(.BookName, .FieldName, .DocumentNumber)
                         Catch ex As Exception
                             Throw New Exception(String.Format(p.a(6906406), .BookName, .FieldName, ex.Message))
                         End Try
-                    Case eDateType.Static
+                    Case eDateType.PARAMETER
                         startDate = .StartDate
                     Case eDateType.Interval
                         Select Case .IntervalType
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.Today
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.CURRENT_DATE
                                 startDate = BaseDate
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.Relative
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.SPECIFIC_DATE
                                 startDate = .StartDate
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNDays
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.DAYS
                                 startDate = BaseDate.AddDays(.IntervalValue)
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNWeeks
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.WEEKS
                                 startDate = BaseDate.AddDays(7 * .IntervalValue - CInt(BaseDate.DayOfWeek))
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNMonths
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.MONTHS
                                 startDate = (New DateTime(BaseDate.Year, BaseDate.Month, 1)).AddMonths(.IntervalValue)
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNYears
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.YEARS
                                 startDate = (New DateTime(BaseDate.Year, 1, 1)).AddYears(.IntervalValue)
                         End Select
                 End Select
@@ -693,29 +693,29 @@ Public Class CLS_eSchedulesConfig_DAL
             Dim endDate As Date = minDate
             With EndDateInfo
                 Select Case .Type
-                    Case eDateType.Database
+                    Case eDateType.BOOKFIELD
                         Try
                             endDate = GetDate(.BookName, .FieldName, .DocumentNumber)
                         Catch ex As Exception
                             Throw New Exception(String.Format(p.a(6906444), .BookName, .FieldName, ex.Message))
                         End Try
-                    Case eDateType.Static
+                    Case eDateType.PARAMETER
                         endDate = .AptEndDate
                     Case eDateType.Interval
                         Select Case .IntervalType
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.Today
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.CURRENT_DATE
                                 endDate = BaseDate
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.Relative
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.SPECIFIC_DATE
                                 endDate = .AptEndDate
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNDays
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.DAYS
                                 endDate = BaseDate.AddDays(.IntervalValue)
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNWeeks
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.WEEKS
                                 endDate = BaseDate.AddDays(7 * .IntervalValue - CInt(BaseDate.DayOfWeek) + 6)
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNMonths
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.MONTHS
                                 Dim baseDateMonth As New Date(BaseDate.Year, BaseDate.Month, 1)
                                 baseDateMonth = baseDateMonth.AddMonths(1 + .IntervalValue)
                                 endDate = baseDateMonth.AddDays(-1)
-                            Case CLS_eSchedulesConfig_Info.eIntervalType.NextNYears
+                            Case CLS_eSchedulesConfig_Info.eIntervalType.YEARS
                                 Dim baseDateYear As New Date(BaseDate.Year, 1, 1)
                                 baseDateYear = baseDateYear.AddYears(1 + .IntervalValue)
                                 endDate = baseDateYear.AddDays(-1)
