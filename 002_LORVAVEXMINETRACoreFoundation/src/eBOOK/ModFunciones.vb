@@ -8,6 +8,151 @@ Namespace eBook
 Public Module ModFunciones
     Public Property DesignMode() As Boolean
     Public Property REQUIRED_ADMINISTRATOR_PERMISSIONS As Boolean = False
+
+#Region "SQL fragments of the client (CRM) book"
+    ' Pieces that CLS_ClientDAL joins into its statements with String.Format. The client book
+    ' (eClient, table alias C where a fragment names it) keys its rows on M43_ID and points at the
+    ' other CRM books by their *_ID columns; those books are looked up by the book names below,
+    ' and their rows are keyed on Num_Doc like every book header table (State and Country on Id).
+    ' The caller escapes the text values it places into them (sqlEscape).
+
+    ' Book names (and, for the fixed fragments, header table names) of the related books.
+    Public Const comBOOKCONTACTOS As String = "eContact"
+    Public Const comBOOKCOREBUSINESS As String = "eCoreBusiness"
+    Public Const comBOOKEJECUTIVOS As String = "eExecutive"
+    Public Const comBOOKSEGMENTOMERCADO As String = "eMarketSegment"
+    Public Const comBOOKTIPOSTAT As String = "eClientStatus"
+    Public Const comBOOKPAISES As String = "eCountry"
+    Public Const comBOOKESTADOS As String = "eEstate"
+    Public Const comBOOKCENDIST As String = "eCampainDetail"
+    Public Const conAtributsAgentBook As String = "eAgentAttributes"
+
+    ' Column names and prefixes in those books.
+    Public Const comBOOKCONTACTOSField As String = "CNT_"
+    Public Const comBOOKCONTACTOS_ForeignKey As String = "CNT_M43_ID"
+    Public Const comBOOKCENDISTField As String = "CDI_"
+    Public Const comBOOKClientesID As String = "M43_ID"
+    Public Const comBoocKCampañasID As String = "CAM_ID"
+    Public Const comBOOKClientesTreeIdField As String = "TAS_ID"
+    Public Const comBOOKConPadrefield As String = "M43_ID"
+    Public Const comTreeRptEjecutivoKey As String = "Num_Doc"
+    Public Const comTreeProdEjecutivoField As String = "PST_ID"
+    Public Const conf_ImpCalle As String = "C.M43_calle"
+    Public Const conf_ImpNomTasa As String = "(SELECT P.M43_nombre_comercial FROM eClient P WHERE P.M43_ID = C.TAS_ID)"
+
+    ' Conditions.
+    Public Const comAND As String = " AND "
+    Public Const comFieldEqualString As String = "{0} = '{1}'"
+    Public Const comFieldEqualNumber As String = "{0} = {1}"
+    Public Const comFieldEqualInteger As String = "{0} = {1}"
+    Public Const comFieldLikeString As String = "{0} LIKE '%{1}%'"
+    Public Const comIdEqualNumber As String = "M43_ID = {0}"
+    Public Const comBookAvailableTrue As String = "M43_ENABLED = 1"
+    Public Const comBookAvailableTrueParams As String = "C.{0} > 0 AND C.{1} IS NOT NULL AND C.M43_ENABLED = 1"
+    Public Const comExist As String = "EXISTS (SELECT C.{0}"
+    Public Const comFromExistWhere As String = " FROM {1} CT WHERE CT.{0} = C.M43_ID"
+    Public Const comAndNameTabFieldLikeTabField As String = " AND CT.{0} LIKE '%{1}%')"
+    Public Const comExistFrom As String = "EXISTS (SELECT 1 FROM {2} CD WHERE CD.{1} = C.{0}"
+    Public Const comFromExistWhereAND As String = " AND CD.{0} = {1})"
+
+    ' Whole statements and their parts.
+    Public Const comSelectFrom As String = "SELECT * FROM {0} WHERE {1}"
+    Public Const comSelectFromWhere As String = "SELECT * FROM {0} WHERE {1} ORDER BY {2}"
+    Public Const comSelect As String = "SELECT {0}, {1}"
+    Public Const comFromTwoParams As String = ", {0} FROM {1}"
+    Public Const comWhereTrue As String = " WHERE {0} > 0 AND {1} = 1"
+    Public Const comSelectAllFromBOOKCLIENTES As String = "SELECT * FROM eClient"
+    Public Const comWhereClave As String = " WHERE M43_clave = '"
+    Public Const comClaveBookAvailableTrue As String = "' AND M43_ENABLED = 1"
+    Public Const comSelectExistFromBOOKCLients As String = "SELECT CASE WHEN EXISTS (SELECT 1 FROM eClient WHERE M43_ENABLED = 1) THEN 1 ELSE 0 END"
+    Public Const comUpdateSET1Param As String = "UPDATE {0} SET {1} = NULLIF('{2}', '')"
+    Public Const comUpdateSET1Param2 As String = " WHERE M43_ID = {0};"
+
+    ' Simple search (GetSimpleSearchTable).
+    Public Const comSelect2Params As String = "SELECT C.{0}, C.{1}"
+    Public Const comSelectNombreComercial As String = ", C.{0}"
+    Public Const comSelectRFCCalle As String = ", C.{0}, {1} AS Calle"
+    Public Const comFieldEstadoName As String = ", ST.{0} AS Estado"
+    Public Const comFieldPaisName As String = ", PA.{0} AS Pais"
+    Public Const comFieldContactName As String = ", (SELECT TOP 1 CT.{0} FROM eContact CT WHERE CT.CNT_M43_ID = C.M43_ID) AS Contacto"
+    Public Const comFieldContactPhone As String = ", (SELECT TOP 1 CT.CNT_TELEFONO FROM eContact CT WHERE CT.CNT_M43_ID = C.M43_ID AND CT.{0} IS NOT NULL) AS TelefonoContacto"
+    Public Const comFromTable As String = " FROM {0} C"
+    Public Const comJoinCoreBusiness As String = " LEFT JOIN {0} CB ON CB.Num_Doc = C.{1}"
+    Public Const comJoinEjecutivos As String = " LEFT JOIN {0} EJ ON EJ.Num_Doc = C.{1}"
+    Public Const comWHERE2TabFieldOuter As String = " LEFT OUTER JOIN {0} SM ON SM.Num_Doc = C.{1}"
+    Public Const comJoinTipoStat As String = " LEFT OUTER JOIN {0} TS ON TS.Num_Doc = C.{1}"
+    Public Const comJoinPaises As String = " LEFT JOIN {0} PA ON PA.ID = C.{1}"
+    Public Const comJoinEstados As String = " LEFT JOIN {0} ST ON ST.Id = C.{1}"
+    Public Const comWhere1Param As String = " WHERE {0}"
+
+    ' Client tree report (GetSimpleTreeReport).
+    Public Const comTreeRptSelect As String = "SELECT C.{0},"
+    Public Const comTreeRptTasa As String = "C.{0},"
+    Public Const comTreeRptCode As String = "C.{0},"
+    Public Const comTreeRptName As String = "C.{0},"
+    Public Const comTreeRptNomTasa As String = "{0} AS NombreTasa,"
+    Public Const comTreeRptRFC As String = "C.{0},"
+    Public Const comTreeRptCalle As String = "{0} AS Calle,"
+    Public Const comTreeRptEstado As String = "ST.{0} AS Estado"
+    Public Const comTreeRptEjecutivosJoin As String = "LEFT JOIN {0} EJ ON EJ.{2} = C.{1}"
+    Public Const comTreeRptCoreBusinessJoin As String = "LEFT JOIN {0} CB ON CB.Num_Doc = C.{1}"
+    Public Const comTreeRptEstadosJoin As String = "LEFT JOIN {0} ST ON ST.Id = C.{1}"
+    Public Const comTreeRptWhereOrder As String = "WHERE C.{0} > 0 AND C.{1} = 1 ORDER BY C.{2}"
+
+    ' Production of the client tree (GetClientTreeProduction): invoices (alias F) per client, and
+    ' per parent company, added up by client.
+    Public Const comOperDatosLibre As String = " AND F.HOTEL_ID = {0}"
+    Public Const comOperFecha As String = " AND F.Fecha BETWEEN '{0}' AND '{1}'"
+    Public Const comTreeProdSelect As String = "SELECT P.TAS_ID, P.M43_clave, P.M43_nombre_comercial, SUM(P.Importe) AS Importe FROM ("
+    Public Const comTreeProdSelect2 As String = "SELECT"
+    Public Const comTreeProdSeparator As String = " "
+    Public Const comTreeProdClientFields As String = "C.{1}, C.{2},"
+    Public Const comTreeProdNameField As String = "C.{0}, ISNULL(FA.Importe, 0) AS Importe"
+    Public Const comTreeProdClientTable As String = "FROM {0} C"
+    Public Const comTreeProdFacturas As String = "LEFT JOIN (SELECT F.{1}, SUM(F.Total) AS Importe FROM {0} F WHERE 1 = 1{2} GROUP BY F.{1}) FA ON FA.{1} = C.{1}"
+    Public Const comTreeProdEjecutivos As String = "LEFT JOIN {0} EJ ON EJ.Num_Doc = C.{1}"
+    Public Const comTreeProdUnion As String = "UNION ALL"
+    Public Const comTreeProdUnionFields As String = "SELECT C.{0}, C.{1}, C.{2},"
+    Public Const comTreeProdUnionSelect As String = "SUM(F.Total) AS Importe"
+    Public Const comTreeProdUnionFrom As String = "FROM"
+    Public Const comTreeProdFacturasFrom As String = "{0} F"
+    Public Const comTreeProdClientJoin As String = "INNER JOIN {0} C ON C.{1} = F.{1}"
+    Public Const comTreeProdFilter As String = "WHERE C.TAS_ID > 0{0}"
+    Public Const comTreeProdGroupBy As String = "GROUP BY C.TAS_ID, C.M43_clave, C.M43_nombre_comercial"
+    Public Const comTreeProdOrderBy As String = ") P GROUP BY P.TAS_ID, P.M43_clave, P.M43_nombre_comercial ORDER BY P.M43_nombre_comercial"
+
+    ' Statistics of one closing date (GetStatisticReport): the invoice table (alias F) of that day.
+    Public Const comUtilizaStatAdultos As String = "SELECT TOP 1 Num_Doc FROM {0} WHERE Clave = '{1}' AND HOTEL_ID = {2}"
+    Public Const comTotalStatSelect As String = "CASE WHEN Estadistica = {0} THEN Cantidad ELSE 0 END"
+    Public Const comTotalTableStat As String = "SELECT ISNULL(SUM({1}), 0) FROM {0}"
+    Public Const comTotalStatAcom As String = "SELECT ({0}) AS Total"
+    Public Const comUnion As String = " UNION ALL {0}"
+    Public Const comUnionTable As String = " UNION ALL SELECT ISNULL(SUM({1}), 0) FROM {0}"
+    Public Const comStatTransacAtributos As String = "SELECT (SELECT COUNT(*) FROM {0}) AS Transacciones, (SELECT COUNT(*) FROM {1}) AS Atributos,"
+    Public Const comStatEjecutivos As String = "(SELECT COUNT(*) FROM {0}) AS Ejecutivos,"
+    Public Const comLocalFecha As String = "SUM(CASE WHEN F.TipoCargo = 'L' AND F.Fecha = '{1}' THEN F.Total ELSE 0 END) AS Local,"
+    Public Const comAplicacionDirectaFecha As String = "SUM(CASE WHEN F.TipoCargo = 'D' AND F.Fecha = '{1}' THEN F.Total ELSE 0 END) AS AplicacionDirecta,"
+    Public Const comAplicacionFecha As String = "SUM(CASE WHEN F.TipoCargo = 'A' AND F.Fecha = '{1}' THEN F.Total ELSE 0 END) AS Aplicacion,"
+    Public Const comRoomFecha As String = "SUM(CASE WHEN F.TipoCargo = 'H' AND F.Fecha = '{1}' THEN F.Total ELSE 0 END) AS Habitacion,"
+    Public Const comOtherFecha As String = "SUM(CASE WHEN F.TipoCargo = 'O' AND F.Fecha = '{1}' THEN F.Total ELSE 0 END) AS Otros,"
+    Public Const comPreFactura As String = "SUM(CASE WHEN F.TipoDocto = 'P' THEN F.Total ELSE 0 END) AS PreFacturas,"
+    Public Const comFacturas As String = "SUM(CASE WHEN F.TipoDocto = 'F' THEN F.Total ELSE 0 END) AS Facturas,"
+    Public Const comRecibos As String = "SUM(CASE WHEN F.TipoDocto = 'R' THEN F.Total ELSE 0 END) AS Recibos,"
+    Public Const comPuntosVenta As String = "SUM(CASE WHEN F.TipoDocto = 'V' THEN F.Total ELSE 0 END) AS PuntosVenta,"
+    Public Const comPagosPMS As String = "SUM(CASE WHEN F.TipoDocto = 'G' THEN F.Total ELSE 0 END) AS PagosPMS,"
+    Public Const comAcompinantesPMS As String = "SUM(ISNULL(F.Acompanantes, 0)) AS Acompanantes,"
+    Public Const comTotalRooms As String = "(SELECT COUNT(*) FROM {0}) AS Registros,"
+    Public Const comTotalRoomsAcom As String = "({1} WHERE HOTEL_ID = {2}) AS TotalPersonas,"
+    Public Const comPuntosVtaHotSeg As String = "SUM(CASE WHEN F.TipoDocto = 'V' AND F.AGE_ID IN (SELECT AGE_ID FROM {1}) THEN F.Total ELSE 0 END) AS PuntosVentaAgencias,"
+    Public Const comCompAcomsQuery As String = "(SELECT COUNT(*) FROM {0} WHERE M43_ENABLED = 1) AS Clientes,"
+    Public Const comHabOcupadasFecha As String = "(SELECT COUNT(*) FROM {0}) AS HabitacionesOcupadas,"
+    Public Const comPagPMSFecha As String = "(SELECT COUNT(*) FROM {0}) AS EjecutivosConPagos,"
+    Public Const comPersonsReportQuery As String = "(SELECT COUNT(*) FROM {0}) AS Personas,"
+    Public Const comStatLine As String = "COUNT(*) AS Movimientos"
+    Public Const comSearchAtributosAgeFecha As String = "FROM {0} F WHERE F.Fecha = '{1}'"
+    Public Const comHotelFilter As String = "AND F.HOTEL_ID = {1}"
+    Public Const comSearchAtributosAge3Params As String = "AND (F.AGE_ID IS NULL OR F.AGE_ID IN (SELECT AGE_ID FROM {2})) AND (F.PST_ID IS NULL OR F.PST_ID IN (SELECT Num_Doc FROM {1}))"
+#End Region
     ''' <summary>
     ''' Digits pass and any other key becomes 0. Backspace (8) and Enter (13) always pass. A period
     ''' (46) passes only while texto has no period yet, so at most one decimal point gets through.

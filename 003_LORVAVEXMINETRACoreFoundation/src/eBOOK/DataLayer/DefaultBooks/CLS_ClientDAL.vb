@@ -1258,7 +1258,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 End If
 
                 ' Dates are formatted with ModEnums.cFormatoFecha before being placed in the text.
-                filtro.Append(String.Format(ModFunciones.comOperFecha, Format(InitialDate, ModEnums.cFormatoFecha), Format(InitialDate, ModEnums.cFormatoFecha)))
+                filtro.Append(String.Format(ModFunciones.comOperFecha, Format(InitialDate, ModEnums.cFormatoFecha), Format(FinalDate, ModEnums.cFormatoFecha)))
 
                 Dim MAESTRA As New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
                 tableNameClients = MAESTRA.GetHeaderTableName(BookName)
