@@ -223,6 +223,19 @@ Public Class xEBA230020
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Moves the search to the next grid column (after the last, back to the first) and shows
+    ''' that column's title beside the box; nothing else sets the search column.
+    ''' </summary>
+    Private Sub txtTituloBuscar_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.grdView.Columns.Count = 0 Then Return
+        Me._iCol = CShort((Me._iCol + 1) Mod Me.grdView.Columns.Count)
+        Dim sTitulo As String = If(Me._iCol < Me.ListaTitulos.Length, Me.ListaTitulos(Me._iCol), Nothing)
+        If String.IsNullOrEmpty(sTitulo) Then sTitulo = Me.grdView.Columns(Me._iCol).Caption
+        Me.asignarTitulo(sTitulo)
+        Me.btnBuscar_Click(sender, e)
+    End Sub
+
     Private Sub txtTituloBuscar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTituloBuscar.KeyDown
         Try
 

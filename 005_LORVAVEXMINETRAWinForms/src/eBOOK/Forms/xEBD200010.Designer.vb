@@ -7,6 +7,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraBars
 
 Namespace eBook.Forms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBD200010
     Inherits eBookGeneralRibbonForm
 

@@ -47,6 +47,7 @@ Namespace eBook.Forms
             Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBR110014))
             Me.ReportDoc = New CrystalDecisions.CrystalReports.Engine.ReportDocument()
             Me.RibbonPage1 = New DevExpress.XtraBars.Ribbon.RibbonPage()
+            Me.HelpRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
             Me.RibbonPageGroup1 = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
             Me.OpenInExcelButton = New DevExpress.XtraBars.BarButtonItem()
             Me.PrintRptButton = New DevExpress.XtraBars.BarButtonItem()
@@ -72,7 +73,7 @@ Namespace eBook.Forms
             Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ExportExcelButton, Me.OpenInExcelButton, Me.PrintRptButton, Me.ExportPdfButton, Me.PrintAllButton, Me.ReportButton})
             Me.RibbonControl.LargeImages = Me.GeneralLargeImageCollection
             Me.RibbonControl.MaxItemId = 12
-            Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.RibbonPage1})
+            Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.RibbonPage1, Me.HelpRibbonPage})
             Me.RibbonControl.Size = New System.Drawing.Size(782, 130)
             Me.RibbonControl.Toolbar.ShowCustomizeItem = False
             '
@@ -95,6 +96,7 @@ Namespace eBook.Forms
             Me.RibbonPage1.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.RibbonPageGroup1})
             Me.RibbonPage1.Name = "RibbonPage1"
             Me.RibbonPage1.Text = "Reportes"
+            Me.HelpRibbonPage.Name = "HelpRibbonPage"
             '
             'RibbonPageGroup1
             '
@@ -258,6 +260,7 @@ Namespace eBook.Forms
         End Sub
 
         Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+        Friend WithEvents HelpRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
         Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
         Friend WithEvents GeneralLargeImageCollection As DevExpress.Utils.ImageCollection
         Friend WithEvents OpenInExcelButton As DevExpress.XtraBars.BarButtonItem
