@@ -1104,4 +1104,148 @@ Friend Module Resources
             Return CType(obj,System.Drawing.Bitmap)
         End Get
     End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Export_report_SinglePDF() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Export_report_SinglePDF", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property YouMustSelectADirectory() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("YouMustSelectADirectory", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Checklist_List_Document() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Checklist_List_Document", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property DateWithHour() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("DateWithHour", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Successfully_Exported_Document() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Successfully_Exported_Document", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Error_Export_Document() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Error_Export_Document", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Technological_Availability_Matrix() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Technological_Availability_Matrix", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Loading_Report() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Loading_Report", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Loading_Data() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Loading_Data", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property SetConnection() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("SetConnection", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Show_Report() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Show_Report", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property FailedLoadingDataTemplate() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("FailedLoadingDataTemplate", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property FailLoadingTemplate() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("FailLoadingTemplate", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Fail_LoadRPT_Exporting_Data() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Fail_LoadRPT_Exporting_Data", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property ExportPDF_Error() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("ExportPDF_Error", resourceCulture)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  The text of the Crystal export screen (xEBR170010), kept in My/Resources/Resources.resx.
+    '''</summary>
+    Friend ReadOnly Property Fail_SetConnection_RPew() As String
+        Get
+            Return Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.ResManager.GetString("Fail_SetConnection_RPew", resourceCulture)
+        End Get
+    End Property
 End Module
