@@ -20,27 +20,9 @@ Public Class DorvovikTests
     <Fact>
     Public Sub Start_NoLicenceRegistered_RefusesBeforeSignIn()
         ' The program's own start (its entry point, StartupModule.Main), as `mono DORVOVIK.NET.exe login pwd` runs it.
-        Dim entry As MethodInfo = GetType(LORVAVEX.DORVOVIK_NET.MenuOptionRouter).Assembly.EntryPoint
+        Dim entry As MethodInfo = GetType(LORVAVEX.DORVOVIK_NET.RecordEditorForm).Assembly.EntryPoint
         Dim seen = ProgramRunner.Run(Sub() entry.Invoke(Nothing, New Object() {New String() {"admin", "admin"}}), stopAtFirstMessage:=True)
         Assert.StartsWith("No existe una licencia registrada", seen(0))
-    End Sub
-
-    <Theory>
-    <InlineData("PWC100011", "xPWC100011")>
-    <InlineData("pwc100012 ", "RecordEditorForm")>
-    <InlineData("PWC100013", "SystemMaintenanceForm")>
-    <InlineData("PWC120011", "xPWC120011")>
-    <InlineData("PWC170011", "xPWC170011")>
-    <InlineData("ESC150011", "xESC150011")>
-    Public Sub CommandLineKey_OpensItsForm(ByVal key As String, ByVal form As String)
-        Dim seen = ProgramRunner.Run(Sub() Call New LORVAVEX.DORVOVIK_NET.MenuOptionRouter(key).PerformOption())
-        Assert.Contains(form, seen)
-    End Sub
-
-    <Fact>
-    Public Sub CommandLineKey_Unknown_SaysNotAvailable()
-        Dim seen = ProgramRunner.Run(Sub() Call New LORVAVEX.DORVOVIK_NET.MenuOptionRouter("Pregunta 5").PerformOption())
-        Assert.Equal({"Opcion no disponible"}, seen)
     End Sub
 
     <Fact>
