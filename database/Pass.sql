@@ -95,3 +95,27 @@ GO
 IF OBJECT_ID('SEG_PERMISOS_GRUPO') IS NULL
 CREATE TABLE [dbo].[SEG_PERMISOS_GRUPO] ([ID_GROU] BIGINT NOT NULL, [ID_SIST] BIGINT NOT NULL, [ID_PERM] BIGINT NOT NULL)
 GO
+-- Program 001 DORVOVIK.NET. PARAM_UPLPV: the client/supplier codes that RecordEditorForm (key PWC100012) edits through
+-- a SqlCommandBuilder, which needs the key. Clts: the stations per system that SystemMaintenanceForm (key PWC100013)
+-- edits the same way. PassBook_User: the users that CAPITULO1 (CLS_USUARIO.UpdateBookPassBook) copies into the
+-- PassBook book, with the columns ModFunciones.updateTabPassBook reads (UserName: CLS_USUARIO.Update's filter). Empty.
+IF OBJECT_ID('PARAM_UPLPV') IS NULL
+CREATE TABLE [dbo].[PARAM_UPLPV] ([COD_CLIPRV] NVARCHAR(20) NOT NULL PRIMARY KEY, [NOM_CLIPRV] NVARCHAR(100) NULL, [OBSERVACIONES] NVARCHAR(200) NULL)
+GO
+IF OBJECT_ID('Clts') IS NULL
+CREATE TABLE [dbo].[Clts] ([ID_Sistema] INT NOT NULL, [C_ciclico] INT NOT NULL, [Estacion] NVARCHAR(50) NULL, PRIMARY KEY ([ID_Sistema], [C_ciclico]))
+GO
+IF OBJECT_ID('PassBook_User') IS NULL
+CREATE TABLE [dbo].[PassBook_User] (
+    [UserName] NVARCHAR(10) NULL,
+    [IDpersona] NVARCHAR(50) NOT NULL,
+    [APELLIDOPADRE] NVARCHAR(100) NULL,
+    [APELLIDOMADRE] NVARCHAR(100) NULL,
+    [APELLIDOHOMBRECASADA] NVARCHAR(100) NULL,
+    [NOMBRES] NVARCHAR(100) NULL,
+    [APELLIDOMUJERCASADA] NVARCHAR(100) NULL,
+    [FECHANAC] NVARCHAR(30) NULL,
+    [LUGARNAC] NVARCHAR(100) NULL,
+    [IDPERSONAS] NVARCHAR(50) NULL,
+    [LinkOfficersToBook] NVARCHAR(50) NULL)
+GO

@@ -36,4 +36,24 @@ Public Class DorvovikRouterTests
         Assert.Equal({"Opcion no disponible"}, seen)
     End Sub
 
+    <Fact>
+    Public Sub Capitulo1_CopiesTheUsersIntoThePassBook()
+        ' Signed in as the command line does it (args 0 and 1), the copier's initials go with each row.
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Iniciales = "ADM"}
+        Dim person = "P" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using cn As New SqlClient.SqlConnection(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS),
+              given As New SqlClient.SqlCommand("INSERT INTO PassBook_User (UserName, IDpersona, NOMBRES, APELLIDOPADRE) VALUES ('ADM', @p, 'Ana', 'Rios')", cn)
+            given.Parameters.AddWithValue("@p", person)
+            cn.Open()
+            given.ExecuteNonQuery()
+        End Using
+        Dim seen = ProgramRunner.Run(Sub() Call New LORVAVEX.DORVOVIK_NET.MenuOptionRouter("CAPITULO1").PerformOption())
+        Assert.Equal("Capitulo 3 Culminado satisfactoriamente", seen.Last())
+        Dim copied = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT t.Usuario, t.NOMBRES, t.APELLIDOPADRE, t.IDBook, b.ID FROM PassBook_Tab t, eBOOK_CONF_BLOQ b WHERE b.NAME = 'PassBook' AND t.IDpersona = @p",
+            New Hashtable From {{"@p", person}}, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK, 30)
+        Assert.Equal(1, copied.Rows.Count)
+        Assert.Equal({"ADM", "Ana", "Rios"}, {copied.Rows(0)("Usuario"), copied.Rows(0)("NOMBRES"), copied.Rows(0)("APELLIDOPADRE")})
+        Assert.Equal(copied.Rows(0)("ID"), copied.Rows(0)("IDBook"))
+    End Sub
+
 End Class
