@@ -28,7 +28,6 @@ Public Class DorvovikTests
     <Fact>
     Public Sub RecordEditor_Grabar_SavesTheCode()
         Dim code = "C" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('PARAM_UPLPV') IS NULL CREATE TABLE [dbo].[PARAM_UPLPV] ([COD_CLIPRV] NVARCHAR(20) NOT NULL PRIMARY KEY, [NOM_CLIPRV] NVARCHAR(100) NULL, [OBSERVACIONES] NVARCHAR(200) NULL)", _passCs)
         Dim seen = ProgramRunner.Run(
             Sub()
                 Using f As New LORVAVEX.DORVOVIK_NET.RecordEditorForm
@@ -39,7 +38,7 @@ Public Class DorvovikTests
                 End Using
             End Sub)
         Assert.Equal({"Datos almacenados en el Servidor."}, seen)
-        Assert.Equal("Cliente", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT NOM_CLIPRV FROM PARAM_UPLPV WHERE COD_CLIPRV = '" & code & "'", _passCs)))
+        Assert.Equal("Cliente", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT NOM_CLIPRV FROM PARAM_UPLPV WHERE COD_CLIPRV = @c", New Hashtable From {{"@c", code}}, _passCs, 30).Rows(0)(0)))
     End Sub
 
 End Class
