@@ -71,11 +71,11 @@ Public NotInheritable Class BookTemplateForm
 
     Private Sub LoadSessionVars()
         Dim strValue As String
-        Dim objSession As CLS_SESS_VARS
+        Dim objSession As LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_SESS_VARS
         Dim strBookId As String
         Dim blnFound As Boolean
         Try
-            objSession = New CLS_SESS_VARS(_sessionKey)
+            objSession = New LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_SESS_VARS(_sessionKey)
             If CDbl(objSession.getSessionId()) <> 0 Then
                 strBookId = objSession.getVar("", blnFound)
                 If strBookId.Length > 0 Then

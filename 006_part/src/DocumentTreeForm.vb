@@ -727,6 +727,23 @@ Partial Public NotInheritable Class DocumentTreeForm
     End Sub
 
     ''' <summary>
+    ''' Adds the checked descendants of NODE to the lists, depth first, as CollectCheckedNodes does
+    ''' for the top level.
+    ''' </summary>
+    Private Sub CollectCheckedChildren(ByVal node As TreeNode)
+        For Each child As TreeNode In node.Nodes
+            If child.Checked Then
+                CheckedCount += 1
+                ReDim Preserve CheckedValues(CheckedCount - 1)
+                CheckedValues(CheckedCount - 1) = CStr(child.Tag)
+                ReDim Preserve CheckedTexts(CheckedCount - 1)
+                CheckedTexts(CheckedCount - 1) = child.Text
+            End If
+            Call Me.CollectCheckedChildren(child)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Checking descends only into expanded nodes, so collapsed children keep their state.
     ''' Unchecking clears every level.
     ''' </summary>

@@ -12,7 +12,7 @@ Partial Public NotInheritable Class ExcelImportForm2
     Private TextID() As Integer
     Private dgtsTextStyle() As DataGridTextBoxColumn
     Private firtTime As Boolean = True
-    Private MyConf As New CLS_EXCEL_IMPORT_CNF
+    Private MyConf As New LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_EXCEL_IMPORT_CNF
     Private confLoaded As CLS_EXCEL_IMPORT_LIST
     Private myLibroNuevo As Boolean = True
     Private VardeVal() As String
@@ -1079,7 +1079,7 @@ Partial Public NotInheritable Class ExcelImportForm2
                 popularLista(objDs, FilePathTextBox.Text.Trim)
                 SheetListBox.Focus()
             Else
-                MyConf = New CLS_EXCEL_IMPORT_CNF(CInt(TemplateNameTextBox.Tag), bookC, TemplateNameTextBox.Text.Trim)
+                MyConf = New LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_EXCEL_IMPORT_CNF(CInt(TemplateNameTextBox.Tag), bookC, TemplateNameTextBox.Text.Trim)
                 myLibroNuevo = True
             End If
 

@@ -731,7 +731,7 @@ Public NotInheritable Class MenuCommandRouter
     End Sub
 
     Private Sub MUESTRA_OPCION_RevisarBiblioteca()
-        Dim oFrm As New xCheckBiblio()
+        Dim oFrm As New xAsisCheckBiblio()
         Me.MostrarForma(oFrm)
         oFrm = Nothing
     End Sub

@@ -123,9 +123,9 @@ Friend Module Mod_Constantes
 
 End Module
 
-Namespace Global.LORVAVEX.MINETRA
+Namespace Global.LORVAVEX.MINETRA.data
     ' LORVAVEX.MINETRA.data.DB_NULL: the text of an empty book column (BookEventHandlers.8).
-    Friend Module data
+    Friend Module DataConstants
         Public Const DB_NULL As String = ""
     End Module
 End Namespace

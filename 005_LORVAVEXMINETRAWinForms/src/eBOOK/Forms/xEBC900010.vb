@@ -1,0 +1,20 @@
+Namespace eBook.Forms
+''' <summary>
+''' Frequent accounting policies (router key EBC900010).
+''' Written from its caller, the back office's menu router (006 MenuCommandRouter), which creates
+''' it with no arguments and shows it; no file of the suite holds its data or its layout, so it
+''' opens empty under its caption.
+''' </summary>
+Public Class xEBC900010
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Public Sub New()
+        MyBase.New()
+        Me.Name = "xEBC900010"
+        Me.Text = "Pólizas Frecuentes"
+        Me.StartPosition = FormStartPosition.CenterScreen
+        Me.ClientSize = New Size(640, 420)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,17 @@
+''' <summary>
+''' The block wizard (router key OPCION_41), written from its caller, MenuCommandRouter, which
+''' creates it with no arguments and shows it as a dialog. No file of the suite holds its layout,
+''' so it opens empty under its caption.
+''' </summary>
+Public NotInheritable Class BlockWizardForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Public Sub New()
+        MyBase.New()
+        Me.Name = "BlockWizardForm"
+        Me.Text = "Asistente de Bloques"
+        Me.StartPosition = FormStartPosition.CenterScreen
+        Me.ClientSize = New Size(640, 420)
+    End Sub
+
+End Class
