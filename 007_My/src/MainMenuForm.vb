@@ -24,7 +24,7 @@ Partial Public NotInheritable Class MainMenuForm
     Private dtOptionItemImages As DataTable
     Private ActiveMenuLink As NavBarItemLink
     Private MenuControler As CLS_EXEC_MENU_OPTIONS
-    Private MenuPermisionBAL As CLS_MenuPermitions
+    Private MenuPermisionBAL As LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MenuPermitions
     Private MenuBAL As CLS_MENU
     Private ConfigurationClass As LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo
     Private ClientConfigurationBAL As CLS_ClientConfiguration
@@ -699,7 +699,7 @@ Partial Public NotInheritable Class MainMenuForm
             End If
 
 
-            Me.MenuPermisionBAL = New CLS_MenuPermitions
+            Me.MenuPermisionBAL = New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MenuPermitions
             ' The permission table is loaded before the menu build, because HasPermision filters
             ' every item against it.
             Me.dtOptionItemImages = MenuPermisionBAL.GetAllUserPermitionsV2(LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, LORVAVEX.EVRERA.GLOBAL.gUsuario.PositionCode, LORVAVEX.EVRERA.GLOBAL.gUsuario.GroupCode)

@@ -28,6 +28,11 @@ Namespace eBook.BusinessLayer.InternalBooks
             Return _dal.GetSimpleHelpTable()
         End Function
 
+        ''' <summary>The active alerts (Activo = 1); Nothing when there are none.</summary>
+        Public Function VerifyNewAlerts() As List(Of CLS_AlertasConfigInfo)
+            Return _dal.VerifyNewAlerts()
+        End Function
+
         Public Function Delete(ByVal Id As Integer) As Integer
             Return _dal.Delete(Id)
         End Function

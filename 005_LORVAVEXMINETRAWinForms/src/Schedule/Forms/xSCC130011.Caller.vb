@@ -1,0 +1,16 @@
+' What eBOOK/CLS_Schedule hands the calendar window when it opens it (ExecuteSchedule): the
+' calendars' configurations and the signed-in user; the rest of the window (xSCC130011.2.vb)
+' reads both.
+Namespace Schedule.Forms
+
+    Partial Public Class xSCC130011
+
+        ''' <summary>The calendars to show, one configuration each.</summary>
+        Public Property ScheduleConfigurationList As List(Of CLS_ScheduleConfigInfo)
+
+        ''' <summary>The user whose calendars open first.</summary>
+        Public Property UserId As Integer
+
+    End Class
+
+End Namespace
