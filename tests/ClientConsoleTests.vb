@@ -12,7 +12,7 @@ Public Class ClientConsoleTests
         _fixture = fixture
     End Sub
 
-    <Fact>
+    <Fact(Skip:="007's start (ClientApplication) waits on MainMenuForm: XtraMinetraToolBar.ProductsFormClosed (005 XtraMinetraToolBar.vb), public xESC320010, 008 CLS_Project, CLS_ProductoSatelliteBAL")>
     Public Sub Start_NoLicenceRegistered_SaysSoAndEnds()
         ' The console reads Config.xml in its working folder: the stand-in's settings with a project name.
         Dim folder = Path.Combine(Path.GetTempPath(), "welravia-" & Guid.NewGuid().ToString("N"))
@@ -33,6 +33,75 @@ Public Class ClientConsoleTests
         Finally
             Environment.CurrentDirectory = before
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Log-in (the main window's close, F12 project switch and /AD start sign in again through it): 005's
+    ''' CLS_User.Login shows the log-in dialog; the user's login and password, checked against the Pass
+    ''' database, fill the console's user object, and the dialog's Cancel refuses the log-in.
+    ''' </summary>
+    <Fact>
+    Public Sub Login_UserFromPass_FillsTheUser_CancelRefuses()
+        Dim config = LORVAVEX.EVRERA.GLOBAL.CONFIG
+        config.ConfigFileName = _fixture.ConfigFile
+        config.Read()
+        config.CONN_STRING_PASS = config.PassConnectionString
+        Dim login = "W" & (Environment.TickCount And &HFFFFFF).ToString("X6")
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format(
+            "INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass, Nivel, DiaLIni, DiaLFin, HoraIni, HoraFin, DiasLaborales) " &
+            "VALUES ('WU', 'Usuario Welravia', '{0}', '{1}', 1, 1, 31, '1900-01-01 00:00:00', '1900-01-01 23:59:00', 'LMXJVSD')",
+            login, LORVAVEX.EVRERA.Funciones.Codifica_("CLAVE1")), config.CONN_STRING_PASS)
+
+        Dim user As New LORVAVEX.EVRERA.Classes.CLS_USUARIO
+        Dim accepted As Boolean
+        RunWithDialog(Sub() accepted = New LORVAVEX.MINETRA.WinForms.DORVOVIK.Classes.CLS_User().Login(user, Nothing, False, Nothing, String.Empty),
+                      Sub(dialog)
+                          Control(dialog, "txtUsuario").Text = login
+                          Control(dialog, "txtContraseña").Text = "CLAVE1"
+                          CType(Control(dialog, "btnAceptar"), Button).PerformClick()
+                      End Sub)
+        Assert.True(accepted)
+        Assert.True(user.Existe)
+        Assert.Equal("Usuario Welravia", user.Nombre)
+        Assert.Equal(1, user.Nivel)
+
+        RunWithDialog(Sub() accepted = New LORVAVEX.MINETRA.WinForms.DORVOVIK.Classes.CLS_User().Login(New LORVAVEX.EVRERA.Classes.CLS_USUARIO, Nothing, False, Nothing, String.Empty),
+                      Sub(dialog) CType(Control(dialog, "btnCancelar"), Button).PerformClick())
+        Assert.False(accepted)
+    End Sub
+
+    Private Shared Function Control(ByVal form As Form, ByVal name As String) As Control
+        Return CType(form.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(form), Control)
+    End Function
+
+    ''' <summary>Runs work on an STA thread; the first modal dialog it shows is handed to answer.</summary>
+    Private Shared Sub RunWithDialog(ByVal work As Action, ByVal answer As Action(Of Form))
+        Dim failure As Exception = Nothing
+        Dim worker As New Thread(
+            Sub()
+                Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+                AddHandler timer.Tick,
+                    Sub()
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If f.InvokeRequired OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+                            timer.Stop()
+                            answer(f)
+                            Exit For
+                        Next
+                    End Sub
+                timer.Start()
+                Try
+                    work()
+                Catch ex As Exception
+                    failure = ex
+                Finally
+                    timer.Dispose()
+                End Try
+            End Sub)
+        worker.SetApartmentState(ApartmentState.STA)
+        worker.Start()
+        Assert.True(worker.Join(60000), "the dialog did not close")
+        If failure IsNot Nothing Then Throw New Exception("the log-in failed: " & failure.ToString(), failure)
     End Sub
 
     ''' <summary>

@@ -545,6 +545,15 @@ Namespace DevExpress.XtraBars.Alerter
         Public Property Style As Integer
         Public Property Down As Boolean
         Public Property Visible As Boolean = True
+        Public Sub SetDown(down As Boolean)
+            Me.Down = down
+        End Sub
+    End Class
+
+    ''' <summary>An alert window's buttons; PinButton keeps the window open while it is down.</summary>
+    Public Class AlertButtonCollection
+        Inherits List(Of AlertButton)
+        Public ReadOnly Property PinButton As New AlertButton With {.Name = "Pin"}
     End Class
 
     Public Class AlertClickEventArgs
@@ -565,7 +574,7 @@ Namespace DevExpress.XtraBars.Alerter
             Me.AlertForm = form
         End Sub
         Public ReadOnly Property AlertForm As AlertForm
-        Public Property Buttons As List(Of AlertButton)
+        Public Property Buttons As AlertButtonCollection
     End Class
 
     Public Delegate Sub AlertFormLoadEventHandler(sender As Object, e As AlertFormLoadEventArgs)
@@ -582,7 +591,7 @@ Namespace DevExpress.XtraBars.Alerter
         Public Sub New(container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
         End Sub
-        Public ReadOnly Property Buttons As New List(Of AlertButton)
+        Public ReadOnly Property Buttons As New AlertButtonCollection
         Public ReadOnly Property AppearanceCaption As New DevExpress.Utils.AppearanceObject
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public Property AutoFormDelay As Integer = 7000
