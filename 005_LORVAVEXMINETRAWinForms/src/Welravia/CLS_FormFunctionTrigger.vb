@@ -15,7 +15,7 @@ Namespace Welravia
 Public Class CLS_FormFunctionTrigger
 
     ''' <summary>
-    ''' Typed as Object, so calls such as CargarConfiguracionGeneral and Setup_Menu are resolved at
+    ''' Typed as Object, so calls such as ReloadAllconfiguration and SetConfiguracionMenu are resolved at
     ''' run time. A form without those members throws MissingMemberException, which the caller's
     ''' Catch shows in a message box.
     ''' </summary>
@@ -54,7 +54,7 @@ Public Class CLS_FormFunctionTrigger
                 ' Reloads the general configuration only on OK, so Cancel leaves the main form's
                 ' settings as they were.
                 If _frm.ShowDialog = Windows.Forms.DialogResult.OK AndAlso WelraviaMainForm IsNot Nothing Then
-                    WelraviaMainForm.CargarConfiguracionGeneral()
+                    WelraviaMainForm.ReloadAllconfiguration()
                 End If
             End Using
             Return True
@@ -91,31 +91,31 @@ Public Class CLS_FormFunctionTrigger
                             ' btnSwitchProject_Click.
                             Case xSPC120010.ePrilazaAction.SwithProject
                                 If WelraviaMainForm IsNot Nothing Then
-                                    WelraviaMainForm.btnSwitchProject_Click()
+                                    WelraviaMainForm.ExecuteProjectSwitchForm()
                                 End If
                             Case xSPC120010.ePrilazaAction.TrainingArea
                                 If WelraviaMainForm IsNot Nothing Then
-                                    WelraviaMainForm.ChangeDefaultDBToAdiestramiento()
+                                    WelraviaMainForm.ExecuteTrainingForm()
                                 End If
                             Case xSPC120010.ePrilazaAction.LastProductionProject
                                 If WelraviaMainForm IsNot Nothing Then
-                                    WelraviaMainForm.btnSwitchProject_Click()
+                                    WelraviaMainForm.ExecuteProjectSwitchForm()
                                 End If
                             ' Any other option runs Prilaza_Net on this PC. It then reloads the
-                            ' configuration with True, marks the active contract for loading and
+                            ' configuration, marks the active contract for loading and
                             ' rebuilds the menu.
                             Case Else
                                 Dim _clsPrilaza As New CLS_PrilazaNet
                                 _clsPrilaza.ExecutePrilazaNet()
 
                                 If WelraviaMainForm IsNot Nothing Then
-                                    WelraviaMainForm.CargarConfiguracionGeneral(True)
+                                    WelraviaMainForm.ReloadAllconfiguration()
 
-                                    ' Set before Setup_Menu runs below.
+                                    ' Set before SetConfiguracionMenu runs below.
                                     WelraviaMainForm.load_active_Contract = True
 
                                     MessageBox.Show("Proceso Prilaza_Net fue ejecutado en esta PC. ", "Welravia", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                    WelraviaMainForm.Setup_Menu()
+                                    WelraviaMainForm.SetConfiguracionMenu()
 
                                 End If
                         End Select
@@ -123,7 +123,7 @@ Public Class CLS_FormFunctionTrigger
                 End Using
             Else
                 If WelraviaMainForm IsNot Nothing Then
-                    WelraviaMainForm.btnSwitchProject_Click()
+                    WelraviaMainForm.ExecuteProjectSwitchForm()
                 End If
             End If
             Return True
@@ -142,7 +142,7 @@ Public Class CLS_FormFunctionTrigger
             ' The menu is rebuilt whatever the dialog result, so permission changes show without a
             ' restart.
             If WelraviaMainForm IsNot Nothing Then
-                WelraviaMainForm.SetupMenu()
+                WelraviaMainForm.SetConfiguracionMenu()
             End If
             Return True
         Catch ex As Exception
