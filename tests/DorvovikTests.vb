@@ -41,4 +41,24 @@ Public Class DorvovikTests
         Assert.Equal("Cliente", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT NOM_CLIPRV FROM PARAM_UPLPV WHERE COD_CLIPRV = @c", New Hashtable From {{"@c", code}}, _passCs, 30).Rows(0)(0)))
     End Sub
 
+    <Fact>
+    Public Sub SystemMaintenance_Agregar_StoresTheStation()
+        ' Key PWC100013's form: a station (cyclic code and name) added to a system that the test registers.
+        Dim system = "S" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim id = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("INSERT INTO IN_Sistema (Clave, Sistema) VALUES (@s, @s); SELECT CAST(SCOPE_IDENTITY() AS INT)", New Hashtable From {{"@s", system}}, _passCs, 30).Rows(0)(0))
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "nobody"}
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.DORVOVIK_NET.SystemMaintenanceForm
+                    f.Show()
+                    DirectCast(f.Controls.Find("cmbSistema", True)(0), ComboBox).SelectedValue = id
+                    f.Controls.Find("txtC_ciclico", True)(0).Text = "7"
+                    f.Controls.Find("txtEstacion", True)(0).Text = "Caja 7"
+                    DirectCast(f.Controls.Find("btnAgregar", True)(0), Button).PerformClick()
+                End Using
+            End Sub)
+        Assert.Equal({"El registro ha sido agregado con éxito."}, seen)
+        Assert.Equal("Caja 7", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT Estacion FROM Clts WHERE ID_Sistema = @i AND C_ciclico = 7", New Hashtable From {{"@i", id}}, _passCs, 30).Rows(0)(0)))
+    End Sub
+
 End Class

@@ -30,7 +30,7 @@ Partial Public NotInheritable Class SystemMaintenanceForm
             If dtSistema IsNot Nothing Then
                 Me.cmbSistema.DataSource = dtSistema
                 Me.cmbSistema.DisplayMember = "sistema"
-                Me.cmbSistema.ValueMember = "ID_Sistema"
+                Me.cmbSistema.ValueMember = "Id"
             End If
 
             ' SqlCommandBuilder derives the update, delete and insert commands from this select.
