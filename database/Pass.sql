@@ -119,3 +119,19 @@ CREATE TABLE [dbo].[PassBook_User] (
     [IDPERSONAS] NVARCHAR(50) NULL,
     [LinkOfficersToBook] NVARCHAR(50) NULL)
 GO
+-- Log_Estaciones: what SystemMaintenanceForm (key PWC100013) runs, with the signed-in user's id, the system, the cyclic
+-- code and a note, when it adds a station; it keeps them in Clts_Log.
+IF OBJECT_ID('Clts_Log') IS NULL
+CREATE TABLE [dbo].[Clts_Log] (
+    [ID] INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    [UserID] INT NOT NULL,
+    [ID_Sistema] INT NOT NULL,
+    [C_ciclico] INT NOT NULL,
+    [Observaciones] NVARCHAR(200) NULL,
+    [Fecha] DATETIME NULL DEFAULT (GETDATE()))
+GO
+IF OBJECT_ID('Log_Estaciones') IS NOT NULL DROP PROCEDURE [dbo].[Log_Estaciones]
+GO
+CREATE PROCEDURE [dbo].[Log_Estaciones] @UserID INT, @ID_Sistema INT, @C_ciclico INT, @Observaciones NVARCHAR(200) AS
+INSERT INTO [dbo].[Clts_Log] ([UserID], [ID_Sistema], [C_ciclico], [Observaciones]) VALUES (@UserID, @ID_Sistema, @C_ciclico, @Observaciones)
+GO

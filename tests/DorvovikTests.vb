@@ -46,7 +46,10 @@ Public Class DorvovikTests
         ' Key PWC100013's form: a station (cyclic code and name) added to a system that the test registers.
         Dim system = "S" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim id = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("INSERT INTO IN_Sistema (Clave, Sistema) VALUES (@s, @s); SELECT CAST(SCOPE_IDENTITY() AS INT)", New Hashtable From {{"@s", system}}, _passCs, 30).Rows(0)(0))
-        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "nobody"}
+        ' Signed in as a user of the Pass database, so the addition is logged (Log_Estaciones) under the user's id.
+        Dim login = "L" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim userId = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass, HoraIni, HoraFin, DiasLaborales, Group_Code, Position_Code) VALUES ('U1', 'Usuario', @l, '', '08:00', '18:00', 'LMMJV  ', '', ''); SELECT CAST(SCOPE_IDENTITY() AS INT)", New Hashtable From {{"@l", login}}, _passCs, 30).Rows(0)(0))
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = login}
         Dim seen = ProgramRunner.Run(
             Sub()
                 Using f As New LORVAVEX.DORVOVIK_NET.SystemMaintenanceForm
@@ -59,6 +62,7 @@ Public Class DorvovikTests
             End Sub)
         Assert.Equal({"El registro ha sido agregado con éxito."}, seen)
         Assert.Equal("Caja 7", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT Estacion FROM Clts WHERE ID_Sistema = @i AND C_ciclico = 7", New Hashtable From {{"@i", id}}, _passCs, 30).Rows(0)(0)))
+        Assert.Equal(1, LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT ID FROM Clts_Log WHERE UserID = @u AND ID_Sistema = @i AND C_ciclico = 7", New Hashtable From {{"@u", userId}, {"@i", id}}, _passCs, 30).Rows.Count)
     End Sub
 
 End Class
