@@ -29,6 +29,8 @@ Namespace eBook.EntityObjects
             ReportesDeLosModulos
             ReportesInternos
             GridReport
+            ''' <summary>The main report a module builds for itself (CLS_CicloDeFirmasBAL); inferred from that use.</summary>
+            Principal = ReportesDeLosModulos
         End Enum
         ''' <summary>
         ''' Column names do not always follow the property names. For example, IdMailHelp maps to

@@ -26,6 +26,8 @@ Namespace eBOOK.DataLayer
     Public NotInheritable Class Constantes
         ''' <summary>Separates the book id from the field name in a binding table's code.</summary>
         Public Const CodeBindingSearch As String = "_"
+        ''' <summary>The signature-cycle book, whose name ends its annex tables (CLS_CicloDeFirmasBAL.m_BookName).</summary>
+        Public Const iCicloDeFirmas As String = "iCicloDeFirmas"
     End Class
 
     ''' <summary>Appended to an insert script: the scalar read back is the new row's identity.</summary>
