@@ -54,4 +54,37 @@ Public Class CoreFoundationTests
         End Try
     End Sub
 
+    ' The schedule view (005 xEBD620010) limits its range with eSchedulesConfig's start and end rules: "next N
+    ' weeks" runs Sunday to Saturday of the Nth week on, "next N months" from the first to the last day of the Nth
+    ' month on, a fixed date stays as given, and Exclude drops the limit day itself.
+    <Fact>
+    Public Sub ScheduleDateRange_FollowsItsIntervalRules()
+        Dim dal As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.InternalBooks.CLS_eSchedulesConfig_DAL
+        Dim info As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info
+        Dim wednesday As New Date(2026, 12, 16)
+
+        With info.StartDateInfo
+            .Type = LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info.eDateType.INTERVAL
+            .IntervalType = LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info.eIntervalType.WEEKS
+            .IntervalValue = 1
+        End With
+        With info.EndDateInfo
+            .Type = LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info.eDateType.INTERVAL
+            .IntervalType = LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info.eIntervalType.WEEKS
+            .IntervalValue = 1
+        End With
+        Assert.Equal(New Date(2026, 12, 20), dal.GetStartDate(wednesday, info.StartDateInfo))
+        Assert.Equal(New Date(2026, 12, 26), dal.GetEndDate(wednesday, info.EndDateInfo))
+
+        info.StartDateInfo.IntervalType = LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info.eIntervalType.MONTHS
+        info.EndDateInfo.IntervalType = LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info.eIntervalType.MONTHS
+        info.EndDateInfo.Exclude = True
+        Assert.Equal(New Date(2027, 1, 1), dal.GetStartDate(wednesday, info.StartDateInfo))
+        Assert.Equal(New Date(2027, 1, 30), dal.GetEndDate(wednesday, info.EndDateInfo))
+
+        info.StartDateInfo.Type = LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eSchedulesConfig_Info.eDateType.PARAMETER
+        info.StartDateInfo.StartDate = New Date(2026, 3, 5)
+        Assert.Equal(New Date(2026, 3, 5), dal.GetStartDate(wednesday, info.StartDateInfo))
+    End Sub
+
 End Class
