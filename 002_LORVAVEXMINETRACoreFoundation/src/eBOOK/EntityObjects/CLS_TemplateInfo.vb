@@ -12,6 +12,8 @@ Public Class CLS_TemplateInfo
 		Virtual
 		Workspace
 		Interna
+		DefaultBooks
+		EXTERNALTABLE
 	End Enum
 End Class
 End Namespace

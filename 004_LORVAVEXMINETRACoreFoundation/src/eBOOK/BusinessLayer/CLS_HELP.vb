@@ -56,6 +56,11 @@ Namespace eBook.BusinessLayer
             Return Result
         End Function
 
+        ''' <summary> Inserta una Ayuda nueva y devuelve su Id </summary>
+        Public Function Insert(ByVal HelpInfo As CLS_TabEstInfo) As Integer
+            Return mDataObject.Insert(HelpInfo)
+        End Function
+
 #End Region
 
 #Region "Function"

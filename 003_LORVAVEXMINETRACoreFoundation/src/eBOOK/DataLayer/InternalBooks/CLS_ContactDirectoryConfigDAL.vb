@@ -228,16 +228,16 @@ Public Class CLS_ContactDirectoryConfigDAL
             ' The case-insensitive compare only decides whether a filter is added. How the
             ' equality in the SQL treats case depends on the database.
             If String.Compare(.Code, DefaultInfo.Code, True) <> 0 Then
-                where &= String.Format(" AND ({0} = '{1}')", "Code", ProcLorvavex.Funciones.sqlEscape(.Code))
+                where &= String.Format(" AND ({0} = '{1}')", "Code", Funciones.sqlEscape(.Code))
             End If
             If String.Compare(.Description, DefaultInfo.Description, True) <> 0 Then
-                where &= String.Format(" AND ({0} = '{1}')", "Description", ProcLorvavex.Funciones.sqlEscape(.Description))
+                where &= String.Format(" AND ({0} = '{1}')", "Description", Funciones.sqlEscape(.Description))
             End If
             If .Id <> DefaultInfo.Id Then
                 where &= String.Format(" AND ({0} = {1})", "Id", .Id)
             End If
             If String.Compare(.Name, DefaultInfo.Name, True) <> 0 Then
-                where &= String.Format(" AND ({0} = '{1}')", "Name", ProcLorvavex.Funciones.sqlEscape(.Name))
+                where &= String.Format(" AND ({0} = '{1}')", "Name", Funciones.sqlEscape(.Name))
             End If
         End With
 
