@@ -56,7 +56,7 @@ Namespace eBook.BusinessLayer
             Return Result
         End Function
 
-        ''' <summary>Inserts a new help definition and returns its Id (the data layer's Insert).</summary>
+        ''' <summary> Inserta una Ayuda nueva y devuelve su Id </summary>
         Public Function Insert(ByVal HelpInfo As CLS_TabEstInfo) As Integer
             Return mDataObject.Insert(HelpInfo)
         End Function
