@@ -153,4 +153,22 @@ Public Class WinFormsTests
         End Using
     End Sub
 
+    ' eBOOK (document search, job 51): nothing is filtered until double-click (or F4) picks the next column to search; then typing filters that column.
+    <Fact>
+    Public Sub DocumentSearch_DoubleClickPicksTheColumnThatTypingFilters()
+        Dim table As New DataTable()
+        table.Columns.Add("Nombre") : table.Columns.Add("Codigo")
+        table.Rows.Add("Ana", "A1") : table.Rows.Add("Luis", "L2")
+        Using f As New eBook.Forms.xEBA230020() With {.DataSource = table, .Titulo1 = "Nombre", .Titulo2 = "Código"}
+            f.Show()
+            Dim search As Control = Find(Of Control)(f, "txtTituloBuscar")
+            search.Text = "an"
+            Assert.Equal(String.Empty, table.DefaultView.RowFilter)
+            GetType(eBook.Forms.xEBA230020).GetMethod("txtTituloBuscar_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {search, EventArgs.Empty})
+            Assert.Equal("Nombre:", Find(Of Label)(f, "lblTituloBuscar").Text)
+            Assert.Equal("Nombre LIKE '*an*'", table.DefaultView.RowFilter)
+            Assert.Equal(1, table.DefaultView.Count)
+        End Using
+    End Sub
+
 End Class
