@@ -30,6 +30,12 @@ Public Class CTRL_BASE
         m_objDocumentUI = DocumentUI
     End Sub
 
+    ''' <summary>A plain text field of the header (the capture screen's controls for fields without their own editor).</summary>
+    Public Sub New(ByVal Field As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields, ByVal DocumentUI As CLS_Book_Document)
+        Me.New(DocumentUI)
+        m_objField = Field
+    End Sub
+
     Public ReadOnly Property Field As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields
         Get
             Return m_objField

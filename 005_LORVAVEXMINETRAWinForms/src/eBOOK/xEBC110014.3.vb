@@ -42,10 +42,9 @@ Partial Public Class xEBC110014
 #End Region
 
 #Region "Procedimientos Privados"
-    Private Sub btnCancelarDocumento_Click(ByVal sender As Object, ByVal e As EventArgs) Handles txtNumDoc.DoubleClick, txtNumDoc.KeyDown
-        ' bEnableEvents blocks re-entry while the dialog is open. This handler runs on
-        ' double-click and on every key-down in txtNumDoc, and the Finally block turns the flag
-        ' back on.
+    Private Sub btnCancelarDocumento_Click(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles btnCancelarDocumento.ItemClick
+        ' bEnableEvents blocks re-entry while the dialog is open. This handler runs on the
+        ' ribbon's copy-or-move button, and the Finally block turns the flag back on.
         If bEnableEvents Then
             bEnableEvents = False
             Try
@@ -87,7 +86,7 @@ Partial Public Class xEBC110014
         End If
     End Sub
 
-    Private Sub btnHistorialDocumentos_Click(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles txtNumDoc.Leave
+    Private Sub btnHistorialDocumentos_Click(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnHistorialDocumentos.ItemClick
         If bEnableEvents Then
             bEnableEvents = False
             Try
@@ -95,6 +94,7 @@ Partial Public Class xEBC110014
                 ' positive document number.
                 If Val(txtNumDoc.Text.Trim) > 0 Then
                     VerHistorialPDF()
+                Else
                     Windows.Forms.MessageBox.Show("No existe un documento seleccionado.", CPT_LOGIN_GLOBAL, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Catch ex As Exception

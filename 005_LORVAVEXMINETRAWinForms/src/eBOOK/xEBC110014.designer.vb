@@ -115,8 +115,18 @@ Partial Class xEBC110014
         Me.SaveLocalBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
         Me.SaveServerBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
         Me.RepositoryItemProgressBar2 = New DevExpress.XtraEditors.Repository.RepositoryItemProgressBar()
-        Me.RichEditKeyboard1 = New LORVAVEX.MINETRA.WinForms.eBook.XtraMinetraToolBar()
+        Me.RichEditKeyboard1 = New LORVAVEX.MINETRA.WinForms.XtraMinetraToolBar()
         Me.XtraScrollableControl1 = New DevExpress.XtraEditors.XtraScrollableControl()
+        Me.BrowsersBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.EditBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.ReportsBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.BarButtonItem3 = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnOptionalReport = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnComplRptProcLorvavex = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnTaskList = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnCancelarDocumento = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnHistorialDocumentos = New DevExpress.XtraBars.BarButtonItem()
+        Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -320,6 +330,15 @@ Partial Class xEBC110014
         Me.RibbonPageGroup2.ItemLinks.Add(Me.EmailBarButtonItem)
         Me.RibbonPageGroup2.ItemLinks.Add(Me.ConsultarDetalleBarButtonItem)
         Me.RibbonPageGroup2.ItemLinks.Add(Me.ActualizarServidorBarButtonItem)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.BrowsersBarButtonItem)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.EditBarButtonItem)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.ReportsBarButtonItem)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.BarButtonItem3)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.btnOptionalReport)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.btnComplRptProcLorvavex)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.btnTaskList)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.btnCancelarDocumento)
+        Me.RibbonPageGroup2.ItemLinks.Add(Me.btnHistorialDocumentos)
         Me.RibbonPageGroup2.Name = "RibbonPageGroup2"
         Me.RibbonPageGroup2.Text = "General"
         '
@@ -596,6 +615,65 @@ Partial Class xEBC110014
         Me.RichEditKeyboard1.Size = New System.Drawing.Size(47, 417)
         Me.RichEditKeyboard1.TabIndex = 5
         '
+        'BrowsersBarButtonItem
+        '
+        Me.BrowsersBarButtonItem.Caption = "Buscar"
+        Me.BrowsersBarButtonItem.Id = 30
+        Me.BrowsersBarButtonItem.Name = "BrowsersBarButtonItem"
+        '
+        'EditBarButtonItem
+        '
+        Me.EditBarButtonItem.Caption = "Campos"
+        Me.EditBarButtonItem.Id = 31
+        Me.EditBarButtonItem.Name = "EditBarButtonItem"
+        '
+        'ReportsBarButtonItem
+        '
+        Me.ReportsBarButtonItem.Caption = "Reportes"
+        Me.ReportsBarButtonItem.Id = 32
+        Me.ReportsBarButtonItem.Name = "ReportsBarButtonItem"
+        '
+        'BarButtonItem3
+        '
+        Me.BarButtonItem3.Caption = "Recargar"
+        Me.BarButtonItem3.Id = 33
+        Me.BarButtonItem3.Name = "BarButtonItem3"
+        '
+        'btnOptionalReport
+        '
+        Me.btnOptionalReport.Caption = "Reporte del libro"
+        Me.btnOptionalReport.Id = 34
+        Me.btnOptionalReport.Name = "btnOptionalReport"
+        '
+        'btnComplRptProcLorvavex
+        '
+        Me.btnComplRptProcLorvavex.Caption = "Proceso opcional"
+        Me.btnComplRptProcLorvavex.Id = 35
+        Me.btnComplRptProcLorvavex.Name = "btnComplRptProcLorvavex"
+        '
+        'btnTaskList
+        '
+        Me.btnTaskList.Caption = "Lista de tareas"
+        Me.btnTaskList.Id = 36
+        Me.btnTaskList.Name = "btnTaskList"
+        '
+        'btnCancelarDocumento
+        '
+        Me.btnCancelarDocumento.Caption = "Copiar o mover"
+        Me.btnCancelarDocumento.Id = 37
+        Me.btnCancelarDocumento.Name = "btnCancelarDocumento"
+        '
+        'btnHistorialDocumentos
+        '
+        Me.btnHistorialDocumentos.Caption = "Historial PDF"
+        Me.btnHistorialDocumentos.Id = 38
+        Me.btnHistorialDocumentos.Name = "btnHistorialDocumentos"
+        '
+        'WebBrowser1
+        '
+        Me.WebBrowser1.Name = "WebBrowser1"
+        Me.WebBrowser1.Visible = False
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BrowsersBarButtonItem, Me.EditBarButtonItem, Me.ReportsBarButtonItem, Me.BarButtonItem3, Me.btnOptionalReport, Me.btnComplRptProcLorvavex, Me.btnTaskList, Me.btnCancelarDocumento, Me.btnHistorialDocumentos})
         'XtraScrollableControl1
         '
         Me.XtraScrollableControl1.Controls.Add(Me.Panel4)
@@ -666,5 +744,15 @@ Partial Class xEBC110014
     Friend WithEvents SaveServerBarButtonItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RepositoryItemProgressBar2 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
     Friend WithEvents RichEditKeyboard1 As LORVAVEX.MINETRA.WinForms.XtraMinetraToolBar
+    Friend WithEvents BrowsersBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents EditBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ReportsBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnOptionalReport As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnComplRptProcLorvavex As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnTaskList As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnCancelarDocumento As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnHistorialDocumentos As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
 End Class
 End Namespace

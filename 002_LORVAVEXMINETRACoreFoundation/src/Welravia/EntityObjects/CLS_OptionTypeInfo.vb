@@ -22,6 +22,7 @@ Namespace Welravia.EntityObjects
             IntegradorV2 = 10
             ControlCalendario = 11
             DLL = 12
+            eBook = Book
         End Enum
         Public Class FieldName
             Public Const Id As String = "Id"

@@ -6,6 +6,11 @@ Namespace eBook.EntityObjects
     ''' </summary>
     <Serializable()> _
     Public Class CLS_BookInfo
+        ''' <summary>
+        ''' The capture module's option id: its session parameters are P{MODULE_ID}Param01 (book) and Param02 (document).
+        ''' Chosen for the build beside the ids the capture screen reads (1048312, 1048333, 1048337); no part writes them.
+        ''' </summary>
+        Public Const MODULE_ID As Integer = 1048310
         Enum eStatus
             Active
             Inactive

@@ -114,6 +114,10 @@ Namespace eBook.EntityObjects.InternalBooks
             AlSeleccionarDocumentoExistente = 2
             AlIntentarGuardarDocumento = 3
             DespuesDeGuardarDocumento = 4
+            PostLoad = AlSeleccionarDocumentoExistente
+            CheckIntegrity = AlIntentarGuardarDocumento
+            PostDelete = AlCrearDocumentoNuevo
+            PreDelete = 5
         End Enum
 
 #End Region

@@ -50,6 +50,8 @@ Namespace eBook.EntityObjects.InternalBooks
     Public Enum eTemplateComplementaryControlTypes
       DataGrid
       Label
+      DataGridViewControl = DataGrid
+      labelControl = Label
     End Enum
 
     ''' <summary>
