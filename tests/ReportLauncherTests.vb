@@ -11,7 +11,7 @@
 ''' message is read, before the code reaches End.
 ''' </summary>
 Friend Module ProgramRunner
-    Public Function Run(ByVal work As Action, Optional ByVal stopAtFirstMessage As Boolean = False) As List(Of String)
+    Public Function Run(ByVal work As Action, Optional ByVal stopAtFirstMessage As Boolean = False, Optional ByVal onWindow As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)
         Dim failure As Exception = Nothing
@@ -33,6 +33,7 @@ Friend Module ProgramRunner
                            End If
                        ElseIf f.Modal Then
                            If handled.Add(f) Then seen.Add(f.GetType().Name)
+                           If onWindow IsNot Nothing Then onWindow(f)
                            f.Close()
                        End If
                    Next
@@ -65,7 +66,8 @@ End Module
 ''' <summary>
 ''' Program 011, the report launcher: its Main (LaunchModule, reached as the program's entry point) against the SQL
 ''' Server stand-in. Its strings are hidden (ResourceStrings.a returns String.Empty): its messages are empty, and the
-''' session-id prefix, empty, matches every argument, so arguments that reach the sign-in carry "=<n>".
+''' session-id prefix, empty, matches every argument, so arguments that reach the sign-in carry "=<n>" and `login password reportId`
+''' fails on the first one; a report runs through a session's variables.
 ''' </summary>
 Public Class ReportLauncherTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -93,6 +95,39 @@ Public Class ReportLauncherTests
         Dim seen = ProgramRunner.Run(Sub() _entry.Invoke(Nothing, New Object() {New String() {"nobody=1", "wrong=1", "5=1", "x=1"}}), stopAtFirstMessage:=True)
         Assert.Equal({""}, seen)
         Assert.Null(LORVAVEX.EVRERA.GLOBAL.gUsuario)
+    End Sub
+
+    <Fact>
+    Public Sub Main_LoginPasswordReportId_StopsAtTheHiddenSessionPrefix()
+        ' The empty session prefix takes "login" for a session argument, and it holds no "=<n>".
+        Dim ex = Assert.Throws(Of Exception)(Sub() ProgramRunner.Run(Sub() _entry.Invoke(Nothing, New Object() {New String() {"login", "password", "5"}})))
+        Assert.IsType(Of IndexOutOfRangeException)(ex.InnerException.InnerException)
+    End Sub
+
+    <Fact>
+    Public Sub Main_Session_RunsTheReportItsVariablesName()
+        ' A session row and its variable ID (the report id), then the report's row: Main reads the session's
+        ' variables and PerformReport opens the report in its review screen.
+        _config.Read()
+        Dim cs = _config.SystemConnectionString
+        Dim insert = Function(sql As String, values As Object()) As Integer
+                         Using cmd As New System.Data.SqlClient.SqlCommand(sql & "; SELECT SCOPE_IDENTITY()")
+                             For k = 0 To values.Length - 1
+                                 cmd.Parameters.AddWithValue("@p" & k, values(k))
+                             Next
+                             Return CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(cmd, cs))
+                         End Using
+                     End Function
+        Dim name = "R" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim reportId = insert("INSERT INTO BK_REPORT (NAME, DESCRIPTION, REPORTTYPE, CONFIGURATION, ISACTIVE, ACTIVE) VALUES (@p0, @p1, 0, '', 'y', '1')", {name, "sales"})
+        Dim sessionId = insert("INSERT INTO LORVAVEX.EBOOK_VARS_SESSION (IUSUARIO) VALUES (@p0)", {"ADM"})
+        insert("INSERT INTO LORVAVEX.EBOOK_VARS_SESSION (ID_SESSIONP, VARNAME, VARVALUE) VALUES (@p0, 'ID', @p1)", {sessionId, CStr(reportId)})
+        Dim viewer As LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBR110013 = Nothing
+        Dim seen = ProgramRunner.Run(Sub() _entry.Invoke(Nothing, New Object() {New String() {"=" & sessionId}}),
+                                     onWindow:=Sub(f) viewer = TryCast(f, LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBR110013))
+        Assert.Equal({"xEBR110013"}, seen)
+        Assert.Equal(name, viewer.Reportinfo.Name)
+        Assert.Equal(sessionId, viewer.SessionId)
     End Sub
 
 End Class

@@ -399,6 +399,8 @@ Public Module TSql
                         o.Add(Node.W("last_insert_rowid")) : o.Add(Node.Grp(New List(Of Node))) : i += 2 : Continue While
                     Case "DB_NAME"
                         o.Add(Node.Str(ctx.Database)) : i += 2 : Continue While
+                    Case "SCHEMA_ID" ' names are read without their schema (see above): every schema is there
+                        o.Add(Node.W("1")) : i += 2 : Continue While
                     Case "CONVERT", "TRY_CONVERT"
                         If args.Count >= 2 Then
                             Dim a As New List(Of List(Of Node)) From {New List(Of Node) From {Node.Str(Render(args(0)))}}

@@ -10,7 +10,7 @@ Namespace eBook
 Public Class CLS_Report
 
     Public Sub PerformReport(ByVal ReportId As Integer, ByVal Params As ArrayList, ByVal IdSession As Integer)
-        Dim reportBAL As New CLS_ReportBAL
+        Dim reportBAL As New CLS_ReportBAL With {.ConnectionString = LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString}
         Dim info As CLS_ReportInfo = reportBAL.GetReport(ReportId)
         Using viewer As New Forms.xEBR110013
             viewer.Reportinfo = info
