@@ -16,7 +16,11 @@ Friend Module ProgramRunner
         Dim handled As New HashSet(Of Form)
         Dim failure As Exception = Nothing
         Dim tick As EventHandler = Nothing
+        Dim worker As Thread = Nothing
         tick = Sub(sender, e)
+                   ' A run's timer outlives its thread when the code never pumped messages (it failed first), and Mono
+                   ' then ticks it on the next run's thread: it stops there.
+                   If Thread.CurrentThread IsNot worker Then DirectCast(sender, System.Windows.Forms.Timer).Stop() : Return
                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                        ' Application.OpenForms holds every thread's windows: only this run's count.
                        If f.InvokeRequired OrElse Not f.Visible Then Continue For
@@ -38,7 +42,7 @@ Friend Module ProgramRunner
                        End If
                    Next
                End Sub
-        Dim worker As New Thread(
+        worker = New Thread(
             Sub()
                 StartTimer(tick)
                 Try
