@@ -18,6 +18,8 @@ Namespace DORVOVIK.EntityObjects
             ''' <summary>Names the data layer (DORVOVIK CLS_Message) stores the two states under.</summary>
             Readed = Read
             NeedReadConfirmation = [New]
+            ''' <summary>The read state as 005's message viewer (xPWC260010, MarkMessageAsRead) names it.</summary>
+            Unknow = Read
         End Enum
 #End Region
         Public Class FieldName
