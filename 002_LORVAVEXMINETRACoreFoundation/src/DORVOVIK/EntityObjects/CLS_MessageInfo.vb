@@ -23,6 +23,8 @@ Namespace DORVOVIK.EntityObjects
             ''' <summary>Schedule notices: created ones wait to be read, cancelled ones count as read. Inferred from CLS_ScheduleAppointment.</summary>
             Creado = [New]
             Cancelado = Read
+            ''' <summary>The read state as 005's message viewer (xPWC260010, MarkMessageAsRead) names it.</summary>
+            Unknow = Read
         End Enum
 #End Region
         Public Class FieldName
