@@ -12,6 +12,9 @@ Namespace CRM.EntityObjects
         Public Const Field_Id As String = "num_doc"
         Public Const Field_AllowFrontReplication As String = "FrontReplication"
         Public Const Field_ClientNextCode As String = "ClientNextCode"
+        ' The names CLS_GeneralConfigDAL reads the two columns by.
+        Public Const ClientNextCodeField As String = Field_ClientNextCode
+        Public Const AllowFrontReplicationField As String = Field_AllowFrontReplication
 #End Region
 
 #Region "  Atributos Privados  "

@@ -61,7 +61,7 @@ Public Class CLS_GeneralConfigDAL
             If Row IsNot Nothing Then
                 Dim WGeneralCfg = New CLS_GeneralConfigInfo()
                 With WGeneralCfg
-                    If Not IsDBNull(Row(eBOOK.DataAccess.C_RECORDS_ID)) Then .Id = Row(eBOOK.DataAccess.C_RECORDS_ID)
+                    If Not IsDBNull(Row(C_RECORDS_ID)) Then .Id = Row(C_RECORDS_ID)
                     .ClientNextCode = Row(CLS_GeneralConfigInfo.ClientNextCodeField).ToString.Trim
                     ' The flag is stored as a number. Only the value 1 sets it to True. A null or
                     ' any other value leaves the default from the constructor.
@@ -127,7 +127,7 @@ Public Class CLS_GeneralConfigDAL
             If GeneralCfg IsNot Nothing Then
                 Dim lstFieldsValues As New List(Of CLS_FieldValues)
                 With GeneralCfg
-                    lstFieldsValues.Add(New CLS_FieldValues(eBOOK.DataAccess.C_RECORDS_ID, .Id, eBOOK.DataLayer.ModEnums.FieldType.Numero))
+                    lstFieldsValues.Add(New CLS_FieldValues(C_RECORDS_ID, .Id, eBOOK.DataLayer.ModEnums.FieldType.Numero))
                     lstFieldsValues.Add(New CLS_FieldValues(CLS_GeneralConfigInfo.ClientNextCodeField, .ClientNextCode, eBOOK.DataLayer.ModEnums.FieldType.Texto))
                     lstFieldsValues.Add(New CLS_FieldValues(CLS_GeneralConfigInfo.AllowFrontReplicationField, IIf(.AllowFrontReplication, 1, 0), eBOOK.DataLayer.ModEnums.FieldType.Numero))
                     InsertId = UpdateinBook(BookName, lstFieldsValues, Nothing, .Id)

@@ -56,7 +56,7 @@ Public Class CLS_HotelCompanyRelationDAL
                     If Not IsDBNull(Row(HotelIdField)) Then .HotelId = Row(HotelIdField)
                     ' The row key comes from the store's shared record-id column, not from a field
                     ' of CRM_RelHotel.
-                    If Not IsDBNull(Row(eBOOK.DataAccess.C_RECORDS_ID)) Then .Id = Row(eBOOK.DataAccess.C_RECORDS_ID)
+                    If Not IsDBNull(Row(C_RECORDS_ID)) Then .Id = Row(C_RECORDS_ID)
                 End With
                 Relation = WRelation
             End If
@@ -112,7 +112,7 @@ Public Class CLS_HotelCompanyRelationDAL
             If Relation IsNot Nothing AndAlso Relation.Id Then
                 Dim lstFieldsValues As New List(Of CLS_FieldValues)
                 With Relation
-                    lstFieldsValues.Add(New CLS_FieldValues(eBOOK.DataAccess.C_RECORDS_ID, .Id, ModEnums.FieldType.Numero))
+                    lstFieldsValues.Add(New CLS_FieldValues(C_RECORDS_ID, .Id, ModEnums.FieldType.Numero))
                     lstFieldsValues.Add(New CLS_FieldValues(CompanyCodeField, .CompanyCode, ModEnums.FieldType.Clave))
                     lstFieldsValues.Add(New CLS_FieldValues(CompanyIdField, .CompanyId, ModEnums.FieldType.Numero))
                     lstFieldsValues.Add(New CLS_FieldValues(HotelIdField, .HotelId, ModEnums.FieldType.Numero))
@@ -162,7 +162,7 @@ Public Class CLS_HotelCompanyRelationDAL
                     End If
                     If .Id <> Filters.Id Then
                         If Not String.IsNullOrEmpty(WFilters.ToString.Trim) Then WFilters.Append(" AND")
-                        WFilters.Append(String.Format("{0} = {1}", eBOOK.DataAccess.C_RECORDS_ID, .Id))
+                        WFilters.Append(String.Format("{0} = {1}", C_RECORDS_ID, .Id))
                     End If
                 End With
                 ' The trailing 1 = 1 keeps the WHERE clause valid when no condition was added.
