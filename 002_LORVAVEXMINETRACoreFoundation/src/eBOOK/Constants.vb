@@ -1,0 +1,29 @@
+Namespace eBOOK
+    ''' <summary>
+    ''' Shared names of the eBook layers, written from their callers: the section of a template field
+    ''' (CLS_BookTreeStructField, CLS_Button, CLS_ProceduresDbBAL …) and the messages of the default
+    ''' books' data classes (CLS_EmployeeDAL; {0} is the book or the error).
+    ''' </summary>
+    Public NotInheritable Class Constants
+        Public NotInheritable Class D_Section_Types
+            ''' <summary>The header section (Encabezado), as CLS_Template_Fields.Sections names it.</summary>
+            Public Const D_Enc As Char = "E"c
+        End Class
+
+        Public Const TABLE_NOT_FOUND As String = "No se encontró la tabla del libro {0}."
+        Public Const ROW_WITHOUT_DATA As String = "El registro no tiene datos."
+        Public Const ERROR_INSERT_NULL As String = "No hay información que guardar."
+        Public Const ERROR_SELECT_DATA_BOOK As String = "Error al leer los datos del libro: {0}"
+        Public Const ERROR_INSERT_DATA_BOOK As String = "Error al insertar los datos del libro: {0}"
+        Public Const ERROR_UPDATE_DATA_BOOK As String = "Error al actualizar los datos del libro: {0}"
+    End Class
+
+    ''' <summary>
+    ''' FieldType codes of the fields that internal books lay out (CLS_Template_Fields.FieldType: NMR a
+    ''' number, TXT a text), as CLS_Template_Fields reads them.
+    ''' </summary>
+    Public NotInheritable Class D_Field_Header_Type
+        Public Const D_Int As String = "NMR"
+        Public Const D_String As String = "TXT"
+    End Class
+End Namespace
