@@ -6,4 +6,19 @@ Namespace eBOOK.DataLayer.DefaultBooks
     Public NotInheritable Class BookTableFieldNames
         Public Const Id As String = "ID"
     End Class
+
+    ''' <summary>The same key column under the names Visit reads it by.</summary>
+    Public NotInheritable Class DefaultFields
+        Public Const IdField As String = BookTableFieldNames.Id
+    End Class
+
+    ''' <summary>
+    ''' Key and in-force filter of the default books (Visit). A record is in force while its key is
+    ''' positive: the books' deletions negate the key (as CLS_IntegratorConfig_DAL.Delete does); inferred
+    ''' from the name.
+    ''' </summary>
+    Public Module DefaultBookFields
+        Public Const IdField As String = BookTableFieldNames.Id
+        Public Const VigenteWhereCond As String = IdField & " > 0"
+    End Module
 End Namespace
