@@ -30,6 +30,23 @@ Public Class CLS_IntegradorPestanasInfo
         Public Const CampoPadreRelacional As String = "CampoPadreRelacional"
     End Class
 
+    ''' <summary>The same columns under the names CLS_IntegradorPestanasDAL reads them by (IdInternalBook is the book).</summary>
+    Public Class ColumnNames
+        Public Const Id As String = FieldName.Id
+        Public Const IdInternalBook As String = FieldName.BookId
+        Public Const PageName As String = FieldName.PageName
+        Public Const PageDescription As String = FieldName.PageDescription
+        Public Const RelationType As String = FieldName.RelationType
+        Public Const RelationFieldName As String = FieldName.RelationFieldName
+        Public Const IdConfiguracion As String = FieldName.IdConfiguracion
+        Public Const ViewId As String = FieldName.ViewId
+        Public Const OrderIndex As String = FieldName.OrderIndex
+        Public Const CampoPadreRelacional As String = FieldName.CampoPadreRelacional
+    End Class
+
+    ''' <summary>The pages' book, named in the DAL's reports (CLS_IntegradorPestanasDAL.BookName).</summary>
+    Public Const NombreTabla As String = "iIntegradorPestanas"
+
 
     Private __id As Integer
     Private __bookId As Integer

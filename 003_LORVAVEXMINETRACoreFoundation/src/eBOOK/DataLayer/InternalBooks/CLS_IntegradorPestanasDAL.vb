@@ -29,6 +29,14 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' </summary>
         Public Const BookName As String = "iIntegradorPestanas"
 
+        ' Pieces of FindBy's statement ({0} column, {1} value; {0} table, {1} conditions, {2} order column).
+        ' SqlAnd closes the conditions with one that always holds, so an empty filter finds every page.
+        Private Const SqlAndTemplate As String = " AND "
+        Private Const SqlFieldDefinitionTemplate As String = "{0} = {1}"
+        Private Const SqlFieldDefinitionLikeTemplate As String = "{0} LIKE '%{1}%'"
+        Private Const SqlAnd As String = "1 = 1"
+        Private Const SqlFindBy As String = "SELECT * FROM {0} WHERE {1} ORDER BY {2}"
+
 #End Region
 
 #Region " Constructors "
