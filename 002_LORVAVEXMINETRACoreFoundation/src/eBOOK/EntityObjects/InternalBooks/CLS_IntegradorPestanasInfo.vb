@@ -12,6 +12,7 @@ Public Class CLS_IntegradorPestanasInfo
     Public Enum eRelationType
         OneToOne
         OneToMany
+        IdToId
     End Enum
 
     Public Class FieldName
@@ -29,6 +30,15 @@ Public Class CLS_IntegradorPestanasInfo
         Public Const OrderIndex As String = "OrderIndex"
         Public Const CampoPadreRelacional As String = "CampoPadreRelacional"
     End Class
+
+    ''' <summary>The column names under the name the data layer uses; the book id column is IdInternalBook.</summary>
+    Public Class ColumnNames
+        Inherits FieldName
+        Public Const IdInternalBook As String = FieldName.BookId
+    End Class
+
+    ''' <summary>The name under which the tab pages' rows are listed (their book).</summary>
+    Public Const NombreTabla As String = "iIntegradorPestanas"
 
 
     Private __id As Integer

@@ -156,5 +156,20 @@ Namespace eBook.BusinessLayer.InternalBooks
             Return Template.Id
         End Function
 
+        ''' <summary>
+        ''' Sends the (already filled) template to the recipients through the SMTP server of the
+        ''' client configuration.
+        ''' </summary>
+        Public Sub SendEmail(ByVal Template As CLS_EmailTemplateInfo, ByVal Recipients As List(Of String))
+            SendEmail(Template, Recipients, New CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration().GetConfig())
+        End Sub
+
+        ''' <summary>Sends the template to the recipients through the SMTP server that Config names.</summary>
+        Public Sub SendEmail(ByVal Template As CLS_EmailTemplateInfo, ByVal Recipients As List(Of String), ByVal Config As CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo)
+            If Config Is Nothing OrElse String.IsNullOrEmpty(Config.SmtpServer) Then Throw New Exception("No hay un servidor de correo configurado.")
+            LORVAVEX.EVRERA.BusinessLayer.CLS_Email.SendEmailMessage(Config.SmtpServer, Config.SmtpPort, Config.SmtpLogin, Config.SmtpPass, Template.EmailSender,
+                                                                    Template.DisplayName, Recipients.ToArray(), Template.Subject, Template.Body)
+        End Sub
+
     End Class
 End Namespace
