@@ -12,6 +12,7 @@ Public Class CLS_IntegradorPestanasInfo
     Public Enum eRelationType
         OneToOne
         OneToMany
+        IdToId
     End Enum
 
     Public Class FieldName
@@ -30,21 +31,13 @@ Public Class CLS_IntegradorPestanasInfo
         Public Const CampoPadreRelacional As String = "CampoPadreRelacional"
     End Class
 
-    ''' <summary>The same columns under the names CLS_IntegradorPestanasDAL reads them by (IdInternalBook is the book).</summary>
+    ''' <summary>The column names under the name the data layer uses; the book id column is IdInternalBook.</summary>
     Public Class ColumnNames
-        Public Const Id As String = FieldName.Id
+        Inherits FieldName
         Public Const IdInternalBook As String = FieldName.BookId
-        Public Const PageName As String = FieldName.PageName
-        Public Const PageDescription As String = FieldName.PageDescription
-        Public Const RelationType As String = FieldName.RelationType
-        Public Const RelationFieldName As String = FieldName.RelationFieldName
-        Public Const IdConfiguracion As String = FieldName.IdConfiguracion
-        Public Const ViewId As String = FieldName.ViewId
-        Public Const OrderIndex As String = FieldName.OrderIndex
-        Public Const CampoPadreRelacional As String = FieldName.CampoPadreRelacional
     End Class
 
-    ''' <summary>The pages' book, named in the DAL's reports (CLS_IntegradorPestanasDAL.BookName).</summary>
+    ''' <summary>The name under which the tab pages' rows are listed (their book).</summary>
     Public Const NombreTabla As String = "iIntegradorPestanas"
 
 
