@@ -125,7 +125,7 @@ End Module
 
 Namespace Global.LORVAVEX.MINETRA
     ' LORVAVEX.MINETRA.data.DB_NULL: the text of an empty book column (BookEventHandlers.8).
-    Public Module data
+    Friend Module data
         Public Const DB_NULL As String = ""
     End Module
 End Namespace
