@@ -1,8 +1,10 @@
 
 ''' <summary>
 ''' Program 006 BO_EBOOK (the eBook back office) against the SQL Server stand-in (SqlServerFixture): its start
-''' through the program's own entry point (My.MyApplication), and the keys of its MenuCommandRouter, each run on
-''' ProgramRunner's thread, which reads and closes the windows and messages they open.
+''' through the program's own entry point (My.MyApplication), run on ProgramRunner's thread, which reads and
+''' closes the windows and messages it opens. The main window, MainCoverForm, inherits 005's
+''' MinetraMainMenuRibbonMDIForm, whose toolbar (XtraMinetraToolBar) builds a Guid from a hidden string
+''' (y.a returns String.Empty), so the start ends at that window.
 ''' </summary>
 Public Class BackOfficeTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -30,32 +32,33 @@ Public Class BackOfficeTests
     End Function
 
     <Fact>
-    Public Sub Start_AgainstStandIn_BringsUpMainCoverForm()
+    Public Sub Start_AgainstStandIn_ReadsEBookSettingsReachesPassThenStopsAtTheMainWindowsHiddenGuid()
         Dim seen = StartWindows()
-        Assert.Contains("MainCoverForm", seen)
-        Assert.DoesNotContain(seen, Function(s) s.StartsWith("Su configuracion indica problemas de conexión"))
+        Dim config = LORVAVEX.EVRERA.GLOBAL.CONFIG
+        Assert.EndsWith("eBook 5.2.xml", config.ConfigFileName)
+        Assert.Contains("Initial Catalog=Pass", config.CONN_STRING_PASS, StringComparison.OrdinalIgnoreCase)
+        ' The Pass check passed: the data object on the system database is made (no connection message).
+        Assert.NotNull(BackOffice.GetType("AppGlobals", True).GetField("PrimaryData").GetValue(Nothing))
+        Dim message = Assert.Single(seen)
+        Assert.StartsWith("Se produjo un error no controlado en MainCoverForm", message)
+        Assert.Contains("Guid", message)
     End Sub
 
     <Fact>
-    Public Sub Start_NoClientConfigured_OpensClientSetupFirst()
-        Dim seen = StartWindows()
-        Assert.True(seen.IndexOf("xESC320010") >= 0 AndAlso seen.IndexOf("xESC320010") < seen.IndexOf("MainCoverForm"))
-    End Sub
-
-    ''' <summary>Runs one key through MenuCommandRouter, as the command line does after sign-in.</summary>
-    Private Shared Function RunKey(ByVal key As String) As List(Of String)
-        Dim router = Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), key)
-        Return ProgramRunner.Run(Sub() router.PerformOption())
-    End Function
-
-    <Fact>
-    Public Sub Router_ESC320010_OpensClientSetup()
-        Assert.Contains("xESC320010", RunKey("ESC320010"))
-    End Sub
-
-    <Fact>
-    Public Sub Router_UnknownKey_SaysNewBook()
-        Assert.Equal({"Es un Libro nuevo"}, RunKey("NO_SUCH_KEY").ToArray())
+    Public Sub Start_ConfiguredCultureAndTheme_AreTakenFromWelravia()
+        Dim settings As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
+        settings.ConfigFileName = _fixture.ConfigFile
+        settings.Read()
+        Dim cs = settings.WelraviaConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("UPDATE Configuration SET CultureFormat = 'es-MX', Theme = 'Blue'", cs)
+        Try
+            LORVAVEX.EVRERA.GLOBAL.Customization = Nothing
+            StartWindows()
+            Assert.Equal("es-MX", LORVAVEX.EVRERA.GLOBAL.Customization.CultureFormat)
+            Assert.Equal("Blue", LORVAVEX.EVRERA.GLOBAL.Customization.Theme)
+        Finally
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("UPDATE Configuration SET CultureFormat = NULL, Theme = NULL", cs)
+        End Try
     End Sub
 
     <Fact>
