@@ -318,7 +318,7 @@ Partial Public NotInheritable Class ImportForm
                         Else
                             RowHDR("Import") = "Not Import"
                         End If
-                        RowHDR("Atributo") = Me._importConfig.ColumnName.Item(i - 1)
+                        RowHDR("Atributo") = Me._importConfig.ColumnName(i - 1)
                         Dim colType As String = Me._importConfig.ColumnType(i - 1)
                         ' An unrecognized saved type leaves the default eBC_AttValue in place.
                         Select Case colType
@@ -465,7 +465,7 @@ Partial Public NotInheritable Class ImportForm
         GetPanelSlot17().Enabled = True
         GetPanelSlot17().BringToFront()
 
-        Call PrepareImport()
+        Call ToggleTemplateMode()
     End Sub
 
     Private Sub OnStartClick(ByVal sender As Object, ByVal e As System.EventArgs)

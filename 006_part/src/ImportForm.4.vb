@@ -218,7 +218,7 @@ Partial Public NotInheritable Class ImportForm
           Return
         End If
 
-        bookCode = CreateBookStructure(LibroBloque, templateCode, lineCount, columnKind, columnCodes, columnList, columnTypes)
+        bookCode = InsertBlock(LibroBloque, templateCode, lineCount, columnKind, columnCodes, columnList, columnTypes)
 
         If (bookCode <= 0) Then
           Exit Sub
@@ -229,7 +229,7 @@ Partial Public NotInheritable Class ImportForm
         templateCode = _importConfig.templateCode
 
         If GetPrimaryRadio().Checked Then
-          bookCode = CreateBookStructure(LibroBloque, templateCode, lineCount, columnKind, columnCodes, columnList, columnTypes)
+          bookCode = InsertBlock(LibroBloque, templateCode, lineCount, columnKind, columnCodes, columnList, columnTypes)
           If (bookCode <= 0) Then
             Exit Sub
           End If
@@ -276,7 +276,7 @@ Partial Public NotInheritable Class ImportForm
         End If
       End If
 
-      batchSize = GetBatchSize(GetDataGridSlot3().DataSource.Count)
+      batchSize = GetProgressStep(GetDataGridSlot3().DataSource.Count)
       fromRow = 1
 
       insertHeader = "INSERT INTO [T$" & bookCode & "](X$ID, X$PADRE " & columnList & ", X$USUARIO_CREADOR,X$USUARIO_ULTIMA_CRC, X$FECHA_CREACION, X$FECHA_ULTIMA_CRC, X$TIPO, X$ESTADO, X$IP) VALUES (" & _
@@ -476,7 +476,7 @@ Partial Public NotInheritable Class ImportForm
           End If
 
           'Asignando Columnas al Libro
-          AssignColumnsToBook(bookCode, templateCode, columnCodes)
+          SaveImportConfig(bookCode, templateCode, columnCodes)
 
           'Aviso al Usuario de la creacion del libro
           MessageBox.Show("Libro " & GetTextBoxSlot13().Text.Trim() & " Creado Exitosamente, Código Libro " & CType(bookCode, String) & StringResources.GetString(-439603516), "Crear Libro")
@@ -487,12 +487,12 @@ Partial Public NotInheritable Class ImportForm
         If result = 0 Then
           If processed <> 0 Then
             MessageBox.Show("Registros insertados parcialmente", "Crear Libro")
-            AssignColumnsToBook(bookCode, templateCode, columnCodes)
+            SaveImportConfig(bookCode, templateCode, columnCodes)
             MyBase.Dispose()
             Exit Sub
           End If
 
-          AssignColumnsToBook(bookCode, templateCode, columnCodes)
+          SaveImportConfig(bookCode, templateCode, columnCodes)
           'Aviso al Usuario de la creacion del libro
           MessageBox.Show("Libro " & GetTextBoxSlot13().Text.Trim() & StringResources.GetString(-439553939), "Crear Libro")
           MyBase.Dispose()
