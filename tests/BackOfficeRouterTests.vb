@@ -39,6 +39,11 @@ Public Class BackOfficeRouterTests
     <InlineData("OPCION_38", "xEBD450010")>
     <InlineData("OPCION_41", "BlockWizardForm")>
     <InlineData("OPCION_04", "MainRibbonForm")>
+    <InlineData("OPCION_06", "ExcelImportForm2")>
+    <InlineData("OPCION_07", "TemplateEditorForm")>
+    <InlineData("OPCION_10", "BookTemplateForm2")>
+    <InlineData("OPCION_11", "BookTemplateForm")>
+    <InlineData("OPCION_14", "BookHeaderForm")>
     Public Sub Router_Key_OpensItsForm(ByVal key As String, ByVal form As String)
         Assert.Contains(form, RunKey(key))
     End Sub

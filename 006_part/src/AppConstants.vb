@@ -90,10 +90,11 @@ Friend Module AppConstants
     Public Const CST_SQL_INSERT_ENC_END As String = " DEFAULT VALUES"
     Public Const CST_SQL_INSERT_REL As String = "; INSERT INTO BOOKRELATION (CVE_BLOQ, CVE_HEADER, ID_ENC) SELECT "
     Public Const CST_SQL_INSERT_REL_SELECT As String = ", MAX(ID) FROM ENC"
-    Public Const CST_SQL_INSERT_REL_WHERE As String = " WHERE 'ENC"
-    Public Const CST_COMILLA_SIMPLE_PUNTO_COMA As String = "' <> '';"
+    Public Const CST_SQL_INSERT_REL_WHERE As String = " WHERE N'' <> N'"
+    Public Const CST_COMILLA_SIMPLE_PUNTO_COMA As String = "';"
     ' Database setup wizard: entities of the source database, databases of the server, the
-    ' study database and its user, the template's fields and the block's key field.
+    ' study database, access to it for the signed-in login and a login for the new connection,
+    ' the template's fields and the block's key field.
     Public Const STR_SQL_O As String = "SELECT DISTINCT DES_DOC FROM kernel_docperso_camp"
     Public Const STR_SQL_DS As String = "SELECT name AS Name FROM master.dbo.sysdatabases"
     Public Const STR_SQL_CE As String = "CREATE DATABASE ["
@@ -101,9 +102,9 @@ Friend Module AppConstants
     Public Const STR_SQL_PA_ES As String = "."
     Public Const STR_SQL_NU As String = "USE ["
     Public Const STR_SQL_LO As String = "]; EXEC sp_grantdbaccess '"
-    Public Const STR_SQL_CO As String = "' -- "
-    Public Const STR_SQL_CM As String = " "
-    Public Const STR_SQL_CM2 As String = ""
+    Public Const STR_SQL_CO As String = "'; EXEC sp_addlogin '"
+    Public Const STR_SQL_CM As String = "', '"
+    Public Const STR_SQL_CM2 As String = "'"
     Public Const STR_SQL_PIG As String = "SELECT NOM_CAMP, TIP_CAMP, ETI_TAB FROM kernel_docperso_camp WHERE DES_DOC = '"
     Public Const STR_SQL_REL_VAL As String = "SELECT NOM_CAMP FROM kernel_docperso_camp WHERE LLAVE = 1 AND CVE_BLOQ = "
     ' Name of the DataSet table the review minutes are read into, and the version marker of
