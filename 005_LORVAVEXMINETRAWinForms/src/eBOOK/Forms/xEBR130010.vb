@@ -72,7 +72,7 @@ Namespace eBook.Forms
                             ' The preview is attached to the report's printing system before the
                             ' document is built, so CreateDocument renders straight into this
                             ' viewer.
-                            PrintPreviewControl.PrintingSystem = XtraReport.PrintingSystem
+                            PrintControl1.PrintingSystem = XtraReport.PrintingSystem
                             ' ----Atender el requerimiento de los parámetros
                             LoadReportData()
                             XtraReport.CreateDocument()
@@ -142,7 +142,7 @@ Namespace eBook.Forms
                     Show()
                     Me.SetProgramMessage(eBookResources.Resources.STR_BuildingReport)
                     Dim bCancel As Boolean = True
-                    Dim ht As Hashtable = Me.LoadReportAnswers(ReportQuestions, ReportAnswers, bCancel)
+                    Dim ht As Hashtable = CLS_Report.LoadReportAnswers(Me, ReportQuestions, ReportAnswers, bCancel)
 
                     ' Data is loaded only when bCancel is still True after LoadReportAnswers;
                     ' otherwise the report keeps no DataSource.
