@@ -14,7 +14,7 @@ Public Class CLS_ProductoSatelliteDAL
         If LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing = False Then
             If String.IsNullOrEmpty(LORVAVEX.EVRERA.GLOBAL.CONFIG.DbSystem) = False Then
                 Me.m_ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
-                Dim cls As New LORVAVEX.EVRERA.DATALAYER.CLS_MAESTRA
+                Dim cls As New CLS_MAESTRA
                 Me.m_Table = cls.GetHeaderTableName(BookName)
             End If
         End If
