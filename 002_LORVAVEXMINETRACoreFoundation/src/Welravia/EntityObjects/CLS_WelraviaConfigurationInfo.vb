@@ -187,6 +187,10 @@ Public Class CLS_WelraviaConfigurationInfo
         Nunca = 0
         Siempre = 1
         PorDia = 2
+        ' The names the configuration wizard (005 xESC320010) gives the same values: its captions 0 daily automatic, 1 manual, 2 scheduled.
+        DaliAuto = 0
+        Manual = 1
+        Schedule = 2
     End Enum
 
     ''' <summary>
