@@ -13,3 +13,40 @@ Public Class PrilazaNetTests
     End Sub
 
 End Class
+
+''' <summary>
+''' The eBook-schema step of 008's CLS_Project.VerifyProjectDatabases (CoreFoundation's
+''' CLS_Project.VerifyEbookDatabaseSchema), on the SQL Server stand-in: a new, empty project
+''' database gets the eBook tables, and verifying it again finds them and passes.
+''' </summary>
+Public Class PrilazaNetProjectDatabaseTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+    End Sub
+
+    <Fact>
+    Public Sub NewProjectDatabaseGetsTheEbookSchemaAndPassesVerificationAgain()
+        Dim server = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSERVER_PORT"), "14330")
+        Dim db = "Prj" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        ' CreateEbookDatabase's initial script is an encoded resource (not decoded here), so the
+        ' empty database is made directly.
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE DATABASE [" & db & "]", "Data Source=" & server & ";UID=sa;pwd=sa")
+        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
+        config.ConfigFileName = LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName
+        config.Read()
+        config.DbSystem = db
+        Dim project As New LORVAVEX.MINETRA.CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project()
+
+        Assert.True(project.VerifyEbookDatabaseSchema(config))
+        Dim tables = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES", config.SystemConnectionString)
+        Dim names = tables.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString().ToUpperInvariant()).ToList()
+        Assert.Contains("EBOOK_CONF_BLOQ", names)
+        Assert.Contains("EBOOK_FILE", names)
+
+        Assert.True(project.VerifyEbookDatabaseSchema(config))
+    End Sub
+
+End Class

@@ -253,6 +253,12 @@ Public Module TSql
     Private ReadOnly Schemas As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
         "dbo", "CS", "App", "Sistema", "EB", "Con1", "ePoliza", "Management", "Administracion", "Calidad", "Reference",
         "WorkArea", "LORVAVEX", "TAOIT", "CONSFT_ENGINE", "nadb"}
+    Private Sub ReplaceWord(ByVal nodes As List(Of Node), ByVal word As String, ByVal value As Node)
+        For k = 0 To nodes.Count - 1
+            If nodes(k).IsWord(word) Then nodes(k) = value Else If nodes(k).Kind = "g"c Then ReplaceWord(nodes(k).Items, word, value)
+        Next
+    End Sub
+
     Private ReadOnly Hints As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
         "NOLOCK", "READUNCOMMITTED", "ROWLOCK", "UPDLOCK", "HOLDLOCK", "NOWAIT", "READPAST", "TABLOCK", "TABLOCKX",
         "XLOCK", "PAGLOCK", "INDEX", "READCOMMITTED", "SERIALIZABLE", "REPEATABLEREAD"}
@@ -386,6 +392,8 @@ Public Module TSql
             If u = "WITH" AndAlso nxt IsNot Nothing AndAlso nxt.Kind = "g"c AndAlso nxt.Items.Count > 0 AndAlso nxt.Items(0).Kind = "w"c AndAlso Hints.Contains(nxt.Items(0).Value) Then
                 i += 2 : Continue While
             End If
+            ' old-style table hint without WITH: name (NOLOCK)
+            If nxt IsNot Nothing AndAlso nxt.Kind = "g"c AndAlso nxt.Items.Count = 1 AndAlso nxt.Items(0).Kind = "w"c AndAlso Hints.Contains(nxt.Items(0).Value) Then o.Add(n) : i += 2 : Continue While
             If IsFunc(items, i) Then
                 Dim args = SplitArgs(nxt.Items)
                 Select Case u
@@ -425,6 +433,14 @@ Public Module TSql
                         Dim q = Parse("(SELECT id FROM (SELECT id, name FROM sysobjects UNION ALL SELECT rowid + 2000000, name FROM sqlite_temp_master) WHERE name = TSQL_OBJNAME(X))")
                         q(0).Items(q(0).Items.Count - 1).Items = Rewrite(args(0), ctx)
                         o.AddRange(q) : i += 2 : Continue While
+                    Case "COL_LENGTH"
+                        ' stands for the column's presence: 1 when the table has it, NULL when not
+                        If args.Count = 2 Then
+                            Dim q = Parse("(SELECT 1 FROM pragma_table_info(TSQL_OBJNAME(T)) WHERE name = C COLLATE NOCASE)")
+                            ReplaceWord(q, "T", Node.Grp(Rewrite(args(0), ctx)))
+                            ReplaceWord(q, "C", Node.Grp(Rewrite(args(1), ctx)))
+                            o.AddRange(q) : i += 2 : Continue While
+                        End If
                     Case "OBJECTPROPERTY"
                         If args.Count = 2 Then
                             Dim q = Parse("(SELECT CASE WHEN upper(P) = 'ISUSERTABLE' AND xtype = 'U' OR upper(P) = 'ISVIEW' AND xtype = 'V' OR upper(P) = 'ISPROCEDURE' AND xtype = 'P' OR upper(P) = 'ISTABLE' AND xtype = 'U' THEN 1 ELSE 0 END FROM sysobjects WHERE id = I)")

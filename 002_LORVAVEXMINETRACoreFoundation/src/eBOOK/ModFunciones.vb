@@ -30,9 +30,9 @@ Public Module ModFunciones
     ' Column names and prefixes in those books.
     Public Const comBOOKCONTACTOSField As String = "CNT_"
     Public Const comBOOKCONTACTOS_ForeignKey As String = "CNT_M43_ID"
-    Public Const comBOOKCENDISTField As String = "CDI_"
-    Public Const comBOOKClientesID As String = "M43_ID"
-    Public Const comBoocKCampañasID As String = "CAM_ID"
+    Public Const comBOOKCENDISTField As String = ""
+    Public Const comBOOKClientesID As String = "CompanyId"
+    Public Const comBoocKCampañasID As String = "CampainId"
     Public Const comBOOKClientesTreeIdField As String = "TAS_ID"
     Public Const comBOOKConPadrefield As String = "M43_ID"
     Public Const comTreeRptEjecutivoKey As String = "Num_Doc"
