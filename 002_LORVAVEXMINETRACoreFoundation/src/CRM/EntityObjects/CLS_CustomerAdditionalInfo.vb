@@ -32,6 +32,14 @@ Namespace CRM.EntityObjects
             Public Const RelationFieldName As String = "RelationField"
             Public Const ViewId As String = "ViewId"
         End Class
+        ' The column names under the names the data layer reads them by.
+        Public Const IdAlias As String = FieldName.Id
+        Public Const BookIdAlias As String = FieldName.BookId
+        Public Const PageNameAlias As String = FieldName.PageName
+        Public Const PageDescriptionAlias As String = FieldName.PageDescription
+        Public Const RelationTypeAlias As String = FieldName.RelationType
+        Public Const RelationFieldNameAlias As String = FieldName.RelationFieldName
+        Public Const ViewIdAlias As String = FieldName.ViewId
 #End Region
 
 #Region "   Enumeraciones"
