@@ -1,0 +1,28 @@
+' Written for the build from its callers (the splash-screen managers of the long-running forms, which name it as
+' their wait form): the wait form that shows a caption, a description and a running progress bar while a job works.
+Public Class WaitForm1
+    Inherits DevExpress.XtraWaitForm.WaitForm
+
+    Public ReadOnly progressPanel1 As DevExpress.XtraWaitForm.ProgressPanel
+
+    Public Sub New()
+        progressPanel1 = New DevExpress.XtraWaitForm.ProgressPanel With {.Name = "progressPanel1", .Dock = DockStyle.Fill, .Caption = "Espere por favor", .Description = "Procesando..."}
+        Controls.Add(progressPanel1)
+        ClientSize = New Size(246, 73)
+        FormBorderStyle = FormBorderStyle.None
+        StartPosition = FormStartPosition.CenterScreen
+        ShowInTaskbar = False
+        Name = "WaitForm1"
+        Text = "Espere por favor"
+    End Sub
+
+    Public Overrides Sub SetCaption(ByVal caption As String)
+        MyBase.SetCaption(caption)
+        progressPanel1.Caption = caption
+    End Sub
+
+    Public Overrides Sub SetDescription(ByVal description As String)
+        MyBase.SetDescription(description)
+        progressPanel1.Description = description
+    End Sub
+End Class
