@@ -100,7 +100,7 @@ Namespace DORVOVIK.Forms
                     x = LORVAVEX.EVRERA.[GLOBAL].gUsuario
                     Call Funciones.ayudaF1_(xCtrl, x)
                 ElseIf e.KeyCode = Keys.F4 Then
-                    Call Me.a(Me.xtxt_login_pwc100012)
+                    Call Me.showAllUser_(Me.xtxt_login_pwc100012)
                 End If
             Catch ex As Exception
                 MessageBox.Show("Error al visualizar la ayuda en línea" & ex.Message)
@@ -140,9 +140,9 @@ Namespace DORVOVIK.Forms
                     ' A non-blank login is checked with a(True). A blank or whitespace-only one
                     ' goes to a(False).
                     If Me.xtxt_login_pwc100012.Text.Trim <> String.Empty Then
-                        Me.a(True)
+                        Me.Lock_Unlock_Fields(True)
                     Else
-                        Me.a(False)
+                        Me.Lock_Unlock_Fields(False)
                     End If
 
                 Catch ex As Exception
@@ -160,7 +160,7 @@ Namespace DORVOVIK.Forms
 #Region "Manejo de Entrada al Formulario "
 
         Private Sub xbtn_validar_pwc100012_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Me.a(Me.xtxt_login_pwc100012)
+            Me.showAllUser_(Me.xtxt_login_pwc100012)
         End Sub
 
 #End Region
@@ -169,14 +169,14 @@ Namespace DORVOVIK.Forms
 
         Private Sub txt_buscar_iniciales_pwc100012_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
             Try
-                If e.KeyCode = Keys.F4 Then Call Me.a(Me.txt_buscar_iniciales_pwc100012)
+                If e.KeyCode = Keys.F4 Then Call Me.showAllUser_(Me.txt_buscar_iniciales_pwc100012)
             Catch z As Exception
                 MessageBox.Show("Error al hacer la ayuda de busqueda de iniciales..." & vbNewLine & z.Message)
             End Try
         End Sub
 
         Private Sub btn_buscar_iniciales_pwc100012_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Me.a(Me.txt_buscar_iniciales_pwc100012)
+            Me.showAllUser_(Me.txt_buscar_iniciales_pwc100012)
         End Sub
 
         Private Sub btn_buscar_iniciales_pwc100012_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -52,7 +52,7 @@ Namespace DORVOVIK.Forms
             ' This is only the default. Loading a position sets it to checked only when the
             ' position's Nivel is 1.
             checkEditBoxEmpleadoLorvavex.Checked = True
-            checkEditBoxEmpleadoLorvavex.Text = Messages.EMPLOYEE_LABEL_TEXT_FROM_LORVAVEX
+            checkEditBoxEmpleadoLorvavex.Text = My.Resources.Messages.EMPLOYEE_LABEL_TEXT_FROM_LORVAVEX
 
             textEditBoxSubstitute.Text = String.Empty
             comboBoxDiaInicio.SelectedIndex = 0

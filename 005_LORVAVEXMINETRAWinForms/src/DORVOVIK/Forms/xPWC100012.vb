@@ -71,14 +71,14 @@ Namespace DORVOVIK.Forms
                     FormNameBarStaticItem.Caption = Me.Name
                     Try
 
-                        FillTimeComboBox(DiaInicioComboBox, 1, 31)
-                        FillTimeComboBox(DiaFinComboBox, 1, 31)
+                        fillComboBoxRange(DiaInicioComboBox, 1, 31)
+                        fillComboBoxRange(DiaFinComboBox, 1, 31)
 
-                        FillTimeComboBox(HoraInicioComboBox, 0, 23)
-                        FillTimeComboBox(HoraFinComboBox, 0, 23)
+                        fillComboBoxRange(HoraInicioComboBox, 0, 23)
+                        fillComboBoxRange(HoraFinComboBox, 0, 23)
 
-                        FillTimeComboBox(MinutoInicioComboBox, 0, 59)
-                        FillTimeComboBox(MinutoFinComboBox, 0, 59)
+                        fillComboBoxRange(MinutoInicioComboBox, 0, 59)
+                        fillComboBoxRange(MinutoFinComboBox, 0, 59)
 
                         DiaInicioComboBox.SelectedIndex = 0
                         DiaFinComboBox.SelectedIndex = (DiaFinComboBox.Items.Count - 1)

@@ -214,6 +214,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property EMPLOYEE_LABEL_TEXT_FROM_LORVAVEX() As String
+            Get
+                Return ResourceManager.GetString("EMPLOYEE_LABEL_TEXT_FROM_LORVAVEX")
+            End Get
+        End Property
+
     End Module
 
 End Namespace
