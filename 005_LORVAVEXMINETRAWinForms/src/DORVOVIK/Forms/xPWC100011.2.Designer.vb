@@ -11,7 +11,7 @@ Partial Class xPWC100011
     Friend WithEvents Label19 As Label
     Friend WithEvents txtfechaest As TextBox
     Friend WithEvents txtfechainic As TextBox
-    Friend WithEvents Label37 As Label
+    Friend WithEvents Label37 As ComboBox
     Friend WithEvents txtobserva As TextBox
     Friend WithEvents Label36 As Label
     Friend WithEvents txtfechafincmp As TextBox
@@ -36,7 +36,7 @@ Partial Class xPWC100011
     Friend WithEvents btnDel18 As Button
     Friend WithEvents btnDel19 As Button
     Friend WithEvents GroupBox6 As GroupBox
-    Friend WithEvents CheckBox1 As CheckBox
+    Friend WithEvents CheckBox1 As Label
     Friend WithEvents Label4 As Label
     Friend WithEvents Label6 As Label
     Friend WithEvents Label20 As Label

@@ -64,7 +64,7 @@ Namespace DORVOVIK.Forms
 
                 Try
                     Dim MailMessage As String
-                    If Not validateForm() Then
+                    If Not ValidacionGuardado() Then
                         Exit Sub
                     End If
                     ' Entra el código para salvar un usuario

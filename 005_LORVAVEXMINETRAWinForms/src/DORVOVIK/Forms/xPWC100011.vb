@@ -61,12 +61,12 @@ Partial Public Class xPWC100011
                     ' Combos 
                     ' *********************************************************************************
 
-                    Me.FillNumberCombo(Me.ComboPeriod1, 1, 31)
-                    Me.FillNumberCombo(Me.ComboPeriod2, 1, 31)
-                    Me.FillNumberCombo(Me.CboStartHour, 0, 23)
-                    Me.FillNumberCombo(Me.ComboEndingHour, 0, 23)
-                    Me.FillNumberCombo(Me.ComboStartMinute, 0, 59)
-                    Me.FillNumberCombo(Me.ComboEndingMinute, 0, 59)
+                    Me.llenarcombo(Me.ComboPeriod1, 1, 31)
+                    Me.llenarcombo(Me.ComboPeriod2, 1, 31)
+                    Me.llenarcombo(Me.CboStartHour, 0, 23)
+                    Me.llenarcombo(Me.ComboEndingHour, 0, 23)
+                    Me.llenarcombo(Me.ComboStartMinute, 0, 59)
+                    Me.llenarcombo(Me.ComboEndingMinute, 0, 59)
 
                     Me.ComboPeriod1.SelectedIndex = 0
                     ' The last entry is the top of the range filled above, so the default period
@@ -106,7 +106,7 @@ Partial Public Class xPWC100011
 
                     ' Clearing and locking happen before the user lookup, so a loaded user's data
                     ' fills the fields after they are reset.
-                    Me.ClearFields()
+                    Me.LimpiezaDatos()
                     Me.EnableFields(False)
 
                     If UserInitialsParm.Length > 0 Then
