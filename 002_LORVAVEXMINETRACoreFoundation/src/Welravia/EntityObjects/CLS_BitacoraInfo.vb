@@ -50,6 +50,7 @@ Public Class CLS_BitacoraInfo
         EBOOKUA
         AS_PROCE
         USER_ACTION = Acciones_de_Usuario
+        Proceso_Ejecutado = Execute
         EBOOKUA1 = EBOOKUA
         SATELLITE = Satellites
         Ejecucion = Execute

@@ -26,6 +26,8 @@ Namespace eBook.EntityObjects.InternalBooks
             EJECUTADA = Finished
             CANCELADA = Cancelled
             REPROGRAMADA = 5
+            ' The default that the calendar window (005 xSCC130011) gives a row whose label names no activity: inferred, a new one.
+            Available = [New]
         End Enum
 
 #End Region

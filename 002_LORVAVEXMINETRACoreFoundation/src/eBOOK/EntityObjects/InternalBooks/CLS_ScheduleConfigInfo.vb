@@ -47,6 +47,12 @@ Namespace eBook.EntityObjects.InternalBooks
         ''' This is stored as a String, not a Boolean, and nothing here parses it.
         ''' </summary>
         Public Property EsAvanzada As String
+        ' The calendar resource that the calendar window (005 xSCC130011) shows for this configuration: its Id (joined by name).
+        Public ReadOnly Property UserResourceId As Integer
+            Get
+                Return Id
+            End Get
+        End Property
 
         ''' <summary>
         ''' List and combo controls show Name. It stays empty rather than Nothing unless it is set
