@@ -5,7 +5,7 @@ Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.ModEnums
 
 Namespace eBook.DataLayer.DefaultBooks
-    Public Class CLS_CuentaContableDAL
+    Partial Public Class CLS_CuentaContableDAL
         Public Const BookName As String = "eCuentaContable"
         Public Const HeaderTableName As String = "eCuentaContable"
 
@@ -68,7 +68,7 @@ Namespace eBook.DataLayer.DefaultBooks
                         Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaComplementaria, .CveCtaComplementaria, FieldType.Texto))
 
                     End With
-                    Return eBOOK.DataLayer.Functions.SaveBook(IIf(BookId > 0, BookId, BookName), Fields, Nothing, ConnectionString)
+                    Return eBOOK.DataLayer.Functions.InsertinBook(IIf(BookId > 0, BookId, BookName), Fields, Nothing, ConnectionString)
                 Else
                     Throw New Exception("No se ha definido la información de la cuenta a insertar.")
                 End If
