@@ -96,7 +96,9 @@ Namespace DORVOVIK.Forms
             AddHandler PasswordTextEdit.TextChanged, AddressOf xtxt_password_pwc100012_EditValueChanged
             AddHandler ADUserTextEdit.ButtonClick, AddressOf xtxt_Usuario_pwc100012_ButtonClick
             AddHandler ADUserTextEdit.KeyDown, AddressOf xtxt_Usuario_pwc100012_KeyDown
-            AddHandler GroupComboBoxEdit.SelectedIndexChanged, AddressOf cbo_grupo_pwc100012_SelectedIndexChanged
+            ' The user's choice of a group (SelectionChangeCommitted): the handler rebinds the combo itself, which
+            ' raises SelectedIndexChanged again and would reopen its dialog without end.
+            AddHandler GroupComboBoxEdit.SelectionChangeCommitted, AddressOf cbo_grupo_pwc100012_SelectedIndexChanged
             AddHandler GroupComboBoxEdit.Enter, AddressOf cbo_grupo_pwc100012_Enter
             AddHandler GroupComboBoxEdit.Leave, AddressOf cbo_grupo_pwc100012_Leave
             For Each btn As Button In flModulo.Controls
