@@ -279,25 +279,18 @@ Namespace DORVOVIK.Forms
 
         ''' <summary>Clears the record: no user loaded, the next save inserts a new one.</summary>
         Private Sub CleanFields()
-            Dim wasEnabled As Boolean = bEnableEvents
-            bEnableEvents = False
-            Try
-                Aa = Nothing
-                _usuario = Nothing
-                Ba = New CLS_USUARIO
-                Ca.Clear()
-                ADUserTextEdit.Tag = Nothing
-                InitialsBossTextEdit.Text = String.Empty
-                EmailTextEdit.Text = String.Empty
-                PhoneTextEdit.Text = String.Empty
-                UserTextEdit.Text = String.Empty
-                EnableEmailCheckBox.Checked = False
-                EstadoRadioButton.Checked = False
-                If JobTitleComboBoxEdit.Items.Count = 0 Then JobTitleComboBoxEdit.Items.Add(String.Empty)
-                clearAllControls()
-            Finally
-                bEnableEvents = wasEnabled
-            End Try
+            Aa = Nothing
+            _usuario = Nothing
+            Ba = New CLS_USUARIO
+            Ca.Clear()
+            ADUserTextEdit.Tag = Nothing
+            InitialsBossTextEdit.Text = String.Empty
+            EmailTextEdit.Text = String.Empty
+            PhoneTextEdit.Text = String.Empty
+            UserTextEdit.Text = String.Empty
+            EnableEmailCheckBox.Checked = False
+            EstadoRadioButton.Checked = False
+            clearAllControls()
         End Sub
 
         ''' <summary>Locks (False) or unlocks (True) every field of the record but the initials.</summary>
@@ -305,7 +298,6 @@ Namespace DORVOVIK.Forms
             For Each ctl As Control In UserPanel.Controls
                 If ctl IsNot InitialsTextEdit AndAlso Not TypeOf ctl Is Label Then ctl.Enabled = unlock
             Next
-            SaveUserButton.Enabled = True
         End Sub
 
         ''' <summary>
