@@ -12,10 +12,11 @@ Namespace DORVOVIK.Forms
         ''' <summary>Initials of the user to open with, set by the caller before the form is shown.</summary>
         Public UserInitialsParm As String = String.Empty
 
-        ' Columns of the position list (TPUESTOS: ID, Clave, Descripcion) and of the group list.
+        ' Columns of the position list (TPUESTOS: ID, Clave, Descripcion) and of the group list (the description
+        ' column that CLS_GROUP reads from a group row).
         Private Const FieldPuesCodigo As String = "ID"
         Private Const FieldPuesDescripcion As String = "Descripcion"
-        Private Const FieldGrupDescripcion As String = "Descripcion"
+        Private Const FieldGrupDescripcion As String = "DESCRIPCION_GROUP"
 
         Friend WithEvents UserPanel As Panel
         Friend WithEvents UsuarioIniciales As DevExpress.XtraEditors.TextEdit
