@@ -96,7 +96,9 @@ Namespace DORVOVIK.Forms
             AddHandler PasswordTextEdit.TextChanged, AddressOf xtxt_password_pwc100012_EditValueChanged
             AddHandler ADUserTextEdit.ButtonClick, AddressOf xtxt_Usuario_pwc100012_ButtonClick
             AddHandler ADUserTextEdit.KeyDown, AddressOf xtxt_Usuario_pwc100012_KeyDown
-            AddHandler GroupComboBoxEdit.SelectedIndexChanged, AddressOf cbo_grupo_pwc100012_SelectedIndexChanged
+            ' The user's choice of a group (SelectionChangeCommitted): the handler rebinds the combo itself, which
+            ' raises SelectedIndexChanged again and would reopen its dialog without end.
+            AddHandler GroupComboBoxEdit.SelectionChangeCommitted, AddressOf cbo_grupo_pwc100012_SelectedIndexChanged
             AddHandler GroupComboBoxEdit.Enter, AddressOf cbo_grupo_pwc100012_Enter
             AddHandler GroupComboBoxEdit.Leave, AddressOf cbo_grupo_pwc100012_Leave
             For Each btn As Button In flModulo.Controls
@@ -277,25 +279,18 @@ Namespace DORVOVIK.Forms
 
         ''' <summary>Clears the record: no user loaded, the next save inserts a new one.</summary>
         Private Sub CleanFields()
-            Dim wasEnabled As Boolean = bEnableEvents
-            bEnableEvents = False
-            Try
-                Aa = Nothing
-                _usuario = Nothing
-                Ba = New CLS_USUARIO
-                Ca.Clear()
-                ADUserTextEdit.Tag = Nothing
-                InitialsBossTextEdit.Text = String.Empty
-                EmailTextEdit.Text = String.Empty
-                PhoneTextEdit.Text = String.Empty
-                UserTextEdit.Text = String.Empty
-                EnableEmailCheckBox.Checked = False
-                EstadoRadioButton.Checked = False
-                If JobTitleComboBoxEdit.Items.Count = 0 Then JobTitleComboBoxEdit.Items.Add(String.Empty)
-                clearAllControls()
-            Finally
-                bEnableEvents = wasEnabled
-            End Try
+            Aa = Nothing
+            _usuario = Nothing
+            Ba = New CLS_USUARIO
+            Ca.Clear()
+            ADUserTextEdit.Tag = Nothing
+            InitialsBossTextEdit.Text = String.Empty
+            EmailTextEdit.Text = String.Empty
+            PhoneTextEdit.Text = String.Empty
+            UserTextEdit.Text = String.Empty
+            EnableEmailCheckBox.Checked = False
+            EstadoRadioButton.Checked = False
+            clearAllControls()
         End Sub
 
         ''' <summary>Locks (False) or unlocks (True) every field of the record but the initials.</summary>
@@ -303,7 +298,6 @@ Namespace DORVOVIK.Forms
             For Each ctl As Control In UserPanel.Controls
                 If ctl IsNot InitialsTextEdit AndAlso Not TypeOf ctl Is Label Then ctl.Enabled = unlock
             Next
-            SaveUserButton.Enabled = True
         End Sub
 
         ''' <summary>
