@@ -14,6 +14,7 @@ Public Class CLS_TemplateInfo
 		Interna
 		DefaultBooks
 		EXTERNALTABLE
+		EndUser
 	End Enum
 End Class
 End Namespace

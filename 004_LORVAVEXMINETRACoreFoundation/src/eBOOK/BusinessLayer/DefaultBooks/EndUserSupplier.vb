@@ -771,7 +771,7 @@ se tomará como dirección de correo la que se coloque como principal."
                     oTabEst.Code = String.Format("Book: {0}       Field:Name", bookId.ToString)
                     oTabEst.Header1 = "Name"
                     oTabEst.TableName = headerName
-                    Dim helpId = CType(oHelp, CLS_TAB_EST).Insert(oTabEst)
+                    Dim helpId = oHelp.Insert(oTabEst)
                     Return helpId
                 End If
             Catch ex As Exception
