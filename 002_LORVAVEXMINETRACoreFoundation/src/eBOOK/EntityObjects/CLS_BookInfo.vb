@@ -9,6 +9,7 @@ Namespace eBook.EntityObjects
         Enum eStatus
             Active
             Inactive
+            Pendiente
         End Enum
         Property [Id] As Integer
         Property [Name] As String = String.Empty

@@ -4,6 +4,8 @@ Namespace eBOOK.BusinessLayer
     Partial Public Class CLS_Book
         ''' <summary>Identification code of the books a user creates (the modules pass their assembly name).</summary>
         Private Const STR_UserCreator As String = "USER"
+        ''' <summary>Name of the suppliers book.</summary>
+        Public Const BookName_Supplier As String = DefaultBooks.CLS_SupplierBAL.BookName
     End Class
 
     Partial Public Class CLS_WorkSpace

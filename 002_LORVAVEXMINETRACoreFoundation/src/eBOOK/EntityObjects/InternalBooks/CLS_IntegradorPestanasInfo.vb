@@ -13,6 +13,7 @@ Public Class CLS_IntegradorPestanasInfo
         OneToOne
         OneToMany
         IdToId
+        UniqueEntity
     End Enum
 
     Public Class FieldName

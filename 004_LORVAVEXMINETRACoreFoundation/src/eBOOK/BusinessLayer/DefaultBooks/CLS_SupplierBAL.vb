@@ -98,7 +98,7 @@ Public Class CLS_SupplierBAL
 #Region "Creación del paquete de configuraciones predeterminado"
     Public Function GetOrCreateDefaultSubset() As CLS_SubsetInfo
         Dim SubsetInfoResult As CLS_SubsetInfo = Nothing
-        Dim SubsetBAL As New CLS_SubSet
+        Dim SubsetBAL As New InternalBooks.CLS_SubSet
         Dim SubsetInfo As CLS_SubsetInfo = SubsetBAL.GetSubSetConfiguration(m_DefaultSubsetCode)
         If Not SubsetInfo Is Nothing Then
             SubsetInfoResult = SubsetInfo
@@ -164,7 +164,7 @@ Public Class CLS_SupplierBAL
                 IntegradorSubconjuntoBAL.Save(IntegradorSubconjuntoInfo)
 
                 'creamos la pestaña principal de usuarios
-                Dim EndUserBookId As Integer = BookBAL.GetId(EndUser.Book_Name)
+                Dim EndUserBookId As Integer = BookBAL.GetId(EndUser.BookName)
                 If EndUserBookId > 0 Then
                     Dim tmBal As New CLS_IntegradorPestanasBAL
                     Dim tmInfo As New CLS_IntegradorPestanasInfo With {.BookId = EndUserBookId, .IdConfiguracion = IntegradorConfigInfo.Id}
@@ -218,19 +218,19 @@ Public Class CLS_SupplierBAL
 
     Public Function GetBookStructureSupplierUsers(AssemblyName As String) As CLS_BookStructure
         Try
-            Dim name As String = EndUser.Book_Name
+            Dim name As String = EndUser.BookName
             Dim content As New eBook.EntityObjects.CLS_BookInfo
             content.ActualFolio = 1
             content.InitialFolio = 1
             content.LastUser = [GLOBAL].gUsuario.Login
-            content.Name = EndUser.Book_Name
+            content.Name = EndUser.BookName
             content.Description = EndUser.Book_Description
             content.Status = eBook.EntityObjects.CLS_BookInfo.eStatus.Pendiente
             Dim template As New CLS_Template
             With template
                 .Description = "Listado de los Usuarios Finales relacionados con un Proveedor"
                 .Fields = EndUser.EndUserFieldCollection()
-                .Version = CLS_EndUserBAL.TemplateVersion
+                .Version = EndUser.TemplateVersion
             End With
             Return New CLS_BookStructure(AssemblyName, content, name, template)
         Catch ex As Exception

@@ -17,6 +17,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
         Protected Const WelcomeEmailTemplateName As String = "Publecom_WelcomeUser"
         Public Const TemplateVersion As String = "4.2.7.2"
+        Public Const Book_Description As String = "Usuarios finales"
 
 
         Public Sub New()
