@@ -153,6 +153,26 @@ Public Module ModFunciones
     Public Const comHotelFilter As String = "AND F.HOTEL_ID = {1}"
     Public Const comSearchAtributosAge3Params As String = "AND (F.AGE_ID IS NULL OR F.AGE_ID IN (SELECT AGE_ID FROM {2})) AND (F.PST_ID IS NULL OR F.PST_ID IN (SELECT Num_Doc FROM {1}))"
 #End Region
+
+    ''' <summary>Messages of the end-user employees' data class (CLS_EndUserEmployeeDAL).</summary>
+    Public Class ErrorMessages
+        Public Const ErrorMessage As String = "Error en el libro de usuarios empleados: {0}"
+        Public Const AnyObject As String = "No se encontró el libro {0}."
+        Public Const GetReportUser As String = "No se pudo obtener el reporte de usuarios: no existe el libro de usuarios empleados."
+    End Class
+
+    ''' <summary>
+    ''' Statements of the end-user employees' data class; the caller escapes the text values it
+    ''' places into them (sqlEscape).
+    ''' </summary>
+    Public Class QueryMessages
+        Public Const EBookAullButId As String = "SELECT * FROM {0} WHERE {1} = '{2}'"
+        Public Const EBookAullByUserName As String = "SELECT * FROM {0} WHERE {1} = N'{2}'"
+        Public Const EBookAullByUserNameAndPassword As String = "SELECT * FROM {0} WHERE {1} = N'{2}' AND {3} = N'{4}'"
+        Public Const GetEmployeemberUser As String = "SELECT * FROM {0} WHERE {1}"
+        Public Const CLS_MonedaDAL_GetSimpleHelpTable As String = "SELECT {0}, {1} FROM {2} WHERE IsActive = 1 ORDER BY {1}"
+        Public Const CLS_MonedaDAL_GetSimpleHelpTableByDirectoryCode As String = "SELECT * FROM {0} WHERE DirectoryCode = N'{1}' AND IsActive = 1"
+    End Class
     ''' <summary>
     ''' Digits pass and any other key becomes 0. Backspace (8) and Enter (13) always pass. A period
     ''' (46) passes only while texto has no period yet, so at most one decimal point gets through.

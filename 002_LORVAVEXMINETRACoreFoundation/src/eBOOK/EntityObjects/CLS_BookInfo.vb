@@ -10,6 +10,7 @@ Namespace eBook.EntityObjects
             Active
             Inactive
             Pendiente
+            Synchronized
         End Enum
         Property [Id] As Integer
         Property [Name] As String = String.Empty

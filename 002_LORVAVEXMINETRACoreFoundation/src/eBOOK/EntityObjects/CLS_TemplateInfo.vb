@@ -15,6 +15,7 @@ Public Class CLS_TemplateInfo
 		DefaultBooks
 		EXTERNALTABLE
 		EndUser
+		Directory
 	End Enum
 End Class
 End Namespace

@@ -68,7 +68,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
         Public Function GetContactInfo(Id As Integer) As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo
             Dim Result As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo = Nothing
             Try
-                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(eEmployeeUserDAL.BookName)
+                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
                 Dim Tabla As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModFunciones.QueryMessages.EBookAullButId, TableName, FieldNames.IdField, Id), ConnectionString)
                 If Tabla IsNot Nothing Then
                     If Tabla.Rows.Count > 0 Then
@@ -104,7 +104,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
         Public Function GetContactInfo(UserName As String, Password As String) As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo
             Dim Result As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo = Nothing
             Try
-                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(eEmployeeUserDAL.BookName)
+                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
                 Dim Tabla As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModFunciones.QueryMessages.EBookAullByUserNameAndPassword, TableName, FieldNames.UserNameField, ModFunciones.sqlEscape(If(UserName, String.Empty)), FieldNames.PasswordField, ModFunciones.sqlEscape(If(Password, String.Empty))), ConnectionString)
                 If Tabla IsNot Nothing Then
                     If Tabla.Rows.Count > 0 Then
@@ -122,7 +122,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
         Public Function GetContactInfoByNumEmpleado(NumEmpleado As String) As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo
             Dim Result As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo = Nothing
             Try
-                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(eEmployeeUserDAL.BookName)
+                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
                 Dim Tabla As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModFunciones.QueryMessages.EBookAullButId, TableName, FieldNames.NumEmpleadoField, ModFunciones.sqlEscape(If(NumEmpleado, String.Empty))), ConnectionString)
                 If Tabla IsNot Nothing Then
                     If Tabla.Rows.Count > 0 Then
@@ -140,7 +140,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
         Public Function GetContactInfo(UserName As String) As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo
             Dim Result As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo = Nothing
             Try
-                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(eEmployeeUserDAL.BookName)
+                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
                 Dim Tabla As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModFunciones.QueryMessages.EBookAullByUserName, TableName, FieldNames.UserNameField, ModFunciones.sqlEscape(If(UserName, String.Empty))), ConnectionString)
                 If Tabla IsNot Nothing Then
                     If Tabla.Rows.Count > 0 Then
@@ -157,7 +157,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
         Public Function GetContactInfoByClaveSupplier(ClaveSupplier As Integer) As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo
             Dim Result As CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_EmployeeUserInfo = Nothing
             Try
-                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(eEmployeeUserDAL.BookName)
+                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
                 Dim Tabla As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModFunciones.QueryMessages.EBookAullButId, TableName, FieldNames.ClientIdField, ClaveSupplier), ConnectionString)
                 If Tabla IsNot Nothing Then
                     If Tabla.Rows.Count > 0 Then
@@ -209,7 +209,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Fields.Add(New CLS_FieldValues(FieldNames.Empresa, .Empresa, ModEnums.FieldType.Texto))
                     Fields.Add(New CLS_FieldValues(FieldNames.Notas, .Notas, ModEnums.FieldType.Texto))
 
-                    Result = InsertinBook(eEmployeeUserDAL.BookName, Fields, Nothing, ConnectionString)
+                    Result = InsertinBook(BookName, Fields, Nothing, ConnectionString)
                 End With
                 Return Result
             Catch ex As Exception
@@ -249,7 +249,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Fields.Add(New CLS_FieldValues(FieldNames.Empresa, .Empresa, ModEnums.FieldType.Texto))
                     Fields.Add(New CLS_FieldValues(FieldNames.Notas, .Notas, ModEnums.FieldType.Texto))
 
-                    Result = UpdateinBook(eEmployeeUserDAL.BookName, Fields, Nothing, .Id, ConnectionString)
+                    Result = UpdateinBook(BookName, Fields, Nothing, .Id, ConnectionString)
                 End With
                 Return Result
             Catch ex As Exception
@@ -264,9 +264,9 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 If User Is Nothing Then
                     Throw New Exception("No se puede realizar la búsqueda del libro " + BookName + ". El valor del usuario es Nothing.")
                 End If
-                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(eEmployeeUserDAL.BookName)
+                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
                 If String.IsNullOrEmpty(TableName) Then
-                    Throw New Exception(String.Format(ModFunciones.ErrorMessages.AnyObject, eEmployeeUserDAL.BookName))
+                    Throw New Exception(String.Format(ModFunciones.ErrorMessages.AnyObject, BookName))
                 End If
 
                 Dim CondicionWhere As New StringBuilder()
@@ -427,12 +427,12 @@ Namespace eBOOK.DataLayer.DefaultBooks
 
         Public Function GetSimpleHelpTable() As DataTable
             Try
-                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(eEmployeeUserDAL.BookName)
+                Dim TableName As String = New CLS_MAESTRA() With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
                 If Not String.IsNullOrEmpty(TableName) Then
                     Dim Tabla As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModFunciones.QueryMessages.CLS_MonedaDAL_GetSimpleHelpTable, FieldNames.UserNameField, FieldNames.NameField, TableName), ConnectionString)
                     Return Tabla
                 Else
-                    Throw New Exception(String.Format(ModFunciones.ErrorMessages.AnyObject, eEmployeeUserDAL.BookName))
+                    Throw New Exception(String.Format(ModFunciones.ErrorMessages.AnyObject, BookName))
                 End If
             Catch ex As Exception
                 Dim msg As String = String.Format(CoreFoundation.eBook.ModFunciones.ErrorMessages.ErrorMessage, ex.Message)
@@ -448,7 +448,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Dim Tabla As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModFunciones.QueryMessages.CLS_MonedaDAL_GetSimpleHelpTableByDirectoryCode, TableName, ModFunciones.sqlEscape(If(DirectoryCode, String.Empty))), ConnectionString)
                     Return Tabla
                 Else
-                    Throw New Exception(String.Format(ModFunciones.ErrorMessages.AnyObject, eEmployeeUserDAL.BookName))
+                    Throw New Exception(String.Format(ModFunciones.ErrorMessages.AnyObject, BookName))
                 End If
             Catch ex As Exception
                 Dim msg As String = String.Format(CoreFoundation.eBook.ModFunciones.ErrorMessages.ErrorMessage, ex.Message)
@@ -466,7 +466,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 Dim CompanyTableName As String
 
                 With New CLS_MAESTRA() With {.ConnectionString = ConnectionString}
-                    EmployeeTableName = .GetHeaderTableName(eEmployeeUserDAL.BookName)
+                    EmployeeTableName = .GetHeaderTableName(BookName)
                     ClientTableName = .GetHeaderTableName(eClientBPGDaL.BookName)
                     ClientProjectTableName = .GetHeaderTableName(EmployeeProjectDAL.BookName)
                     CompanyTableName = .GetHeaderTableName(CompaniesDAL.BookName)
