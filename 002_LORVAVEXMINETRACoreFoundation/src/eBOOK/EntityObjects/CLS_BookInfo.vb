@@ -14,6 +14,8 @@ Namespace eBook.EntityObjects
         Enum eStatus
             Active
             Inactive
+            Pendiente
+            Synchronized
             ''' <summary>The Spanish names some callers use for an open (ACTIVO) book.</summary>
             Activo = Active
             Abierto = Active

@@ -14,6 +14,8 @@ Public Class CLS_TemplateInfo
 		Interna
 		DefaultBooks
 		EXTERNALTABLE
+		EndUser
+		Directory
 	End Enum
 End Class
 End Namespace
