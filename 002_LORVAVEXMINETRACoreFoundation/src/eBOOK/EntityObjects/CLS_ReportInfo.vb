@@ -29,6 +29,7 @@ Namespace eBook.EntityObjects
             ReportesDeLosModulos
             ReportesInternos
             GridReport
+            Principal
         End Enum
         ''' <summary>
         ''' Column names do not always follow the property names. For example, IdMailHelp maps to

@@ -26,6 +26,8 @@ Namespace eBOOK.DataLayer
     Public NotInheritable Class Constantes
         ''' <summary>Separates the book id from the field name in a binding table's code.</summary>
         Public Const CodeBindingSearch As String = "_"
+        ''' <summary>Name of the signature-cycles book; its annex tables end with it.</summary>
+        Public Const iCicloDeFirmas As String = "iCicloDeFirmas"
     End Class
 
     ''' <summary>Appended to an insert script: the scalar read back is the new row's identity.</summary>

@@ -147,7 +147,7 @@ Namespace eBook.BusinessLayer
         End Function
 
         'Returns the inserted ID
-        Public Function Save(ByVal ReportInfo As CLS_ReportInfo, ByVal ReportQuestionInfo As List(Of CLS_ReportQuestionInfo)) As Integer
+        Public Function Save(ByVal ReportInfo As CLS_ReportInfo, Optional ByVal ReportQuestionInfo As List(Of CLS_ReportQuestionInfo) = Nothing) As Integer
             Dim m_Id As Integer
             If Not ReportInfo Is Nothing Then
                 If ReportInfo.Id <= 0 Then
