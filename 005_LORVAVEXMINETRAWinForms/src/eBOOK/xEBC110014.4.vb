@@ -276,7 +276,7 @@ Namespace eBook
                                 .Columns.Add(GetResourceString("fldName"), GetType(String))
                             End With
 
-                            Dim objTaskList As New CLS_TaskList
+                            Dim objTaskList As New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_TaskList
                             Dim newRow As DataRow
 
                             newRow = runtimeDefinedDt.NewRow
