@@ -179,7 +179,7 @@ Public Class frmEspiritBooks
 
             End If
 
-            Dim oCnfDocD As New CLS_Book
+            Dim oCnfDocD As New CoreFoundation.eBook.BusinessLayer.CLS_Book
             Dim info As CLS_BookInfo = New CLS_BookInfo
             Dim oInfo As CLS_BookInfo = Nothing
 
@@ -201,7 +201,7 @@ Public Class frmEspiritBooks
                 If oTemplate IsNot Nothing AndAlso oTemplate.Id = 0 Then
                     'crear template de eBook
                     Dim oCnfDoc1 As New CLS_CONF_DOC With {.Desc_Doc = bookName, .Estatus = "A"c, .Version = "1",
-                                                          .Alto_Pnlenc = 256, .Tipo_Doc = CLS_TemplateInfo.eType.eBook}
+                                                          .Alto_Pnlenc = 256, .Tipo_Doc = CLS_TemplateInfo.eType.Usuario}
 
                     intIndex = oCnfDoc1.Insert()
 
@@ -323,7 +323,7 @@ Public Class frmEspiritBooks
                 If oTemplate IsNot Nothing AndAlso oTemplate.Id > 0 Then
 
                     Dim oCnfDoc1 As New CLS_CONF_DOC With {.Cve_Doc = oTemplate.Id, .Desc_Doc = oTemplate.Description, .Version = "1",
-                                                          .Tipo_Doc = CLS_TemplateInfo.eType.eBook}
+                                                          .Tipo_Doc = CLS_TemplateInfo.eType.Usuario}
                     oCnfDoc1.Update()
 
                     Me.BuildTemplate(oTemplate, oCnfDoc)
@@ -625,7 +625,7 @@ Public Class frmEspiritBooks
     ''' </summary>
     Private Sub UpdateModuleBooks()
 
-        Dim oCnfDocD As New CLS_Book
+        Dim oCnfDocD As New CoreFoundation.eBook.BusinessLayer.CLS_Book
         Dim oCnfDoc As New CLS_BookInfo
 
         Try
