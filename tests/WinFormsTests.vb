@@ -171,4 +171,21 @@ Public Class WinFormsTests
         End Using
     End Sub
 
+    ' eBOOK (run stored procedures, job 109): the list's editor shows the procedure it is handed, with its parameters.
+    <Fact>
+    Public Sub ProcedureEditor_ShowsTheProcedureAndItsParameters()
+        Dim procedure As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo With {
+            .Id = 7, .Code = "P1", .Name = "dbo.CierreMes", .InteractiveMode = True}
+        Dim parameters As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo) From {
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo With {.Name = "@Mes", .ProcedureId = 7}}
+        Using f As New eBook.Forms.xEBD130010() With {.ProceduresDbInfo = procedure, .ProgramParametersInfo = parameters}
+            f.Show()
+            Dim grid As DataGridView = Find(Of DataGridView)(f, "gridParameters")
+            Assert.Equal("dbo.CierreMes", Find(Of TextBox)(f, "txtName").Text)
+            Assert.True(Find(Of CheckBox)(f, "chkInteractiveMode").Checked)
+            Assert.Equal(1, grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Assert.Equal("@Mes", grid.Rows(0).Cells("Name").Value)
+        End Using
+    End Sub
+
 End Class

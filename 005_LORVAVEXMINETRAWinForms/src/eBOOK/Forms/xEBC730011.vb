@@ -6,7 +6,7 @@ Imports LORVAVEX.MINETRA.WinForms.Common.Classes
 Namespace eBook.Forms
     Public Class xEBC730011
 
-        Private BusinessLayer As CLS_DatabaseConnection
+        Private BusinessLayer As CoreFoundation.eBook.DataLayer.InternalBooks.CLS_DatabaseConnection
 
 #Region " Event(s) "
 
@@ -28,7 +28,7 @@ Namespace eBook.Forms
                     Try
                         ' The business layer is only created here, so handlers that use it depend
                         ' on the form having been activated once.
-                        Me.BusinessLayer = New CLS_DatabaseConnection
+                        Me.BusinessLayer = New CoreFoundation.eBook.DataLayer.InternalBooks.CLS_DatabaseConnection
 
                         Call Me.FillDataInGrid()
 

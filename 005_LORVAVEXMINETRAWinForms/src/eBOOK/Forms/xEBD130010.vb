@@ -10,13 +10,13 @@ Namespace eBook.Forms
         Public Property ProceduresDbInfo As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo
         Public Property ProgramParametersInfo As List(Of CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo)
 
-        Friend ReadOnly txtCode As New TextBox, txtName As New TextBox, txtDescription As New TextBox
-        Friend ReadOnly txtStoredProcedure As New TextBox With {.Multiline = True, .Height = 80, .ScrollBars = ScrollBars.Vertical}
-        Friend ReadOnly chkInteractiveMode As New CheckBox With {.Text = "Interactive mode", .AutoSize = True}
-        Friend ReadOnly txtConfirmationMessage As New TextBox
-        Friend ReadOnly gridParameters As New DataGridView With {.Dock = DockStyle.Fill, .AutoGenerateColumns = True}
-        Friend WithEvents btnSave As New Button With {.Text = "Save", .DialogResult = DialogResult.None}
-        Friend ReadOnly btnClose As New Button With {.Text = "Close", .DialogResult = DialogResult.Cancel}
+        Friend ReadOnly txtCode As New TextBox With {.Name = "txtCode"}, txtName As New TextBox With {.Name = "txtName"}, txtDescription As New TextBox With {.Name = "txtDescription"}
+        Friend ReadOnly txtStoredProcedure As New TextBox With {.Name = "txtStoredProcedure", .Multiline = True, .Height = 80, .ScrollBars = ScrollBars.Vertical}
+        Friend ReadOnly chkInteractiveMode As New CheckBox With {.Name = "chkInteractiveMode", .Text = "Interactive mode", .AutoSize = True}
+        Friend ReadOnly txtConfirmationMessage As New TextBox With {.Name = "txtConfirmationMessage"}
+        Friend ReadOnly gridParameters As New DataGridView With {.Name = "gridParameters", .Dock = DockStyle.Fill, .AutoGenerateColumns = True}
+        Friend WithEvents btnSave As New Button With {.Name = "btnSave", .Text = "Save", .DialogResult = DialogResult.None}
+        Friend ReadOnly btnClose As New Button With {.Name = "btnClose", .Text = "Close", .DialogResult = DialogResult.Cancel}
 
         Public Sub New()
             Me.Name = "xEBD130010"

@@ -11,14 +11,14 @@ Namespace eBook.Forms
         Public Property TriggersSQLInfo As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_TriggersSQL_Info
         Public Property ProgramParametersInfo As List(Of CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo)
 
-        Friend ReadOnly txtCode As New TextBox, txtName As New TextBox, txtDescription As New TextBox, txtBookName As New TextBox
-        Friend ReadOnly txtTriggerScript As New TextBox With {.Multiline = True, .Height = 100, .ScrollBars = ScrollBars.Both}
-        Friend ReadOnly chkInserted As New CheckBox With {.Text = "Insert", .AutoSize = True}
-        Friend ReadOnly chkUpdated As New CheckBox With {.Text = "Update", .AutoSize = True}
-        Friend ReadOnly chkDeleted As New CheckBox With {.Text = "Delete", .AutoSize = True}
-        Friend ReadOnly gridParameters As New DataGridView With {.Dock = DockStyle.Fill, .AutoGenerateColumns = True}
-        Friend WithEvents btnSave As New Button With {.Text = "Save"}
-        Friend ReadOnly btnClose As New Button With {.Text = "Close", .DialogResult = DialogResult.Cancel}
+        Friend ReadOnly txtCode As New TextBox With {.Name = "txtCode"}, txtName As New TextBox With {.Name = "txtName"}, txtDescription As New TextBox With {.Name = "txtDescription"}, txtBookName As New TextBox With {.Name = "txtBookName"}
+        Friend ReadOnly txtTriggerScript As New TextBox With {.Name = "txtTriggerScript", .Multiline = True, .Height = 100, .ScrollBars = ScrollBars.Both}
+        Friend ReadOnly chkInserted As New CheckBox With {.Name = "chkInserted", .Text = "Insert", .AutoSize = True}
+        Friend ReadOnly chkUpdated As New CheckBox With {.Name = "chkUpdated", .Text = "Update", .AutoSize = True}
+        Friend ReadOnly chkDeleted As New CheckBox With {.Name = "chkDeleted", .Text = "Delete", .AutoSize = True}
+        Friend ReadOnly gridParameters As New DataGridView With {.Name = "gridParameters", .Dock = DockStyle.Fill, .AutoGenerateColumns = True}
+        Friend WithEvents btnSave As New Button With {.Name = "btnSave", .Text = "Save"}
+        Friend ReadOnly btnClose As New Button With {.Name = "btnClose", .Text = "Close", .DialogResult = DialogResult.Cancel}
 
         Public Sub New()
             Me.Name = "xEBT130010"
