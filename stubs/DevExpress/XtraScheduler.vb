@@ -243,11 +243,12 @@ Namespace DevExpress.XtraScheduler
         Public Property TimeScale As TimeSpan
         Public ReadOnly Property TimeRulers As New List(Of TimeRuler)
         Public ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
-        Public ReadOnly Property AppointmentDisplayOptions As New Object
+        Public ReadOnly Property AppointmentDisplayOptions As New AppointmentDisplayOptions
     End Class
 
     Public Class DayView
         Inherits SchedulerViewBase
+        Public Property WorkTime As New TimeOfDayInterval
     End Class
 
     Public Class WorkWeekView
@@ -268,6 +269,7 @@ Namespace DevExpress.XtraScheduler
 
     Public Class TimelineView
         Inherits SchedulerViewBase
+        Public Property WorkTime As New TimeOfDayInterval
     End Class
 
     Public Class GanttView
@@ -280,6 +282,22 @@ Namespace DevExpress.XtraScheduler
 
     Public Class YearView
         Inherits SchedulerViewBase
+    End Class
+
+    Public Class AppointmentDisplayOptions
+        Public Property SnapToCellsMode As AppointmentSnapToCellsMode
+    End Class
+
+    Public Enum AppointmentSnapToCellsMode
+        Auto
+        Always
+        Never
+        Disabled
+    End Enum
+
+    Public Class TimeOfDayInterval
+        Public Property Start As TimeSpan
+        Public Property [End] As TimeSpan = TimeSpan.FromDays(1)
     End Class
 
     Public Class SchedulerViewRepository
@@ -340,6 +358,21 @@ Namespace DevExpress.XtraScheduler
         Public ReadOnly Property MonthView As MonthView
             Get
                 Return Views.MonthView
+            End Get
+        End Property
+        Public ReadOnly Property WeekView As WeekView
+            Get
+                Return Views.WeekView
+            End Get
+        End Property
+        Public ReadOnly Property TimelineView As TimelineView
+            Get
+                Return Views.TimelineView
+            End Get
+        End Property
+        Public ReadOnly Property AgendaView As AgendaView
+            Get
+                Return Views.AgendaView
             End Get
         End Property
         Public ReadOnly Property OptionsView As New SchedulerOptionsView

@@ -181,7 +181,7 @@ Partial Public Class xSCC130011
                 ' Every listed resource needs an entry in ScheduleConfigurationList, or the Code
                 ' check fails on Nothing. If no calendar carries the default code, the first item
                 ' is checked.
-                If LoadScheduleConfiguration(CInt(Resource.Resource.Id)).Code = MasterTypes.ScheduleConfiguration.Code.ToString() Then
+                If LoadScheduleConfiguration(CInt(Resource.Resource.Id)).Code = CLS_ScheduleConfigBAL.m_DefaultAgendaCode Then
                     CheckedIndex = Index
                     Exit For
                 End If

@@ -38,5 +38,29 @@ Partial Class xSCC130011
     Friend WithEvents switchShowWorkTimeOnlyItem1 As DevExpress.XtraScheduler.UI.SwitchShowWorkTimeOnlyItem
     Friend WithEvents switchCellsAutoHeightItem1 As DevExpress.XtraScheduler.UI.SwitchCellsAutoHeightItem
     Friend WithEvents changeSnapToCellsUIItem1 As DevExpress.XtraScheduler.UI.ChangeSnapToCellsUIItem
+    ' The code of xSCC130011.2.vb names the designer's scheduler, its storage, the calendars list and
+    ' the calendars' popup editor under these names.
+    Private ReadOnly Property ScheduleControl As DevExpress.XtraScheduler.SchedulerControl
+        Get
+            Return Me.scheduler
+        End Get
+    End Property
+    Private ReadOnly Property ScheduleDataStorage As DevExpress.XtraScheduler.SchedulerStorage
+        Get
+            Return Me.storage
+        End Get
+    End Property
+    Private ReadOnly Property CalendarsCheckedListBoxControl As DevExpress.XtraScheduler.UI.ResourcesCheckedListBoxControl
+        Get
+            Return Me.Collector
+        End Get
+    End Property
+    Private ReadOnly Property BE_Calendars As DevExpress.XtraEditors.Repository.RepositoryItemPopupContainerEdit
+        Get
+            Return Me.ViewFilter
+        End Get
+    End Property
+    ' Where the user's configuration places the calendar.
+    Private CalendarLocation As Integer
 End Class
 End Namespace

@@ -43,6 +43,8 @@ Dim ToolTipItem11 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTip
 Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xSCC130011))
 Me.RibbonPageGroup1 = New DevExpress.XtraBars.Ribbon.RibbonPageGroup
 Me.Filter = New DevExpress.XtraBars.BarEditItem
+Me.BE_User = New DevExpress.XtraBars.BarEditItem
+Me.ComboUsers = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox
 Me.ViewFilter = New DevExpress.XtraEditors.Repository.RepositoryItemPopupContainerEdit
 Me.ViewPopupContainerControl = New DevExpress.XtraEditors.PopupContainerControl
 Me.Collector = New DevExpress.XtraScheduler.UI.ResourcesCheckedListBoxControl
@@ -153,12 +155,12 @@ CType(Me.ScheduleImageCollection, System.ComponentModel.ISupportInitialize).Begi
 Me.SuspendLayout()
 'RibbonControl
 Me.RibbonControl.ExpandCollapseItem.Id = 0
-Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ViewBarEditItem, Me.MonthBarEditItem, Me.CalendarFilter, Me.NewAppointmentItem1, Me.NewRecurringAppointmentItem1, Me.NavigateViewBackwardItem1, Me.NavigateViewForwardItem1, Me.GotoTodayItem1, Me.ViewZoomInItem1, Me.ViewZoomOutItem1, Me.SwitchToDayViewItem1, Me.SwitchToWorkWeekViewItem1, Me.SwitchToWeekViewItem1, Me.SwitchToMonthViewItem1, Me.SwitchToTimelineViewItem1, Me.GroupByNoneItem1, Me.GroupByDateItem1, Me.GroupByResourceItem1, Me.SwitchTimeScalesItem1, Me.ChangeScaleWidthItem1, Me.SwitchTimeScalesCaptionItem1, Me.SwitchCompressWeekendItem1, Me.SwitchShowWorkTimeOnlyItem1, Me.SwitchCellsAutoHeightItem1, Me.ChangeSnapToCellsUIItem1, Me.EditAppointmentQueryItem1, Me.EditOccurrenceUICommandItem1, Me.EditSeriesUICommandItem1, Me.DeleteAppointmentsItem1, Me.DeleteOccurrenceItem1, Me.DeleteSeriesItem1, Me.SplitAppointmentItem1, Me.ChangeAppointmentStatusItem1, Me.ChangeAppointmentLabelItem1, Me.ToggleRecurrenceItem1, Me.ChangeAppointmentReminderItem1, Me.Filter, Me.BarButtonItem1, Me.BarButtonItem2, Me.ExportItem1, Me.SwitchToAgendaViewItem1, Me.SwitchToFullWeekViewItem1, Me.SwitchToGanttViewItem1})
+Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ViewBarEditItem, Me.MonthBarEditItem, Me.CalendarFilter, Me.NewAppointmentItem1, Me.NewRecurringAppointmentItem1, Me.NavigateViewBackwardItem1, Me.NavigateViewForwardItem1, Me.GotoTodayItem1, Me.ViewZoomInItem1, Me.ViewZoomOutItem1, Me.SwitchToDayViewItem1, Me.SwitchToWorkWeekViewItem1, Me.SwitchToWeekViewItem1, Me.SwitchToMonthViewItem1, Me.SwitchToTimelineViewItem1, Me.GroupByNoneItem1, Me.GroupByDateItem1, Me.GroupByResourceItem1, Me.SwitchTimeScalesItem1, Me.ChangeScaleWidthItem1, Me.SwitchTimeScalesCaptionItem1, Me.SwitchCompressWeekendItem1, Me.SwitchShowWorkTimeOnlyItem1, Me.SwitchCellsAutoHeightItem1, Me.ChangeSnapToCellsUIItem1, Me.EditAppointmentQueryItem1, Me.EditOccurrenceUICommandItem1, Me.EditSeriesUICommandItem1, Me.DeleteAppointmentsItem1, Me.DeleteOccurrenceItem1, Me.DeleteSeriesItem1, Me.SplitAppointmentItem1, Me.ChangeAppointmentStatusItem1, Me.ChangeAppointmentLabelItem1, Me.ToggleRecurrenceItem1, Me.ChangeAppointmentReminderItem1, Me.Filter, Me.BE_User, Me.BarButtonItem1, Me.BarButtonItem2, Me.ExportItem1, Me.SwitchToAgendaViewItem1, Me.SwitchToFullWeekViewItem1, Me.SwitchToGanttViewItem1})
 Me.RibbonControl.LargeImages = Me.ScheduleImageCollection
 Me.RibbonControl.MaxItemId = 92
 Me.RibbonControl.PageCategories.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageCategory() {Me.CalendarToolsRibbonPageCategory1})
 Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.HomeRibbonPage1, Me.ViewRibbonPage1})
-Me.RibbonControl.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepositoryItemSpinEdit1, Me.RepositoryItemDuration1, Me.RepositoryItemComboBox1, Me.RepositoryItemComboBox2, Me.ViewComboBox, Me.CalendarList, Me.RepositoryItemPopupContainerEdit1, Me.RepositoryItemSpinEdit2, Me.RepositoryItemDuration2, Me.RepositoryItemPopupContainerEdit2, Me.ViewFilter})
+Me.RibbonControl.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepositoryItemSpinEdit1, Me.RepositoryItemDuration1, Me.RepositoryItemComboBox1, Me.RepositoryItemComboBox2, Me.ViewComboBox, Me.CalendarList, Me.RepositoryItemPopupContainerEdit1, Me.RepositoryItemSpinEdit2, Me.RepositoryItemDuration2, Me.RepositoryItemPopupContainerEdit2, Me.ViewFilter, Me.ComboUsers})
 Me.RibbonControl.Size = New System.Drawing.Size(1014, 130)
 Me.RibbonControl.Toolbar.ShowCustomizeItem = False
 'ClientPanel
@@ -175,12 +177,26 @@ Me.GeneralSmallImageCollection.Images.SetKeyName(3, "ScheduleSymbol5536")
 Me.GeneralSmallImageCollection.Images.SetKeyName(4, "Symbol7845.ico")
 'RibbonPageGroup1
 Me.RibbonPageGroup1.ItemLinks.Add(Me.Filter)
+Me.RibbonPageGroup1.ItemLinks.Add(Me.BE_User)
 Me.RibbonPageGroup1.ItemLinks.Add(Me.MonthBarEditItem)
 Me.RibbonPageGroup1.ItemLinks.Add(Me.BarButtonItem1)
 Me.RibbonPageGroup1.ItemLinks.Add(Me.BarButtonItem2)
 Me.RibbonPageGroup1.Name = "RibbonPageGroup1"
 Me.RibbonPageGroup1.Text = "Time Zone"
+'BE_User
+Me.BE_User.Edit = Me.ComboUsers
+Me.BE_User.EditWidth = 150
+Me.BE_User.Name = "BE_User"
+'
+'ComboUsers
+'
+Me.ComboUsers.AutoHeight = False
+Me.ComboUsers.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+Me.ComboUsers.Name = "ComboUsers"
+Me.ComboUsers.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+'
 'Filter
+'
 Me.Filter.Caption = "Filter"
 Me.Filter.Edit = Me.ViewFilter
 Me.Filter.EditWidth = 150
@@ -770,5 +786,7 @@ End Sub
     Friend WithEvents DockPanel As DevExpress.XtraBars.Docking.DockPanel
     Friend WithEvents ControlContainer As DevExpress.XtraBars.Docking.ControlContainer
     Friend WithEvents ScheduleImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents BE_User As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents ComboUsers As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
 End Class
 End Namespace
