@@ -488,7 +488,7 @@ Public Class xESC100013
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
             Try
-                Dim oFUNCTION As New CLS_FormFunctionTrigger
+                Dim oFUNCTION As New CLS_FormFunctionTrigger(Me.MdiParent)
                 oFUNCTION.PerformRibbonConfigurationForm()
 
             Catch ex As System.Exception
@@ -614,7 +614,7 @@ Public Class xESC100013
                 sBASE_CODE = String.Empty
 
                 Dim actMENU As New CLS_MENU
-                Dim xMENU As CLS_MenuInfo = actMENU.GetInfoByCode(xNODE.Tag)
+                Dim xMENU As CLS_MenuInfo = actMENU.GetEntityObject(xNODE.Tag)
                 If Not xMENU Is Nothing Then
                     sBASE_CODE = xMENU.Code
                 End If
@@ -650,7 +650,7 @@ Public Class xESC100013
 
                 ' The root has no Tag, so its children get single-letter codes.
                 If Not xNODE.Tag Is Nothing Then
-                    Dim xMENU As CLS_MenuInfo = actMENU.GetInfoByCode(xNODE.Tag)
+                    Dim xMENU As CLS_MenuInfo = actMENU.GetEntityObject(xNODE.Tag)
                     ' Exit Sub here still runs the Finally block, so the cursor is restored.
                     If Not xMENU Is Nothing Then
                         sCODE = xMENU.Code
@@ -734,6 +734,14 @@ Public Class xESC100013
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' The window's title. No part holds a phrase table for it, so it is the title its designer gives.
+    ''' </summary>
+    Private Function GetPhrases() As String
+        Return Me.Text
+    End Function
+
 
 End Class
 End Namespace
