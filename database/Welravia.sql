@@ -72,3 +72,10 @@ GO
 IF OBJECT_ID('NIVSEGGRUPO00') IS NULL
 CREATE TABLE [dbo].[NIVSEGGRUPO00] ([CLAVEGRUPO] VARCHAR(20) NOT NULL, [NIVSEGS0] NUMERIC(18,0) NOT NULL)
 GO
+-- The scheduled tasks' log (task_list_log) that CoreFoundation's Welravia.DataLayer.CLS_TASKLIST_LOG writes (Insert)
+-- and reads (findBy), and the task log viewer SC280020 lists; columns as those two name them. Empty.
+IF OBJECT_ID('task_list_log') IS NULL
+CREATE TABLE [dbo].[task_list_log] ([taskList_id] INT NULL, [taskList_Name] VARCHAR(100) NULL, [item_Id] INT NULL,
+    [item_desc] VARCHAR(255) NULL, [item_Order] INT NULL, [event_Type] INT NULL, [event_Date] DATETIME NULL,
+    [event_Desc] VARCHAR(1000) NULL, [event_Result] INT NULL, [event_User] VARCHAR(50) NULL)
+GO

@@ -77,7 +77,7 @@ Public Class SC280020
     Private Sub InicializarForma()
         'Definimos las variables a utilizar
         Dim Logs As DataTable
-        ' Select uses no filter and takes current rows only, sorted by FchAplic descending so the
+        ' Select uses no filter and takes current rows only, sorted by the event date (id) descending so the
         ' newest entry is listed first. A Nothing table leaves the list empty.
         Dim Registro As DataRow
 
@@ -87,13 +87,13 @@ Public Class SC280020
         'Verificamos si existe algun log de la tarea programada 
         If Not Logs Is Nothing Then
             'Asignamos a la variable la selección de los registros
-            For Each Registro In Logs.Select(String.Empty, "FchAplic DESC", DataViewRowState.CurrentRows)
+            For Each Registro In Logs.Select(String.Empty, "id DESC", DataViewRowState.CurrentRows)
                 'Obtenemos el Msg del log 
-                Dim Msg As String = Registro("Msg").ToString().Trim()
+                Dim Msg As String = Registro("st1").ToString().Trim()
                 'Obtenemos la fecha en la que se genero el log 
-                Dim Fch As String = Format$(Registro("FchAplic"), "dd-MM-yyyy HH:mm:ss")
+                Dim Fch As String = Format$(Registro("id"), "dd-MM-yyyy HH:mm:ss")
                 'Obtenemos el tipo de log 
-                Dim Observ As String = "Fecha: " + Registro("TypeDesc").ToString().Trim()
+                Dim Observ As String = "Fecha: " + Registro("st2").ToString().Trim()
 
                 'Agregamos a lista donde se visualizan los Logs
                 LstVisor.Items.Add(String.Format("{0} {1} {2}", Fch, Msg, Observ))
