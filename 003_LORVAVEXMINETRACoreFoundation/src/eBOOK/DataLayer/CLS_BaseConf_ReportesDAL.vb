@@ -25,6 +25,18 @@ Public Class CLS_BaseConf_ReportesDAL
     End Property
     Private m_ConnectionString As String
 
+    ''' <summary>
+    ''' Starts on the system database's connection string, as the report questions' data class does, so a
+    ''' report business object created bare (New CLS_ReportBAL) reads and writes the reports of the system database.
+    ''' </summary>
+    Public Sub New()
+        If LORVAVEX.EVRERA.[GLOBAL].CONFIG IsNot Nothing Then
+            If Not String.IsNullOrEmpty(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString) Then
+                ConnectionString = LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString
+            End If
+        End If
+    End Sub
+
 
     '<summary>
     'Description:       Crea un nuevo Reporte
