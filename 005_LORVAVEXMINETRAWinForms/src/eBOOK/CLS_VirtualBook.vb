@@ -6,6 +6,7 @@ Public Class CLS_VirtualBook
     Excel
     DBF
     MS_Access
+    VirtualBook
   End Enum
 
   ''' <summary>

@@ -18,7 +18,7 @@ Public Class EC520010
         'Agregue cualquier inicialización después de la llamada a InitializeComponent().
     End Sub
 
-    Private WsMaxDetail As LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_WSMAXDETAIL
+    Private WsMaxDetail As LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_WSMAXDETAIL
     Private _iWs_Id As Integer
     Private _tbBooksCfg As DataTable
     Private _tbWFields As DataTable
@@ -74,15 +74,15 @@ Public Class EC520010
                     ' With no id, WsMaxDetail stays Nothing and the accept button creates a new
                     ' record instead of updating one.
                     If _iWs_Id > 0 Then
-                        WsMaxDetail = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_WSMAXDETAIL(_iWs_Id)
+                        WsMaxDetail = New LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_WSMAXDETAIL(_iWs_Id)
                         With WsMaxDetail
                             If .Id > 0 Then
                                 ' The Tags hold the stored keys and the Text the shown
                                 ' description. MostrarDatos reads these Tags, so they are set
                                 ' first.
                                 txtCodigo.Tag = .NumDocColumn
-                                txtDescripcion.Tag = .DetailBook
-                                txtVista.Tag = .DetailView
+                                txtDescripcion.Tag = .DetailBookId
+                                txtVista.Tag = .DetailViewId
                                 MostrarDatos()
                             End If
                         End With
@@ -334,27 +334,27 @@ Public Class EC520010
                     ' Nothing when no record was loaded at activation, so the save creates a new
                     ' record.
                     If WsMaxDetail Is Nothing Then
-                        WsMaxDetail = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_WSMAXDETAIL()
+                        WsMaxDetail = New LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_WSMAXDETAIL()
                     End If
                     With WsMaxDetail
                         ' ValidarDatos only ensures this Tag is not Nothing. A non-numeric or
                         ' non-positive value leaves DetailBook as it was loaded.
                         If txtDescripcion.Tag IsNot Nothing AndAlso IsNumeric(txtDescripcion.Tag) AndAlso CInt(txtDescripcion.Tag) > 0 Then
-                            .DetailBook = CInt(txtDescripcion.Tag)
+                            .DetailBookId = CInt(txtDescripcion.Tag)
                         End If
                         ' The view is optional. 0 is stored when no valid view id was chosen.
                         If txtVista.Tag IsNot Nothing AndAlso IsNumeric(txtVista.Tag) AndAlso CInt(txtVista.Tag) > 0 Then
-                            .DetailView = CInt(txtVista.Tag)
+                            .DetailViewId = CInt(txtVista.Tag)
                         Else
-                            .DetailView = 0
+                            .DetailViewId = 0
                         End If
                         If txtCodigo.Tag IsNot Nothing AndAlso txtCodigo.Tag <> "" Then
                             .NumDocColumn = CStr(txtCodigo.Tag)
                         End If
-                        .WsId = _iWs_Id
+                        .WS_Id = _iWs_Id
                         ' Save results of 0 or more count as success. A negative result keeps the
                         ' dialog open with a warning.
-                        If .Save() >= 0 Then
+                        If If(.Id > 0, .update(), .insert()) >= 0 Then
                             MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Me.DialogResult = System.Windows.Forms.DialogResult.OK
                             Me.Close()
