@@ -166,9 +166,9 @@ Namespace eBook
                                 ' gives the lookup's selected id. All others give the trimmed
                                 ' text.
                                 If CType(ctl, Controls.FilterSelectionXtraUserControl).FieldType.Trim.ToUpper = bookName Then
-                                    arrSelection.Add(CType(ctl, Controls.FilterSelectionXtraUserControl).LookUpSelectedId.EditValue.Trim)
+                                    arrSelection.Add(CType(ctl, Controls.FilterSelectionXtraUserControl).txtValue.EditValue.Trim)
                                 Else
-                                    arrSelection.Add(CType(ctl, Controls.FilterSelectionXtraUserControl).TextBox.Text.Trim)
+                                    arrSelection.Add(CType(ctl, Controls.FilterSelectionXtraUserControl).txtValue.Text.Trim)
                                 End If
                             Next
                         End If

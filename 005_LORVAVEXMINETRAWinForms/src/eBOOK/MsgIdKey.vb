@@ -1,5 +1,6 @@
 ' MsgIdKey and TranslateMessageByKey: the message keys that xEBC760010 shows and their texts. No file
 ' of the first commit holds them; written from that caller, each text taken from its key's name.
+' MessageHeader is the caption of the eBook classes' error messages (CLS_PERFORMFILTERS, CLS_GRIDTEXTO).
 Namespace eBook
 Public Enum MsgIdKey
     Application_Information
@@ -17,6 +18,8 @@ Public Enum MsgIdKey
 End Enum
 
 Public Module MessageByKey
+    Public Const MessageHeader As String = "eBook"
+
     ''' <summary>The text of a message key; the failure texts take the error as {0}.</summary>
     Public Function TranslateMessageByKey(ByVal Key As MsgIdKey) As String
         Select Case Key
