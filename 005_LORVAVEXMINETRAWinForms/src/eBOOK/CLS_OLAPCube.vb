@@ -15,6 +15,7 @@ Namespace eBook
 ''' Clase que gestiona las funcionalidades relacionadas con objetos de tipo OLAPCube
 ''' </remarks>
     Public Class CLS_OLAPCube
+        Inherits LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_OLAPCube
 
 #Region "Private Properties"
         ''' <summary>
