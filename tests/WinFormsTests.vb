@@ -171,4 +171,44 @@ Public Class WinFormsTests
         End Using
     End Sub
 
+    ' eBOOK (filters that ask, CLS_PERFORMFILTERS): only the details marked Ask get a question in the dialog,
+    ' and OK hands back what was typed, one answer a question.
+    <Fact>
+    Public Sub FilterInputs_AskedDetailsComeBackAsTyped()
+        Dim details As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail) From {
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail With {.Ask = True, .FieldBookType = "Texto", .FieldName = "Zona", .FieldDescription = "Zona", .VariableName = "@Zona", .Operator = "="},
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail With {.Ask = False, .FieldBookType = "Texto", .FieldName = "Pais", .VariableName = "@Pais"}}
+        Dim answers As ArrayList = Nothing
+        Dim asked As Integer = -1
+        Dim seen = ProgramRunner.Run(Sub() answers = eBook.CLS_PERFORMFILTERS.PerformFilterInputs(details),
+                                     onWindow:=Sub(dlg)
+                                                   Dim questions = dlg.Controls.Find("txtValue", True)
+                                                   asked = questions.Length
+                                                   questions(0).Text = " Norte "
+                                                   dlg.AcceptButton.PerformClick()
+                                               End Sub)
+        Assert.Equal({"xEBR230013"}, seen)
+        Assert.Equal(1, asked)
+        Assert.Equal(New Object() {"Norte"}, answers.ToArray())
+    End Sub
+
+    ' eBOOK (cataloguing lists, xEBC760010's Adicionar opens xEBC770010): a list without items is refused with the
+    ' reason and the editor stays open.
+    <Fact>
+    Public Sub CatalogList_WithoutItemsIsRefused()
+        Dim stillOpen As Boolean
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.xEBC770010()
+                    f.Show()
+                    Find(Of TextBox)(f, "txtCodigo").Text = "CAT1"
+                    Find(Of TextBox)(f, "txtNombre").Text = "Catalogación 1"
+                    Find(Of Button)(f, "btnOk").PerformClick()
+                    stillOpen = f.Visible AndAlso f.DialogResult = DialogResult.None
+                End Using
+            End Sub)
+        Assert.Contains("No hay elementos definidos para el tasklist.", Assert.Single(seen))
+        Assert.True(stillOpen)
+    End Sub
+
 End Class

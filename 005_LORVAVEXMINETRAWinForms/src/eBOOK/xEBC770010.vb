@@ -36,24 +36,31 @@ Public Class xEBC770010
         Dim lblNombre As New System.Windows.Forms.Label With {.Text = "Nombre:", .Location = New System.Drawing.Point(12, 41), .AutoSize = True}
         Dim lblDescripcion As New System.Windows.Forms.Label With {.Text = "Descripción:", .Location = New System.Drawing.Point(12, 67), .AutoSize = True}
         Me.SuspendLayout()
+        Me.txtCodigo.Name = "txtCodigo"
         Me.txtCodigo.Location = New System.Drawing.Point(100, 12)
         Me.txtCodigo.Size = New System.Drawing.Size(120, 20)
+        Me.txtNombre.Name = "txtNombre"
         Me.txtNombre.Location = New System.Drawing.Point(100, 38)
         Me.txtNombre.Size = New System.Drawing.Size(380, 20)
+        Me.txtDescripcion.Name = "txtDescripcion"
         Me.txtDescripcion.Location = New System.Drawing.Point(100, 64)
         Me.txtDescripcion.Size = New System.Drawing.Size(380, 20)
+        Me.chkSilencioso.Name = "chkSilencioso"
         Me.chkSilencioso.Location = New System.Drawing.Point(100, 90)
         Me.chkSilencioso.Size = New System.Drawing.Size(200, 20)
         Me.chkSilencioso.Text = "Ejecución silenciosa"
         Me.dgvElementos.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+        Me.dgvElementos.Name = "dgvElementos"
         Me.dgvElementos.Location = New System.Drawing.Point(12, 116)
         Me.dgvElementos.Size = New System.Drawing.Size(468, 200)
         Me.btnOk.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.btnOk.Name = "btnOk"
         Me.btnOk.Location = New System.Drawing.Point(324, 326)
         Me.btnOk.Size = New System.Drawing.Size(75, 23)
         Me.btnOk.Text = "&Aceptar"
         Me.btnCancela.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
         Me.btnCancela.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancela.Name = "btnCancela"
         Me.btnCancela.Location = New System.Drawing.Point(405, 326)
         Me.btnCancela.Size = New System.Drawing.Size(75, 23)
         Me.btnCancela.Text = "&Cancelar"
