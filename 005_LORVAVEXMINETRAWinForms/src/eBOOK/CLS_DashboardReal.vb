@@ -102,7 +102,7 @@ Public Class CLS_DashboardReal
                             ' loader can collect the answers.
                             _listReportQuestion.Add(CLS_DashboardBAL.GetAsReportQuestion(_itemQuestion))
                         Next
-                        Dim _Bitacora As New CLS_Bitacora
+                        Dim _Bitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
                         Dim _frmDasboardReal As New Forms.xEBD460010
                         _frmDasboardReal.Text = _oDashboardInfo.Name.Trim.ToUpper
                         _frmDasboardReal.DashboardInfo = _oDashboardInfo
@@ -113,7 +113,7 @@ Public Class CLS_DashboardReal
                         ' the answers are loaded.
                         If _result Then
                             ' The access is logged before the dialog opens.
-                            _Bitacora.PushBitacora(gUsuario, Welravia.EntityObjects.CLS_BitacoraInfo.eType.DashboardReal, String.Format("", _frmDasboardReal.DashboardInfo.Name), Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.eBooks)
+                            _Bitacora.PushBitacora(gUsuario, CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.DashboardReal, String.Format("", _frmDasboardReal.DashboardInfo.Name), CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.eBook)
                             _frmDasboardReal.ShowDialog()
                             ' A form shown with ShowDialog is not disposed when it closes, so it
                             ' is disposed here.

@@ -1000,7 +1000,7 @@ Public Class CLS_SistemasContables
                 ' security, and the configured password is then not used for login.
                 SCI.IntegratedSecurity = String.IsNullOrEmpty(SCI.UserID)
 
-                Dim SCT As Tables = Report.Database.Tables
+                Dim SCT As CrystalDecisions.CrystalReports.Engine.Tables = Report.Database.Tables
                 Dim SCT_cur As Table
                 Dim STL As TableLogOnInfo
 
