@@ -188,38 +188,6 @@ Public Class WinFormsTests
         End Using
     End Sub
 
-End Class
-
-''' <summary>
-''' Jobs of the forms library (part 005) that read the Welravia database, run against the SQL Server stand-in.
-''' </summary>
-Public Class WinFormsDatabaseTests
-    Implements IClassFixture(Of SqlServerFixture)
-
-    Public Sub New(fixture As SqlServerFixture)
-        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
-        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
-    End Sub
-
-    ' Welravia (scheduled-task log viewer SC280020, job 20): the task's own log entries are listed newest first,
-    ' each as its date, text and user.
-    <Fact>
-    Public Sub TaskLogViewer_ListsTheTaskEntriesNewestFirst()
-        Dim task As Integer = New Random().Next(100000, 999999)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO task_list_log (taskList_id, event_Date, event_Desc, event_User) VALUES ({0}, '2024-03-01T08:00:00', 'primero', 'ANA'), ({0}, '2024-03-02T09:30:00', 'segundo', 'LUIS'), ({1}, '2024-03-03T10:00:00', 'otra tarea', 'ANA')", task, task + 1), LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
-        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
-        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Iniciales = "ADM"}
-        Try
-            Using f As New Welravia.SC280020() With {.TaskList_Id = task}
-                f.Show()
-                Dim list = CType(f.Controls.Find("LstVisor", True).Single(), ListBox)
-                Assert.Equal({"02-03-2024 09:30:00 segundo Fecha: LUIS", "01-03-2024 08:00:00 primero Fecha: ANA"}, list.Items.Cast(Of String)().ToArray())
-            End Using
-        Finally
-            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
-        End Try
-    End Sub
-
     ' eBOOK (filters that ask, CLS_PERFORMFILTERS): only the details marked Ask get a question in the dialog,
     ' and OK hands back what was typed, one answer a question.
     <Fact>
@@ -258,6 +226,38 @@ Public Class WinFormsDatabaseTests
             End Sub)
         Assert.Contains("No hay elementos definidos para el tasklist.", Assert.Single(seen))
         Assert.True(stillOpen)
+    End Sub
+
+End Class
+
+''' <summary>
+''' Jobs of the forms library (part 005) that read the Welravia database, run against the SQL Server stand-in.
+''' </summary>
+Public Class WinFormsDatabaseTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+    End Sub
+
+    ' Welravia (scheduled-task log viewer SC280020, job 20): the task's own log entries are listed newest first,
+    ' each as its date, text and user.
+    <Fact>
+    Public Sub TaskLogViewer_ListsTheTaskEntriesNewestFirst()
+        Dim task As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO task_list_log (taskList_id, event_Date, event_Desc, event_User) VALUES ({0}, '2024-03-01T08:00:00', 'primero', 'ANA'), ({0}, '2024-03-02T09:30:00', 'segundo', 'LUIS'), ({1}, '2024-03-03T10:00:00', 'otra tarea', 'ANA')", task, task + 1), LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Iniciales = "ADM"}
+        Try
+            Using f As New Welravia.SC280020() With {.TaskList_Id = task}
+                f.Show()
+                Dim list = CType(f.Controls.Find("LstVisor", True).Single(), ListBox)
+                Assert.Equal({"02-03-2024 09:30:00 segundo Fecha: LUIS", "01-03-2024 08:00:00 primero Fecha: ANA"}, list.Items.Cast(Of String)().ToArray())
+            End Using
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
     End Sub
 
 End Class
