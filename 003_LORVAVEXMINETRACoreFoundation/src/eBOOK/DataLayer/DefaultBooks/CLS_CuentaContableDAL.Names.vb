@@ -36,5 +36,51 @@ Namespace eBook.DataLayer.DefaultBooks
     Partial Public Class CLS_CuentaContableDAL
         ' Key of the catalogue's root account, which DeleteCuentaCatalogo refuses to delete: inferred, none set.
         Private Const strCuentaContablePadre As String = ""
+
+        ''' <summary>
+        ''' Writes an existing account (its Id) with the fields Insert writes; what CLS_CuentaContableBAL.Save
+        ''' calls for an account that is not new.
+        ''' </summary>
+        Public Function Update(Cuenta As EntityObjects.DefaultBooks.CLS_CuentaContableInfo) As Integer
+            If Cuenta Is Nothing Then Throw New Exception("No se ha definido la información de la cuenta a actualizar.")
+            Dim Fields As New List(Of CoreFoundation.Common.DataLayer.CLS_FieldValues)
+            Dim Add = Sub(Name As String, Value As Object, Type As ModEnums.FieldType) Fields.Add(New CoreFoundation.Common.DataLayer.CLS_FieldValues(Name, Value, Type))
+            With Cuenta
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable, .CveCtaContable, ModEnums.FieldType.Clave)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.Descripcion, .Descripcion, ModEnums.FieldType.Texto)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TipoCuenta, .TipoCuenta, ModEnums.FieldType.Numero)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.NivelSum, .NivelSum, ModEnums.FieldType.Numero)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CategoriaCuenta, .CategoriaCuenta, ModEnums.FieldType.Clave)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaEquivalencia, .CveCtaEquivalencia, ModEnums.FieldType.Clave)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CodAgrupacionSAT, .CodAgrupacionSAT, ModEnums.FieldType.Clave)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CodigoBancoSAT, .CodigoBancoSAT, ModEnums.FieldType.Clave)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CtaBeneficiario, .CtaBeneficiario, ModEnums.FieldType.Clave)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.IdCuentaPadre, .IdCuentaPadre, ModEnums.FieldType.Numero)
+                Dim Niveles() As String = {.Nivel1, .Nivel2, .Nivel3, .Nivel4, .Nivel5, .Nivel6, .Nivel7, .Nivel8}
+                Dim Textos() As String = {.TextoNivel1, .TextoNivel2, .TextoNivel3, .TextoNivel4, .TextoNivel5, .TextoNivel6, .TextoNivel7, .TextoNivel8}
+                For i As Integer = 0 To 7
+                    Add("Nivel" & (i + 1), Niveles(i), ModEnums.FieldType.Texto)
+                Next
+                For i As Integer = 0 To 7
+                    Add("TextoNivel" & (i + 1), Textos(i), ModEnums.FieldType.Texto)
+                Next
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.EsDolares, .EsDolares, ModEnums.FieldType.SiNo)
+                Add(EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaComplementaria, .CveCtaComplementaria, ModEnums.FieldType.Texto)
+            End With
+            Return Functions.UpdateinBook(IIf(BookId > 0, BookId, BookName), Fields, Nothing, Cuenta.Id, ConnectionString)
+        End Function
+    End Class
+End Namespace
+
+Namespace eBook.DataLayer.DefaultBooks
+    ''' <summary>
+    ''' Data layer of the department (cost centre) book: what CLS_CuentaContableBAL's account-department
+    ''' relation fields call, written from that caller.
+    ''' </summary>
+    Public Class CLS_DepartamentoDAL
+        ''' <summary>The help that binds a department field, as CLS_CuentaContableDAL.GetBindingCuentas does for accounts.</summary>
+        Public Shared Function GetBindingDepartamentos(BookName As String, FieldName As String, FieldDescription As String) As Integer
+            Return New CLS_TAB_EST().GetBindingId(BookName, FieldName, FieldDescription)
+        End Function
     End Class
 End Namespace
