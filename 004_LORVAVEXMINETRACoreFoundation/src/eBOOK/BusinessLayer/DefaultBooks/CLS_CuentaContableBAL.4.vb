@@ -89,8 +89,8 @@ Partial Public Class CLS_CuentaContableBAL
         Try
             Dim contableBook As New CLS_Book
             Dim detailFilter As CLS_TemplateFilters_Detail
-            Dim filter As New CLS_TemplateFilters
-            Dim resultList As List(Of CLS_TemplateFilters)
+            Dim filter As New InternalBooks.CLS_TemplateFilters
+            Dim resultList As List(Of InternalBooks.CLS_TemplateFilters)
             Dim filterId As Integer
             Dim templateID As Integer
 
@@ -102,7 +102,7 @@ Partial Public Class CLS_CuentaContableBAL
             filter.FilterDescription = "Filtro para lista de cuentas nivel 8"
             ' Only FilterDescription is set, so the description text alone decides whether an
             ' existing filter is reused.
-            resultList = CLS_TemplateFilters.FindBy(filter)
+            resultList = InternalBooks.CLS_TemplateFilters.FindBy(filter)
 
             If resultList IsNot Nothing Then
                 If resultList.Count > 0 Then
@@ -208,8 +208,8 @@ Partial Public Class CLS_CuentaContableBAL
         Try
             Dim contableBook As New CLS_Book
             Dim detailFilter As CLS_TemplateFilters_Detail
-            Dim filter As New CLS_TemplateFilters
-            Dim resultList As List(Of CLS_TemplateFilters)
+            Dim filter As New InternalBooks.CLS_TemplateFilters
+            Dim resultList As List(Of InternalBooks.CLS_TemplateFilters)
             Dim filterId As Integer
             Dim templateID As Integer
 
@@ -218,7 +218,7 @@ Partial Public Class CLS_CuentaContableBAL
             templateID = contableBook.GetBook(BookName).TemplateId
 
             filter.FilterDescription = "Filtro para lista de cuentas nivel 8"
-            resultList = CLS_TemplateFilters.FindBy(filter)
+            resultList = InternalBooks.CLS_TemplateFilters.FindBy(filter)
 
             If resultList IsNot Nothing Then
                 If resultList.Count > 0 Then
@@ -318,8 +318,8 @@ Partial Public Class CLS_CuentaContableBAL
         Try
             Dim contableBook As New CLS_Book
             Dim detailFilter As CLS_TemplateFilters_Detail
-            Dim filter As New CLS_TemplateFilters
-            Dim resultList As List(Of CLS_TemplateFilters)
+            Dim filter As New InternalBooks.CLS_TemplateFilters
+            Dim resultList As List(Of InternalBooks.CLS_TemplateFilters)
             Dim filterId As Integer
             Dim templateID As Integer
 
@@ -328,7 +328,7 @@ Partial Public Class CLS_CuentaContableBAL
             ' A description of its own keeps this filter apart from the plain level-8 filter, so
             ' both can exist side by side.
             filter.FilterDescription = "Filtro para lista de cuentas de capital nivel 8"
-            resultList = CLS_TemplateFilters.FindBy(filter)
+            resultList = InternalBooks.CLS_TemplateFilters.FindBy(filter)
 
             If resultList IsNot Nothing Then
                 If resultList.Count > 0 Then
@@ -523,7 +523,7 @@ Partial Public Class CLS_CuentaContableBAL
             Dim helpId As Integer
             ' The help is built only when the cash-flow book exists with a positive Id; otherwise
             ' 0 is returned.
-            flujoBookInfo = flujoBook.GetBook(CLS_CuentaFlujoBAL.BookName)
+            flujoBookInfo = flujoBook.GetBook(BookNameCuentaFlujo)
 
             If flujoBookInfo IsNot Nothing Then
 
@@ -580,7 +580,7 @@ Partial Public Class CLS_CuentaContableBAL
             Dim flujoBookInfo As CLS_BookInfo
             Dim flujoBook As New CLS_Book
             Dim helpId As Integer
-            flujoBookInfo = flujoBook.GetBook(CLS_CuentaFlujoBAL.BookName)
+            flujoBookInfo = flujoBook.GetBook(BookNameCuentaFlujo)
 
             If flujoBookInfo IsNot Nothing Then
 

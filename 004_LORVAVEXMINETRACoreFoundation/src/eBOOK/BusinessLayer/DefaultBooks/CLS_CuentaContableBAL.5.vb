@@ -133,7 +133,7 @@ Partial Public Class CLS_CuentaContableBAL
                 If (dtCtaContable.Rows.Count > 0) Then
                     ' If no parent row is found, objCtaContable stays a new instance, and the key
                     ' check below decides whether any child is processed.
-                    objCtaContable = CType(Me.[GetType](dtCtaContable.Rows(0).Item("CveCtaContable")), CLS_CuentaContableInfo)
+                    objCtaContable = CType(Me.GetCuentaInfo(dtCtaContable.Rows(0).Item("CveCtaContable")), CLS_CuentaContableInfo)
                 End If
             End If
             If (Not objCtaContable Is Nothing AndAlso Not String.IsNullOrEmpty(objCtaContable.CveCtaContable)) Then
@@ -142,7 +142,7 @@ Partial Public Class CLS_CuentaContableBAL
                 If dtCtasHijas IsNot Nothing AndAlso dtCtasHijas.Rows.Count > 0 Then
                     For Each dr As DataRow In dtCtasHijas.Rows
                         Dim objInfo As New CLS_CuentaContableInfo
-                        objInfo = CType(Me.[GetType](dr.Item("CveCtaContable")), CLS_CuentaContableInfo)
+                        objInfo = CType(Me.GetCuentaInfo(dr.Item("CveCtaContable")), CLS_CuentaContableInfo)
                         ' Descriptions are compared case-insensitively.
                         If String.Compare(objInfo.Descripcion, "CtaSaldoBancos", True) = 0 Then
                             strCtaSaldos = objInfo.CveCtaContable

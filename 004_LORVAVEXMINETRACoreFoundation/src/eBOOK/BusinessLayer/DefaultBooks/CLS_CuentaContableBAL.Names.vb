@@ -29,7 +29,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
         Private Const BOOK_PLANTILLA_CATALOGO_CUENTAS As String = DataLayer.DefaultBooks.CLS_CuentaContableDAL.BookName
         ' Book, tree codes and titles, file and folder names: inferred from their names.
         Private Const BOOK_LAYOUT_CATALOGO_CUENTAS_NOMBRE As String = "Catalogo de Cuentas"
-        Private Const TCuentasContablesFlujo As String = "eCuentaContableFlujo"
+        Private Const TCuentasContablesFlujo As String = BookNameCuentaFlujo
         Private Const TCuentasContablesTree As String = "CUENTASCONTABLES"
         Private Const TCuentasContablesTree_Title As String = "Catálogo de Cuentas Contables"
         Private Const TCuentasContablesFlujoTree As String = "CUENTASFLUJO"

@@ -61,6 +61,27 @@ Namespace eBook.BusinessLayer.InternalBooks
             Next
             Return DefaultRows.Length
         End Function
+
+        ''' <summary>
+        ''' The look-up help (TAB_EST) over a catalogue book's table, found by its description or made once,
+        ''' as CLS_DepartamentoBAL.GetHelp_Departamento makes its own; 0 while the book is not registered.
+        ''' </summary>
+        Protected Shared Function GetHelp(ByVal Book As String, ByVal Description As String, ByVal Field1 As String, ByVal Field2 As String) As Integer
+            Dim BookInfo As EntityObjects.CLS_BookInfo = New CLS_Book().GetBook(Book)
+            If BookInfo Is Nothing OrElse BookInfo.Id <= 0 Then Return 0
+            Dim Help As New CLS_HELP
+            Dim Tab As New EntityObjects.CLS_TabEstInfo With {.Description = Description}
+            Dim Found As List(Of EntityObjects.CLS_TabEstInfo) = Help.FindBy(Tab)
+            If Found IsNot Nothing AndAlso Found.Count > 0 Then Return Found(0).Id
+            Tab.Field1 = Field1
+            Tab.Field2 = Field2
+            Tab.Header1 = Field1
+            Tab.Header2 = Field2
+            Tab.TableName = BookInfo.HeaderTableName
+            Tab.Code = "TAB_EST_" & BookInfo.Id.ToString
+            Tab.Status = EntityObjects.CLS_TabEstInfo.eStatus.Active
+            Return Help.Save(Tab)
+        End Function
     End Class
 
     ''' <summary>The months (Meses): number, name, and seltab ('*' hides a row from the look-up list).</summary>
@@ -90,6 +111,10 @@ Namespace eBook.BusinessLayer.InternalBooks
         Public Function GetSimpleHelpTable() As DataTable
             Return eBOOK.DataLayer.InternalBooks.CLS_MesesDAL.GetSimpleHelpTable()
         End Function
+        ''' <summary>The months' help (number and name), which the accounting reports' month question shows.</summary>
+        Public Shared Function GetHelp_Meses() As Integer
+            Return GetHelp(eBOOK.DataLayer.InternalBooks.CLS_MesesDAL.BookName, "Ayuda_Busca_Meses", "Idice", "Descripcion")
+        End Function
     End Class
 
     ''' <summary>The years (Anios) that the reports offer: 2000 to five years ahead.</summary>
@@ -117,6 +142,10 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Property
         Public Function GetSimpleHelpTable() As DataTable
             Return eBOOK.DataLayer.InternalBooks.CLS_AniosDAL.GetSimpleHelpTable()
+        End Function
+        ''' <summary>The years' help, which the accounting reports' year question shows.</summary>
+        Public Shared Function GetHelp_Anios() As Integer
+            Return GetHelp(eBOOK.DataLayer.InternalBooks.CLS_AniosDAL.BookName, "Ayuda_Busca_Anios", "Anio", "Anio")
         End Function
     End Class
 
@@ -146,6 +175,10 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Property
         Public Function GetSimpleHelpTable() As DataTable
             Return New eBOOK.DataLayer.InternalBooks.CLS_TiposDeCuentaDAL().GetSimpleHelpTable()
+        End Function
+        ''' <summary>The account types' help (type and name), which the accounts' TipoCuenta field takes.</summary>
+        Public Shared Function GetHelp_TipoDeCuenta() As Integer
+            Return GetHelp(eBOOK.DataLayer.InternalBooks.CLS_TiposDeCuentaDAL.BookName, "Ayuda_Busca_TipoDeCuenta", "TipoCuenta", "nombre")
         End Function
     End Class
 
