@@ -31,6 +31,8 @@ Namespace eBook.EntityObjects
             GridReport
             ''' <summary>The main report a module builds for itself (CLS_CicloDeFirmasBAL); inferred from that use.</summary>
             Principal = ReportesDeLosModulos
+            ''' <summary>A report a default book builds over its own tables (CLS_CuentaContableBAL's ledgers); inferred, as Principal.</summary>
+            BookReport = ReportesDeLosModulos
         End Enum
         ''' <summary>
         ''' Column names do not always follow the property names. For example, IdMailHelp maps to

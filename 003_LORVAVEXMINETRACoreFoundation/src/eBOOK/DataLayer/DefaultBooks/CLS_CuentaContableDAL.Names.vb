@@ -78,9 +78,39 @@ Namespace eBook.DataLayer.DefaultBooks
     ''' relation fields call, written from that caller.
     ''' </summary>
     Public Class CLS_DepartamentoDAL
+        Public Const BookName As String = "eDepartamentoContable"
+
+        ''' <summary>
+        ''' The departments as a simple help (DBVALUE, REALVALUE, DESCRIPTION) over their key and name, as
+        ''' CLS_DepartamentoBAL.GetHelp_Departamento shows them; Nothing while the book has no table.
+        ''' </summary>
+        Public Shared Function GetSimpleHelpTable(Optional ByVal ConnectionString As String = Nothing) As DataTable
+            If ConnectionString Is Nothing Then ConnectionString = CONFIG.SystemConnectionString
+            Dim TableName As String = Functions.GetHeaderTableName(BookName, ConnectionString)
+            If String.IsNullOrEmpty(TableName) Then Return Nothing
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT Id DBVALUE, {0} REALVALUE, {1} DESCRIPTION FROM {2} ORDER BY {0}",
+                                                                                      sColKeyFName, sColName, TableName), ConnectionString)
+        End Function
+
         ''' <summary>The help that binds a department field, as CLS_CuentaContableDAL.GetBindingCuentas does for accounts.</summary>
         Public Shared Function GetBindingDepartamentos(BookName As String, FieldName As String, FieldDescription As String) As Integer
             Return New CLS_TAB_EST().GetBindingId(BookName, FieldName, FieldDescription)
         End Function
     End Class
+End Namespace
+
+Namespace eBook.DataLayer.DefaultBooks
+    ''' <summary>
+    ''' Columns of the department (cost centre) book that CLS_DepartamentoBAL seeds, helps and trees read: the key is
+    ''' CLS_DepartamentoInfo's, the name its Descripcion; number, level and parent inferred from their names.
+    ''' </summary>
+    Public Module DepartamentoColumns
+        Public Const sColKeyFName As String = EntityObjects.DefaultBooks.CLS_DepartamentoInfo.FieldNames.CveDepartamento
+        Public Const sColName As String = "Descripcion"
+        Public Const sColNumber As String = "Numero"
+        Public Const sColIndnt As String = "Nivel"
+        Public Const sColParent As String = "IdPadre"
+        ' The key of the root department, which also filters the seeding read: inferred, none (all rows).
+        Public Const BsCtrlDB As String = ""
+    End Module
 End Namespace

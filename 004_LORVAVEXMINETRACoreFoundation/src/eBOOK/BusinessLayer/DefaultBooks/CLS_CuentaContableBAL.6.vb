@@ -121,7 +121,7 @@ Partial Public Class CLS_CuentaContableBAL
                 .Obligatorio = True
                 ' Month and year are bound to environment variables here rather than to a stored
                 ' DefaultValue.
-                .EnvironmentVariable = LORVAVEX.MINETRA.eEnvironmentVariable.Mes
+                .EnvironmentVariable = Common.EntityObjects.CLS_EnvironmentVariables.eVariable.MesProcesoSinf
             End With
             qList.Add(qalfa)
 
@@ -133,7 +133,7 @@ Partial Public Class CLS_CuentaContableBAL
                 .CompareOperator = "="
                 .HelpId = CLS_AniosBAL.GetHelp_Anios
                 .Obligatorio = True
-                .EnvironmentVariable = LORVAVEX.MINETRA.eEnvironmentVariable.Anio
+                .EnvironmentVariable = Common.EntityObjects.CLS_EnvironmentVariables.eVariable.AnioProcesoSinf
             End With
             qList.Add(qnum)
 
@@ -432,7 +432,7 @@ Partial Public Class CLS_CuentaContableBAL
                 .Obligatorio = True
                 ' The year comes from the environment variable, not from a date taken when the
                 ' definition is saved.
-                .EnvironmentVariable = LORVAVEX.MINETRA.eEnvironmentVariable.Anio
+                .EnvironmentVariable = Common.EntityObjects.CLS_EnvironmentVariables.eVariable.AnioProcesoSinf
             End With
             qList.Add(qnum)
 

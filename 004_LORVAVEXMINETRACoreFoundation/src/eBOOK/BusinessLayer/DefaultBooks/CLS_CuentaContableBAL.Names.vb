@@ -56,6 +56,30 @@ Namespace eBook.BusinessLayer.DefaultBooks
         Private Const SIR_ERR_CUENTA_CONTABLE_INFO_OBJ_NULL As String = "No se ha definido la información de la cuenta contable."
         Private Const SIR_ERR_AL_GUARDAR As String = "Error al guardar la cuenta contable: {0}"
 
+        ' The attachment section the accounting reports' templates are kept under: the reports' own (CLS_ReportBAL reads it).
+        Private Const vProgramSecReports As String = DataLayer.CLS_Conf_ReportesInfo.IdSec
+
+        ''' <summary>Level a report's Nivel question defaults to: inferred from the name.</summary>
+        Public Enum eNivelCuenta
+            TresMasMenos = 3
+        End Enum
+
+        ''' <summary>
+        ''' The annual department-by-level report's script: the annual department script (its level comes from the
+        ''' report's Nivel question), as the script of no other resource is named for it.
+        ''' </summary>
+        Public Function GetAuxiliarAnualDeptoNivelScript(ByVal CuentasTableName As String, ByVal DeptosTableName As String,
+                                                         ByVal SaldosTableName As String, ByVal PolizasTableName As String) As String
+            Return GetAuxiliarAnualDeptoScript(CuentasTableName, DeptosTableName, SaldosTableName, PolizasTableName)
+        End Function
+
+        ''' <summary>Report question field types (the codes report questions store: TXT text) and the prompts' prefix: inferred.</summary>
+        Private NotInheritable Class SConstantes
+            Public Const Campo_Char As String = "TXT"
+            Public Const Campo_String As String = "TXT"
+            Public Const SNPS As String = "Seleccione"
+        End Class
+
         ''' <summary>Captions of the catalogue's fields and books: inferred from their names.</summary>
         Private NotInheritable Class msg
             Public Const Cuenta As String = "Cuenta"
