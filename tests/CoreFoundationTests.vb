@@ -87,4 +87,15 @@ Public Class CoreFoundationTests
         Assert.Equal(New Date(2026, 3, 5), dal.GetStartDate(wednesday, info.StartDateInfo))
     End Sub
 
+    ' The chart of accounts (CLS_CuentaContableBAL) defines the cash-flow book with the catalogue's own fields over
+    ' the table that its flow helps and tree then look the book up by.
+    <Fact>
+    Public Sub CashFlowBookStructure_IsTheCatalogueOverTheFlowTable()
+        Dim flow = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CuentaContableBAL().GetCuentaFlujoBookStructure("eCataloguesCore")
+
+        Assert.Equal(LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CuentaContableBAL.BookNameCuentaFlujo, flow.Book.Name)
+        Assert.Equal(LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CuentaContableBAL.HeaderTableNameFlujo, flow.Book.HeaderTableName)
+        Assert.Equal(LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CuentaContableBAL.GetTemplateFieldCollection().Count, flow.Template.Fields.Count)
+    End Sub
+
 End Class
