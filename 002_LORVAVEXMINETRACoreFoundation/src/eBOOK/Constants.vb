@@ -16,6 +16,29 @@ Namespace eBOOK
         Public Const ERROR_SELECT_DATA_BOOK As String = "Error al leer los datos del libro: {0}"
         Public Const ERROR_INSERT_DATA_BOOK As String = "Error al insertar los datos del libro: {0}"
         Public Const ERROR_UPDATE_DATA_BOOK As String = "Error al actualizar los datos del libro: {0}"
+
+        ' Statement pieces of the buttons' data layer (CLS_Button): a condition added to a WHERE, the order, a
+        ' row's deletion by its Id ({0} the table, {1} the Id).
+        Public Const AndWhereClause As String = "AND {0} = '{1}'"
+        Public Const Clausula_OrderBy As String = "ORDER BY {0}"
+        Public Const DELETE_ROW_BY_CLAUSE As String = "DELETE FROM {0} WHERE num_doc = {1}"
+
+        Public NotInheritable Class Sections
+            ''' <summary>The BaseField of a book's key field (1, as the internal books' code fields take it).</summary>
+            Public Const D_ET As Integer = 1
+        End Class
+    End Class
+
+    ''' <summary>
+    ''' Field types and the "no" default of the fields that the integrator configurator lays out
+    ''' (CLS_IntegratorConfig_BAL): the codes CLS_Template_Fields reads; NO inferred, as the template's SI flags.
+    ''' </summary>
+    Public NotInheritable Class Consts
+        Public Const ID As String = D_Field_Header_Type.D_Int
+        Public Const NUMERO As String = D_Field_Header_Type.D_Int
+        Public Const TEXTO As String = D_Field_Header_Type.D_String
+        Public Const SI_NO As String = "BLN"
+        Public Const NO As String = "NO"
     End Class
 
     ''' <summary>

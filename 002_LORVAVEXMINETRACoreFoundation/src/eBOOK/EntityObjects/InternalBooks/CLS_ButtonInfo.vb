@@ -24,6 +24,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             CicloDeFirmas
             Minetra = 13
             Integrador2 = 14
+            ' The program the integrator configurator (CLS_IntegratorConfig_BAL) keeps its buttons under, by this name.
+            eIntegrator = 15
         End Enum
 
         ''' <summary>
@@ -43,7 +45,13 @@ Namespace eBOOK.EntityObjects.InternalBooks
             SubconjuntoGridDetalle
             Dashboard
             ControlCalendario
+            ' The integrator configurator's two button sections (CLS_IntegratorConfig_BAL), by these names.
+            Filters
+            Master
         End Enum
+
+        ''' <summary>The book the buttons are kept in, as the permissions of its buttons name their page.</summary>
+        Public Const TableName As String = DataLayer.InternalBooks.CLS_Button.BookName
 
         ''' <summary>
         ''' None is 0, so a new instance carries it until ProcessType is set.

@@ -80,6 +80,12 @@ Public Class CLS_IntegratorConfig_Info
             <ComponentModel.Description("Borrar")> BORRAR
             <ComponentModel.Description("Solo lectura")> SOLO_LECTURA
             <ComponentModel.Description("Exportar Excel")> EXPORTAR_EXCEL
+            ' The configurator's own permissions (CLS_IntegratorConfig_BAL); descriptions inferred from the names.
+            <ComponentModel.Description("Ejecutar")> Run
+            <ComponentModel.Description("Configurar")> Setting
+            <ComponentModel.Description("Buscar")> Search
+            <ComponentModel.Description("Vinculos")> Bindings
+            <ComponentModel.Description("eBook")> eBook
         End Enum
     End Class
 

@@ -7,7 +7,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 ''' Shared data access for the iProcess button book. It maps rows to CLS_ButtonInfo and builds the
 ''' statements for lookups, search, insert, update and delete.
 ''' </summary>
-Public Class CLS_Button
+Partial Public Class CLS_Button
 
 #Region "CAMPOS OBLIGATORIOS"
 
@@ -172,7 +172,7 @@ Public Class CLS_Button
     Public Function Delete(Id As Integer) As Boolean
         ' Delete is an instance method. It resolves the table through a CLS_MAESTRA instance,
         ' while the Shared methods call GetHeaderTableName directly.
-        Dim tmpDal As New DataLayer.InternalBooks.CLS_MAESTRA
+        Dim tmpDal As New CLS_MAESTRA
         Dim MasterTableName As String = tmpDal.GetHeaderTableName(BookName)
         ' The statement runs through ExecuteDatatable and its result is discarded. True comes back
         ' whether or not a row matched, and database errors propagate uncaught.
