@@ -1,5 +1,5 @@
-' Written for the build from its callers (the splash-screen managers of the long-running forms, which name it as
-' their wait form): the wait form that shows a caption, a description and a running progress bar while a job works.
+' The wait form that the long runs show through SplashScreenManager (the forms library's long-running forms and
+' CLS_CuentaContableBAL's account verification), written from its callers: a caption, a description and a running progress bar.
 Public Class WaitForm1
     Inherits DevExpress.XtraWaitForm.WaitForm
 
