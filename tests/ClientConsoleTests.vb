@@ -12,7 +12,7 @@ Public Class ClientConsoleTests
         _fixture = fixture
     End Sub
 
-    <Fact(Skip:="007's start (ClientApplication) waits on MainMenuForm: XtraMinetraToolBar.ProductsFormClosed (005 XtraMinetraToolBar.vb waits on eBook.Forms xEBC950010 with its DirectoryXtraUser, and xEBC960011), 008 CLS_Project")>
+    <Fact>
     Public Sub Start_NoLicenceRegistered_SaysSoAndEnds()
         ' The console reads Config.xml in its working folder: the stand-in's settings with a project name.
         Dim folder = Path.Combine(Path.GetTempPath(), "welravia-" & Guid.NewGuid().ToString("N"))
