@@ -201,7 +201,7 @@ Public Class frmEspiritBooks
                 If oTemplate IsNot Nothing AndAlso oTemplate.Id = 0 Then
                     'crear template de eBook
                     Dim oCnfDoc1 As New CLS_CONF_DOC With {.Desc_Doc = bookName, .Estatus = "A"c, .Version = "1",
-                                                          .Alto_Pnlenc = 256, .Tipo_Doc = CLS_TemplateInfo.eType.Usuario}
+                                                          .Alto_Pnlenc = 256, .Tipo_Doc = CLS_TemplateInfo.eType.DeModulo}
 
                     intIndex = oCnfDoc1.Insert()
 
@@ -323,7 +323,7 @@ Public Class frmEspiritBooks
                 If oTemplate IsNot Nothing AndAlso oTemplate.Id > 0 Then
 
                     Dim oCnfDoc1 As New CLS_CONF_DOC With {.Cve_Doc = oTemplate.Id, .Desc_Doc = oTemplate.Description, .Version = "1",
-                                                          .Tipo_Doc = CLS_TemplateInfo.eType.Usuario}
+                                                          .Tipo_Doc = CLS_TemplateInfo.eType.DeModulo}
                     oCnfDoc1.Update()
 
                     Me.BuildTemplate(oTemplate, oCnfDoc)
