@@ -11,6 +11,9 @@ Namespace Schedule.Forms
         ''' <summary>The user whose calendars open first.</summary>
         Public Property UserId As Integer
 
+        ''' <summary>That user's login (006's agenda option hands it with UserId).</summary>
+        Public Property UserLogin As String
+
     End Class
 
 End Namespace
