@@ -123,7 +123,7 @@ Partial Public Class xAsisCheckBiblio
                 dbBook.Password = proyecto.EbookPassword
 
                 ' Se saca el string connection de la biblioteca
-                Dim ebookConnnectionString As String = New CLS_DatabaseConnection().GetConnectionString(dbBook)
+                Dim ebookConnnectionString As String = New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.InternalBooks.CLS_DatabaseConnection().GetConnectionString(dbBook)
 
 
                 ' Se verifica la conexión
@@ -292,10 +292,10 @@ Partial Public Class xAsisCheckBiblio
                             Dim projectList As List(Of CLS_ProjectInfo) = lic_bal.GetProjects(lic.SerialKey)
 
                             lueCertValue.Properties.DataSource = projectList
-                            lueCertValue.Properties.DisplayMember = CLS_ProjectInfo.FIELD_NAME_PROJECT_NAME
+                            lueCertValue.Properties.DisplayMember = CLS_ProjectInfo.FieldName.ProjectName
                             ' The ID is stored as the edit value so the project handler can
                             ' convert it to Integer.
-                            lueCertValue.Properties.ValueMember = CLS_ProjectInfo.FIELD_NAME_PROJECT_ID
+                            lueCertValue.Properties.ValueMember = CLS_ProjectInfo.FieldName.ProjectId
                         End If
 
                     End If
@@ -309,7 +309,7 @@ Partial Public Class xAsisCheckBiblio
 
     Private Sub btnActualiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        cargarData(String.Empty)
+        Sincronizar(String.Empty)
     End Sub
 
     Private Sub btnActualiz_EditValueChanged(sender As Object, e As EventArgs)

@@ -45,7 +45,7 @@ Namespace eBook.Forms
         Public ContadorF4TEMP As Int32
 
         Private Sub grd_vistas_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
-            Ea()
+            Sincronizar(String.Empty)
         End Sub
 
         Private Sub grd_encontro_vista_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -60,15 +60,15 @@ Namespace eBook.Forms
         End Sub
 
         Private Sub grd_libros_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
-            Ca()
+            Sincronizar(String.Empty)
         End Sub
 
         Private Sub grd_ayuda_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
-            Da()
+            Sincronizar(String.Empty)
         End Sub
 
         Private Sub grd_encontro_ayuda_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
-            Ga()
+            Sincronizar(String.Empty)
         End Sub
 
         ''' <summary>
@@ -94,8 +94,8 @@ Namespace eBook.Forms
                 Me.Cursor = Cursors.WaitCursor
                 ' The wait form is shown only for a non-MDI form and only if it is not already up,
                 ' so a call from SearchGroupTwo reuses the form that is already shown.
-                If Not IsMdiChild Then If Not mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.ShowWaitForm()
-                If mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.SetWaitFormCaption(System.responsetr.GetTranslation(2, 569))
+                If Not IsMdiChild Then If Not SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.ShowWaitForm()
+                If SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.SetWaitFormCaption(System.responsetr.GetTranslation(2, 569))
                 Try
                     ' The blocks driven by central views are skipped when none are ticked. The
                     ' parameter block further down still runs.
@@ -111,8 +111,8 @@ Namespace eBook.Forms
                                 ' GroupBoxCte_Vistas, so both must list rows in the same order.
                                 ' Each source/target pair below relies on the same alignment.
                                 For FILA = 0 To GroupBoxF4Encontrado.DataRowCount - 1
-                                    TABLE_CHECKBIBLIO = ClsMAESTRA.GetDescription(GroupBoxF4Encontrado.GetRowCellValue(FILA, cDescripcionCampo))
-                                    mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 242) & TABLE_CHECKBIBLIO)
+                                    TABLE_CHECKBIBLIO = ClsMAESTRA.GetHeaderTableName(GroupBoxF4Encontrado.GetRowCellValue(FILA, cDescripcionCampo))
+                                    SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 242) & TABLE_CHECKBIBLIO)
                                     If TABLE_CHECKBIBLIO = TablaLibro Then GroupBoxCte_Vistas.SelectRow(RESULTADO, True)
                                     ' RESULTADO always equals FILA here and is reset to 0 after
                                     ' each inner loop, so every selected view rescans from row 0.
@@ -129,10 +129,10 @@ Namespace eBook.Forms
                             For i = 0 To grdVI_Central_Vistas.SelectedCount - 1
                                 ' Busca los registros que corresponden al mismo template (Libro) del nodo seleccionado
                                 Dim Template As Integer = TryCast(grdVI_Central_Vistas.GetSelectedRow(i), DataRowView)(cBookID).ToString.Trim
-                                Dim Libro As CLS_BookInfo = New CLS_Book().GetBook(Template)
+                                Dim Libro As CLS_BookInfo = New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(Template)
 
                                 For FILA = 0 To GroupBox_VIFiltros_Datos.DataRowCount - 1
-                                    mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 244) & GroupBox_VIFiltros_Datos.GetRowCellValue(FILA, cDataItemName).ToString)
+                                    SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 244) & GroupBox_VIFiltros_Datos.GetRowCellValue(FILA, cDataItemName).ToString)
                                     ' Template
                                     If GroupBox_VIFiltros_Datos.GetRowCellValue(FILA, cBookID).ToString = Libro.TemplateId Then
                                         GroupBoxCte_Filtros.SelectRow(RESULTADO, True)
@@ -151,7 +151,7 @@ Namespace eBook.Forms
                                 TablaLibro = ClsMAESTRA.GetHeaderTableName(TryCast(grdVI_Central_Vistas.GetSelectedRow(i), DataRowView)(cTableNames).ToString.Trim)
                                 For FILA = 0 To GroupBox_VIAyuda_Datos.DataRowCount - 1
 
-                                    mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 244) & GroupBox_VIAyuda_Datos.GetRowCellValue(FILA, cTableNames).ToString)
+                                    SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 244) & GroupBox_VIAyuda_Datos.GetRowCellValue(FILA, cTableNames).ToString)
                                     If GroupBox_VIAyuda_Datos.GetRowCellValue(FILA, cTableNames).ToString = TablaLibro Then
 
                                         GroupBoxCte_Ayuda.SelectRow(RESULTADO, True)
@@ -169,7 +169,7 @@ Namespace eBook.Forms
                         If Source <> System.responsetr.GetTranslation(2, 1975) Then
                             For i = 0 To grdVI_Central_Vistas.SelectedCount - 1
                                 Dim Template As Integer = TryCast(grdVI_Central_Vistas.GetSelectedRow(i), DataRowView)(cBookID).ToString.Trim
-                                Dim Libro As CLS_BookInfo = New CLS_Book().GetBook(Template)
+                                Dim Libro As CLS_BookInfo = New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(Template)
 
                                 ' The list is rebuilt for each selected central view from the IDs
                                 ' currently ticked in GroupBoxCte_Vistas, so it includes ticks
@@ -190,7 +190,7 @@ Namespace eBook.Forms
 
                                 For FILA = 0 To GroupBox_VISubGrupo_x_Libro_Datos.DataRowCount - 1
 
-                                    mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 249) & GroupBox_VISubGrupo_x_Libro_Datos.GetRowCellValue(FILA, cTitle).ToString)
+                                    SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 249) & GroupBox_VISubGrupo_x_Libro_Datos.GetRowCellValue(FILA, cTitle).ToString)
                                     ' A positive cBookData is a field ID that must be among the
                                     ' ticked views. Any other value is compared with the template
                                     ' ID.
@@ -219,13 +219,13 @@ Namespace eBook.Forms
                         If Source <> System.responsetr.GetTranslation(2, 573) Then
                             For i = 0 To grdVI_Central_Vistas.SelectedCount - 1
                                 Dim Template As Integer = TryCast(grdVI_Central_Vistas.GetSelectedRow(i), DataRowView)(cBookID).ToString.Trim
-                                Dim Libro As CLS_BookInfo = New CLS_Book().GetBook(Template)
+                                Dim Libro As CLS_BookInfo = New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(Template)
                                 Dim ColumnasAGuardar As String
 
                                 For FILA = 0 To GroupBox_VReportesPorLibro_Datos.DataRowCount - 1
 
 
-                                    mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 252) & GroupBox_VReportesPorLibro_Datos.GetRowCellValue(FILA, cReportName).ToString)
+                                    SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 252) & GroupBox_VReportesPorLibro_Datos.GetRowCellValue(FILA, cReportName).ToString)
                                     ColumnasAGuardar = GroupBox_VReportesPorLibro_Datos.GetRowCellValue(FILA, cIDCampo).ToString
 
                                     ' A report row is ticked when its field ID equals either of
@@ -251,7 +251,7 @@ Namespace eBook.Forms
 
                                 Dim IDLibro As Integer = TryCast(grdVI_Central_Vistas.GetSelectedRow(i), DataRowView)(cBookID)
                                 For FILA = 0 To GroupBox_VIOficios_Datos.DataRowCount - 1
-                                    mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 253) & GroupBox_VIOficios_Datos.GetRowCellValue(FILA, cReportName).ToString)
+                                    SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 253) & GroupBox_VIOficios_Datos.GetRowCellValue(FILA, cReportName).ToString)
                                     If CInt(GroupBox_VIOficios_Datos.GetRowCellValue(FILA, cDescripcionCampo)) = IDLibro Then
                                         GroupBoxProyectos.SelectRow(RESULTADO, True)
                                     End If
@@ -272,7 +272,7 @@ Namespace eBook.Forms
                         For FILA = 0 To grdVI_Integrador_Parametros.DataRowCount - 1
                             Dim TIPO_TABLA As Integer = CInt(grdVI_Integrador_Parametros.GetRowCellValue(FILA, cOrigen))
                             Dim VISTA_TABLA As Integer = CInt(grdVI_Integrador_Parametros.GetRowCellValue(FILA, [cType]))
-                            mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 254) & grdVI_Integrador_Parametros.GetRowCellValue(FILA, cDataItemID).ToString)
+                            SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 254) & grdVI_Integrador_Parametros.GetRowCellValue(FILA, cDataItemID).ToString)
                             If TIPO_TABLA = 1 AndAlso grdVI_Central_Vistas.SelectedCount > 0 Then
                                 For i = 0 To grdVI_Central_Vistas.SelectedCount - 1
                                     If CInt(TryCast(grdVI_Central_Vistas.GetSelectedRow(i), DataRowView)(cBookID)) = VISTA_TABLA Then
@@ -330,7 +330,7 @@ Namespace eBook.Forms
                     ' restored even when the pass stops early.
                     Me.Cursor = Cursors.Default
                     bEnableEvents = True
-                    If mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.CloseWaitForm()
+                    If SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.CloseWaitForm()
                 End Try
             End If
         End Function
@@ -348,8 +348,8 @@ Namespace eBook.Forms
                 If bEnableEvents Then
                     bEnableEvents = False
                     Me.Cursor = Cursors.WaitCursor
-                    If Not IsMdiChild Then If Not mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.ShowWaitForm()
-                    If mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.SetWaitFormCaption(System.responsetr.GetTranslation(2, 569))
+                    If Not IsMdiChild Then If Not SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.ShowWaitForm()
+                    If SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.SetWaitFormCaption(System.responsetr.GetTranslation(2, 569))
                     If GroupBoxCte_Vistas.SelectedCount > 0 Then
                         Dim clsLibro As CLS_MAESTRA = New CLS_MAESTRA
                         clsLibro.ConnectionString = cBookConnectionString
@@ -358,13 +358,13 @@ Namespace eBook.Forms
                         RESULTADO = 0
                         For i = 0 To GroupBoxCte_Vistas.SelectedCount - 1
                             resulta = clsLibro.GetHeaderTableName(TryCast(GroupBoxCte_Vistas.GetSelectedRow(i), DataRowView)(cTableNames).ToString.Trim)
-                            mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 242) & resulta)
+                            SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 242) & resulta)
                             RESULTADO = 0
 
                             ' The row index in grdVI_Central_VistasCachedView is used to tick
                             ' grdVI_Central_Vistas, so both must keep the same row order.
                             For Lh = 0 To grdVI_Central_VistasCachedView.DataRowCount - 1
-                                If CStr(clsLibro.GetDescription(grdVI_Central_VistasCachedView.GetRowCellValue(Lh, cTableNames))) = resulta Then
+                                If CStr(clsLibro.GetHeaderTableName(grdVI_Central_VistasCachedView.GetRowCellValue(Lh, cTableNames))) = resulta Then
                                     grdVI_Central_Vistas.SelectRow(RESULTADO, True)
                                 End If
                                 RESULTADO = RESULTADO + 1
@@ -390,7 +390,7 @@ Namespace eBook.Forms
             Finally
                 Me.Cursor = Cursors.Default
                 bEnableEvents = True
-                If mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.CloseWaitForm()
+                If SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.CloseWaitForm()
             End Try
         End Function
 
@@ -411,9 +411,9 @@ Namespace eBook.Forms
                     Me.Cursor = Cursors.WaitCursor
 
                     If Not Me.IsMdiChild Then
-                        If Not mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.ShowWaitForm()
+                        If Not SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.ShowWaitForm()
                     End If
-                    If mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.SetWaitFormCaption(System.responsetr.GetTranslation(2, 569))
+                    If SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.SetWaitFormCaption(System.responsetr.GetTranslation(2, 569))
 
                     If GroupBoxCte_Filtros.SelectedCount > 0 Then
 
@@ -421,7 +421,7 @@ Namespace eBook.Forms
                             RESULTADO = 0
                             Template = TryCast(GroupBoxCte_Filtros.GetSelectedRow(i), DataRowView)(cBookID).ToString.Trim
                             Dim Nombre As String = TryCast(GroupBoxCte_Filtros.GetSelectedRow(i), DataRowView)(cNombre).ToString.Trim
-                            mvcBboxComplete.SetWaitFormDescription(System.responsetr.GetTranslation(2, 244) & TryCast(GroupBoxCte_Filtros.GetSelectedRow(i), DataRowView)(cDataItemName).ToString.Trim)
+                            SplashScreenManager1.SetWaitFormDescription(System.responsetr.GetTranslation(2, 244) & TryCast(GroupBoxCte_Filtros.GetSelectedRow(i), DataRowView)(cDataItemName).ToString.Trim)
 
                             ' Busca los registros que corresponden al mismo template (Libro) del nodo seleccionado
                             For Lh = 0 To grdVI_Central_VistasCachedView.DataRowCount - 1
@@ -429,7 +429,7 @@ Namespace eBook.Forms
                                 ' example, 3 filters and 200 view rows give 600 lookups.
                                 Dim IDLibro As Integer = CargarBookID(CInt(grdVI_Central_VistasCachedView.GetRowCellValue(Lh, cBookID)))
                                 Dim NombreVista As String = CStr(grdVI_Central_VistasCachedView.GetRowCellValue(Lh, cShortTitle))
-                                If New CLS_Book().GetBook(IDLibro).TemplateId = Template And Nombre = NombreVista Then
+                                If New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(IDLibro).TemplateId = Template And Nombre = NombreVista Then
                                     grdVI_Central_Vistas.SelectRow(RESULTADO, True)
                                 End If
                                 RESULTADO = RESULTADO + 1
@@ -451,7 +451,7 @@ Namespace eBook.Forms
             Finally
                 Me.Cursor = Cursors.Default
                 bEnableEvents = True
-                If mvcBboxComplete.IsSplashFormVisible Then mvcBboxComplete.CloseWaitForm()
+                If SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.CloseWaitForm()
             End Try
 
         End Function

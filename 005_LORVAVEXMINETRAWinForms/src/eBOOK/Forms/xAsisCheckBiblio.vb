@@ -15,7 +15,7 @@ Namespace eBook.Forms
             Dim ToolTipItem3 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
             Dim ToolTipSeparatorItem2 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
             Dim ToolTipTitleItem2 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
-            Me.cu7SplashScreenManager1 = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(Global.LORVAVEX.MINETRA.WinForms.eBook.Forms.WaitForm1), True, True)
+            Me.SplashScreenManager1 = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(Global.LORVAVEX.MINETRA.CoreFoundation.WaitForm1), True, True)
             Me.WizardControl2 = New DevExpress.XtraWizard.WizardControl()
             Me.WelcomeWizardPage4 = New DevExpress.XtraWizard.WelcomeWizardPage()
             Me.WizardPage0 = New DevExpress.XtraWizard.WizardPage()
@@ -922,7 +922,6 @@ Namespace eBook.Forms
 
         End Sub
 #End Region
-    Friend WithEvents cu7SplashScreenManager1 As DevExpress.XtraSplashScreen.SplashScreenManager
     Friend WithEvents WizardControl2 As DevExpress.XtraWizard.WizardControl
     Friend WithEvents WelcomeWizardPage4 As DevExpress.XtraWizard.WelcomeWizardPage
     Friend WithEvents WizardPage0 As DevExpress.XtraWizard.WizardPage
