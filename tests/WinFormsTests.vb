@@ -228,6 +228,26 @@ Public Class WinFormsTests
         Assert.True(stillOpen)
     End Sub
 
+    ' eBOOK (library check wizard xAsisCheckBiblio, router key of 006): a library certificate that is not 19
+    ' characters long is refused when its box is left, and the box is cleared.
+    <Fact>
+    Public Sub LibraryCheck_ShortCertificateIsRefusedAndCleared()
+        Dim left As String = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.Forms.xAsisCheckBiblio()
+                    f.Show()
+                    Dim cert = Find(Of DevExpress.XtraEditors.TextEdit)(f, "lueCertId")
+                    f.ActiveControl = cert
+                    cert.Text = "1234-5678"
+                    f.ActiveControl = Find(Of DevExpress.XtraEditors.LookUpEdit)(f, "lueCertValue")
+                    left = cert.Text
+                End Using
+            End Sub)
+        Assert.Contains(seen, Function(m) m.StartsWith("Para cargar un Reporte pgs. 3"))
+        Assert.Equal(String.Empty, left)
+    End Sub
+
 End Class
 
 ''' <summary>
