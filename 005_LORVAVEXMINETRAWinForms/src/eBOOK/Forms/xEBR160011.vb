@@ -159,7 +159,7 @@ Public Class xEBR160011
                     Dim strName As String = Me.GridViewRecords.GetFocusedRowCellValue("Description")
                     If nId > 0 Then
                         If MessageBox.Show(String.Format("¿Eliminar el informe ejecutivo ""{0}""?", strName), "Eliminar informe ejecutivo", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                            Dim oWsBAL As New CLS_WorkSpace
+                            Dim oWsBAL As New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_WorkSpace
                             ' The grid is reloaded and success reported only when Delete returns
                             ' True; otherwise nothing is shown.
                             If oWsBAL.Delete(nId) Then
@@ -197,7 +197,7 @@ Public Class xEBR160011
     ''' best-fitted after the refresh so widths match the new rows.
     ''' </summary>
     Public Function LoadWorkspaces() As Boolean
-        Me.GridControlRecords.DataSource = CLS_WorkSpace.GetWorkSpacesAvailable
+        Me.GridControlRecords.DataSource = Global.LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_WorkSpace.GetWorkSpacesAvailable
         Me.GridControlRecords.RefreshDataSource()
         Me.GridViewRecords.BestFitColumns()
         Return True
