@@ -76,13 +76,10 @@ Public Class CTRL_DashBoard
         Next
     End Sub
 
-    ''' <summary>The workspace table is rebuilt from its own SQL, then the principal table is read again.</summary>
+    ''' <summary>The dashboard's workspace asks its filters and rebuilds its tables, then the principal table is read again.</summary>
     Public Sub RefreshWorkSpace()
         If m_DashBoard Is Nothing Then Exit Sub
-        If m_DashBoard.WorkSpace IsNot Nothing AndAlso Not String.IsNullOrEmpty(m_DashBoard.WorkSpace.SqlStatement) Then
-            m_DashBoard.WorkSpace.ReBuildTable(m_DashBoard.WorkSpace.SqlStatement)
-        End If
-        PopulatePrincipalDashBoard()
+        If New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_WORKSPACE(m_DashBoard.WorkSpaceId).refresh() Then PopulatePrincipalDashBoard()
     End Sub
 
     Public Sub ShowFormattedExcelFile()
@@ -91,9 +88,10 @@ Public Class CTRL_DashBoard
         If Not String.IsNullOrEmpty(path) Then Process.Start(path)
     End Sub
 
-    ''' <summary>What EC340020's "Modificar tablas" changes is unknown; the shown tables are read again.</summary>
-    Public Sub ModifyTables(TableName As String, Filter As String)
-        PopulatePrincipalDashBoard()
+    ''' <summary>The dashboard's workspace asks its report questions and rebuilds its tables, then the principal table is read again.</summary>
+    Public Sub ModifyTables(arg1 As String, arg2 As String)
+        If m_DashBoard Is Nothing Then Exit Sub
+        If New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_WORKSPACE(m_DashBoard.WorkSpaceId).ModifyTables(Nothing, Nothing, arg1, arg2) Then PopulatePrincipalDashBoard()
     End Sub
 
     ''' <summary>The grid's table is kept as XML in the Temp folder for the Crystal report.</summary>
