@@ -27,6 +27,16 @@ Namespace eBOOK
             ''' <summary>The BaseField of a book's key field (1, as the internal books' code fields take it).</summary>
             Public Const D_ET As Integer = 1
         End Class
+
+        ''' <summary>The books of the CRM's base reports (CLS_BasicReportsDAL), by book name.</summary>
+        Public NotInheritable Class Table
+            Public Const Header As String = "eActivity"
+            Public Const Status As String = ModFunciones.comBOOKTIPOSTAT
+            Public Const Control As String = ModFunciones.comBOOKEJECUTIVOS
+            Public Const Company As String = DataLayer.DefaultBooks.CLS_ClientDAL.BookName
+            Public Const Contact As String = ModFunciones.comBOOKCONTACTOS
+            Public Const ContactType As String = "eContactType"
+        End Class
     End Class
 
     ''' <summary>

@@ -41,7 +41,7 @@ Namespace CRM.BusinessLayer
         Public Const BookName As String = eBook.ModFunciones.comBOOKTIPOSTAT
 
         Public Shared Function GetBookStructure(ByVal AssemblyName As String) As eBook.BusinessLayer.CLS_BookStructure
-            Return eBOOK.BusinessLayer.DefaultBooks.DefaultBookStructures.Build(AssemblyName, BookName, "Estados de los clientes", {New String() {EntityObjects.CLS_StatusInfo.FieldName.Code, "TX"}, New String() {EntityObjects.CLS_StatusInfo.FieldName.Name, "TX"}, New String() {EntityObjects.CLS_StatusInfo.FieldName.Description, "TX"}})
+            Return eBOOK.BusinessLayer.DefaultBooks.DefaultBookStructures.Build(AssemblyName, BookName, "Estados de los clientes", {New String() {EntityObjects.CLS_StatusInfo.FieldName.Code, "TX"}, New String() {EntityObjects.CLS_StatusInfo.FieldName.Name, "TX"}, New String() {EntityObjects.CLS_StatusInfo.FieldName.Description, "TX"}, New String() {eBOOK.DataLayer.DefaultBooks.Status.IsActiveField, "Numero"}})
         End Function
     End Class
 
