@@ -1,7 +1,7 @@
 
 ''' <summary>
 ''' Jobs of the Prilaza_Net business layer (part 008) that need no database: the checks that guard
-''' installing an extension assembly.
+''' installing an extension assembly, and the list of the extensions that CoreFoundation holds.
 ''' </summary>
 Public Class PrilazaNetTests
 
@@ -10,6 +10,14 @@ Public Class PrilazaNetTests
         Assert.Throws(Of ArgumentException)(Function() CLS_AppExtAssemblyInfo.InstallAssembly(CType(Nothing, CLS_Config99), "LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CRM", Nothing))
         Dim ex As Exception = Assert.Throws(Of Exception)(Function() CLS_AppExtAssemblyInfo.InstallAssembly(New CLS_Config99(), "No.Such.Extension", Nothing))
         Assert.False(String.IsNullOrEmpty(ex.Message))
+    End Sub
+
+    <Fact>
+    Public Sub GetAssemblies_ListsTheCrmExtensionOfCoreFoundation()
+        Dim rows = CLS_AppExtAssemblyInfo.GetAssemblies().Rows.Cast(Of DataRow)().ToList()
+        Dim crm = rows.Single(Function(r) r("ResourceName").ToString() = GetType(LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CRM).FullName)
+        Assert.Equal("CRM", crm("AssemblyName"))
+        Assert.False(CBool(crm("Selected")))
     End Sub
 
 End Class
