@@ -57,4 +57,34 @@ Public Class PrilazaNetProjectDatabaseTests
         Assert.True(project.VerifyEbookDatabaseSchema(config))
     End Sub
 
+    ''' <summary>
+    ''' The Welravia step of the project switch (step 6 of VerifyProjectDatabases): a new Welravia
+    ''' database gets its tables, FORMULAS with its seed row, and the logo written into the
+    ''' program's Files folder. (The switch's later steps read the book catalogue tab_mc_blqs,
+    ''' which only the encoded initial project script makes.)
+    ''' </summary>
+    <Fact>
+    Public Sub NewWelraviaDatabaseGetsItsTablesAndTheFormulaSeed()
+        Dim server = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSERVER_PORT"), "14330")
+        Dim db = "Wlr" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE DATABASE [" & db & "]", "Data Source=" & server & ";UID=sa;pwd=sa")
+        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
+        config.ConfigFileName = LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName
+        config.Read()
+        config.DbWelravia = db
+        Dim programFolder = Path.Combine(Path.GetTempPath(), "welravia-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(programFolder, "Files"))
+        Dim previous = Environment.CurrentDirectory
+        Environment.CurrentDirectory = programFolder
+        Try
+            Assert.True(New LORVAVEX.MINETRA.CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project().VerifyWelraviaDatabaseSchema(config))
+        Finally
+            Environment.CurrentDirectory = previous
+        End Try
+
+        Dim formulas = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT SYST_FORMULAS FROM FORMULAS", config.WelraviaConnectionString)
+        Assert.Equal("1", formulas.Rows.Cast(Of DataRow)().Single()(0).ToString())
+        Assert.True(File.Exists(Path.Combine(programFolder, "Files", "LogoBlack.jpg")))
+    End Sub
+
 End Class

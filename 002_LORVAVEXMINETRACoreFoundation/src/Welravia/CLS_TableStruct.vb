@@ -849,7 +849,7 @@ Public Class CLS_TableStruct
             rowa.SQLTypeName = "int"
             rowa.DefaultValue = String.Empty
             rowa.AllowNull = False
-            rowa.IsIdentity = False
+            rowa.IsIdentity = True
             rowa.InitializeQuery = String.Empty
             tblinv.Rows.Add(rowa)
 
