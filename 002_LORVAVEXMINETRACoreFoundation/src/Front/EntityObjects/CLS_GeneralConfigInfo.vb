@@ -27,6 +27,11 @@ Namespace Front.EntityObjects
         Public Const Field_Tab_htBookId As String = "Tab_htBookId"
         Public Const Field_TabConfBookId As String = "TabConfBookId"
         Public Const Field_FR240010BookId As String = "FR240010BookId"
+        ''' <summary>
+        ''' The column of the clients book (Tabcia73BookId) that holds a client's hotel id, as
+        ''' CLS_HotelCompanyDAL joins the hotel relations on it.
+        ''' </summary>
+        Public Const CtInd73 As String = "CtInd73"
 
 
         ''' <summary>

@@ -108,7 +108,7 @@ Namespace eBOOK.DataLayer
         ''' Updates the header row Id of the book with the given values. When Details is given, the
         ''' row's detail rows are replaced by it. Returns the number of header rows changed.
         ''' </summary>
-        Public Function UpdateinBook(ByVal BookName As String, ByVal Fields As List(Of CLS_FieldValues), ByVal Details As List(Of List(Of CLS_FieldValues)), ByVal Id As Long, Optional ByVal ConnectionString As String = Nothing) As Integer
+        Public Function UpdateinBook(ByVal BookName As String, ByVal Fields As List(Of CLS_FieldValues), Optional ByVal Details As List(Of List(Of CLS_FieldValues)) = Nothing, Optional ByVal Id As Long = 0, Optional ByVal ConnectionString As String = Nothing) As Integer
             Dim m As CLS_MAESTRA = Maestra(ConnectionString)
             Return UpdateRow(m, m.GetHeaderTableName(BookName), BookName, Fields, Details, Id)
         End Function

@@ -11,7 +11,7 @@ Namespace CRM.BusinessLayer
 
     ''' <summary>The book iCRM_ReplicationReport of the CRM extension: its structure, as CLS_CRM installs it.</summary>
     Public Class CLS_ReplicationReportBAL
-        Public Const BookName As String = "iCRM_ReplicationReport"
+        Public Const BookName As String = DataLayer.CLS_ReplicationReportDAL.BookName
 
         Public Shared Function GetBookStructure(ByVal AssemblyName As String) As eBook.BusinessLayer.CLS_BookStructure
             Return eBOOK.BusinessLayer.DefaultBooks.DefaultBookStructures.Build(AssemblyName, BookName, "Bitácora de réplicas de los hoteles", {New String() {EntityObjects.CLS_ReplicationReportInfo.Field_ProcessDate, "DATETIME"}, New String() {EntityObjects.CLS_ReplicationReportInfo.Field_HotelId, "Numero"}, New String() {EntityObjects.CLS_ReplicationReportInfo.Field_Comment, "TX"}, New String() {EntityObjects.CLS_ReplicationReportInfo.Field_HasError, "Numero"}})
