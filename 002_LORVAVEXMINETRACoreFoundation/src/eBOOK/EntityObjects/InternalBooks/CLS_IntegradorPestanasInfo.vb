@@ -14,6 +14,8 @@ Public Class CLS_IntegradorPestanasInfo
         OneToMany
         IdToId
         UniqueEntity
+        ' The page is linked through the field that RelationFieldName names (Trabajador).
+        lnkField
     End Enum
 
     Public Class FieldName

@@ -158,7 +158,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             Dim Ayuda As New CLS_Book
             Dim Estructura As CLS_TabEstInfo
             Dim Coleccion As List(Of CLS_TabEstInfo)
-            Dim Helper As CLS_HELP
+            Dim Helper As DataLayer.CLS_HELP
 
             ' Recupera el identificador del Libro.
             Dim iBookId As Integer = Ayuda.GetId("eTrabajador")
@@ -1204,7 +1204,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
         ''' </summary>
         Public Function GetOrCreateDefaultSubset() As CLS_SubsetInfo
             Dim Retorno As CLS_SubsetInfo = Nothing
-            Dim subsetBal As New CLS_SubSet
+            Dim subsetBal As New InternalBooks.CLS_SubSet
             Dim BookBal As New CLS_Book
             Dim Subset As CLS_SubsetInfo = subsetBal.GetSubSetConfiguration(m_DefaultSubsetCode)
 
