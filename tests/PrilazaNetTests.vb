@@ -1,7 +1,7 @@
 
 ''' <summary>
 ''' Jobs of the Prilaza_Net business layer (part 008) that need no database: the checks that guard
-''' installing an extension assembly.
+''' installing an extension assembly, and the list of the extensions that CoreFoundation holds.
 ''' </summary>
 Public Class PrilazaNetTests
 
@@ -10,6 +10,14 @@ Public Class PrilazaNetTests
         Assert.Throws(Of ArgumentException)(Function() CLS_AppExtAssemblyInfo.InstallAssembly(CType(Nothing, CLS_Config99), "LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CRM", Nothing))
         Dim ex As Exception = Assert.Throws(Of Exception)(Function() CLS_AppExtAssemblyInfo.InstallAssembly(New CLS_Config99(), "No.Such.Extension", Nothing))
         Assert.False(String.IsNullOrEmpty(ex.Message))
+    End Sub
+
+    <Fact>
+    Public Sub GetAssemblies_ListsTheCrmExtensionOfCoreFoundation()
+        Dim rows = CLS_AppExtAssemblyInfo.GetAssemblies().Rows.Cast(Of DataRow)().ToList()
+        Dim crm = rows.Single(Function(r) r("ResourceName").ToString() = GetType(LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CRM).FullName)
+        Assert.Equal("CRM", crm("AssemblyName"))
+        Assert.False(CBool(crm("Selected")))
     End Sub
 
 End Class
@@ -47,6 +55,36 @@ Public Class PrilazaNetProjectDatabaseTests
         Assert.Contains("EBOOK_FILE", names)
 
         Assert.True(project.VerifyEbookDatabaseSchema(config))
+    End Sub
+
+    ''' <summary>
+    ''' The Welravia step of the project switch (step 6 of VerifyProjectDatabases): a new Welravia
+    ''' database gets its tables, FORMULAS with its seed row, and the logo written into the
+    ''' program's Files folder. (The switch's later steps read the book catalogue tab_mc_blqs,
+    ''' which only the encoded initial project script makes.)
+    ''' </summary>
+    <Fact>
+    Public Sub NewWelraviaDatabaseGetsItsTablesAndTheFormulaSeed()
+        Dim server = "127.0.0.1," & If(Environment.GetEnvironmentVariable("SQLSERVER_PORT"), "14330")
+        Dim db = "Wlr" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE DATABASE [" & db & "]", "Data Source=" & server & ";UID=sa;pwd=sa")
+        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
+        config.ConfigFileName = LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName
+        config.Read()
+        config.DbWelravia = db
+        Dim programFolder = Path.Combine(Path.GetTempPath(), "welravia-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(programFolder, "Files"))
+        Dim previous = Environment.CurrentDirectory
+        Environment.CurrentDirectory = programFolder
+        Try
+            Assert.True(New LORVAVEX.MINETRA.CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project().VerifyWelraviaDatabaseSchema(config))
+        Finally
+            Environment.CurrentDirectory = previous
+        End Try
+
+        Dim formulas = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT SYST_FORMULAS FROM FORMULAS", config.WelraviaConnectionString)
+        Assert.Equal("1", formulas.Rows.Cast(Of DataRow)().Single()(0).ToString())
+        Assert.True(File.Exists(Path.Combine(programFolder, "Files", "LogoBlack.jpg")))
     End Sub
 
 End Class
