@@ -94,7 +94,7 @@ Partial Public Class xEBC140015
     ''' </summary>
     Dim _idTemplateClass As Integer = -1
 
-    Private m_ExcelImportCNF As New CLS_EXCEL_IMPORT_CNF
+    Private m_ExcelImportCNF As New LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_EXCEL_IMPORT_CNF
     ''' <summary>
     ''' 10 is only the starting capacity; the list grows past it as needed.
     ''' </summary>
