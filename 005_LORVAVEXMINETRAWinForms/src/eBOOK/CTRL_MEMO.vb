@@ -241,7 +241,7 @@ Public Class CTRL_MEMO
 
 #Region "Operaciones..."
 
-    Public Overrides Sub BindTable(ByVal dtDocument As Data.DataTable)
+    Public Overrides Sub BindTable(ByVal dtDocument As System.Data.DataTable)
 
         Try
 
