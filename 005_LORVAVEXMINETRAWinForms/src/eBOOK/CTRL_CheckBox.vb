@@ -158,7 +158,7 @@ Partial Public Class CTRL_CheckBox
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format("ERROR:CTRL_CheckBox>PerformSpecialFunction>{0}", ex.Message),
-                            m_ApplicationBook.APP_TITLE,
+                            gc_AppName,
                             MessageBoxButtons.OK,
                             MessageBoxIcon.Information)
         End Try
