@@ -22,6 +22,9 @@ Public Class CLS_GRIDFieldBaseColumn
     Protected m_StaBarPnl As Object
     Protected m_BookId As Integer
     Protected m_IdEnc As Integer
+    ''' <summary>The decimal point that numeric cells accept once, and the general numeric format they show.</summary>
+    Protected Const SEPARADOR_DECIMALES As Char = "."c
+    Protected Const VALOR_NUMERICO As String = "G"
     Event My_TextBox_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
     Event My_TextBox_Enter(ByVal sender As Object, ByVal e As EventArgs)
     Event My_TextBox_Leave(ByVal sender As Object, ByVal e As EventArgs)
@@ -277,10 +280,10 @@ Public Class CLS_GRIDFieldBaseColumn
             ' The note object is created on first use and kept, so the text carries over between
             ' F3 openings.
             If m_Note Is Nothing Then m_Note = New CLS_FIELDNOTES
-            oTextAreaNotes.txtnotes.Text = m_Note.Note
+            oTextAreaNotes.txtMessage.Text = m_Note.Note
             Call oTextAreaNotes.ShowDialog()
             ' Written back trimmed once the dialog closes. The dialog result is not checked.
-            m_Note.Note = oTextAreaNotes.txtnotes.Text.Trim
+            m_Note.Note = oTextAreaNotes.txtMessage.Text.Trim
 
         Catch ex As Exception
             MessageBox.Show("Error al ejecutar el método : CLS_GridColumn.TextBoxColumn.TextBox_F3_Notas()" & vbLf &

@@ -22,7 +22,7 @@ Namespace eBook
 
             ' Rejects any key SoloNumeros does not accept, and every key while the field has a
             ' non-zero HelpId.
-            If Not CBool(SoloNumeros(CShort(Asc(e.KeyChar)), DirectCast(sender, System.Windows.Forms.TextBox).Text)) Or CBool(m_Field.HelpId) Then
+            If Not CBool(CoreFoundation.eBook.ModFunciones.SoloNumeros(CShort(Asc(e.KeyChar)), DirectCast(sender, System.Windows.Forms.TextBox).Text)) Or CBool(m_Field.HelpId) Then
                 e.Handled = True
 
             Else

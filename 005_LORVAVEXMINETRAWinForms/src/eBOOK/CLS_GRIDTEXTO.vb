@@ -11,6 +11,10 @@ Namespace eBook
     Public Class CLS_GRIDTEXTO
         Inherits CLS_GRIDFieldBaseColumn
 
+        Public Sub New(ByVal nCol As Integer, ByVal objTexto As CLS_Template_Fields)
+            MyBase.New(nCol, objTexto)
+        End Sub
+
 #Region "Protected Methods"
 
         Protected Overrides Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -128,7 +132,7 @@ Namespace eBook
 
                 ' The stored attachment is looked up by m_BookId, m_IdTp, m_IdEnc and the field
                 ' name.
-                fileName = objBalAttach.GetFileName(m_BookId, m_IdTp, m_IdEnc, m_Field.FieldName)
+                fileName = objBalAttach.GetFileName(m_BookId, m_Field.SectionType, m_IdEnc, m_Field.FieldName)
                 If Not String.IsNullOrEmpty(fileName) Then
                     extension = fileName.ToCharArray
 
@@ -154,7 +158,7 @@ Namespace eBook
                         ' Write errors get their own bare message, apart from the outer lookup
                         ' error box.
                         Try
-                            b = objBalAttach.GetFileData(m_BookId, m_IdTp, m_IdEnc, m_Field.FieldName)
+                            b = objBalAttach.GetFileData(m_BookId, m_Field.SectionType, m_IdEnc, m_Field.FieldName)
                             ' A null result writes nothing and shows no message.
                             If Not b Is Nothing Then
                                 CLS_FileAccess.WriteFile(fileNa, b)
