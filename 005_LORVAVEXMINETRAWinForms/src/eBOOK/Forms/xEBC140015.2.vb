@@ -55,6 +55,17 @@ Partial Public Class xEBC140015
         Me.GroupListReport = New DevExpress.XtraEditors.GroupControl
         Me.ProgressGenerarAcuse = New XtraProgressControl
         Me.GridDetail = New LORVAVEX.MINETRA.WinForms.eBook.CLS_DATAGRID_BOOKDETAIL
+        Me.CmbBooks = New System.Windows.Forms.ComboBox
+        Me.CmbTemplate = New System.Windows.Forms.ComboBox
+        Me.FilterTextEdit = New DevExpress.XtraEditors.TextEdit
+        Me.RunSearchButton = New DevExpress.XtraEditors.SimpleButton
+        Me.ReportsBarButtonItem = New DevExpress.XtraBars.BarButtonItem
+        Me.WorkSpaceBarButtonItem = New DevExpress.XtraBars.BarButtonItem
+        Me.TsbtnGenerarLibro = New DevExpress.XtraBars.BarButtonItem
+        Me.ToolStripButton3 = New DevExpress.XtraBars.BarButtonItem
+        Me.EnabledDataGridButton = New DevExpress.XtraBars.BarButtonItem
+        Me.InvalidDataButton = New DevExpress.XtraBars.BarButtonItem
+        Me.ValidDataButton = New DevExpress.XtraBars.BarButtonItem
         Me.ImageList_LargeImageCollection1 = New DevExpress.Utils.ImageCollection
         Me.btnSelectAllFonts = New DevExpress.XtraBars.BarButtonItem
         Me.btnSelectNotFonts = New DevExpress.XtraBars.BarButtonItem
@@ -272,6 +283,25 @@ Partial Public Class xEBC140015
         Me.Panel1.Controls.Add(Me.TipoSolicitante)
         Me.Panel1.Controls.Add(Me.CmbDaysTema)
         Me.Panel1.Controls.Add(Me.ProgramadorCarga)
+        Me.Panel1.Controls.Add(Me.CmbBooks)
+        Me.Panel1.Controls.Add(Me.CmbTemplate)
+        Me.Panel1.Controls.Add(Me.FilterTextEdit)
+        Me.Panel1.Controls.Add(Me.RunSearchButton)
+        '
+        'CmbBooks, CmbTemplate, FilterTextEdit, RunSearchButton: the book, its template, the filter and the search
+        '
+        Me.CmbBooks.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbBooks.Name = "CmbBooks"
+        Me.CmbBooks.SetBounds(8, 30, 200, 21)
+        Me.CmbTemplate.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbTemplate.Name = "CmbTemplate"
+        Me.CmbTemplate.SetBounds(214, 30, 160, 21)
+        Me.FilterTextEdit.Name = "FilterTextEdit"
+        Me.FilterTextEdit.SetBounds(380, 30, 260, 20)
+        Me.RunSearchButton.Name = "RunSearchButton"
+        Me.RunSearchButton.Text = "Buscar"
+        Me.RunSearchButton.SetBounds(646, 28, 80, 23)
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ReportsBarButtonItem, Me.WorkSpaceBarButtonItem, Me.TsbtnGenerarLibro, Me.ToolStripButton3, Me.EnabledDataGridButton, Me.InvalidDataButton, Me.ValidDataButton})
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
         Me.Panel1.Name = "Panel1"
@@ -463,6 +493,17 @@ Partial Public Class xEBC140015
     Private WithEvents ProgramadorCarga As System.Windows.Forms.Label
     Private WithEvents GroupListReport As DevExpress.XtraEditors.GroupControl
     Friend WithEvents GridDetail As CLS_DATAGRID_BOOKDETAIL
+    Friend WithEvents CmbBooks As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbTemplate As System.Windows.Forms.ComboBox
+    Friend WithEvents FilterTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents RunSearchButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ReportsBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents WorkSpaceBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents TsbtnGenerarLibro As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ToolStripButton3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents EnabledDataGridButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents InvalidDataButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ValidDataButton As DevExpress.XtraBars.BarButtonItem
     ''' <summary>
     ''' Hidden by default; its range is 0 to 100.
     ''' </summary>

@@ -95,7 +95,7 @@ Partial Public Class xEBC140015
 
                 FormNameBarStaticItem.Caption = Name
                 Cursor = Cursors.WaitCursor
-                b()
+                Session_Variables_Load()
 
                 Dim objBooks As New CLS_Book
 
@@ -131,19 +131,19 @@ Partial Public Class xEBC140015
                     Exit Sub
                 End If
 
-                j()
-                q()
-                h()
-                a(Z)
-                i()
-                f()
-                k()
+                LoadComboTemplate()
+                RestablecerEdicion(Me, EventArgs.Empty)
+                DisableControls()
+                LoadCalculatedCells(Z)
+                AddCalculatedFieldGridTables()
+                ChangeReportsBarVisibility()
+                CheckProgrammingBookButtons()
 
             End If
         Catch ex As Exception
             MessageBox.Show("Error en " + ex.TargetSite.Name + ": " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            g()
+            EnableControls()
 
             Cursor = Cursors.Default
         End Try
@@ -154,18 +154,18 @@ Partial Public Class xEBC140015
         Try
             Cursor = Cursors.WaitCursor
 
-            h()
+            DisableControls()
 
-            If X() Then
+            If eBookIsOnProcess() Then
                 MessageBox.Show("Se está cargando contenido (Proceso en BackGround)")
                 Exit Sub
             End If
 
-            If ebj4z44sjxldnb5v2bvvpss66lz7m849PiDH.SelectedValue IsNot Nothing AndAlso _
-                IsNumeric(ebj4z44sjxldnb5v2bvvpss66lz7m849PiDH.SelectedValue) AndAlso _
-                ebj4z44sjxldnb5v2bvvpss66lz7m849PiDH.SelectedValue > 0 Then
+            If CmbBooks.SelectedValue IsNot Nothing AndAlso _
+                IsNumeric(CmbBooks.SelectedValue) AndAlso _
+                CmbBooks.SelectedValue > 0 Then
 
-                awu = ebj4z44sjxldnb5v2bvvpss66lz7m849PiDH.SelectedValue
+                awu = CmbBooks.SelectedValue
 
                 'Traemos el Libro
                 If String.IsNullOrEmpty(V) Then
@@ -185,7 +185,7 @@ Partial Public Class xEBC140015
                         strFilter &= ""
                     End If
 
-                    a(strFilter, ba)
+                    LoadCalculatedCells(strFilter, ba)
                 Else
                     System.Windows.Forms.MessageBox.Show("El libro seleccionado no posee una tabla asociada a la que selccionar información", "Selección de Libro", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                 End If
@@ -194,7 +194,7 @@ Partial Public Class xEBC140015
             System.Windows.Forms.MessageBox.Show("Error en " & ex.TargetSite.Name & ": " & ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         Finally
             Cursor = Cursors.Default
-            g()
+            EnableControls()
         End Try
     End Sub
 
@@ -206,12 +206,12 @@ Partial Public Class xEBC140015
         'Hace invisible la columna seleccionada
 
         Try
-            If Not X() Then
+            If Not eBookIsOnProcess() Then
 
                 If currentColumn > 0 Then
-                    If ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.TableStyles(0) Is Nothing = False Then
-                        If ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.TableStyles(0).GridColumnStyles(currentColumn) Is Nothing = False Then
-                            ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.TableStyles(0).GridColumnStyles(currentColumn).Width = 0
+                    If GridDetail.TableStyles(0) Is Nothing = False Then
+                        If GridDetail.TableStyles(0).GridColumnStyles(currentColumn) Is Nothing = False Then
+                            GridDetail.TableStyles(0).GridColumnStyles(currentColumn).Width = 0
                         End If
                     End If
                 End If
@@ -228,31 +228,31 @@ Partial Public Class xEBC140015
         Try
             Cursor = Cursors.WaitCursor
 
-            h()
+            DisableControls()
 
             Select Case 0
                 Case 0
-                    Funciones.ExportaDataGrid2Excel(ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV())
+                    Funciones.ExportaDataGrid2Excel(GridDetail)
                 Case 1
-                    e()
+                    ShowFilterDialog()
                 Case 2
-                    d()
+                    ShowHiddenColumnsHelp()
                 Case 3
-                    c()
+                    GuardarCambios()
                 Case 4
-                    n()
+                    mnuEditarTodo_Click(Me, EventArgs.Empty)
                 Case 5
-                    o()
+                    RestablecerEdicion(Me, EventArgs.Empty)
                 Case 6
-                    l()
+                    mnuMostrarTodo_Click(Me, EventArgs.Empty)
                 Case 7
                 Case 8
-                    m()
+                    refreshbt(Me, EventArgs.Empty)
             End Select
         Catch ex As Exception
             MessageBox.Show("Error en " & ex.TargetSite.Name & ": " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            g()
+            EnableControls()
             Cursor = Cursors.Default
         End Try
     End Sub
@@ -264,19 +264,19 @@ Partial Public Class xEBC140015
 
             Cursor = Cursors.WaitCursor
 
-            h()
+            DisableControls()
 
             Try
                 If currentBook IsNot Nothing Then
-                    If Not X() Then
-                        If ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.DataSource IsNot Nothing Then
+                    If Not eBookIsOnProcess() Then
+                        If GridDetail.DataSource IsNot Nothing Then
 
-                            CType(ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.DataSource, DataTable).DefaultView.RowFilter = ebj4z44sjxldnb5v2bvvpss66lz7m849PiDE.Text.Trim
+                            CType(GridDetail.DataSource, DataTable).DefaultView.RowFilter = FilterTextEdit.Text.Trim
                         End If
 
                         strFilter = IIf(PredefinedFilter.Trim <> String.Empty, "(" & PredefinedFilter & ") AND (", String.Empty)
-                        If ebj4z44sjxldnb5v2bvvpss66lz7m849PiDE.Text.Trim <> String.Empty Then
-                            strFilter &= IIf(strFilter.Trim = String.Empty, "(" & ebj4z44sjxldnb5v2bvvpss66lz7m849PiDE.Text.Trim & ") AND (", "" & ebj4z44sjxldnb5v2bvvpss66lz7m849PiDE.Text.Trim & ") AND (")
+                        If FilterTextEdit.Text.Trim <> String.Empty Then
+                            strFilter &= IIf(strFilter.Trim = String.Empty, "(" & FilterTextEdit.Text.Trim & ") AND (", "" & FilterTextEdit.Text.Trim & ") AND (")
                         End If
 
                         If Not gUsuario.Permisos(CLS_ELEMENTO.CLS_PERMISOS.LISTAR_DOCUMENTOS_EN_BORRADOR) AndAlso _
@@ -286,7 +286,7 @@ Partial Public Class xEBC140015
                             strFilter &= IIf(strFilter.Trim = String.Empty, "", "")
                         End If
 
-                        a(strFilter, -1)
+                        LoadCalculatedCells(strFilter, -1)
                     Else
                         MessageBox.Show("Se está cargando contenido (Proceso en BackGround)")
                     End If
@@ -301,7 +301,7 @@ Partial Public Class xEBC140015
         Catch ex As Exception
             MessageBox.Show("Error en " & ex.TargetSite.Name & ": " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            g()
+            EnableControls()
             Cursor = Cursors.Default
         End Try
         Return
@@ -309,8 +309,8 @@ Partial Public Class xEBC140015
 
     Private Sub dg1Detall_KeyDown(ByVal sender As Object, ByVal args As System.Windows.Forms.KeyEventArgs)
         If args.KeyCode = Keys.F4 Then
-            If Not X() Then
-                d()
+            If Not eBookIsOnProcess() Then
+                ShowHiddenColumnsHelp()
             Else
                 MessageBox.Show("Se está cargando contenido (Proceso en BackGround)")
             End If
@@ -326,13 +326,13 @@ Partial Public Class xEBC140015
 
             Cursor = Cursors.WaitCursor
 
-            If ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.CurrentRowIndex >= 0 Then
+            If GridDetail.CurrentRowIndex >= 0 Then
 
-                If Not X() Then
+                If Not eBookIsOnProcess() Then
 
                     If Busqueda Then
                         'NumDoc
-                        awv = ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV()(ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.CurrentRowIndex, 0)
+                        awv = GridDetail(GridDetail.CurrentRowIndex, 0)
                         DialogResult = DialogResult.OK
                         Close()
                         Exit Sub
@@ -341,7 +341,7 @@ Partial Public Class xEBC140015
 
                             idBook = currentBook.Id
                             'NumDoc
-                            numDoc = ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV()(ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.CurrentRowIndex, 0)
+                            numDoc = GridDetail(GridDetail.CurrentRowIndex, 0)
                             idTemplate = W
 
                             If currentBook.IsWorkSpace Then
@@ -351,7 +351,7 @@ Partial Public Class xEBC140015
                                 If objBook.Id > 0 Then
                                     idBook = objBook.DetailBook
 
-                                    Dim rows() As DataRow = CType(ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.DataSource, DataTable).Select("CodDocumento = " & ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV()(ebj4z44sjxldnb5v2bvvpss66lz7m849PiDV.CurrentRowIndex, 0), String.Empty, DataViewRowState.CurrentRows)
+                                    Dim rows() As DataRow = CType(GridDetail.DataSource, DataTable).Select("CodDocumento = " & GridDetail(GridDetail.CurrentRowIndex, 0), String.Empty, DataViewRowState.CurrentRows)
                                     If rows.Length > 0 Then
                                         numDoc = rows(0)(objBook.NumDocColumn)
                                     End If
@@ -382,8 +382,8 @@ Partial Public Class xEBC140015
                             End Using
 
                             struFilter = IIf(PredefinedFilter.Trim <> String.Empty, "(" & PredefinedFilter & ") AND ", String.Empty)
-                            If ebj4z44sjxldnb5v2bvvpss66lz7m849PiDE.Text.Trim <> String.Empty Then
-                                struFilter &= IIf(struFilter.Trim = String.Empty, "(" & ebj4z44sjxldnb5v2bvvpss66lz7m849PiDE.Text.Trim & ") AND ", "" & ebj4z44sjxldnb5v2bvvpss66lz7m849PiDE.Text.Trim & ") AND ")
+                            If FilterTextEdit.Text.Trim <> String.Empty Then
+                                struFilter &= IIf(struFilter.Trim = String.Empty, "(" & FilterTextEdit.Text.Trim & ") AND ", "" & FilterTextEdit.Text.Trim & ") AND ")
                             End If
 
                             If Not gUsuario.Permisos(CLS_ELEMENTO.CLS_PERMISOS.LISTAR_DOCUMENTOS_EN_BORRADOR) AndAlso _
@@ -393,7 +393,7 @@ Partial Public Class xEBC140015
                                 struFilter &= IIf(struFilter.Trim = String.Empty, "", "")
                             End If
 
-                            a(String.Empty, ba)
+                            LoadCalculatedCells(String.Empty, ba)
                         End If
                     End If
 

@@ -39,20 +39,20 @@ Namespace eBOOK.Forms
           'Validar que sea click derecho
           If e.Button <> Windows.Forms.MouseButtons.Right Then Exit Try
           'Obtener Posicion seleccionada en Formato ScreenCoordinates
-          pts = DGSelect.PointToClient(Cursor.Position)
-          htiResult = DGSelect.HitTest(pts)
+          pts = GridDetail.PointToClient(Cursor.Position)
+          htiResult = GridDetail.HitTest(pts)
           If Not htiResult.Type = DataGrid.HitTestType.ColumnHeader Then Exit Try
           If Me.eBookIsOnProcess() = True Then Exit Try
           Me.mnxGridOpciones = New ContextMenu
 
-          If Not Me.DGSelect.TableStyles(0).GridColumnStyles(htiResult.Column).MappingName = "Select" Then
+          If Not Me.GridDetail.TableStyles(0).GridColumnStyles(htiResult.Column).MappingName = "Select" Then
             Me.mnxGridOpciones.MenuItems.Add("Mostrar Todo", AddressOf Me.mnuMostrarTodo_Click)
           End If
 
           ' Editing is offered only after the session values and the provisional table are loaded.
           If mbln_SesVArs_TablaProv_Loaded Then
             'Validar Tipo de Campo Clave o Editable, segun esto mostrar opcion para editar.
-            If GetType(CLS_GRIDTEXTO).Equals(Me.DGSelect.TableStyles(0).GridColumnStyles(htiResult.Column).GetType) OrElse GetType(CLS_GRIDCLAVE).Equals(Me.DGSelect.TableStyles(0).GridColumnStyles(htiResult.Column).GetType) OrElse GetType(CLS_GRIDNUMERO).Equals(Me.DGSelect.TableStyles(0).GridColumnStyles(htiResult.Column).GetType) Then
+            If GetType(CLS_GRIDTEXTO).Equals(Me.GridDetail.TableStyles(0).GridColumnStyles(htiResult.Column).GetType) OrElse GetType(CLS_GRIDCLAVE).Equals(Me.GridDetail.TableStyles(0).GridColumnStyles(htiResult.Column).GetType) OrElse GetType(CLS_GRIDNUMERO).Equals(Me.GridDetail.TableStyles(0).GridColumnStyles(htiResult.Column).GetType) Then
               Me.mnxGridOpciones.MenuItems.Add("Editar Campo", AddressOf Me.mnuEditarTodo_Click)
             End If
           End If
@@ -104,11 +104,11 @@ Namespace eBOOK.Forms
       Dim wField As CLS_GRIDNUMERO
       Try
         If Me.mintColHeaderClick >= 0 Then
-          If DGSelect.DataSource IsNot Nothing Then
+          If GridDetail.DataSource IsNot Nothing Then
             ' The checks compare exact types, so a derived column style matches only its own
             ' branch, never the base class branch.
-            If GetType(CLS_GridColumnEnable).Equals(DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
-              Dim wColumnaclave As CLS_GridColumnEnable = DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
+            If GetType(CLS_GridColumnEnable).Equals(GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
+              Dim wColumnaclave As CLS_GridColumnEnable = GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
               wColumnaclave.Editable = True
               wColumnaclave.ReadOnly = False
               wInd = wColumnaclave.Width
@@ -117,22 +117,22 @@ Namespace eBOOK.Forms
               ' change nothing.
               wColumnaclave.Width = 0
               wColumnaclave.Width = wInd
-            ElseIf GetType(CLS_GRIDTEXTO).Equals(DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
-              Dim wColumn As CLS_GRIDTEXTO = DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
+            ElseIf GetType(CLS_GRIDTEXTO).Equals(GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
+              Dim wColumn As CLS_GRIDTEXTO = GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
               wColumn.Editable = True
               wColumn.ReadOnly = False
               wInd = wColumn.Width
               wColumn.Width = 0
               wColumn.Width = wInd
-            ElseIf GetType(CLS_GRIDCLAVE).Equals(DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
-              Dim wColumn As CLS_GRIDCLAVE = DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
+            ElseIf GetType(CLS_GRIDCLAVE).Equals(GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
+              Dim wColumn As CLS_GRIDCLAVE = GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
               wColumn.Editable = True
               wColumn.ReadOnly = False
               wInd = wColumn.Width
               wColumn.Width = 0
               wColumn.Width = wInd
-            ElseIf GetType(CLS_GRIDNUMERO).Equals(DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
-              wField = DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
+            ElseIf GetType(CLS_GRIDNUMERO).Equals(GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick).GetType) Then
+              wField = GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick)
               ' Numeric fields tied to a help catalog (HelpId other than 0) are refused. Only free
               ' numeric fields can be opened for editing.
               If wField.Field.HelpId = 0 Then
@@ -156,11 +156,11 @@ Namespace eBOOK.Forms
     Private Sub RestablecerEdicion(ByVal sender As System.Object, ByVal e As System.EventArgs)
       Dim wInd As Integer
       Try
-        If DGSelect.DataSource IsNot Nothing Then
+        If GridDetail.DataSource IsNot Nothing Then
           Dim wColumn As CLS_GridColumnEnable
           ' Each column style is cast to CLS_GridColumnEnable. A style of any other type throws,
           ' and the loop stops silently.
-          For Each wColumn In DGSelect.TableStyles(0).GridColumnStyles
+          For Each wColumn In GridDetail.TableStyles(0).GridColumnStyles
             If wColumn.Editable Then
               wColumn.Editable = False
               wInd = wColumn.Width
@@ -186,9 +186,9 @@ Namespace eBOOK.Forms
       'para las muletillas.
       Dim mblnDummy As Boolean
       Dim mstrValor As String
-      Dim wSessVars As CLS_SESS_VARS
+      Dim wSessVars As LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS
       Try
-        wSessVars = New CLS_SESS_VARS(SessionId)
+        wSessVars = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS(SessionId)
         ' A session id of 0 means nothing was stored, so nothing is loaded. A non-numeric id
         ' throws, and the outer handler shows the error.
         If CDbl(wSessVars.getSessionId()) <> 0 Then
@@ -229,7 +229,7 @@ Namespace eBOOK.Forms
         wDataTable.Columns.Add("Tipo_dato", GetType(String))
         ' Every column style must derive from DataGridTextBoxColumn, or the loop throws and the
         ' function returns Nothing.
-        For Each gridColumn As System.Windows.Forms.DataGridTextBoxColumn In DGSelect.TableStyles(0).GridColumnStyles
+        For Each gridColumn As System.Windows.Forms.DataGridTextBoxColumn In GridDetail.TableStyles(0).GridColumnStyles
           ' Lists only editable text, key and numeric columns. If none are editable, the result is
           ' an empty table with both columns.
           If (GetType(CLS_GRIDTEXTO).Equals(gridColumn.GetType) AndAlso CType(gridColumn, CLS_GRIDTEXTO).Editable) OrElse (GetType(CLS_GRIDCLAVE).Equals(gridColumn.GetType) AndAlso CType(gridColumn, CLS_GRIDCLAVE).Editable) OrElse (GetType(CLS_GRIDNUMERO).Equals(gridColumn.GetType) AndAlso CType(gridColumn, CLS_GRIDNUMERO).Editable) Then
@@ -254,15 +254,15 @@ Namespace eBOOK.Forms
       Try
         ' Nothing is saved until the session values and the provisional table are loaded.
         If Me.mbln_SesVArs_TablaProv_Loaded Then
-          dtDatos = CType(DGSelect.DataSource, DataTable)
-          If DGSelect.DataSource IsNot Nothing Then
+          dtDatos = CType(GridDetail.DataSource, DataTable)
+          If GridDetail.DataSource IsNot Nothing Then
             ' The table must hold "Nombre_cmp". The catalog check messages also read that column.
             If dtDatos.Columns.Contains("Nombre_cmp") Then
               If Me.mintColHeaderClick >= 0 Then
                 ' Order matters here. writeValue pushes the value still in the editor into the
                 ' cell, and EndEdit commits the row view. Only then does mds.Update see the edit.
-                CType(Me.DGSelect.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick), CLS_GRIDFieldBaseColumn).writeValue()
-                CType(Me.DGSelect.DataSource, DataTable).DefaultView.Item(Me.DGSelect.CurrentRowIndex).EndEdit()
+                CType(Me.GridDetail.TableStyles(0).GridColumnStyles(Me.mintColHeaderClick), CLS_GRIDFieldBaseColumn).writeValue()
+                CType(Me.GridDetail.DataSource, DataTable).DefaultView.Item(Me.GridDetail.CurrentRowIndex).EndEdit()
 
                 If Not refBook Is Nothing Then
                   mds.Update()
@@ -270,7 +270,7 @@ Namespace eBOOK.Forms
                   ' AcceptChanges runs only after Update succeeds, so saved rows are not sent
                   ' again. If Update throws, the changes stay pending and the edit button is
                   ' disabled.
-                  CType(Me.DGSelect.DataSource, DataTable).AcceptChanges()
+                  CType(Me.GridDetail.DataSource, DataTable).AcceptChanges()
                   MessageBox.Show("MsgI011")
                 End If
               End If
@@ -295,8 +295,8 @@ Namespace eBOOK.Forms
         If mDataTable IsNot Nothing AndAlso mDataTable.Rows.Count > 0 Then
           ' Starts at 1, so column 0 of the table is never checked against a catalog.
           For cont = 1 To mDataTable.Columns.Count - 1
-            If Me.DGSelect.TableStyles(0).GridColumnStyles.Contains(mDataTable.Columns(cont).ColumnName) Then
-              wColumna = Me.DGSelect.TableStyles(0).GridColumnStyles(mDataTable.Columns(cont).ColumnName)
+            If Me.GridDetail.TableStyles(0).GridColumnStyles.Contains(mDataTable.Columns(cont).ColumnName) Then
+              wColumna = Me.GridDetail.TableStyles(0).GridColumnStyles(mDataTable.Columns(cont).ColumnName)
               helper = New CLS_HELP
 
               If GetType(CLS_GRIDCLAVE).Equals(wColumna.GetType) AndAlso CType(wColumna, CLS_GRIDCLAVE).Field.HelpId > 0 Then

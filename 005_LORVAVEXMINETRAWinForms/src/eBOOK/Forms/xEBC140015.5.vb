@@ -10,7 +10,6 @@ Namespace eBOOK.Forms
         Inherits eBookGeneralRibbonForm
 
         Private I As xEBC410011
-        Private J As CLS_BookInfo
         Private K As CLS_Template
         Private M As String
         Private N As String
@@ -20,14 +19,14 @@ Namespace eBOOK.Forms
         Private T As CLS_BookDataset
 
         ''' <summary>
-        ''' Drops the rows already shown before the grid is rebound to a new dataset. When J is
+        ''' Drops the rows already shown before the grid is rebound to a new dataset. When currentBook is
         ''' Nothing, nothing is cleared or loaded.
         ''' </summary>
         Private Sub LoadCalculatedCells(ByVal criteria As String, ByVal index As Integer)
             Try
-                If J IsNot Nothing Then
-                    If CeldasCalculadasDataGrid.DataSource IsNot Nothing Then
-                        CType(CeldasCalculadasDataGrid.DataSource, DataTable).Clear()
+                If currentBook IsNot Nothing Then
+                    If GridDetail.DataSource IsNot Nothing Then
+                        CType(GridDetail.DataSource, DataTable).Clear()
                     End If
 
                     ' V picks the dataset constructor: without V only the book and criteria are
@@ -38,16 +37,16 @@ Namespace eBOOK.Forms
                         T = New CLS_BookDataset(V, Book, criteria)
                     End If
 
-                    CeldasCalculadasDataGrid.DataSource = T.HeaderTable
+                    GridDetail.DataSource = T.HeaderTable
 
-                    If CeldasCalculadasDataGrid.DataSource IsNot Nothing Then
+                    If GridDetail.DataSource IsNot Nothing Then
                         ' AcceptChanges marks every loaded row as Unchanged, so later change
                         ' tracking sees only what the user edits, not the load itself.
-                        CType(CeldasCalculadasDataGrid.DataSource, DataTable).AcceptChanges()
+                        CType(GridDetail.DataSource, DataTable).AcceptChanges()
                         ' With AllowNew and AllowDelete off, the grid can neither append nor
                         ' remove rows through the default view.
-                        CType(CeldasCalculadasDataGrid.DataSource, DataTable).DefaultView.AllowNew = False
-                        CType(CeldasCalculadasDataGrid.DataSource, DataTable).DefaultView.AllowDelete = False
+                        CType(GridDetail.DataSource, DataTable).DefaultView.AllowNew = False
+                        CType(GridDetail.DataSource, DataTable).DefaultView.AllowDelete = False
                     End If
                 End If
             Catch ex As Exception
@@ -58,8 +57,8 @@ Namespace eBOOK.Forms
         ' Devuelve si alguna de las columnas es editable
         Private Function HasEditableColumns() As Boolean
             Try
-                If CeldasCalculadasDataGrid.DataSource IsNot Nothing Then
-                    For Each dgc As CLS_GridColumnEnable In CeldasCalculadasDataGrid.TableStyles(0).GridColumnStyles
+                If GridDetail.DataSource IsNot Nothing Then
+                    For Each dgc As CLS_GridColumnEnable In GridDetail.TableStyles(0).GridColumnStyles
                         If dgc.Editable Then
                             Return True
                         End If
@@ -111,7 +110,7 @@ Namespace eBOOK.Forms
             Try
                 ' A column counts as hidden when its width is 0. Hidden columns are listed by
                 ' header text and mapping name so the user can pick one from the help list.
-                If awu > 0 AndAlso J IsNot Nothing Then
+                If awu > 0 AndAlso currentBook IsNot Nothing Then
                     Dim dtColumn As DataTable
                     dtColumn = New DataTable
                     With dtColumn
@@ -119,7 +118,7 @@ Namespace eBOOK.Forms
                         .Columns.Add("tblMapeo", GetType(String))
                     End With
 
-                    With CeldasCalculadasDataGrid
+                    With GridDetail
                         For Each gcs As DataGridTextBoxColumn In .TableStyles(0).GridColumnStyles
                             If gcs.Width = 0 Then
                                 Dim drNewb As DataRow = dtColumn.NewRow
@@ -137,7 +136,7 @@ Namespace eBOOK.Forms
                     If Not drAyuda Is Nothing Then
                         ' The pick is matched by trimmed mapping name, and that column is shown at
                         ' width 80, the same width used for visible columns.
-                        CeldasCalculadasDataGrid.TableStyles(0).GridColumnStyles(drAyuda.Item("tblMapeo").ToString.Trim).Width = 80
+                        GridDetail.TableStyles(0).GridColumnStyles(drAyuda.Item("tblMapeo").ToString.Trim).Width = 80
                     End If
 
                 Else
@@ -159,7 +158,7 @@ Namespace eBOOK.Forms
             Dim dgc As CLS_GridColumnEnable
             Dim tf As CLS_Template_Fields
             Try
-                If J IsNot Nothing Then
+                If currentBook IsNot Nothing Then
 
                     Me.SetProgramMessage("Generando Columnas de B.D. . .")
                     ' DoEvents lets the status message paint before the field lookups block the UI
@@ -255,15 +254,15 @@ Namespace eBOOK.Forms
 
                         ' The DataGrid applies a table style only when its MappingName equals the
                         ' bound table's TableName.
-                        If CeldasCalculadasDataGrid.DataSource IsNot Nothing Then gts.MappingName = CType(CeldasCalculadasDataGrid.DataSource, DataTable).TableName
+                        If GridDetail.DataSource IsNot Nothing Then gts.MappingName = CType(GridDetail.DataSource, DataTable).TableName
                         ' Clearing first keeps a single style, which is what the TableStyles(0)
                         ' lookups elsewhere depend on.
-                        CeldasCalculadasDataGrid.TableStyles.Clear()
-                        CeldasCalculadasDataGrid.TableStyles.Add(gts)
+                        GridDetail.TableStyles.Clear()
+                        GridDetail.TableStyles.Add(gts)
 
-                        If CeldasCalculadasDataGrid.DataSource IsNot Nothing Then
-                            CType(CeldasCalculadasDataGrid.DataSource, DataTable).DefaultView.AllowNew = False
-                            CType(CeldasCalculadasDataGrid.DataSource, DataTable).DefaultView.AllowDelete = False
+                        If GridDetail.DataSource IsNot Nothing Then
+                            CType(GridDetail.DataSource, DataTable).DefaultView.AllowNew = False
+                            CType(GridDetail.DataSource, DataTable).DefaultView.AllowDelete = False
                         End If
 
 
@@ -281,13 +280,13 @@ Namespace eBOOK.Forms
         End Sub
 
         Private Sub DisableControls()
-            Me.CmbTemplate.Enabled = True
-            Me.RunSearchButton.Enabled = True
+            Me.CmbTemplate.Enabled = False
+            Me.RunSearchButton.Enabled = False
         End Sub
 
         Private Sub EnableControls()
-            Me.CmbTemplate.Enabled = False
-            Me.RunSearchButton.Enabled = False
+            Me.CmbTemplate.Enabled = True
+            Me.RunSearchButton.Enabled = True
         End Sub
 
         Private Sub LoadComboTemplate()
@@ -306,13 +305,13 @@ Namespace eBOOK.Forms
                 ' book's template only when Template is 0; otherwise W keeps its current value.
                 If awu > 0 Then
                     If Template = 0 Then
-                        W = J.TemplateId
+                        W = currentBook.TemplateId
                     End If
 
                     dr = dt.NewRow
 
-                    dr(CommonConstants.PrimaryKeyFieldName) = J.Id
-                    dr(CommonConstants.TemplateFieldComboName) = J.Name
+                    dr(CommonConstants.PrimaryKeyFieldName) = currentBook.Id
+                    dr(CommonConstants.TemplateFieldComboName) = currentBook.Name
 
                     dt.Rows.Add(dr)
 
@@ -365,7 +364,7 @@ Namespace eBOOK.Forms
         End Sub
 
         ''' <summary>
-        ''' J must be set. Every button is first reset to hidden or disabled, then re-shown only
+        ''' currentBook must be set. Every button is first reset to hidden or disabled, then re-shown only
         ''' when its conditions hold.
         ''' </summary>
         Private Sub CheckProgrammingBookButtons()
@@ -374,7 +373,7 @@ Namespace eBOOK.Forms
             ToolStripButton3.Visibility = BarItemVisibility.Never
 
             ' The generate buttons need both a workspace book and ea.
-            If J.IsWorkSpace AndAlso ea Then
+            If currentBook.IsWorkSpace AndAlso ea Then
                 TsbtnGenerarLibro.Visibility = BarItemVisibility.Always
                 ToolStripButton3.Visibility = BarItemVisibility.Always
             End If
@@ -385,10 +384,10 @@ Namespace eBOOK.Forms
 
             Dim strPath As String
 
-            strPath = (New CLS_Book).GetRelatedFileName(J.Id)
+            strPath = (New CLS_Book).GetRelatedFileName(currentBook.Id)
 
             ' The Excel data buttons need an Excel book that has a non-empty related file name.
-            If J.IsExcelBook Then
+            If currentBook.IsExcelBook Then
                 If strPath.Length > 0 Then
                     EnabledDataGridButton.Enabled = True
                     InvalidDataButton.Visibility = BarItemVisibility.Always
