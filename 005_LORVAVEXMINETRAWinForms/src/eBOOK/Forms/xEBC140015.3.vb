@@ -346,18 +346,18 @@ Partial Public Class xEBC140015
 
                             If currentBook.IsWorkSpace Then
 
-                                Dim objBook As New CLS_WSMAXDETAIL(currentBook.Id)
+                                Dim objBook As New LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_WSMAXDETAIL(currentBook.Id)
 
                                 If objBook.Id > 0 Then
-                                    idBook = objBook.DetailBook
+                                    idBook = objBook.DetailBookId
 
                                     Dim rows() As DataRow = CType(GridDetail.DataSource, DataTable).Select("CodDocumento = " & GridDetail(GridDetail.CurrentRowIndex, 0), String.Empty, DataViewRowState.CurrentRows)
                                     If rows.Length > 0 Then
                                         numDoc = rows(0)(objBook.NumDocColumn)
                                     End If
 
-                                    If objBook.DetailView > 0 Then
-                                        idTemplate = objBook.DetailView
+                                    If objBook.DetailViewId > 0 Then
+                                        idTemplate = objBook.DetailViewId
                                     Else
                                         Dim objInfo As New CLS_BookInfo
                                         objInfo.Id = idBook
