@@ -35,7 +35,7 @@ Partial Class xEBD100010
                     Me.Show()
                     ' The find panel is opened here so the list starts ready for searching.
                     ' xDefinirCargos reopens it later.
-                    Me.SelectTemplateUserControl.GridViewCatalog.ShowFindPanel()
+                    Me.SelectTemplateUserControl.GridView.ShowFindPanel()
                 Catch ex As Exception
                     MessageBox.Show(String.Format("Error al ejecutar la búsqueda: {0}", ex.Message))
                 Finally
@@ -54,7 +54,7 @@ Partial Class xEBD100010
             bEnableEvents = False
             Cursor = Cursors.WaitCursor
             Try
-                SelectTemplateUserControl.GridViewCatalog.ShowPrintPreview()
+                SelectTemplateUserControl.GridView.ShowPrintPreview()
             Catch ex As Exception
                 MessageBox.Show(String.Format("Error al tratar de imprimir la tabla: {0}", ex.Message))
             Finally
@@ -70,7 +70,7 @@ Partial Class xEBD100010
             bEnableEvents = False
             Cursor = Cursors.WaitCursor
             Try
-                CLS_Excel.ExportAndOpenExcelFile(SelectTemplateUserControl.GridCatalog)
+                CLS_Excel.ExportAndOpenExcelFile(SelectTemplateUserControl.GridControl)
             Catch ex As Exception
                 MessageBox.Show(String.Format("Error al tratar de imprimir la tabla: {0}", ex.Message))
             Finally
@@ -254,7 +254,7 @@ Partial Class xEBD100010
             Dim dbBookInfo As List(Of CLS_BookInfo)
             Dim bookInfoId As Integer
 
-            If Not Me.SelectTemplateUserControl.GridViewCatalog.GetFocusedRow Is Nothing Then
+            If Not Me.SelectTemplateUserControl.GridView.GetFocusedRow Is Nothing Then
                 SetProgramMessage("Creación de libro...")
                 FrmBookInfo = New CLS_BookInfo
                 FrmBookInfo.TemplateId = Me.SelectTemplateUserControl.SelectedTemplateId
@@ -310,7 +310,7 @@ Partial Class xEBD100010
 
     Private Sub XDefinirCargos_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles xDefinirCargos.ItemClick
         ' The "Definir Cargos" button only reopens the grid's find panel.
-        Me.SelectTemplateUserControl.GridViewCatalog.ShowFindPanel()
+        Me.SelectTemplateUserControl.GridView.ShowFindPanel()
     End Sub
 
 #Region "Spec Methods"
