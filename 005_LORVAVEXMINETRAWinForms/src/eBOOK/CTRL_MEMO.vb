@@ -52,6 +52,10 @@ Public Class CTRL_MEMO
 
 #Region "Manejo de CTRL_BASE Methods..."
     Private m_bViewFiles As Boolean
+    ''' <summary>The help of a multiple field. Nothing in this control starts one, so it stays Nothing and SaveMultipleHelp returns 0.</summary>
+    Private objPerformHelp As Object
+    ''' <summary>The source the memo's field is loaded from by its Id: a text field (TXT, as CLS_Template_Fields reads it).</summary>
+    Private Const gc_strAplicacion As String = "TXT"
     Overrides Property [Editor]() As Object
         Get
             ' Until an editor is set or the control loads, Editor falls back to the memo.
@@ -110,7 +114,7 @@ Public Class CTRL_MEMO
             'muestra el clip de documentos
             Me.picAttachment.Location = New Drawing.Point(txtMemo.Location.X + txtMemo.Width + 1, txtMemo.Location.Y)
             ' For example, a 100 px label, a 148 px memo and a 16 px clip give a width of 269 px.
-            Me.Width = Me.lblField.Width + txtMemo.Width + Me.picAttachment.Width + 5
+            Me.Width = Me.lblTexto.Width + txtMemo.Width + Me.picAttachment.Width + 5
             ' With the designer memo height of 96, this gives the designer height of 98.
             Me.Height = txtMemo.Height + 2
 
@@ -129,12 +133,12 @@ Public Class CTRL_MEMO
         If Not bContinua Then Exit Sub
         Try
             bContinua = False
-            Me.Cursor = WinForms.Cursors.WaitCursor
+            Me.Cursor = Cursors.WaitCursor
         Catch ex As Exception
 
             MessageBox.Show(String.Format(My.Resources.Error_txtField_KeyDown, ex.Message))
         Finally
-            Me.Cursor = WinForms.Cursors.Default
+            Me.Cursor = Cursors.Default
             bContinua = True
         End Try
 
@@ -147,13 +151,13 @@ Public Class CTRL_MEMO
         If Not bContinua Then Exit Sub
         Try
             bContinua = False
-            Me.Cursor = WinForms.Cursors.WaitCursor
+            Me.Cursor = Cursors.WaitCursor
 
         Catch ex As Exception
 
             MessageBox.Show(String.Format(My.Resources.Error_txtField_KeyDown, ex.Message))
         Finally
-            Me.Cursor = WinForms.Cursors.Default
+            Me.Cursor = Cursors.Default
             bContinua = True
         End Try
 
@@ -167,7 +171,7 @@ Public Class CTRL_MEMO
         If Not bContinua Then Exit Sub
         Try
             bContinua = False
-            Me.Cursor = WinForms.Cursors.WaitCursor
+            Me.Cursor = Cursors.WaitCursor
 
             If Not Field Is Nothing Then
                 If Field.Multiple Then
@@ -187,7 +191,7 @@ Public Class CTRL_MEMO
                             My.Resources.Msg_Inconsistencia, _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            Me.Cursor = WinForms.Cursors.Default
+            Me.Cursor = Cursors.Default
             bContinua = True
         End Try
     End Sub
@@ -201,7 +205,7 @@ Public Class CTRL_MEMO
         If Not bContinua Then Exit Sub
         Try
             bContinua = False
-            Me.Cursor = WinForms.Cursors.WaitCursor
+            Me.Cursor = Cursors.WaitCursor
 
             If Not Field Is Nothing Then
                 If Field.Multiple Then
@@ -216,7 +220,7 @@ Public Class CTRL_MEMO
                             My.Resources.Msg_Inconsistencia, _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            Me.Cursor = WinForms.Cursors.Default
+            Me.Cursor = Cursors.Default
             bContinua = True
         End Try
     End Sub
