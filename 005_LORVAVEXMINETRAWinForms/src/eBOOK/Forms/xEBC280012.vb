@@ -45,10 +45,10 @@ Partial Public Class xEBC280012
                     SetProgramMessage("Cargndo los datos de control")
                     ' Add appends, so this item takes the next free index and leaves the positions
                     ' used by the filter handlers unchanged.
-                    SelectBookXtraUserControl1.ComboBoxEdit.Items.Add(New ImageComboBoxItem("Todos los libros", "Todos los libros", 10))
+                    SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Add(New ImageComboBoxItem("Todos los libros", "Todos los libros", 10))
                     SetProgramMessage("Creando tabla en memoria")
-                    Dim mCLS_View As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View
-                    mBooks = MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View.GetSimpleHelpTable
+                    Dim mCLS_View As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View
+                    mBooks = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View.GetSimpleHelpTable
                     ' Before Load runs, the grid must already be bound to a DataTable that has the
                     ' columns named below.
                     Dim mDataTableGrid As DataTable = CType(SelectBookXtraUserControl1.BooksGridControl.DataSource, DataTable)
@@ -59,12 +59,12 @@ Partial Public Class xEBC280012
                             If mDataRow("IdLibro") > 0 Then
                                 Dim dr As DataRow = mDataTableGrid.NewRow
                                 dr("IdTipoLibro") = mDataRow("IdTipoLibro")
-                                dr(SelectBookXtraUserControl1.FieldProcessNameColumn.FieldName) = mDataRow("DescripcionTipoLibro").ToString.Trim
-                                dr(SelectBookXtraUserControl1.BookNameColumn.FieldName) = mDataRow("DescripcionTipoLibro").ToString.Trim
+                                dr(SelectBookXtraUserControl1.gco_TITULO.FieldName) = mDataRow("DescripcionTipoLibro").ToString.Trim
+                                dr(SelectBookXtraUserControl1.gco_DESCRIP.FieldName) = mDataRow("DescripcionTipoLibro").ToString.Trim
                                 ' The id is written as trimmed text, and the grid column's type
                                 ' decides how it is stored.
-                                dr(SelectBookXtraUserControl1.FieldIdLibroColumn.FieldName) = mDataRow("IdLibro").ToString.Trim
-                                dr(SelectBookXtraUserControl1.BooktemplateNameColumn.FieldName) = "Todos los libros"
+                                dr(SelectBookXtraUserControl1.gco_CODIGO.FieldName) = mDataRow("IdLibro").ToString.Trim
+                                dr(SelectBookXtraUserControl1.gco_TYPE.FieldName) = "Todos los libros"
                                 mDataTableGrid.Rows.Add(dr)
                             End If
                         Next
@@ -121,7 +121,7 @@ Partial Public Class xEBC280012
                 ' The filter value is taken from the combo items by position, so index 7 must
                 ' exist. The order of items in the control decides which type is applied, and a
                 ' missing index throws into the Catch.
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(7), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(7), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(String.Format("Error ({0})", ex.Message), "eBook", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -141,7 +141,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Aplicando filtro")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(0), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(0), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -158,7 +158,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Aplicando filtro")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(1), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(1), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -175,7 +175,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Aplicando filtro")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(2), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(2), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -192,7 +192,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Aplicando filtro")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(3), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(3), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -209,7 +209,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Aplicando filtro")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(4), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(4), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -226,7 +226,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Aplicando filtro")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(5), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(5), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -243,7 +243,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Aplicando filtro")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(6), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(6), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -260,7 +260,7 @@ Partial Public Class xEBC280012
             bEnableEvents = False
             Try
                 SetProgramMessage("Filtrando libros")
-                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.ComboBoxEdit.Items.Item(8), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
+                SelectBookXtraUserControl1.ApplyFilterByType(CStr(CType(SelectBookXtraUserControl1.RepositoryItemImageComboBox1.Items.Item(8), DevExpress.XtraEditors.Controls.ComboBoxItem).Value))
                 SelectBookXtraUserControl1.BooksGridView.ExpandAllGroups()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
