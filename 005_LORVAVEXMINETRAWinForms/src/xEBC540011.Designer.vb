@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBC540011
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
@@ -8,6 +9,52 @@ Partial Class xEBC540011
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBC540011))
         Me.WizardControl1 = New DevExpress.XtraWizard.WizardControl()
+        Me.xEBW120102_9 = New DevExpress.XtraWizard.WizardPage()
+        Me.txtFieldName = New System.Windows.Forms.TextBox()
+        Me.txtFieldContent = New System.Windows.Forms.TextBox()
+        Me.txtCampo1A = New System.Windows.Forms.TextBox()
+        Me.txtCampo1B = New System.Windows.Forms.TextBox()
+        Me.txtCampo2A = New System.Windows.Forms.TextBox()
+        Me.txtCampo2B = New System.Windows.Forms.TextBox()
+        Me.txtCampoBase = New System.Windows.Forms.TextBox()
+        Me.BookCode = New System.Windows.Forms.ComboBox()
+        Me.DriveCode = New System.Windows.Forms.ComboBox()
+        Me.cmbLibro1 = New System.Windows.Forms.ComboBox()
+        Me.cmbLibroEncabezado1 = New System.Windows.Forms.ComboBox()
+        Me.cmbLibroEncabezadoDetalle1 = New System.Windows.Forms.ComboBox()
+        Me.cmbLibroEncabezado = New System.Windows.Forms.ComboBox()
+        Me.cmbLibroDetalle = New System.Windows.Forms.ComboBox()
+        Me.cmbLibroImportacion = New System.Windows.Forms.ComboBox()
+        Me.bfxFields1 = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.bfxFields2 = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCampos1A = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCampos1B = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCampos2A = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCampos2B = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCamposLibro = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.FooterFormHeader = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.FooterFormImportFields = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.FooterFormImportFields2 = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.FooterFormDetail = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.gcCamposComunes1 = New DevExpress.XtraGrid.GridControl()
+        Me.gvCamposComunes1 = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.gcCamposComunes2 = New DevExpress.XtraGrid.GridControl()
+        Me.gvCamposComunes2 = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.grdGroupContent = New DevExpress.XtraGrid.GridControl()
+        Me.grvGroupContent = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.dtCamposComunes1 = New System.Data.DataTable("CAMPOSCOMUNES1")
+        Me.dtCamposComunes1.Columns.AddRange(New System.Data.DataColumn() {New System.Data.DataColumn("CAMPO1"), New System.Data.DataColumn("CAMPO2")})
+        Me.dtCamposComunes2 = New System.Data.DataTable("CAMPOSCOMUNES2")
+        Me.dtCamposComunes2.Columns.AddRange(New System.Data.DataColumn() {New System.Data.DataColumn("CAMPO3"), New System.Data.DataColumn("CAMPO4")})
+        Me.DtcFieldName = New System.Data.DataColumn("FIELD_NAME")
+        Me.DtcFieldDescription = New System.Data.DataColumn("FIELD_DESCRIPTION")
+        Me.DtbTargetFieldContent = New System.Data.DataTable("TARGETFIELDCONTENT")
+        Me.DtbTargetFieldContent.Columns.AddRange(New System.Data.DataColumn() {Me.DtcFieldName, Me.DtcFieldDescription})
+        Me.gcCamposComunes1.MainView = Me.gvCamposComunes1
+        Me.gcCamposComunes2.MainView = Me.gvCamposComunes2
+        Me.grdGroupContent.MainView = Me.grvGroupContent
+        Me.xEBW120102_9.Name = "xEBW120102_9"
+        Me.xEBW120102_9.Controls.AddRange(New System.Windows.Forms.Control() {Me.txtFieldName, Me.txtFieldContent, Me.txtCampo1A, Me.txtCampo1B, Me.txtCampo2A, Me.txtCampo2B, Me.txtCampoBase, Me.BookCode, Me.DriveCode, Me.cmbLibro1, Me.cmbLibroEncabezado1, Me.cmbLibroEncabezadoDetalle1, Me.cmbLibroEncabezado, Me.cmbLibroDetalle, Me.cmbLibroImportacion, Me.bfxFields1, Me.bfxFields2, Me.ucCampos1A, Me.ucCampos1B, Me.ucCampos2A, Me.ucCampos2B, Me.ucCamposLibro, Me.FooterFormHeader, Me.FooterFormImportFields, Me.FooterFormImportFields2, Me.FooterFormDetail, Me.gcCamposComunes1, Me.gcCamposComunes2, Me.grdGroupContent})
         Me.WizardControlDistribution = New DevExpress.XtraWizard.WelcomeWizardPage()
         Me.InquiryCriteriaAdditionalReviewForm = New DevExpress.XtraWizard.WizardPage()
         Me.GroupControlFilterPurchase = New DevExpress.XtraEditors.GroupControl()
@@ -139,7 +186,7 @@ Partial Class xEBC540011
         Me.WizardControl1.Location = New System.Drawing.Point(0, 0)
         Me.WizardControl1.Name = "WizardControl1"
         Me.WizardControl1.NextText = "Siguiente >"
-        Me.WizardControl1.Pages.AddRange(New DevExpress.XtraWizard.BaseWizardPage() {Me.WizardControlDistribution, Me.InquiryCriteriaAdditionalReviewForm, Me.WizardPageSelectVendors, Me.WizardPageSelectFields, Me.CriteriaWizardPage, Me.CompletionWizardPageFinal})
+        Me.WizardControl1.Pages.AddRange(New DevExpress.XtraWizard.BaseWizardPage() {Me.WizardControlDistribution, Me.InquiryCriteriaAdditionalReviewForm, Me.WizardPageSelectVendors, Me.WizardPageSelectFields, Me.CriteriaWizardPage, Me.xEBW120102_9, Me.CompletionWizardPageFinal})
         Me.WizardControl1.PreviousText = "< Regresar"
         Me.WizardControl1.Size = New System.Drawing.Size(780, 499)
         '
@@ -787,4 +834,35 @@ Partial Class xEBC540011
     Friend WithEvents VendorDataTable As System.Data.DataTable
     Friend WithEvents Company_nameColumn As System.Data.DataColumn
     Friend WithEvents IdSupplierColumn As System.Data.DataColumn
+    Friend WithEvents xEBW120102_9 As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents txtFieldName As System.Windows.Forms.TextBox
+    Friend WithEvents txtFieldContent As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampo1A As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampo1B As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampo2A As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampo2B As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampoBase As System.Windows.Forms.TextBox
+    Friend WithEvents BookCode As System.Windows.Forms.ComboBox
+    Friend WithEvents DriveCode As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbLibro1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbLibroEncabezado1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbLibroEncabezadoDetalle1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbLibroEncabezado As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbLibroDetalle As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbLibroImportacion As System.Windows.Forms.ComboBox
+    Friend WithEvents ucCampos1A As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCampos1B As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCampos2A As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCampos2B As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCamposLibro As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents FooterFormHeader As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents FooterFormImportFields As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents FooterFormImportFields2 As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents FooterFormDetail As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents gcCamposComunes1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvCamposComunes1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents gcCamposComunes2 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvCamposComunes2 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend dtCamposComunes1 As System.Data.DataTable
+    Friend dtCamposComunes2 As System.Data.DataTable
 End Class

@@ -187,4 +187,44 @@ Partial Public Class xEBC540011
 
 #End Region
 
+#Region " Campos y libros "
+    ''' <summary>Lista de campos del libro consultado (origen de la conexión).</summary>
+    Private ReadOnly Property ActiveSourceField As BookFieldsXtraUserControl
+        Get
+            Return Me.bfxFields1
+        End Get
+    End Property
+
+    ''' <summary>Lista de campos de la unidad destino.</summary>
+    Private ReadOnly Property ActiveSourceField2 As BookFieldsXtraUserControl
+        Get
+            Return Me.bfxFields2
+        End Get
+    End Property
+
+    ''' <summary>Carga los libros en los combos de la forma.</summary>
+    Private Sub ConfigureFields()
+        Me.LoadInfoBook()
+    End Sub
+
+    Private Shared Sub LoadBookFields(ByVal Target As BookFieldsXtraUserControl, ByVal BookId As Integer)
+        Target.Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBook(BookId)
+        Target.GroupControl1.Text = Target.Book.Name
+        Target.Fields = CoreFoundation.eBOOK.BusinessLayer.CLS_Template_Field_Collection.SortFieldsByTabIndex(CoreFoundation.eBOOK.BusinessLayer.CLS_Template_Field_Collection.getTemplateFields(Target.Book.TemplateId, "BookID"))
+    End Sub
+
+    ''' <summary>Muestra los campos del libro consultado y de su unidad destino.</summary>
+    Private Sub ConnectDriveFields()
+        LoadBookFields(Me.bfxFields1, CInt(Me.BookCode.SelectedValue))
+        LoadBookFields(Me.bfxFields2, CInt(Me.DriveCode.SelectedValue))
+    End Sub
+
+    ''' <summary>Muestra los campos del libro base y del libro que contiene los campos en común.</summary>
+    Private Sub LoadCamposComunesFromLibro()
+        LoadBookFields(Me.ucCamposLibro, CInt(Me.cmbLibroEncabezado1.SelectedValue))
+        LoadBookFields(Me.ucCampos1A, CInt(Me.cmbLibroEncabezado1.SelectedValue))
+        LoadBookFields(Me.ucCampos1B, CInt(Me.cmbLibroEncabezadoDetalle1.SelectedValue))
+    End Sub
+#End Region
+
 End Class

@@ -13,6 +13,10 @@ Partial Public Class xEBC550010
 
     Inherits eBookGeneralRibbonForm
 
+    Private Const msCaption As String = "Control de libro"
+    Private Const msOk As String = "El libro se actualizó correctamente."
+    Private Const msFalla As String = "No se pudo actualizar el libro."
+
     Public Sub New()
         InitializeComponent()
     End Sub

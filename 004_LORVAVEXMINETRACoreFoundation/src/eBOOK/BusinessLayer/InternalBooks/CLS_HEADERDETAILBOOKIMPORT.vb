@@ -8,6 +8,8 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' Reported through FixedHeaderTable. Being a constant, it is the same for every instance.
         ''' </summary>
         Public Const m_FixedTableName As Boolean = True
+        ''' <summary>Key column of the configurations that GetSimpleReportTable lists.</summary>
+        Public Const C_KEYFIELDNAME As String = "ID"
 
         Private kw As CLS_HEADERDETAIL_IMPORT
         Private m_HeaderFieldRelations As List(Of CLS_FIELDRELATION)
