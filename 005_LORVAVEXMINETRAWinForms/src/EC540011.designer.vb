@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class EC540011
     Inherits frm_eBook_Grl2
 
@@ -929,6 +930,52 @@ Partial Class EC540011
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.ClientSize = New System.Drawing.Size(774, 544)
+        Me.ComboBox_Agrupacion_CFD = New System.Windows.Forms.ComboBox()
+        Me.ComboBox_Agrupacion_Monto = New System.Windows.Forms.ComboBox()
+        Me.ComboBox_Agrupador_Monto = New System.Windows.Forms.ComboBox()
+        Me.cbo_Registro_Ent = New System.Windows.Forms.ComboBox()
+        Me.cmb_HeaderBook = New System.Windows.Forms.ComboBox()
+        Me.cmb_DetailBook = New System.Windows.Forms.ComboBox()
+        Me.txtCampoAgrupacion_CFD = New System.Windows.Forms.TextBox()
+        Me.txtCampoAgrupacion_Llave = New System.Windows.Forms.TextBox()
+        Me.txtCampoAgrupacion_Monto = New System.Windows.Forms.TextBox()
+        Me.txtCampoLlave = New System.Windows.Forms.TextBox()
+        Me.txtCampoMontos = New System.Windows.Forms.TextBox()
+        Me.txtCampoPedido = New System.Windows.Forms.TextBox()
+        Me.txt_selected_column1 = New System.Windows.Forms.TextBox()
+        Me.txt_selected_column2 = New System.Windows.Forms.TextBox()
+        Me.ucCampos = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCamposAgrupacion_CFD = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCamposAgrupacion_Monto = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCamposLlave_Monto = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCamposLlave_Pedido = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCamposMontos = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucCamposPedido = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucDetail = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucDetalleOrigen = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucHeader = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.ucSource = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl()
+        Me.LSV_CFD = New System.Windows.Forms.Panel()
+        Me.LSV_Llave = New System.Windows.Forms.Panel()
+        Me.LSV_Monto = New System.Windows.Forms.Panel()
+        Me.ctlOpcion1 = New System.Windows.Forms.Button()
+        Me.ctlOpcion2 = New System.Windows.Forms.Button()
+        Me.ctlOpcion3 = New System.Windows.Forms.Button()
+        Me.deploy = New System.Windows.Forms.Button()
+        Me.LSV_Monto.Controls.AddRange(New System.Windows.Forms.Control() {Me.ucCamposMontos, Me.ucCamposAgrupacion_Monto, Me.txtCampoMontos, Me.txtCampoAgrupacion_Monto})
+        Me.LSV_CFD.Controls.AddRange(New System.Windows.Forms.Control() {Me.ucCamposPedido, Me.ucCamposAgrupacion_CFD, Me.txtCampoPedido, Me.txtCampoAgrupacion_CFD})
+        Me.LSV_Llave.Controls.AddRange(New System.Windows.Forms.Control() {Me.ucCamposLlave_Monto, Me.ucCamposLlave_Pedido, Me.txtCampoLlave, Me.txtCampoAgrupacion_Llave})
+        Me.mdtGrupo_Monto = New System.Data.DataTable("mdtGrupo_Monto")
+        Me.mdtGrupo_Monto.Columns.AddRange(New System.Data.DataColumn() {New System.Data.DataColumn("NOMBRE"), New System.Data.DataColumn("CAMPO")})
+        Me.mdtGrupo_CFD = New System.Data.DataTable("mdtGrupo_CFD")
+        Me.mdtGrupo_CFD.Columns.AddRange(New System.Data.DataColumn() {New System.Data.DataColumn("NOMBRE"), New System.Data.DataColumn("CAMPO")})
+        Me.dtHeader = New System.Data.DataTable("dtHeader")
+        Me.dtHeader.Columns.AddRange(New System.Data.DataColumn() {New System.Data.DataColumn("Column1"), New System.Data.DataColumn("Column2")})
+        Me.dtDetail = New System.Data.DataTable("dtDetail")
+        Me.dtDetail.Columns.AddRange(New System.Data.DataColumn() {New System.Data.DataColumn("Column1"), New System.Data.DataColumn("Column2")})
+        Me.dtColumnas = New System.Data.DataTable("dtColumnas")
+        Me.dtColumnas.Columns.AddRange(New System.Data.DataColumn() {New System.Data.DataColumn("Column1"), New System.Data.DataColumn("Column2")})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.ComboBox_Agrupacion_CFD, Me.ComboBox_Agrupacion_Monto, Me.ComboBox_Agrupador_Monto, Me.cbo_Registro_Ent, Me.cmb_HeaderBook, Me.cmb_DetailBook, Me.txt_selected_column1, Me.txt_selected_column2, Me.ucCampos, Me.ucDetail, Me.ucDetalleOrigen, Me.ucHeader, Me.ucSource, Me.LSV_CFD, Me.LSV_Llave, Me.LSV_Monto, Me.ctlOpcion1, Me.ctlOpcion2, Me.ctlOpcion3, Me.deploy})
         Me.Name = "EC540011"
         Me.pnlPantalla.ResumeLayout(False)
         Me.pnlContent.ResumeLayout(False)
@@ -1044,4 +1091,41 @@ Partial Class EC540011
     Friend WithEvents ParamsNombre As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents ParamsValue As System.Windows.Forms.DataGridViewImageColumn
     Friend WithEvents ParametroCta As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ComboBox_Agrupacion_CFD As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox_Agrupacion_Monto As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox_Agrupador_Monto As System.Windows.Forms.ComboBox
+    Friend WithEvents cbo_Registro_Ent As System.Windows.Forms.ComboBox
+    Friend WithEvents cmb_HeaderBook As System.Windows.Forms.ComboBox
+    Friend WithEvents cmb_DetailBook As System.Windows.Forms.ComboBox
+    Friend WithEvents txtCampoAgrupacion_CFD As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampoAgrupacion_Llave As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampoAgrupacion_Monto As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampoLlave As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampoMontos As System.Windows.Forms.TextBox
+    Friend WithEvents txtCampoPedido As System.Windows.Forms.TextBox
+    Friend WithEvents txt_selected_column1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_selected_column2 As System.Windows.Forms.TextBox
+    Friend WithEvents ucCampos As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCamposAgrupacion_CFD As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCamposAgrupacion_Monto As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCamposLlave_Monto As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCamposLlave_Pedido As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCamposMontos As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucCamposPedido As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucDetail As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucDetalleOrigen As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucHeader As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents ucSource As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl
+    Friend WithEvents LSV_CFD As System.Windows.Forms.Panel
+    Friend WithEvents LSV_Llave As System.Windows.Forms.Panel
+    Friend WithEvents LSV_Monto As System.Windows.Forms.Panel
+    Friend WithEvents ctlOpcion1 As System.Windows.Forms.Button
+    Friend WithEvents ctlOpcion2 As System.Windows.Forms.Button
+    Friend WithEvents ctlOpcion3 As System.Windows.Forms.Button
+    Friend WithEvents deploy As System.Windows.Forms.Button
+    Friend mdtGrupo_Monto As System.Data.DataTable
+    Friend mdtGrupo_CFD As System.Data.DataTable
+    Friend dtHeader As System.Data.DataTable
+    Friend dtDetail As System.Data.DataTable
+    Friend dtColumnas As System.Data.DataTable
 End Class

@@ -327,4 +327,39 @@ Partial Public Class EC540011
         End If
     End Sub
 
+#Region " Mensajes y paneles "
+    Private Const gc_strMsgBoxCaption As String = "Minetra"
+    Private Const gc_strMsgError As String = "Se produjo el error: "
+    Private Const gc_strMsgAgrupaNulo As String = "Debe seleccionar el libro de la agrupación"
+    Private Const gc_strMsgComboNulo As String = "Debe seleccionar el libro agrupador"
+    Private Const gc_strMsgDobleAgrupacion As String = "El campo seleccionado no corresponde a la tabla del otro campo"
+    Private Const gc_strMsgAgrupacionReemplazo1 As String = "El campo "
+    Private Const gc_strMsgAgrupacionReemplazo2 As String = " ya hace parte de la agrupación. ¿Desea reemplazarlo con la nueva selección?"
+
+    ''' <summary>Desactiva los paneles de agrupación; el botón que llama activa y muestra el suyo.</summary>
+    Private Sub sbOcultaPaneles()
+        Me.LSV_Monto.Enabled = False
+        Me.LSV_CFD.Enabled = False
+        Me.LSV_Llave.Enabled = False
+    End Sub
+
+    Private Shared Sub sbCargaCampos(ByVal Target As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.BookFieldsXtraUserControl, ByVal BookId As Integer)
+        Target.Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBook(BookId)
+        Target.GroupControl1.Text = Target.Book.Name
+        Target.Fields = CoreFoundation.eBOOK.BusinessLayer.CLS_Template_Field_Collection.SortFieldsByTabIndex(CoreFoundation.eBOOK.BusinessLayer.CLS_Template_Field_Collection.getTemplateFields(Target.Book.TemplateId, Constantes.CONST_ENCABEZADO))
+    End Sub
+
+    ''' <summary>Campos del libro de montos y del libro agrupador.</summary>
+    Private Sub sbCargaAgrupacion_Monto()
+        sbCargaCampos(Me.ucCamposMontos, CInt(Me.ComboBox_Agrupacion_Monto.SelectedValue))
+        sbCargaCampos(Me.ucCamposAgrupacion_Monto, CInt(Me.ComboBox_Agrupador_Monto.SelectedValue))
+    End Sub
+
+    ''' <summary>Campos del libro de pedidos y del libro agrupador.</summary>
+    Private Sub sbCargaAgrupacion_CFD()
+        sbCargaCampos(Me.ucCamposPedido, CInt(Me.ComboBox_Agrupacion_CFD.SelectedValue))
+        sbCargaCampos(Me.ucCamposAgrupacion_CFD, CInt(Me.ComboBox_Agrupador_Monto.SelectedValue))
+    End Sub
+#End Region
+
 End Class
