@@ -167,14 +167,14 @@ Public Class SelectFilterBarEditItem
             If Not String.IsNullOrEmpty(FilterName) Then
                 ' Every item link is cast to FilterSelectionXtraUserControl. A link of another
                 ' type ends the search through the catch.
-                For Each fltUC As FilterSelectionXtraUserControl In FilterBarUC.FilterBarXtraUserControl_Fill.ItemLinks
+                For Each fltUC As FilterSelectionXtraUserControl In FilterBarUC.Bar.ItemLinks
                     ' Names match case-insensitively, and the first match wins.
                     If String.Compare(fltUC.FilterName, FilterName, True) = 0 Then
                         Select Case fltUC.FieldType.Trim.ToUpper
                             Case "D"
-                                Value = fltUC.FilterDateControl_Fill.EditValue
+                                Value = fltUC.dteValue.EditValue
                             Case Else
-                                Value = CType(fltUC.FilterControl_Fill, BaseEdit).EditValue
+                                Value = CType(fltUC.txtValue, BaseEdit).EditValue
                         End Select
                         Exit For
                     End If

@@ -1,5 +1,6 @@
 Namespace eBook.EntityObjects
     Public Class CLS_TabEstInfo
+        Inherits EntityBase
         ''' <summary>
         ''' Database column names for the matching properties below. The strings keep the database's
         ''' spelling, not the property names.
