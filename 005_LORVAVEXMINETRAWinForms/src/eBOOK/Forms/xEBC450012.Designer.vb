@@ -23,6 +23,12 @@ Partial Class xEBC450012
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBC450012))
         Me.Label4 = New Label
         Me.txtNewName = New DevExpress.XtraEditors.TextEdit
+        Me.DXMemoEdit1 = New DevExpress.XtraEditors.MemoEdit()
+        Me.DXMemoEdit1.Name = "DXMemoEdit1"
+        Me.DXTextEdit1 = New DevExpress.XtraEditors.TextEdit()
+        Me.DXTextEdit1.Name = "DXTextEdit1"
+        Me.Controls.Add(Me.DXMemoEdit1)
+        Me.Controls.Add(Me.DXTextEdit1)
         Me.BtnOptional = New DevExpress.XtraEditors.SimpleButton
         Me.txtOldName = New DevExpress.XtraEditors.TextEdit
         Me.lblOptionalName = New Label
@@ -155,5 +161,7 @@ Partial Class xEBC450012
     Friend WithEvents lblOptionalName As Label
     Friend WithEvents btnCancel As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents btnOK As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents DXMemoEdit1 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents DXTextEdit1 As DevExpress.XtraEditors.TextEdit
 End Class
 End Namespace
