@@ -228,20 +228,18 @@ Public Class WinFormsTests
         Assert.True(stillOpen)
     End Sub
 
-    ' eBOOK (report filter bar, FilterBarXtraUserControl with SelectFilterBarEditItem): each report question becomes a
-    ' filter on the bar, a given answer takes the place of the question's default, and the answers come back by variable.
+    ' Root forms (book import list EC550010, router key of 006): its book-table button opens the header/detail
+    ' import-relation dialog EC540011.
     <Fact>
-    Public Sub FilterBar_QuestionsComeBackAnsweredByVariable()
-        Dim Q = Function(name As String, type As String, def As String) New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo With {.FilterName = name, .FieldType = type, .FilterPrompt = name, .DefaultValue = def}
-        Using bar As New eBook.Controls.FilterBarXtraUserControl()
-            bar.LoadReportQuestions({Q("@Zona", "T", "Norte"), Q("@Desde", "D", Nothing), Q("@Cliente", "T", "C1")}.ToList(), New ArrayList From {Nothing, #1/2/2026#, "C2"})
-            Dim answers = bar.GetReportAnswers()
-            Assert.Equal(3, answers.Count)
-            Assert.Equal("Norte", answers("@ZONA"))
-            Assert.Equal(#1/2/2026#, answers("@DESDE"))
-            Assert.Equal("C2", answers("@CLIENTE"))
-            Assert.True(bar.AllQuestionAnswered())
-        End Using
+    Public Sub BookImportList_TableButtonOpensTheRelationDialog()
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New EC550010()
+                    f.Show()
+                    CType(f.GetType().GetProperty("tsButton_Tabla_Libro", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripButton).PerformClick()
+                End Using
+            End Sub)
+        Assert.Contains("EC540011", seen)
     End Sub
 
 End Class

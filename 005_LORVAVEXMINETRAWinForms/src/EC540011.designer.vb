@@ -90,6 +90,11 @@ Partial Class EC540011
         Me.gbPaso.SuspendLayout()
         Me.pnlOrigenDestino.SuspendLayout()
         Me.gbResultado.SuspendLayout()
+        ' The tables are named and in the set before the set's BeginInit and the grids' bindings: Mono's DataGridView binds at once.
+        Me.DTParametro.TableName = "Parametros"
+        Me.DTCuenta.TableName = "Cuentas"
+        Me.DataTable3.TableName = "Filtros"
+        Me.DataSet.Tables.AddRange(New System.Data.DataTable() {Me.DTParametro, Me.DTCuenta, Me.DataTable3})
         CType(Me.dgvParametros, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataSet, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DTParametro, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -336,12 +341,10 @@ Partial Class EC540011
         'DataSet
         '
         Me.DataSet.DataSetName = "DataSet"
-        Me.DataSet.Tables.AddRange(New System.Data.DataTable() {Me.DTParametro, Me.DTCuenta, Me.DataTable3})
         '
         'DTParametro
         '
         Me.DTParametro.Columns.AddRange(New System.Data.DataColumn() {Me.ParametroNombre2, Me.ParametroValue2})
-        Me.DTParametro.TableName = "Parametros"
         '
         'ParametroNombre2
         '
@@ -360,7 +363,6 @@ Partial Class EC540011
         'DTCuenta
         '
         Me.DTCuenta.Columns.AddRange(New System.Data.DataColumn() {Me.CodAvenida, Me.NombreAvenida})
-        Me.DTCuenta.TableName = "Cuentas"
         '
         'CodAvenida
         '
@@ -885,7 +887,6 @@ Partial Class EC540011
         'DataTable3
         '
         Me.DataTable3.Columns.AddRange(New System.Data.DataColumn() {Me.ParametroCriterio, Me.ParametroCuenta2})
-        Me.DataTable3.TableName = "Filtros"
         '
         'ParametroCriterio
         '
