@@ -248,6 +248,20 @@ Public Class WinFormsTests
         Assert.Equal(String.Empty, left)
     End Sub
 
+    ' Root forms (book import list EC550010, router key of 006): its book-table button opens the header/detail
+    ' import-relation dialog EC540011.
+    <Fact>
+    Public Sub BookImportList_TableButtonOpensTheRelationDialog()
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New EC550010()
+                    f.Show()
+                    CType(f.GetType().GetProperty("tsButton_Tabla_Libro", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripButton).PerformClick()
+                End Using
+            End Sub)
+        Assert.Contains("EC540011", seen)
+    End Sub
+
 End Class
 
 ''' <summary>
