@@ -14,7 +14,7 @@ Partial Public Class FrmPropiedades
     ''' controls back into csw and makes sure the lookup-table record exists. Any exception ends up
     ''' in the handler at the bottom.
     ''' </summary>
-    Private Sub ProcesaDatos(ByVal desplegar As Boolean) Handles Me.KeyDown
+    Private Sub ProcesaDatos(ByVal desplegar As Boolean)
         Try
             'Rutina que despliega la informacion en la pantalla o guarda los datos en la base de datos
             If desplegar = True Then

@@ -353,7 +353,7 @@ Partial Public Class FrmPropiedades
     ''' <summary>
     ''' Lists every style class after the placeholder.
     ''' </summary>
-    Private Sub cargar_combo_estilos_ver(ByVal cbx As System.Windows.Forms.ComboBox, ByVal estilos As Data.DataSet)
+    Private Sub cargar_combo_estilos_ver(ByVal cbx As System.Windows.Forms.ComboBox, ByVal estilos As System.Data.DataSet)
 
         With cbx
             .Items.Clear()
@@ -414,7 +414,7 @@ Partial Public Class FrmPropiedades
 
     End Sub
 
-    Private Sub cargar_combo_estilos_padding(ByVal cbx As System.Windows.Forms.ComboBox, ByVal estilos As Data.DataSet)
+    Private Sub cargar_combo_estilos_padding(ByVal cbx As System.Windows.Forms.ComboBox, ByVal estilos As System.Data.DataSet)
         CargarVariables_padding(cbx)
     End Sub
 
@@ -435,7 +435,7 @@ Partial Public Class FrmPropiedades
         End If
     End Sub
 
-    Private Sub cargar_combo_estilos_tamano(ByVal cbx As System.Windows.Forms.ComboBox, ByVal estilos As Data.DataSet)
+    Private Sub cargar_combo_estilos_tamano(ByVal cbx As System.Windows.Forms.ComboBox, ByVal estilos As System.Data.DataSet)
 
 
     End Sub
@@ -474,7 +474,7 @@ Partial Public Class FrmPropiedades
     ''' <summary>
     ''' Same listing as cargar_combo_estilos_ver, but the DropDownStyle is left unchanged.
     ''' </summary>
-    Private Sub cargar_combo_estilos_negrita(ByVal cbx As ComboBox, ByVal estilo As Data.DataSet)
+    Private Sub cargar_combo_estilos_negrita(ByVal cbx As ComboBox, ByVal estilo As System.Data.DataSet)
         With cbx
             .Items.Clear()
             .DrawMode = DrawMode.OwnerDrawFixed
@@ -488,7 +488,7 @@ Partial Public Class FrmPropiedades
         End With
     End Sub
 
-    Private Sub cargar_combo_estilos_color(ByVal cbx As ComboBox, ByVal estilo As Data.DataSet)
+    Private Sub cargar_combo_estilos_color(ByVal cbx As ComboBox, ByVal estilo As System.Data.DataSet)
 
     End Sub
     Private Sub CargarVariables_fuente(ByVal cbx As ComboBox, ByVal btn As Button)
@@ -511,7 +511,7 @@ Partial Public Class FrmPropiedades
     End Sub
 
 
-    Private Sub cargar_combo_estilos_fuente(ByVal cbx As ComboBox, ByVal estilo As Data.DataSet)
+    Private Sub cargar_combo_estilos_fuente(ByVal cbx As ComboBox, ByVal estilo As System.Data.DataSet)
 
     End Sub
     ''' <summary>
