@@ -1460,9 +1460,9 @@ Partial Public Class CLS_PrilazaLibrary_BAL
     Public Function GetOrCreateDefaultSubset(ByVal Id As Integer, ByVal OldConnectionString As String, ByVal NewConnectionString As String, ByVal OverWrite As Boolean) As Integer
         Try
             If Id <= 0 Then Return 0
-            Dim SubSet As Object = New CLS_SubSet With {.ConnectionString = OldConnectionString}
+            Dim SubSet As Object = New InternalBooks.CLS_SubSet With {.ConnectionString = OldConnectionString}
             Dim oSubsetInfo As CLS_SubsetInfo = SubSet.GetEntityObjects(Id)
-            Dim SubSetNew As Object = New CLS_SubSet With {.ConnectionString = NewConnectionString}
+            Dim SubSetNew As Object = New InternalBooks.CLS_SubSet With {.ConnectionString = NewConnectionString}
             ' A default subset with the same Code in the target is always reused, whatever
             ' OverWrite says.
             Dim olddefaultOldId As Object = SubSetNew.ExistDefaultSubset(oSubsetInfo.Code)
@@ -1516,9 +1516,9 @@ Partial Public Class CLS_PrilazaLibrary_BAL
         Try
             If Id <= 0 Then Return 0
             [GLOBAL].CONFIG.SystemConnectionString = OldConnectionString
-            Dim TemplateFilter As New CLS_TemplateFilters
+            Dim TemplateFilter As New InternalBooks.CLS_TemplateFilters
 
-            TemplateFilter = New CLS_TemplateFilters(Id)
+            TemplateFilter = New InternalBooks.CLS_TemplateFilters(Id)
 
             If TemplateFilter Is Nothing OrElse TemplateFilter.FilterId <= 0 Then
                 Throw New Exception(String.Format("No se encontro el filtro con Id {0}", Id))
@@ -1526,7 +1526,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             [GLOBAL].CONFIG.SystemConnectionString = NewConnectionString
             ' The lookup runs after the global System connection is set to the target. Filters are
             ' matched by FilterDescription.
-            Dim FilterIdLocal As Integer = CLS_TemplateFilters.GetFilterId(TemplateFilter.FilterDescription)
+            Dim FilterIdLocal As Integer = InternalBooks.CLS_TemplateFilters.GetFilterId(TemplateFilter.FilterDescription)
             If OverWrite = False AndAlso FilterIdLocal > 0 Then
                 Return FilterIdLocal
             End If
@@ -1551,7 +1551,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
     Public Function GetOrCreateTaskList(ByVal Id As Integer, ByVal OldConnectionString As String, ByVal NewConnectionString As String, ByVal OverWrite As Boolean)
         Try
             [GLOBAL].CONFIG.WelraviaConnectionString = OldConnectionString
-            Dim OTaskList As New CLS_TaskList(Id)
+            Dim OTaskList As New Welravia.BusinessLayer.CLS_TaskList(Id)
             If OTaskList Is Nothing OrElse OTaskList.Id <= 0 Then
                 Throw New Exception(String.Format("No se encontro la tarea con id {0}. ", Id))
             End If
@@ -1560,7 +1560,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             ' target.
             Dim TaskListLocalId As Integer = OTaskList.GetTaskListId(OTaskList.Name)
             If OverWrite = False AndAlso TaskListLocalId > 0 Then Return TaskListLocalId
-            Dim TaskBal = New CLS_TaskList
+            Dim TaskBal = New Welravia.BusinessLayer.CLS_TaskList
             OTaskList.Id = TaskBal.GetTaskListId(OTaskList.Name)
             [GLOBAL].gUsuario = [GLOBAL].gUsuario
             OTaskList.SaveTaskList()
