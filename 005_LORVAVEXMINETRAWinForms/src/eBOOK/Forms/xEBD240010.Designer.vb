@@ -22,7 +22,7 @@ Namespace eBook.Forms
         Private Sub InitializeComponent()
             Me.components = New System.ComponentModel.Container()
             Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBD240010))
-            Me.SplashScreenManager = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(WaitForm1), True, True)
+            Me.SplashScreenManager = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(Global.LORVAVEX.MINETRA.CoreFoundation.WaitForm1), True, True)
             Me.GridControl1 = New DevExpress.XtraGrid.GridControl()
             Me.GridView1 = New DevExpress.XtraGrid.Views.Grid.GridView()
             Me.RibbonPage1 = New DevExpress.XtraBars.Ribbon.RibbonPage()

@@ -342,7 +342,7 @@ Public Class xEBD380010 : Inherits eBookGeneralRibbonForm
     ''' starts.
     ''' </summary>
     Private Sub MouseDownBarItem(sender As Object, e As MouseEventArgs) Handles RibbonControl.MouseDown
-        Dim PntClient = Me.RibbonControl.PointToClient(Control.MousePosition)
+        Dim PntClient = Me.RibbonControl.PointToClient(MousePosition)
         If (PntClient.X > 60) And (PntClient.X <= 101) Then
             btn = True
             ctr = False
@@ -372,7 +372,7 @@ Public Class xEBD380010 : Inherits eBookGeneralRibbonForm
     Private Sub OnDragDrop(sender As Object, e As DragEventArgs) Handles ClientPanel.DragDrop
         ' This local hides the LastPosition field. sender is ClientPanel, so the point is in panel
         ' coordinates.
-        Dim LastPosition As Point = CType(sender.PointToClient(Control.MousePosition), Point)
+        Dim LastPosition As Point = CType(sender.PointToClient(MousePosition), Point)
         Dim cCLS_MenuVisualBotonInfo As New CLS_MenuVisualBotonInfo
         With cCLS_MenuVisualBotonInfo
             .Clave = GetControlName()
@@ -400,11 +400,11 @@ Public Class xEBD380010 : Inherits eBookGeneralRibbonForm
         ' the context menu instead of starting a move.
         If MouseButtons = MouseButtons.Right Then
             Me.SelectedControl = sender
-            Me.ContextMenuStrip1.Show(sender, sender.PointToClient(Control.MousePosition))
+            Me.ContextMenuStrip1.Show(sender, sender.PointToClient(MousePosition))
         Else
             Moviendo = True
             ' Stores the grab point inside the control. MouseMove measures movement against it.
-            LastPosition = CType(sender.PointToClient(Control.MousePosition), Point)
+            LastPosition = CType(sender.PointToClient(MousePosition), Point)
         End If
     End Sub
     Private Sub cPictureEdit_N_MouseUp(sender As Object, e As MouseEventArgs)
@@ -417,7 +417,7 @@ Public Class xEBD380010 : Inherits eBookGeneralRibbonForm
     ''' </summary>
     Private Sub cPictureEdit_N_MouseMove(sender As Object, e As MouseEventArgs)
         If Moviendo Then
-            Dim cPoint As Point = CType(sender.PointToClient(Control.MousePosition), Point)
+            Dim cPoint As Point = CType(sender.PointToClient(MousePosition), Point)
             Dim DiferenciaX As Integer = cPoint.X - LastPosition.X
             Dim DiferenciaY As Integer = cPoint.Y - LastPosition.Y
             With sender

@@ -362,6 +362,12 @@ Namespace eBook.EntityObjects.InternalBooks
             Boton
             Foco
             Link
+            ' The names the visual-menu forms use: xEBD380010 (Click, Imagen, Hyperlink), xEBD370010 (Icono, Texto).
+            Click = Boton
+            Imagen = Foco
+            Icono = Foco
+            Hyperlink = Link
+            Texto = Link
         End Enum
 
         ''' <summary>
@@ -377,6 +383,18 @@ Namespace eBook.EntityObjects.InternalBooks
             Verde
             Rojo
             Naranja
+            ' The names the visual-menu forms use: xEBD380010's arrows (three have no match above), xEBD370010's.
+            BlueXL
+            GreenXL
+            Black
+            Violeta = Morado
+            Rosado = Rosa
+            Plomo = Gris
+            Yellow = Amarillo
+            Blue = Azul
+            Green = Verde
+            Red = Rojo
+            Orange = Naranja
         End Enum
 
         Public Property Id() As Integer

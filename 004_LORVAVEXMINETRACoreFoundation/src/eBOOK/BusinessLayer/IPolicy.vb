@@ -1,0 +1,13 @@
+Namespace eBook.BusinessLayer
+    ''' <summary>
+    ''' Written from its implementer (005 eBook.xEBC790010, the policy editor): the policy's
+    ''' configuration, group, accounting system and project, and the switch of its "new policy" permission.
+    ''' </summary>
+    Public Interface IPolicy
+        Property ConfigurationId() As Int32
+        Property GrupoValue() As Integer
+        Property AccountingSystemId() As Int32
+        Property ProjectName As String
+        Sub ChangePermissionPolice(ByVal Enabled As Boolean)
+    End Interface
+End Namespace
