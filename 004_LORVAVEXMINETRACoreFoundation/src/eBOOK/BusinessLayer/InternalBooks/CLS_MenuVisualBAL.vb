@@ -46,6 +46,25 @@ Namespace eBook.BusinessLayer.InternalBooks
             Return result
         End Function
 
+        ''' <summary>Inserts the menu when its Id is 0 or less (and sets the new Id), else updates it; the picture
+        ''' is written only when Imagen is set. Returns the Id.</summary>
+        Public Function Save(ByVal Menu As CLS_MenuVisualInfo) As Integer
+            Dim F As String() = {CLS_MenuVisualInfo.FieldName.Clave, CLS_MenuVisualInfo.FieldName.Nombre, CLS_MenuVisualInfo.FieldName.Descripcion,
+                                 CLS_MenuVisualInfo.FieldName.NombreImagen}
+            If Menu.Id > 0 Then
+                Query(String.Format("UPDATE {0} SET {1} = @p0, {2} = @p1, {3} = @p2, {4} = @p3 WHERE {5} = @p4", HeaderTable, F(0), F(1), F(2), F(3),
+                                    CLS_MenuVisualInfo.FieldName.Id), ConnectionString, Menu.Clave, Menu.Nombre, Menu.Descripcion, Menu.NombreImagen, Menu.Id)
+            Else
+                Dim dt As DataTable = Query(String.Format("INSERT INTO {0} ({1}, {2}, {3}, {4}) VALUES (@p0, @p1, @p2, @p3); SELECT CAST(SCOPE_IDENTITY() AS INT)",
+                                                          HeaderTable, F(0), F(1), F(2), F(3)), ConnectionString, Menu.Clave, Menu.Nombre, Menu.Descripcion, Menu.NombreImagen)
+                If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)(0)) Then Menu.Id = CInt(dt.Rows(0)(0))
+            End If
+            If Menu.Imagen IsNot Nothing Then
+                Query(String.Format("UPDATE {0} SET Imagen = @p0 WHERE {1} = @p1", HeaderTable, CLS_MenuVisualInfo.FieldName.Id), ConnectionString, Menu.Imagen, Menu.Id)
+            End If
+            Return Menu.Id
+        End Function
+
         ''' <summary>Deletes the menu and its buttons.</summary>
         Public Sub Delete(ByVal Id As Integer)
             Query(String.Format("DELETE FROM {0} WHERE {1} = @p0", eBOOK.DataLayer.Functions.GetHeaderTableName(CLS_MenuVisualButtonBAL.BookName, ConnectionString),
