@@ -15,6 +15,10 @@ Public Class CLS_EmailTemplateInfo
         Integrador = 2
         ValidaNET = 3
         ReciboNET = 4
+        ' The program sections 005's mail screens name (xEBC570011, xEBC820010, xEBC820020).
+        Commercial = 5
+        IntegradorConfig = 6
+        TrackeingInformation = 7
     End Enum
 
 #Region "Atributos"
