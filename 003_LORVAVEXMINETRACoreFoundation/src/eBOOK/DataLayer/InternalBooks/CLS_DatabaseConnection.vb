@@ -213,6 +213,22 @@ Public Class CLS_DatabaseConnection
     End Function
 
     ''' <summary>
+    ''' What 005's xEBC730011 and xEBC740011 call: a new entry (Id 0) is inserted, a stored one (Id above 0)
+    ''' updated, and one whose Id was negated is deactivated: its row takes the negative Id, which FindBy
+    ''' (Id > 0) leaves out. Returns the entry's Id.
+    ''' </summary>
+    Public Function Save(ConnInfo As MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DatabaseConnectionInfo) As Integer
+        If ConnInfo.Id = 0 Then
+            ConnInfo.Id = Insert(ConnInfo)
+        ElseIf ConnInfo.Id > 0 Then
+            Update(ConnInfo)
+        Else
+            Functions.UpdateinBook(BookName, New List(Of CLS_FieldValues) From {New CLS_FieldValues("Id", CStr(ConnInfo.Id), ModEnums.FieldType.Numero)}, Nothing, -ConnInfo.Id, m_ConnectionString)
+        End If
+        Return ConnInfo.Id
+    End Function
+
+    ''' <summary>
     ''' Only MySQL entries build a connection string; any other DatabaseType falls through the
     ''' Select and returns String.Empty without an error, so callers must check for an empty result.
     ''' </summary>
