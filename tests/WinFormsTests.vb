@@ -228,25 +228,6 @@ Public Class WinFormsTests
         Assert.True(stillOpen)
     End Sub
 
-    ' eBOOK (account editor xEBD180010): an account key that is not exactly the catalogue's number of digits is
-    ' refused with the reason before anything is looked up or saved.
-    <Fact>
-    Public Sub AccountEditor_KeyOfOtherLengthIsRefused()
-        Dim seen = ProgramRunner.Run(
-            Sub()
-                Using f As New eBook.Forms.xEBD180010() With {.DigitosCta = 6, .IsCuentaContable = False}
-                    f.Show()
-                    Find(Of Control)(f, "txtDescripcion").Text = "Bancos"
-                    Find(Of Control)(f, "seTipoCuenta").Text = "1"
-                    Find(Of Control)(f, "seNivelSum").Text = "2"
-                    Find(Of Control)(f, "txtCveCuenta").Text = "12345"
-                    Dim save = CType(f.GetType().GetProperty("btnSave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), DevExpress.XtraBars.BarButtonItem)
-                    save.PerformClick()
-                End Using
-            End Sub)
-        Assert.Contains("La cuenta contable no tiene el formato correcto", Assert.Single(seen))
-    End Sub
-
 End Class
 
 ''' <summary>

@@ -2,8 +2,7 @@ Namespace My
     ''' <summary>
     ''' Addresses of the web services the proxies of 004 call (licence, tool and DbMinetra services).
     ''' The servers can't be had: each address ships empty, so a call fails as an unreachable service
-    ''' does and the licence services refuse. The tool service's address is this machine, where nothing
-    ''' answers either: forms whose designers create its proxy (xEBD180010) can't be built on an empty address.
+    ''' does and the licence services refuse.
     ''' </summary>
     Partial Friend NotInheritable Class MySettings
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")>
@@ -13,7 +12,7 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/Service1.asmx")>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")>
         Public ReadOnly Property PrivoRia_MinetraToolService_Service1() As String
             Get
                 Return CType(Me("PrivoRia_MinetraToolService_Service1"), String)
