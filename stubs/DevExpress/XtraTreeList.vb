@@ -625,6 +625,13 @@ Namespace DevExpress.XtraTreeList
             Next
         End Function
 
+        ' Nodes shown: every node whose parents are expanded; the stand-in shows every node.
+        Public ReadOnly Property VisibleNodesCount As Integer
+            Get
+                Return AllNodes(Nodes).Count()
+            End Get
+        End Property
+
         Public Function FindNodeByID(id As Integer) As DevExpress.XtraTreeList.Nodes.TreeListNode
             Return AllNodes(Nodes).FirstOrDefault(Function(n) n.Id = id)
         End Function

@@ -74,7 +74,7 @@ Namespace eBook.Forms
                                                             End If
                                                             _source.Rows.Add(_new)
                                                         Else
-                                                            For Each _c In uxPanelUserControl.Panel1.Controls
+                                                            For Each _c In Xtp2.Panel1.Controls
                                                                 _field_ui = DirectCast(_c, BookFieldsXtraUserControl)
 
                                                                 If _field_ui.BookId = CInt(_record(0).Trim()) Then

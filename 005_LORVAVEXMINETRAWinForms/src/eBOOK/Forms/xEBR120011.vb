@@ -70,11 +70,11 @@ Namespace eBook.Forms
                 ' Stays 0 when there is no data source or no current row, and callers treat 0 or
                 ' less as "no master book chosen".
                 Dim iBookId As Integer
-                If gcOriginalBooks.DataSource IsNot Nothing Then
+                If TreeList1.DataSource IsNot Nothing Then
                     Dim rows As DataRow()
                     ' CurrentRows leaves out deleted rows. With no filter and no sort this returns
                     ' every live row in table order.
-                    rows = CType(gcOriginalBooks.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+                    rows = CType(TreeList1.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
                     If rows.Length > 0 Then
                         ' Takes the first column of the first row, so the book id must be the
                         ' first column of the cloned schema.
@@ -113,12 +113,12 @@ Namespace eBook.Forms
                     bEnableEvents = False
                     Try
                         SetProgramMessage("Initializing Data ...")
-                        Me.gvOriginalBooks.Focus()
-                        Me.gvOriginalBooks.BooksGridView.ShowFindPanel()
+                        Me.SelectBookXtraUserControl1.Focus()
+                        Me.SelectBookXtraUserControl1.BooksGridView.ShowFindPanel()
                         ' Clone copies only the columns, so both lists start empty but share the
                         ' source schema. ImportRow later depends on that shared schema.
-                        Me.gcOriginalBooks.DataSource = Me.gvOriginalBooks.OriginalDatatable.Clone()
-                        Me.gcRelationBooks.DataSource = Me.gvOriginalBooks.OriginalDatatable.Clone()
+                        Me.TreeList1.DataSource = Me.SelectBookXtraUserControl1.OriginalDatatable.Clone()
+                        Me.TreeList2.DataSource = Me.SelectBookXtraUserControl1.OriginalDatatable.Clone()
                         bm = New CLS_ReportBAL
                         ' If we have incoming data, execute this code.
                         If Me.ReportId > 0 Then
@@ -144,13 +144,13 @@ Namespace eBook.Forms
         ''' Add the selected book to the transfer data matrix.
         ''' </summary>
         Private Sub StartAndLookAfterToolStripDropDownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            ' Without a master book this routes to SimpleButton7; once one is chosen it routes to
-            ' SimpleButton8.
+            ' Without a master book this routes to SimpleButton1; once one is chosen it routes to
+            ' SimpleButton3.
             If MasterBookId <= 0 Then
-                SimpleButton7.PerformClick()
+                SimpleButton1.PerformClick()
                 Exit Sub
             End If
-            SimpleButton8.PerformClick()
+            SimpleButton3.PerformClick()
         End Sub
 
         ''' <summary>
@@ -169,28 +169,28 @@ Namespace eBook.Forms
                     ' A book is imported only when the master list shows no node, which keeps that
                     ' list at one row. When a row is visible, the same click removes the focused
                     ' row and returns its book to the source grid.
-                    If gcOriginalBooks.VisibleNodesCount > 0 Then
-                        If gcOriginalBooks.GetDataRecordByNode(gcOriginalBooks.FocusedNode) IsNot Nothing Then
+                    If TreeList1.VisibleNodesCount > 0 Then
+                        If TreeList1.GetDataRecordByNode(TreeList1.FocusedNode) IsNot Nothing Then
                             Dim drOriginalBooks As DataRow
-                            drOriginalBooks = TryCast(gcOriginalBooks.GetDataRecordByNode(gcOriginalBooks.FocusedNode), DataRowView).Row
+                            drOriginalBooks = TryCast(TreeList1.GetDataRecordByNode(TreeList1.FocusedNode), DataRowView).Row
                             ' The id is read before Rows.Remove because the removal detaches the
                             ' row.
-                            gvOriginalBooks.ReactivateBook(drOriginalBooks(drOriginalBooks.Table.Columns(0).ColumnName))
-                            CType(gcOriginalBooks.DataSource, DataTable).Rows.Remove(drOriginalBooks)
+                            SelectBookXtraUserControl1.ReactivateBook(drOriginalBooks(drOriginalBooks.Table.Columns(0).ColumnName))
+                            CType(TreeList1.DataSource, DataTable).Rows.Remove(drOriginalBooks)
                         End If
                     Else
-                        If gvOriginalBooks.BooksGridView.GetFocusedRow() IsNot Nothing AndAlso _
-                            gvOriginalBooks.SelectedBookId > 0 Then
+                        If SelectBookXtraUserControl1.BooksGridView.GetFocusedRow() IsNot Nothing AndAlso _
+                            SelectBookXtraUserControl1.SelectedBookId > 0 Then
                             ' Get the data row.
                             Dim drRow As DataRow = _
-                                            TryCast(gvOriginalBooks.BooksGridView.GetFocusedDataRow(), DataRow)
+                                            TryCast(SelectBookXtraUserControl1.BooksGridView.GetFocusedDataRow(), DataRow)
                             ' Transfer the row to the destination.
-                            CType(gcOriginalBooks.DataSource, DataTable).ImportRow(drRow)
-                            gcOriginalBooks.RefreshDataSource()
+                            CType(TreeList1.DataSource, DataTable).ImportRow(drRow)
+                            TreeList1.RefreshDataSource()
                             ' Hides the book in the source grid so it cannot be picked again.
                             ' ReactivateBook is the call that shows it again.
-                            gvOriginalBooks.DeleteShowingBook(gvOriginalBooks.SelectedBookId)
-                            gcOriginalBooks.BestFitColumns()
+                            SelectBookXtraUserControl1.DeleteShowingBook(SelectBookXtraUserControl1.SelectedBookId)
+                            TreeList1.BestFitColumns()
                         End If
                     End If
                 Catch ex As Exception
@@ -213,22 +213,22 @@ Namespace eBook.Forms
 
                     ' Verify that there is a focused row and
                     ' that there is a selected book.
-                    If gvOriginalBooks.BooksGridView.GetFocusedRow() IsNot Nothing Then
+                    If SelectBookXtraUserControl1.BooksGridView.GetFocusedRow() IsNot Nothing Then
 
 
                         ' Copies the focused source book into the related books list, not the
                         ' master list, and then hides it in the source grid.
-                        If gvOriginalBooks.SelectedBookId > 0 Then
+                        If SelectBookXtraUserControl1.SelectedBookId > 0 Then
                             ' Get the data row.
                             Dim drRow As DataRow = _
-                                            TryCast(gvOriginalBooks.BooksGridView.GetFocusedDataRow(), DataRow)
+                                            TryCast(SelectBookXtraUserControl1.BooksGridView.GetFocusedDataRow(), DataRow)
                             ' Transfer the row to the destination.
-                            Dim dtValue As DataTable = CType(gcRelationBooks.DataSource, DataTable)
+                            Dim dtValue As DataTable = CType(TreeList2.DataSource, DataTable)
                             dtValue.ImportRow(drRow)
-                            gcRelationBooks.DataSource = dtValue
+                            TreeList2.DataSource = dtValue
                             Application.DoEvents()
-                            gvOriginalBooks.DeleteShowingBook(gvOriginalBooks.SelectedBookId)
-                            gcRelationBooks.BestFitColumns()
+                            SelectBookXtraUserControl1.DeleteShowingBook(SelectBookXtraUserControl1.SelectedBookId)
+                            TreeList2.BestFitColumns()
                         End If
                     End If
                 Catch ex As Exception
@@ -256,14 +256,14 @@ Namespace eBook.Forms
                     Dim focusedRow As DataRow
 
                     ' Verify that the focused node is not null.
-                    If gcRelationBooks.GetDataRecordByNode(gcRelationBooks.FocusedNode) IsNot Nothing Then
+                    If TreeList2.GetDataRecordByNode(TreeList2.FocusedNode) IsNot Nothing Then
                         ' Retrieve the DataRow currently focused.
-                        focusedRow = TryCast(gcRelationBooks.GetDataRecordByNode(gcRelationBooks.FocusedNode), DataRowView).Row
+                        focusedRow = TryCast(TreeList2.GetDataRecordByNode(TreeList2.FocusedNode), DataRowView).Row
                         ' Reactivate the book in order to be able to showing again in the 
                         ' OriginalBooksGridView.
-                        gvOriginalBooks.ReactivateBook(focusedRow(focusedRow.Table.Columns(0).ColumnName))
+                        SelectBookXtraUserControl1.ReactivateBook(focusedRow(focusedRow.Table.Columns(0).ColumnName))
                         ' Delete the book.
-                        CType(gcRelationBooks.DataSource, DataTable).Rows.Remove(focusedRow)
+                        CType(TreeList2.DataSource, DataTable).Rows.Remove(focusedRow)
                     End If
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Delete Exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -276,7 +276,7 @@ Namespace eBook.Forms
         End Sub
 
         Private Sub xEBR112LookafterWizard_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            PageStartAndLookAfterWizard.Visible = True
+            WizardPageRelacionados.Visible = True
         End Sub
 
         ''' <summary>
@@ -284,7 +284,7 @@ Namespace eBook.Forms
         ''' </summary>
         Private Sub PageMsWordAddIn_PageValidating(ByVal sender As System.Object, ByVal e As DevExpress.XtraWizard.WizardPageValidatingEventArgs)
             If e.Direction = DevExpress.XtraWizard.Direction.Forward Then
-                If gcOriginalBooks.Nodes.Count <= 0 Then
+                If TreeList1.Nodes.Count <= 0 Then
                     e.Valid = False
                     e.ErrorIconType = MessageBoxIcon.Information
                     e.ErrorText = "You have to select a book in order to continue."
@@ -301,10 +301,10 @@ Namespace eBook.Forms
                     If Not bLogic.CheckAndGetExternalBookData(book, connection) OrElse _
                         Me.ValidateBook(book.Name, True, connection, e) Then
                         'Next, all of the related books must be evaluated.
-                        If gcRelationBooks.Nodes.FirstNode IsNot Nothing Then
+                        If TreeList2.Nodes.FirstNode IsNot Nothing Then
                             ' Ids are collected first because ValidateBook receives e and can end
                             ' the loop early.
-                            Dim rows As DataRow() = CType(gcRelationBooks.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+                            Dim rows As DataRow() = CType(TreeList2.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
                             Dim relationbooksId As List(Of Integer) = New List(Of Integer)
                             For Each row As DataRow In rows
                                 Dim id As Integer = CType(row(0), Integer)
@@ -338,21 +338,21 @@ Namespace eBook.Forms
                 bEnableEvents = False
                 Try
                     SetProgramMessage("Processing Data ...")
-                    If gcRelationBooks.Nodes.FirstNode IsNot Nothing Then
+                    If TreeList2.Nodes.FirstNode IsNot Nothing Then
                         ' If we have data in the list, we can continue
                         ' with the next process.
 
                         ' Make sure that relationContainer is empty.
-                        relationContainer.RelationConainerXtraScrollableControl.Controls.Clear()
+                        BookRelationsXtraUserControl.RelationConainerXtraScrollableControl.Controls.Clear()
                         ' Fixing the Wait Cursor
                         Me.Cursor = Cursors.WaitCursor
                         ' Keeping the program message
                         SetProgramMessage("Processing Relation Data ...")
                         ' First we have to get the original tables from eBook 
-                        If gcOriginalBooks.Nodes.FirstNode IsNot Nothing Then
-                            If gcRelationBooks.Nodes.FirstNode IsNot Nothing Then
+                        If TreeList1.Nodes.FirstNode IsNot Nothing Then
+                            If TreeList2.Nodes.FirstNode IsNot Nothing Then
                                 ' Get all the rows contained in the DataGrid.
-                                Dim rows As DataRow() = CType(gcRelationBooks.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+                                Dim rows As DataRow() = CType(TreeList2.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
                                 Dim relationbooksId As List(Of Integer) = New List(Of Integer)
 
                                 For Each row As DataRow In rows
@@ -377,7 +377,7 @@ Namespace eBook.Forms
                         End If
                     Else
                         ' With no related books the page is hidden instead of built.
-                        PageStartAndLookAfterWizard.Visible = False
+                        WizardPageRelacionados.Visible = False
                     End If
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
@@ -399,7 +399,7 @@ Namespace eBook.Forms
             If e.Direction = DevExpress.XtraWizard.Direction.Forward Then
                 ' If we want to go to the next page, verify if our
                 ' configuration is valid.
-                If Not relationContainer.RelationConfigurationIsValid() Then
+                If Not BookRelationsXtraUserControl.RelationConfigurationIsValid() Then
                     ' If not, cancel the page validate the page.
                     e.Valid = False
                     e.ErrorText = "One or more inputs are incorrect; please provide data for all selected words."
