@@ -4,7 +4,7 @@
 Namespace eBook.Forms
     Partial Public Class xEBR120011
 
-        ''' <summary>The field panels of the chosen books (one BookFieldsXtraUserControl each, in Panel1).</summary>
+        ''' <summary>The field panels of the chosen books (one BookFieldsXtraUserControl each, in Panel1) and the selected fields (Panel2).</summary>
         Friend WithEvents Xtp2 As DevExpress.XtraEditors.SplitContainerControl
         ''' <summary>Read-only copies of the field panels.</summary>
         Friend WithEvents Xtp3 As DevExpress.XtraEditors.XtraScrollableControl
@@ -34,6 +34,7 @@ Namespace eBook.Forms
             TextEdit1 = New DevExpress.XtraEditors.TextEdit() With {.Name = "TextEdit1"}
             ReportGetList2XtraUserControl = New LORVAVEX.MINETRA.WinForms.eBook.Controls.ReportGetListXtraUserControl() With {.Name = "ReportGetList2XtraUserControl"}
             dgvFields = New DevExpress.XtraGrid.GridControl() With {.Name = "dgvFields"}
+            Xtp2.Panel2.Controls.Add(GridControl1)
             Me.WizardPageCaracters.Controls.Add(Xtp2)
             Me.WizardPageObservation.Controls.Add(Xtp3)
             Me.WizardPageFinalizar.Controls.Add(TextEdit1)
