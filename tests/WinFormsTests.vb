@@ -262,6 +262,29 @@ Public Class WinFormsTests
         Assert.Contains("EC540011", seen)
     End Sub
 
+    ' eBook report wizard (xEBR120011): ticking a field adds it to the selected fields once; the same field name
+    ' ticked on a second book gets that book's name in its alias, so the report's columns stay apart.
+    <Fact>
+    Public Sub ReportWizard_SameFieldOfTwoBooksGetsTheBookInItsAlias()
+        Dim fields As DataTable = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+        Using f As New eBook.Forms.xEBR120011()
+            Dim check = GetType(eBook.Forms.xEBR120011).GetMethod("CheckBookFieldsListView", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For Each book In {New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Id = 1, .Name = "Ventas", .HeaderTableName = "VENTAS_H", .DetailTableName = "VENTAS_D"},
+                              New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Id = 2, .Name = "Compras", .HeaderTableName = "COMPRAS_H", .DetailTableName = "COMPRAS_D"}}
+                Dim panel As New eBook.Controls.BookFieldsXtraUserControl() With {.Book = book}
+                panel.lsvCampos.Items.Add(New ListViewItem({"Precio", "H", "7", "PRECIO", "10", "N2"}))
+                check.Invoke(f, {panel, New ItemCheckEventArgs(0, CheckState.Checked, CheckState.Unchecked)})
+                check.Invoke(f, {panel, New ItemCheckEventArgs(0, CheckState.Checked, CheckState.Unchecked)})
+            Next
+            fields = CType(Find(Of DevExpress.XtraGrid.GridControl)(f, "GridControl1").DataSource, DataTable)
+        End Using
+            End Sub)
+        Assert.Equal(New String() {}, seen)
+        Assert.Equal({"Precio", "Precio - Compras"}, fields.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("AliasFullFieldName"))))
+        Assert.Equal({"VENTAS_H", "COMPRAS_H"}, fields.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SQLTableName"))))
+    End Sub
 End Class
 
 ''' <summary>
