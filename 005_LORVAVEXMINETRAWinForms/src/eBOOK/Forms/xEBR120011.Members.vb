@@ -18,7 +18,7 @@ Namespace eBook.Forms
         ''' <summary>The report's name.</summary>
         Friend WithEvents TextEdit1 As DevExpress.XtraEditors.TextEdit
         Friend WithEvents ReportGetList2XtraUserControl As LORVAVEX.MINETRA.WinForms.eBook.Controls.ReportGetListXtraUserControl
-        ''' <summary>The fields of an automatic update (Field, Section, Source, Subsection, Label, Tag, Type, Key, Alias, Order, Filtro, ...).</summary>
+        ''' <summary>The fields of an automatic update; bound in New to an empty table of the columns that .3.vb reads and writes.</summary>
         Friend WithEvents dgvFields As DevExpress.XtraGrid.GridControl
 
         Public Sub New()
@@ -34,6 +34,13 @@ Namespace eBook.Forms
             TextEdit1 = New DevExpress.XtraEditors.TextEdit() With {.Name = "TextEdit1"}
             ReportGetList2XtraUserControl = New LORVAVEX.MINETRA.WinForms.eBook.Controls.ReportGetListXtraUserControl() With {.Name = "ReportGetList2XtraUserControl"}
             dgvFields = New DevExpress.XtraGrid.GridControl() With {.Name = "dgvFields"}
+            Dim automaticFields As New DataTable("Fields")
+            For Each name As String In New String() {"Field", "Section", "Source", "Subsection", "Label", "Tag", "Type", "Key", "Alias", "Filtro", "Kind", "Caption"}
+                automaticFields.Columns.Add(name, GetType(String))
+            Next
+            automaticFields.Columns.Add("Order", GetType(Integer))
+            automaticFields.Columns.Add("Masivo", GetType(Boolean))
+            dgvFields.DataSource = automaticFields
             Xtp2.Panel2.Controls.Add(GridControl1)
             Me.WizardPageCaracters.Controls.Add(Xtp2)
             Me.WizardPageObservation.Controls.Add(Xtp3)
