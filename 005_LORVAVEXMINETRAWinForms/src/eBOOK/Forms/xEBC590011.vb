@@ -339,7 +339,7 @@ Public Class xEBC590011
                         Dim objCLS_Process As New CLS_Process
                         ' Opens the detail options for this subset Id under program xEBC280052,
                         ' section Subconjuntos, only for Ids above zero.
-                        objCLS_Process.OpenOptionProcesses(CLS_ButtonInfo.eProgramName.xEBC280052.ToString, CLS_ButtonInfo.eSectionProgramName.Subconjuntos.ToString, processId, Me, Nothing, True)
+                        objCLS_Process.OpenOptionProcesses(CLS_ButtonInfo.eProgramName.xEBC280052.ToString, CLS_ButtonInfo.eSectionProgramName.Subconjunto.ToString, processId, Me, Nothing, True)
 
                     End If
 

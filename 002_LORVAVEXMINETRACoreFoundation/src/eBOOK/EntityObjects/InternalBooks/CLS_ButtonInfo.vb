@@ -26,6 +26,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             Integrador2 = 14
             ' The program the integrator configurator (CLS_IntegratorConfig_BAL) keeps its buttons under, by this name.
             eIntegrator = 15
+            ' The program xEBC590011 opens a subset's detail options under (section Subconjunto).
+            xEBC280052
         End Enum
 
         ''' <summary>
