@@ -25,6 +25,35 @@ Partial Public Class CTRL_BookCapture
     Public Event OnProgressVisibilityChange As EventHandler(Of Boolean)
 
     Public Event OnProgressValueChange As EventHandler(Of Integer)
+
+    ''' <summary>Which capture button changes, and to what; raised by OnButtonEnabledChange and OnButtonVisibilityChange.</summary>
+    Public Class ButtonStatusEventArgs
+        Inherits EventArgs
+
+        Public Enum eButton
+            NUEVO_DOCUMENTO
+            GUARDAR_DOCUMENTO
+            BORRAR_DOCUMENTO
+            BUSCAR_DOCUMENTO
+            BUSQUEDA_AVANZADA
+            IMPORTAR_DOCUMENTO
+            EXPORTAR_DOCUMENTO
+            NAVEGAR_RESGISTROS
+            EXPORTAR_DETALLES_EXCEL
+            IMPORTAR_DETALLES_EXCEL
+            NOTAS
+            REPORTES
+            PROCESO_OPCIONAL
+            LISTA_TAREAS
+            CONSULTAR_FORMULAS
+            AYUDA_TECLAS
+            FIRMAR_DOCUMENTO
+        End Enum
+
+        Public Property Button As eButton
+        Public Property Enabled As Boolean
+        Public Property Visible As Boolean
+    End Class
 #Region "Propiedades Publicas"
 
     Public Property BookId As Integer

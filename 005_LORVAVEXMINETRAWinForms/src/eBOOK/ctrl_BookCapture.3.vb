@@ -191,11 +191,11 @@ Partial Public Class CTRL_BookCapture
     End Sub
 
     Private Sub fireButtonEnabling(ByVal button As ButtonStatusEventArgs.eButton, ByVal Enabled As Boolean)
-        RaiseEvent EnableButton(Me, New ButtonStatusEventArgs() With {.Button = button, .Enabled = Enabled})
+        RaiseEvent OnButtonEnabledChange(Me, New ButtonStatusEventArgs() With {.Button = button, .Enabled = Enabled})
     End Sub
 
     Private Sub fireButtonVisibility(ByVal button As ButtonStatusEventArgs.eButton, ByVal Enabled As Boolean)
-        RaiseEvent VisibleButton(Me, New ButtonStatusEventArgs() With {.Button = button, .Visible = False})
+        RaiseEvent OnButtonVisibilityChange(Me, New ButtonStatusEventArgs() With {.Button = button, .Visible = Enabled})
     End Sub
 
 #End Region
@@ -278,9 +278,9 @@ Partial Public Class CTRL_BookCapture
                         m_Template = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template(m_TemplateId)
                         'detectar si el libro tiene configurados los reportes y procesos
                         'para habilitar o deshabilitar las opciones
-                        fireButtonEnabling(ButtonStatusEventArgs.eButton.ReportButton, Not String.IsNullOrWhiteSpace(.Report1) OrElse Not String.IsNullOrWhiteSpace(.Report2))
-                        fireButtonEnabling(ButtonStatusEventArgs.eButton.ProcessButton, Not String.IsNullOrWhiteSpace(.OptionalProcess))
-                        fireButtonEnabling(ButtonStatusEventArgs.eButton.ImporterButton, .TaskList1 > 0 OrElse .TaskList2 > 0)
+                        fireButtonEnabling(ButtonStatusEventArgs.eButton.REPORTES, Not String.IsNullOrWhiteSpace(.Report1) OrElse Not String.IsNullOrWhiteSpace(.Report2))
+                        fireButtonEnabling(ButtonStatusEventArgs.eButton.PROCESO_OPCIONAL, Not String.IsNullOrWhiteSpace(.OptionalProcess))
+                        fireButtonEnabling(ButtonStatusEventArgs.eButton.LISTA_TAREAS, .TaskList1 > 0 OrElse .TaskList2 > 0)
                         If m_objBook.isMonthlyBook Then
                             Using Fecha As New frm_Fecha
                                 With Fecha

@@ -16,7 +16,7 @@ Partial Class CTRL_TabularBookCapture
         Me.MINETRA_BUTTONCANCEL = New DevExpress.XtraEditors.SimpleButton()
         Me.MINETRA_LAYOUTCONTROL = New DevExpress.XtraLayout.LayoutControl()
         Me.MINETRA_BUTTONSAVEDETAILS = New DevExpress.XtraEditors.SimpleButton()
-        Me.MINETRA_BOOKCAPTURE = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.CTRL_BookCapture()
+        Me.MINETRA_BOOKCAPTURE = New LORVAVEX.MINETRA.WinForms.eBOOK.CTRL_BookCapture()
         Me.MINETRA_BUTTONDELETEDETAIL = New DevExpress.XtraEditors.SimpleButton()
         Me.MINETRA_BUTTONEDITDETAIL = New DevExpress.XtraEditors.SimpleButton()
         Me.MINETRA_BUTTONNEW = New DevExpress.XtraEditors.SimpleButton()
@@ -404,7 +404,7 @@ Partial Class CTRL_TabularBookCapture
     Friend WithEvents MINETRA_VIEWDETAIL As DevExpress.XtraGrid.Views.Grid.GridView
     Friend WithEvents MINETRA_BUTTONCANCEL As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents MINETRA_BUTTONSAVEDETAILS As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents MINETRA_BOOKCAPTURE As LORVAVEX.MINETRA.WinForms.eBOOK.Controls.CTRL_BookCapture
+    Friend WithEvents MINETRA_BOOKCAPTURE As LORVAVEX.MINETRA.WinForms.eBOOK.CTRL_BookCapture
     Friend WithEvents MINETRA_LAYOUTCONTROL As DevExpress.XtraLayout.LayoutControl
     Friend WithEvents MINETRA_LAYOUTCONTROLGROUP As DevExpress.XtraLayout.LayoutControlGroup
     Friend WithEvents MINETRA_LAYOUTGROUPDETAIL As DevExpress.XtraLayout.LayoutControlGroup
