@@ -127,6 +127,7 @@ Public Class CTRL_BASE
     End Sub
 
     Protected Overridable Sub txtField_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtField.Enter
+        If m_objField IsNot Nothing Then RaiseEvent My_Message(Me, New LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs(m_objField.Documentation))
     End Sub
     Protected Overridable Sub txtField_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtField.DoubleClick
     End Sub
@@ -148,6 +149,18 @@ Public Class CTRL_BASE
             MessageBox.Show(msg, m_objField.Description, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             e.Cancel = True
         End If
+    End Sub
+
+    ''' <summary>The book whose document the field belongs to (set by the capture screens).</summary>
+    Public Property Book As CoreFoundation.eBook.EntityObjects.CLS_BookInfo
+
+    ''' <summary>The field's status messages (its documentation on entering it), which the capture screens show in their status bar.</summary>
+    Public Event My_Message(ByVal sender As Object, ByVal e As LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs)
+
+    ''' <summary>Binds the editor's value to this field's column of Source (the header's binding source).</summary>
+    Public Overridable Sub BindTable(ByVal Source As System.Windows.Forms.BindingSource)
+        If m_objField Is Nothing OrElse Source Is Nothing Then Return
+        CType(Editor, Control).DataBindings.Add("EditValue", Source, m_objField.FieldName, True)
     End Sub
 End Class
 End Namespace
