@@ -755,6 +755,9 @@ Namespace BusinessLayer
 
 #End Region
 
+        ''' <summary>The program and section names a book's mandatory database routine runs under (BookHeaderXtraUserControl).</summary>
+        Public Property DbProgramNameToChangeData As String = String.Empty
+        Public Property DbSectionNameToChangeData As String = String.Empty
     End Class
 
 End Namespace

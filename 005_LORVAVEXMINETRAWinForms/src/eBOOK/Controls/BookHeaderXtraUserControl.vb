@@ -7,7 +7,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 Imports System.IO
 
 Namespace eBook.Controls
-Public Class BookHeaderXtraUserControl
+Partial Public Class BookHeaderXtraUserControl
     Dim xTabSuperior As DevExpress.XtraTab.XtraTabControl
     Public isView As Boolean = False
     ''' <summary>
@@ -289,7 +289,7 @@ Public Class BookHeaderXtraUserControl
                                     ' Grids fill their page, while labels are placed at CoordX and
                                     ' CoordY with the configured size. Both are indexed into the
                                     ' tabs by PageIndex.
-                                    Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.eGrid
+                                    Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.DataGrid
                                         Dim oGridDataComplementary As New CTRL_ComplementaryDataGridView(objControlComplementary)
                                         oGridDataComplementary.Dock = DockStyle.Fill
                                         oGridDataComplementary.DocumentUI = objDocumentUI
@@ -298,7 +298,7 @@ Public Class BookHeaderXtraUserControl
                                         Else
                                             xTabSuperior.TabPages.Item(objControlComplementary.PageIndex).Controls.Add(oGridDataComplementary)
                                         End If
-                                    Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.eLabel
+                                    Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.Label
                                         Dim objXtraUserControlSeparator As New CTRL_ComplementaryLabelXtraUserControl With {
                                             .ControlConfig = objControlComplementary,
                                             .Height = CType(objControlComplementary.Height, Integer),
@@ -683,10 +683,10 @@ Public Class BookHeaderXtraUserControl
                         If Not objMandatoryDbProcedure Is Nothing AndAlso objMandatoryDbProcedure.Id > 0 Then
                             'execute database routine to Change data
                             Dim objMandatoryProcessOption As New CLS_ButtonInfo With {
-                                .MinetraOptionType = CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.eRoutine,
+                                .MinetraOptionType = CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.Procedimiento,
                                 .Description = objMandatoryDbProcedure.Description,
                                 .OptionTypeId = objMandatoryDbProcedure.Id,
-                                .ProcessType = CLS_ButtonInfo.eType.eDbTask,
+                                .ProcessType = CLS_ButtonInfo.eType.StoredProcedure, .StoredProcedure = objMandatoryDbProcedure.StoredProcedure,
                                 .ProgramName = CONFIG.DbProgramNameToChangeData,
                                 .ProgramSectionName = CONFIG.DbSectionNameToChangeData,
                                 .Prompt = CONFIG.DbProgramNameToChangeData
