@@ -39,18 +39,22 @@ Public Class xCRC220011
         CancelButton = ButtonCancel
     End Sub
 
+    Private loading As Boolean
+
     Private Sub xCRC220011_Load(sender As Object, e As EventArgs) Handles Me.Load
         If ViewConfig Is Nothing Then ViewConfig = New CLS_ClientSubsetInfo
+        loading = True
         txtNombre.Text = ViewConfig.Nombre
         txtDescripcion.Text = ViewConfig.Descripcion
         txtSentencia.Text = ViewConfig.Sentencia
+        loading = False
     End Sub
 
     ''' <summary>
     ''' Any change makes OK available again (the caller disables it when it opens a subset to change).
     ''' </summary>
     Private Sub Field_TextChanged(sender As Object, e As EventArgs) Handles txtNombre.TextChanged, txtDescripcion.TextChanged, txtSentencia.TextChanged
-        ButtonOK.Enabled = True
+        If Not loading Then ButtonOK.Enabled = True
     End Sub
 
     Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
