@@ -1,0 +1,7 @@
+' SubsetConfigXtraUserControl: the subset configuration panel that xEBC580013's designers place in
+' its split container. It stood in no part; written from its callers, which set only its layout.
+Namespace eBook.UserControls
+    Public Class SubsetConfigXtraUserControl
+        Inherits DevExpress.XtraEditors.XtraUserControl
+    End Class
+End Namespace
