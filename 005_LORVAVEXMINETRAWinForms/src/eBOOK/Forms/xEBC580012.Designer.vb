@@ -77,7 +77,7 @@ Partial Class xEBC580012
         Me.lyCmbStatus = New DevExpress.XtraLayout.LayoutControlItem()
         Me.lyCmnContract = New DevExpress.XtraLayout.LayoutControlItem()
         Me.lyTxtSubset = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.SubsetConfigXtraUserControl1 = New LORVAVEX.MINETRA.WinForms.eBook.SubsetConfigXtraUserControl()
+        Me.SubsetConfigXtraUserControl1 = New LORVAVEX.MINETRA.WinForms.eBook.UserControls.SubsetConfigXtraUserControl()
         Me.RibbonImageCollectionLarge = New DevExpress.Utils.ImageCollection(Me.components)
         Me.eBookRibbonPage1 = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.RibbonPageGroup1 = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
