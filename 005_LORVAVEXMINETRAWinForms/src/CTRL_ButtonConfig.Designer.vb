@@ -7,6 +7,80 @@ Partial Class CTRL_ButtonConfig
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Me.txtCode = New DevExpress.XtraEditors.TextEdit()
+        Me.txtOrden = New DevExpress.XtraEditors.TextEdit()
+        Me.txtExeFullPath = New DevExpress.XtraEditors.TextEdit()
+        Me.txtStoredProcedure = New DevExpress.XtraEditors.TextEdit()
+        Me.txtPrompt = New DevExpress.XtraEditors.TextEdit()
+        Me.txtDescripcion = New DevExpress.XtraEditors.TextEdit()
+        Me.txtIconPath = New DevExpress.XtraEditors.TextEdit()
+        Me.txtExeParameters = New DevExpress.XtraEditors.TextEdit()
+        Me.txtOptionTypeId = New DevExpress.XtraEditors.TextEdit()
+        Me.txtMinetraParameters = New DevExpress.XtraEditors.TextEdit()
+        Me.txtIdConfiguracion = New DevExpress.XtraEditors.TextEdit()
+        Me.txtButtonType = New DevExpress.XtraEditors.TextEdit()
+        Me.cmbProgramName = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.cmbProcessType = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.txtMinetraOptionType = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.txtProgramSection = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.prilazaUpdateAfterExecution = New DevExpress.XtraEditors.CheckEdit()
+        Me.txtEnabled = New DevExpress.XtraEditors.CheckEdit()
+        Me.textBoxBuscaFracciones = New DevExpress.XtraEditors.TextEdit()
+        Me.ddl_Category = New DevExpress.XtraEditors.LookUpEdit()
+        Me.ddlserchDocs = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.ddlProgramName = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.MainLayoutControl = New DevExpress.XtraLayout.LayoutControl()
+        Me.ButtonTypeComboBoxEdit = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.ExePathTextEdit = New DevExpress.XtraEditors.ButtonEdit()
+        Me.IconPathTextEdit = New DevExpress.XtraEditors.ButtonEdit()
+        Me.ParametersTextEdit = New DevExpress.XtraEditors.ButtonEdit()
+        Me.ArgumentsEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.OptionEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.ElementTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.ElementOptionEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.ExePathLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ArgumentsLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.OptionLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ElementLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ElementOptionLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ParametersLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.txtCode.Name = "txtCode"
+        Me.txtOrden.Name = "txtOrden"
+        Me.txtExeFullPath.Name = "txtExeFullPath"
+        Me.txtStoredProcedure.Name = "txtStoredProcedure"
+        Me.txtPrompt.Name = "txtPrompt"
+        Me.txtDescripcion.Name = "txtDescripcion"
+        Me.txtIconPath.Name = "txtIconPath"
+        Me.txtExeParameters.Name = "txtExeParameters"
+        Me.txtOptionTypeId.Name = "txtOptionTypeId"
+        Me.txtMinetraParameters.Name = "txtMinetraParameters"
+        Me.txtIdConfiguracion.Name = "txtIdConfiguracion"
+        Me.txtButtonType.Name = "txtButtonType"
+        Me.cmbProgramName.Name = "cmbProgramName"
+        Me.cmbProcessType.Name = "cmbProcessType"
+        Me.txtMinetraOptionType.Name = "txtMinetraOptionType"
+        Me.txtProgramSection.Name = "txtProgramSection"
+        Me.prilazaUpdateAfterExecution.Name = "prilazaUpdateAfterExecution"
+        Me.txtEnabled.Name = "txtEnabled"
+        Me.textBoxBuscaFracciones.Name = "textBoxBuscaFracciones"
+        Me.ddl_Category.Name = "ddl_Category"
+        Me.ddlserchDocs.Name = "ddlserchDocs"
+        Me.ddlProgramName.Name = "ddlProgramName"
+        Me.MainLayoutControl.Name = "MainLayoutControl"
+        Me.ButtonTypeComboBoxEdit.Name = "ButtonTypeComboBoxEdit"
+        Me.ExePathTextEdit.Name = "ExePathTextEdit"
+        Me.IconPathTextEdit.Name = "IconPathTextEdit"
+        Me.ParametersTextEdit.Name = "ParametersTextEdit"
+        Me.ArgumentsEdit.Name = "ArgumentsEdit"
+        Me.OptionEdit.Name = "OptionEdit"
+        Me.ElementTextEdit.Name = "ElementTextEdit"
+        Me.ElementOptionEdit.Name = "ElementOptionEdit"
+        Me.ExePathLayoutControlItem.Name = "ExePathLayoutControlItem"
+        Me.ArgumentsLayoutControlItem.Name = "ArgumentsLayoutControlItem"
+        Me.OptionLayoutControlItem.Name = "OptionLayoutControlItem"
+        Me.ElementLayoutControlItem.Name = "ElementLayoutControlItem"
+        Me.ElementOptionLayoutControlItem.Name = "ElementOptionLayoutControlItem"
+        Me.ParametersLayoutControlItem.Name = "ParametersLayoutControlItem"
         Dim ToolTipTitleItem3 As DevExpress.Utils.SuperToolTip
         Dim ToolTipTitleItem4 As DevExpress.Utils.ToolTipTitleItem
         Dim ToolTipItem2 As DevExpress.Utils.ToolTipItem
@@ -708,4 +782,41 @@ Partial Class CTRL_ButtonConfig
     Friend WithEvents tbStartsNewColumn As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents Barra As DevExpress.XtraEditors.TextEdit
     Friend WithEvents tbTag As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtCode As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtOrden As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtExeFullPath As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtStoredProcedure As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtPrompt As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtDescripcion As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtIconPath As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtExeParameters As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtOptionTypeId As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtMinetraParameters As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtIdConfiguracion As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtButtonType As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmbProgramName As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbProcessType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtMinetraOptionType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtProgramSection As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents prilazaUpdateAfterExecution As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtEnabled As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents textBoxBuscaFracciones As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ddl_Category As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ddlserchDocs As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents ddlProgramName As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents MainLayoutControl As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents ButtonTypeComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents ExePathTextEdit As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents IconPathTextEdit As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents ParametersTextEdit As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents ArgumentsEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents OptionEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ElementTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ElementOptionEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ExePathLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ArgumentsLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents OptionLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ElementLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ElementOptionLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ParametersLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
 End Class
