@@ -351,7 +351,7 @@ Partial Public Class CTRL_ButtonConfig
                     Next
                 End If
             End If
-            Me.LoadDataTypes()
+            Me.LoadCategoryInfo()
         Catch ex As Exception
             MessageBox.Show($"Error al cargar las lista desplegable: {ex.Message}")
         End Try

@@ -44,8 +44,8 @@ Partial Public Class CTRL_ButtonConfig
             Dim vCategoryInfo = (New CLS_ButtonsGroup_BAL).GetAllGroups
             ' If no groups are returned, the current data source and members stay unchanged.
             If vCategoryInfo Is Nothing Then Exit Sub
-            ddl_Category.Properties.ValueMember = clsButtonsGroup.sSocGrops_ID
-            ddl_Category.Properties.DisplayMember = clsButtonsGroup.sSocGrops_Nombre
+            ddl_Category.Properties.ValueMember = CLS_ButtonsGroup_Info.FieldName.Clave
+            ddl_Category.Properties.DisplayMember = CLS_ButtonsGroup_Info.FieldName.Nombre
             ddl_Category.Properties.DataSource = vCategoryInfo
         Catch ex As Exception
             ' Only the original message is kept, with no inner exception, so the original stack
@@ -75,19 +75,19 @@ Partial Public Class CTRL_ButtonConfig
                 Select Case vText
                     Case CLS_OptionTypeInfo.eMinetraElement.Book
                         CLS_BasicHelps.BookHelp(textBoxBuscaFracciones)
-                    Case CLS_OptionTypeInfo.eMinetraElement.Document
+                    Case CLS_OptionTypeInfo.eMinetraElement.Vista
                         CLS_BasicHelps.ViewHelp(textBoxBuscaFracciones)
-                    Case CLS_OptionTypeInfo.eMinetraElement.Report
+                    Case CLS_OptionTypeInfo.eMinetraElement.Reporte
                         CLS_BasicHelps.ReportHelp(textBoxBuscaFracciones)
-                    Case CLS_OptionTypeInfo.eMinetraElement.OLAPCube
+                    Case CLS_OptionTypeInfo.eMinetraElement.CuboDeDatos
                         CLS_BasicHelps.OLAPCubeHelp(textBoxBuscaFracciones)
-                    Case CLS_OptionTypeInfo.eMinetraElement.SubSet
+                    Case CLS_OptionTypeInfo.eMinetraElement.Subconjunto
                         CLS_BasicHelps.SubSetHelp(textBoxBuscaFracciones)
-                    Case CLS_OptionTypeInfo.eMinetraElement.Integrator
+                    Case CLS_OptionTypeInfo.eMinetraElement.Integrador
                         CLS_BasicHelps.Integrador_Help(textBoxBuscaFracciones)
-                    Case CLS_OptionTypeInfo.eMinetraElement.Procedures
+                    Case CLS_OptionTypeInfo.eMinetraElement.Procedimiento
                         CLS_BasicHelps.Procedures_Help(textBoxBuscaFracciones)
-                    Case CLS_OptionTypeInfo.eMinetraElement.TaskList
+                    Case CLS_OptionTypeInfo.eMinetraElement.ListaDeTareas
                         CLS_BasicHelps.TaskListHelp(textBoxBuscaFracciones)
                     Case CLS_OptionTypeInfo.eMinetraElement.IntegradorV2
                         CLS_BasicHelps.IntegradorV2_Help(textBoxBuscaFracciones)

@@ -40,7 +40,7 @@ Partial Public Class CTRL_ButtonConfig
       ' The setter reloads the editors, so any assignment (including the one in Load) refreshes
       ' the form.
       W = value
-      LoadProcessInfo()
+      DisplayProcess()
     End Set
   End Property
 
@@ -87,7 +87,7 @@ Partial Public Class CTRL_ButtonConfig
         Catch ex As Exception
           MessageBox.Show(String.Format(Global.y.a(183300458), ex.Message))
         Finally
-          ShowStatusBarMessage(String.Empty)
+          DisplayStatus(String.Empty)
           V = True
           Me.Cursor = Cursors.Default
         End Try
@@ -135,13 +135,13 @@ Partial Public Class CTRL_ButtonConfig
       V = False
       Me.Cursor = Cursors.WaitCursor
       Try
-        ApplyChanges()
+        OriginalValues()
       Catch ex As Exception
         Dim message As String = String.Format(Global.y.a(183301691), ex.Message)
         CLS_EventLog.WriteToEventLog(message, Global.y.a(183268962), EventLogEntryType.Error, Global.y.a(183301729))
         MessageBox.Show(message)
       Finally
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
         V = True
         Me.Cursor = Cursors.Default
       End Try
@@ -153,13 +153,13 @@ Partial Public Class CTRL_ButtonConfig
       V = False
       Me.Cursor = Cursors.WaitCursor
       Try
-        ApplyChanges()
+        OriginalValues()
       Catch ex As Exception
         Dim message As String = String.Format(Global.y.a(183301691), ex.Message)
         CLS_EventLog.WriteToEventLog(message, Global.y.a(183268962), EventLogEntryType.Error, Global.y.a(183301729))
         MessageBox.Show(message)
       Finally
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
         V = True
         Me.Cursor = Cursors.Default
       End Try
@@ -223,7 +223,7 @@ Partial Public Class CTRL_ButtonConfig
   End Sub
 
   Private Sub OnRefreshRequested(sender As Object, e As EventArgs)
-    UpdateButtonPreview()
+    DisplayProcess()
   End Sub
 
   Private Sub ParametersTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
@@ -231,7 +231,7 @@ Partial Public Class CTRL_ButtonConfig
     If V Then
       Try
         V = False
-        ShowStatusBarMessage(Global.y.a(183301875))
+        DisplayStatus(Global.y.a(183301875))
         ' Enum.Parse throws unless the text names a member or holds a number. The Catch below
         ' reports that to the user.
         optionType = CType([Enum].Parse(GetType(CLS_OptionTypeInfo.eMinetraElement), ElementTextEdit.Text), CLS_OptionTypeInfo.eMinetraElement)
@@ -247,7 +247,7 @@ Partial Public Class CTRL_ButtonConfig
         MessageBox.Show(ex.Message, Global.y.a(183301845), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
       Finally
         V = True
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
       End Try
     End If
   End Sub
@@ -259,12 +259,12 @@ Partial Public Class CTRL_ButtonConfig
         Using frm As New eBOOK.Forms.xEBD570010()
           frm.ShowDialog()
           ' The list is reloaded after the dialog closes so it shows any changes made in it.
-          ReloadButtonList()
+          LoadCategoryInfo()
         End Using
       Catch ex As Exception
         MessageBox.Show(String.Format(Global.y.a(183301928), ex.Message), Global.y.a(183301845), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       Finally
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
         V = True
       End Try
     End If

@@ -60,6 +60,26 @@ Public Class CLS_BasicHelps
         Apply(Target, Pick(New CLS_DashBoard().GetSimpleHelpTable(), "Tableros"))
     End Sub
 
+    ''' <summary>No file holds a catalog of OLAP cubes to list, so this help has nothing to show and leaves Target as it is.</summary>
+    Public Shared Sub OLAPCubeHelp(ByVal Target As Object)
+    End Sub
+
+    Public Shared Sub Integrador_Help(ByVal Target As Object)
+        Apply(Target, Pick(New CLS_IntegradorConfigBAL().GetSimpleReport(), "Integradores"))
+    End Sub
+
+    Public Shared Sub IntegradorV2_Help(ByVal Target As Object)
+        Apply(Target, Pick(New CLS_IntegratorConfig_BAL().GetSimpleReport(), "Integradores"))
+    End Sub
+
+    Public Shared Sub Procedures_Help(ByVal Target As Object)
+        Apply(Target, Pick(New CLS_ProceduresDbBAL().GetSimpleHelpTable(), "Procedimientos"))
+    End Sub
+
+    Public Shared Sub ControlCalendario_Help(ByVal Target As Object)
+        Apply(Target, Pick(New CLS_ScheduleConfigBAL().GetSimpleHelpTable(), "Calendarios"))
+    End Sub
+
     ''' <summary>The signature cycles; Target is the control that asked (the sender of its event).</summary>
     Public Shared Sub GetCicloDeFirmasHelp(ByVal Target As Object)
         Apply(Target, Pick(New CoreFoundation.eBook.DataLayer.InternalBooks.CLS_CicloDeFirmasDAL().GetSimpleHelpTable(), "Ciclos de firmas"))

@@ -28,6 +28,9 @@ Namespace eBOOK.EntityObjects.InternalBooks
             eIntegrator = 15
             ' The program xEBC590011 opens a subset's detail options under (section Subconjunto).
             xEBC280052
+            ' The two programs whose buttons sit only in the SAR and CG sections (CTRL_ButtonConfig.CargaProgramas).
+            HUD
+            Soporte
         End Enum
 
         ''' <summary>
@@ -50,6 +53,9 @@ Namespace eBOOK.EntityObjects.InternalBooks
             ' The integrator configurator's two button sections (CLS_IntegratorConfig_BAL), by these names.
             Filters
             Master
+            ' The sections of the HUD and Soporte programs (CTRL_ButtonConfig.CargaProgramas).
+            SAR
+            CG
         End Enum
 
         ''' <summary>The book the buttons are kept in, as the permissions of its buttons name their page.</summary>
