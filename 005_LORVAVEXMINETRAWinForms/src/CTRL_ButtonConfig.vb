@@ -21,13 +21,13 @@ Partial Public Class CTRL_ButtonConfig
   ''' <summary>
   ''' Cleared on the first Load so the setup inside it runs once, even if Load fires again.
   ''' </summary>
-  Private U As Boolean
+  Private U As Boolean = True
   ''' <summary>
   ''' Guard flag: handlers work only while it is True, clear it while they run, and set it back in
   ''' Finally. This stops editor changes made during the work from re-entering. The Load body also
   ''' needs it True beforehand.
   ''' </summary>
-  Private V As Boolean
+  Private V As Boolean = True
   Private W As CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_ButtonInfo
   Private X As MinetraXtraStatusBar
 
@@ -71,7 +71,7 @@ Partial Public Class CTRL_ButtonConfig
 
 #End Region
 
-  Private Sub ucb509010_Load(sender As Object, e As EventArgs)
+  Private Sub ucb509010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     If U Then
       U = False
       If V Then
@@ -103,7 +103,7 @@ Partial Public Class CTRL_ButtonConfig
     End If
   End Sub
 
-  Private Sub ExePathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+  Private Sub ExePathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ExePathTextEdit.ButtonClick
     ' Type 4 uses its own dialog arguments. Every other type uses the same ones as the browse
     ' button.
     If ButtonTypeComboBoxEdit.SelectedIndex = 4 Then
@@ -116,7 +116,7 @@ Partial Public Class CTRL_ButtonConfig
     End If
   End Sub
 
-  Private Sub IconPathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+  Private Sub IconPathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles IconPathTextEdit.ButtonClick
     IconPathTextEdit.Text = CLS_FileAccess.PerformOpenFileDialog(Global.y.a(183300423), Global.y.a(183300568), String.Empty)
     ' An empty result puts back the stored icon path.
     If IconPathTextEdit.Text = String.Empty Then
@@ -166,7 +166,7 @@ Partial Public Class CTRL_ButtonConfig
     End If
   End Sub
 
-  Private Sub ButtonTypeComboBoxEdit_SelectedIndexChanged(sender As Object, e As EventArgs)
+  Private Sub ButtonTypeComboBoxEdit_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ButtonTypeComboBoxEdit.SelectedIndexChanged
     ' An index of 0 or below leaves the layout as it is.
     If ButtonTypeComboBoxEdit.SelectedIndex > 0 Then
       ' Every type-specific item is hidden and disabled first, then only the chosen type's items
@@ -226,7 +226,7 @@ Partial Public Class CTRL_ButtonConfig
     DisplayProcess()
   End Sub
 
-  Private Sub ParametersTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+  Private Sub ParametersTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ParametersTextEdit.ButtonClick
     Dim optionType As CLS_OptionTypeInfo.eMinetraElement
     If V Then
       Try
