@@ -44,6 +44,7 @@ Partial Class CTRL_ButtonConfig
         Me.ElementLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.ElementOptionLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.ParametersLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.LayoutControlItemProgramName = New DevExpress.XtraLayout.LayoutControlItem()
         Me.txtCode.Name = "txtCode"
         Me.txtOrden.Name = "txtOrden"
         Me.txtExeFullPath.Name = "txtExeFullPath"
@@ -81,6 +82,8 @@ Partial Class CTRL_ButtonConfig
         Me.ElementLayoutControlItem.Name = "ElementLayoutControlItem"
         Me.ElementOptionLayoutControlItem.Name = "ElementOptionLayoutControlItem"
         Me.ParametersLayoutControlItem.Name = "ParametersLayoutControlItem"
+        Me.LayoutControlItemProgramName.Name = "LayoutControlItemProgramName"
+        Me.LayoutControlItemProgramName.Control = Me.cmbProgramName
         Dim ToolTipTitleItem3 As DevExpress.Utils.SuperToolTip
         Dim ToolTipTitleItem4 As DevExpress.Utils.ToolTipTitleItem
         Dim ToolTipItem2 As DevExpress.Utils.ToolTipItem
@@ -819,4 +822,5 @@ Partial Class CTRL_ButtonConfig
     Friend WithEvents ElementLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ElementOptionLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ParametersLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItemProgramName As DevExpress.XtraLayout.LayoutControlItem
 End Class

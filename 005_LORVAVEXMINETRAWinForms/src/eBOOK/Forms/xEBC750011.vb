@@ -31,7 +31,7 @@ Namespace eBook.Forms
                 If bEnableEvents Then
                     bEnableEvents = False
                     Me.Cursor = Cursors.WaitCursor
-                    Me.Text = Traducir("Window Title")
+                    Me.Text = i18n.Translate("Window Title")
                     FormNameBarStaticItem.Caption = Me.Name
                     Try
                         ' With no settings supplied, a blank CLS_ButtonInfo makes the editor start

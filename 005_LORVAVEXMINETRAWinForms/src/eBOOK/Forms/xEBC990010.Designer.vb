@@ -26,7 +26,7 @@ Partial Class xEBC990010
         Me.components = New System.ComponentModel.Container()
         Dim ProcInfo As LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_ButtonInfo = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_ButtonInfo()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBC990010))
-        Me.CTRL_ButtonConfig1 = New LORVAVEX.MINETRA.WinForms.eBook.ResultsControls.CTRL_ButtonConfig()
+        Me.CTRL_ButtonConfig1 = New LORVAVEX.MINETRA.WinForms.CTRL_ButtonConfig()
         Me.SimpleButton1 = New DevExpress.XtraEditors.SimpleButton()
         Me.ImageCollection1 = New DevExpress.Utils.ImageCollection(Me.components)
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
