@@ -21,13 +21,13 @@ Partial Public Class CTRL_ButtonConfig
   ''' <summary>
   ''' Cleared on the first Load so the setup inside it runs once, even if Load fires again.
   ''' </summary>
-  Private U As Boolean
+  Private U As Boolean = True
   ''' <summary>
   ''' Guard flag: handlers work only while it is True, clear it while they run, and set it back in
   ''' Finally. This stops editor changes made during the work from re-entering. The Load body also
   ''' needs it True beforehand.
   ''' </summary>
-  Private V As Boolean
+  Private V As Boolean = True
   Private W As CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_ButtonInfo
   Private X As MinetraXtraStatusBar
 
@@ -40,7 +40,7 @@ Partial Public Class CTRL_ButtonConfig
       ' The setter reloads the editors, so any assignment (including the one in Load) refreshes
       ' the form.
       W = value
-      LoadProcessInfo()
+      DisplayProcess()
     End Set
   End Property
 
@@ -71,7 +71,7 @@ Partial Public Class CTRL_ButtonConfig
 
 #End Region
 
-  Private Sub ucb509010_Load(sender As Object, e As EventArgs)
+  Private Sub ucb509010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     If U Then
       U = False
       If V Then
@@ -87,7 +87,7 @@ Partial Public Class CTRL_ButtonConfig
         Catch ex As Exception
           MessageBox.Show(String.Format(Global.y.a(183300458), ex.Message))
         Finally
-          ShowStatusBarMessage(String.Empty)
+          DisplayStatus(String.Empty)
           V = True
           Me.Cursor = Cursors.Default
         End Try
@@ -103,7 +103,7 @@ Partial Public Class CTRL_ButtonConfig
     End If
   End Sub
 
-  Private Sub ExePathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+  Private Sub ExePathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ExePathTextEdit.ButtonClick
     ' Type 4 uses its own dialog arguments. Every other type uses the same ones as the browse
     ' button.
     If ButtonTypeComboBoxEdit.SelectedIndex = 4 Then
@@ -116,7 +116,7 @@ Partial Public Class CTRL_ButtonConfig
     End If
   End Sub
 
-  Private Sub IconPathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+  Private Sub IconPathTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles IconPathTextEdit.ButtonClick
     IconPathTextEdit.Text = CLS_FileAccess.PerformOpenFileDialog(Global.y.a(183300423), Global.y.a(183300568), String.Empty)
     ' An empty result puts back the stored icon path.
     If IconPathTextEdit.Text = String.Empty Then
@@ -135,13 +135,13 @@ Partial Public Class CTRL_ButtonConfig
       V = False
       Me.Cursor = Cursors.WaitCursor
       Try
-        ApplyChanges()
+        OriginalValues()
       Catch ex As Exception
         Dim message As String = String.Format(Global.y.a(183301691), ex.Message)
         CLS_EventLog.WriteToEventLog(message, Global.y.a(183268962), EventLogEntryType.Error, Global.y.a(183301729))
         MessageBox.Show(message)
       Finally
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
         V = True
         Me.Cursor = Cursors.Default
       End Try
@@ -153,20 +153,20 @@ Partial Public Class CTRL_ButtonConfig
       V = False
       Me.Cursor = Cursors.WaitCursor
       Try
-        ApplyChanges()
+        OriginalValues()
       Catch ex As Exception
         Dim message As String = String.Format(Global.y.a(183301691), ex.Message)
         CLS_EventLog.WriteToEventLog(message, Global.y.a(183268962), EventLogEntryType.Error, Global.y.a(183301729))
         MessageBox.Show(message)
       Finally
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
         V = True
         Me.Cursor = Cursors.Default
       End Try
     End If
   End Sub
 
-  Private Sub ButtonTypeComboBoxEdit_SelectedIndexChanged(sender As Object, e As EventArgs)
+  Private Sub ButtonTypeComboBoxEdit_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ButtonTypeComboBoxEdit.SelectedIndexChanged
     ' An index of 0 or below leaves the layout as it is.
     If ButtonTypeComboBoxEdit.SelectedIndex > 0 Then
       ' Every type-specific item is hidden and disabled first, then only the chosen type's items
@@ -223,15 +223,15 @@ Partial Public Class CTRL_ButtonConfig
   End Sub
 
   Private Sub OnRefreshRequested(sender As Object, e As EventArgs)
-    UpdateButtonPreview()
+    DisplayProcess()
   End Sub
 
-  Private Sub ParametersTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+  Private Sub ParametersTextEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ParametersTextEdit.ButtonClick
     Dim optionType As CLS_OptionTypeInfo.eMinetraElement
     If V Then
       Try
         V = False
-        ShowStatusBarMessage(Global.y.a(183301875))
+        DisplayStatus(Global.y.a(183301875))
         ' Enum.Parse throws unless the text names a member or holds a number. The Catch below
         ' reports that to the user.
         optionType = CType([Enum].Parse(GetType(CLS_OptionTypeInfo.eMinetraElement), ElementTextEdit.Text), CLS_OptionTypeInfo.eMinetraElement)
@@ -247,7 +247,7 @@ Partial Public Class CTRL_ButtonConfig
         MessageBox.Show(ex.Message, Global.y.a(183301845), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
       Finally
         V = True
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
       End Try
     End If
   End Sub
@@ -259,12 +259,12 @@ Partial Public Class CTRL_ButtonConfig
         Using frm As New eBOOK.Forms.xEBD570010()
           frm.ShowDialog()
           ' The list is reloaded after the dialog closes so it shows any changes made in it.
-          ReloadButtonList()
+          LoadCategoryInfo()
         End Using
       Catch ex As Exception
         MessageBox.Show(String.Format(Global.y.a(183301928), ex.Message), Global.y.a(183301845), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       Finally
-        ShowStatusBarMessage(String.Empty)
+        DisplayStatus(String.Empty)
         V = True
       End Try
     End If
