@@ -13,6 +13,18 @@ Public Class CLS_ELEMENTO
         Administrador = 1
     End Enum
 
+    ''' <summary>
+    ''' Indexes into Permisos for the document lists. Without the first and with the second, a list
+    ''' shows only this login's documents. The values are those of the same test in 005
+    ''' eBOOK/xEBC110014.4.vb (Permisos(0), Permisos(8)), which 005 eBOOK/ModCaptura.vb also names
+    ''' eAllCentros = 0 and eWithFilterByCentroGestor = 8. The name hides the class
+    ''' Classes.CLS_PERMISOS in this class and those derived from it, so they name that one in full.
+    ''' </summary>
+    Public Enum CLS_PERMISOS
+        LISTAR_DOCUMENTOS_EN_BORRADOR = 0
+        LISTAR_DOCUMENTOS_DE_OTROS_USUARIOS = 8
+    End Enum
+
     Protected m_NIVEL As Integer
     Protected m_DIAINI As Integer
     Protected m_DIAFIN As Integer
@@ -48,7 +60,7 @@ Public Class CLS_ELEMENTO
         End Set
     End Property
     Protected m_CreateDate As Date
-    Protected m_PERMISOS As CLS_PERMISOS
+    Protected m_PERMISOS As Classes.CLS_PERMISOS
     Protected row As DataRow
 
     Protected m_NIVELUSER As Integer
@@ -208,11 +220,11 @@ Public Class CLS_ELEMENTO
         End Set
     End Property
 
-    Property Permisos() As CLS_PERMISOS
+    Property Permisos() As Classes.CLS_PERMISOS
         Get
             Return Me.m_PERMISOS
         End Get
-        Set(ByVal Value As CLS_PERMISOS)
+        Set(ByVal Value As Classes.CLS_PERMISOS)
             Me.m_PERMISOS = Value
         End Set
     End Property

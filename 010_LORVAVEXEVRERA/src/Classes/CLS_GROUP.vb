@@ -19,7 +19,7 @@ Namespace Classes
 
             ' Insert and Update both call SetPermGroup_ on this object, so it has to exist from
             ' construction on.
-            m_PERMISOS = New CLS_PERMISOS()
+            m_PERMISOS = New Classes.CLS_PERMISOS()
 
         End Sub
 

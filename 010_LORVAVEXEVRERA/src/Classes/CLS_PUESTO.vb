@@ -21,7 +21,7 @@ Namespace Classes
         Sub New()
             ' Insert and Update call m_PERMISOS after writing, so it must exist before either
             ' runs.
-            m_PERMISOS = New CLS_PERMISOS
+            m_PERMISOS = New Classes.CLS_PERMISOS
         End Sub
 
         Public Overridable Function Insert() As Integer

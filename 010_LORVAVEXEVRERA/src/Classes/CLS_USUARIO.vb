@@ -342,9 +342,9 @@ Namespace Classes
             If rslt.m_GroupId > 0 Then rslt.GroupsIds.Add(rslt.m_GroupId)
             rslt.m_existe = True
             Try
-                rslt.m_PERMISOS = CLS_PERMISOS.GetPermissions(rslt.m_LOGIN, [GLOBAL].CONFIG.CLAVE_SISTEMA)
+                rslt.m_PERMISOS = Classes.CLS_PERMISOS.GetPermissions(rslt.m_LOGIN, [GLOBAL].CONFIG.CLAVE_SISTEMA)
             Catch ex As Exception
-                rslt.m_PERMISOS = New CLS_PERMISOS
+                rslt.m_PERMISOS = New Classes.CLS_PERMISOS
             End Try
             Return rslt
         End Function

@@ -22,6 +22,7 @@ Namespace Welravia.EntityObjects
             IntegradorV2 = 10
             ControlCalendario = 11
             DLL = 12
+            NominaReales = 13 ' only named by 005 xEBR130010 (report viewer); numbered next after DLL
             eBook = Book
         End Enum
         Public Class FieldName

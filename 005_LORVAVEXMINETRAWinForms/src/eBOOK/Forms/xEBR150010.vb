@@ -92,6 +92,14 @@ Namespace eBook.Forms
             End Try
         End Sub
 
+        ''' <summary>
+        ''' Written from its one caller, Load. The form has no InitializeComponent, so the designer
+        ''' controller that Load opens the report in is created here, on this form.
+        ''' </summary>
+        Private Sub ConfigurarControles()
+            If rpteDesigner Is Nothing Then rpteDesigner = New DevExpress.XtraReports.UserDesigner.XRDesignMdiController With {.Form = Me}
+        End Sub
+
     End Class
 
 
