@@ -1,0 +1,59 @@
+
+''' <summary>
+''' Forms of 005's eBOOK/Forms that program 006 opens: the document list of a book (xEBC140015), run against the
+''' SQL Server stand-in. The list's search (RunSearchButton, refreshbt) limits the rows to the user's own login when
+''' the user lacks permission LISTAR_DOCUMENTOS_EN_BORRADOR (0) and holds LISTAR_DOCUMENTOS_DE_OTROS_USUARIOS (8); the
+''' text around the login is empty in the form, so the login alone reaches the header query's WHERE.
+''' </summary>
+Public Class TemplateFormsTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private Const BookId As Integer = 14001
+    Private Const Login As String = "h2_docuser"
+
+    Public Sub New(ByVal fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        ' The book's row in the book list (tab_mc_blqs) names its header table; both are made here once.
+        Try
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE tab_mc_blqs (CVE_BLOQ int, NOM_BLQ nvarchar(100))", cs)
+        Catch ex As Exception
+        End Try
+        If LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM tab_mc_blqs WHERE CVE_BLOQ = " & BookId, cs) = 0 Then
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ) VALUES (" & BookId & ", 'H2_DOCS')", cs)
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE H2_DOCS (BLO_ID_ASOCIADO int PRIMARY KEY, BLO_ID_BLOQ int, BLO_FC_CREA int, BLO_FC_PUBLICA int, BLO_IN_STATUS int)", cs)
+        End If
+    End Sub
+
+    ''' <summary>Runs the list's search for a user with the given permissions 0 and 8; returns the messages seen.</summary>
+    Private Shared Function Search(ByVal mayListDrafts As Boolean, ByVal mayListOthers As Boolean) As List(Of String)
+        Dim perms As New LORVAVEX.EVRERA.Classes.CLS_PERMISOS()
+        perms(0) = mayListDrafts
+        perms(8) = mayListOthers
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = Login, .Permisos = perms}
+        Return ProgramRunner.Run(
+            Sub()
+                Using f As New eBOOK.Forms.xEBC140015() With {.Book = BookId, .PredefinedFilter = String.Empty}
+                    Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                    ' The book the list shows, as its first activation reads it.
+                    GetType(eBOOK.Forms.xEBC140015).GetField("currentBook", flags).SetValue(f, New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo())
+                    Dim button = DirectCast(GetType(eBOOK.Forms.xEBC140015).GetProperty("RunSearchButton", flags).GetValue(f), DevExpress.XtraEditors.SimpleButton)
+                    GetType(Control).GetMethod("OnClick", flags).Invoke(button, New Object() {EventArgs.Empty})
+                End Using
+            End Sub)
+    End Function
+
+    <Fact>
+    Public Sub DocumentList_WithoutPermission0WithPermission8_FiltersByLogin()
+        ' The login alone is the WHERE (the form's text around it is empty): the stand-in names it as a column.
+        Assert.Contains(Search(False, True), Function(m) m.Contains(Login))
+    End Sub
+
+    <Fact>
+    Public Sub DocumentList_WithPermission0_ListsEveryUsersDocuments()
+        ' No WHERE: the header table's rows load with no message.
+        Assert.Empty(Search(True, True))
+    End Sub
+
+End Class
