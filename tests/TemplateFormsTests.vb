@@ -1,9 +1,10 @@
 
 ''' <summary>
-''' Forms of 005's eBOOK/Forms that program 006 opens: the document list of a book (xEBC140015), run against the
+''' Forms of 005's eBOOK/Forms: the document list of a book (xEBC140015), which 006's book list opens, run against the
 ''' SQL Server stand-in. The list's search (RunSearchButton, refreshbt) limits the rows to the user's own login when
 ''' the user lacks permission LISTAR_DOCUMENTOS_EN_BORRADOR (0) and holds LISTAR_DOCUMENTOS_DE_OTROS_USUARIOS (8); the
-''' text around the login is empty in the form, so the login alone reaches the header query's WHERE.
+''' text around the login is empty in the form, so the login alone reaches the header query's WHERE. And the report
+''' designer (xEBR150010), which needs no database.
 ''' </summary>
 Public Class TemplateFormsTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -54,6 +55,25 @@ Public Class TemplateFormsTests
     Public Sub DocumentList_WithPermission0_ListsEveryUsersDocuments()
         ' No WHERE: the header table's rows load with no message.
         Assert.Empty(Search(True, True))
+    End Sub
+
+    ' The report designer (xEBR150010): Load opens a blank report when none is given, under the file name it was handed.
+    <Fact>
+    Public Sub ReportDesigner_OpensABlankReportUnderItsFileName()
+        Dim report As DevExpress.XtraReports.UI.XtraReport = Nothing
+        Dim panel As DevExpress.XtraReports.UserDesigner.XRDesignPanel = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.Forms.xEBR150010() With {.ReportFileName = "ventas.repx"}
+                    f.Show()
+                    report = f.XtraReport
+                    panel = DirectCast(GetType(eBook.Forms.xEBR150010).GetProperty("rpteDesigner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DevExpress.XtraReports.UserDesigner.XRDesignMdiController).ActiveDesignPanel
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.NotNull(report)
+        Assert.Same(report, panel.Report)
+        Assert.Equal("ventas.repx", panel.FileName)
     End Sub
 
 End Class
