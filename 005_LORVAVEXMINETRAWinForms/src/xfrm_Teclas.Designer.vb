@@ -1,6 +1,13 @@
 Partial Class xfrm_Teclas
     Inherits eBookGeneralRibbonForm
 
+    ' Nothing built the panel nor joined its Load: the constructor does both.
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        AddHandler Load, AddressOf xfrm_Teclas_Load
+    End Sub
+
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  
     'No lo modifique con el editor de código.

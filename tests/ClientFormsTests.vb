@@ -1,0 +1,40 @@
+
+''' <summary>
+''' Jobs of part 005's root forms and client forms brought into the build (xEBW100010, the common tools,
+''' the quick-key panel), each opened under Xvfb.
+''' </summary>
+Public Class ClientFormsTests
+
+    Private Shared Function Find(Of T As Control)(owner As Control, name As String) As T
+        Return CType(owner.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ' A form's Friend control (designer-declared), read by name.
+    Private Shared Function Member(owner As Object, name As String) As Object
+        Return owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner)
+    End Function
+
+    ' Common tools bar: its help button closes the window that holds it.
+    <Fact>
+    Public Sub CommonTools_HelpButtonClosesTheHostWindow()
+        Using host As New Form()
+            Dim tools As New LORVAVEX.MINETRA.WinForms.CTRL_COMMONTOOLS()
+            host.Controls.Add(tools)
+            host.Show()
+            CType(Member(tools, "btnHelp"), ToolStripButton).PerformClick()
+            Assert.False(host.Visible)
+        End Using
+    End Sub
+
+    ' Quick-key panel: a user of a level other than 1 gets the main tree and the main ribbon disabled on load.
+    <Fact>
+    Public Sub QuickKeys_LevelOtherThanOneDisablesMainTreeAndRibbon()
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Nivel = 2}
+        Using f As New LORVAVEX.MINETRA.WinForms.xfrm_Teclas()
+            f.Show()
+            Assert.False(CType(Member(f, "lcg_MainTree"), DevExpress.XtraLayout.LayoutControlGroup).Enabled)
+            Assert.False(CType(Member(f, "lci_MainRibbon"), DevExpress.XtraLayout.LayoutControlItem).Enabled)
+        End Using
+    End Sub
+
+End Class
