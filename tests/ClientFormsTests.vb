@@ -37,4 +37,23 @@ Public Class ClientFormsTests
         End Using
     End Sub
 
+    ' Menu and ribbon copy (xEBW100010, opened by the back office's router): Next with no target project chosen says so
+    ' and stays on the project page.
+    <Fact>
+    Public Sub MenuCopyWizard_NextWithoutAProjectStaysOnTheProjectPage()
+        Dim page As String = Nothing
+        Dim seen As List(Of String) = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.xEBW100010()
+                    f.Show()
+                    Dim wizard As DevExpress.XtraWizard.WizardControl = CType(Member(f, "WizardControl"), DevExpress.XtraWizard.WizardControl)
+                    wizard.PerformNext()
+                    wizard.PerformNext()
+                    page = wizard.SelectedPage.Name
+                End Using
+            End Sub)
+        Assert.Equal("btn_SelectProjects", page)
+        Assert.Contains("Debe Seleccionar el (los) Proyecto(s) a Validar y Consolidar", seen)
+    End Sub
+
 End Class

@@ -36,24 +36,24 @@ Partial Public Class xEBW100010
             ' DoWork_Sabe passes them to the library and compares their row counts for
             ' cleanup.
             m_MenuTable = _MENU_SIST
-            m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW3, .StrValue = "Menu", .TableValue = _MENU_SIST})
+            m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW3, .StrValue = "GetWorkplans", .TableValue = _MENU_SIST})
             ' No connection string is given to CLS_RibbonConfiguration, so the global switch
             ' just before it is what points this read at the source project.
             ChangeConfig99Connection(m_ProjectID_From)
             Dim _RIBBON_SIST As DataTable = (New CLS_RibbonConfiguration).GetSimpleTable
             m_RibbonTable = _RIBBON_SIST
-            m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW4, .StrValue = "Menu", .TableValue = _RIBBON_SIST})
+            m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW4, .StrValue = "GetWorkplans", .TableValue = _RIBBON_SIST})
 
             ' With one target, or no list, the target project's menu and ribbon are also
             ' loaded for side-by-side display. With several targets those trees are hidden.
             If m_ProjectsIds Is Nothing OrElse m_ProjectsIds.Count = 1 Then
                 _MENU_SIST = (New CLS_MENU With {.ConnectionString = GetConnection(m_ProjectID_To).WelraviaConnectionString}).GetTreeMenuTable
-                m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW3, .StrValue = "Menu", .TableValue = _MENU_SIST})
+                m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW3, .StrValue = "GetGroups", .TableValue = _MENU_SIST})
                 ' Same pattern for the target; when this branch runs, the global configuration
                 ' is left on the target project.
                 ChangeConfig99Connection(m_ProjectID_To)
                 _RIBBON_SIST = (New CLS_RibbonConfiguration).GetSimpleTable
-                m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW4, .StrValue = "Menu", .TableValue = _RIBBON_SIST})
+                m_Background.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = STR_GRIDVIEW4, .StrValue = "GetGroups", .TableValue = _RIBBON_SIST})
             End If
             ' Sent only when loading succeeds; an exception skips it and shows a message
             ' instead.

@@ -28,26 +28,26 @@ Partial Public Class xEBW100010
                     ' Events and the Next button stay off for the whole run. Only END-WAY
                     ' turns them back on.
                     Me.bEnableEvents = False
-                    Me.xtplWiz_010_InfoInstance.AllowNext = False
+                    Me.WizExcuteExport.AllowNext = False
                     Me.planIds = New List(Of Integer)
                     Me.groupIds = New List(Of Integer)
                 Case "lchkPlans_1"
                     If e.Response.StrValue = "GetWorkplans" Then
-                        Me.xtplWiz_010_DetailFinancialWorkplans.DataSource = e.Response.TableValue
-                        Me.xtplWiz_010_DetailFinanciealGroups.CheckAll()
+                        Me.grvProjectsTreeList.DataSource = e.Response.TableValue
+                        Me.grvProjectsTreeList.CheckAll()
                     End If
 
                     If e.Response.StrValue = "GetGroups" Then
-                        Me.xtplWiz_010_DistributionGroup.DataSource = e.Response.TableValue
+                        Me.grvProjectsTreeList_des.DataSource = e.Response.TableValue
                     End If
 
                 Case "lchkGroups_1"
                     If e.Response.StrValue = "GetWorkplans" Then
-                        Me.xtplWiz_010_DetailFinanciealGroups.DataSource = e.Response.TableValue
-                        Me.xtplWiz_010_DetailFinanciealGroups.CheckAll()
+                        Me.grvTreeListProjects.DataSource = e.Response.TableValue
+                        Me.grvTreeListProjects.CheckAll()
                     End If
                     If e.Response.StrValue = "GetGroups" Then
-                        Me.xtplWiz_010_AllDistributionGroups.DataSource = e.Response.TableValue
+                        Me.grvTreeListProjects_des.DataSource = e.Response.TableValue
                     End If
 
                 Case "ShowSplash"
@@ -68,26 +68,26 @@ Partial Public Class xEBW100010
                     End If
 
                 Case "END"
-                    ' Finds the result row by both idDetail and Type. If nothing matches, the
+                    ' Finds the result row by both PROYECTO and ID. If nothing matches, the
                     ' index is -1, the row lookup throws, and the Catch reports it.
-                    Dim index As String = Me.dtTable.Select().ToList().FindIndex(Function(row) row("idDetail") = e.Response.IntValue AndAlso row("Type") = e.Response.StrValue)
+                    Dim index As String = Me.m_TableSummary.Select().ToList().FindIndex(Function(row) row("PROYECTO") = e.Response.IntValue AndAlso row("ID") = e.Response.StrValue)
                     ' A zero or negative amount leaves column 4 as it was, and an empty
                     ' message leaves column 5 as it was.
                     If e.Response.DecimalValue > 0 Then _
-                        Me.dtTable.Rows(CInt(index))(4) = e.Response.DecimalValue
+                        Me.m_TableSummary.Rows(CInt(index))(4) = e.Response.DecimalValue
 
                     If Not String.IsNullOrEmpty(e.Response.MssgGral) Then _
-                        Me.dtTable.Rows(CInt(index))(5) = e.Response.MssgGral
+                        Me.m_TableSummary.Rows(CInt(index))(5) = e.Response.MssgGral
 
-                    ' Binds the grid to dtTable again so the edited cells appear.
-                    Me.wdProccess.DataSource = Me.dtTable
-                    Me.wdProccess.Refresh()
+                    ' Binds the grid to m_TableSummary again so the edited cells appear.
+                    Me.grdReportResume.DataSource = Me.m_TableSummary
+                    Me.grdReportResume.Refresh()
 
                 Case "END-OK"
                     ' Replaces the grid contents with the job's final table instead of
                     ' dtTable.
-                    Me.wdProccess.DataSource = e.Response.TableValue
-                    Me.wdProccess.Refresh()
+                    Me.grdReportResume.DataSource = e.Response.TableValue
+                    Me.grdReportResume.Refresh()
 
                 Case "failed-identifi"
                     ' Appends by reading the whole log and writing it back. One line is added
@@ -106,7 +106,7 @@ Partial Public Class xEBW100010
                     MessageBox.Show(e.Response.MssgError, My.Resources.FORMS.error251, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 Case "END-WAY"
-                    Me.xtplWiz_010_InfoInstance.AllowNext = True
+                    Me.WizExcuteExport.AllowNext = True
                     MessageBox.Show(My.Resources.ResManager.GetString("Msg_346"), My.Resources.FORMS.info179, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.bEnableEvents = True
             End Select

@@ -669,6 +669,75 @@ Partial Class xEBW100010
         Me.DescrizioneCustomPageMemoEdit.Size = New System.Drawing.Size(740, 252)
         Me.DescrizioneCustomPageMemoEdit.TabIndex = 0
         '
+        'The pages of the menu and ribbon copy (xEBW100010.vb), after the welcome page
+        '
+        Me.btn_SelectProjects = New DevExpress.XtraWizard.WizardPage()
+        Me.cmbListaProyectos = New DevExpress.XtraGrid.GridControl()
+        Me.ContractorGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.btn_Export = New DevExpress.XtraWizard.WizardPage()
+        Me.grvProjectsTreeList = New DevExpress.XtraTreeList.TreeList()
+        Me.grvTreeListProjects = New DevExpress.XtraTreeList.TreeList()
+        Me.grvProjectsTreeList_des = New DevExpress.XtraTreeList.TreeList()
+        Me.grvTreeListProjects_des = New DevExpress.XtraTreeList.TreeList()
+        Me.leFilterProjects = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.liFilterProjects = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.btn_Execute = New DevExpress.XtraWizard.WizardPage()
+        Me.prilazaComponentesExportarWizard = New DevExpress.XtraEditors.CheckEdit()
+        Me.prilazaCarpetasAnexasExportarWizard = New DevExpress.XtraEditors.CheckEdit()
+        Me.WizExcuteExport = New DevExpress.XtraWizard.WizardPage()
+        Me.grdReportResume = New DevExpress.XtraGrid.GridControl()
+        Me.grvReportResume = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.WizardPage2 = New DevExpress.XtraWizard.WizardPage()
+        Me.cmbListaProyectos.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.cmbListaProyectos.MainView = Me.ContractorGridView
+        Me.cmbListaProyectos.Name = "cmbListaProyectos"
+        Me.ContractorGridView.GridControl = Me.cmbListaProyectos
+        Me.ContractorGridView.Name = "ContractorGridView"
+        Me.ContractorGridView.OptionsSelection.MultiSelect = True
+        Me.btn_SelectProjects.Controls.Add(Me.cmbListaProyectos)
+        Me.btn_SelectProjects.Name = "btn_SelectProjects"
+        Me.btn_SelectProjects.Text = "Proyectos destino"
+        Me.grvProjectsTreeList.Name = "grvProjectsTreeList"
+        Me.grvProjectsTreeList.OptionsView.ShowCheckBoxes = True
+        Me.grvTreeListProjects.Name = "grvTreeListProjects"
+        Me.grvTreeListProjects.OptionsView.ShowCheckBoxes = True
+        Me.grvProjectsTreeList_des.Name = "grvProjectsTreeList_des"
+        Me.grvTreeListProjects_des.Name = "grvTreeListProjects_des"
+        For Each Tree As DevExpress.XtraTreeList.TreeList In New DevExpress.XtraTreeList.TreeList() {Me.grvTreeListProjects_des, Me.grvProjectsTreeList_des, Me.grvTreeListProjects, Me.grvProjectsTreeList}
+            Tree.Dock = System.Windows.Forms.DockStyle.Left
+            Tree.Width = 185
+            Me.btn_Export.Controls.Add(Tree)
+        Next
+        Me.leFilterProjects.Name = "leFilterProjects"
+        Me.liFilterProjects.Name = "liFilterProjects"
+        Me.btn_Export.Name = "btn_Export"
+        Me.btn_Export.Text = "Menús y ribbon"
+        Me.prilazaComponentesExportarWizard.Dock = System.Windows.Forms.DockStyle.Top
+        Me.prilazaComponentesExportarWizard.Name = "prilazaComponentesExportarWizard"
+        Me.prilazaComponentesExportarWizard.Properties.Caption = "Componentes"
+        Me.prilazaCarpetasAnexasExportarWizard.Dock = System.Windows.Forms.DockStyle.Top
+        Me.prilazaCarpetasAnexasExportarWizard.Name = "prilazaCarpetasAnexasExportarWizard"
+        Me.prilazaCarpetasAnexasExportarWizard.Properties.Caption = "Carpetas anexas"
+        Me.btn_Execute.Controls.Add(Me.prilazaCarpetasAnexasExportarWizard)
+        Me.btn_Execute.Controls.Add(Me.prilazaComponentesExportarWizard)
+        Me.btn_Execute.Name = "btn_Execute"
+        Me.btn_Execute.Text = "Ejecutar"
+        Me.grdReportResume.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grdReportResume.MainView = Me.grvReportResume
+        Me.grdReportResume.Name = "grdReportResume"
+        Me.grvReportResume.GridControl = Me.grdReportResume
+        Me.grvReportResume.Name = "grvReportResume"
+        Me.WizExcuteExport.Controls.Add(Me.grdReportResume)
+        Me.WizExcuteExport.Name = "WizExcuteExport"
+        Me.WizExcuteExport.Text = "Resumen"
+        Me.WizardPage2.Name = "WizardPage2"
+        Me.WizardPage2.Text = "Fin"
+        Me.WizardControl.Pages.Insert(1, Me.WizardPage2)
+        Me.WizardControl.Pages.Insert(1, Me.WizExcuteExport)
+        Me.WizardControl.Pages.Insert(1, Me.btn_Execute)
+        Me.WizardControl.Pages.Insert(1, Me.btn_Export)
+        Me.WizardControl.Pages.Insert(1, Me.btn_SelectProjects)
+        '
         'xEBW100010
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -762,4 +831,19 @@ Partial Class xEBW100010
     Friend WithEvents RepositoryItemButtonEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
     Friend WithEvents SceltaPercorsoWizardPage4 As DevExpress.XtraWizard.WizardPage
     Friend WithEvents DescrizioneCustomPageMemoEdit As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents btn_SelectProjects As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents cmbListaProyectos As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ContractorGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents btn_Export As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents grvProjectsTreeList As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents grvTreeListProjects As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents grvProjectsTreeList_des As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents grvTreeListProjects_des As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents leFilterProjects As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents liFilterProjects As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents prilazaComponentesExportarWizard As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents prilazaCarpetasAnexasExportarWizard As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents WizExcuteExport As DevExpress.XtraWizard.WizardPage
+    Friend WithEvents grdReportResume As DevExpress.XtraGrid.GridControl
+    Friend WithEvents grvReportResume As DevExpress.XtraGrid.Views.Grid.GridView
 End Class

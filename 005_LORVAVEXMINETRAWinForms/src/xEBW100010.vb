@@ -58,18 +58,18 @@ Partial Public Class xEBW100010
 
             ' Start with an empty list so it is never Nothing before the user leaves the
             ' project page.
-            proyList = New List(Of Integer)
+            m_ProjectsIds = New List(Of Integer)
 
-            con_idproy = CONFIG.ProjectCode
+            m_ProjectID_From = CONFIG.ProjectCode
 
-            ' The callback is attached once, here. Every background run started through div
+            ' The callback is attached once, here. Every background run started through m_Background
             ' reports to OnConsolidationCallBack.
-            div = New CLS_BackgroundCallBack
-            AddHandler div.GralCallBack, AddressOf OnConsolidationCallBack
+            m_Background = New CLS_BackgroundCallBack
+            AddHandler m_Background.GralCallBack, AddressOf Response
 
-            Loader = New LORVAVEX.EVRERA.Controls.CTRL_LoadingSplash(Me, LORVAVEX.EVRERA.Controls.CTRL_LoadingSplash.eLoadingType.Lorvavex, DevExpress.Utils.HorzAlignment.Default)
+            wAlertInfo = New LORVAVEX.EVRERA.Controls.CTRL_LoadingSplash(Me, LORVAVEX.EVRERA.Controls.CTRL_LoadingSplash.eLoadingType.Lorvavex, DevExpress.Utils.HorzAlignment.Default)
         Catch ex As Exception
-            MessageBox.Show(String.Format(Message))
+            MessageBox.Show(String.Format(msg_ErrorGeneral, ex.Message))
         End Try
     End Sub
     ''' <summary>
@@ -85,37 +85,37 @@ Partial Public Class xEBW100010
             Select Case page
                 Case btn_SelectProjects.Text
                     ' With one row selected, the id is read from the focused row and becomes
-                    ' the whole of proyList.
+                    ' the whole of m_ProjectsIds.
                     If ContractorGridView.GetSelectedRows.Count = 1 Then
-                        proyid = ContractorGridView.GetRowCellDisplayText(ContractorGridView.FocusedRowHandle, "ID_PROYECTO")
-                        proyList = New List(Of Integer)
+                        m_ProjectID_To = ContractorGridView.GetRowCellDisplayText(ContractorGridView.FocusedRowHandle, "ID_PROYECTO")
+                        m_ProjectsIds = New List(Of Integer)
 
-                        proyList.Add(ContractorGridView.GetRowCellDisplayText(ContractorGridView.FocusedRowHandle, "ID_PROYECTO"))
+                        m_ProjectsIds.Add(ContractorGridView.GetRowCellDisplayText(ContractorGridView.FocusedRowHandle, "ID_PROYECTO"))
 
                         ' The configured project is never consolidated into itself. If it is
                         ' the only one picked, the wizard stays on this page.
-                        If proyid = con_idproy Then
+                        If m_ProjectID_To = m_ProjectID_From Then
                             MessageBox.Show("Debe Seleccionar el Proyecto a Validar y Consolidar", "Información", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                             e.Handled = True
                         Else
-                            div.RunMethod(New Thread(Sub() OnBackground_Average()))
-                            OnBackground_Started()
+                            m_Background.RunMethod(New Thread(AddressOf LoadMenus))
+                            SetConfigType()
                             e.Handled = False
                         End If
                         ' The grid is prepared whether or not consolidation started.
-                        OnPrepareGrid()
+                        GetDataTable_Summary()
                     ElseIf ContractorGridView.GetSelectedRows.Count > 1 Then
-                        proyList = New List(Of Integer)
+                        m_ProjectsIds = New List(Of Integer)
                         For Each item In ContractorGridView.GetSelectedRows
                             ' With several rows, the configured project is skipped and every
                             ' other selected id is kept.
-                            If con_idproy <> CDbl(ContractorGridView.GetRowCellDisplayText(item, "ID_PROYECTO")) Then
-                                proyList.Add(CInt(ContractorGridView.GetRowCellDisplayText(item, "ID_PROYECTO")))
+                            If m_ProjectID_From <> CDbl(ContractorGridView.GetRowCellDisplayText(item, "ID_PROYECTO")) Then
+                                m_ProjectsIds.Add(CInt(ContractorGridView.GetRowCellDisplayText(item, "ID_PROYECTO")))
                             End If
                         Next
-                        OnPrepareGrid()
-                        div.RunMethod(New Thread(Sub() OnBackground_Average()))
-                        OnBackground_Started()
+                        GetDataTable_Summary()
+                        m_Background.RunMethod(New Thread(AddressOf LoadMenus))
+                        SetConfigType()
                         e.Handled = False
                     Else
                         MessageBox.Show("Debe Seleccionar el (los) Proyecto(s) a Validar y Consolidar", "Información", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -124,7 +124,7 @@ Partial Public Class xEBW100010
                 Case btn_Export.Text
                     ' The wizard advances if at least one node is checked in either tree,
                     ' whether deliverables or attached folders.
-                    If trl_EBook.GetAllCheckedNodes.Count > 0 OrElse trl_CarpetasAnexas.GetAllCheckedNodes.Count > 0 Then
+                    If grvProjectsTreeList.GetAllCheckedNodes.Count > 0 OrElse grvTreeListProjects.GetAllCheckedNodes.Count > 0 Then
                         e.Handled = False
                     Else
                         MessageBox.Show("Debe Seleccionar al menos un Entregable a Exportar", "Información", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -138,9 +138,9 @@ Partial Public Class xEBW100010
                 Case btn_Execute.Text
                     Dim flagComponentes = CBool(Me.prilazaComponentesExportarWizard.EditValue)
                     Dim flagCarpetas = CBool(Me.prilazaCarpetasAnexasExportarWizard.EditValue)
-                    ' The export runs on its own thread through div, so the wizard can advance
+                    ' The export runs on its own thread through m_Background, so the wizard can advance
                     ' without waiting for it.
-                    div.RunMethod(New Thread(AddressOf OnExportCallBack))
+                    m_Background.RunMethod(New Thread(Sub() DoWork_Sabe(grvProjectsTreeList.GetAllCheckedNodes, grvTreeListProjects.GetAllCheckedNodes, flagComponentes, flagCarpetas)))
                     e.Handled = False
                 Case WizardPage2.Text
                     WizardPage2.AllowFinish = True

@@ -632,6 +632,16 @@ Namespace DevExpress.XtraTreeList
             End Get
         End Property
 
+        Public Function GetAllCheckedNodes() As List(Of DevExpress.XtraTreeList.Nodes.TreeListNode)
+            Return AllNodes(Nodes).Where(Function(n) n.Checked).ToList()
+        End Function
+
+        Public Sub CheckAll()
+            For Each n As DevExpress.XtraTreeList.Nodes.TreeListNode In AllNodes(Nodes)
+                n.Checked = True
+            Next
+        End Sub
+
         Public Function FindNodeByID(id As Integer) As DevExpress.XtraTreeList.Nodes.TreeListNode
             Return AllNodes(Nodes).FirstOrDefault(Function(n) n.Id = id)
         End Function
