@@ -24,6 +24,11 @@ Partial Public Class CLS_Template_Fields
     Public Const Type_Ninguno As String = "TXT"
     Public Const Type_eBook_InternalCode As String = "TXT"
     Public Const Type_eBook_DocumentTitleType As String = "TXT"
+    ' FieldType codes named by the signer-groups book (CLS_GruposFirmantesBAL): text, date and a combo filled
+    ' from a help list (Letter "COMBO:…"). Values inferred from the codes this class checks (TXT, DTT, INT with Help).
+    Public Const Tipo_Texto As String = "TXT"
+    Public Const Tipo_Fecha As String = "DTT"
+    Public Const Tipo_Combo As String = "INT"
 End Class
 
 
