@@ -2,11 +2,11 @@
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
     ''' Data access of the internal book Dashboard (the dashboards' XML definitions), written from
-    ''' CLS_DashboardBAL's calls; columns are CLS_DashboardInfo.FieldName.
+    ''' CLS_DashboardBAL's calls; columns are CLS_DashboardInfo.FieldName (the key the header table's CVE_ENC, as UpdateinBook finds a row).
     ''' </summary>
     Public Class CLS_DashboardDAL
         Public Const BookName As String = "Dashboard"
-        Private ReadOnly _Book As New CLS_BookTableAccess(BookName, CLS_DashboardInfo.FieldName.Id)
+        Private ReadOnly _Book As New CLS_BookTableAccess(BookName, HeaderTable.ID.Name)
 
         Public Sub New()
         End Sub
@@ -27,7 +27,7 @@ Namespace eBook.DataLayer.InternalBooks
         Public Function GetEntityObject(ByVal Row As DataRow) As CLS_DashboardInfo
             If Row Is Nothing Then Return Nothing
             Return New CLS_DashboardInfo With {
-                .Id = CInt(CLS_BookTableAccess.Number(Row, CLS_DashboardInfo.FieldName.Id)),
+                .Id = CInt(CLS_BookTableAccess.Number(Row, HeaderTable.ID.Name)),
                 .Name = CLS_BookTableAccess.Text(Row, CLS_DashboardInfo.FieldName.Name),
                 .Description = CLS_BookTableAccess.Text(Row, CLS_DashboardInfo.FieldName.Description),
                 .XMLContent = CLS_BookTableAccess.Text(Row, CLS_DashboardInfo.FieldName.XMLContent),
@@ -38,7 +38,7 @@ Namespace eBook.DataLayer.InternalBooks
         End Function
 
         Public Function GetEntityObject(ByVal Id As Integer) As CLS_DashboardInfo
-            Return GetEntityObject(_Book.FirstRow(CLS_DashboardInfo.FieldName.Id, Id))
+            Return GetEntityObject(_Book.FirstRow(HeaderTable.ID.Name, Id))
         End Function
 
         ''' <summary>The id of the dashboard with this name; 0 when there is none.</summary>
@@ -51,7 +51,7 @@ Namespace eBook.DataLayer.InternalBooks
         Public Function FindBy(ByVal Pattern As CLS_DashboardInfo) As List(Of CLS_DashboardInfo)
             Dim Filter As New List(Of Object)
             If Pattern IsNot Nothing Then
-                If Pattern.Id > 0 Then Filter.AddRange({CLS_DashboardInfo.FieldName.Id, Pattern.Id})
+                If Pattern.Id > 0 Then Filter.AddRange({HeaderTable.ID.Name, Pattern.Id})
                 If Not String.IsNullOrEmpty(Pattern.Name) Then Filter.AddRange({CLS_DashboardInfo.FieldName.Name, Pattern.Name})
                 If Not String.IsNullOrEmpty(Pattern.XMLName) Then Filter.AddRange({CLS_DashboardInfo.FieldName.XMLName, Pattern.XMLName})
             End If
@@ -64,7 +64,7 @@ Namespace eBook.DataLayer.InternalBooks
 
         ''' <summary>Id, name and description of every dashboard, for a help list.</summary>
         Public Function GetSimpleHelpTable() As DataTable
-            Return New DataView(_Book.Rows()).ToTable(False, CLS_DashboardInfo.FieldName.Id, CLS_DashboardInfo.FieldName.Name, CLS_DashboardInfo.FieldName.Description)
+            Return New DataView(_Book.Rows()).ToTable(False, HeaderTable.ID.Name, CLS_DashboardInfo.FieldName.Name, CLS_DashboardInfo.FieldName.Description)
         End Function
 
         Private Shared Function Fields(ByVal Info As CLS_DashboardInfo) As List(Of CLS_FieldValues)

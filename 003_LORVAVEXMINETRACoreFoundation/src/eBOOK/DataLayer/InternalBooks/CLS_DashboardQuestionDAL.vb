@@ -37,10 +37,14 @@ Namespace eBook.DataLayer.InternalBooks
                     cmd.Parameters.AddWithValue("@p" & i, If(Values(i), DBNull.Value))
                 Next
             End With
+            Return CInt(Execute(cmd, True))
+        End Function
+
+        Private Function Execute(ByVal cmd As SqlClient.SqlCommand, Optional ByVal Scalar As Boolean = False) As Object
             Using cn As New SqlClient.SqlConnection(ConnectionString)
                 cn.Open()
                 cmd.Connection = cn
-                Return CInt(cmd.ExecuteScalar())
+                Return If(Scalar, cmd.ExecuteScalar(), cmd.ExecuteNonQuery())
             End Using
         End Function
 
@@ -49,13 +53,13 @@ Namespace eBook.DataLayer.InternalBooks
             If Dashboard Is Nothing Then Return 0
             Dim cmd As New SqlClient.SqlCommand(String.Format("DELETE FROM {0} WHERE [{1}] = @id", TableName, CLS_DashboardQuestionInfo.FieldsNames.ReportId))
             cmd.Parameters.AddWithValue("@id", Dashboard.Id)
-            Return SqlHelper.ExecuteNonQuery(cmd, ConnectionString)
+            Return Execute(cmd)
         End Function
 
         Public Function Delete(ByVal Id As Integer) As Integer
             Dim cmd As New SqlClient.SqlCommand(String.Format("DELETE FROM {0} WHERE [{1}] = @id", TableName, CLS_DashboardQuestionInfo.FieldsNames.Id))
             cmd.Parameters.AddWithValue("@id", Id)
-            Return SqlHelper.ExecuteNonQuery(cmd, ConnectionString)
+            Return Execute(cmd)
         End Function
 
         ''' <summary>Questions matching the Id and dashboard id set on the pattern (all when neither is set).</summary>

@@ -2,12 +2,12 @@
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
     ''' Data access of the book iGruposFirmantes (the signer groups of a signature cycle), written from
-    ''' CLS_GruposFirmantesBAL's calls; columns are CLS_GruposFirmantesInfo.FieldName, and Iniciales the
+    ''' CLS_GruposFirmantesBAL's calls; columns are CLS_GruposFirmantesInfo.FieldName (the key the header table's CVE_ENC, as UpdateinBook finds a row), and Iniciales the
     ''' signer's initials field of the book's template (CLS_GruposFirmantesBAL.GetTemplateFieldStruct).
     ''' </summary>
     Public Class CLS_GruposFirmantesDAL
         Public Const BookName As String = "iGruposFirmantes"
-        Private ReadOnly _Book As New CLS_BookTableAccess(BookName, CLS_GruposFirmantesInfo.FieldName.Id)
+        Private ReadOnly _Book As New CLS_BookTableAccess(BookName, HeaderTable.ID.Name)
 
         Public Property ConnectionString As String
             Get
@@ -23,7 +23,7 @@ Namespace eBook.DataLayer.InternalBooks
             Dim N = Function(c As String) CInt(CLS_BookTableAccess.Number(Row, c))
             Dim T = Function(c As String) CLS_BookTableAccess.Text(Row, c)
             Return New CLS_GruposFirmantesInfo With {
-                .Id = N(CLS_GruposFirmantesInfo.FieldName.Id),
+                .Id = N(HeaderTable.ID.Name),
                 .Clave = T(CLS_GruposFirmantesInfo.FieldName.Clave),
                 .Nombre = T(CLS_GruposFirmantesInfo.FieldName.Nombre),
                 .Descripcion = T(CLS_GruposFirmantesInfo.FieldName.Descripcion),
@@ -46,7 +46,7 @@ Namespace eBook.DataLayer.InternalBooks
         End Function
 
         Public Function GetEntityObject(ByVal Id As Integer) As CLS_GruposFirmantesInfo
-            Return GetEntityObject(_Book.FirstRow(CLS_GruposFirmantesInfo.FieldName.Id, Id))
+            Return GetEntityObject(_Book.FirstRow(HeaderTable.ID.Name, Id))
         End Function
 
         Public Function GetEntityObject(ByVal Code As String) As CLS_GruposFirmantesInfo

@@ -1,0 +1,68 @@
+' Jobs of the CoreFoundation (002-004) business classes brought into the build later, run against the SQL Server
+' stand-in: each book's header table is made as CLS_MAESTRA makes it and named in the book catalogue tab_mc_blqs.
+Public Class CoreFoundationMoreTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly _cs As String
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        _cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+    End Sub
+
+    ' A book's header table with the fixed columns CLS_MAESTRA gives every header and the book's own columns.
+    Private Sub MakeBook(bookId As Integer, table As String, columns As String)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('tab_mc_blqs') IS NULL CREATE TABLE tab_mc_blqs (CVE_BLOQ INT, NOM_BLQ NVARCHAR(100), nom_blqdet NVARCHAR(100))", _cs)
+        If LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM tab_mc_blqs WHERE NOM_BLQ = '" & table & "'", _cs).Rows.Count > 0 Then Return
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ, nom_blqdet) VALUES ({0}, '{1}', '')", bookId, table), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE {0} ({1}, {2})", table, LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields, columns), _cs)
+    End Sub
+
+    ' The signing window (005 xEBD440010) loads the signer groups of a cycle, all of them or those of the
+    ' confirmed initials, through CLS_GruposFirmantesBAL.
+    <Fact>
+    Public Sub SignerGroupsSavedAreReadBackByCycleAndInitials()
+        MakeBook(901, "iGruposFirmantes", "Clave NVARCHAR(50), Nombre NVARCHAR(50), Descripcion NVARCHAR(500), OrdenJerarquico INT, CicloId INT, PasoFlujoTrabajo INT, FiltroId INT, DirDigitalizador NVARCHAR(200), ActivarFirma BIT, ActivarCancelar BIT, ActivarDescartar BIT, ActivarAnticipar BIT, ActivarSustitucion BIT, DigiFileDelete BIT, Iniciales NVARCHAR(50)")
+        Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_GruposFirmantesBAL()
+        Dim cycle = New Random().Next(1000, 1000000), code = "G" & cycle
+        Dim id = bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = code, .Nombre = "Directores", .CicloId = cycle, .OrdenJerarquico = 2, .ActivarFirma = True})
+        Assert.True(id > 0)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("UPDATE iGruposFirmantes SET Iniciales = 'ABC' WHERE CVE_ENC = " & id, _cs)
+
+        Dim info = bal.GetEntityObject(id)
+        Assert.Equal("Directores", info.Nombre)
+        Assert.True(info.ActivarFirma)
+        Assert.Equal(id, bal.GetEntityObject(code).Id)
+        Assert.Equal(1, bal.GetEntityObjects(cycle).Rows.Count)
+        Assert.Equal(1, bal.GetEntityObjects(cycle, "ABC").Rows.Count)
+        Assert.Equal(0, bal.GetEntityObjects(cycle, "XYZ").Rows.Count)
+
+        info.Nombre = "Consejo"
+        Assert.Equal(id, bal.Save(info))
+        Assert.Equal("Consejo", bal.GetEntityObject(id).Nombre)
+    End Sub
+
+    ' The dashboard editor (005 xEBD470010) saves a dashboard with its questions; saving it again replaces the set.
+    <Fact>
+    Public Sub DashboardSavedWithQuestionsKeepsTheLastSetOfQuestions()
+        MakeBook(902, "Dashboard", "name NVARCHAR(200), description NVARCHAR(500), XMLContent NVARCHAR(MAX), XMLName NVARCHAR(200), UpdateByPrilaza BIT, DashboardType INT, ReloadInterval INT")
+        Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_DashboardBAL()
+        Dim dash As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo With {.Name = "Ventas" & Guid.NewGuid().ToString("N"), .XMLName = "ventas.xml", .XMLContent = "<Dashboard/>"}
+        Dim questions As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo) From {
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo With {.FilterName = "Anio", .FieldType = "NMR"},
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo With {.FilterName = "Mes", .FieldType = "NMR"}}
+        Dim id = bal.Save(dash, questions)
+        Assert.True(id > 0)
+        Assert.Equal(id, bal.GetId(dash.Name))
+        Assert.Equal("ventas.xml", bal.GetEntityObject(id).XMLName)
+        Assert.Equal({"Anio", "Mes"}, bal.GetDashboardsVariables(id).Select(Function(q) q.FilterName).ToArray())
+
+        bal.Save(dash, New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo) From {New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo With {.FilterName = "Zona"}})
+        Assert.Equal({"Zona"}, bal.GetDashboardsVariables(id).Select(Function(q) q.FilterName).ToArray())
+
+        Dim ex = Assert.ThrowsAny(Of Exception)(Sub() bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo With {.XMLName = "x.xml", .XMLContent = "<Dashboard/>"}, Nothing))
+        Assert.Contains("El nombre no puede estar Vacio", ex.Message)
+    End Sub
+
+End Class
