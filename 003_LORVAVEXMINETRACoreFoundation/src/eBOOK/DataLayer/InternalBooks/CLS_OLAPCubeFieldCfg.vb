@@ -19,6 +19,16 @@ Public Class CLS_OLAPCubeFieldCfg
     ''' </summary>
     Public Const BookName As String = "eOLAPCubeField_Sist"
 
+    ''' <summary>
+    ''' The columns this class reads and writes: the entity's FieldNames, with the cube's id (idcubo here) under
+    ''' the name the entity and the book's template give it, OLAPCubeId, and visiblePorDefecto the area column.
+    ''' </summary>
+    Private NotInheritable Class Fields
+        Inherits CLS_OLAPCubeFieldsCfgInfo.FieldNames
+        Public Const idcubo As String = CLS_OLAPCubeFieldsCfgInfo.FieldNames.OLAPCubeId
+        Public Const visiblePorDefecto As String = CLS_OLAPCubeFieldsCfgInfo.FieldNames.area
+    End Class
+
 #End Region
 
 #Region "Funciones Publicas"
