@@ -29,6 +29,11 @@ Partial Public Class CLS_Template_Fields
     Public Const Tipo_Texto As String = "TXT"
     Public Const Tipo_Fecha As String = "DTT"
     Public Const Tipo_Combo As String = "INT"
+
+    ' FieldType codes by name, as the company book (Cls_CompaniaBAL) names them: Text, the plain text code.
+    Public NotInheritable Class enumFieldType
+        Public Const Text As String = Type_Ninguno
+    End Class
 End Class
 
 

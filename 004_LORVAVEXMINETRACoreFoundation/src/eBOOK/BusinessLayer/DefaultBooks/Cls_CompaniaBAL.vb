@@ -474,7 +474,7 @@ Public Class CLS_CompaniaBAL
                 If mFields.Count > 0 Then
                     ' Only the first matching field gets the lookup.
                     mField_criteria = mFields(0)
-                    Dim mHelpMgr As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.BookDeAyudas.ccePais
+                    Dim mHelpMgr As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.Country
                     ' The lookup Id is assigned to the stored field object and then persisted by
                     ' Save. Without Save, the link would exist only in memory.
                     mField_criteria.HelpId = mHelpMgr.GetorCreateHelp()
@@ -543,7 +543,7 @@ Public Class CLS_CompaniaBAL
             If mFields IsNot Nothing Then
                 If mFields.Count > 0 Then
                     mField_criteria = mFields(0)
-                    Dim mHelpMgr As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.BookDeAyudas.cceMunicipio
+                    Dim mHelpMgr As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.BookDeAyudas.cceEstado
                     mField_criteria.HelpId = mHelpMgr.GetorCreateHelp()
                     mField_criteria.Save()
                 End If
