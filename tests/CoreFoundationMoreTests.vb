@@ -65,4 +65,28 @@ Public Class CoreFoundationMoreTests
         Assert.Contains("El nombre no puede estar Vacio", ex.Message)
     End Sub
 
+    ' The company book (CLS_CompaniaBAL) lays out the company's fields, the location ones (country to postal code)
+    ' among them, as text fields that the location helps are attached to.
+    <Fact>
+    Public Sub CompanyBookStructureLaysOutTextFieldsWithTheLocationOnes()
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "adm"}
+        Dim bs = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CompaniaBAL().GetCompanyInfoBookStructure("Tests")
+        Assert.Equal(LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CompaniaBAL.BookName, bs.Book.Name)
+        Dim names = bs.Template.Fields.Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)().Select(Function(f) f.FieldName).ToList()
+        Assert.Equal({"IDPais", "IDEstado", "IDMunicipio", "IDColonia", "IDLocalidad", "IDCP"}, names.Where(Function(n) n.StartsWith("ID") AndAlso n <> "Id").ToArray())
+        Assert.All(bs.Template.Fields.Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)(), Sub(f) Assert.Equal("TXT", f.FieldType))
+    End Sub
+
+    ' A voucher (CLS_PolizaDAL) is stored only when its charges and credits balance within 2, and no line may be
+    ' negative or zero on both sides.
+    <Fact>
+    Public Sub VoucherIsValidOnlyWhenChargesAndCreditsBalance()
+        Dim dal As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.DefaultBooks.CLS_PolizaDAL()
+        Dim Line = Function(cargo As Decimal, credito As Decimal) New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_PolizaInfo With {.CveCtaContable = "1101", .CveDepartamento = "N/A", .Cargo = cargo, .Credito = credito}
+        Assert.True(dal.PolizaEsValida({Line(100, 0), Line(0, 99)}.ToList()))
+        Assert.False(dal.PolizaEsValida({Line(100, 0), Line(0, 90)}.ToList()))
+        Assert.Contains("no puede ser negativo", Assert.ThrowsAny(Of Exception)(Sub() dal.PolizaEsValida({Line(-5, 0)}.ToList())).Message)
+        Assert.Contains("no pueden ser cero", Assert.ThrowsAny(Of Exception)(Sub() dal.PolizaEsValida({Line(0, 0)}.ToList())).Message)
+    End Sub
+
 End Class

@@ -15,6 +15,15 @@ Public Class CLS_PolizaDAL
 	Public Property BookName As String = "ePoliza"
 	Public Property HeaderTableName As String = "ePoliza"
 
+	' Pieces of the statements that Insert and Update build, inferred from their use there: a quoted text value,
+	' SQL's NULL, and the date format of the date values (an unset Date, formatted, is DefaultDate and goes as NULL).
+	Private Const SQLSTRING As String = "'{0}'"
+	Private Const NULLSTRING As String = "NULL"
+	Private NotInheritable Class CULTUREDATA
+		Public Const DateFormat As String = "yyyyMMdd"
+		Public Shared ReadOnly DefaultDate As String = Date.MinValue.ToString(DateFormat)
+	End Class
+
 	''' <summary>
 	''' Constructor, si se instancia sin parametros se utiliza el
 	''' nombre y el header por default. debe setear estas propiedades manualmente que se requiera otro libro
