@@ -60,6 +60,8 @@ Public Class CoreFoundationMoreTests
 
         bal.Save(dash, New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo) From {New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo With {.FilterName = "Zona"}})
         Assert.Equal({"Zona"}, bal.GetDashboardsVariables(id).Select(Function(q) q.FilterName).ToArray())
+        Assert.True(bal.Delete(id))
+        Assert.Null(bal.GetEntityObject(id))
 
         Dim ex = Assert.ThrowsAny(Of Exception)(Sub() bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo With {.XMLName = "x.xml", .XMLContent = "<Dashboard/>"}, Nothing))
         Assert.Contains("El nombre no puede estar Vacio", ex.Message)

@@ -56,13 +56,23 @@ Namespace eBook.DataLayer.InternalBooks
             Dim cmd As New SqlClient.SqlCommand(String.Format("UPDATE {0} SET [{1}] = @value WHERE [{2}] = @id", HeaderTableName, Column, _IdColumn))
             cmd.Parameters.AddWithValue("@value", If(Value, DBNull.Value))
             cmd.Parameters.AddWithValue("@id", Id)
-            Return SqlHelper.ExecuteNonQuery(cmd, ConnectionString)
+            Return Execute(cmd)
         End Function
 
         Public Function Delete(ByVal Id As Integer) As Integer
             Dim cmd As New SqlClient.SqlCommand(String.Format("DELETE FROM {0} WHERE [{1}] = @id", HeaderTableName, _IdColumn))
             cmd.Parameters.AddWithValue("@id", Id)
-            Return SqlHelper.ExecuteNonQuery(cmd, ConnectionString)
+            Return Execute(cmd)
+        End Function
+
+        ' SqlHelper.ExecuteNonQuery(cmd, ConnectionString) runs a command on the connection it already carries,
+        ' so the command is given an open one here.
+        Private Function Execute(ByVal cmd As SqlClient.SqlCommand) As Integer
+            Using cn As New SqlClient.SqlConnection(ConnectionString)
+                cn.Open()
+                cmd.Connection = cn
+                Return cmd.ExecuteNonQuery()
+            End Using
         End Function
 
         ''' <summary>Detail rows of one header row (joined by CVE_ENC, as Functions writes them).</summary>
