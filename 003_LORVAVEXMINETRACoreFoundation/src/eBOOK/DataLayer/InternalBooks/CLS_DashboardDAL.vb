@@ -2,7 +2,8 @@
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
     ''' Data access of the internal book Dashboard (the dashboards' XML definitions), written from
-    ''' CLS_DashboardBAL's calls; columns are CLS_DashboardInfo.FieldName (the key the header table's CVE_ENC, as UpdateinBook finds a row).
+    ''' CLS_DashboardBAL's calls; columns are CLS_DashboardInfo.FieldName, the key the header table's
+    ''' CVE_ENC (as UpdateinBook finds a row).
     ''' </summary>
     Public Class CLS_DashboardDAL
         Public Const BookName As String = "Dashboard"
