@@ -20,8 +20,6 @@ Namespace eBook
 Partial Public Class FrmPropiedades
     Inherits System.Windows.Forms.Form
 
-    Dim cls As CLS_Controles
-    Dim cct As CLS_TextBoxColumn
     ''' <summary>
     ''' Values read from the catalogue row at load time, written back unchanged when a schema link
     ''' is saved. Nothing and an empty string compare equal in VB, so an unloaded mDefault_BNG
@@ -51,21 +49,21 @@ Partial Public Class FrmPropiedades
     End Function
 
     ''' <summary>
-    ''' True copies the column settings in cct into the editors; False writes the editors back into
-    ''' cct and registers the link in MINETRA_VIEW_FIELD.
+    ''' True copies the column settings in csw into the editors; False writes the editors back into
+    ''' csw and registers the link in MINETRA_VIEW_FIELD.
     ''' </summary>
     Private Sub sDespliegaPropiedades_BNG(ByVal iDespliega As Boolean)
         Try
             If iDespliega = True Then
                 Dim dsCatalogo As DataSet
 
-                If (cct.Tabla_BNG <> Nothing) Then
+                If (csw.Tabla_BNG <> Nothing) Then
                     Dim objData As New CLS_DATA(CONFIG.SystemConnectionString)
                     Dim ds As New DataSet("Datos")
                     dsCatalogo = ds
                     ' If Tabla_BNG is not numeric, the condition becomes "= NULL", which matches
                     ' no row, so the link editors stay as they were.
-                    objData.SetDataAdapter_("Select * from MINETRA_VIEW_FIELD where FIELD_ID = " & FormatoNumeroSql(cct.Tabla_BNG))
+                    objData.SetDataAdapter_("Select * from MINETRA_VIEW_FIELD where FIELD_ID = " & FormatoNumeroSql(csw.Tabla_BNG))
                     objData.DataAdapter.Fill(dsCatalogo, "MINETRA_VIEW_FIELD")
 
                     If dsCatalogo.Tables("MINETRA_VIEW_FIELD").Rows.Count > 0 Then
@@ -101,34 +99,34 @@ Partial Public Class FrmPropiedades
                 End If
 
 
-                txtCampoNombre.Text = cct.Descripcion.Trim
-                txtCampoIndice.Text = CType(cct.TabIndex, String)
-                cmbEs_Campo_Llave_BNG.SelectedIndex = cmbEs_Campo_Llave_BNG.FindString(cct.Es_Campo_Llave_BNG.Trim)
-                cmbOculto.SelectedIndex = cmbOculto.FindString(cct.Oculto.Trim)
-                cmbActualizaChecaVoB.SelectedIndex = cmbActualizaChecaVoB.FindString(cct.ActualizaCheca.Trim)
-                cmbSoloLectura.SelectedIndex = cmbSoloLectura.FindString(cct.SoloLectura.Trim)
+                txtCampoNombre.Text = csw.Descripcion.Trim
+                txtCampoIndice.Text = CType(csw.TabIndex, String)
+                cmbEs_Campo_Llave_BNG.SelectedIndex = cmbEs_Campo_Llave_BNG.FindString(csw.Es_Campo_Llave_BNG.Trim)
+                cmbOculto.SelectedIndex = cmbOculto.FindString(csw.Oculto.Trim)
+                cmbActualizaChecaVoB.SelectedIndex = cmbActualizaChecaVoB.FindString(csw.ActualizaCheca.Trim)
+                cmbSoloLectura.SelectedIndex = cmbSoloLectura.FindString(csw.SoloLectura.Trim)
                 ' Relacional must hold an integer string. Otherwise the cast throws and no editor
                 ' below is filled.
-                cmbRelacional.SelectedIndex = CType(cct.Relacional.Trim, Integer)
-                txtCampoNomDBNG.Text = cct.Nombre
-                txtDocumentacion.Text = cct.Documentacion
-                txtValidacion.Text = cct.ValidacionEspecial
-                TextEdit10.Text = cct.FuncionEspecial
+                cmbRelacional.SelectedIndex = CType(csw.Relacional.Trim, Integer)
+                txtCampoNomDBNG.Text = csw.Nombre
+                txtDocumentacion.Text = csw.Documentacion
+                txtValidacion.Text = csw.ValidacionEspecial
+                TextEdit10.Text = csw.FuncionEspecial
 
-                cmbTipoFuncionAutomatica.SelectedIndex = cmbTipoFuncionAutomatica.FindString(cct.FuncionAutomatica.Trim)
-                cmb24Horas.SelectedIndex = CType(IIf(cct.HourType, 1, 0), Integer)
+                cmbTipoFuncionAutomatica.SelectedIndex = cmbTipoFuncionAutomatica.FindString(csw.FuncionAutomatica.Trim)
+                cmb24Horas.SelectedIndex = CType(IIf(csw.HourType, 1, 0), Integer)
                 ' Only "NOW", in any case, selects index 1. Every other default shows index 0.
-                cmbDefValue.SelectedIndex = CType(IIf(cct.DefValue.Trim.ToUpper = "NOW", 1, 0), Integer)
+                cmbDefValue.SelectedIndex = CType(IIf(csw.DefValue.Trim.ToUpper = "NOW", 1, 0), Integer)
 
-                cmbVariableEntorno.SelectedIndex = cct.EnvironmentVariable
+                cmbVariableEntorno.SelectedIndex = csw.EnvironmentVariable
 
-                txtVariablesEntrada.Text = cct.FunctionInParameters
-                txtVariablesSalida.Text = cct.FunctionOutParameters
+                txtVariablesEntrada.Text = csw.FunctionInParameters
+                txtVariablesSalida.Text = csw.FunctionOutParameters
 
 
                 ' Keeps the database column name fixed once the field has a name and stored data,
                 ' or while it is the first key field.
-                If (txtCampoNomDBNG.Text.Trim <> String.Empty AndAlso cct.ID_Datos <> Nothing) OrElse primer_campo_llave = True Then
+                If (txtCampoNomDBNG.Text.Trim <> String.Empty AndAlso csw.ID_Datos <> Nothing) OrElse primer_campo_llave = True Then
                     txtCampoNomDBNG.Enabled = False
                 Else
                     txtCampoNomDBNG.Enabled = True
@@ -214,8 +212,8 @@ Partial Public Class FrmPropiedades
 
                                     ' When several rows match, the last one wins.
                                     For Each dr In dtsFeature.Tables("MINETRA_VIEW_FIELD").Rows
-                                        cct.Tabla_BNG = dr.Item("FORM_ID")
-                                        cct.Nombre_Campo_BNG = txtCampoBng.Tag
+                                        csw.Tabla_BNG = dr.Item("FORM_ID")
+                                        csw.Nombre_Campo_BNG = txtCampoBng.Tag
                                     Next
                                 Else
 
@@ -240,8 +238,8 @@ Partial Public Class FrmPropiedades
 
 
                                     For Each dr In dtsFeature.Tables("MINETRA_VIEW_FIELD").Rows
-                                        cls.Tabla_BNG = dr.Item("FORM_ID")
-                                        cls.Nombre_Campo_BNG = txtCampoBng.Text
+                                        csv.Tabla_BNG = dr.Item("FORM_ID")
+                                        csv.Nombre_Campo_BNG = txtCampoBng.Text
 
                                     Next
                                 End If
@@ -249,8 +247,8 @@ Partial Public Class FrmPropiedades
 
                             Else
 
-                                cct.Tabla_BNG = dtsFeature.Tables("MINETRA_VIEW_FIELD").Rows(0).Item("FORM_ID")
-                                cct.Nombre_Campo_BNG = dtsFeature.Tables("MINETRA_VIEW_FIELD").Rows(0).Item("TITLE")
+                                csw.Tabla_BNG = dtsFeature.Tables("MINETRA_VIEW_FIELD").Rows(0).Item("FORM_ID")
+                                csw.Nombre_Campo_BNG = dtsFeature.Tables("MINETRA_VIEW_FIELD").Rows(0).Item("TITLE")
 
 
                             End If
@@ -266,40 +264,40 @@ Partial Public Class FrmPropiedades
 
                     ' With no table chosen, the Tag and text are copied as they are, even when
                     ' empty.
-                    cct.Tabla_BNG = txtTablaBNG.Tag
-                    cct.Nombre_Campo_BNG = txtCampoBng.Text
+                    csw.Tabla_BNG = txtTablaBNG.Tag
+                    csw.Nombre_Campo_BNG = txtCampoBng.Text
 
                 End If
 
 
-                cct.Descripcion = txtCampoNombre.Text
+                csw.Descripcion = txtCampoNombre.Text
                 ' A non-integer index throws here. Properties assigned above keep their new
                 ' values, and those below keep their old ones.
-                cct.TabIndex = CType(txtCampoIndice.Text, Integer)
-                cct.Es_Campo_Llave_BNG = cmbEs_Campo_Llave_BNG.GetItemText(cmbEs_Campo_Llave_BNG.SelectedItem)
-                cct.Oculto = cmbOculto.GetItemText(cmbOculto.SelectedItem)
-                cct.ActualizaCheca = cmbActualizaChecaVoB.GetItemText(cmbActualizaChecaVoB.SelectedItem)
-                cct.SoloLectura = cmbSoloLectura.GetItemText(cmbSoloLectura.SelectedItem)
+                csw.TabIndex = CType(txtCampoIndice.Text, Integer)
+                csw.Es_Campo_Llave_BNG = cmbEs_Campo_Llave_BNG.GetItemText(cmbEs_Campo_Llave_BNG.SelectedItem)
+                csw.Oculto = cmbOculto.GetItemText(cmbOculto.SelectedItem)
+                csw.ActualizaCheca = cmbActualizaChecaVoB.GetItemText(cmbActualizaChecaVoB.SelectedItem)
+                csw.SoloLectura = cmbSoloLectura.GetItemText(cmbSoloLectura.SelectedItem)
                 ' Stored as the index text so that the integer cast on load reads it back.
-                cct.Relacional = CType(cmbRelacional.SelectedIndex, String)
-                cct.Nombre = txtCampoNomDBNG.Text
-                cct.Documentacion = txtDocumentacion.Text.Trim
-                cct.ValidacionEspecial = txtValidacion.Text.Trim
-                cct.FuncionEspecial = TextEdit10.Text.Trim
+                csw.Relacional = CType(cmbRelacional.SelectedIndex, String)
+                csw.Nombre = txtCampoNomDBNG.Text
+                csw.Documentacion = txtDocumentacion.Text.Trim
+                csw.ValidacionEspecial = txtValidacion.Text.Trim
+                csw.FuncionEspecial = TextEdit10.Text.Trim
 
-                cct.FuncionAutomatica = cmbTipoFuncionAutomatica.GetItemText(cmbTipoFuncionAutomatica.SelectedItem)
-                cct.HourType = CBool(IIf(cmb24Horas.SelectedIndex = 0, False, True))
-                cct.DefValue = cmbDefValue.Text
-                cct.EnvironmentVariable = cmbVariableEntorno.SelectedIndex
-                cct.FunctionInParameters = txtVariablesEntrada.Text
-                cct.FunctionOutParameters = txtVariablesSalida.Text
+                csw.FuncionAutomatica = cmbTipoFuncionAutomatica.GetItemText(cmbTipoFuncionAutomatica.SelectedItem)
+                csw.HourType = CBool(IIf(cmb24Horas.SelectedIndex = 0, False, True))
+                csw.DefValue = cmbDefValue.Text
+                csw.EnvironmentVariable = cmbVariableEntorno.SelectedIndex
+                csw.FunctionInParameters = txtVariablesEntrada.Text
+                csw.FunctionOutParameters = txtVariablesSalida.Text
 
 
                 ' Hides the column only for "Siempre", ignoring case. Any other value shows it.
-                If String.Compare(cct.Oculto, "Siempre", True) = 0 Then
-                    cct.OcultaColumna()
+                If String.Compare(csw.Oculto, "Siempre", True) = 0 Then
+                    csw.OcultaColumna()
                 Else
-                    cct.MuestraColumna()
+                    csw.MuestraColumna()
                 End If
 
             End If

@@ -10,8 +10,6 @@ Namespace eBook
         Dim rowEnter As Boolean
         Private CampoControl As DevExpress.XtraLayout.LayoutControlItem
 
-        Private CCDesignerContainerOYL As CLS_Controles
-        Private BNG_CColumn As CLS_TextBoxColumn
 
         ''' <summary>
         ''' Filled only when the linked entry has a value list; on save, _ListaValores chooses
@@ -44,7 +42,7 @@ Namespace eBook
                 If _bGuardar Then
                     ' Nothing compares as the default value of the property's type, so a column
                     ' with no link skips the lookup.
-                    If BNG_CColumn.Tabla_BNG <> Nothing Then
+                    If csw.Tabla_BNG <> Nothing Then
 
                         Dim _CLSDataBanco As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                         Dim _DSUbicacionBanco As New DataSet(NombreTablasDS.Table1)
@@ -52,7 +50,7 @@ Namespace eBook
 
                         With _CLSDataBanco
 
-                            .SetDataAdapter_(ctSQL_Select & BNG_CColumn.Tabla_BNG)
+                            .SetDataAdapter_(ctSQL_Select & csw.Tabla_BNG)
                             .DataAdapter.Fill(_DSUbicacionBanco, NombreTablasDS.Data)
 
                             ' Nothing converts to 0 here, so this means at least one row, and
@@ -100,33 +98,33 @@ Namespace eBook
                     End If
 
                     'Load Properties
-                    txbDescripcion.Text = BNG_CColumn.Descripcion.Trim
+                    txbDescripcion.Text = csw.Descripcion.Trim
 
-                    txbTabIndex.Text = BNG_CColumn.TabIndex
+                    txbTabIndex.Text = csw.TabIndex
 
-                    txBoxCampoLlave.Text = BNG_CColumn.Es_Campo_Llave_BNG
-                    txBoxTextUser1.Text = BNG_CColumn.Oculto
-                    txBoxTextUser2.Text = BNG_CColumn.ActualizaCheca
-                    txBoxTextUser3.Text = BNG_CColumn.SoloLectura
+                    txBoxCampoLlave.Text = csw.Es_Campo_Llave_BNG
+                    txBoxTextUser1.Text = csw.Oculto
+                    txBoxTextUser2.Text = csw.ActualizaCheca
+                    txBoxTextUser3.Text = csw.SoloLectura
 
-                    TextBoxTextUser5.Text = BNG_CColumn.Nombre
-                    TextBoxTextUserEditor1.Text = BNG_CColumn.Documentacion
+                    TextBoxTextUser5.Text = csw.Nombre
+                    TextBoxTextUserEditor1.Text = csw.Documentacion
 
-                    TextBoxTextUserMemoEdit1.Text = BNG_CColumn.ValidacionEspecial
-                    TextBoxTextUser8.Text = BNG_CColumn.FuncionEspecial
+                    TextBoxTextUserMemoEdit1.Text = csw.ValidacionEspecial
+                    TextBoxTextUser8.Text = csw.FuncionEspecial
 
-                    txbCalculateFunction.Text = BNG_CColumn.FuncionAutomatica.Trim
+                    txbCalculateFunction.Text = csw.FuncionAutomatica.Trim
 
                     ' Checked when DefValue matches either tag, ignoring case; saving writes
                     ' Boolean.ToString back, i.e. "True" or "False".
-                    ckebxIsEntity.Checked = String.Compare(BNG_CColumn.DefValue, ENTITY_TAG, True) = 0 OrElse String.Compare(BNG_CColumn.DefValue, EVENT_TAG, True) = 0
+                    ckebxIsEntity.Checked = String.Compare(csw.DefValue, ENTITY_TAG, True) = 0 OrElse String.Compare(csw.DefValue, EVENT_TAG, True) = 0
 
-                    tbxInsertIn.Text = BNG_CColumn.FunctionInParameters
-                    tbxInsertOut.Text = BNG_CColumn.FunctionOutParameters
+                    tbxInsertIn.Text = csw.FunctionInParameters
+                    tbxInsertOut.Text = csw.FunctionOutParameters
 
                     ' The name is locked once it is set and the column has a data id, or while
                     ' rowEnter is set.
-                    If ((TextBoxTextUser5.Text.Trim <> String.Empty) AndAlso BNG_CColumn.ID_Datos <> Nothing) OrElse rowEnter Then
+                    If ((TextBoxTextUser5.Text.Trim <> String.Empty) AndAlso csw.ID_Datos <> Nothing) OrElse rowEnter Then
                         TextBoxTextUser5.Enabled = False
                     Else
                         TextBoxTextUser5.Enabled = True
@@ -241,8 +239,8 @@ Namespace eBook
                                         ' matches the last one read wins.
                                         For Each Row_ As DataRow In _DSDetailNameTree.Tables(NombreTablasDS.Data).Rows
 
-                                            BNG_CColumn.Tabla_BNG = Row_.Item("ID_ROW")
-                                            BNG_CColumn.Nombre_Campo_BNG = txbTreeNodeName.Tag
+                                            csw.Tabla_BNG = Row_.Item("ID_ROW")
+                                            csw.Nombre_Campo_BNG = txbTreeNodeName.Tag
 
                                         Next
 
@@ -270,8 +268,8 @@ Namespace eBook
 
                                         For Each Row_ As DataRow In _DSDetailNameTree.Tables(NombreTablasDS.Data).Rows
 
-                                            CCDesignerContainerOYL.Tabla_BNG = Row_.Item("ID_ROW")
-                                            CCDesignerContainerOYL.Nombre_Campo_BNG = txbTreeNodeName.Text
+                                            csv.Tabla_BNG = Row_.Item("ID_ROW")
+                                            csv.Nombre_Campo_BNG = txbTreeNodeName.Text
 
                                         Next
 
@@ -279,8 +277,8 @@ Namespace eBook
 
                                 Else
 
-                                    BNG_CColumn.Tabla_BNG = _DSDetailNameTree.Tables(NombreTablasDS.Data).Rows(Nothing).Item("ID_ROW")
-                                    BNG_CColumn.Nombre_Campo_BNG = _DSDetailNameTree.Tables(NombreTablasDS.Data).Rows(Nothing).Item("ID_DETALLE")
+                                    csw.Tabla_BNG = _DSDetailNameTree.Tables(NombreTablasDS.Data).Rows(Nothing).Item("ID_ROW")
+                                    csw.Nombre_Campo_BNG = _DSDetailNameTree.Tables(NombreTablasDS.Data).Rows(Nothing).Item("ID_DETALLE")
 
                                 End If
 
@@ -298,39 +296,39 @@ Namespace eBook
 
                     Else
 
-                        BNG_CColumn.Tabla_BNG = CInt(txbTreePath.Tag)
-                        BNG_CColumn.Nombre_Campo_BNG = txbTreeNodeName.Text
+                        csw.Tabla_BNG = CInt(txbTreePath.Tag)
+                        csw.Nombre_Campo_BNG = txbTreeNodeName.Text
 
                     End If
 
-                    BNG_CColumn.Descripcion = txbDescripcion.Text
+                    csw.Descripcion = txbDescripcion.Text
                     ' CInt throws on a non-numeric tab index; the outer Catch then ends the save
                     ' here, after Descripcion and any database insert are done, leaving the later
                     ' properties unchanged.
-                    BNG_CColumn.TabIndex = CInt(txbTabIndex.Text)
-                    BNG_CColumn.Es_Campo_Llave_BNG = txBoxCampoLlave.Text
-                    BNG_CColumn.Oculto = txBoxTextUser1.Text
-                    BNG_CColumn.ActualizaCheca = txBoxTextUser2.Text
-                    BNG_CColumn.SoloLectura = txBoxTextUser3.Text
+                    csw.TabIndex = CInt(txbTabIndex.Text)
+                    csw.Es_Campo_Llave_BNG = txBoxCampoLlave.Text
+                    csw.Oculto = txBoxTextUser1.Text
+                    csw.ActualizaCheca = txBoxTextUser2.Text
+                    csw.SoloLectura = txBoxTextUser3.Text
 
-                    BNG_CColumn.Nombre = TextBoxTextUser5.Text
-                    BNG_CColumn.Documentacion = TextBoxTextUserEditor1.Text.Trim
-                    BNG_CColumn.ValidacionEspecial = TextBoxTextUserMemoEdit1.Text.Trim
+                    csw.Nombre = TextBoxTextUser5.Text
+                    csw.Documentacion = TextBoxTextUserEditor1.Text.Trim
+                    csw.ValidacionEspecial = TextBoxTextUserMemoEdit1.Text.Trim
 
-                    BNG_CColumn.FuncionEspecial = TextBoxTextUser8.Text.Trim
+                    csw.FuncionEspecial = TextBoxTextUser8.Text.Trim
 
-                    BNG_CColumn.FuncionAutomatica = txbCalculateFunction.Text
-                    BNG_CColumn.DefValue = ckebxIsEntity.Checked.ToString
+                    csw.FuncionAutomatica = txbCalculateFunction.Text
+                    csw.DefValue = ckebxIsEntity.Checked.ToString
 
-                    BNG_CColumn.FunctionInParameters = tbxInsertIn.Text
+                    csw.FunctionInParameters = tbxInsertIn.Text
 
-                    BNG_CColumn.FunctionOutParameters = tbxInsertOut.Text
+                    csw.FunctionOutParameters = tbxInsertOut.Text
 
                     'Actualizar Colunas Ocultas
-                    If String.Compare(BNG_CColumn.Oculto, MonthView.TextEditMADErStatus__ST__ST, True) = 0 Then
-                        BNG_CColumn.OcultaColumna()
+                    If String.Compare(csw.Oculto, MonthView.TextEditMADErStatus__ST__ST, True) = 0 Then
+                        csw.OcultaColumna()
                     Else
-                        BNG_CColumn.MuestraColumna()
+                        csw.MuestraColumna()
                     End If
 
                 End If

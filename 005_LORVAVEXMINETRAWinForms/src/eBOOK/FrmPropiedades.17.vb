@@ -149,7 +149,7 @@ Partial Public Class FrmPropiedades
         If b.KeyCode = Keys.F4 And Sf = String.Empty Then
             ayudaF4v(a)
         ElseIf b.KeyCode = Keys.F4 And Sf <> String.Empty Then
-            ayudaF4x(a)
+            ayudaF4(a)
         ElseIf b.KeyCode = Keys.F1 Then
             Funciones.ayudaF1_(CType(a, Control), "Traer")
         End If

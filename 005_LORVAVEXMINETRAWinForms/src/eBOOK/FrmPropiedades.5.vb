@@ -162,21 +162,21 @@ Partial Public Class FrmPropiedades
                 If Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Texto Then
                     Me.NavBarGroup1k.Visible = True
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemtx(True)
+                    Me.CargaValoresObjeto(True)
                 ElseIf Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Fecha OrElse Me.csv.TipoCampo = CLS_Controles.eTipoCampo.FechaHora Then
                     Me.NavBarGroup1f.Visible = True
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemfe(True)
+                    Me.LoadValuesBNG(True)
                 ElseIf Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Entero Then
                     Me.NavBarGroup1n.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemer(True)
+                    Me.SincronizarPropiedades(True)
                 ElseIf Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Lista Then   'CR-EP-12**********
                     Me.NavBarGroup1l.Visible = True
                     sizeDefault.Height += 50     'TEMPORAL
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemli(True)
+                    Me.ConfiguraControles(True)
 
                     ' And evaluates both sides. When the list already has text and its Tag is not
                     ' strOpcionEncadenada, NPCombo1l4 is set to that option and locked.
@@ -191,7 +191,7 @@ Partial Public Class FrmPropiedades
                     Me.NavBarGroup1V.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemca(True)
+                    Me.LoadAllInfo(True)
                 End If
 
             Else
@@ -273,26 +273,26 @@ Partial Public Class FrmPropiedades
                 If Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Texto Then
                     Me.NavBarGroup1k.Visible = True
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemtxColumna(True)
+                    Me.CargaDatosColumn(True)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Fecha OrElse Me.csw.TipoCampo = CLS_Controles.eTipoCampo.FechaHora Then
                     Me.NavBarGroup1f.Visible = True
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemfeColumna(True)
+                    Me.sDespliegaPropiedades_BNG(True)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Entero Then
                     Me.NavBarGroup1n.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemerColumna(True)
+                    Me.ProcesaDatos(True)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.CampoTemporal Then   'ESPECIAL PARA REG. EVENTUAL
                     Me.NavBarGroup1V.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemcaColumna(True)
+                    Me.GuardaCamposPropiedades(True)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Lista Then   'CR-EP-12**********
                     Me.NavBarGroup1l.Visible = True
                     sizeDefault.Height += 50     'TEMPORAL
                     Me.Size = sizeDefault
-                    Me.NavBarGroupItemliColumna(True)
+                    Me.CargaValoresDefault(True)
 
                     ' Unlike the csv branch, this only locks NPCombo1l4 and leaves its text as it
                     ' is.
