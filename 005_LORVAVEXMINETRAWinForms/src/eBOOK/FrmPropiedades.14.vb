@@ -121,10 +121,10 @@ Partial Public Class FrmPropiedades
                     If Me.Sf = String.Empty Then
 
                         ' busco los campos. en la tabla de cada lugar.
-                        If Me.cb_Libro.Tag IsNot Nothing AndAlso IsNumeric(Me.cb_Libro.Tag) AndAlso CInt(Me.cb_Libro.Tag) > 0 Then
+                        If Me.cb_CampoBNG.Tag IsNot Nothing AndAlso IsNumeric(Me.cb_CampoBNG.Tag) AndAlso CInt(Me.cb_CampoBNG.Tag) > 0 Then
 
                             'reviso si es estructura del libro
-                            Dim oBook As CLS_BookInfo = (New CLS_Book).GetBook(CInt(Me.cb_Libro.Tag))
+                            Dim oBook As CLS_BookInfo = (New CLS_Book).GetBook(CInt(Me.cb_CampoBNG.Tag))
 
                             'busco en el breve explicativo.
                             If oBook.HeaderTableName <> String.Empty Then
@@ -152,17 +152,17 @@ Partial Public Class FrmPropiedades
                         End If
 
                         'busco en mi tabla actual y veo si existe el campo (comboBase)
-                        oCon.SetDataAdapter_("SELECT * FROM GRUPO_CONTENIDO WHERE You_Name = '" & Replace("" & Me.cb_Libro.Tag, "'", "''") & "." & Replace("" & Me.cb_Agrupacion.Tag, "'", "''") & _
-                                             "' AND Nombre_Campo = '" & "Cont_" & Replace(Me.cb_Libro.Text, "'", "''") & _
+                        oCon.SetDataAdapter_("SELECT * FROM GRUPO_CONTENIDO WHERE You_Name = '" & Replace("" & Me.cb_CampoBNG.Tag, "'", "''") & "." & Replace("" & Me.cb_Agrupacion.Tag, "'", "''") & _
+                                             "' AND Nombre_Campo = '" & "Cont_" & Replace(Me.cb_CampoBNG.Text, "'", "''") & _
                                              "' AND ID_Libro = '" & Replace(TablaActual, "'", "''") & _
                                              "' AND ID_Grupo_Contenido = '" & Replace("" & Me.cb_Agrupacion.Tag, "'", "''") & _
                                              "' AND Descripcion_Campo = '" & Replace(Me.cb_Agrupacion.Text, "'", "''") & "'")
 
                     Else
 
-                        TablaActual = Me.cb_Libro.Text
+                        TablaActual = Me.cb_CampoBNG.Text
                         oCon.SetDataAdapter_("SELECT * FROM GRUPO_CONTENIDO WHERE You_Name = '_Control_rep_" & Replace(Me.cb_Agrupacion.Text, "'", "''") & _
-                                             "' AND Nombre_Campo = 'Cont_Rep_" & Replace(Me.cb_Libro.Text, "'", "''") & _
+                                             "' AND Nombre_Campo = 'Cont_Rep_" & Replace(Me.cb_CampoBNG.Text, "'", "''") & _
                                              "' AND ID_Libro = '" & Replace(TablaActual, "'", "''") & _
                                              "' AND ID_Grupo_Contenido = '" & Replace(Me.cb_Agrupacion.Text, "'", "''") & _
                                              "' AND Descripcion_Campo = '" & Replace(Me.cb_Agrupacion.Text, "'", "''") & "'")

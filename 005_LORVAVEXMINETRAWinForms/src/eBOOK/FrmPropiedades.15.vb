@@ -134,7 +134,7 @@ Namespace eBook
                 Else
                     ' Without a department, or with "(Ninguno)", no database work is done and the
                     ' link is taken straight from the tree path tag and the node text.
-                    If txBoxTreeDepartment.Text <> String.Empty And txBoxTreeDepartment.Text <> "(Ninguno)" Then
+                    If txbTreePath.Text <> String.Empty And txbTreePath.Text <> "(Ninguno)" Then
 
                         Dim _CLSDataBanco As New LORVAVEX.EVRERA.DataAccess.CLS_DATA(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
@@ -181,7 +181,7 @@ Namespace eBook
                             ' link is not set.
                             _CLSDataBook.SetDataAdapter_(ctSQL_Select & ctCampo_Book & EscapaSql(txbTreePath.Tag) & CampoSeparador _
                                                          & EscapaSql(txbTreeNodeName.Tag) & ctSQL_and & ctCampo_Tabla _
-                                                         & "EDITOR " & EscapaSql(txBoxTreeDepartment.Text) & ctSQL_and _
+                                                         & "EDITOR " & EscapaSql(txbTreePath.Text) & ctSQL_and _
                                                          & ctCampo_Requerida & EscapaSql(TableName) & "'" & ctSQL_and _
                                                          & ctCampo_RamVariable & EscapaSql(txbTreeNodeName.Tag) & ctSQL_and _
                                                          & ctCampo_textovar & EscapaSql(txbTreeNodeName.Text) & "'")
@@ -223,7 +223,7 @@ Namespace eBook
                                         ' is cleared and refilled to pick up the ID_ROW the
                                         ' database assigned.
                                         _DRBNG = _DSDetailNameTree.Tables(NombreTablasDS.Data).NewRow
-                                        _DRBNG(CampoTreeName) = txBoxTreeDepartment.Tag & CampoSeparador & txbTreeNodeName.Tag
+                                        _DRBNG(CampoTreeName) = txbTreePath.Tag & CampoSeparador & txbTreeNodeName.Tag
                                         _DRBNG("TRE_NOM_TEXTO") = "EDITOR " & txbTreePath.Text
                                         _DRBNG(CampoNumCreado) = TableName
                                         _DRBNG("ID_DETALLE") = txbTreeNodeName.Tag

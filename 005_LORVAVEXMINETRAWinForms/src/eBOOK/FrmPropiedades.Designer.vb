@@ -158,7 +158,6 @@ Partial Class FrmPropiedades
     Friend WithEvents Campo_Filtro As System.Windows.Forms.TextBox
     Friend WithEvents cb_Agrupacion As System.Windows.Forms.TextBox
     Friend WithEvents cb_CampoBNG As System.Windows.Forms.TextBox
-    Friend WithEvents cb_Libro As System.Windows.Forms.TextBox
     Friend WithEvents cb_NameControl As System.Windows.Forms.TextBox
     Friend WithEvents cbxCampoFiltro As System.Windows.Forms.TextBox
     Friend WithEvents cmb_Campo As System.Windows.Forms.TextBox
@@ -237,7 +236,6 @@ Partial Class FrmPropiedades
     Friend WithEvents txBoxTextUser1 As System.Windows.Forms.TextBox
     Friend WithEvents txBoxTextUser2 As System.Windows.Forms.TextBox
     Friend WithEvents txBoxTextUser3 As System.Windows.Forms.TextBox
-    Friend WithEvents txBoxTreeDepartment As System.Windows.Forms.TextBox
     Friend WithEvents txbTabIndex As System.Windows.Forms.TextBox
     Friend WithEvents txbTreeNodeName As System.Windows.Forms.TextBox
     Friend WithEvents txbTreePath As System.Windows.Forms.TextBox
@@ -1129,8 +1127,6 @@ Partial Class FrmPropiedades
         Me.cb_Agrupacion.Name = "cb_Agrupacion"
         Me.cb_CampoBNG = New System.Windows.Forms.TextBox()
         Me.cb_CampoBNG.Name = "cb_CampoBNG"
-        Me.cb_Libro = New System.Windows.Forms.TextBox()
-        Me.cb_Libro.Name = "cb_Libro"
         Me.cb_NameControl = New System.Windows.Forms.TextBox()
         Me.cb_NameControl.Name = "cb_NameControl"
         Me.cbxCampoFiltro = New System.Windows.Forms.TextBox()
@@ -1279,8 +1275,6 @@ Partial Class FrmPropiedades
         Me.txBoxTextUser2.Name = "txBoxTextUser2"
         Me.txBoxTextUser3 = New System.Windows.Forms.TextBox()
         Me.txBoxTextUser3.Name = "txBoxTextUser3"
-        Me.txBoxTreeDepartment = New System.Windows.Forms.TextBox()
-        Me.txBoxTreeDepartment.Name = "txBoxTreeDepartment"
         Me.txbTabIndex = New System.Windows.Forms.TextBox()
         Me.txbTabIndex.Name = "txbTabIndex"
         Me.txbTreeNodeName = New System.Windows.Forms.TextBox()
@@ -1462,30 +1456,29 @@ Partial Class FrmPropiedades
         Me.flpControles.Controls.AddRange(New Control() {Me.NPCombo1g1, Me.NPCombo1g2, Me.NPCombo1i, Me.NPCombo1m, Me.SoloLectura, Me.tbxFuncionAutomatica})
         Me.flpControles.Controls.AddRange(New Control() {Me.te_AutomaticFunction, Me.te_BaseField, Me.te_Checked, Me.te_Oculto, Me.te_OnlyRead, Me.te_PrimaryKey})
         Me.flpControles.Controls.AddRange(New Control() {Me.txtActualizaCha, Me.txtCampoOculto, Me.txtFuncionAutomatica, Me.txtMultilinea, Me.txtSoloLectura, Me.ubcCampoLlaveBNG})
-        Me.flpControles.Controls.AddRange(New Control() {Me.UseColor, Me.Campo_Filtro, Me.cb_Agrupacion, Me.cb_CampoBNG, Me.cb_Libro, Me.cb_NameControl})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cbxCampoFiltro, Me.cmb_Campo, Me.DefaultValue, Me.Descripcion_Campo, Me.DisplayFormat, Me.Documentacion})
-        Me.flpControles.Controls.AddRange(New Control() {Me.Formula, Me.FuncionEspecial, Me.FunctionInParameters, Me.FunctionOutParameters, Me.Help_Descripcion, Me.IndexCampo})
-        Me.flpControles.Controls.AddRange(New Control() {Me.lblCampo, Me.lblTabla, Me.LinkToBook, Me.Nombre_Vista, Me.NombreCampo, Me.NPCombo1b})
-        Me.flpControles.Controls.AddRange(New Control() {Me.NPCombo1l4, Me.NPCombo1lo, Me.NPCombo1lr, Me.Ordene_Calculo, Me.rb_In, Me.rb_Out})
-        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextCampo, Me.sqlTextDepen_Campo, Me.sqlTextDepen_Marca, Me.sqlTextDepen_Tipo, Me.sqlTextFampo, Me.sqlTextObj_especifico})
-        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextObj_general, Me.sqlTextTampo, Me.sqlTextTemplate, Me.sqlTextTitle, Me.StaticTextWithHistory1l2, Me.Tabla_BNG1})
-        Me.flpControles.Controls.AddRange(New Control() {Me.Tabla_BNG12, Me.tb_CampoBNG, Me.tb_Descripcion, Me.tb_Documentation, Me.tb_SpecialFunction, Me.tb_SpecialValidation})
-        Me.flpControles.Controls.AddRange(New Control() {Me.tbxDefValue, Me.tbxDescripcion, Me.tbxFuncionEspecial, Me.tbxFunctionInParameters, Me.tbxFunctionOutParameters, Me.tbxInsertIn})
-        Me.flpControles.Controls.AddRange(New Control() {Me.tbxInsertOut, Me.tbxNombre, Me.tbxTabIndex, Me.tbxValidacionEspecial, Me.tbxWidth, Me.tbxWPConfig})
-        Me.flpControles.Controls.AddRange(New Control() {Me.tbxWPField, Me.tbxWPSeccion, Me.tbxWPTable, Me.TextBoxTextUser5, Me.TextBoxTextUser8, Me.TextBoxTextUserEditor1})
-        Me.flpControles.Controls.AddRange(New Control() {Me.TextBoxTextUserMemoEdit1, Me.TextBoxTopico, Me.TextEdit10, Me.txbCalculateFunction, Me.txbDescripcion, Me.txBoxCampoLlave})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txBoxTextUser1, Me.txBoxTextUser2, Me.txBoxTextUser3, Me.txBoxTreeDepartment, Me.txbTabIndex, Me.txbTreeNodeName})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txbTreePath, Me.txt_Ancho, Me.txt_CampoFiltro, Me.txt_Config, Me.txt_Descripcion, Me.txt_Documentacion})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txt_Funcion, Me.txt_FunctionInParameters, Me.txt_FunctionOutParameters, Me.txt_Longitud, Me.txt_Nombre, Me.txt_OrdenTab})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txt_TablaBNG, Me.txt_Ubica, Me.txt_ValidacionEspecial, Me.txt_valorDefault, Me.txtAnchoCelda, Me.txtCampoBng})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtCampoFiltro, Me.txtCampoIndice, Me.txtCampoNombre, Me.txtCampoNomDBNG, Me.txtConfiguracion, Me.txtConfiguracionVirtual})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtDefValue, Me.txtDescripcion, Me.txtDescripcionBNG, Me.txtDisplayFormat, Me.txtDocumentacion, Me.txtEta})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtEtaBNG, Me.txtEtaC, Me.txtFuncion, Me.txtFuncionEspecial, Me.txtFunctionInParameters, Me.txtFunctionInParams})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtFunctionOutParameters, Me.txtFunctionOutParams, Me.txtLinkaVista, Me.txtLinkToBook, Me.txtMensaje, Me.txtNombreCampoBNG})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtNoTabulacion, Me.txtOrdenCalculo, Me.txtParameterIn, Me.txtParameterOut, Me.txtParametrosEntrada, Me.txtParametrosSalida})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtTabIndex, Me.txtTablaBNG, Me.txtTablaPassword, Me.txtTablaVirtual, Me.TxtValDefault, Me.txtValidacion})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtValidacionEspecial, Me.txtValorPredeterminado, Me.txtVariablesEntrada, Me.txtVariablesSalida, Me.txtWidth, Me.Validacion})
-        Me.flpControles.Controls.AddRange(New Control() {Me.ValidacionEspecial, Me.Width_Campo})
+        Me.flpControles.Controls.AddRange(New Control() {Me.UseColor, Me.Campo_Filtro, Me.cb_Agrupacion, Me.cb_CampoBNG, Me.cb_NameControl, Me.cbxCampoFiltro})
+        Me.flpControles.Controls.AddRange(New Control() {Me.cmb_Campo, Me.DefaultValue, Me.Descripcion_Campo, Me.DisplayFormat, Me.Documentacion, Me.Formula})
+        Me.flpControles.Controls.AddRange(New Control() {Me.FuncionEspecial, Me.FunctionInParameters, Me.FunctionOutParameters, Me.Help_Descripcion, Me.IndexCampo, Me.lblCampo})
+        Me.flpControles.Controls.AddRange(New Control() {Me.lblTabla, Me.LinkToBook, Me.Nombre_Vista, Me.NombreCampo, Me.NPCombo1b, Me.NPCombo1l4})
+        Me.flpControles.Controls.AddRange(New Control() {Me.NPCombo1lo, Me.NPCombo1lr, Me.Ordene_Calculo, Me.rb_In, Me.rb_Out, Me.sqlTextCampo})
+        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextDepen_Campo, Me.sqlTextDepen_Marca, Me.sqlTextDepen_Tipo, Me.sqlTextFampo, Me.sqlTextObj_especifico, Me.sqlTextObj_general})
+        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextTampo, Me.sqlTextTemplate, Me.sqlTextTitle, Me.StaticTextWithHistory1l2, Me.Tabla_BNG1, Me.Tabla_BNG12})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tb_CampoBNG, Me.tb_Descripcion, Me.tb_Documentation, Me.tb_SpecialFunction, Me.tb_SpecialValidation, Me.tbxDefValue})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tbxDescripcion, Me.tbxFuncionEspecial, Me.tbxFunctionInParameters, Me.tbxFunctionOutParameters, Me.tbxInsertIn, Me.tbxInsertOut})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tbxNombre, Me.tbxTabIndex, Me.tbxValidacionEspecial, Me.tbxWidth, Me.tbxWPConfig, Me.tbxWPField})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tbxWPSeccion, Me.tbxWPTable, Me.TextBoxTextUser5, Me.TextBoxTextUser8, Me.TextBoxTextUserEditor1, Me.TextBoxTextUserMemoEdit1})
+        Me.flpControles.Controls.AddRange(New Control() {Me.TextBoxTopico, Me.TextEdit10, Me.txbCalculateFunction, Me.txbDescripcion, Me.txBoxCampoLlave, Me.txBoxTextUser1})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txBoxTextUser2, Me.txBoxTextUser3, Me.txbTabIndex, Me.txbTreeNodeName, Me.txbTreePath, Me.txt_Ancho})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txt_CampoFiltro, Me.txt_Config, Me.txt_Descripcion, Me.txt_Documentacion, Me.txt_Funcion, Me.txt_FunctionInParameters})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txt_FunctionOutParameters, Me.txt_Longitud, Me.txt_Nombre, Me.txt_OrdenTab, Me.txt_TablaBNG, Me.txt_Ubica})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txt_ValidacionEspecial, Me.txt_valorDefault, Me.txtAnchoCelda, Me.txtCampoBng, Me.txtCampoFiltro, Me.txtCampoIndice})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtCampoNombre, Me.txtCampoNomDBNG, Me.txtConfiguracion, Me.txtConfiguracionVirtual, Me.txtDefValue, Me.txtDescripcion})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtDescripcionBNG, Me.txtDisplayFormat, Me.txtDocumentacion, Me.txtEta, Me.txtEtaBNG, Me.txtEtaC})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtFuncion, Me.txtFuncionEspecial, Me.txtFunctionInParameters, Me.txtFunctionInParams, Me.txtFunctionOutParameters, Me.txtFunctionOutParams})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtLinkaVista, Me.txtLinkToBook, Me.txtMensaje, Me.txtNombreCampoBNG, Me.txtNoTabulacion, Me.txtOrdenCalculo})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtParameterIn, Me.txtParameterOut, Me.txtParametrosEntrada, Me.txtParametrosSalida, Me.txtTabIndex, Me.txtTablaBNG})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtTablaPassword, Me.txtTablaVirtual, Me.TxtValDefault, Me.txtValidacion, Me.txtValidacionEspecial, Me.txtValorPredeterminado})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtVariablesEntrada, Me.txtVariablesSalida, Me.txtWidth, Me.Validacion, Me.ValidacionEspecial, Me.Width_Campo})
         Me.Controls.Add(Me.flpControles)
         Me.ClientSize = New System.Drawing.Size(640, 480)
         Me.Name = "FrmPropiedades"
