@@ -48,6 +48,8 @@ Partial Public Class FrmPropiedades
             ' Heights for each field type are set relative to the size captured here, before any
             ' adjustment in this run.
             Dim sizeDefault As Size = MyBase.Size
+            ' Load and MouseWheel read the field into the editors; Closing writes the editors back to it.
+            Dim leer As Boolean = Not TypeOf e Is System.ComponentModel.CancelEventArgs
             Me.Xf = False
 
             Me.Yf = New DataTable("ParaIndices")
@@ -162,21 +164,21 @@ Partial Public Class FrmPropiedades
                 If Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Texto Then
                     Me.NavBarGroup1k.Visible = True
                     Me.Size = sizeDefault
-                    Me.CargaValoresObjeto(True)
+                    Me.CargaValoresObjeto(leer)
                 ElseIf Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Fecha OrElse Me.csv.TipoCampo = CLS_Controles.eTipoCampo.FechaHora Then
                     Me.NavBarGroup1f.Visible = True
                     Me.Size = sizeDefault
-                    Me.LoadValuesBNG(True)
+                    Me.LoadValuesBNG(leer)
                 ElseIf Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Entero Then
                     Me.NavBarGroup1n.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.SincronizarPropiedades(True)
+                    Me.SincronizarPropiedades(leer)
                 ElseIf Me.csv.TipoCampo = CLS_Controles.eTipoCampo.Lista Then   'CR-EP-12**********
                     Me.NavBarGroup1l.Visible = True
                     sizeDefault.Height += 50     'TEMPORAL
                     Me.Size = sizeDefault
-                    Me.ConfiguraControles(True)
+                    Me.ConfiguraControles(leer)
 
                     ' And evaluates both sides. When the list already has text and its Tag is not
                     ' strOpcionEncadenada, NPCombo1l4 is set to that option and locked.
@@ -191,7 +193,7 @@ Partial Public Class FrmPropiedades
                     Me.NavBarGroup1V.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.LoadAllInfo(True)
+                    Me.LoadAllInfo(leer)
                 End If
 
             Else
@@ -273,26 +275,26 @@ Partial Public Class FrmPropiedades
                 If Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Texto Then
                     Me.NavBarGroup1k.Visible = True
                     Me.Size = sizeDefault
-                    Me.CargaDatosColumn(True)
+                    Me.CargaDatosColumn(leer)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Fecha OrElse Me.csw.TipoCampo = CLS_Controles.eTipoCampo.FechaHora Then
                     Me.NavBarGroup1f.Visible = True
                     Me.Size = sizeDefault
-                    Me.sDespliegaPropiedades_BNG(True)
+                    Me.sDespliegaPropiedades_BNG(leer)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Entero Then
                     Me.NavBarGroup1n.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.ProcesaDatos(True)
+                    Me.ProcesaDatos(leer)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.CampoTemporal Then   'ESPECIAL PARA REG. EVENTUAL
                     Me.NavBarGroup1V.Visible = True
                     sizeDefault.Height -= 110
                     Me.Size = sizeDefault
-                    Me.GuardaCamposPropiedades(True)
+                    Me.GuardaCamposPropiedades(leer)
                 ElseIf Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Lista Then   'CR-EP-12**********
                     Me.NavBarGroup1l.Visible = True
                     sizeDefault.Height += 50     'TEMPORAL
                     Me.Size = sizeDefault
-                    Me.CargaValoresDefault(True)
+                    Me.CargaValoresDefault(leer)
 
                     ' Unlike the csv branch, this only locks NPCombo1l4 and leaves its text as it
                     ' is.

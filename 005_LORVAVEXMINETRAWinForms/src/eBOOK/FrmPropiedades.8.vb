@@ -59,7 +59,7 @@ Namespace eBook
                     ' SelectedIndex is taken from trimmed text, so these values must be numeric.
                     ' Otherwise the load stops in the outer handler.
                     chbObligatorio.SelectedIndex = csv.Obligatorio.Trim
-                    chbEs_Campo_Base.SelectedIndex = csv.esCampoBase.Trim
+                    NPCombo1t.SelectedIndex = csv.esCampoBase.Trim
                     chbDuplicado.SelectedIndex = csv.Duplicado.Trim
                     chbMultiple.SelectedIndex = csv.Multiple.Trim
                     txtTabIndex.Text = csv.TabIndex
@@ -76,7 +76,7 @@ Namespace eBook
                     txtMultilinea.SelectedIndex = IIf(csv.Multilinea() = True, 1, 0)
                     cmbFieldEmail.SelectedIndex = csv.FieldIsEmail
                     txtSoloLectura.SelectedIndex = IIf(String.Compare(csv.SoloLectura.Trim, "verdadero", True) = 0, 1, 0)
-                    cmbCamposRelacionados.SelectedValue = csv.Campo_Padre()
+                    NPCombo1m.SelectedValue = csv.Campo_Padre()
                     txtCampoFiltro.Text = csv.Campo_Filtro.Trim
                     txtLongitud.Text = csv.Longitud
                     chbRelacional.SelectedIndex = csv.Relacional.Trim
@@ -86,7 +86,7 @@ Namespace eBook
                     txtFuncionEspecial.Text = csv.FuncionEspecial
                     txtFuncionAutomatica.SelectedIndex = txtFuncionAutomatica.FindString(csv.FuncionAutomatica.Trim)
                     txtValorPredeterminado.Text = csv.DefValue.ToString.Trim
-                    cmbEnvVar.SelectedIndex = csv.EnvironmentVariable
+                    NavBarGroupItem1.SelectedIndex = csv.EnvironmentVariable
                     txtFunctionInParams.Text = csv.FunctionInParameters
                     txtFunctionOutParams.Text = csv.FunctionOutParameters
 
@@ -210,8 +210,8 @@ Namespace eBook
 
                     ' Runs only when the base-field choice changed, so the other fields are walked
                     ' only on a real change.
-                    If Trim(csv.esCampoBase) <> chbEs_Campo_Base.Text Then
-                        RecorreCamposBase(chbEs_Campo_Base.Text, csv, chbEs_Campo_Base.Text)
+                    If Trim(csv.esCampoBase) <> NPCombo1t.Text Then
+                        RecorreCamposBase(NPCombo1t.Text, csv, NPCombo1t.Text)
                     End If
 
                     csv.Descripcion = Me.txtDescripcionBNG.Text
@@ -227,7 +227,7 @@ Namespace eBook
                     csv.Multilinea() = (Me.txtMultilinea.SelectedIndex <> 0)
                     csv.FieldIsEmail = Me.cmbFieldEmail.SelectedIndex
                     csv.SoloLectura = Me.txtSoloLectura.Text
-                    csv.Campo_Padre = Me.cmbCamposRelacionados.SelectedValue()
+                    csv.Campo_Padre = Me.NPCombo1m.SelectedValue()
                     csv.Campo_Filtro = Me.txtCampoFiltro.Text
                     ' A non-numeric length is ignored silently and csv.Longitud keeps its value.
                     If IsNumeric(Me.txtLongitud.Text.Trim) Then
@@ -252,7 +252,7 @@ Namespace eBook
                     csv.FuncionEspecial = Me.txtFuncionEspecial.Text.Trim
                     csv.FuncionAutomatica = txtFuncionAutomatica.GetItemText(txtFuncionAutomatica.SelectedItem)
                     csv.DefValue = txtValorPredeterminado.Text.Trim
-                    csv.EnvironmentVariable = cmbEnvVar.SelectedIndex
+                    csv.EnvironmentVariable = NavBarGroupItem1.SelectedIndex
                     csv.FunctionInParameters = txtFunctionInParams.Text
                     csv.FunctionOutParameters = txtFunctionOutParams.Text
                     ' The comparison ignores case, and visibility is applied at once from the

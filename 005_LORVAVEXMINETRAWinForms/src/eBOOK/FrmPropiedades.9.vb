@@ -82,7 +82,7 @@ Partial Public Class FrmPropiedades
                 ' This mapping is reversed: "Oculto" selects index 0 and anything else selects 1.
                 cmb_NoActualiza.SelectedIndex = IIf(String.Compare(csw.ActualizaCheca.Trim, "Oculto", True) = 0, 0, 1)
                 cmb_SoloLectura.SelectedIndex = IIf(String.Compare(csw.SoloLectura.Trim, "Oculto", True) = 0, 1, 0)
-                cmb_campoPadre.SelectedValue = csw.Campo_Padre
+                NPCombo1m.SelectedValue = csw.Campo_Padre
                 txt_CampoFiltro.Text = csw.Campo_Filtro.Trim
                 txt_Longitud.Text = csw.Longitud
 
@@ -95,7 +95,7 @@ Partial Public Class FrmPropiedades
                 cmb_FuncionAutomatica.SelectedIndex = cmb_FuncionAutomatica.FindString(csw.FuncionAutomatica.Trim)
                 txt_valorDefault.Text = csw.DefValue.ToString.Trim
 
-                cmb_VariableEntorno.SelectedIndex = csw.EnvironmentVariable
+                NavBarGroupItem1.SelectedIndex = csw.EnvironmentVariable
                 txt_FunctionInParameters.Text = csw.FunctionInParameters
                 txt_FunctionOutParameters.Text = csw.FunctionOutParameters
                 ' AndAlso binds before OrElse. The name is locked when it is set and the column
@@ -238,7 +238,7 @@ Partial Public Class FrmPropiedades
                 csw.Oculto = cmb_Oculto.Text
                 csw.ActualizaCheca = cmb_NoActualiza.Text
                 csw.SoloLectura = cmb_SoloLectura.Text
-                csw.Campo_Padre = cmb_campoPadre.SelectedValue
+                csw.Campo_Padre = NPCombo1m.SelectedValue
                 csw.Campo_Filtro = txt_CampoFiltro.Text
 
                 ' A non-numeric length is ignored and the previous value stays.
@@ -265,7 +265,7 @@ Partial Public Class FrmPropiedades
                 csw.FuncionEspecial = txt_Funcion.Text.Trim
                 csw.FuncionAutomatica = cmb_FuncionAutomatica.GetItemText(cmb_FuncionAutomatica.SelectedItem)
                 csw.DefValue = txt_valorDefault.Text.Trim
-                csw.EnvironmentVariable = cmb_VariableEntorno.SelectedIndex
+                csw.EnvironmentVariable = NavBarGroupItem1.SelectedIndex
                 csw.FunctionInParameters = txt_FunctionInParameters.Text
                 csw.FunctionOutParameters = txt_FunctionOutParameters.Text
                 'Oculta la Columna en caso de ser necesario

@@ -90,14 +90,12 @@ Partial Class FrmPropiedades
     Friend WithEvents cbxSoloLectura As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents cbxWebService As System.Windows.Forms.ComboBox
     Friend WithEvents chbDuplicado As System.Windows.Forms.ComboBox
-    Friend WithEvents chbEs_Campo_Base As System.Windows.Forms.ComboBox
     Friend WithEvents chbEsCampoLlave As System.Windows.Forms.ComboBox
     Friend WithEvents chbMultiple As System.Windows.Forms.ComboBox
     Friend WithEvents chbObligatorio As System.Windows.Forms.ComboBox
     Friend WithEvents chbRelacional As System.Windows.Forms.ComboBox
     Friend WithEvents ckbDinamico As System.Windows.Forms.ComboBox
     Friend WithEvents cmb24Horas As System.Windows.Forms.ComboBox
-    Friend WithEvents cmb_campoPadre As System.Windows.Forms.ComboBox
     Friend WithEvents cmb_Duplicado As System.Windows.Forms.ComboBox
     Friend WithEvents cmb_EsLlave As System.Windows.Forms.ComboBox
     Friend WithEvents cmb_FuncionAutomatica As System.Windows.Forms.ComboBox
@@ -107,14 +105,11 @@ Partial Class FrmPropiedades
     Friend WithEvents cmb_Oculto As System.Windows.Forms.ComboBox
     Friend WithEvents cmb_Relacional As System.Windows.Forms.ComboBox
     Friend WithEvents cmb_SoloLectura As System.Windows.Forms.ComboBox
-    Friend WithEvents cmb_VariableEntorno As System.Windows.Forms.ComboBox
     Friend WithEvents cmbActualizaChecaBNG As System.Windows.Forms.ComboBox
     Friend WithEvents cmbActualizaChecaVoB As System.Windows.Forms.ComboBox
     Friend WithEvents cmbCampoPadre As System.Windows.Forms.ComboBox
-    Friend WithEvents cmbCamposRelacionados As System.Windows.Forms.ComboBox
     Friend WithEvents cmbDefValue As System.Windows.Forms.ComboBox
     Friend WithEvents cmbDuplicado As System.Windows.Forms.ComboBox
-    Friend WithEvents cmbEnvVar As System.Windows.Forms.ComboBox
     Friend WithEvents cmbEs_Campo_Llave_BNG As System.Windows.Forms.ComboBox
     Friend WithEvents cmbFieldEmail As System.Windows.Forms.ComboBox
     Friend WithEvents cmbFuncionAutomatica As System.Windows.Forms.ComboBox
@@ -991,22 +986,23 @@ Partial Class FrmPropiedades
         Me.cbxWebService.Name = "cbxWebService"
         Me.chbDuplicado = New System.Windows.Forms.ComboBox()
         Me.chbDuplicado.Name = "chbDuplicado"
-        Me.chbEs_Campo_Base = New System.Windows.Forms.ComboBox()
-        Me.chbEs_Campo_Base.Name = "chbEs_Campo_Base"
+        Me.chbDuplicado.Items.AddRange(New Object() {"No", "Si"})
         Me.chbEsCampoLlave = New System.Windows.Forms.ComboBox()
         Me.chbEsCampoLlave.Name = "chbEsCampoLlave"
+        Me.chbEsCampoLlave.Items.AddRange(New Object() {"N", "S"})
         Me.chbMultiple = New System.Windows.Forms.ComboBox()
         Me.chbMultiple.Name = "chbMultiple"
+        Me.chbMultiple.Items.AddRange(New Object() {"No", "Si"})
         Me.chbObligatorio = New System.Windows.Forms.ComboBox()
         Me.chbObligatorio.Name = "chbObligatorio"
+        Me.chbObligatorio.Items.AddRange(New Object() {"No", "Si"})
         Me.chbRelacional = New System.Windows.Forms.ComboBox()
         Me.chbRelacional.Name = "chbRelacional"
+        Me.chbRelacional.Items.AddRange(New Object() {"No", "Si"})
         Me.ckbDinamico = New System.Windows.Forms.ComboBox()
         Me.ckbDinamico.Name = "ckbDinamico"
         Me.cmb24Horas = New System.Windows.Forms.ComboBox()
         Me.cmb24Horas.Name = "cmb24Horas"
-        Me.cmb_campoPadre = New System.Windows.Forms.ComboBox()
-        Me.cmb_campoPadre.Name = "cmb_campoPadre"
         Me.cmb_Duplicado = New System.Windows.Forms.ComboBox()
         Me.cmb_Duplicado.Name = "cmb_Duplicado"
         Me.cmb_EsLlave = New System.Windows.Forms.ComboBox()
@@ -1025,26 +1021,21 @@ Partial Class FrmPropiedades
         Me.cmb_Relacional.Name = "cmb_Relacional"
         Me.cmb_SoloLectura = New System.Windows.Forms.ComboBox()
         Me.cmb_SoloLectura.Name = "cmb_SoloLectura"
-        Me.cmb_VariableEntorno = New System.Windows.Forms.ComboBox()
-        Me.cmb_VariableEntorno.Name = "cmb_VariableEntorno"
         Me.cmbActualizaChecaBNG = New System.Windows.Forms.ComboBox()
         Me.cmbActualizaChecaBNG.Name = "cmbActualizaChecaBNG"
         Me.cmbActualizaChecaVoB = New System.Windows.Forms.ComboBox()
         Me.cmbActualizaChecaVoB.Name = "cmbActualizaChecaVoB"
         Me.cmbCampoPadre = New System.Windows.Forms.ComboBox()
         Me.cmbCampoPadre.Name = "cmbCampoPadre"
-        Me.cmbCamposRelacionados = New System.Windows.Forms.ComboBox()
-        Me.cmbCamposRelacionados.Name = "cmbCamposRelacionados"
         Me.cmbDefValue = New System.Windows.Forms.ComboBox()
         Me.cmbDefValue.Name = "cmbDefValue"
         Me.cmbDuplicado = New System.Windows.Forms.ComboBox()
         Me.cmbDuplicado.Name = "cmbDuplicado"
-        Me.cmbEnvVar = New System.Windows.Forms.ComboBox()
-        Me.cmbEnvVar.Name = "cmbEnvVar"
         Me.cmbEs_Campo_Llave_BNG = New System.Windows.Forms.ComboBox()
         Me.cmbEs_Campo_Llave_BNG.Name = "cmbEs_Campo_Llave_BNG"
         Me.cmbFieldEmail = New System.Windows.Forms.ComboBox()
         Me.cmbFieldEmail.Name = "cmbFieldEmail"
+        Me.cmbFieldEmail.Items.AddRange(New Object() {"No", "Si"})
         Me.cmbFuncionAutomatica = New System.Windows.Forms.ComboBox()
         Me.cmbFuncionAutomatica.Name = "cmbFuncionAutomatica"
         Me.cmbObligatorio = New System.Windows.Forms.ComboBox()
@@ -1109,14 +1100,19 @@ Partial Class FrmPropiedades
         Me.te_PrimaryKey.Name = "te_PrimaryKey"
         Me.txtActualizaCha = New System.Windows.Forms.ComboBox()
         Me.txtActualizaCha.Name = "txtActualizaCha"
+        Me.txtActualizaCha.Items.AddRange(New Object() {"Verdadero", "Falso"})
         Me.txtCampoOculto = New System.Windows.Forms.ComboBox()
         Me.txtCampoOculto.Name = "txtCampoOculto"
+        Me.txtCampoOculto.Items.AddRange(New Object() {"Falso", "Verdadero"})
         Me.txtFuncionAutomatica = New System.Windows.Forms.ComboBox()
         Me.txtFuncionAutomatica.Name = "txtFuncionAutomatica"
+        Me.txtFuncionAutomatica.Items.AddRange(New Object() {"N", "S"})
         Me.txtMultilinea = New System.Windows.Forms.ComboBox()
         Me.txtMultilinea.Name = "txtMultilinea"
+        Me.txtMultilinea.Items.AddRange(New Object() {"No", "Si"})
         Me.txtSoloLectura = New System.Windows.Forms.ComboBox()
         Me.txtSoloLectura.Name = "txtSoloLectura"
+        Me.txtSoloLectura.Items.AddRange(New Object() {"Falso", "Verdadero"})
         Me.ubcCampoLlaveBNG = New System.Windows.Forms.ComboBox()
         Me.ubcCampoLlaveBNG.Name = "ubcCampoLlaveBNG"
         Me.UseColor = New System.Windows.Forms.ComboBox()
@@ -1445,40 +1441,40 @@ Partial Class FrmPropiedades
         Me.flpControles.Controls.AddRange(New Control() {Me.cboObligatorio, Me.cboOculto, Me.cboRelacional, Me.cboSoloLectura, Me.cboTipoHora, Me.cboUseColor})
         Me.flpControles.Controls.AddRange(New Control() {Me.cboValorDefecto, Me.cboVariableEntorno, Me.cbxCampoBase, Me.cbxDuplicado, Me.cbxEnvironmentVar, Me.cbxHidden})
         Me.flpControles.Controls.AddRange(New Control() {Me.cbxKeyField, Me.cbxObligatorio, Me.cbxPadre, Me.cbxPassword, Me.cbxRelacional, Me.cbxSoloLectura})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cbxWebService, Me.chbDuplicado, Me.chbEs_Campo_Base, Me.chbEsCampoLlave, Me.chbMultiple, Me.chbObligatorio})
-        Me.flpControles.Controls.AddRange(New Control() {Me.chbRelacional, Me.ckbDinamico, Me.cmb24Horas, Me.cmb_campoPadre, Me.cmb_Duplicado, Me.cmb_EsLlave})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cmb_FuncionAutomatica, Me.cmb_Multiple, Me.cmb_NoActualiza, Me.cmb_Obligatorio, Me.cmb_Oculto, Me.cmb_Relacional})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cmb_SoloLectura, Me.cmb_VariableEntorno, Me.cmbActualizaChecaBNG, Me.cmbActualizaChecaVoB, Me.cmbCampoPadre, Me.cmbCamposRelacionados})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cmbDefValue, Me.cmbDuplicado, Me.cmbEnvVar, Me.cmbEs_Campo_Llave_BNG, Me.cmbFieldEmail, Me.cmbFuncionAutomatica})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cmbObligatorio, Me.cmbOculto, Me.cmbPassword, Me.cmbRelacional, Me.cmbSoloLectura, Me.cmbTipoFuncionAutomatica})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cmbVariable, Me.cmbVariableEntorno, Me.cmbWebService, Me.cmbxValidaDuplicado, Me.ColumnInsertOnly, Me.EnvironmentVariable})
-        Me.flpControles.Controls.AddRange(New Control() {Me.Es_Llave, Me.Es_Relacional, Me.IsTotalizable, Me.KeepHide, Me.NavBarGroupItem1o, Me.NPCombo1CD})
-        Me.flpControles.Controls.AddRange(New Control() {Me.NPCombo1g1, Me.NPCombo1g2, Me.NPCombo1i, Me.NPCombo1m, Me.SoloLectura, Me.tbxFuncionAutomatica})
-        Me.flpControles.Controls.AddRange(New Control() {Me.te_AutomaticFunction, Me.te_BaseField, Me.te_Checked, Me.te_Oculto, Me.te_OnlyRead, Me.te_PrimaryKey})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtActualizaCha, Me.txtCampoOculto, Me.txtFuncionAutomatica, Me.txtMultilinea, Me.txtSoloLectura, Me.ubcCampoLlaveBNG})
-        Me.flpControles.Controls.AddRange(New Control() {Me.UseColor, Me.Campo_Filtro, Me.cb_Agrupacion, Me.cb_CampoBNG, Me.cb_NameControl, Me.cbxCampoFiltro})
-        Me.flpControles.Controls.AddRange(New Control() {Me.cmb_Campo, Me.DefaultValue, Me.Descripcion_Campo, Me.DisplayFormat, Me.Documentacion, Me.Formula})
-        Me.flpControles.Controls.AddRange(New Control() {Me.FuncionEspecial, Me.FunctionInParameters, Me.FunctionOutParameters, Me.Help_Descripcion, Me.IndexCampo, Me.lblCampo})
-        Me.flpControles.Controls.AddRange(New Control() {Me.lblTabla, Me.LinkToBook, Me.Nombre_Vista, Me.NombreCampo, Me.NPCombo1b, Me.NPCombo1l4})
-        Me.flpControles.Controls.AddRange(New Control() {Me.NPCombo1lo, Me.NPCombo1lr, Me.Ordene_Calculo, Me.rb_In, Me.rb_Out, Me.sqlTextCampo})
-        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextDepen_Campo, Me.sqlTextDepen_Marca, Me.sqlTextDepen_Tipo, Me.sqlTextFampo, Me.sqlTextObj_especifico, Me.sqlTextObj_general})
-        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextTampo, Me.sqlTextTemplate, Me.sqlTextTitle, Me.StaticTextWithHistory1l2, Me.Tabla_BNG1, Me.Tabla_BNG12})
-        Me.flpControles.Controls.AddRange(New Control() {Me.tb_CampoBNG, Me.tb_Descripcion, Me.tb_Documentation, Me.tb_SpecialFunction, Me.tb_SpecialValidation, Me.tbxDefValue})
-        Me.flpControles.Controls.AddRange(New Control() {Me.tbxDescripcion, Me.tbxFuncionEspecial, Me.tbxFunctionInParameters, Me.tbxFunctionOutParameters, Me.tbxInsertIn, Me.tbxInsertOut})
-        Me.flpControles.Controls.AddRange(New Control() {Me.tbxNombre, Me.tbxTabIndex, Me.tbxValidacionEspecial, Me.tbxWidth, Me.tbxWPConfig, Me.tbxWPField})
-        Me.flpControles.Controls.AddRange(New Control() {Me.tbxWPSeccion, Me.tbxWPTable, Me.TextBoxTextUser5, Me.TextBoxTextUser8, Me.TextBoxTextUserEditor1, Me.TextBoxTextUserMemoEdit1})
-        Me.flpControles.Controls.AddRange(New Control() {Me.TextBoxTopico, Me.TextEdit10, Me.txbCalculateFunction, Me.txbDescripcion, Me.txBoxCampoLlave, Me.txBoxTextUser1})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txBoxTextUser2, Me.txBoxTextUser3, Me.txbTabIndex, Me.txbTreeNodeName, Me.txbTreePath, Me.txt_Ancho})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txt_CampoFiltro, Me.txt_Config, Me.txt_Descripcion, Me.txt_Documentacion, Me.txt_Funcion, Me.txt_FunctionInParameters})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txt_FunctionOutParameters, Me.txt_Longitud, Me.txt_Nombre, Me.txt_OrdenTab, Me.txt_TablaBNG, Me.txt_Ubica})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txt_ValidacionEspecial, Me.txt_valorDefault, Me.txtAnchoCelda, Me.txtCampoBng, Me.txtCampoFiltro, Me.txtCampoIndice})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtCampoNombre, Me.txtCampoNomDBNG, Me.txtConfiguracion, Me.txtConfiguracionVirtual, Me.txtDefValue, Me.txtDescripcion})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtDescripcionBNG, Me.txtDisplayFormat, Me.txtDocumentacion, Me.txtEta, Me.txtEtaBNG, Me.txtEtaC})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtFuncion, Me.txtFuncionEspecial, Me.txtFunctionInParameters, Me.txtFunctionInParams, Me.txtFunctionOutParameters, Me.txtFunctionOutParams})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtLinkaVista, Me.txtLinkToBook, Me.txtMensaje, Me.txtNombreCampoBNG, Me.txtNoTabulacion, Me.txtOrdenCalculo})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtParameterIn, Me.txtParameterOut, Me.txtParametrosEntrada, Me.txtParametrosSalida, Me.txtTabIndex, Me.txtTablaBNG})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtTablaPassword, Me.txtTablaVirtual, Me.TxtValDefault, Me.txtValidacion, Me.txtValidacionEspecial, Me.txtValorPredeterminado})
-        Me.flpControles.Controls.AddRange(New Control() {Me.txtVariablesEntrada, Me.txtVariablesSalida, Me.txtWidth, Me.Validacion, Me.ValidacionEspecial, Me.Width_Campo})
+        Me.flpControles.Controls.AddRange(New Control() {Me.cbxWebService, Me.chbDuplicado, Me.chbEsCampoLlave, Me.chbMultiple, Me.chbObligatorio, Me.chbRelacional})
+        Me.flpControles.Controls.AddRange(New Control() {Me.ckbDinamico, Me.cmb24Horas, Me.cmb_Duplicado, Me.cmb_EsLlave, Me.cmb_FuncionAutomatica, Me.cmb_Multiple})
+        Me.flpControles.Controls.AddRange(New Control() {Me.cmb_NoActualiza, Me.cmb_Obligatorio, Me.cmb_Oculto, Me.cmb_Relacional, Me.cmb_SoloLectura, Me.cmbActualizaChecaBNG})
+        Me.flpControles.Controls.AddRange(New Control() {Me.cmbActualizaChecaVoB, Me.cmbCampoPadre, Me.cmbDefValue, Me.cmbDuplicado, Me.cmbEs_Campo_Llave_BNG, Me.cmbFieldEmail})
+        Me.flpControles.Controls.AddRange(New Control() {Me.cmbFuncionAutomatica, Me.cmbObligatorio, Me.cmbOculto, Me.cmbPassword, Me.cmbRelacional, Me.cmbSoloLectura})
+        Me.flpControles.Controls.AddRange(New Control() {Me.cmbTipoFuncionAutomatica, Me.cmbVariable, Me.cmbVariableEntorno, Me.cmbWebService, Me.cmbxValidaDuplicado, Me.ColumnInsertOnly})
+        Me.flpControles.Controls.AddRange(New Control() {Me.EnvironmentVariable, Me.Es_Llave, Me.Es_Relacional, Me.IsTotalizable, Me.KeepHide, Me.NavBarGroupItem1o})
+        Me.flpControles.Controls.AddRange(New Control() {Me.NPCombo1CD, Me.NPCombo1g1, Me.NPCombo1g2, Me.NPCombo1i, Me.NPCombo1m, Me.SoloLectura})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tbxFuncionAutomatica, Me.te_AutomaticFunction, Me.te_BaseField, Me.te_Checked, Me.te_Oculto, Me.te_OnlyRead})
+        Me.flpControles.Controls.AddRange(New Control() {Me.te_PrimaryKey, Me.txtActualizaCha, Me.txtCampoOculto, Me.txtFuncionAutomatica, Me.txtMultilinea, Me.txtSoloLectura})
+        Me.flpControles.Controls.AddRange(New Control() {Me.ubcCampoLlaveBNG, Me.UseColor, Me.Campo_Filtro, Me.cb_Agrupacion, Me.cb_CampoBNG, Me.cb_NameControl})
+        Me.flpControles.Controls.AddRange(New Control() {Me.cbxCampoFiltro, Me.cmb_Campo, Me.DefaultValue, Me.Descripcion_Campo, Me.DisplayFormat, Me.Documentacion})
+        Me.flpControles.Controls.AddRange(New Control() {Me.Formula, Me.FuncionEspecial, Me.FunctionInParameters, Me.FunctionOutParameters, Me.Help_Descripcion, Me.IndexCampo})
+        Me.flpControles.Controls.AddRange(New Control() {Me.lblCampo, Me.lblTabla, Me.LinkToBook, Me.Nombre_Vista, Me.NombreCampo, Me.NPCombo1b})
+        Me.flpControles.Controls.AddRange(New Control() {Me.NPCombo1l4, Me.NPCombo1lo, Me.NPCombo1lr, Me.Ordene_Calculo, Me.rb_In, Me.rb_Out})
+        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextCampo, Me.sqlTextDepen_Campo, Me.sqlTextDepen_Marca, Me.sqlTextDepen_Tipo, Me.sqlTextFampo, Me.sqlTextObj_especifico})
+        Me.flpControles.Controls.AddRange(New Control() {Me.sqlTextObj_general, Me.sqlTextTampo, Me.sqlTextTemplate, Me.sqlTextTitle, Me.StaticTextWithHistory1l2, Me.Tabla_BNG1})
+        Me.flpControles.Controls.AddRange(New Control() {Me.Tabla_BNG12, Me.tb_CampoBNG, Me.tb_Descripcion, Me.tb_Documentation, Me.tb_SpecialFunction, Me.tb_SpecialValidation})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tbxDefValue, Me.tbxDescripcion, Me.tbxFuncionEspecial, Me.tbxFunctionInParameters, Me.tbxFunctionOutParameters, Me.tbxInsertIn})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tbxInsertOut, Me.tbxNombre, Me.tbxTabIndex, Me.tbxValidacionEspecial, Me.tbxWidth, Me.tbxWPConfig})
+        Me.flpControles.Controls.AddRange(New Control() {Me.tbxWPField, Me.tbxWPSeccion, Me.tbxWPTable, Me.TextBoxTextUser5, Me.TextBoxTextUser8, Me.TextBoxTextUserEditor1})
+        Me.flpControles.Controls.AddRange(New Control() {Me.TextBoxTextUserMemoEdit1, Me.TextBoxTopico, Me.TextEdit10, Me.txbCalculateFunction, Me.txbDescripcion, Me.txBoxCampoLlave})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txBoxTextUser1, Me.txBoxTextUser2, Me.txBoxTextUser3, Me.txbTabIndex, Me.txbTreeNodeName, Me.txbTreePath})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txt_Ancho, Me.txt_CampoFiltro, Me.txt_Config, Me.txt_Descripcion, Me.txt_Documentacion, Me.txt_Funcion})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txt_FunctionInParameters, Me.txt_FunctionOutParameters, Me.txt_Longitud, Me.txt_Nombre, Me.txt_OrdenTab, Me.txt_TablaBNG})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txt_Ubica, Me.txt_ValidacionEspecial, Me.txt_valorDefault, Me.txtAnchoCelda, Me.txtCampoBng, Me.txtCampoFiltro})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtCampoIndice, Me.txtCampoNombre, Me.txtCampoNomDBNG, Me.txtConfiguracion, Me.txtConfiguracionVirtual, Me.txtDefValue})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtDescripcion, Me.txtDescripcionBNG, Me.txtDisplayFormat, Me.txtDocumentacion, Me.txtEta, Me.txtEtaBNG})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtEtaC, Me.txtFuncion, Me.txtFuncionEspecial, Me.txtFunctionInParameters, Me.txtFunctionInParams, Me.txtFunctionOutParameters})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtFunctionOutParams, Me.txtLinkaVista, Me.txtLinkToBook, Me.txtMensaje, Me.txtNombreCampoBNG, Me.txtNoTabulacion})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtOrdenCalculo, Me.txtParameterIn, Me.txtParameterOut, Me.txtParametrosEntrada, Me.txtParametrosSalida, Me.txtTabIndex})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtTablaBNG, Me.txtTablaPassword, Me.txtTablaVirtual, Me.TxtValDefault, Me.txtValidacion, Me.txtValidacionEspecial})
+        Me.flpControles.Controls.AddRange(New Control() {Me.txtValorPredeterminado, Me.txtVariablesEntrada, Me.txtVariablesSalida, Me.txtWidth, Me.Validacion, Me.ValidacionEspecial})
+        Me.flpControles.Controls.AddRange(New Control() {Me.Width_Campo})
         Me.Controls.Add(Me.flpControles)
         Me.ClientSize = New System.Drawing.Size(640, 480)
         Me.Name = "FrmPropiedades"
