@@ -43,7 +43,7 @@ Partial Class FrmPropiedades
     Friend WithEvents txtDescripcionAudio As System.Windows.Forms.TextBox
     Friend WithEvents cbxTipoCurriculo As System.Windows.Forms.ComboBox
     Friend WithEvents lblTipoCurriculo As System.Windows.Forms.Label
-    ''' <summary>Controls the load and save pieces use and no part declared, typed from their use.</summary>
+    ''' <summary>Controls the load and save pieces and the sheet callers (xEBC100013) use and no part declared, typed from their use.</summary>
     Friend WithEvents BaseLayoutItem8 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents lcgAparienciaControl As DevExpress.XtraLayout.LayoutControlGroup
     Friend WithEvents rgb_Resultado As DevExpress.XtraLayout.LayoutControlItem
@@ -237,7 +237,7 @@ Partial Class FrmPropiedades
     Friend WithEvents txt_Ancho As System.Windows.Forms.TextBox
     Friend WithEvents txt_CampoFiltro As System.Windows.Forms.TextBox
     Friend WithEvents txt_Config As System.Windows.Forms.TextBox
-    Friend WithEvents txt_Descripcion As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Descripcion As DevExpress.XtraEditors.TextEdit
     Friend WithEvents txt_Documentacion As System.Windows.Forms.TextBox
     Friend WithEvents txt_Funcion As System.Windows.Forms.TextBox
     Friend WithEvents txt_FunctionInParameters As System.Windows.Forms.TextBox
@@ -295,6 +295,14 @@ Partial Class FrmPropiedades
     Friend WithEvents Validacion As System.Windows.Forms.TextBox
     Friend WithEvents ValidacionEspecial As System.Windows.Forms.TextBox
     Friend WithEvents Width_Campo As System.Windows.Forms.TextBox
+    Friend WithEvents tetxxt_nombre As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txt_Subtitulo As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Titulo As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TtxtForecastDepth As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ti_X As System.Windows.Forms.TextBox
+    Friend WithEvents ti_Y As System.Windows.Forms.TextBox
+    Friend WithEvents cmb_FieldType As System.Windows.Forms.ComboBox
+    Friend WithEvents ti_Ancho As System.Windows.Forms.TextBox
     Friend WithEvents flpControles As System.Windows.Forms.FlowLayoutPanel
 
     ''' <summary>Opens the sheet for a field of a form (CLS_Controles) held in its panel or tab control.</summary>
@@ -1283,7 +1291,7 @@ Partial Class FrmPropiedades
         Me.txt_CampoFiltro.Name = "txt_CampoFiltro"
         Me.txt_Config = New System.Windows.Forms.TextBox()
         Me.txt_Config.Name = "txt_Config"
-        Me.txt_Descripcion = New System.Windows.Forms.TextBox()
+        Me.txt_Descripcion = New DevExpress.XtraEditors.TextEdit()
         Me.txt_Descripcion.Name = "txt_Descripcion"
         Me.txt_Documentacion = New System.Windows.Forms.TextBox()
         Me.txt_Documentacion.Name = "txt_Documentacion"
@@ -1399,6 +1407,22 @@ Partial Class FrmPropiedades
         Me.ValidacionEspecial.Name = "ValidacionEspecial"
         Me.Width_Campo = New System.Windows.Forms.TextBox()
         Me.Width_Campo.Name = "Width_Campo"
+        Me.tetxxt_nombre = New DevExpress.XtraEditors.TextEdit()
+        Me.tetxxt_nombre.Name = "tetxxt_nombre"
+        Me.txt_Subtitulo = New System.Windows.Forms.TextBox()
+        Me.txt_Subtitulo.Name = "txt_Subtitulo"
+        Me.txt_Titulo = New DevExpress.XtraEditors.TextEdit()
+        Me.txt_Titulo.Name = "txt_Titulo"
+        Me.TtxtForecastDepth = New DevExpress.XtraEditors.TextEdit()
+        Me.TtxtForecastDepth.Name = "TtxtForecastDepth"
+        Me.ti_X = New System.Windows.Forms.TextBox()
+        Me.ti_X.Name = "ti_X"
+        Me.ti_Y = New System.Windows.Forms.TextBox()
+        Me.ti_Y.Name = "ti_Y"
+        Me.cmb_FieldType = New System.Windows.Forms.ComboBox()
+        Me.cmb_FieldType.Name = "cmb_FieldType"
+        Me.ti_Ancho = New System.Windows.Forms.TextBox()
+        Me.ti_Ancho.Name = "ti_Ancho"
         Me.flpControles = New System.Windows.Forms.FlowLayoutPanel()
         Me.flpControles.Dock = System.Windows.Forms.DockStyle.Fill
         Me.flpControles.AutoScroll = True
@@ -1474,7 +1498,8 @@ Partial Class FrmPropiedades
         Me.flpControles.Controls.AddRange(New Control() {Me.txtOrdenCalculo, Me.txtParameterIn, Me.txtParameterOut, Me.txtParametrosEntrada, Me.txtParametrosSalida, Me.txtTabIndex})
         Me.flpControles.Controls.AddRange(New Control() {Me.txtTablaBNG, Me.txtTablaPassword, Me.txtTablaVirtual, Me.TxtValDefault, Me.txtValidacion, Me.txtValidacionEspecial})
         Me.flpControles.Controls.AddRange(New Control() {Me.txtValorPredeterminado, Me.txtVariablesEntrada, Me.txtVariablesSalida, Me.txtWidth, Me.Validacion, Me.ValidacionEspecial})
-        Me.flpControles.Controls.AddRange(New Control() {Me.Width_Campo})
+        Me.flpControles.Controls.AddRange(New Control() {Me.Width_Campo, Me.tetxxt_nombre, Me.txt_Subtitulo, Me.txt_Titulo, Me.TtxtForecastDepth, Me.ti_X})
+        Me.flpControles.Controls.AddRange(New Control() {Me.ti_Y, Me.cmb_FieldType, Me.ti_Ancho})
         Me.Controls.Add(Me.flpControles)
         Me.ClientSize = New System.Drawing.Size(640, 480)
         Me.Name = "FrmPropiedades"
