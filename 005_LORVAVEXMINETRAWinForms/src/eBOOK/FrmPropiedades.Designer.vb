@@ -1013,22 +1013,31 @@ Partial Class FrmPropiedades
         Me.cmb24Horas.Name = "cmb24Horas"
         Me.cmb_Duplicado = New System.Windows.Forms.ComboBox()
         Me.cmb_Duplicado.Name = "cmb_Duplicado"
+        Me.cmb_Duplicado.Items.AddRange(New Object() {"No", "Si"})
         Me.cmb_EsLlave = New System.Windows.Forms.ComboBox()
         Me.cmb_EsLlave.Name = "cmb_EsLlave"
+        Me.cmb_EsLlave.Items.AddRange(New Object() {"N", "S"})
         Me.cmb_FuncionAutomatica = New System.Windows.Forms.ComboBox()
         Me.cmb_FuncionAutomatica.Name = "cmb_FuncionAutomatica"
+        Me.cmb_FuncionAutomatica.Items.AddRange(New Object() {"N", "S"})
         Me.cmb_Multiple = New System.Windows.Forms.ComboBox()
         Me.cmb_Multiple.Name = "cmb_Multiple"
+        Me.cmb_Multiple.Items.AddRange(New Object() {"No", "Si"})
         Me.cmb_NoActualiza = New System.Windows.Forms.ComboBox()
         Me.cmb_NoActualiza.Name = "cmb_NoActualiza"
+        Me.cmb_NoActualiza.Items.AddRange(New Object() {"Oculto", "Visible"})
         Me.cmb_Obligatorio = New System.Windows.Forms.ComboBox()
         Me.cmb_Obligatorio.Name = "cmb_Obligatorio"
+        Me.cmb_Obligatorio.Items.AddRange(New Object() {"No", "Si"})
         Me.cmb_Oculto = New System.Windows.Forms.ComboBox()
         Me.cmb_Oculto.Name = "cmb_Oculto"
+        Me.cmb_Oculto.Items.AddRange(New Object() {"Visible", "Oculto"})
         Me.cmb_Relacional = New System.Windows.Forms.ComboBox()
         Me.cmb_Relacional.Name = "cmb_Relacional"
+        Me.cmb_Relacional.Items.AddRange(New Object() {"No", "Si"})
         Me.cmb_SoloLectura = New System.Windows.Forms.ComboBox()
         Me.cmb_SoloLectura.Name = "cmb_SoloLectura"
+        Me.cmb_SoloLectura.Items.AddRange(New Object() {"Visible", "Oculto"})
         Me.cmbActualizaChecaBNG = New System.Windows.Forms.ComboBox()
         Me.cmbActualizaChecaBNG.Name = "cmbActualizaChecaBNG"
         Me.cmbActualizaChecaVoB = New System.Windows.Forms.ComboBox()
