@@ -232,6 +232,8 @@ Namespace DevExpress.XtraBars.Docking
         End Sub
         Public Sub RestoreLayoutFromXml(fileName As String)
         End Sub
+        Public Sub RestoreLayoutFromStream(stream As System.IO.Stream)
+        End Sub
     End Class
 
 End Namespace

@@ -246,7 +246,7 @@ Public Class CLS_ProcessButtons
 
             ' Loads all minetra process parameters
             ' loads all process parameters
-            If ProcessInfo.ProcessType = CLS_ButtonInfo.eType.MinetraProcess Then
+            If ProcessInfo.ProcessType = CLS_ButtonInfo.eType.ElementoDeMinetra Then
 
                 ' MinetraParameters is read as "name=value;name=value". Every option type is
                 ' resolved the same way, by loadDataStoreProcedureParameters.
@@ -260,7 +260,7 @@ Public Class CLS_ProcessButtons
                                         CLS_OptionTypeInfo.eMinetraElement.Update,
                                         CLS_OptionTypeInfo.eMinetraElement.UpsertSingle
                                     loadDataStoreProcedureParameters(resultArray, ExeParameters, DataSource)
-                                Case CLS_OptionTypeInfo.eMinetraElement.ProcedureDB
+                                Case CLS_OptionTypeInfo.eMinetraElement.Procedimiento
                                     loadDataStoreProcedureParameters(resultArray, ExeParameters, DataSource)
                                 Case CLS_OptionTypeInfo.eMinetraElement.NativeQuery
                                     loadDataStoreProcedureParameters(resultArray, ExeParameters, DataSource)
@@ -272,7 +272,7 @@ Public Class CLS_ProcessButtons
                 Next
             End If
 
-            If ProcessInfo.ProcessType = CLS_ButtonInfo.eType.MinetraProcess Then
+            If ProcessInfo.ProcessType = CLS_ButtonInfo.eType.ElementoDeMinetra Then
                 resultArray = ProcessInfo.ExeParameters.Trim().Split(" "c)
             End If
 

@@ -23,6 +23,11 @@ Namespace Welravia.EntityObjects
             ControlCalendario = 11
             DLL = 12
             eBook = Book
+            CrystalReports = 13
+            Insert = 14
+            Update = 15
+            UpsertSingle = 16
+            NativeQuery = 17
         End Enum
         Public Class FieldName
             Public Const Id As String = "Id"

@@ -70,6 +70,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             StoredProcedure
             ElementoDeMinetra
             ProcesoDLL
+            Jar
+            Crystal
         End Enum
 
         Private mId As Integer

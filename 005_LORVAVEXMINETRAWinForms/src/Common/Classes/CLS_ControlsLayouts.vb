@@ -1,0 +1,19 @@
+' CLS_ControlsLayouts: reads the saved layout of a form's control (the eControlLayout book, through
+' CoreFoundation's CLS_eControlLayout_BAL) and lays it back on the control. It stood in no part;
+' written from its callers (CLS_ProcessButtons), with only the members they call.
+Namespace Common.Classes
+    Public Class CLS_ControlsLayouts
+
+        ''' <summary>The user's layout of the control, else the default one; empty when neither is kept.</summary>
+        Public Shared Function GetLayoutXml(ByVal FormName As String, ByVal LayoutName As String, ByVal ExtraKey As String) As String
+            Return New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_eControlLayout_BAL().GetLayoutXml(FormName, LayoutName, ExtraKey)
+        End Function
+
+        ''' <summary>Lays a layout kept as XML text on a form's dock manager.</summary>
+        Public Shared Sub RestoreLayout(ByVal Target As DevExpress.XtraBars.Docking.DockManager, ByVal LayoutXml As String)
+            Using stream As New IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(LayoutXml))
+                Target.RestoreLayoutFromStream(stream)
+            End Using
+        End Sub
+    End Class
+End Namespace
