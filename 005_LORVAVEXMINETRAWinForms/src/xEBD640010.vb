@@ -77,23 +77,27 @@ Partial Public Class xEBD640010
 
 #End Region
 
-    Private Sub HandleBaseLoad(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub HandleBaseLoad(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             FormNameBarStaticItem.Caption = Me.Name
-            WordDocumentControl.HtmlText = FlyoutHtmlText
+            RichEditControl1.HtmlText = FlyoutHtmlText
 
             ' Read back from the editor rather than copied from FlyoutHtmlText, so this holds the
             ' text in the editor's own form as it stood right after loading.
-            Me.LoadedHtmlText = WordDocumentControl.HtmlText
+            Me.LoadedHtmlText = RichEditControl1.HtmlText
             ' Added only after the editor has its text, so the preview starts out showing the
             ' loaded template. This runs once per load; adding a second binding to the same
             ' property would throw.
-            BrowserWebControl.DataBindings.Add("DocumentStream", WordDocumentControl, "HtmlText")
+            WebBrowser1.DataBindings.Add("DocumentStream", RichEditControl1, "HtmlText")
 
-            FieldsGridControl.DataSource = Fields
+            GridControl2.DataSource = Fields
             ' Started last, so if any earlier step throws, the timer never runs.
-            SynchronizationTimer.Start()
+            Timer1.Start()
 
         Catch ex As Exception
             ' The error is shown and not rethrown, so the form stays open even if setup stopped
