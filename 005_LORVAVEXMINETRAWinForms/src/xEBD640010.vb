@@ -93,7 +93,7 @@ Partial Public Class xEBD640010
             ' Added only after the editor has its text, so the preview starts out showing the
             ' loaded template. This runs once per load; adding a second binding to the same
             ' property would throw.
-            WebBrowser1.DataBindings.Add("DocumentStream", RichEditControl1, "HtmlText")
+            WebBrowser1.DataBindings.Add("DocumentText", RichEditControl1, "HtmlText")
 
             GridControl2.DataSource = Fields
             ' Started last, so if any earlier step throws, the timer never runs.
