@@ -359,7 +359,7 @@ Public Class CLS_ProcessButtons
             Processes = objButtons.FindBy(Process)
             If Processes IsNot Nothing Then
                 If Processes.Count > 0 Then
-                    Const postFichaId As String = "a85f8c68-3d6f-476e-9148-4d2498"
+                    Const postFichaId As String = "a85f8c68-3d6f-476e-9148-4d2498000000"
                     For item = 0 To Processes.Count - 1
                         Dim element As CLS_ButtonInfo = Processes(item)
                         If element IsNot Nothing Then
@@ -541,7 +541,7 @@ Public Class CLS_ProcessButtons
         Dim component As Image
         If Processes IsNot Nothing Then
             If Processes.Count > 0 Then
-                Const postFichaId As String = "a85f8c68-3d6f-476e-9148-4d2498"
+                Const postFichaId As String = "a85f8c68-3d6f-476e-9148-4d2498000000"
                 For item = 0 To Processes.Count - 1
                     element = Processes(item)
                     If element IsNot Nothing Then
