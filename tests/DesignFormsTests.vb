@@ -6,6 +6,18 @@
 ''' </summary>
 Public Class DesignFormsTests
 
+    ' These jobs need no database: each test runs with an unconfigured CONFIG (no System database), as the
+    ' forms' book layers then skip their catalogue look-ups; the previous CONFIG is put back afterwards.
+    Private Shared Function WithoutDatabase(work As Action) As List(Of String)
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.CONFIG
+        LORVAVEX.EVRERA.GLOBAL.CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
+        Try
+            Return ProgramRunner.Run(work)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.CONFIG = previous
+        End Try
+    End Function
+
     Private Shared Function Member(Of T)(owner As Object, name As String) As T
         Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(owner), T)
     End Function
@@ -13,18 +25,18 @@ Public Class DesignFormsTests
     ' Print pagination (job 110): the editor opens on the template's HTML, and saving hands the edited text back with OK.
     <Fact>
     Public Sub PaginationTemplate_SaveHandsBackTheEditedText()
-        Dim seen = ProgramRunner.Run(Sub()
-        Using f As New xEBD640010()
-            f.FlyoutHtmlText = "<p>~NOMBRE~</p>"
-            f.Show()
-            Dim editor = Member(Of DevExpress.XtraRichEdit.RichEditControl)(f, "RichEditControl1")
-            Assert.Equal("<p>~NOMBRE~</p>", editor.HtmlText)
-            editor.HtmlText = "<p>~NOMBRE~ ~FECHA~</p>"
-            Member(Of DevExpress.XtraBars.BarButtonItem)(f, "BarButtonItem1").PerformClick()
-            Assert.Equal(DialogResult.OK, f.DialogResult)
-            Assert.Equal("<p>~NOMBRE~ ~FECHA~</p>", f.FlyoutHtmlText)
-        End Using
-                                     End Sub)
+        Dim seen = WithoutDatabase(Sub()
+                                       Using f As New xEBD640010()
+                                           f.FlyoutHtmlText = "<p>~NOMBRE~</p>"
+                                           f.Show()
+                                           Dim editor = Member(Of DevExpress.XtraRichEdit.RichEditControl)(f, "RichEditControl1")
+                                           Assert.Equal("<p>~NOMBRE~</p>", editor.HtmlText)
+                                           editor.HtmlText = "<p>~NOMBRE~ ~FECHA~</p>"
+                                           Member(Of DevExpress.XtraBars.BarButtonItem)(f, "BarButtonItem1").PerformClick()
+                                           Assert.Equal(DialogResult.OK, f.DialogResult)
+                                           Assert.Equal("<p>~NOMBRE~ ~FECHA~</p>", f.FlyoutHtmlText)
+                                       End Using
+                                   End Sub)
         Assert.Equal(New String() {}, seen.ToArray())
     End Sub
 
@@ -39,15 +51,15 @@ Public Class DesignFormsTests
         groups.Rows.Add("Compras", "ANA", "Revisa", "R", 11)
         groups.Rows.Add("Ventas", "LUIS", "Autoriza", "A", 22)
         Dim chosen As Integer = -1
-        Dim seen = ProgramRunner.Run(Sub()
-                                         Using f As New xEBD420010() With {.dtWFS = groups, .TipoCiclo = 2}
-                                             f.Show()
-                                             Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(f, "GridView_DifusionConfiguracion").FocusedRowHandle = 1
-                                             Member(Of DevExpress.XtraBars.BarButtonItem)(f, "btnSeleccionar").PerformClick()
-                                             chosen = f.m_IdGrupoSelect
-                                             Assert.False(f.Visible)
-                                         End Using
-                                     End Sub)
+        Dim seen = WithoutDatabase(Sub()
+                                       Using f As New xEBD420010() With {.dtWFS = groups, .TipoCiclo = 2}
+                                           f.Show()
+                                           Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(f, "GridView_DifusionConfiguracion").FocusedRowHandle = 1
+                                           Member(Of DevExpress.XtraBars.BarButtonItem)(f, "btnSeleccionar").PerformClick()
+                                           chosen = f.m_IdGrupoSelect
+                                           Assert.False(f.Visible)
+                                       End Using
+                                   End Sub)
         Assert.Equal(New String() {}, seen.ToArray())
         Assert.Equal(22, chosen)
     End Sub
@@ -60,14 +72,14 @@ Public Class DesignFormsTests
         headers.Rows.Add(7) : headers.Rows.Add(9)
         Dim rows As New BindingSource() With {.DataSource = headers}
         rows.Position = 1
-        Dim seen = ProgramRunner.Run(Sub()
-                                         Using f As New eBook.xEBB170010() With {.BookBindingSource = rows}
-                                             f.Show()
-                                             Member(Of DevExpress.XtraEditors.SimpleButton)(f, "SaveSimpleButton").PerformClick()
-                                             Assert.Equal(9, f.SelectedDocument)
-                                             Assert.Equal(DialogResult.OK, f.DialogResult)
-                                         End Using
-                                     End Sub)
+        Dim seen = WithoutDatabase(Sub()
+                                       Using f As New eBook.xEBB170010() With {.BookBindingSource = rows}
+                                           f.Show()
+                                           Member(Of DevExpress.XtraEditors.SimpleButton)(f, "SaveSimpleButton").PerformClick()
+                                           Assert.Equal(9, f.SelectedDocument)
+                                           Assert.Equal(DialogResult.OK, f.DialogResult)
+                                       End Using
+                                   End Sub)
         Assert.Equal(New String() {}, seen.ToArray())
     End Sub
 
