@@ -24,6 +24,11 @@ Namespace Welravia.EntityObjects
             DLL = 12
             NominaReales = 13 ' only named by 005 xEBR130010 (report viewer); numbered next after DLL
             eBook = Book
+            CrystalReports = 13
+            Insert = 14
+            Update = 15
+            UpsertSingle = 16
+            NativeQuery = 17
         End Enum
         Public Class FieldName
             Public Const Id As String = "Id"
