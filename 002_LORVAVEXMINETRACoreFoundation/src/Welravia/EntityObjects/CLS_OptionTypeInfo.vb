@@ -22,7 +22,7 @@ Namespace Welravia.EntityObjects
             IntegradorV2 = 10
             ControlCalendario = 11
             DLL = 12
-            NominaReales = 13 ' only named by 005 xEBR130010 (report viewer); numbered next after DLL
+            NominaReales = 18 ' only named by 005 xEBR130010 (report viewer); numbered after the others
             eBook = Book
             CrystalReports = 13
             Insert = 14
