@@ -549,7 +549,7 @@ Public Class xEBD220010
                                 CargarPeriodoDeProceso()
                                 FechaConsolidada = New Date(AnioCalculo, MesCalculo, 1)
                                 If Date.Compare(FechaConsolidada, FechaDeRecalculo) < 0 Then
-                                    MesProceso = Month(FechaConsolidada)
+                                    MesProceso = DateAndTime.Month(FechaConsolidada)
                                     AnioProceso = Year(FechaConsolidada)
                                 End If
                             Next
@@ -562,7 +562,7 @@ Public Class xEBD220010
                             If Date.Compare(FechaDeProceso, FechaActual) < 0 Then
                                 SectionName = NombreDeColumna
                                 ContabilidadBAL.ProgramName = "RecalculoConsolidado"
-                                ContabilidadBAL.ModificaMes(NombreDeColumna, Year(FechaDeProceso), Month(FechaDeProceso))
+                                ContabilidadBAL.ModificaMes(NombreDeColumna, Year(FechaDeProceso), DateAndTime.Month(FechaDeProceso))
                                 ContabilidadBAL.ModificaAnio(NombreDeColumna, Year(FechaDeProceso))
 
                                 Dim CLS_AlertasConfigBAL As New CLS_AlertasConfigBAL

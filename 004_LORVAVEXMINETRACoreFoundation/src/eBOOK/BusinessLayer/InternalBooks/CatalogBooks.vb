@@ -64,6 +64,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     Public Class CLS_MesesBAL
         Inherits CLS_InternalBook
         Implements IInternalBook
+        Public Const MesId As String = "Idice", Mesnombre As String = "Descripcion"
         Public Property ConnectionString As String = CatalogBooks.DefaultConnection()
         Public ReadOnly Property Version As String Implements IInternalBook.Version
             Get
@@ -115,6 +116,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     Public Class CLS_AniosBAL
         Inherits CLS_InternalBook
         Implements IInternalBook
+        Public Const Anio As String = "Anio"
         Public Property ConnectionString As String = CatalogBooks.DefaultConnection()
         Public ReadOnly Property Version As String Implements IInternalBook.Version
             Get
