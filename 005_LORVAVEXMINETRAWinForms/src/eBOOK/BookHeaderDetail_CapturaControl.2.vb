@@ -10,7 +10,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
     Dim btnReportes As DevExpress.XtraEditors.SimpleButton
     Dim strCampoMontoCLP As String
     Dim strCampoMontoRed As String
-    Dim dsbook As CoreFoundation.eBook.BusinessLayer.CLS_BookDataset
+    Dim objBookDataset As CoreFoundation.eBook.BusinessLayer.CLS_BookDataset
     Dim LocalTable_NativeName As String
 
     Public objDocumentUI_Enc, objDocumentUI_Det As CLS_Book_Document
@@ -47,7 +47,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
             Dim strAnoActual As String = String.Empty
             ' The For Each casts every control to CTRL_BASE. A control of any other type throws
             ' and ends up in the Catch.
-            For Each ctrl As CTRL_BASE In Me.ventanaVentana.Controls
+            For Each ctrl As CTRL_BASE In Me.pnlEncabezado.Controls
                 If ctrl.Name = "PERIODO_DIAS_CONTABLES_mes" Then
                     strMesActual = CType(ctrl, CTRL_BASE).Editor.EditValue
                 End If
@@ -84,13 +84,13 @@ Partial Public Class BookHeaderDetail_CapturaControl
             End If
 
 
-            For Each _ROW As DataRow In dsbook.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+            For Each _ROW As DataRow In objBookDataset.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
                 ' Flips the sign of F4_Grupo on every current header row and saves it. A second
                 ' run flips it back (5 becomes -5, then 5 again), so each reset must run this
                 ' exactly once. A DBNull value throws here and lands in the Catch.
                 _ROW.Item("F4_Grupo") = _ROW.Item("F4_Grupo") * -1
             Next
-            dsbook.Update()
+            objBookDataset.Update()
 
             Return True
         Catch ex As Exception
@@ -111,7 +111,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
 
             Dim nombreColumna As String
 
-            For Each ctrl As CTRL_BASE In Me.ventanaVentana.Controls
+            For Each ctrl As CTRL_BASE In Me.pnlEncabezado.Controls
                 nombreColumna = ctrl.Field.FieldName
 
                 ' A Nothing string equals String.Empty in Visual Basic comparisons, so editors
@@ -131,7 +131,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
 
                 ' Each non-empty editor value is written into the matching column of every current
                 ' header row, not just one row.
-                For Each _ROW As DataRow In dsbook.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+                For Each _ROW As DataRow In objBookDataset.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
                     If InfoControlAComparar <> String.Empty Then
                         _ROW.Item(nombreColumna) = InfoControlAComparar
                     End If
@@ -150,21 +150,21 @@ Partial Public Class BookHeaderDetail_CapturaControl
             MontoCLP = 0
             MontoRed = 0
 
-            For Each column As DataColumn In dsbook.HeaderTable.Columns
+            For Each column As DataColumn In objBookDataset.HeaderTable.Columns
                 Select Case column.ColumnName
                     Case "Posicion"
                     Case Else
                 End Select
             Next
 
-            _fila = dsbook.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+            _fila = objBookDataset.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
             For Each _ROW As DataRow In _fila
                 ' DBNull amounts count as 0 in the totals.
                 MontoCLP += IIf(IsDBNull(_ROW.Item(strCampoMontoCLP)), 0, _ROW.Item(strCampoMontoCLP))
                 MontoRed += IIf(IsDBNull(_ROW.Item(strCampoMontoRed)), 0, _ROW.Item(strCampoMontoRed))
                 ' IndexOf counts every row in Rows, including rows Select skipped as deleted, so
                 ' positions can have gaps.
-                _ROW.Item("Posicion") = dsbook.HeaderTable.Rows.IndexOf(_ROW) + 1
+                _ROW.Item("Posicion") = objBookDataset.HeaderTable.Rows.IndexOf(_ROW) + 1
             Next
             ' A positive amount typed in the editor replaces the summed total, while zero or a
             ' negative amount keeps the sum. For example, rows summing to 1200 with 1500 typed
@@ -195,11 +195,11 @@ Partial Public Class BookHeaderDetail_CapturaControl
         Try
             LocalTable_NativeName = "TABLA_CAPTURA"
             ' The table is reloaded before the editors are cleared.
-            dsbook.FillTable(LocalTable_NativeName)
+            objBookDataset.FillTable(LocalTable_NativeName)
 
-            For Each ctrl As CTRL_BASE In Me.ventanaVentana.Controls
+            For Each ctrl As CTRL_BASE In Me.pnlEncabezado.Controls
                 ctrl.Editor.EditValue = String.Empty
-                ctrl.InitDefaultValue(String.Empty)
+                ctrl.InitDefaultValue(Nothing)
                 ' Month and year are put back from Mes and Ano after clearing, so the period stays
                 ' on screen.
                 If CType(ctrl, CTRL_BASE).Name = "PERIODO_DIAS_CONTABLES_mes" Then
@@ -232,7 +232,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
             ' Without a day control, the report runs with this minimum date.
             dFechaInicio = #12:00:00 AM#
             strFormatoEjecucion = String.Empty
-            For Each ctrl As CTRL_BASE In Me.ventanaVentana.Controls
+            For Each ctrl As CTRL_BASE In Me.pnlEncabezado.Controls
                 If ctrl.Name = "PERIODO_DIAS_CONTABLES_dia" Then
                     dFechaInicio = ctrl.Editor.EditValue
                 End If
@@ -295,7 +295,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
                 ' An invalid month or year from the dialog makes DateTime throw, which is caught
                 ' below.
                 Fecha = New DateTime(vAno, vMes, 1)
-                For Each ctrl As CTRL_BASE In Me.ventanaVentana.Controls
+                For Each ctrl As CTRL_BASE In Me.pnlEncabezado.Controls
                     If CType(ctrl, CTRL_BASE).Name = "PERIODO_DIAS_CONTABLES_mes" Then
                         CType(ctrl, CTRL_BASE).Editor.EditValue = vMes
                     End If
@@ -333,7 +333,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
             vMesActual = String.Empty
             vAnoActual = String.Empty
             Fecha = #12:00:00 AM#
-            For Each ctrl As CTRL_BASE In Me.ventanaVentana.Controls
+            For Each ctrl As CTRL_BASE In Me.pnlEncabezado.Controls
                 If CType(ctrl, CTRL_BASE).Name = "PERIODO_DIAS_CONTABLES_mes" Then
                     vMesActual = CType(ctrl, CTRL_BASE).Editor.EditValue
                 End If
@@ -350,7 +350,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
                 ' This runs only when the editors differ from Mes and Ano. The marker is set
                 ' unless the day's date falls after the stored period. With the period at 3/2024,
                 ' an April 2024 date sets no marker and a February 2024 date sets it.
-                If Not ((Month(Fecha) > Mes And Year(Fecha) = Ano) Or Year(Fecha) > Ano) Then
+                If Not ((DateAndTime.Month(Fecha) > Mes And Year(Fecha) = Ano) Or Year(Fecha) > Ano) Then
 
                     'No se puede calcular este documento con un documento de un período anterior
 

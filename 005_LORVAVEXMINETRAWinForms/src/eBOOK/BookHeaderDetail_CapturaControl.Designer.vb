@@ -526,6 +526,34 @@ Partial Class BookHeaderDetail_CapturaControl
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.pnlEncabezado = New System.Windows.Forms.Panel() With {.Name = "pnlEncabezado", .Dock = System.Windows.Forms.DockStyle.Top, .Height = 90, .AutoScroll = True}
+        Me.pnlDetalle = New System.Windows.Forms.Panel() With {.Name = "pnlDetalle", .Dock = System.Windows.Forms.DockStyle.Bottom, .Height = 90, .AutoScroll = True}
+        Me.GridControl1 = New DevExpress.XtraGrid.GridControl() With {.Name = "GridControl1", .Dock = System.Windows.Forms.DockStyle.Fill}
+        Me.GridView1 = New DevExpress.XtraGrid.Views.Grid.GridView() With {.Name = "GridView1", .GridControl = Me.GridControl1}
+        Me.GridControl1.MainView = Me.GridView1
+        Me.TopPanel = New System.Windows.Forms.FlowLayoutPanel() With {.Name = "TopPanel", .Dock = System.Windows.Forms.DockStyle.Top, .AutoSize = True}
+        Me.lblTitulo = New System.Windows.Forms.Label() With {.Name = "lblTitulo", .AutoSize = True}
+        Me.lblTituloSinf = New System.Windows.Forms.Label() With {.Name = "lblTituloSinf", .AutoSize = True}
+        Me.txtGrupo = New System.Windows.Forms.TextBox() With {.Name = "txtGrupo"}
+        Me.SavingBtn = New DevExpress.XtraEditors.SimpleButton() With {.Name = "SavingBtn", .Text = "Guardar"}
+        Me.AdditionalBtn = New DevExpress.XtraEditors.SimpleButton() With {.Name = "AdditionalBtn", .Text = "Adicional"}
+        Me.ListBtn = New DevExpress.XtraEditors.SimpleButton() With {.Name = "ListBtn", .Text = "Lista"}
+        Me.btnGuardata = New DevExpress.XtraEditors.SimpleButton() With {.Name = "btnGuardata", .Text = "Guardata"}
+        Me.TotalsPanel = New System.Windows.Forms.FlowLayoutPanel() With {.Name = "TotalsPanel", .Dock = System.Windows.Forms.DockStyle.Bottom, .AutoSize = True}
+        Me.lblCargo = New System.Windows.Forms.Label() With {.Name = "lblCargo", .AutoSize = True}
+        Me.txtRBancarias = New System.Windows.Forms.TextBox() With {.Name = "txtRBancarias", .ReadOnly = True}
+        Me.lblAbono = New System.Windows.Forms.Label() With {.Name = "lblAbono", .AutoSize = True}
+        Me.txtRExtracontables = New System.Windows.Forms.TextBox() With {.Name = "txtRExtracontables", .ReadOnly = True}
+        Me.txtDiferencia = New System.Windows.Forms.TextBox() With {.Name = "txtDiferencia", .ReadOnly = True}
+        Me.txtFechaCartolaActual = New System.Windows.Forms.TextBox() With {.Name = "txtFechaCartolaActual"}
+        Me.txtFechaCartolaAnterior = New System.Windows.Forms.TextBox() With {.Name = "txtFechaCartolaAnterior", .ReadOnly = True}
+        Me.TopPanel.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblTitulo, Me.lblTituloSinf, Me.txtGrupo, Me.SavingBtn, Me.AdditionalBtn, Me.ListBtn, Me.btnGuardata})
+        Me.TotalsPanel.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblCargo, Me.txtRBancarias, Me.lblAbono, Me.txtRExtracontables, Me.txtDiferencia, Me.txtFechaCartolaActual, Me.txtFechaCartolaAnterior})
+        Me.Controls.Add(Me.GridControl1)
+        Me.Controls.Add(Me.pnlDetalle)
+        Me.Controls.Add(Me.TotalsPanel)
+        Me.Controls.Add(Me.pnlEncabezado)
+        Me.Controls.Add(Me.TopPanel)
         Me.Controls.Add(Me.Panel1)
         Me.Name = "BookHeaderDetail_CapturaControl"
         Me.Size = New System.Drawing.Size(808, 422)
@@ -597,5 +625,13 @@ Partial Class BookHeaderDetail_CapturaControl
     Friend WithEvents teArchivoAnexo As DevExpress.XtraEditors.TextEdit
     Friend WithEvents meDescripcionAnexo As DevExpress.XtraEditors.LabelControl
     Friend WithEvents Label1v As System.Windows.Forms.Label
+    ' The capture's own controls, which its code (and xEBC790010) uses and no designer declared.
+    Friend WithEvents pnlEncabezado, pnlDetalle As System.Windows.Forms.Panel
+    Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents TopPanel, TotalsPanel As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblTitulo, lblCargo, lblAbono As System.Windows.Forms.Label
+    Friend WithEvents txtGrupo, txtRBancarias, txtRExtracontables, txtDiferencia, txtFechaCartolaActual, txtFechaCartolaAnterior As System.Windows.Forms.TextBox
+    Friend WithEvents SavingBtn, AdditionalBtn, ListBtn, btnGuardata As DevExpress.XtraEditors.SimpleButton
 End Class
 End Namespace

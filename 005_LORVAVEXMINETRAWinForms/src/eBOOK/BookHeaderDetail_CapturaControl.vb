@@ -22,6 +22,65 @@ Partial Class BookHeaderDetail_CapturaControl
 
     Public Event My_Message As My_MessageEventHandler
 
+    ' What the steps below read and write and no part declared: the policy configuration, its book,
+    ' template fields and field names, the group filter and the user's permissions.
+    Private objPolicyBAL As CLS_PolicyBAL
+    Private objPolicyInfo As CLS_PolicyConfigInfo
+    Private lstCamposPoliza As List(Of CLS_PolicyFieldConfigInfo)
+    Private intBookIdPoliza, intTemplateIdPoliza, intIdGuardataProject As Integer
+    Private strCampoIdCaptura, strCampoGrupo, strCampoCargo, strCampoAbono As String
+    Private strFiltro As String = String.Empty
+    Private objBook As CoreFoundation.eBook.EntityObjects.CLS_BookInfo
+    Private colCampos As CLS_Template_Field_Collection
+    Private objPermisos As LORVAVEX.EVRERA.Classes.CLS_PERMISOS
+    Private blnPermisoConsulta, blnPermisoEdicion As Boolean
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>Empties the field panels and the grid's columns and reads the user's permissions, before a load.</summary>
+    Private Sub InicializaControles()
+        pnlEncabezado.Controls.Clear()
+        pnlDetalle.Controls.Clear()
+        GridView1.Columns.Clear()
+        CargarPermisos()
+    End Sub
+
+    ''' <summary>Shows the first row of the book's entries in the header field controls.</summary>
+    Private Sub CargarDatos()
+        If objBookDataset Is Nothing Then Exit Sub
+        For Each ctrl As CTRL_BASE In pnlEncabezado.Controls
+            ctrl.BindTable(objBookDataset.HeaderTable)
+        Next
+    End Sub
+
+    ''' <summary>A grid column for the field: its name, description and width.</summary>
+    Private Sub AgregarColumna(ByVal campo As CLS_Template_Fields)
+        If campo Is Nothing Then Exit Sub
+        Dim col As DevExpress.XtraGrid.Columns.GridColumn = GridView1.Columns.Add()
+        col.FieldName = campo.FieldName
+        col.Caption = campo.Description
+        col.Width = campo.Width
+        col.Visible = True
+    End Sub
+
+    ''' <summary>The group typed is loaded: the entries are read again with the group's filter.</summary>
+    Private Sub txtGrupo_Leave(sender As Object, e As EventArgs) Handles txtGrupo.Leave
+        GrupoValue = CInt(Val(txtGrupo.Text))
+        objBookDataset = Nothing
+        CargarConfiguracionPoliza()
+        CargarDataset()
+        If objBookDataset IsNot Nothing Then GridControl1.DataSource = objBookDataset.HeaderTable
+        CargarDatos()
+    End Sub
+
+    ''' <summary>Saves the entries once the header and detail fields are valid (xEBC790010's New policy).</summary>
+    Public Sub SaveInfo(Optional ByVal AccountingSystemId As Integer = 0)
+        If Not IsValidGeneric(objDocumentUI_Enc) OrElse Not IsValidGeneric(objDocumentUI_Det) Then Exit Sub
+        objBookDataset.Update()
+    End Sub
+
     ''' <summary>
     ''' The order of the steps matters. The policy info is read first because
     ''' CargarConfiguracionPoliza reads objPolicyInfo and sets BookId, TemplateId and strFiltro.

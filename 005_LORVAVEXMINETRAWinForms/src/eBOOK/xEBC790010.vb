@@ -278,7 +278,7 @@ Public Class xEBC790010
                         ' lClassLogin is typed as Object, so Nivel below is resolved at run time.
                         Dim lClassLogin As Object = New Classes.CLS_USUARIO
                         Dim objGeneralClassBAL As New CLS_User
-                        If objGeneralClassBAL.LoginWithOutChangeProject(lClassLogin, Me, False, Nothing, String.Empty) Then
+                        If objGeneralClassBAL.Login(lClassLogin, Me, False, Nothing, String.Empty) Then
                             If lClassLogin.Nivel = 1 Then
                                 ' The unlock is one-way: it enables saving and disables this
                                 ' button, so it cannot be repeated on this form.
