@@ -6,6 +6,38 @@ Partial Public Class xEBC810010
     Friend WithEvents TextEdit1 As DevExpress.XtraEditors.TextEdit
     Friend WithEvents TextEdit2 As DevExpress.XtraEditors.TextEdit
     Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    ' The trees the handlers below move nodes between, which no designer declared: the policy's book
+    ' (one at most), the fields of its template, and its charge and credit fields.
+    Friend WithEvents ModuleTargetTreeView, SourceTreeView, FirstTargetTreeView, SecondTargetTreeView As System.Windows.Forms.TreeView
+    Private cxt As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyConfigInfo
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>Shows the policy: its book, and its configured fields split into charge, credit and the rest.</summary>
+    Private Sub LoadForm()
+        For Each Tree As TreeView In {ModuleTargetTreeView, SourceTreeView, FirstTargetTreeView, SecondTargetTreeView}
+            Tree.Nodes.Clear()
+        Next
+        Dim Book As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = New CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(PolicyConfigInfo.BookId)
+        If Book IsNot Nothing Then ModuleTargetTreeView.Nodes.Add(New TreeNode(Book.Name) With {.Tag = Book.Id})
+        For Each Field As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyFieldConfigInfo In New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_PolicyBAL().GetFieldsConfiguration(CStr(PolicyConfigInfo.Id))
+            Dim Tree As TreeView = If(Field.IsCharge, FirstTargetTreeView, If(Field.IsCredit, SecondTargetTreeView, SourceTreeView))
+            Tree.Nodes.Add(New TreeNode(Field.FieldName) With {.Tag = Field})
+        Next
+    End Sub
+
+    ''' <summary>Reads the policy again from the database and shows it.</summary>
+    Private Sub Search()
+        If PolicyConfigInfo.Id <= 0 Then Exit Sub
+        PolicyConfigInfo = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_PolicyBAL().GetPolicyInfo(PolicyConfigInfo.Id)
+        LoadForm()
+    End Sub
+
+    Private Sub MovePolicy()
+        LoadForm()
+    End Sub
 
     Public Property PolicyConfigInfo As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyConfigInfo
         Get
@@ -20,7 +52,7 @@ Partial Public Class xEBC810010
     ''' Runs once per form: bStart is cleared before the event check, so a later activation never
     ''' repeats this setup, even if this one exits early.
     ''' </summary>
-    Private Sub xEBC810010_FirstActivation(sender As Object, e As EventArgs)
+    Private Sub xEBC810010_FirstActivation(sender As Object, e As EventArgs) Handles MyBase.Activated
         If Not bStart Then Exit Sub
         bStart = False
         If Not bEnableEvents Then Exit Sub

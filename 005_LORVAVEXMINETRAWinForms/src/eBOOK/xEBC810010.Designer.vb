@@ -662,6 +662,13 @@ Namespace eBook
             '
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
             Me.ClientSize = New System.Drawing.Size(782, 579)
+            Me.ModuleSourceTreeView = New System.Windows.Forms.TreeView() With {.Name = "ModuleSourceTreeView", .Dock = System.Windows.Forms.DockStyle.Bottom, .Height = 80}
+            Me.ModuleTargetTreeView = New System.Windows.Forms.TreeView() With {.Name = "ModuleTargetTreeView", .Dock = System.Windows.Forms.DockStyle.Bottom, .Height = 40}
+            Me.SourceTreeView = New System.Windows.Forms.TreeView() With {.Name = "SourceTreeView", .Dock = System.Windows.Forms.DockStyle.Bottom, .Height = 80}
+            Me.FirstTargetTreeView = New System.Windows.Forms.TreeView() With {.Name = "FirstTargetTreeView", .Dock = System.Windows.Forms.DockStyle.Bottom, .Height = 60}
+            Me.SecondTargetTreeView = New System.Windows.Forms.TreeView() With {.Name = "SecondTargetTreeView", .Dock = System.Windows.Forms.DockStyle.Bottom, .Height = 60}
+            Me.xWizardPage_Criterias.Controls.AddRange(New System.Windows.Forms.Control() {Me.ModuleSourceTreeView, Me.ModuleTargetTreeView})
+            Me.xWizardPage_Generate.Controls.AddRange(New System.Windows.Forms.Control() {Me.SourceTreeView, Me.FirstTargetTreeView, Me.SecondTargetTreeView})
             Me.Name = "xEBC810010"
             Me.Text = "Generar Indice por Título"
             CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).EndInit()
