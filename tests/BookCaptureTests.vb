@@ -36,4 +36,28 @@ Public Class BookCaptureTests
             Assert.Equal({"POL" & id, "Ventas", "7"}, {listed.Code, listed.Name, CStr(listed.BookId)})
         End Using
     End Sub
+
+    ' Back office, closing process of an accounting system (xEBD220010, opened as 006 opens it): while users work in
+    ' the system's capture (the ActiveUsers book), the close lists them and does not go on.
+    <Fact>
+    Public Sub PeriodClose_ListsTheUsersStillInTheAccountingSystem()
+        Book("eConfigGral", "num_doc INT")
+        Book("Anios", "Anio INT")
+        Book("Meses", "Idice INT, Descripcion VARCHAR(20), seltab VARCHAR(1)")
+        Book("ActiveUsers", "Id INT IDENTITY(1,1), UsuarioActivo VARCHAR(50), FechaDeInicio DATETIME, Seccion VARCHAR(50), IdCaptura INT")
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT 1 FROM Meses) INSERT INTO Meses (Idice, Descripcion, seltab) VALUES (1,'Enero',''),(2,'Febrero',''),(3,'Marzo',''),(4,'Abril',''),(5,'Mayo',''),(6,'Junio',''),(7,'Julio',''),(8,'Agosto',''),(9,'Septiembre',''),(10,'Octubre',''),(11,'Noviembre',''),(12,'Diciembre','')", _cs)
+        Dim captura As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO ActiveUsers (UsuarioActivo, FechaDeInicio, Seccion, IdCaptura) VALUES ('ANA', '2024-03-01T08:00:00', 'Polizas', {0})", captura), _cs)
+        Dim sistema As New CLS_AccountingSystemInfo() With {.Clave = "EMP1", .IdCapturaContable = captura}
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBD220010()
+                    f.AccountingSystemInfo = sistema
+                    f.SectionName = sistema.Clave
+                    f.TipoDeProceso = LORVAVEX.MINETRA.WinForms.eBook.Forms.TipoENTIDAD.periodo
+                    f.Show()
+                End Using
+            End Sub)
+        Assert.Contains(seen, Function(m) m.StartsWith("Lista de usuario(s) usando Sistema Integrado.") AndAlso m.Contains("ANA : Acceso Iniciado a las "))
+    End Sub
 End Class
