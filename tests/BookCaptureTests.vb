@@ -16,6 +16,9 @@ Public Class BookCaptureTests
         _cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
     End Sub
 
+    ''' <summary>The active-users book, as CLS_ActiveUsersDAL reads it and the book helper writes it (CVE_BLOQ, USUARIO).</summary>
+    Private Const ActiveUsersColumns As String = "Id INT IDENTITY(1,1), CVE_BLOQ INT, USUARIO VARCHAR(50), UsuarioActivo VARCHAR(50), FechaDeInicio DATETIME, Seccion VARCHAR(50), IdCaptura INT"
+
     ''' <summary>A book of the catalogue (tab_mc_blqs, where CLS_MAESTRA finds a book's table) with its table.</summary>
     Private Sub Book(ByVal name As String, ByVal columns As String)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('tab_mc_blqs') IS NULL CREATE TABLE tab_mc_blqs (CVE_BLOQ INT IDENTITY(1,1) PRIMARY KEY, NOM_BLQ VARCHAR(128))", _cs)
@@ -44,7 +47,7 @@ Public Class BookCaptureTests
         Book("eConfigGral", "num_doc INT")
         Book("Anios", "Anio INT")
         Book("Meses", "Idice INT, Descripcion VARCHAR(20), seltab VARCHAR(1)")
-        Book("ActiveUsers", "Id INT IDENTITY(1,1), UsuarioActivo VARCHAR(50), FechaDeInicio DATETIME, Seccion VARCHAR(50), IdCaptura INT")
+        Book("ActiveUsers", ActiveUsersColumns)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT 1 FROM Meses) INSERT INTO Meses (Idice, Descripcion, seltab) VALUES (1,'Enero',''),(2,'Febrero',''),(3,'Marzo',''),(4,'Abril',''),(5,'Mayo',''),(6,'Junio',''),(7,'Julio',''),(8,'Agosto',''),(9,'Septiembre',''),(10,'Octubre',''),(11,'Noviembre',''),(12,'Diciembre','')", _cs)
         Dim captura As Integer = New Random().Next(100000, 999999)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO ActiveUsers (UsuarioActivo, FechaDeInicio, Seccion, IdCaptura) VALUES ('ANA', '2024-03-01T08:00:00', 'Polizas', {0})", captura), _cs)
@@ -59,5 +62,33 @@ Public Class BookCaptureTests
                 End Using
             End Sub)
         Assert.Contains(seen, Function(m) m.StartsWith("Lista de usuario(s) usando Sistema Integrado.") AndAlso m.Contains("ANA : Acceso Iniciado a las "))
+    End Sub
+
+    ' Back office, policy editor (xEBC790010): while a policy capture is open its user stands in the active-users
+    ' book under the capture (what the period close checks); closing the editor takes the user out.
+    <Fact>
+    Public Sub PolicyEditor_HoldsItsUserActiveWhileOpen()
+        Book("dbCONF_CAPTURAS", "CodSeq_t0 INT, tabref INT, f5_010_text VARCHAR(50), f5_020 VARCHAR(100), icref VARCHAR(20), IdMasterF3 INT, f5_190 INT, f5_030_real BIGINT")
+        Book("ActiveUsers", ActiveUsersColumns)
+        Dim id As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO dbCONF_CAPTURAS (CodSeq_t0, tabref, f5_010_text, f5_020, icref) VALUES ({0}, 7, 'POL{0}', 'Ventas', 'PUBLICADO')", id), _cs)
+        Dim activos = Function() LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT UsuarioActivo FROM ActiveUsers WHERE IdCaptura = {0}", id), _cs).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "LUIS" & id}
+        Dim whileOpen As String() = Nothing
+        Try
+            ProgramRunner.Run(
+                Sub()
+                    Using f As New LORVAVEX.MINETRA.WinForms.eBook.xEBC790010() With {.ConfigurationId = id}
+                        f.Show()
+                        whileOpen = activos()
+                        f.Close()
+                    End Using
+                End Sub)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+        Assert.Equal({"LUIS" & id}, whileOpen)
+        Assert.Empty(activos())
     End Sub
 End Class

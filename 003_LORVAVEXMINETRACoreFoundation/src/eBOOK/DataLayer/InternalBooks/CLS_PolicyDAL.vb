@@ -84,7 +84,7 @@ Namespace eBook.DataLayer.InternalBooks
             Dim Result As CLS_PolicyConfigInfo = Nothing
             Try
                 Dim BookHeaderName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName, ConnectionString)
-                Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE f5_020={1}", BookHeaderName, ConfigId), ConnectionString)
+                Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE CodSeq_t0={1}", BookHeaderName, ConfigId), ConnectionString)
                 If dt IsNot Nothing Then
                     If dt.Rows.Count > 0 Then
                         Result = toInstance(dt.Rows(0))
