@@ -281,5 +281,11 @@ Public Class CLS_ELEMENTO
             Me.m_NIVELGROUP = Value
         End Set
     End Property
+    ' Indexes of gUsuario.Permisos that CTRL_BookCapture's document help reads (not administrator but QA: own
+    ' documents only); the numbers are those of the same rule in 005 xEBC110014.4 and ModCaptura.
+    Public Enum PERMISOS_MODULOS
+        ADMINISTRADOR = 0
+        ADM_QA = 8
+    End Enum
 End Class
 End Namespace
