@@ -13,7 +13,7 @@ Public Class CoreFoundationMoreTests
 
     ' A book's header table with the fixed columns CLS_MAESTRA gives every header and the book's own columns.
     Private Sub MakeBook(bookId As Integer, table As String, columns As String)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('tab_mc_blqs') IS NULL CREATE TABLE tab_mc_blqs (CVE_BLOQ INT, NOM_BLQ NVARCHAR(100), nom_blqdet NVARCHAR(100))", _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, _cs)
         If LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM tab_mc_blqs WHERE NOM_BLQ = '" & table & "'", _cs).Rows.Count > 0 Then Return
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ, nom_blqdet) VALUES ({0}, '{1}', '')", bookId, table), _cs)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE {0} ({1}, {2})", table, LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields, columns), _cs)

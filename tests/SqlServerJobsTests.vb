@@ -3,6 +3,8 @@
 
 Public Class SqlServerFixture
     Public ReadOnly ConfigFile As String
+    ''' <summary>The book catalogue (its script is encoded), one shape for every test that names a book in it.</summary>
+    Public Const BookCatalogue As String = "IF OBJECT_ID('tab_mc_blqs') IS NULL CREATE TABLE tab_mc_blqs (CVE_BLOQ INT, NOM_BLQ NVARCHAR(128), nom_blqdet NVARCHAR(100))"
 
     Public Sub New()
         ' Config.xml for this machine, written through the programs' own CLS_Config99 (as database/WriteConfig does)

@@ -17,10 +17,7 @@ Public Class TemplateFormsTests
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
         Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
         ' The book's row in the book list (tab_mc_blqs) names its header table; both are made here once.
-        Try
-            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE tab_mc_blqs (CVE_BLOQ int, NOM_BLQ nvarchar(100))", cs)
-        Catch ex As Exception
-        End Try
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, cs)
         If LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM tab_mc_blqs WHERE CVE_BLOQ = " & BookId, cs) = 0 Then
             LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ) VALUES (" & BookId & ", 'H2_DOCS')", cs)
             LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE H2_DOCS (BLO_ID_ASOCIADO int PRIMARY KEY, BLO_ID_BLOQ int, BLO_FC_CREA int, BLO_FC_PUBLICA int, BLO_IN_STATUS int)", cs)
