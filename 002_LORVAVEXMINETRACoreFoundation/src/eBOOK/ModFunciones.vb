@@ -202,6 +202,10 @@ Public Module ModFunciones
         Next
         Return Compuesto
     End Function
+    ''' <summary>True when the grid view has a data row focused (callers in 005 open or edit that row). Written from its callers.</summary>
+    Public Function IsRow(ByVal View As DevExpress.XtraGrid.Views.Base.ColumnView) As Boolean
+        Return View IsNot Nothing AndAlso View.IsDataRow(View.FocusedRowHandle)
+    End Function
     ''' <summary>
     ''' Case-insensitive match after trimming both sides. On any error, including a Nothing
     ''' FieldName, the message is shown and the function returns False.

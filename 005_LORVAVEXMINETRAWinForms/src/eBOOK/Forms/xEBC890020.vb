@@ -29,7 +29,7 @@ Public Class xEBC890020
         End If
         LoadControls()
       Catch ex As Exception
-        MessageBox.Show(String.Format("Se produjo el siguiente error: {0}", ex.Message), APPLICATION_NAMEX, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        MessageBox.Show(String.Format("Se produjo el siguiente error: {0}", ex.Message), My.Resources.ResourceEBook.TitleMessageApplication, MessageBoxButtons.OK, MessageBoxIcon.Warning)
       Finally
         Me.Cursor = Cursors.Default
         bEnableEvents = True
@@ -50,7 +50,7 @@ Public Class xEBC890020
           Me.DialogResult = DialogResult.OK
         End If
       Catch ex As Exception
-        MessageBox.Show(String.Format("Error guardando los datos: {0}", ex.Message), APPLICATION_NAMEX, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        MessageBox.Show(String.Format("Error guardando los datos: {0}", ex.Message), My.Resources.ResourceEBook.TitleMessageApplication, MessageBoxButtons.OK, MessageBoxIcon.Warning)
       Finally
         Me.Cursor = Cursors.Default
         bEnableEvents = True
@@ -65,7 +65,7 @@ Public Class xEBC890020
       Try
         Me.DialogResult = DialogResult.Cancel
       Catch ex As Exception
-        MessageBox.Show(String.Format("Error guardando los datos: {0}", ex.Message), APPLICATION_NAMEX, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        MessageBox.Show(String.Format("Error guardando los datos: {0}", ex.Message), My.Resources.ResourceEBook.TitleMessageApplication, MessageBoxButtons.OK, MessageBoxIcon.Warning)
       Finally
         Me.Cursor = Cursors.Default
         bEnableEvents = True
@@ -85,7 +85,7 @@ Public Class xEBC890020
             End If
             Return True
         Catch ex As Exception
-            MessageBox.Show(String.Format("Error validando los datos: {0}", ex.Message), APPLICATION_NAMEX, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(String.Format("Error validando los datos: {0}", ex.Message), My.Resources.ResourceEBook.TitleMessageApplication, MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' Nothing converts to False, so an error here counts as failed validation.
             Return Nothing
         End Try
@@ -128,7 +128,7 @@ Public Class xEBC890020
                 End With
             End If
         Catch ex As Exception
-            MessageBox.Show(String.Format("Error cargando las opciones: {0}", ex.Message), APPLICATION_NAMEX, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(String.Format("Error cargando las opciones: {0}", ex.Message), My.Resources.ResourceEBook.TitleMessageApplication, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 
@@ -141,7 +141,7 @@ Public Class xEBC890020
             ' This ties the subset to the configuration that opened the dialog.
             IntegratorSubsetInfo.ConfigurationKey = IntegratorConfigInfo.Key
         Catch ex As Exception
-            MessageBox.Show(String.Format("Error actualizando la revisión del contenido: {0}", ex.Message), APPLICATION_NAMEX, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(String.Format("Error actualizando la revisión del contenido: {0}", ex.Message), My.Resources.ResourceEBook.TitleMessageApplication, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 #End Region
