@@ -57,7 +57,11 @@ Partial Public Class xEBC870020
     ''' </summary>
     Public Property idConfiguracion As Integer
 
-    Private Sub xEBC870020_Load(sender As Object, e As EventArgs)
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub xEBC870020_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Runs only on the first Load; the flag is cleared before any work, so a failed load is
         ' never retried.
         If bStart Then
@@ -78,10 +82,10 @@ Partial Public Class xEBC870020
                     Else
                         ' A supplied config is kept as is, and this item is disabled so it cannot
                         ' be changed here.
-                        liIntegradorConfig.Enabled = False
+                        liIntegrador.Enabled = False
                     End If
                     SetProgramMessage("")
-                    CargarInformacion()
+                    LoadData()
                 Catch ex As Exception
                     ' Errors are only reported; the form stays open with whatever was loaded.
                     MessageBox.Show(String.Format("{0}", ex.Message))

@@ -18,17 +18,17 @@ Namespace eBOOK.Forms
         ''' A change of book reloads the view list for that book. A blank or missing book disables
         ''' the view field.
         ''' </summary>
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq_EditValueChanging(sender As Object, e As DevExpress.XtraEditors.Controls.ChangingEventArgs)
+        Private Sub BookLookUpEdit_EditValueChanging(sender As Object, e As DevExpress.XtraEditors.Controls.ChangingEventArgs) Handles BookLookUpEdit.EditValueChanging
             Try
                 SetProgramMessage(Global.y.a(183460687))
-                If Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.EditValue IsNot Nothing Then
-                    If Not String.IsNullOrWhiteSpace(Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.EditValue.ToString()) Then
+                If Me.BookLookUpEdit.EditValue IsNot Nothing Then
+                    If Not String.IsNullOrWhiteSpace(Me.BookLookUpEdit.EditValue.ToString()) Then
                         ' The book is found by calling a member on CLS_Book named at run time,
                         ' with the entered book value. The result must be a CLS_BookInfo, whose Id
                         ' filters the views.
-                        Dim myViewTable = CLS_View.GetSimpleHelpTable(CType(CallByName(New CLS_Book(), Global.y.a(183467687), CallType.Get, Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.EditValue), CLS_BookInfo).Id)
+                        Dim myViewTable = CLS_View.GetSimpleHelpTable(CType(CallByName(New CLS_Book(), Global.y.a(183467687), CallType.Get, Me.BookLookUpEdit.EditValue), CLS_BookInfo).Id)
 
-                        With Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.Properties
+                        With Me.ViewLookUpEdit.Properties
                             .DataSource = myViewTable
                             ' Display and value use the same column, so the bound view key is the
                             ' text the user sees.
@@ -38,15 +38,15 @@ Namespace eBOOK.Forms
 
                         'Si hubieron cambios
                         If e.OldValue IsNot Nothing Then
-                            CType(pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.Properties, DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit).Buttons(1).Visible = False
+                            CType(ViewLookUpEdit.Properties, DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit).Buttons(1).Visible = False
                             Me.IntegratorConfigInfo.ViewKey = Nothing
                         End If
-                        Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.Enabled = True
+                        Me.ViewLookUpEdit.Enabled = True
                     Else
-                        Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.Enabled = False
+                        Me.ViewLookUpEdit.Enabled = False
                     End If
                 Else
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.Enabled = False
+                    Me.ViewLookUpEdit.Enabled = False
                 End If
             Catch ex As Exception
                 MessageBox.Show(String.Format(Global.y.a(183460797), ex.Message))
@@ -64,7 +64,7 @@ Namespace eBOOK.Forms
         ''' Control keys (such as backspace) and letters or digits pass; any other typed character
         ''' is dropped.
         ''' </summary>
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn_KeyPress(sender As Object, e As KeyPressEventArgs)
+        Private Sub CodeEdit_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CodeEdit.KeyPress
             If Char.IsControl(e.KeyChar) Then
             ElseIf Char.IsLetterOrDigit(e.KeyChar) Then
             Else
@@ -80,7 +80,7 @@ Namespace eBOOK.Forms
         ''' Only forward moves validate and save; moving back leaves the page with nothing saved.
         ''' The steps run in order: validate, then c(), then save.
         ''' </summary>
-        Private Sub xtraWizard1_ValidatingWizardPage(sender As Object, e As DevExpress.XtraWizard.WizardPageValidatingEventArgs)
+        Private Sub xtraWizard1_ValidatingWizardPage(sender As Object, e As DevExpress.XtraWizard.WizardPageValidatingEventArgs) Handles WizardControl.PageValidating
             If e.Direction = DevExpress.XtraWizard.Direction.Forward Then
                 Try
                     Cursor = Cursors.WaitCursor
@@ -114,13 +114,13 @@ Namespace eBOOK.Forms
 
 #Region "Buscar ViewKey"
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+        Private Sub ViewLookUpEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ViewLookUpEdit.ButtonClick
             Try
                 ' The button at index 1 is hidden again once the view has been emptied, matching
                 ' the rule in EditValueChanged.
                 If e.Button.Kind = CType(2, DevExpress.XtraEditors.Controls.ButtonPredefines) Then
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.ClosePopup()
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.EditValue = String.Empty
+                    Me.ViewLookUpEdit.ClosePopup()
+                    Me.ViewLookUpEdit.EditValue = String.Empty
                     e.Button.Visible = False
                 End If
             Catch ex As Exception
@@ -128,10 +128,10 @@ Namespace eBOOK.Forms
             End Try
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp_EditValueChanged(sender As Object, e As EventArgs)
+        Private Sub ViewLookUpEdit_EditValueChanged(sender As Object, e As EventArgs) Handles ViewLookUpEdit.EditValueChanged
             Try
                 ' The clear button shows only while a non-blank view is set.
-                CType(Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.Properties, DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit).Buttons(1).Visible = Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.EditValue IsNot Nothing AndAlso Not String.IsNullOrWhiteSpace(Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.EditValue.ToString())
+                CType(Me.ViewLookUpEdit.Properties, DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit).Buttons(1).Visible = Me.ViewLookUpEdit.EditValue IsNot Nothing AndAlso Not String.IsNullOrWhiteSpace(Me.ViewLookUpEdit.EditValue.ToString())
             Catch ex As Exception
                 MessageBox.Show(String.Format(Global.y.a(183459947), ex.Message), Global.y.a(183250218), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
@@ -141,7 +141,7 @@ Namespace eBOOK.Forms
         ''' The view value is always turned into a string, and Nothing becomes an empty string. The
         ''' bound ViewKey never receives Nothing or a non-string object from this editor.
         ''' </summary>
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp_EditValueChanging(sender As Object, e As DevExpress.XtraEditors.Controls.ChangingEventArgs)
+        Private Sub ViewLookUpEdit_EditValueChanging(sender As Object, e As DevExpress.XtraEditors.Controls.ChangingEventArgs) Handles ViewLookUpEdit.EditValueChanging
             Try
                 If e.NewValue Is Nothing Then
                     e.NewValue = String.Empty
@@ -161,24 +161,24 @@ Namespace eBOOK.Forms
         ''' Every subset handler hands the form's configuration to the control before each call, so
         ''' the control works on the saved Id.
         ''' </summary>
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa_Add(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.CargarDatos()
+        Private Sub CTRL_IntegratorSubset1_Add(sender As Object, e As EventArgs)
+            Me.CTRL_IntegratorSubset1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorSubset1.CargarDatos()
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa_AddButtonClick(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.Agregar()
+        Private Sub CTRL_IntegratorSubset1_AddButtonClick(sender As Object, e As EventArgs) Handles BtnAddIntegratorSubSet.Click
+            Me.CTRL_IntegratorSubset1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorSubset1.Agregar()
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa_Delete(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.Borrar()
+        Private Sub CTRL_IntegratorSubset1_Delete(sender As Object, e As EventArgs) Handles BtnDeleteIntegratorSubSet.Click
+            Me.CTRL_IntegratorSubset1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorSubset1.Borrar()
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa_Edit(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDsa.Editar()
+        Private Sub CTRL_IntegratorSubset1_Edit(sender As Object, e As EventArgs) Handles BtnEditIntegratorSubSet.Click
+            Me.CTRL_IntegratorSubset1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorSubset1.Editar()
         End Sub
 
 #End Region
@@ -188,24 +188,24 @@ Namespace eBOOK.Forms
         ''' <summary>
         ''' Same pattern as the subset handlers: the configuration is passed in before every call.
         ''' </summary>
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa_Add(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.CargarDatos()
+        Private Sub CTRL_IntegratorPages1_Add(sender As Object, e As EventArgs)
+            Me.CTRL_IntegratorPages1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorPages1.CargarDatos()
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa_AddButtonClick(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.Agregar()
+        Private Sub CTRL_IntegratorPages1_AddButtonClick(sender As Object, e As EventArgs) Handles BtnAddParamterIntegrator.Click
+            Me.CTRL_IntegratorPages1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorPages1.Agregar()
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa_Delete(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.Borrar()
+        Private Sub CTRL_IntegratorPages1_Delete(sender As Object, e As EventArgs) Handles BtnRemoveParamClassIntegrator.Click
+            Me.CTRL_IntegratorPages1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorPages1.Borrar()
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa_Edit(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.IntegratorConfigInfo = Me.IntegratorConfigInfo
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDpa.Editar()
+        Private Sub CTRL_IntegratorPages1_Edit(sender As Object, e As EventArgs) Handles BtnEditParamClassIntegrator.Click
+            Me.CTRL_IntegratorPages1.IntegratorConfigInfo = Me.IntegratorConfigInfo
+            Me.CTRL_IntegratorPages1.Editar()
         End Sub
 
 #End Region
@@ -216,7 +216,7 @@ Namespace eBOOK.Forms
         ''' Processes are looked up by this program's name and the configuration Id. The Id must
         ''' already come from the save on the forward step.
         ''' </summary>
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta_Load(sender As Object, e As EventArgs)
+        Private Sub CTRL_Processes1_Load(sender As Object, e As EventArgs) Handles CTRL_Processes1.Load
             Try
                 Dim myButtonInfo As New CLS_ButtonInfo()
                 With myButtonInfo
@@ -224,7 +224,7 @@ Namespace eBOOK.Forms
                     .ProgramSectionName = String.Empty
                     .IdConfiguracion = IntegratorConfigInfo.Id
                 End With
-                With Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta
+                With Me.CTRL_Processes1
                     .ProcessInfo = myButtonInfo
                     .ShowGeneralInfoGroup = True
                     .bStart = True
@@ -235,16 +235,16 @@ Namespace eBOOK.Forms
             End Try
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta_Add(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta.Add(False)
+        Private Sub CTRL_Processes1_Add(sender As Object, e As EventArgs) Handles BtnAddParamterProcessDefinition.Click
+            Me.CTRL_Processes1.Add(False)
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta_Delete(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta.Delete()
+        Private Sub CTRL_Processes1_Delete(sender As Object, e As EventArgs) Handles BtnRemoveParamClassProcessDefinition.Click
+            Me.CTRL_Processes1.Delete()
         End Sub
 
-        Private Sub pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta_Edit(sender As Object, e As EventArgs)
-            Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDta.Edit(False)
+        Private Sub CTRL_Processes1_Edit(sender As Object, e As EventArgs) Handles BtnEditParamClassProcessDefinition.Click
+            Me.CTRL_Processes1.Edit(False)
         End Sub
 
 #End Region
@@ -264,24 +264,24 @@ Namespace eBOOK.Forms
                 If Me.IntegratorConfigInfo IsNot Nothing Then
                     ' Each editor binds one property of IntegratorConfigInfo, so edits land on the
                     ' object that is later saved.
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183410428))
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDm.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183242140))
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDl.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183283801))
+                    Me.CodeEdit.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183410428))
+                    Me.NameEdit.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183242140))
+                    Me.DescriptionEdit.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183283801))
 
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDp.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460068))
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183378039))
+                    Me.ViewLookUpEdit.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460068))
+                    Me.BookLookUpEdit.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183378039))
 
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDi.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460086))
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDo.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460036))
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDh.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460058))
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDua.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460140))
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDk.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460102))
+                    Me.ConfigValueEdit1.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460086))
+                    Me.ScheduleLookUpEdit.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460036))
+                    Me.ConfigValueEdit2.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460058))
+                    Me.ConfigValueEdit3.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460140))
+                    Me.ConfigValueEdit4.DataBindings.Add(Global.y.a(183266642), Me.IntegratorConfigInfo, Global.y.a(183460102))
 
                     'Se carga el combo de libros
                     myTable = New CLS_Book().GetSimpleHelpTable
                     ' Display and value are both the second column, so the book code itself is
                     ' bound.
-                    With Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.Properties
+                    With Me.BookLookUpEdit.Properties
                         .DisplayMember = myTable.Columns(1).ColumnName
                         .ValueMember = myTable.Columns(1).ColumnName
                         .DataSource = myTable
@@ -291,7 +291,7 @@ Namespace eBOOK.Forms
                     myTableHora = New CLS_ScheduleConfigBAL().GetSimpleHelpTable()
                     ' The schedule stores the second column while showing the third, so what is
                     ' saved differs from the text shown.
-                    With Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDo.Properties
+                    With Me.ScheduleLookUpEdit.Properties
                         .ValueMember = myTableHora.Columns(1).ColumnName
                         .DisplayMember = myTableHora.Columns(2).ColumnName
                         .DataSource = myTableHora
@@ -299,7 +299,7 @@ Namespace eBOOK.Forms
                     ' Checked gets 0 or 1, and VB converts 0 to False and 1 to True. A new
                     ' configuration (Id <= 0) starts checked; a saved one is unchecked when
                     ' SummaryTypeNum is True and checked when it is False.
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDj.Checked = If(IntegratorConfigInfo.Id > 0, If(IntegratorConfigInfo.SummaryTypeNum = True, 0, 1), 1)
+                    Me.AutoSummaryCheckEdit.Checked = If(IntegratorConfigInfo.Id > 0, If(IntegratorConfigInfo.SummaryTypeNum = True, 0, 1), 1)
                 End If
             Catch ex As Exception
                 MessageBox.Show(String.Format(Global.y.a(183272260), ex.Message))
@@ -313,21 +313,21 @@ Namespace eBOOK.Forms
         Private Function ValidateEntry() As Boolean
             Try
                 'Verifica el primer campo, ingrese información
-                If Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn.EditValue Is Nothing OrElse String.IsNullOrWhiteSpace(Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn.EditValue.ToString()) Then
+                If Me.CodeEdit.EditValue Is Nothing OrElse String.IsNullOrWhiteSpace(Me.CodeEdit.EditValue.ToString()) Then
                     MessageBox.Show(Global.y.a(183460195), Global.y.a(183314614), MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn.Focus()
+                    Me.CodeEdit.Focus()
                     Return False
-                ElseIf Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDm.EditValue Is Nothing OrElse String.IsNullOrWhiteSpace(Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDm.EditValue.ToString()) Then
+                ElseIf Me.NameEdit.EditValue Is Nothing OrElse String.IsNullOrWhiteSpace(Me.NameEdit.EditValue.ToString()) Then
                     MessageBox.Show(Global.y.a(183460175), Global.y.a(183314614), MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDm.Focus()
+                    Me.NameEdit.Focus()
                     Return False
-                ElseIf Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.EditValue Is Nothing OrElse String.IsNullOrWhiteSpace(Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.EditValue.ToString()) Then
+                ElseIf Me.BookLookUpEdit.EditValue Is Nothing OrElse String.IsNullOrWhiteSpace(Me.BookLookUpEdit.EditValue.ToString()) Then
                     MessageBox.Show(Global.y.a(183467885), Global.y.a(183314614), MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDq.Focus()
+                    Me.BookLookUpEdit.Focus()
                     Return False
-                ElseIf Me.IntegratorConfigInfo.Id <= 0 AndAlso New CLS_IntegratorConfig_BAL().IntegratorExists(Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn.EditValue.ToString()) Then
-                    MessageBox.Show(String.Format(Global.y.a(183460280), Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn.EditValue.ToString().Trim()), Global.y.a(183314614), MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.pna74vmyzeavs6nzel9jtak4gwtrrqv7PiDn.Focus()
+                ElseIf Me.IntegratorConfigInfo.Id <= 0 AndAlso New CLS_IntegratorConfig_BAL().IntegratorExists(Me.CodeEdit.EditValue.ToString()) Then
+                    MessageBox.Show(String.Format(Global.y.a(183460280), Me.CodeEdit.EditValue.ToString().Trim()), Global.y.a(183314614), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Me.CodeEdit.Focus()
                     Return False
                 Else
                     Return True

@@ -9,6 +9,19 @@ Namespace eBOOK.Forms
         <System.Diagnostics.DebuggerStepThrough()>
         Private Sub InitializeComponent()
             Me.components = New System.ComponentModel.Container()
+            ' The integrator configuration's editors, which the code binds and checks and no designer creates.
+            Me.CodeEdit = New DevExpress.XtraEditors.TextEdit()
+            Me.NameEdit = New DevExpress.XtraEditors.TextEdit()
+            Me.DescriptionEdit = New DevExpress.XtraEditors.TextEdit()
+            Me.BookLookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+            Me.ViewLookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+            Me.ScheduleLookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+            Me.ConfigValueEdit1 = New DevExpress.XtraEditors.TextEdit()
+            Me.ConfigValueEdit2 = New DevExpress.XtraEditors.TextEdit()
+            Me.ConfigValueEdit3 = New DevExpress.XtraEditors.TextEdit()
+            Me.ConfigValueEdit4 = New DevExpress.XtraEditors.TextEdit()
+            Me.AutoSummaryCheckEdit = New DevExpress.XtraEditors.CheckEdit()
+            Me.liIntegrador = New DevExpress.XtraLayout.LayoutControlItem()
             Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBC870020))
             Dim SuperToolTip1 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip()
             Dim ToolTipTitleItem1 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
@@ -1112,6 +1125,17 @@ Namespace eBOOK.Forms
     Friend WithEvents StepSetParamProcess As DevExpress.XtraWizard.WizardPage
     Friend WithEvents StepSetParamCollection As DevExpress.XtraWizard.WizardPage
     Friend WithEvents prilazaParamIntegrator As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents CodeEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NameEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents DescriptionEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents BookLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ViewLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ScheduleLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ConfigValueEdit1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ConfigValueEdit2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ConfigValueEdit3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ConfigValueEdit4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents AutoSummaryCheckEdit As DevExpress.XtraEditors.CheckEdit
     Friend WithEvents ItemForCTRL_IntegratorPages As DevExpress.XtraLayout.LayoutControlItem
     End Class
 End Namespace

@@ -31,6 +31,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             ' The two programs whose buttons sit only in the SAR and CG sections (CTRL_ButtonConfig.CargaProgramas).
             HUD
             Soporte
+            ' The program the integrator configuration wizard (xEBC870020) keeps its process buttons under.
+            xEBC870020
         End Enum
 
         ''' <summary>
