@@ -12,7 +12,7 @@ Partial Public Class xEBC870011
 
   Private y As LayoutControlItem
 
-  Private Sub BookLookUpEdit_EditValueChanged(sender As Object, e As EventArgs)
+  Private Sub BookLookUpEdit_EditValueChanged(sender As Object, e As EventArgs) Handles BookLookUpEdit.EditValueChanged
 
     Try
       SetProgramMessage(Mensajes.Message_GettingData)
@@ -49,7 +49,7 @@ Partial Public Class xEBC870011
 
   End Sub
 
-  Private Sub AlphanumericOnly_KeyPress(sender As Object, e As KeyPressEventArgs)
+  Private Sub AlphanumericOnly_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CodeEdit.KeyPress
 
     ' Control characters such as backspace and clipboard shortcuts pass through.
     ' Char.IsLetterOrDigit also accepts non-ASCII Unicode letters and digits.
@@ -61,7 +61,7 @@ Partial Public Class xEBC870011
 
   End Sub
 
-  Private Sub System1LookUpEdit_EditValueChanged(sender As Object, e As EventArgs)
+  Private Sub System1LookUpEdit_EditValueChanged(sender As Object, e As EventArgs) Handles System1LookUpEdit.EditValueChanged
 
     Dim _tb As DataTable
     Try
@@ -80,7 +80,7 @@ Partial Public Class xEBC870011
     End Try
   End Sub
 
-  Private Sub System2LookUpEdit_EditValueChanged(sender As Object, e As EventArgs)
+  Private Sub System2LookUpEdit_EditValueChanged(sender As Object, e As EventArgs) Handles System2LookUpEdit.EditValueChanged
 
     Dim _tb As DataTable
     Try
@@ -95,7 +95,7 @@ Partial Public Class xEBC870011
 
   End Sub
 
-  Private Sub System3LookUpEdit_EditValueChanged(sender As Object, e As EventArgs)
+  Private Sub System3LookUpEdit_EditValueChanged(sender As Object, e As EventArgs) Handles System3LookUpEdit.EditValueChanged
 
     Dim _tb As DataTable
     Try
@@ -110,7 +110,7 @@ Partial Public Class xEBC870011
 
   End Sub
 
-  Private Sub System4LookUpEdit_EditValueChanged(sender As Object, e As EventArgs)
+  Private Sub System4LookUpEdit_EditValueChanged(sender As Object, e As EventArgs) Handles System4LookUpEdit.EditValueChanged
 
     Dim _tb As DataTable
     Try
@@ -125,7 +125,7 @@ Partial Public Class xEBC870011
 
   End Sub
 
-  Private Sub System5LookUpEdit_EditValueChanged(sender As Object, e As EventArgs)
+  Private Sub System5LookUpEdit_EditValueChanged(sender As Object, e As EventArgs) Handles System5LookUpEdit.EditValueChanged
 
     Dim _tb As DataTable
     Try
@@ -140,7 +140,7 @@ Partial Public Class xEBC870011
 
   End Sub
 
-  Private Sub Permission1CheckEdit_CheckedChanged(sender As Object, e As EventArgs)
+  Private Sub Permission1CheckEdit_CheckedChanged(sender As Object, e As EventArgs) Handles Permission1CheckEdit.CheckedChanged
 
     ' One checkbox governs the whole system/permission pair, so the two lookups are never enabled
     ' separately.
@@ -149,28 +149,28 @@ Partial Public Class xEBC870011
 
   End Sub
 
-  Private Sub Permission2CheckEdit_CheckedChanged(sender As Object, e As EventArgs)
+  Private Sub Permission2CheckEdit_CheckedChanged(sender As Object, e As EventArgs) Handles Permission2CheckEdit.CheckedChanged
 
     System2LookUpEdit.Enabled = Permission2CheckEdit.Checked
     Permission2LookUpEdit.Enabled = Permission2CheckEdit.Checked
 
   End Sub
 
-  Private Sub Permission3CheckEdit_CheckedChanged(sender As Object, e As EventArgs)
+  Private Sub Permission3CheckEdit_CheckedChanged(sender As Object, e As EventArgs) Handles Permission3CheckEdit.CheckedChanged
 
     System3LookUpEdit.Enabled = Permission3CheckEdit.Checked
     Permission3LookUpEdit.Enabled = Permission3CheckEdit.Checked
 
   End Sub
 
-  Private Sub Permission4CheckEdit_CheckedChanged(sender As Object, e As EventArgs)
+  Private Sub Permission4CheckEdit_CheckedChanged(sender As Object, e As EventArgs) Handles Permission4CheckEdit.CheckedChanged
 
     System4LookUpEdit.Enabled = Permission4CheckEdit.Checked
     Permission4LookUpEdit.Enabled = Permission4CheckEdit.Checked
 
   End Sub
 
-  Private Sub Permission5CheckEdit_CheckedChanged(sender As Object, e As EventArgs)
+  Private Sub Permission5CheckEdit_CheckedChanged(sender As Object, e As EventArgs) Handles Permission5CheckEdit.CheckedChanged
 
     System5LookUpEdit.Enabled = Permission5CheckEdit.Checked
     Permission5LookUpEdit.Enabled = Permission5CheckEdit.Checked
@@ -235,6 +235,31 @@ Partial Public Class xEBC870011
       MessageBox.Show(String.Format(My.Resources.ErrorShowDbProperties, ex.Message))
     End Try
 
+  End Sub
+
+  ''' <summary>
+  ''' Sets each system/permission pair as its checkbox stands. Written from its caller (LoadAdditionalConfig, after the
+  ''' checkboxes are set).
+  ''' </summary>
+  Private Sub UpdateControls()
+    Permission1CheckEdit_CheckedChanged(Nothing, Nothing)
+    Permission2CheckEdit_CheckedChanged(Nothing, Nothing)
+    Permission3CheckEdit_CheckedChanged(Nothing, Nothing)
+    Permission4CheckEdit_CheckedChanged(Nothing, Nothing)
+    Permission5CheckEdit_CheckedChanged(Nothing, Nothing)
+  End Sub
+
+  ''' <summary>
+  ''' Writes the editors' values into AdditionalConfigBook before the save stores it. Written from its caller (the
+  ''' save); the automatic summary is kept as LoadAdditionalConfig reads it (checked is False).
+  ''' </summary>
+  Private Sub getAndSaveAdditionalData()
+    For Each Editor As Control In New Control() {CodeEdit, NameEdit, DescriptionEdit, ViewLookUpEdit, BookLookUpEdit, ConfigValueEdit1, ScheduleLookUpEdit, ConfigValueEdit2, System1LookUpEdit, Permission1LookUpEdit, System2LookUpEdit, Permission2LookUpEdit, System3LookUpEdit, Permission3LookUpEdit, System4LookUpEdit, Permission4LookUpEdit, System5LookUpEdit, Permission5LookUpEdit}
+      For Each EditorBinding As Binding In Editor.DataBindings
+        EditorBinding.WriteValue()
+      Next
+    Next
+    AdditionalConfigBook.AutoSummaryTypeNum = Not AutoSummaryCheckEdit.Checked
   End Sub
 
   Private Function ValidateConfig() As Boolean

@@ -8,6 +8,31 @@ Partial Class xEBC870011
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
+        ' The configuration's editors, which the code binds, fills and checks and no designer creates.
+        Me.CodeEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.NameEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.DescriptionEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.BookLookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.ViewLookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.ScheduleLookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.ConfigValueEdit1 = New DevExpress.XtraEditors.CheckEdit()
+        Me.ConfigValueEdit2 = New DevExpress.XtraEditors.CheckEdit()
+        Me.AutoSummaryCheckEdit = New DevExpress.XtraEditors.CheckEdit()
+        Me.System1LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission1LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission1CheckEdit = New DevExpress.XtraEditors.CheckEdit()
+        Me.System2LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission2LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission2CheckEdit = New DevExpress.XtraEditors.CheckEdit()
+        Me.System3LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission3LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission3CheckEdit = New DevExpress.XtraEditors.CheckEdit()
+        Me.System4LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission4LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission4CheckEdit = New DevExpress.XtraEditors.CheckEdit()
+        Me.System5LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission5LookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
+        Me.Permission5CheckEdit = New DevExpress.XtraEditors.CheckEdit()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBC870011))
         Dim SuperToolTip1 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip
         Dim ToolTipTitleItem2 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem
@@ -1084,5 +1109,29 @@ Partial Class xEBC870011
     Friend WithEvents teCaracteristicas As DevExpress.XtraEditors.CheckEdit
     Friend WithEvents LayoutControlItem71 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents SimpleSeparator4 As DevExpress.XtraLayout.SimpleSeparator
+    Friend WithEvents CodeEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NameEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents DescriptionEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents BookLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ViewLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ScheduleLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ConfigValueEdit1 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ConfigValueEdit2 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents AutoSummaryCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents System1LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission1LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission1CheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents System2LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission2LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission2CheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents System3LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission3LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission3CheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents System4LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission4LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission4CheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents System5LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission5LookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents Permission5CheckEdit As DevExpress.XtraEditors.CheckEdit
 End Class
 End Namespace

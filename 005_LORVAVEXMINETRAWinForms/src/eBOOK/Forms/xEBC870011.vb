@@ -33,7 +33,11 @@ Partial Public Class xEBC870011
     ''' Activated fires each time the window regains focus, so bStart limits the loading to the
     ''' first activation. bEnableEvents keeps the block from re-entering while it runs.
     ''' </summary>
-    Private Sub xEBC870011_Activated(sender As Object, e As EventArgs)
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub xEBC870011_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If bStart Then
             bStart = False
             If bEnableEvents Then
@@ -50,7 +54,7 @@ Partial Public Class xEBC870011
                     End If
 
                     SetProgramMessage(eBookStringConstants.LOAD_ADITIONAL_INFO)
-                    preLoad()
+                    LoadAdditionalConfig()
                 Catch ex As Exception
                     MessageBox.Show(String.Format(eBookErrorLoadConstants.ERROR_LOADDATA, ex.Message))
                 Finally
@@ -67,7 +71,7 @@ Partial Public Class xEBC870011
     ''' <summary>
     ''' The bEnableEvents guard ignores repeated save clicks while a save is already running.
     ''' </summary>
-    Private Sub xEBC870011_Save(sender As Object, e As ItemClickEventArgs)
+    Private Sub xEBC870011_Save(sender As Object, e As ItemClickEventArgs) Handles bbiSave.ItemClick
         If bEnableEvents Then
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
@@ -75,7 +79,7 @@ Partial Public Class xEBC870011
                 SetProgramMessage("Salvando datos del libro interno admisión empresas")
                 ' If validaTiposEBs returns False, nothing is collected or stored and the window
                 ' stays open.
-                If validaTiposEBs() Then
+                If ValidateConfig() Then
 
                     SetProgramMessage("Preparando datos para salvar")
                     ' This must run before bc.Save so that AdditionalConfigBook holds the entered

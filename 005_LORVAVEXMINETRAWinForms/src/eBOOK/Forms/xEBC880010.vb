@@ -52,7 +52,7 @@ Public Class xEBC880010
                 Try
                     Me.llenarGrid()
                 Catch exc As Exception
-                    MessageBox.Show(String.Format(Y.MensajeGenerico, exc.Message))
+                    MessageBox.Show(String.Format(yFunctions.MensajeGenerico, exc.Message))
                 Finally
                     Me.SetProgramMessage(String.Empty)
                     Me.bEnableEvents = True
@@ -80,7 +80,7 @@ Public Class xEBC880010
                 End Using
 
             Catch exc As Exception
-                MessageBox.Show(String.Format(Y.MensajeAgregarRegistro, exc.Message))
+                MessageBox.Show(String.Format(yFunctions.MensajeAgregarRegistro, exc.Message))
             Finally
                 Me.SetProgramMessage(String.Empty)
                 Me.bEnableEvents = True
@@ -106,7 +106,7 @@ Public Class xEBC880010
                     End If
                 End If
             Catch exc As Exception
-                MessageBox.Show(String.Format(Y.MensajeModificarRegistro, exc.Message))
+                MessageBox.Show(String.Format(yFunctions.MensajeModificarRegistro, exc.Message))
             Finally
                 Me.SetProgramMessage(String.Empty)
                 Me.bEnableEvents = True
@@ -126,7 +126,7 @@ Public Class xEBC880010
             Try
                 If Me.SubConjuntosIntegradorGridControl.DataSource IsNot Nothing Then
                     If Me.SubConjuntosIntegradorView.GetFocusedRow IsNot Nothing Then
-                        If MessageBox.Show(My.Resources.uiFunctions.MensajeEliminarRegistro, Y.EliminarRegistro,
+                        If MessageBox.Show(My.Resources.uiFunctions.MensajeEliminarRegistro, yFunctions.EliminarRegistro,
                             MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
                             ' TryCast leaves infoc as Nothing for a row of another type, and then
@@ -140,14 +140,14 @@ Public Class xEBC880010
                                     .Id *= -1
                                 End With
                                 BalObj.Save(infoc)
-                                MessageBox.Show(Y.MensajeGrabarNuevoRegistro, Y.Guardar, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                MessageBox.Show(yFunctions.MensajeGrabarNuevoRegistro, yFunctions.Guardar, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 llenarGrid()
                             End If
                         End If
                     End If
                 End If
             Catch exc As Exception
-                MessageBox.Show(String.Format(Y.MensajeJerarquiaCategoria, exc.Message))
+                MessageBox.Show(String.Format(yFunctions.MensajeJerarquiaCategoria, exc.Message))
             Finally
                 Me.SetProgramMessage(String.Empty)
                 Me.bEnableEvents = True
@@ -168,7 +168,7 @@ Public Class xEBC880010
                 Me.SetProgramMessage(My.Resources.uiFunctions.GeneratingPrintPreview)
                 Me.SubConjuntosIntegradorGridControl.ShowPrintPreview()
             Catch exc As Exception
-                MessageBox.Show(String.Format(Y.MensajeVistaPreviaRegistro, exc.Message))
+                MessageBox.Show(String.Format(yFunctions.MensajeVistaPreviaRegistro, exc.Message))
             Finally
                 Me.SetProgramMessage(String.Empty)
                 Me.bEnableEvents = True
@@ -189,7 +189,7 @@ Public Class xEBC880010
                 Me.SetProgramMessage(My.Resources.uiFunctions.PreparingExcel)
                 CLS_Excel.ExportAndOpenExcelFile(Me.SubConjuntosIntegradorGridControl)
             Catch exc As Exception
-                MessageBox.Show(String.Format(Y.MensajeExportarExcel, exc.Message))
+                MessageBox.Show(String.Format(yFunctions.MensajeExportarExcel, exc.Message))
             Finally
                 Me.SetProgramMessage(String.Empty)
                 Me.bEnableEvents = True
@@ -231,7 +231,7 @@ Public Class xEBC880010
             Dim BalObj As New CLS_SubConjuntosIntegradorBAL
             Me.SubConjuntosIntegradorGridControl.DataSource = BalObj.FindBy(SubConjuntosIntegradorInfo)
         Catch exc As Exception
-            MessageBox.Show(String.Format(Y.CargarGridLista, exc.Message))
+            MessageBox.Show(String.Format(yFunctions.CargarGridLista, exc.Message))
         End Try
 
 

@@ -33,6 +33,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             Soporte
             ' The program the integrator configuration wizard (xEBC870020) keeps its process buttons under.
             xEBC870020
+            ' The program the integrator list (xEBC820010) opens a configuration's process buttons under.
+            xEB_C82_0002
         End Enum
 
         ''' <summary>

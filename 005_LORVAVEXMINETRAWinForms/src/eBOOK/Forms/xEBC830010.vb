@@ -1,0 +1,15 @@
+' xEBC830010: the window of an integrator configuration's positions, opened by xEBC820010 (its AsignarCargos button)
+' with the configuration's Id. It stood in no part; written for the build from its caller, which only sets
+' idConfiguracion and reloads its list on OK, so it is the plainest form that caller can open.
+Namespace eBook.Forms
+Public Class xEBC830010
+    Inherits System.Windows.Forms.Form
+
+    Public Property idConfiguracion As Integer
+
+    Public Sub New()
+        Name = "xEBC830010"
+        ClientSize = New Size(600, 400)
+    End Sub
+End Class
+End Namespace
