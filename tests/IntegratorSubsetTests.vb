@@ -65,4 +65,43 @@ Public Class IntegratorSubsetTests
         Assert.Contains("xEBC870020", seen)
     End Sub
 
+    ' Integrator editor (xEBC870011, opened by the integrator list xEBC820010): saving without a code is refused with
+    ' its message, and the window is not closed as OK.
+    <Fact>
+    Public Sub IntegratorEditor_SaveWithoutCodeIsRefused()
+        Dim result As DialogResult = DialogResult.None
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC870011
+                    f.Show()
+                    CType(f.GetType().GetProperty("bbiSave", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DevExpress.XtraBars.BarItem).PerformClick()
+                    result = f.DialogResult
+                End Using
+            End Sub)
+        Assert.Contains("Capture la clave de la configuración.", seen)
+        Assert.NotEqual(DialogResult.OK, result)
+    End Sub
+
+    ' Integrator subsets (xEBC880010, opened by xEBC820010): its Add button opens the subset editor xEBC890010 for
+    ' the integrator's subsets.
+    <Fact>
+    Public Sub IntegratorSubsets_AddOpensTheSubsetEditor()
+        Dim info As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubConjuntosIntegradorInfo With {.IntegradorId = 7}
+        Dim editorInfo As Object = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC880010 With {.SubConjuntosIntegradorInfo = info}
+                    f.Show()
+                    Application.DoEvents()
+                    CType(f.GetType().GetProperty("AgregarRegistroBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DevExpress.XtraBars.BarItem).PerformClick()
+                End Using
+            End Sub,
+            onWindow:=Sub(w)
+                          If TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC890010 Then editorInfo = CType(w, LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC890010).SubConjuntosIntegradorInfo
+                          w.DialogResult = DialogResult.Cancel
+                      End Sub)
+        Assert.Contains("xEBC890010", seen)
+        Assert.Same(info, editorInfo)
+    End Sub
+
 End Class
