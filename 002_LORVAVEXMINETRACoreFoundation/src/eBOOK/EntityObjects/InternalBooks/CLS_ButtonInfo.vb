@@ -31,6 +31,10 @@ Namespace eBOOK.EntityObjects.InternalBooks
             ' The two programs whose buttons sit only in the SAR and CG sections (CTRL_ButtonConfig.CargaProgramas).
             HUD
             Soporte
+            ' The program the integrator configuration wizard (xEBC870020) keeps its process buttons under.
+            xEBC870020
+            ' The program the integrator list (xEBC820010) opens a configuration's process buttons under.
+            xEB_C82_0002
         End Enum
 
         ''' <summary>
