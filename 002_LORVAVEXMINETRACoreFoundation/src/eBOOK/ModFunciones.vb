@@ -611,10 +611,5 @@ Public Module ModFunciones
             Exit Sub
         End Try
     End Sub
-
-    ''' <summary>True when the view's focused row is a data row (not a group row, the new-item row or no row).</summary>
-    Public Function IsRow(ByVal View As DevExpress.XtraGrid.Views.Grid.GridView) As Boolean
-        Return View IsNot Nothing AndAlso View.IsDataRow(View.FocusedRowHandle)
-    End Function
 End Module
 End Namespace
