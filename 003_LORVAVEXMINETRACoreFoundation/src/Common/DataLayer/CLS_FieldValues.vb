@@ -22,6 +22,8 @@ Namespace Common.DataLayer
             Select Case Type
                 Case eBOOK.DataLayer.ModEnums.FieldType.Numero
                     If TypeOf Value Is String AndAlso String.IsNullOrWhiteSpace(CStr(Value)) Then Return DBNull.Value
+                    ' A text that is no number (the agenda's "ND" codes) goes as given; the column decides.
+                    If TypeOf Value Is String AndAlso Not IsNumeric(Value) Then Return CStr(Value)
                     Return CDec(Value)
                 Case eBOOK.DataLayer.ModEnums.FieldType.Fecha
                     If TypeOf Value Is String AndAlso String.IsNullOrWhiteSpace(CStr(Value)) Then Return DBNull.Value

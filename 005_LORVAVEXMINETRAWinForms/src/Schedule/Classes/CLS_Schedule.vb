@@ -12,6 +12,23 @@ Public Class CLS_Schedule
         Call New eBook.CLS_Schedule().ExecuteSchedule(ScheduleConfig)
     End Sub
     ''' <summary>
+    ''' Written for the build from its caller (the messages window, DORVOVIK xPWR100010): opens the activity list
+    ''' (xSCC100011) of the schedule ScheduleConfig on the activity ActivityId, as of ReferenceDate (the moment the
+    ''' message is opened). Returns False, opening nothing, when the schedule holds no such activity.
+    ''' </summary>
+    Public Shared Function OpenActivity(ByVal ActivityId As Integer, ByVal ReferenceDate As Date, ByVal ScheduleConfig As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo) As Boolean
+        Dim schedule As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ScheduleAppointment With {.ScheduleConfigInfo = ScheduleConfig}
+        If schedule.GetEntityObject(ActivityId) Is Nothing Then Return False
+        Using list As New Schedule.Forms.xSCC100011
+            list.InitialScheduleConfiguration = ScheduleConfig
+            list.DesiredFilter = String.Format("Id = {0}", ActivityId)
+            list.GridTitle = String.Format("{0} {1}", ScheduleConfig.Name, ReferenceDate)
+            list.ShowDialog()
+        End Using
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Written from its caller (the calendar window, xSCC130011.2.vb): fills Combo with the user UserId and, under
     ''' each user, the users whose chief he is (UserTreeInfo, one level deeper each), and returns them as a table.
     ''' </summary>

@@ -1,0 +1,54 @@
+''' <summary>
+''' The schedule windows that the client forms (eBOOK xEBC850010, CRM xCRC150011/150410/150510) open, against the SQL
+''' Server stand-in: the agenda book Agenda_Sistema is laid out here as the schedule's data class reads and writes it.
+''' </summary>
+Public Class ScheduleCrmFormsTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('tab_mc_blqs') IS NULL CREATE TABLE [dbo].[tab_mc_blqs] (CVE_BLOQ int IDENTITY(1,1) PRIMARY KEY, NOM_BLQ varchar(128))", cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT CVE_BLOQ FROM tab_mc_blqs WHERE NOM_BLQ = 'Agenda_Sistema') INSERT INTO tab_mc_blqs (NOM_BLQ) VALUES ('Agenda_Sistema')", cs)
+        Dim columns = "AGE_PK_CODIGO int, AGE_FECHA_CREACION datetime, AGE_TIPO_ACTIVIDAD varchar(100), AGE_USR_ASIGNADO varchar(50), AGE_FECHA_CANCELACION datetime, AGE_COMENTARIO varchar(1000), AGE_FECHA_FIN datetime, AGE_FECHA_ESTIMADA datetime, AGE_AY1 varchar(200), AGE_AY_CODIGO1 int, AGE_AY2 varchar(200), AGE_AY_CODIGO2 int, AGE_AY3 varchar(200), AGE_AY_CODIGO3 int, AGE_ALTA_PRIORIDAD varchar(20), AGE_FECHA_MODIFICACION datetime, AGE_FECHA_ORIGINAL datetime, AGE_FECHA_REPROGRAMACION datetime, AGE_FECHA_INICIO datetime, AGE_HORA_INICIO int, AGE_MINUTO_INICIO int, AGE_ESTADO int, AGE_SUBTIPO_ACTIVIDAD varchar(100), AGE_USR_Supervisor varchar(50), AGC_PK_Clave varchar(50), AGE_NOTIFY int, AGE_Resultado varchar(200), AGC_FK_Meta varchar(50), AGE_Supervisor2 varchar(50), AGE_AsignadoPor varchar(50), AGE_Enterado varchar(50), AGE_AllDay int, AGE_Location varchar(200), AGE_PercentComplete int, AGE_ReminderInfo varchar(200), AGE_Type int, Age_UserCveOriginal varchar(10), Age_cvedep varchar(10), Age_cvegpo varchar(10), Age_cveunims varchar(10), Age_cveuadmin varchar(10), Age_cvecc varchar(10), Age_ActividadComercial varchar(10)"
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('Agenda_Sistema') IS NULL CREATE TABLE [dbo].[Agenda_Sistema] (CVE_ENC int IDENTITY(1,1) PRIMARY KEY, CVE_BLOQ int, USUARIO varchar(50), FHA_CAMBIO datetime, " & columns & ")", cs)
+    End Sub
+
+    ' The new-activity window (xSCC150011, as CRM's new-task button opens it): OK saves the activity for the client
+    ' through the schedule's business class, and the activity list (xSCC100011) filtered on that client then lists it.
+    <Fact>
+    Public Sub ActivityEditorSaves_ActivityListThenListsIt()
+        Dim client As Integer = New Random().Next(100000, 999999)
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "ana"}
+        Try
+            Dim listed As DataView = Nothing
+            ' Any message the windows show (a failed save or read) is caught here and fails the test.
+            Dim seen = ProgramRunner.Run(
+                Sub()
+                    Using editor As New Schedule.Forms.xSCC150011 With {.HelpId1 = client, .Help1Answer = "Proyecto Norte"}
+                        editor.Show()
+                        editor.Controls.Find("txtActivityType", True).Single().Text = "Visita"
+                        editor.Controls.Find("txtComment", True).Single().Text = "Revisar contrato"
+                        CType(editor.Controls.Find("ButtonOK", True).Single(), Button).PerformClick()
+                        Assert.Equal(DialogResult.OK, editor.DialogResult)
+                    End Using
+                    Using list As New Schedule.Forms.xSCC100011 With {.DesiredFilter = String.Format("HelpId1 = {0}", client), .GridTitle = "Proyecto Norte"}
+                        list.Show()
+                        listed = list.Activities
+                    End Using
+                End Sub)
+            Assert.Empty(seen)
+            Assert.Equal(1, listed.Count)
+            Dim activity = listed(0)
+            Assert.Equal("Visita", activity("ActivityTypeName"))
+            Assert.Equal("Proyecto Norte", activity("Help1"))
+            Assert.Equal("ana", activity("AssignedUser"))
+            Assert.Equal(LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo.eStatus.PROGRAMADA, CType(activity("StatusId"), LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo.eStatus))
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+    End Sub
+
+End Class
