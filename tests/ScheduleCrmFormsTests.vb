@@ -51,4 +51,30 @@ Public Class ScheduleCrmFormsTests
         End Try
     End Sub
 
+    ' The messages list (DORVOVIK xPWR100010): a double-click on a message opens the message viewer (xPWC210010, the
+    ' viewer xPWC260010 on the list's current row) with that message's subject.
+    <Fact>
+    Public Sub MessagesList_DoubleClickOpensTheFocusedMessage()
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Nombre = "Ana"}
+        Try
+            Dim subject As String = Nothing
+            Dim seen = ProgramRunner.Run(
+                Sub()
+                    Using list As New DORVOVIK.Forms.xPWR100010
+                        list.Flags = New List(Of LORVAVEX.MINETRA.CoreFoundation.DORVOVIK.EntityObjects.CLS_MessageInfo) From {
+                            New LORVAVEX.MINETRA.CoreFoundation.DORVOVIK.EntityObjects.CLS_MessageInfo With {.Asunto = "Contrato firmado", .HTMLField = "<p>listo</p>"}}
+                        list.Show()
+                        Dim grid = list.Controls.Find("GridControlMain", True).Single()
+                        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+                    End Using
+                End Sub,
+                onWindow:=Sub(f) subject = f.Controls.Find("LblAsunto", True).Single().Text)
+            Assert.Equal({"xPWC210010"}, seen)
+            Assert.Equal("Contrato firmado", subject)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+    End Sub
+
 End Class
