@@ -77,4 +77,44 @@ Public Class ScheduleCrmFormsTests
         End Try
     End Sub
 
+    ' The CRM client window (xCRC150011, job 114): for a saved client its new-task button opens the new-activity
+    ' window on that client, with the project's text; an unsaved client (ClientId 0) is refused first.
+    <Fact>
+    Public Sub CrmClientWindow_NewTaskOpensTheActivityWindowOnTheClient()
+        Dim opened As Integer = -1
+        Dim project As String = Nothing
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "ana"}
+        Dim seen As List(Of String)
+        Try
+            seen = ProgramRunner.Run(
+                Sub()
+                    Using client As New CRM.Forms.xCRC150011 With {.ClientId = 42}
+                        client.Controls.Find("cmbProyecto", True).Single().Text = "Proyecto Norte"
+                        NewTaskButton(client).PerformClick()
+                    End Using
+                End Sub,
+                onWindow:=Sub(f)
+                              opened = CType(f, Schedule.Forms.xSCC150011).HelpId1
+                              project = CType(f, Schedule.Forms.xSCC150011).Help1Answer
+                          End Sub)
+            Assert.Equal({"xSCC150011"}, seen)
+            Assert.Equal(42, opened)
+            Assert.Equal("Proyecto Norte", project)
+            seen = ProgramRunner.Run(
+                Sub()
+                    Using client As New CRM.Forms.xCRC150011
+                        NewTaskButton(client).PerformClick()
+                    End Using
+                End Sub)
+            Assert.Equal({"Antes de insertar detalles el documento debe ser guardado"}, seen)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+    End Sub
+
+    Private Shared Function NewTaskButton(ByVal client As CRM.Forms.xCRC150011) As DevExpress.XtraBars.BarButtonItem
+        Return CType(GetType(CRM.Forms.xCRC150011).GetProperty("btnNewTask", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(client), DevExpress.XtraBars.BarButtonItem)
+    End Function
+
 End Class

@@ -314,6 +314,9 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Caption = caption
             Me.Width = width
         End Sub
+        Public Sub New(fieldName As String, width As Integer, caption As String)
+            Me.New(fieldName, caption, width)
+        End Sub
         Public Sub New(fieldName As String, caption As String, width As Integer, formatType As DevExpress.Utils.FormatType, formatString As String, visible As Boolean, alignment As DevExpress.Utils.HorzAlignment)
             Me.FieldName = fieldName
             Me.Caption = caption

@@ -321,6 +321,11 @@ Namespace DevExpress.XtraLayout
             Items = New LayoutItemCollection(Me)
         End Sub
         Public ReadOnly Property Items As LayoutItemCollection
+        Default Public ReadOnly Property Item(index As Integer) As BaseLayoutItem
+            Get
+                Return Items(index)
+            End Get
+        End Property
         Public Property EnableIndentsWithoutBorders As DevExpress.Utils.DefaultBoolean
         Public Property AllowCustomizeChildren As Boolean = True
         Public Property GroupBordersVisible As Boolean = True
@@ -470,6 +475,11 @@ Namespace DevExpress.XtraLayout
         Public Property AllowCustomization As Boolean = True
         Public Property HiddenItems As New List(Of BaseLayoutItem)
         Public Property MenuManager As Object
+
+        Public Function AddItem(text As String, control As Control) As LayoutControlItem
+            Controls.Add(control)
+            Return Root.AddItem(text, control)
+        End Function
 
         ''' <summary>Every item under Root.</summary>
         Public ReadOnly Property Items As List(Of BaseLayoutItem)

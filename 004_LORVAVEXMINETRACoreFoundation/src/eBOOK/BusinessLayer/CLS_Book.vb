@@ -13,6 +13,9 @@ Namespace eBOOK.BusinessLayer
     ''' </summary>
     Public Class CLS_Book
 
+        ''' <summary>The book that the CRM client window (005 xCRC150011) opens on load; its name is in no part (String.Empty).</summary>
+        Public Const const_sClave As String = ""
+
 #Region "Fields Section"
         ''' <summary>
         ''' ConfigBloq instance.

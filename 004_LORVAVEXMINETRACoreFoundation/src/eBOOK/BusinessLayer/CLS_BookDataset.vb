@@ -8,6 +8,9 @@ Namespace eBook.BusinessLayer
 ''' </summary>
 Public Class CLS_BookDataset
 
+    ''' <summary>The column of a requests row that the CRM client window (005 xCRC150011) sets to the saved client's id; its name is in no part (String.Empty).</summary>
+    Public Const ColumnClientId As String = ""
+
     Private _BookDataset As DataLayer.Datasets.CLS_BookDataset
     Private _HeaderTable As DataTable
     ''' <summary>

@@ -65,7 +65,7 @@ Partial Public Class xCRC150011
                 Me.Cursor = Cursors.WaitCursor
                 ' Exit Sub inside Try still runs Finally, so the cursor and the event flag are
                 ' restored.
-                If Me.Validations = False Then Exit Sub
+                If Me.DatosGuardados = False Then Exit Sub
                 Using rep As New Schedule.Forms.xSCC100011
                     ' Gives a filter such as "HelpId1=42" for client 42.
                     rep.DesiredFilter = String.Format("HelpId1={0}", ClientId)
@@ -175,7 +175,7 @@ Partial Public Class xCRC150011
             Try
                 Me.bEnableEvents = False
                 Me.Cursor = Cursors.WaitCursor
-                If Me.Validations = False Then Exit Sub
+                If Me.DatosGuardados = False Then Exit Sub
                 oScheduleConfig = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ScheduleConfigBAL().GetScheduleConfig("SCHEDULE_CONFIG_NEW_CLIENT")
                 ' Raising here sends the message to the shared handler, which shows it.
                 If oScheduleConfig Is Nothing Then Throw New Exception("No ha sido creada la configuración de la agenda por defecto para CRM, comuniquese con soporte técnico")
@@ -199,7 +199,7 @@ Partial Public Class xCRC150011
             Try
                 Me.bEnableEvents = False
                 Me.Cursor = Cursors.WaitCursor
-                If Me.Validations = False Then Exit Sub
+                If Me.DatosGuardados = False Then Exit Sub
                 Using rep As New Schedule.Forms.xSCC150011
                     rep.UserId = LORVAVEX.EVRERA.[GLOBAL].gUsuario.ID
                     rep.HelpId1 = Me.ClientId

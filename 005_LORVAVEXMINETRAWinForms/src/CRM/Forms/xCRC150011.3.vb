@@ -111,7 +111,7 @@ Namespace CRM.Forms
 
                     SetProgramMessage("Conectando a lookup de países")
                     If dtCountry Is Nothing OrElse dtCountry.Rows.Count <= 0 Then
-                        dtCountry = DefaultBooks.Country.GetSimpleHelpTable
+                        dtCountry = CoreFoundation.eBOOK.DataLayer.DefaultBooks.Country.GetSimpleHelpTable
                     End If
                     With lkpCity.Properties
                         .DataSource = dtCountry
@@ -121,7 +121,7 @@ Namespace CRM.Forms
 
                     SetProgramMessage("Conectando a lookup de estados")
                     If dtState Is Nothing OrElse dtState.Rows.Count <= 0 Then
-                        dtState = DefaultBooks.State.GetSimpleHelpTable
+                        dtState = CoreFoundation.eBOOK.DataLayer.DefaultBooks.State.GetSimpleHelpTable
                     End If
                     ' The state list is narrowed to rows whose column 3 equals the bound value of
                     ' lkpCity. For example, a value of 7 gives "<col3>=7". The value is inserted
@@ -263,9 +263,9 @@ Namespace CRM.Forms
                         lkpExecutives.Focus()
                         Return False
                     ElseIf Not AdditionalBooks Is Nothing AndAlso AdditionalBooks.Count > 0 Then
-                        For i As Integer = 1 To xtcBooks.TabPages.Count - 1
+                        For i As Integer = 1 To CtrlTabLr.TabPages.Count - 1
                             Dim uc As Object
-                            uc = xtcBooks.TabPages(i).Controls(0)
+                            uc = CtrlTabLr.TabPages(i).Controls(0)
                             If GetType(LORVAVEX.MINETRA.WinForms.eBook.Controls.BookHeaderXtraUserControl).Equals(uc.GetType) Then
                                 If Not CType(uc, LORVAVEX.MINETRA.WinForms.eBook.Controls.BookHeaderXtraUserControl).objDocumentUI.DataIsValid Then
                                     Return False

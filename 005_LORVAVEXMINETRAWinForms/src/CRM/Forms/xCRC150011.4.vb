@@ -216,7 +216,7 @@ Namespace CRM.Forms
                             With tabPage
                                 .Text = addBook.PageName
                                 .Tooltip = addBook.PageDescription
-                                If addBook.RelationType = CLS_CustomerAdditionalInfo.eRelationType.RelationName Then
+                                If addBook.RelationType = CLS_CustomerAdditionalInfo.eRelationType.OneToOne Then
                                     'Encabezado
                                     Dim BookUC As New BookHeaderXtraUserControl()
                                     With BookUC
@@ -249,7 +249,7 @@ Namespace CRM.Forms
                                         End If
                                     End With
                                     .Controls.Add(BookUC)
-                                ElseIf addBook.RelationType = CLS_CustomerAdditionalInfo.eRelationType.RelationIdField Then
+                                ElseIf addBook.RelationType = CLS_CustomerAdditionalInfo.eRelationType.OneToMany Then
                                     'Detalle
                                     Dim bookUC As New TabularBookXtraUserControl
                                     With bookUC
@@ -363,10 +363,10 @@ Namespace CRM.Forms
                             ' position, e.g. BI0 and BI2 when the second entry has Id 0.
                             btn.Name = "BI" & CStr(cnt)
                             btn.LargeImageIndex = ImageCollectionButtons.Images.Count - 1
-                            ' HandleItemClick reads the button record from Tag.
+                            ' bbiAddDocument_ItemClick reads the button record from Tag.
                             btn.Tag = objInfo
                             rbPgr_Actions.ItemLinks.Add(btn)
-                            AddHandler btn.ItemClick, AddressOf HandleItemClick
+                            AddHandler btn.ItemClick, AddressOf bbiAddDocument_ItemClick
                         End If
                         cnt += 1
                     Next
@@ -391,9 +391,9 @@ Namespace CRM.Forms
                         lukup.Name = String.Format("Cmb{0}", objField.FieldName)
                         lukup.Properties.NullText = String.Format("Selecciona {0}...", objField.Description)
 
-                        ' Binds to _book_document.dtEnc, so _book_document must be set before this
+                        ' Binds to eb.dtEnc (the client's header), so BindControls must set eb before this
                         ' runs.
-                        lukup.DataBindings.Add("EditValue", _book_document.dtEnc, objField.FieldName)
+                        lukup.DataBindings.Add("EditValue", eb.dtEnc, objField.FieldName)
 
                         Dim dt As DataTable = blHELP.GetHelpTable(hInfo, String.Empty)
                         lukup.Properties.DataSource = dt

@@ -1551,6 +1551,107 @@ Partial Public Class xCRC150011
         Me.ToolStrip2.ResumeLayout(False)
         Me.ToolStrip2.PerformLayout()
         CType(Me.GeneralImageCollection, System.ComponentModel.ISupportInitialize).EndInit()
+        ' Written for the build: the controls that the code files (xCRC150011.vb, .2.vb, .3.vb, .4.vb) use, created as
+        ' they use them. The client's fields stand on the first page of CtrlTabLr, in the layout CtrlLytPanel whose root
+        ' group lciClient the checks walk; the additional books' pages follow it (CreateAdditionalBooks).
+        Me.txtClave = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtClave"}
+        Me.txtName = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtName"}
+        Me.txtAddress = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtAddress"}
+        Me.txtBusiness = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtBusiness"}
+        Me.txtEmail = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtEmail"}
+        Me.neDocument = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neDocument"}
+        Me.cboDocumentType = New DevExpress.XtraEditors.ComboBoxEdit() With {.Name = "cboDocumentType"}
+        Me.lkpCoreBusiness = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "lkpCoreBusiness"}
+        Me.lkpResponsible = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "lkpResponsible"}
+        Me.lkpExecutives = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "lkpExecutives"}
+        Me.lkpMarketSegment = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "lkpMarketSegment"}
+        Me.lkpStatus = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "lkpStatus"}
+        Me.neCLMNumber = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neCLMNumber"}
+        Me.lkpCity = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "lkpCity"}
+        Me.lkpState = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "lkpState"}
+        Me.txtWebSite = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtWebSite"}
+        Me.txtTag1 = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtTag1"}
+        Me.neCompetitors = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neCompetitors"}
+        Me.neClientValue = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neClientValue"}
+        Me.neTaxValue = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neTaxValue"}
+        Me.neLEOptions = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neLEOptions"}
+        Me.txtProjectUsers = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtProjectUsers"}
+        Me.neProjectValue = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neProjectValue"}
+        Me.txtDataBase = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtDataBase"}
+        Me.neDatabaseSize = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neDatabaseSize"}
+        Me.deCLM = New DevExpress.XtraEditors.DateEdit() With {.Name = "deCLM"}
+        Me.cmbProyecto = New DevExpress.XtraEditors.ComboBoxEdit() With {.Name = "cmbProyecto"}
+        Me.grxEllaboration1 = New DevExpress.XtraGrid.GridControl() With {.Name = "grxEllaboration1"}
+        Me.txtCompilation = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtCompilation"}
+        Me.txtReviewNotes = New DevExpress.XtraEditors.MemoEdit() With {.Name = "txtReviewNotes"}
+        Me.txtCustomer = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtCustomer"}
+        Me.neEquipmentNumber = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neEquipmentNumber"}
+        Me.neNumberLECustomersGIS = New DevExpress.XtraEditors.SpinEdit() With {.Name = "neNumberLECustomersGIS"}
+        Me.txtContactEmail = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtContactEmail"}
+        Me.deStartDate = New DevExpress.XtraEditors.DateEdit() With {.Name = "deStartDate"}
+        Me.prilazaCheck = New DevExpress.XtraEditors.CheckEdit() With {.Name = "prilazaCheck"}
+        Me.grdProviders = New DevExpress.XtraGrid.GridControl() With {.Name = "grdProviders"}
+        Me.cmbProveedor = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "cmbProveedor"}
+        Me.cmbProviderName = New DevExpress.XtraEditors.LookUpEdit() With {.Name = "cmbProviderName"}
+        Me.txtNumDocto = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtNumDocto"}
+        Me.txtRFC = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtRFC"}
+        Me.deCreated = New DevExpress.XtraEditors.DateEdit() With {.Name = "deCreated"}
+        Me.txtRegistrationDate = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtRegistrationDate"}
+        Me.txtGCName = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtGCName"}
+        Me.txtGCRFC = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtGCRFC"}
+        Me.deGCdeCreated = New DevExpress.XtraEditors.DateEdit() With {.Name = "deGCdeCreated"}
+        Me.txtGCAmount = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtGCAmount"}
+        Me.prilazaActive = New DevExpress.XtraEditors.CheckEdit() With {.Name = "prilazaActive"}
+        Me.prilazaFilePass = New DevExpress.XtraEditors.RadioGroup() With {.Name = "prilazaFilePass"}
+        Me.TxCiaCVE = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaCVE"}
+        Me.TxCiaNomF = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaNomF"}
+        Me.TxCiaNom = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaNom"}
+        Me.TxCiaRFC = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaRFC"}
+        Me.TxCiaDir = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaDir"}
+        Me.TxCiaNoExt = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaNoExt"}
+        Me.TxCiaNoInt = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaNoInt"}
+        Me.TxCiaCol = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaCol"}
+        Me.TxCiaCiu = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaCiu"}
+        Me.TxCiaCP = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaCP"}
+        Me.TxCiaEst = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaEst"}
+        Me.TxCiaPai = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaPai"}
+        Me.TxCiaTel = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaTel"}
+        Me.TxCiaFax = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaFax"}
+        Me.TxCiaEma = New DevExpress.XtraEditors.TextEdit() With {.Name = "TxCiaEma"}
+        Me.CmbCiaSeme = New DevExpress.XtraEditors.ComboBoxEdit() With {.Name = "CmbCiaSeme"}
+        Me.CmbOriEmp = New DevExpress.XtraEditors.ComboBoxEdit() With {.Name = "CmbOriEmp"}
+        Me.grvProviders = New DevExpress.XtraGrid.Views.Grid.GridView() With {.Name = "grvProviders"}
+        Me.dvEncabezado = New DevExpress.XtraEditors.PanelControl() With {.Name = "dvEncabezado"}
+        Me.CtrlTabLr = New DevExpress.XtraTab.XtraTabControl() With {.Name = "CtrlTabLr"}
+        Me.CtrlTabLrMainPage = New DevExpress.XtraTab.XtraTabPage()
+        Me.CtrlLytPanel = New DevExpress.XtraLayout.LayoutControl() With {.Name = "CtrlLytPanel"}
+        Me.lciClient = Me.CtrlLytPanel.Root
+        Me.lcPdfPassword = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.tsbtnCopyClient = New System.Windows.Forms.ToolStripButton() With {.Name = "tsbtnCopyClient"}
+        Me.ImageCollectionButtons = New DevExpress.Utils.ImageCollection()
+        Me.rbPgr_Actions = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.barCreateClientBarButtonItem = New DevExpress.XtraBars.BarButtonItem() With {.Name = "barCreateClientBarButtonItem", .Caption = "Guardar"}
+        Me.btnShowTasks = New DevExpress.XtraBars.BarButtonItem() With {.Name = "btnShowTasks"}
+        Me.btnNewSchedule = New DevExpress.XtraBars.BarButtonItem() With {.Name = "btnNewSchedule"}
+        Me.btnNewTask = New DevExpress.XtraBars.BarButtonItem() With {.Name = "btnNewTask"}
+        Me.grdProviders.MainView = Me.grvProviders
+        Me.CtrlLytPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.CtrlTabLrMainPage.Controls.Add(Me.CtrlLytPanel)
+        Me.CtrlTabLr.TabPages.Add(Me.CtrlTabLrMainPage)
+        Me.CtrlTabLr.Dock = System.Windows.Forms.DockStyle.Fill
+        For Each Editor As System.Windows.Forms.Control In New System.Windows.Forms.Control() {Me.txtClave, Me.txtName, Me.txtAddress, Me.txtBusiness, Me.txtEmail, Me.neDocument, Me.cboDocumentType, Me.lkpCoreBusiness, Me.lkpResponsible, Me.lkpExecutives, Me.lkpMarketSegment, Me.lkpStatus, Me.neCLMNumber, Me.lkpCity, Me.lkpState, Me.txtWebSite, Me.txtTag1, Me.neCompetitors, Me.neClientValue, Me.neTaxValue, Me.neLEOptions, Me.txtProjectUsers, Me.neProjectValue, Me.txtDataBase, Me.neDatabaseSize, Me.deCLM, Me.cmbProyecto, Me.grxEllaboration1, Me.txtCompilation, Me.txtReviewNotes, Me.txtCustomer, Me.neEquipmentNumber, Me.neNumberLECustomersGIS, Me.txtContactEmail, Me.deStartDate, Me.prilazaCheck, Me.grdProviders, Me.cmbProveedor, Me.cmbProviderName, Me.txtNumDocto, Me.txtRFC, Me.deCreated, Me.txtRegistrationDate, Me.txtGCName, Me.txtGCRFC, Me.deGCdeCreated, Me.txtGCAmount, Me.prilazaActive, Me.prilazaFilePass, Me.TxCiaCVE, Me.TxCiaNomF, Me.TxCiaNom, Me.TxCiaRFC, Me.TxCiaDir, Me.TxCiaNoExt, Me.TxCiaNoInt, Me.TxCiaCol, Me.TxCiaCiu, Me.TxCiaCP, Me.TxCiaEst, Me.TxCiaPai, Me.TxCiaTel, Me.TxCiaFax, Me.TxCiaEma, Me.CmbCiaSeme, Me.CmbOriEmp}
+            Me.CtrlLytPanel.Controls.Add(Editor)
+            Me.lciClient.AddItem(Editor.Name, Editor)
+        Next
+        Me.CtrlLytPanel.Controls.Add(Me.dvEncabezado)
+        Me.ClientPanel.Controls.Add(Me.CtrlTabLr)
+        Me.CtrlTabLr.BringToFront()
+        Me.ToolStrip1.Items.Add(Me.tsbtnCopyClient)
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.barCreateClientBarButtonItem, Me.btnShowTasks, Me.btnNewSchedule, Me.btnNewTask})
+        Me.btnShowTasks.Caption = "Tareas" : Me.btnNewSchedule.Caption = "Nueva cita" : Me.btnNewTask.Caption = "Nueva tarea"
+        Me.RibbonPageGroup3.ItemLinks.Add(Me.barCreateClientBarButtonItem)
+        Me.RibbonPageGroup3.ItemLinks.Add(Me.btnShowTasks) : Me.RibbonPageGroup3.ItemLinks.Add(Me.btnNewSchedule) : Me.RibbonPageGroup3.ItemLinks.Add(Me.btnNewTask)
+        Me.RibbonPage1.Groups.Add(Me.rbPgr_Actions)
         Me.ResumeLayout(False)
 
     End Sub
@@ -1611,5 +1712,85 @@ Partial Public Class xCRC150011
     Friend WithEvents BotonImportExcelShipment As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ButtonDeleteImportation As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BotonStopImportShipment As DevExpress.XtraBars.BarButtonItem
+    ' Written for the build (see InitializeComponent): the controls the code files use.
+    Friend WithEvents txtClave As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtName As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtAddress As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtBusiness As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtEmail As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents neDocument As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents cboDocumentType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents lkpCoreBusiness As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents lkpResponsible As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents lkpExecutives As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents lkpMarketSegment As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents lkpStatus As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents neCLMNumber As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents lkpCity As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents lkpState As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents txtWebSite As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtTag1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents neCompetitors As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents neClientValue As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents neTaxValue As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents neLEOptions As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents txtProjectUsers As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents neProjectValue As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents txtDataBase As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents neDatabaseSize As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents deCLM As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents cmbProyecto As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents grxEllaboration1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents txtCompilation As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtReviewNotes As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents txtCustomer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents neEquipmentNumber As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents neNumberLECustomersGIS As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents txtContactEmail As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents deStartDate As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents prilazaCheck As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents grdProviders As DevExpress.XtraGrid.GridControl
+    Friend WithEvents cmbProveedor As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents cmbProviderName As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents txtNumDocto As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtRFC As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents deCreated As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtRegistrationDate As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtGCName As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtGCRFC As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents deGCdeCreated As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtGCAmount As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents prilazaActive As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents prilazaFilePass As DevExpress.XtraEditors.RadioGroup
+    Friend WithEvents TxCiaCVE As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaNomF As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaNom As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaRFC As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaDir As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaNoExt As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaNoInt As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaCol As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaCiu As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaCP As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaEst As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaPai As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaTel As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaFax As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TxCiaEma As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CmbCiaSeme As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents CmbOriEmp As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents grvProviders As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents dvEncabezado As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents CtrlTabLr As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents CtrlTabLrMainPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents CtrlLytPanel As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents lciClient As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lcPdfPassword As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tsbtnCopyClient As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImageCollectionButtons As DevExpress.Utils.ImageCollection
+    Friend WithEvents rbPgr_Actions As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents btnShowTasks As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnNewSchedule As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnNewTask As DevExpress.XtraBars.BarButtonItem
 End Class
 End Namespace

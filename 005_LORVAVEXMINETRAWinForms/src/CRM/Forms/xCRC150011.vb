@@ -187,7 +187,7 @@ Partial Public Class xCRC150011
                 ' set to read-only. The type check is exact, so editors derived from these types
                 ' stay editable.
                 If CType([GLOBAL].gUsuario, CLS_ELEMENTO).Nivel <> 1 Then
-                    For Each item As DevExpress.XtraLayout.LayoutControlItem In layoutEstudiante.Items
+                    For Each item As DevExpress.XtraLayout.LayoutControlItem In lciClient.Items
                         If GetType(DevExpress.XtraEditors.LookUpEdit).Equals(item.Control.GetType()) OrElse _
                             GetType(DevExpress.XtraEditors.TextEdit).Equals(item.Control.GetType()) Then
                             ' Late-bound call; both editor types expose Properties.ReadOnly.
@@ -243,7 +243,7 @@ Partial Public Class xCRC150011
 
             Dim GeneralConfigInfo As CLS_GeneralConfigInfo = Nothing
 
-            If IsValid() Then
+            If ValidarDataEncabezado() Then
 
                 ' A ClientId of 0 means no client has been saved yet. Only then is a code
                 ' generated. Once a save has set the id, a later click keeps the typed key.
@@ -310,7 +310,7 @@ Partial Public Class xCRC150011
                     'Agregar referencia hacia el cliente a los registros nuevos:
                     'No se puede asignar la referencia al principio pues con SaveComponents no se puede actualizar
                     'un registro recién creado (falla, pues en la inserción de SaveComponents, este campo se excluye)
-                    Dim Rows() As DataRow = BookDataset.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.Added)
+                    Dim Rows() As DataRow = BookDS.HeaderTable.Select(String.Empty, String.Empty, DataViewRowState.Added)
 
                     ' Only rows added in this session get the client id. Rows that already exist
                     ' keep their current reference.
@@ -326,7 +326,7 @@ Partial Public Class xCRC150011
 
                     'Actualiza el registro original desde donde se realizó
                     'la migración (ó solicitud):
-                    BookDataset.Update()
+                    BookDS.Update()
 
                     'Genera la cuenta automática de clientes:
                     GenerateClientCounter()
@@ -337,7 +337,7 @@ Partial Public Class xCRC150011
                     If GeneralConfigInfo.AllowFrontReplication Then
 
                         SetProgramMessage(Lang.GEN_Front_CreatingClient)
-                        sFrontErrors = CloneClientToFront()
+                        sFrontErrors = ReplicateCompanyHotels()
                     End If
 
                     If String.IsNullOrEmpty(sFrontErrors) Then
