@@ -1,0 +1,120 @@
+''' <summary>
+''' The schedule windows that the client forms (eBOOK xEBC850010, CRM xCRC150011/150410/150510) open, against the SQL
+''' Server stand-in: the agenda book Agenda_Sistema is laid out here as the schedule's data class reads and writes it.
+''' </summary>
+Public Class ScheduleCrmFormsTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('tab_mc_blqs') IS NULL CREATE TABLE [dbo].[tab_mc_blqs] (CVE_BLOQ int IDENTITY(1,1) PRIMARY KEY, NOM_BLQ varchar(128))", cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT CVE_BLOQ FROM tab_mc_blqs WHERE NOM_BLQ = 'Agenda_Sistema') INSERT INTO tab_mc_blqs (NOM_BLQ) VALUES ('Agenda_Sistema')", cs)
+        Dim columns = "AGE_PK_CODIGO int, AGE_FECHA_CREACION datetime, AGE_TIPO_ACTIVIDAD varchar(100), AGE_USR_ASIGNADO varchar(50), AGE_FECHA_CANCELACION datetime, AGE_COMENTARIO varchar(1000), AGE_FECHA_FIN datetime, AGE_FECHA_ESTIMADA datetime, AGE_AY1 varchar(200), AGE_AY_CODIGO1 int, AGE_AY2 varchar(200), AGE_AY_CODIGO2 int, AGE_AY3 varchar(200), AGE_AY_CODIGO3 int, AGE_ALTA_PRIORIDAD varchar(20), AGE_FECHA_MODIFICACION datetime, AGE_FECHA_ORIGINAL datetime, AGE_FECHA_REPROGRAMACION datetime, AGE_FECHA_INICIO datetime, AGE_HORA_INICIO int, AGE_MINUTO_INICIO int, AGE_ESTADO int, AGE_SUBTIPO_ACTIVIDAD varchar(100), AGE_USR_Supervisor varchar(50), AGC_PK_Clave varchar(50), AGE_NOTIFY int, AGE_Resultado varchar(200), AGC_FK_Meta varchar(50), AGE_Supervisor2 varchar(50), AGE_AsignadoPor varchar(50), AGE_Enterado varchar(50), AGE_AllDay int, AGE_Location varchar(200), AGE_PercentComplete int, AGE_ReminderInfo varchar(200), AGE_Type int, Age_UserCveOriginal varchar(10), Age_cvedep varchar(10), Age_cvegpo varchar(10), Age_cveunims varchar(10), Age_cveuadmin varchar(10), Age_cvecc varchar(10), Age_ActividadComercial varchar(10)"
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('Agenda_Sistema') IS NULL CREATE TABLE [dbo].[Agenda_Sistema] (CVE_ENC int IDENTITY(1,1) PRIMARY KEY, CVE_BLOQ int, USUARIO varchar(50), FHA_CAMBIO datetime, " & columns & ")", cs)
+    End Sub
+
+    ' The new-activity window (xSCC150011, as CRM's new-task button opens it): OK saves the activity for the client
+    ' through the schedule's business class, and the activity list (xSCC100011) filtered on that client then lists it.
+    <Fact>
+    Public Sub ActivityEditorSaves_ActivityListThenListsIt()
+        Dim client As Integer = New Random().Next(100000, 999999)
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "ana"}
+        Try
+            Dim listed As DataView = Nothing
+            ' Any message the windows show (a failed save or read) is caught here and fails the test.
+            Dim seen = ProgramRunner.Run(
+                Sub()
+                    Using editor As New Schedule.Forms.xSCC150011 With {.HelpId1 = client, .Help1Answer = "Proyecto Norte"}
+                        editor.Show()
+                        editor.Controls.Find("txtActivityType", True).Single().Text = "Visita"
+                        editor.Controls.Find("txtComment", True).Single().Text = "Revisar contrato"
+                        CType(editor.Controls.Find("ButtonOK", True).Single(), Button).PerformClick()
+                        Assert.Equal(DialogResult.OK, editor.DialogResult)
+                    End Using
+                    Using list As New Schedule.Forms.xSCC100011 With {.DesiredFilter = String.Format("HelpId1 = {0}", client), .GridTitle = "Proyecto Norte"}
+                        list.Show()
+                        listed = list.Activities
+                    End Using
+                End Sub)
+            Assert.Empty(seen)
+            Assert.Equal(1, listed.Count)
+            Dim activity = listed(0)
+            Assert.Equal("Visita", activity("ActivityTypeName"))
+            Assert.Equal("Proyecto Norte", activity("Help1"))
+            Assert.Equal("ana", activity("AssignedUser"))
+            Assert.Equal(LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo.eStatus.PROGRAMADA, CType(activity("StatusId"), LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo.eStatus))
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+    End Sub
+
+    ' The messages list (DORVOVIK xPWR100010): a double-click on a message opens the message viewer (xPWC210010, the
+    ' viewer xPWC260010 on the list's current row) with that message's subject.
+    <Fact>
+    Public Sub MessagesList_DoubleClickOpensTheFocusedMessage()
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Nombre = "Ana"}
+        Try
+            Dim subject As String = Nothing
+            Dim seen = ProgramRunner.Run(
+                Sub()
+                    Using list As New DORVOVIK.Forms.xPWR100010
+                        list.Flags = New List(Of LORVAVEX.MINETRA.CoreFoundation.DORVOVIK.EntityObjects.CLS_MessageInfo) From {
+                            New LORVAVEX.MINETRA.CoreFoundation.DORVOVIK.EntityObjects.CLS_MessageInfo With {.Asunto = "Contrato firmado", .HTMLField = "<p>listo</p>"}}
+                        list.Show()
+                        Dim grid = list.Controls.Find("GridControlMain", True).Single()
+                        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+                    End Using
+                End Sub,
+                onWindow:=Sub(f) subject = f.Controls.Find("LblAsunto", True).Single().Text)
+            Assert.Equal({"xPWC210010"}, seen)
+            Assert.Equal("Contrato firmado", subject)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+    End Sub
+
+    ' The CRM client window (xCRC150011, job 114): for a saved client its new-task button opens the new-activity
+    ' window on that client, with the project's text; an unsaved client (ClientId 0) is refused first.
+    <Fact>
+    Public Sub CrmClientWindow_NewTaskOpensTheActivityWindowOnTheClient()
+        Dim opened As Integer = -1
+        Dim project As String = Nothing
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "ana"}
+        Dim seen As List(Of String)
+        Try
+            seen = ProgramRunner.Run(
+                Sub()
+                    Using client As New CRM.Forms.xCRC150011 With {.ClientId = 42}
+                        client.Controls.Find("cmbProyecto", True).Single().Text = "Proyecto Norte"
+                        NewTaskButton(client).PerformClick()
+                    End Using
+                End Sub,
+                onWindow:=Sub(f)
+                              opened = CType(f, Schedule.Forms.xSCC150011).HelpId1
+                              project = CType(f, Schedule.Forms.xSCC150011).Help1Answer
+                          End Sub)
+            Assert.Equal({"xSCC150011"}, seen)
+            Assert.Equal(42, opened)
+            Assert.Equal("Proyecto Norte", project)
+            seen = ProgramRunner.Run(
+                Sub()
+                    Using client As New CRM.Forms.xCRC150011
+                        NewTaskButton(client).PerformClick()
+                    End Using
+                End Sub)
+            Assert.Equal({"Antes de insertar detalles el documento debe ser guardado"}, seen)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+    End Sub
+
+    Private Shared Function NewTaskButton(ByVal client As CRM.Forms.xCRC150011) As DevExpress.XtraBars.BarButtonItem
+        Return CType(GetType(CRM.Forms.xCRC150011).GetProperty("btnNewTask", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(client), DevExpress.XtraBars.BarButtonItem)
+    End Function
+
+End Class
