@@ -30,7 +30,7 @@ Partial Class xEBC100013
     Friend WithEvents btnSiguiente As System.Windows.Forms.ToolBarButton
     Friend WithEvents btnAnterior As System.Windows.Forms.ToolBarButton
     Friend WithEvents btnCopiar As System.Windows.Forms.ToolBarButton
-    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList1 As System.Windows.Forms.TabPage
     Friend WithEvents tbActivarEscritura As System.Windows.Forms.TextBox
     Friend WithEvents lblInicio As System.Windows.Forms.Label
     Friend WithEvents txtNumPaginaActual As System.Windows.Forms.TextBox

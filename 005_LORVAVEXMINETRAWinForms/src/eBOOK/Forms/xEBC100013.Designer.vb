@@ -94,6 +94,23 @@ Partial Class xEBC100013
         Me.BarButtonItem_OI_AUTHORIZED = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem_OI_UNDER_EXEC = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem23 = New DevExpress.XtraBars.BarButtonItem()
+        Me.tsbNavigationFirst = New DevExpress.XtraBars.BarButtonItem()
+        Me.tsbNavigationLast = New DevExpress.XtraBars.BarButtonItem()
+        Me.tsbNavigationQ = New DevExpress.XtraBars.BarButtonItem()
+        Me.dgData = New ECsoft.Windows.Forms.DataGridEx
+        Me.TableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.tspProgres = New System.Windows.Forms.ToolStripProgressBar
+        Me.tspMessage = New System.Windows.Forms.ToolStripStatusLabel
+        Me.tsbStopWork = New System.Windows.Forms.ToolStripButton
+        Me.tsbAssistant = New System.Windows.Forms.ToolStripButton
+        Me.txtSearch = New System.Windows.Forms.TextBox
+        Me.txtStatus = New System.Windows.Forms.TextBox
+        Me.xeBc10084 = New System.Windows.Forms.ToolBar
+        Me.BtnNom = New System.Windows.Forms.ToolBarButton
+        Me.BtnTa = New System.Windows.Forms.ToolBarButton
+        Me.BtnIns = New System.Windows.Forms.ToolBarButton
+        Me.BtnMat = New System.Windows.Forms.ToolBarButton
+        Me.BtnMon = New System.Windows.Forms.ToolBarButton
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -101,6 +118,7 @@ Partial Class xEBC100013
         CType(Me.RepositoryItemProgressBar1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel3.SuspendLayout()
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgData, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel2.SuspendLayout()
         Me.Panel4.SuspendLayout()
         Me.ToolStripOI.SuspendLayout()
@@ -111,7 +129,7 @@ Partial Class xEBC100013
         'RibbonControl
         '
         Me.RibbonControl.ExpandCollapseItem.Id = 0
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarButtonItem39, Me.BarButtonItem_RegOI, Me.BarButtonItem_GEO, Me.BarButtonItem16, Me.BarButtonItem_OI_AUTHORIZED, Me.BarButtonItem_OI_UNDER_EXEC, Me.BarButtonItem23})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarButtonItem39, Me.BarButtonItem_RegOI, Me.BarButtonItem_GEO, Me.BarButtonItem16, Me.BarButtonItem_OI_AUTHORIZED, Me.BarButtonItem_OI_UNDER_EXEC, Me.BarButtonItem23, Me.tsbNavigationFirst, Me.tsbNavigationLast, Me.tsbNavigationQ})
         Me.RibbonControl.LargeImages = Me.ImageCollection1
         Me.RibbonControl.MaxItemId = 15
         Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.RibbonPage3})
@@ -670,6 +688,59 @@ Partial Class xEBC100013
         SuperToolTip7.Items.Add(ToolTipTitleItem14)
         Me.BarButtonItem23.SuperTip = SuperToolTip7
         '
+        'tsbNavigationFirst, tsbNavigationLast, tsbNavigationQ: record navigation, enabled by Load
+        '
+        Me.tsbNavigationFirst.Enabled = False
+        Me.tsbNavigationFirst.Name = "tsbNavigationFirst"
+        Me.tsbNavigationLast.Enabled = False
+        Me.tsbNavigationLast.Name = "tsbNavigationLast"
+        Me.tsbNavigationQ.Enabled = False
+        Me.tsbNavigationQ.Name = "tsbNavigationQ"
+        '
+        'dgData: the book's data grid, on the ImageList1 tab page
+        '
+        Me.dgData.AllowDrop = True
+        Me.dgData.DataMember = ""
+        Me.dgData.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgData.Name = "dgData"
+        Me.dgData.TableStyles.Add(Me.TableStyle1)
+        Me.ImageList1.Controls.Add(Me.dgData)
+        Me.TableStyle1.DataGrid = Me.dgData
+        '
+        'tspProgres, tspMessage, tsbStopWork, tsbAssistant: on ToolStripOI
+        '
+        Me.tspProgres.Name = "tspProgres"
+        Me.tspMessage.Name = "tspMessage"
+        Me.tspMessage.Visible = False
+        Me.tsbStopWork.Name = "tsbStopWork"
+        Me.tsbAssistant.Name = "tsbAssistant"
+        Me.ToolStripOI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbAssistant, Me.tsbStopWork, Me.tspProgres, Me.tspMessage})
+        '
+        'txtSearch, txtStatus: the template key and its status, on Panel1
+        '
+        Me.txtSearch.Location = New System.Drawing.Point(403, 25)
+        Me.txtSearch.Name = "txtSearch"
+        Me.txtSearch.Size = New System.Drawing.Size(78, 21)
+        Me.txtStatus.Location = New System.Drawing.Point(491, 25)
+        Me.txtStatus.Name = "txtStatus"
+        Me.txtStatus.ReadOnly = True
+        Me.txtStatus.Size = New System.Drawing.Size(160, 21)
+        Me.Panel1.Controls.Add(Me.txtSearch)
+        Me.Panel1.Controls.Add(Me.txtStatus)
+        '
+        'xeBc10084: the search-command buttons dragged onto the template, on Panel4
+        '
+        Me.xeBc10084.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.xeBc10084.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.BtnNom, Me.BtnTa, Me.BtnIns, Me.BtnMat, Me.BtnMon})
+        Me.xeBc10084.Dock = System.Windows.Forms.DockStyle.None
+        Me.xeBc10084.Name = "xeBc10084"
+        Me.BtnNom.Name = "BtnNom"
+        Me.BtnTa.Name = "BtnTa"
+        Me.BtnIns.Name = "BtnIns"
+        Me.BtnMat.Name = "BtnMat"
+        Me.BtnMon.Name = "BtnMon"
+        Me.Panel1.Controls.Add(Me.xeBc10084)
+        '
         'xEBC100013
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -684,6 +755,7 @@ Partial Class xEBC100013
         CType(Me.RepositoryItemProgressBar1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel3.ResumeLayout(False)
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgData, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel2.ResumeLayout(False)
         Me.Panel4.ResumeLayout(False)
         Me.ToolStripOI.ResumeLayout(False)
@@ -738,5 +810,20 @@ Partial Class xEBC100013
     Friend WithEvents BarButtonItem_OI_AUTHORIZED As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarButtonItem_OI_UNDER_EXEC As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarButtonItem23 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents tsbNavigationQ As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents dgData As ECsoft.Windows.Forms.DataGridEx
+    Friend WithEvents TableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents tspProgres As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents tspMessage As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsbStopWork As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbAssistant As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
+    Friend WithEvents txtStatus As System.Windows.Forms.TextBox
+    Friend WithEvents xeBc10084 As System.Windows.Forms.ToolBar
+    Friend WithEvents BtnNom As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnTa As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnIns As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnMat As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnMon As System.Windows.Forms.ToolBarButton
 End Class
 End Namespace

@@ -302,7 +302,7 @@ Namespace eBook.Forms
         ''' </summary>
         Private Sub xeBc10084_MouseDown(sender As Object, e As MouseEventArgs)
 
-            Dim pt As System.Drawing.Point = xeBc10084.PointToClient(Control.MousePosition)
+            Dim pt As System.Drawing.Point = xeBc10084.PointToClient(System.Windows.Forms.Control.MousePosition)
 
             Dim wb As Integer = xeBc10084.ButtonSize.Width
 
@@ -383,6 +383,107 @@ Namespace eBook.Forms
 
 
 #End Region
+#End Region
+
+#Region "Written for the build from its callers"
+        ' The state and members below are used by Load and the button bar's MouseDown above and by the
+        ' callers that open the designer (xEBD100010, xEBC260010, 006's MenuCommandRouter, DataImportForm,
+        ' DatabaseSetupWizard, ExcelImportForm3); no file held them. Each is written from its use.
+
+        Private _esVista As Boolean
+        Private _VistaNueva As Boolean
+        Private _esVirtual As Boolean
+        Private _CVE_BLOQ As Integer
+        Private _ViewTabOrder As Boolean
+        Private _BePrepareForCopyTemplate As Boolean
+
+        ''' <summary>The book whose template Load fetches (callers set it after New).</summary>
+        Public bookId As Integer
+        ''' <summary>The template being edited: New(id) sets it, an external book replaces it.</summary>
+        Private iPlantillaId As Integer
+        Private bLibroExterno As Boolean
+        ''' <summary>The connection the book's data is read on; CheckAndGetExternalBookData changes it for an external book.</summary>
+        Private cnxExterna As String = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Private bNuevaVisualizacion As Boolean = True
+        Private bCmdNom, bCmdTa, bCmdIns, bCmdMat, bCmdMoneda, bBenf As Boolean
+
+        Private dtData As New DataTable
+        Private dtCambios As New DataTable
+        Private dtBookNeverins As New DataTable
+        Private dsDump As New DataSet
+        Private dsData As DataSet
+        Private oCnxData As New CLS_SQL_DATA
+        Private oAdapter As New CLS_SQL_DATA
+        Private oAdapterHistory As New CLS_SQL_DATA
+        Private oAdapterPropBook As New CLS_SQL_DATA
+        Private oAdapterCyBook As New CLS_SQL_DATA
+        Private oAdapterBook As New CLS_SQL_DATA
+
+        ''' <summary>Virtual mode is what the callers set as esVirtual (the same value read under another name).</summary>
+        Private ReadOnly Property bModoVirtual As Boolean
+            Get
+                Return _esVirtual
+            End Get
+        End Property
+
+        ''' <summary>The book key of the view is what the callers set as CVE_BLOQ (the same value read under another name).</summary>
+        Private ReadOnly Property iCveBloqueo As Integer
+            Get
+                Return _CVE_BLOQ
+            End Get
+        End Property
+
+        Public Sub New()
+            MyBase.New()
+            InitializeComponent()
+            AddHandler Me.Load, AddressOf xEBC100013_Load
+            AddHandler Me.xeBc10084.MouseDown, AddressOf xeBc10084_MouseDown
+        End Sub
+
+        ''' <summary>Opens the designer on a template (or view) id.</summary>
+        Public Sub New(ByVal TemplateId As Integer)
+            Me.New()
+            iPlantillaId = TemplateId
+        End Sub
+
+        ''' <summary>The first dump table, the one Load gives no schema, takes the main adapter's schema.</summary>
+        Private Sub PrepararDatos()
+            oAdapter.DataAdapter.FillSchema(dsDump.Tables(0), SchemaType.Mapped)
+        End Sub
+
+        ''' <summary>The key typed in the search box becomes the template id; a key that is no number is cleared.</summary>
+        Private Sub CheckKeyValue()
+            If IsNumeric(txtSearch.Text) Then
+                iPlantillaId = CInt(txtSearch.Text)
+            Else
+                txtSearch.Text = String.Empty
+            End If
+        End Sub
+
+        ''' <summary>Puts the view's template id in the search box and takes it as the template.</summary>
+        Private Sub LoadBookTemplateVista(ByVal TemplateId As Integer)
+            txtSearch.Text = TemplateId.ToString()
+            Call CheckKeyValue()
+        End Sub
+
+        ''' <summary>The grid's table takes the book's rows through the main adapter.</summary>
+        Private Sub LoadBookDataVista()
+            dtData.Clear()
+            oAdapter.DataAdapter.Fill(dtData)
+        End Sub
+
+        ''' <summary>The loaded template is kept and its key dropped, so what is saved is a copy.</summary>
+        Private Sub CopiarPlantilla()
+            iPlantillaId = 0
+            txtSearch.Text = String.Empty
+        End Sub
+
+        ''' <summary>A column dragged in the grid moves its data column to the place it was dropped on.</summary>
+        Private Sub GridColumnStylesCollection_ColumnSequenceChanged(ByVal sender As Object, ByVal e As ECsoft.Windows.Forms.ColumnSequenceChangedEventArgs)
+            If dtData.Columns.Contains(e.SourceColumnName) AndAlso dtData.Columns.Contains(e.DestinationColumnName) Then
+                dtData.Columns(e.SourceColumnName).SetOrdinal(dtData.Columns(e.DestinationColumnName).Ordinal)
+            End If
+        End Sub
 #End Region
 
     End Class
