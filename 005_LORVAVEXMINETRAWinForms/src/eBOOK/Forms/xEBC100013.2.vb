@@ -73,7 +73,7 @@ Partial Public Class xEBC100013
                                                                                                 .CoordX = CShort(Pt.X),
                                                                                                 .CoordY = CShort(Pt.Y),
                                                                                                 .Caption = "Campo Complementario",
-                                                                                                .ControlType = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.Label,
+                                                                                                .ControlType = Global.LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.Label,
                                                                                                 .Height = lblComp.Height,
                                                                                                 .Width = lblComp.Width}
 

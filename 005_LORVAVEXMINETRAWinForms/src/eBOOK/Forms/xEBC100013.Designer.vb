@@ -111,6 +111,9 @@ Partial Class xEBC100013
         Me.BtnIns = New System.Windows.Forms.ToolBarButton
         Me.BtnMat = New System.Windows.Forms.ToolBarButton
         Me.BtnMon = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarEB = New System.Windows.Forms.ToolStrip
+        Me.tabCONTROLES = New System.Windows.Forms.TabControl
+        Me.lvCampos = New System.Windows.Forms.ListView
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -741,6 +744,27 @@ Partial Class xEBC100013
         Me.BtnMon.Name = "BtnMon"
         Me.Panel1.Controls.Add(Me.xeBc10084)
         '
+        'ToolBarEB: the strip of complementary controls (label, grid) dragged onto a page, on Panel1
+        '
+        Me.ToolBarEB.Dock = System.Windows.Forms.DockStyle.None
+        Me.ToolBarEB.Name = "ToolBarEB"
+        Me.Panel1.Controls.Add(Me.ToolBarEB)
+        '
+        'tabCONTROLES: the pages that hold the template's fields, on Panel3 above DataGrid1
+        '
+        Me.tabCONTROLES.AllowDrop = True
+        Me.tabCONTROLES.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tabCONTROLES.Name = "tabCONTROLES"
+        Me.tabCONTROLES.Size = New System.Drawing.Size(590, 120)
+        Me.Panel3.Controls.Add(Me.tabCONTROLES)
+        '
+        'lvCampos: the template's field list, on Panel4
+        '
+        Me.lvCampos.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lvCampos.Name = "lvCampos"
+        Me.lvCampos.View = System.Windows.Forms.View.Details
+        Me.Panel4.Controls.Add(Me.lvCampos)
+        '
         'xEBC100013
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -812,7 +836,9 @@ Partial Class xEBC100013
     Friend WithEvents BarButtonItem23 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents tsbNavigationQ As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents dgData As ECsoft.Windows.Forms.DataGridEx
-    Friend WithEvents TableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents ToolBarEB As System.Windows.Forms.ToolStrip
+    Friend WithEvents tabCONTROLES As System.Windows.Forms.TabControl
+    Friend WithEvents lvCampos As System.Windows.Forms.ListView
     Friend WithEvents tspProgres As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents tspMessage As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents tsbStopWork As System.Windows.Forms.ToolStripButton

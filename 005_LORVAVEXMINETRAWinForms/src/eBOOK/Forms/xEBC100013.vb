@@ -408,7 +408,6 @@ Namespace eBook.Forms
         Private bCmdNom, bCmdTa, bCmdIns, bCmdMat, bCmdMoneda, bBenf As Boolean
 
         Private dtData As New DataTable
-        Private dtCambios As New DataTable
         Private dtBookNeverins As New DataTable
         Private dsDump As New DataSet
         Private dsData As DataSet
@@ -418,6 +417,30 @@ Namespace eBook.Forms
         Private oAdapterPropBook As New CLS_SQL_DATA
         Private oAdapterCyBook As New CLS_SQL_DATA
         Private oAdapterBook As New CLS_SQL_DATA
+
+        ' Names of the tables of ds that the field-removal handlers (piece .2) search, as their filters name them
+        ' (inferred from those filters).
+        Private Const edicionidasp As String = "EntONCAMPOXES_RELACION_HIJO_PADRE"
+        Private Const edicionidasp1 As String = "EntONCAMPOXES_CARPETA_ENTIDADES"
+        Private Const edicionidasp2 As String = "EntONCAMPOXES_CARPETA_FUENTES"
+        ' Action ids written to dtCambios (piece .2); values inferred from their names.
+        Private Const eaNO_CAMBIO As Integer = 0
+        Private Const eaREMOVER_CAMPO_COLECCION As Integer = 3
+
+        ''' <summary>The template's fields (CAMPO, ID_CAMPO), which BuscarCampoNomCampo (piece .8) searches for a free name.</summary>
+        Private bni As New DataTable
+        ''' <summary>The adapter CargarCampos (piece .9) reads the template's field definitions through.</summary>
+        Private SqlData As New CLS_SQL_DATA
+        ''' <summary>The form's current id and highest id, which CargarCampos gives each field item (piece .9).</summary>
+        Private ID As Integer
+        Private idMaximo As Integer
+        ''' <summary>Whether the field items CargarCampos builds from the second and third tables count as inserted (piece .9).</summary>
+        Private Inserted As Boolean
+
+        ''' <summary>The tab control whose pages hold the template's fields (pieces .2 and .8 walk its pages).</summary>
+        Private Function x9s4aykghff4a2pmd94hgd3mqlzvctfpPiDK() As TabControl
+            Return tabCONTROLES
+        End Function
 
         ''' <summary>Virtual mode is what the callers set as esVirtual (the same value read under another name).</summary>
         Private ReadOnly Property bModoVirtual As Boolean
@@ -436,6 +459,7 @@ Namespace eBook.Forms
         Public Sub New()
             MyBase.New()
             InitializeComponent()
+            dtCambios = New DataTable
             AddHandler Me.Load, AddressOf xEBC100013_Load
             AddHandler Me.xeBc10084.MouseDown, AddressOf xeBc10084_MouseDown
         End Sub
