@@ -89,7 +89,7 @@ Partial Public Class xEBC100013
                             If _Tab.BLQMULTI = 0 Then
                                 Me.DoGrilla(_Tab)
                             Else
-                                Me.DoBloqueMulti(_Tab)
+                                Me.GetDefinicionColumnas(_Tab)
                             End If
                         End If
                     End If
@@ -105,7 +105,7 @@ Partial Public Class xEBC100013
                     If _Tab.BLQMULTI = 0 Then
                         Me.DoGrilla(_Tab)
                     Else
-                        Me.DoBloqueMulti(_Tab)
+                        Me.GetDefinicionColumnas(_Tab)
                     End If
                 End If
 
@@ -354,7 +354,7 @@ sgte:
                         End If
                         sql.CreateNormalBookTables(Template)
                         ' Marking BLQMULTI with the new book id is what makes Generar send this
-                        ' tab to DoBloqueMulti next time instead of building another grid
+                        ' tab to GetDefinicionColumnas next time instead of building another grid
                         ' template. It is set only after the book is saved and its tables are
                         ' created.
                         _Tab.BLQMULTI = returnVal

@@ -114,6 +114,7 @@ Partial Class xEBC100013
         Me.ToolBarEB = New System.Windows.Forms.ToolStrip
         Me.tabCONTROLES = New System.Windows.Forms.TabControl
         Me.lvCampos = New System.Windows.Forms.ListView
+        Me.eTextBoxX1 = New System.Windows.Forms.TextBox
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -765,6 +766,13 @@ Partial Class xEBC100013
         Me.lvCampos.View = System.Windows.Forms.View.Details
         Me.Panel4.Controls.Add(Me.lvCampos)
         '
+        'eTextBoxX1: the template's name, on Panel1 beside its id (txtSearch)
+        '
+        Me.eTextBoxX1.Location = New System.Drawing.Point(491, 3)
+        Me.eTextBoxX1.Name = "eTextBoxX1"
+        Me.eTextBoxX1.Size = New System.Drawing.Size(160, 21)
+        Me.Panel1.Controls.Add(Me.eTextBoxX1)
+        '
         'xEBC100013
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -839,6 +847,7 @@ Partial Class xEBC100013
     Friend WithEvents ToolBarEB As System.Windows.Forms.ToolStrip
     Friend WithEvents tabCONTROLES As System.Windows.Forms.TabControl
     Friend WithEvents lvCampos As System.Windows.Forms.ListView
+    Friend WithEvents eTextBoxX1 As System.Windows.Forms.TextBox
     Friend WithEvents tspProgres As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents tspMessage As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents tsbStopWork As System.Windows.Forms.ToolStripButton

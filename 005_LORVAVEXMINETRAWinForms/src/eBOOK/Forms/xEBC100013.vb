@@ -442,6 +442,37 @@ Namespace eBook.Forms
             Return tabCONTROLES
         End Function
 
+        ''' <summary>The template pages under the name pieces .6 and .7 use (the same tab control as tabCONTROLES).</summary>
+        Private ReadOnly Property TabControl1 As TabControl
+            Get
+                Return tabCONTROLES
+            End Get
+        End Property
+
+        ''' <summary>The template id box under the name piece .7 uses (the same box as txtSearch, which Load fills with the id).</summary>
+        Private ReadOnly Property eTextBoxIntControl1 As TextBox
+            Get
+                Return txtSearch
+            End Get
+        End Property
+
+        ''' <summary>After a template is deleted (piece .7): the pages, grid columns and data it showed are cleared.</summary>
+        Private Sub ClearControlValues()
+            tabCONTROLES.TabPages.Clear()
+            TableStyle1.GridColumnStyles.Clear()
+            dtData.Clear()
+            lvCampos.Items.Clear()
+        End Sub
+
+        ''' <summary>After a template is deleted (piece .7): the template list Load read into dsData is read again.</summary>
+        Private Sub RefreshTemplateList()
+            If dsData Is Nothing OrElse oAdapterBook.DataAdapter Is Nothing Then Return
+            For Each t As DataTable In dsData.Tables
+                t.Clear()
+                oAdapterBook.DataAdapter.Fill(t)
+            Next
+        End Sub
+
         ''' <summary>Virtual mode is what the callers set as esVirtual (the same value read under another name).</summary>
         Private ReadOnly Property bModoVirtual As Boolean
             Get
