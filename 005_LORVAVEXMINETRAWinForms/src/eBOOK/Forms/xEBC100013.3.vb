@@ -85,7 +85,7 @@ Namespace eBook.Forms
             Dim FrmPropiedades As New FrmPropiedades(DirectCast(sender, CLS_Controles), Me.PageControlX, Me.DataGrid1)
             ' The mouse position is converted to PageControlX client coordinates before it is used
             ' as the dialog location.
-            FrmPropiedades.Location = Me.PageControlX.PointToClient(Control.MousePosition)
+            FrmPropiedades.Location = Me.PageControlX.PointToClient(System.Windows.Forms.Control.MousePosition)
             FrmPropiedades.esVista = esVista
             If esVista Then
                 FrmPropiedades.deshabilitaTodoslosCampos()
@@ -141,7 +141,7 @@ Namespace eBook.Forms
         End Sub
 
 
-        Private Sub NumerosdeRow(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub NumerosdeRow(Optional ByVal sender As Object = Nothing, Optional ByVal e As System.EventArgs = Nothing)
             ' NumerosdeRow is reached from the grid's right-click, double-click and column-move
             ' handlers. While one call is running the flag is False, so any nested call returns at
             ' once. The Finally block always sets it back to True, even when the dialog or the
@@ -259,7 +259,7 @@ Namespace eBook.Forms
             If Me.ColumnaSeleccionada <> -1 Then
                 If e.Button = System.Windows.Forms.MouseButtons.Right Then
                     DirectCast(Me.TableStyle1.GridColumnStyles(Me.ColumnaSeleccionada), CLS_TextBoxColumn).PnlNumero = Me.PageControlX
-                    DirectCast(Me.TableStyle1.GridColumnStyles(Me.ColumnaSeleccionada), CLS_TextBoxColumn).ShowMenu(sender, sender.PointToClient(Control.MousePosition))
+                    DirectCast(Me.TableStyle1.GridColumnStyles(Me.ColumnaSeleccionada), CLS_TextBoxColumn).ShowMenu(sender, sender.PointToClient(System.Windows.Forms.Control.MousePosition))
                     Me.NumerosdeRow()
                 End If
             End If
@@ -275,7 +275,7 @@ Namespace eBook.Forms
 
                     If (Me.ColumnaSeleccionada <> -1) Then
                         DirectCast(Me.TableStyle1.GridColumnStyles(Me.ColumnaSeleccionada), CLS_TextBoxColumn).PnlNumero = Me.PageControlX
-                        DirectCast(Me.TableStyle1.GridColumnStyles(Me.ColumnaSeleccionada), CLS_TextBoxColumn).MuestraPropiedades(sender.PointToClient(Control.MousePosition))
+                        DirectCast(Me.TableStyle1.GridColumnStyles(Me.ColumnaSeleccionada), CLS_TextBoxColumn).MuestraPropiedades(sender.PointToClient(System.Windows.Forms.Control.MousePosition))
                         Me.NumerosdeRow()
                     End If
                 End If

@@ -115,6 +115,8 @@ Partial Class xEBC100013
         Me.tabCONTROLES = New System.Windows.Forms.TabControl
         Me.lvCampos = New System.Windows.Forms.ListView
         Me.eTextBoxX1 = New System.Windows.Forms.TextBox
+        Me.btnHorizontal2 = New System.Windows.Forms.ToolStripButton
+        Me.btng_Columnas = New System.Windows.Forms.ToolStripButton
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -773,6 +775,13 @@ Partial Class xEBC100013
         Me.eTextBoxX1.Size = New System.Drawing.Size(160, 21)
         Me.Panel1.Controls.Add(Me.eTextBoxX1)
         '
+        'btnHorizontal2 (the rotated view, mirrors VerMateria) and btng_Columnas (the grid's columns): on ToolStripOI
+        '
+        Me.btnHorizontal2.CheckOnClick = True
+        Me.btnHorizontal2.Name = "btnHorizontal2"
+        Me.btng_Columnas.Name = "btng_Columnas"
+        Me.ToolStripOI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnHorizontal2, Me.btng_Columnas})
+        '
         'xEBC100013
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -848,6 +857,8 @@ Partial Class xEBC100013
     Friend WithEvents tabCONTROLES As System.Windows.Forms.TabControl
     Friend WithEvents lvCampos As System.Windows.Forms.ListView
     Friend WithEvents eTextBoxX1 As System.Windows.Forms.TextBox
+    Friend WithEvents btnHorizontal2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btng_Columnas As System.Windows.Forms.ToolStripButton
     Friend WithEvents tspProgres As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents tspMessage As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents tsbStopWork As System.Windows.Forms.ToolStripButton

@@ -473,6 +473,47 @@ Namespace eBook.Forms
             Next
         End Sub
 
+        ' Caption and messages of the designer's error boxes (piece .3); texts inferred from their names, each
+        ' format taking the failing method's name and the error text.
+        Private Const TITLE_MODULE As String = "Diseñador de plantillas"
+        Private Const MESSAGE_ERROR_MOUSEDOWN_TOOLBOX As String = "Error en {0} al tomar un campo de la caja de herramientas: {1}"
+        Private Const MSG_ERROR_VER_MATERIA As String = "Error en {0} al cambiar la vista de las páginas: {1}"
+        Private Const MSG_LOAD_TEMPLATE_FIELDS As String = "Cargando los campos de la plantilla..."
+        Private Const MENSAJE_ERROR_DOBLECLICK_GRID As String = "Error en "
+        Private Const MENUSAJE_ERROR_DOBLECLICK_GRID_DESCRIPCION As String = " al hacer doble clic en la grilla: "
+        Private Const MESSAGE_ERROR_ENUMERATE_COLUMNS As String = "Error en {0} al numerar las columnas: {1}"
+        Private Const MESSAGE_ERROR_COLUMN_SEQUENCE_CHANGE As String = "Error en {0} al cambiar el orden de las columnas: {1}"
+        ''' <summary>The section mark NumerosdeRow gives page fields ("E"; grid columns get "D").</summary>
+        Private Const SECTION_TYPE_EXTENDED As String = "E"
+        ''' <summary>The field type whose letter, order and formula NumerosdeRow writes back. Field-type codes are hidden
+        ''' strings in this code (see eBook.FIELD_TYPE), so it stays String.Empty.</summary>
+        Private Shared ReadOnly TIPO_BIBTEXT As String = String.Empty
+
+        ''' <summary>The template pages under the name piece .3 uses (the same tab control as tabCONTROLES).</summary>
+        Private ReadOnly Property PageControlX As TabControl
+            Get
+                Return tabCONTROLES
+            End Get
+        End Property
+
+        ''' <summary>Checks each toolbox item whose field is already on the template (on a page or as a grid column).</summary>
+        Private Sub ChecaItemsyaExistan(ByVal lv As ListView)
+            Dim nombres As New List(Of String)
+            For Each pagina As TabPage In tabCONTROLES.TabPages
+                For Each c As Control In pagina.Controls
+                    If TypeOf c Is CLS_Controles AndAlso DirectCast(c, CLS_Controles).Nombre IsNot Nothing Then nombres.Add(DirectCast(c, CLS_Controles).Nombre.Trim.ToUpper)
+                Next
+            Next
+            For Each col As DataGridColumnStyle In TableStyle1.GridColumnStyles
+                If TypeOf col Is CLS_TextBoxColumn AndAlso DirectCast(col, CLS_TextBoxColumn).Nombre IsNot Nothing Then nombres.Add(DirectCast(col, CLS_TextBoxColumn).Nombre.Trim.ToUpper)
+            Next
+            For Each item As ListViewItem In lv.Items
+                If TypeOf item Is CLS_ListViewItem AndAlso DirectCast(item, CLS_ListViewItem).Nombre IsNot Nothing Then
+                    item.Checked = nombres.Contains(DirectCast(item, CLS_ListViewItem).Nombre.Trim.ToUpper)
+                End If
+            Next
+        End Sub
+
         ''' <summary>Virtual mode is what the callers set as esVirtual (the same value read under another name).</summary>
         Private ReadOnly Property bModoVirtual As Boolean
             Get
