@@ -129,9 +129,9 @@ Partial Public Class xEBC100013
 
                         '-----------------------------------------------------
 
-                        AddHandler campo.Mi_DobleClick, AddressOf Me.Mi_DobleClickTab
+                        AddHandler campo.Mi_DobleClick, AddressOf Me.MuestraPropiedades
                         AddHandler campo.BorrarClick, AddressOf Me.BorrarCampoTab
-                        AddHandler campo.SetCampoBase, AddressOf Me.SetCampoBase
+                        AddHandler campo.SetCampoBase, AddressOf Me.SentFromCTRLCOMPELEMENTOSENTIDADES
                         ' A missing page number puts the control on the first page.
                         Dim pagina As Integer = 0
                         If Not IsDBNull(fila(Global.y.a(183046328))) Then
@@ -223,9 +223,9 @@ Partial Public Class xEBC100013
                         posicion.X = fila(Global.y.a(183046161))
                         posicion.Y = fila(Global.y.a(183046243))
 
-                        AddHandler campo.Mi_DobleClick, AddressOf Me.Mi_DobleClickTab
+                        AddHandler campo.Mi_DobleClick, AddressOf Me.MuestraPropiedades
                         AddHandler campo.BorrarClick, AddressOf Me.BorrarCampoTab
-                        AddHandler campo.SetCampoBase, AddressOf Me.SetCampoBase
+                        AddHandler campo.SetCampoBase, AddressOf Me.SentFromCTRLCOMPELEMENTOSENTIDADES
                         Dim pagina As Integer = 0
                         If Not IsDBNull(fila(Global.y.a(183046328))) Then
                             pagina = fila(Global.y.a(183046328))
@@ -323,9 +323,9 @@ Partial Public Class xEBC100013
                         posicion.X = fila(Global.y.a(183046161))
                         posicion.Y = fila(Global.y.a(183046243))
 
-                        AddHandler campo.Mi_DobleClick, AddressOf Me.Mi_DobleClickTab
+                        AddHandler campo.Mi_DobleClick, AddressOf Me.MuestraPropiedades
                         AddHandler campo.BorrarClick, AddressOf Me.BorrarCampoTab
-                        AddHandler campo.SetCampoBase, AddressOf Me.SetCampoBase
+                        AddHandler campo.SetCampoBase, AddressOf Me.SentFromCTRLCOMPELEMENTOSENTIDADES
                         Dim pagina As Integer = 0
                         If Not IsDBNull(fila(Global.y.a(183046328))) Then
                             pagina = fila(Global.y.a(183046328))
@@ -420,7 +420,7 @@ Partial Public Class xEBC100013
 
                     ' Grid columns get only the delete handler; the double-click and base-field
                     ' handlers are wired only for tab controls.
-                    AddHandler colTexto.BorrarClick, AddressOf Me.BorrarColumnaGrid
+                    AddHandler colTexto.BorrarClick, AddressOf Me.TabWork_ControlRemoved
                     colTexto.addColumn(Me.DataGrid1, Me.TabControl1)
 
                     TableStyle1.GridColumnStyles.Add(colTexto)
@@ -479,7 +479,7 @@ Partial Public Class xEBC100013
                     colGridCombo.FunctionInParameters = filasDef(0)(Global.y.a(183046209)).ToString.Trim
                     colGridCombo.FunctionOutParameters = filasDef(0)(Global.y.a(183046236)).ToString.Trim
 
-                    AddHandler colGridCombo.BorrarClick, AddressOf Me.BorrarColumnaGrid
+                    AddHandler colGridCombo.BorrarClick, AddressOf Me.TabWork_ControlRemoved
                     colGridCombo.addColumn(Me.DataGrid1, Me.TabControl1)
 
                     TableStyle1.GridColumnStyles.Add(colGridCombo)
@@ -549,7 +549,7 @@ Partial Public Class xEBC100013
                     colCombo.FunctionInParameters = filasDef(0)(Global.y.a(183046209)).ToString.Trim
                     colCombo.FunctionOutParameters = filasDef(0)(Global.y.a(183046236)).ToString.Trim
 
-                    AddHandler colCombo.BorrarClick, AddressOf Me.BorrarColumnaGrid
+                    AddHandler colCombo.BorrarClick, AddressOf Me.TabWork_ControlRemoved
                     colCombo.addColumn(Me.DataGrid1, Me.TabControl1)
 
                     TableStyle1.GridColumnStyles.Add(colCombo)

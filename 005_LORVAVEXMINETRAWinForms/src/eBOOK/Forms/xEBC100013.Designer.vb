@@ -97,7 +97,6 @@ Partial Class xEBC100013
         Me.tsbNavigationFirst = New DevExpress.XtraBars.BarButtonItem()
         Me.tsbNavigationLast = New DevExpress.XtraBars.BarButtonItem()
         Me.tsbNavigationQ = New DevExpress.XtraBars.BarButtonItem()
-        Me.dgData = New ECsoft.Windows.Forms.DataGridEx
         Me.TableStyle1 = New System.Windows.Forms.DataGridTableStyle
         Me.tspProgres = New System.Windows.Forms.ToolStripProgressBar
         Me.tspMessage = New System.Windows.Forms.ToolStripStatusLabel
@@ -124,7 +123,6 @@ Partial Class xEBC100013
         CType(Me.RepositoryItemProgressBar1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel3.SuspendLayout()
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.dgData, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel2.SuspendLayout()
         Me.Panel4.SuspendLayout()
         Me.ToolStripOI.SuspendLayout()
@@ -703,15 +701,9 @@ Partial Class xEBC100013
         Me.tsbNavigationQ.Enabled = False
         Me.tsbNavigationQ.Name = "tsbNavigationQ"
         '
-        'dgData: the book's data grid, on the ImageList1 tab page
+        'TableStyle1: the style of the template's columns in DataGrid1
         '
-        Me.dgData.AllowDrop = True
-        Me.dgData.DataMember = ""
-        Me.dgData.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.dgData.Name = "dgData"
-        Me.dgData.TableStyles.Add(Me.TableStyle1)
-        Me.ImageList1.Controls.Add(Me.dgData)
-        Me.TableStyle1.DataGrid = Me.dgData
+        Me.DataGrid1.TableStyles.Add(Me.TableStyle1)
         '
         'tspProgres, tspMessage, tsbStopWork, tsbAssistant: on ToolStripOI
         '
@@ -796,7 +788,6 @@ Partial Class xEBC100013
         CType(Me.RepositoryItemProgressBar1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel3.ResumeLayout(False)
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.dgData, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel2.ResumeLayout(False)
         Me.Panel4.ResumeLayout(False)
         Me.ToolStripOI.ResumeLayout(False)
@@ -852,7 +843,6 @@ Partial Class xEBC100013
     Friend WithEvents BarButtonItem_OI_UNDER_EXEC As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarButtonItem23 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents tsbNavigationQ As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents dgData As ECsoft.Windows.Forms.DataGridEx
     Friend WithEvents ToolBarEB As System.Windows.Forms.ToolStrip
     Friend WithEvents tabCONTROLES As System.Windows.Forms.TabControl
     Friend WithEvents lvCampos As System.Windows.Forms.ListView

@@ -514,6 +514,48 @@ Namespace eBook.Forms
             Next
         End Sub
 
+        ''' <summary>The grid of the template's data under the name Load uses (the designer's DataGrid1, which pieces .3 and .6 use).</summary>
+        Private ReadOnly Property dgData As ECsoft.Windows.Forms.DataGridEx
+            Get
+                Return DataGrid1
+            End Get
+        End Property
+
+        ''' <summary>The grid's data table under the name piece .6 uses (dtData, which Load binds to the grid).</summary>
+        Private ReadOnly Property TablaDatos As DataTable
+            Get
+                Return dtData
+            End Get
+        End Property
+
+        ''' <summary>The template's definition tables under the name piece .6 uses (dsDump: Load adds the same three
+        ''' tables, by the same names, and reads their schema).</summary>
+        Private ReadOnly Property DsFormulario As DataSet
+            Get
+                Return dsDump
+            End Get
+        End Property
+
+        ''' <summary>The view flag the fields and columns are built with (piece .6): what the callers set as esVista.</summary>
+        Private ReadOnly Property ContextoSesion As Boolean
+            Get
+                Return _esVista
+            End Get
+        End Property
+
+        ''' <summary>The names of the fields placed, one row each (piece .6); its column is named by the code's look-up.</summary>
+        Private TablaNombresCampos As New DataTable
+        ''' <summary>Numbering of the fields, grid columns, combos and ids as CrearControlesGenerales places them (piece .6).</summary>
+        Private ContadorControles, ContadorColumnas, ContadorCombos, ContadorIds As Integer
+
+        ''' <summary>A field deleted from its page (it has removed itself) gives its name up for reuse.</summary>
+        Private Sub BorrarCampoTab(ByVal sender As Object, ByVal e As EventArgs)
+            Dim nombre As String = DirectCast(sender, CLS_Controles).Nombre
+            For Each fila As DataRow In TablaNombresCampos.Select()
+                If TablaNombresCampos.Columns.Count > 0 AndAlso String.Compare(fila(0).ToString.Trim, If(nombre, String.Empty).Trim, True) = 0 Then fila.Delete()
+            Next
+        End Sub
+
         ''' <summary>Virtual mode is what the callers set as esVirtual (the same value read under another name).</summary>
         Private ReadOnly Property bModoVirtual As Boolean
             Get
@@ -532,6 +574,7 @@ Namespace eBook.Forms
             MyBase.New()
             InitializeComponent()
             dtCambios = New DataTable
+            TablaNombresCampos.Columns.Add(Global.y.a(183451185), GetType(String))
             AddHandler Me.Load, AddressOf xEBC100013_Load
             AddHandler Me.xeBc10084.MouseDown, AddressOf xeBc10084_MouseDown
         End Sub
