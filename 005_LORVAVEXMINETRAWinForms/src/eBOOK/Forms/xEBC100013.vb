@@ -129,7 +129,7 @@ Namespace eBook.Forms
                             Me.iPlantillaId = oBkI.TemplateId
                         End If
 
-                        AddHandler dgData.ColumnSequenceChanged, AddressOf Me.GridColumnStylesCollection_ColumnSequenceChanged
+                        AddHandler dgData.ColumnSequenceChanged, AddressOf Me.DataGrid1_ColumnSequenceChanged
 
                         dgData.DataSource = dtData
 
@@ -386,9 +386,10 @@ Namespace eBook.Forms
 #End Region
 
 #Region "Written for the build from its callers"
-        ' The state and members below are used by Load and the button bar's MouseDown above and by the
-        ' callers that open the designer (xEBD100010, xEBC260010, 006's MenuCommandRouter, DataImportForm,
-        ' DatabaseSetupWizard, ExcelImportForm3); no file held them. Each is written from its use.
+        ' The state and members below are used by the pieces of this form and by the callers that open it
+        ' (xEBD100010, xEBC260010, 006's MenuCommandRouter, DataImportForm, DatabaseSetupWizard,
+        ' ExcelImportForm3); no file held them. Where a piece names a thing another piece holds, the name
+        ' returns that thing; the rest is written from its use.
 
         Private _esVista As Boolean
         Private _VistaNueva As Boolean
@@ -617,12 +618,6 @@ Namespace eBook.Forms
             txtSearch.Text = String.Empty
         End Sub
 
-        ''' <summary>A column dragged in the grid moves its data column to the place it was dropped on.</summary>
-        Private Sub GridColumnStylesCollection_ColumnSequenceChanged(ByVal sender As Object, ByVal e As ECsoft.Windows.Forms.ColumnSequenceChangedEventArgs)
-            If dtData.Columns.Contains(e.SourceColumnName) AndAlso dtData.Columns.Contains(e.DestinationColumnName) Then
-                dtData.Columns(e.SourceColumnName).SetOrdinal(dtData.Columns(e.DestinationColumnName).Ordinal)
-            End If
-        End Sub
 #End Region
 
     End Class
