@@ -4,7 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Imports LORVAVEX.MINETRA.WinForms.Common.Classes
 
 Namespace eBook.Forms
-Partial Class xEBD100010
+Partial Public Class xEBD100010
 
     Inherits eBookGeneralRibbonForm
 
