@@ -43,13 +43,13 @@ Partial Public Class xEBC100013
                 Exit Sub
             End If
 
-            Dim sX1234 As String = validarCamposEje()
+            Dim sX1234 As String = DeterminarExistenciaCampo()
             If sX1234 <> String.Empty Then
                 MessageBox.Show(String.Format(Global.y.a(183048718), sX1234), Global.y.a(183403545), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
 
-            If Not validarMasterDetailRelation() Then
+            If Not ValidadorUnicosCampo() Then
                 Exit Sub
             End If
 
@@ -201,7 +201,7 @@ Partial Public Class xEBC100013
                         With cx.ControlConfig
                             .CoordX = cx.Location.X
                             .CoordY = cx.Location.Y
-                            .ControlType = EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.DataGumControlType
+                            .ControlType = EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.DataGridViewControl
                             .Height = cx.Height
                             .Name = cx.Name
                             .PageIndex = CShort(intX)
@@ -213,7 +213,7 @@ Partial Public Class xEBC100013
                         With cx.ControlConfig
                             .CoordX = cx.Location.X
                             .CoordY = cx.Location.Y
-                            .ControlType = EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.LabelControlType
+                            .ControlType = EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.labelControl
                             .Height = cx.Height
                             .Width = cx.Width
                             .Name = cx.Name

@@ -114,6 +114,7 @@ Partial Class xEBC100013
         Me.tabCONTROLES = New System.Windows.Forms.TabControl
         Me.lvCampos = New System.Windows.Forms.ListView
         Me.eTextBoxX1 = New System.Windows.Forms.TextBox
+        Me.P_WRN = New System.Windows.Forms.Label
         Me.btnHorizontal2 = New System.Windows.Forms.ToolStripButton
         Me.btng_Columnas = New System.Windows.Forms.ToolStripButton
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -774,6 +775,14 @@ Partial Class xEBC100013
         Me.btng_Columnas.Name = "btng_Columnas"
         Me.ToolStripOI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnHorizontal2, Me.btng_Columnas})
         '
+        'P_WRN: the progress of a save, on Panel1
+        '
+        Me.P_WRN.AutoSize = True
+        Me.P_WRN.Location = New System.Drawing.Point(663, 40)
+        Me.P_WRN.Name = "P_WRN"
+        Me.P_WRN.Visible = False
+        Me.Panel1.Controls.Add(Me.P_WRN)
+        '
         'xEBC100013
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -847,6 +856,7 @@ Partial Class xEBC100013
     Friend WithEvents tabCONTROLES As System.Windows.Forms.TabControl
     Friend WithEvents lvCampos As System.Windows.Forms.ListView
     Friend WithEvents eTextBoxX1 As System.Windows.Forms.TextBox
+    Friend WithEvents P_WRN As System.Windows.Forms.Label
     Friend WithEvents btnHorizontal2 As System.Windows.Forms.ToolStripButton
     Friend WithEvents btng_Columnas As System.Windows.Forms.ToolStripButton
     Friend WithEvents tspProgres As System.Windows.Forms.ToolStripProgressBar

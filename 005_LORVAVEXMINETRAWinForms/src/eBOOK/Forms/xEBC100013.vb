@@ -557,6 +557,147 @@ Namespace eBook.Forms
             Next
         End Sub
 
+        ' Piece .5 (saving the template) names things other pieces hold: the template's name box (eTextBoxX1), its key
+        ' box (txtSearch), its pages (tabCONTROLES) and their panel (Panel3), the loaded template (SelectedTemplate),
+        ' the definition tables (dsDump) with their three adapters, in the pairs Load fills them (oAdapterPropBook,
+        ' oAdapterHistory, oAdapterCyBook), and the data connection (cnxExterna).
+        Private ReadOnly Property txt_nombre As TextBox
+            Get
+                Return eTextBoxX1
+            End Get
+        End Property
+        Private ReadOnly Property tsdDescripcion As TextBox
+            Get
+                Return txtSearch
+            End Get
+        End Property
+        Private ReadOnly Property tab_pLayout As TabControl
+            Get
+                Return tabCONTROLES
+            End Get
+        End Property
+        Private ReadOnly Property pnlControles_ As Panel
+            Get
+                Return Panel3
+            End Get
+        End Property
+        Private Property CLS_Datos_Plantilla As Global.LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Template
+            Get
+                Return SelectedTemplate
+            End Get
+            Set(value As Global.LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Template)
+                SelectedTemplate = value
+            End Set
+        End Property
+        Private ReadOnly Property dts_Ds As DataSet
+            Get
+                Return dsDump
+            End Get
+        End Property
+        Private ReadOnly Property Ds_Adp As CLS_SQL_DATA
+            Get
+                Return oAdapterPropBook
+            End Get
+        End Property
+        Private ReadOnly Property Ds_adp_Grid As CLS_SQL_DATA
+            Get
+                Return oAdapterHistory
+            End Get
+        End Property
+        Private ReadOnly Property Ds_adp_DataXlm As CLS_SQL_DATA
+            Get
+                Return oAdapterCyBook
+            End Get
+        End Property
+        Private ReadOnly Property sLog As String
+            Get
+                Return cnxExterna
+            End Get
+        End Property
+
+        ''' <summary>The template's header pages as the designer holds them: one a tab page, in page order.</summary>
+        Private ReadOnly Property iPages As List(Of Global.LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_TemplateHeaderPageInfo)
+            Get
+                Dim paginas As New List(Of Global.LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_TemplateHeaderPageInfo)
+                For i As Integer = 0 To tabCONTROLES.TabPages.Count - 1
+                    paginas.Add(New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_TemplateHeaderPageInfo With {.TemplateId = iPlantillaId, .Name = tabCONTROLES.TabPages(i).Name, .Description = tabCONTROLES.TabPages(i).Text, .Order = i})
+                Next
+                Return paginas
+            End Get
+        End Property
+
+        ''' <summary>Whether the template is new, the Excel book is new, or an import is running (piece .5 reads them).</summary>
+        Private bNuevaPlantilla, bNuevoExcel, bImportInProgress As Boolean
+        ''' <summary>The Excel import settings of the book and of its sheets that piece .5 saves with the template.</summary>
+        Private dataSonfig As New DataTable
+        Private dts_sheetSonfig As New DataTable
+        ''' <summary>The columns of the template's data tables, which actualizarBD (piece .5) reads before it alters them.</summary>
+        Private Objdt_ModeloTablas As DataTable
+        ''' <summary>How many field changes actualizarBD has applied to the data tables.</summary>
+        Private CamposModificados As Integer
+
+        ''' <summary>The Excel book's import settings of the template being saved are replaced by the form's.</summary>
+        Private Sub actualizarLibroExcel()
+            Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_CONFIGIMPORTEXCEL.replaceConfigInfo(iPlantillaId, dataSonfig)
+        End Sub
+
+        ''' <summary>The Excel sheets' import settings of the template being saved are replaced by the form's.</summary>
+        Private Sub actualizarHojasExcel()
+            Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_EXCEL_IMPORT_CNF.replaceConfigInfo(iPlantillaId, dts_sheetSonfig)
+        End Sub
+
+        ''' <summary>No field or grid column stays selected while the template is saved.</summary>
+        Private Sub restablecerSeleccion()
+            ControlSeleccionado = Nothing
+            ColumnaSeleccionada = -1
+        End Sub
+
+        ''' <summary>A new template is inserted under the name given, its fields and columns saved under its id; returns the id.</summary>
+        Private Function insertarNuevoExcel() As Integer
+            Dim idPlantilla As Integer = (New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_PLANTILLA With {.DESC_DOC = txt_nombre.Text.Trim, .ALTO_PNLENC = tab_pLayout.Height}).insert
+            If idPlantilla > 0 Then grabarEstructuraTablas(idPlantilla)
+            Return idPlantilla
+        End Function
+
+        ''' <summary>The pages are emptied of their fields and the grid of its columns.</summary>
+        Private Sub limpiarContenedor()
+            For Each pagina As TabPage In tabCONTROLES.TabPages
+                pagina.Controls.Clear()
+            Next
+            TableStyle1.GridColumnStyles.Clear()
+        End Sub
+
+        ''' <summary>The lists of changes and of field names start again empty.</summary>
+        Private Sub limpiarArreglos()
+            dtCambios.Clear()
+            TablaNombresCampos.Clear()
+        End Sub
+
+        ''' <summary>Whether a column of that name is among the template's data-table columns (Objdt_ModeloTablas).</summary>
+        Private Function ExisteCampo(ByVal nombre As String) As Boolean
+            If Objdt_ModeloTablas Is Nothing OrElse nombre Is Nothing Then Return False
+            For Each fila As DataRow In Objdt_ModeloTablas.Rows
+                For Each valor As Object In fila.ItemArray
+                    If String.Compare(valor.ToString.Trim, nombre.Trim, True) = 0 Then Return True
+                Next
+            Next
+            Return False
+        End Function
+
+        ''' <summary>The field (a page field or a grid column) is added to the data table as a text column of its length.</summary>
+        Private Sub agregarCampoTabla(ByVal campo As Object, ByVal tabla As String)
+            Dim nombre As String = CStr(campo.Nombre).Trim
+            Dim longitud As Integer = CInt(campo.Longitud)
+            Dim tipo As String = If(longitud <= 0 OrElse longitud > 4000, "NVARCHAR(MAX)", String.Format("NVARCHAR({0})", longitud))
+            SqlHelper.ExecuteNonQuery(String.Format("ALTER TABLE [{0}] ADD [{1}] {2} NULL", tabla.Replace("]", "]]"), nombre.Replace("]", "]]"), tipo), sLog)
+        End Sub
+
+        ''' <summary>Counts a field change applied to the data tables; the count shows on the warning label.</summary>
+        Private Sub Contador_Campos(ByVal nombre As String)
+            CamposModificados += 1
+            P_WRN.Text = CamposModificados.ToString()
+        End Sub
+
         ''' <summary>Virtual mode is what the callers set as esVirtual (the same value read under another name).</summary>
         Private ReadOnly Property bModoVirtual As Boolean
             Get
