@@ -94,6 +94,29 @@ Partial Class xEBC100013
         Me.BarButtonItem_OI_AUTHORIZED = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem_OI_UNDER_EXEC = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem23 = New DevExpress.XtraBars.BarButtonItem()
+        Me.tsbNavigationFirst = New DevExpress.XtraBars.BarButtonItem()
+        Me.tsbNavigationLast = New DevExpress.XtraBars.BarButtonItem()
+        Me.tsbNavigationQ = New DevExpress.XtraBars.BarButtonItem()
+        Me.TableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.tspProgres = New System.Windows.Forms.ToolStripProgressBar
+        Me.tspMessage = New System.Windows.Forms.ToolStripStatusLabel
+        Me.tsbStopWork = New System.Windows.Forms.ToolStripButton
+        Me.tsbAssistant = New System.Windows.Forms.ToolStripButton
+        Me.txtSearch = New System.Windows.Forms.TextBox
+        Me.txtStatus = New System.Windows.Forms.TextBox
+        Me.xeBc10084 = New System.Windows.Forms.ToolBar
+        Me.BtnNom = New System.Windows.Forms.ToolBarButton
+        Me.BtnTa = New System.Windows.Forms.ToolBarButton
+        Me.BtnIns = New System.Windows.Forms.ToolBarButton
+        Me.BtnMat = New System.Windows.Forms.ToolBarButton
+        Me.BtnMon = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarEB = New System.Windows.Forms.ToolStrip
+        Me.tabCONTROLES = New System.Windows.Forms.TabControl
+        Me.lvCampos = New System.Windows.Forms.ListView
+        Me.eTextBoxX1 = New System.Windows.Forms.TextBox
+        Me.P_WRN = New System.Windows.Forms.Label
+        Me.btnHorizontal2 = New System.Windows.Forms.ToolStripButton
+        Me.btng_Columnas = New System.Windows.Forms.ToolStripButton
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -111,7 +134,7 @@ Partial Class xEBC100013
         'RibbonControl
         '
         Me.RibbonControl.ExpandCollapseItem.Id = 0
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarButtonItem39, Me.BarButtonItem_RegOI, Me.BarButtonItem_GEO, Me.BarButtonItem16, Me.BarButtonItem_OI_AUTHORIZED, Me.BarButtonItem_OI_UNDER_EXEC, Me.BarButtonItem23})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarButtonItem39, Me.BarButtonItem_RegOI, Me.BarButtonItem_GEO, Me.BarButtonItem16, Me.BarButtonItem_OI_AUTHORIZED, Me.BarButtonItem_OI_UNDER_EXEC, Me.BarButtonItem23, Me.tsbNavigationFirst, Me.tsbNavigationLast, Me.tsbNavigationQ})
         Me.RibbonControl.LargeImages = Me.ImageCollection1
         Me.RibbonControl.MaxItemId = 15
         Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.RibbonPage3})
@@ -670,6 +693,96 @@ Partial Class xEBC100013
         SuperToolTip7.Items.Add(ToolTipTitleItem14)
         Me.BarButtonItem23.SuperTip = SuperToolTip7
         '
+        'tsbNavigationFirst, tsbNavigationLast, tsbNavigationQ: record navigation, enabled by Load
+        '
+        Me.tsbNavigationFirst.Enabled = False
+        Me.tsbNavigationFirst.Name = "tsbNavigationFirst"
+        Me.tsbNavigationLast.Enabled = False
+        Me.tsbNavigationLast.Name = "tsbNavigationLast"
+        Me.tsbNavigationQ.Enabled = False
+        Me.tsbNavigationQ.Name = "tsbNavigationQ"
+        '
+        'TableStyle1: the style of the template's columns in DataGrid1
+        '
+        Me.DataGrid1.TableStyles.Add(Me.TableStyle1)
+        '
+        'tspProgres, tspMessage, tsbStopWork, tsbAssistant: on ToolStripOI
+        '
+        Me.tspProgres.Name = "tspProgres"
+        Me.tspMessage.Name = "tspMessage"
+        Me.tspMessage.Visible = False
+        Me.tsbStopWork.Name = "tsbStopWork"
+        Me.tsbAssistant.Name = "tsbAssistant"
+        Me.ToolStripOI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbAssistant, Me.tsbStopWork, Me.tspProgres, Me.tspMessage})
+        '
+        'txtSearch, txtStatus: the template key and its status, on Panel1
+        '
+        Me.txtSearch.Location = New System.Drawing.Point(403, 25)
+        Me.txtSearch.Name = "txtSearch"
+        Me.txtSearch.Size = New System.Drawing.Size(78, 21)
+        Me.txtStatus.Location = New System.Drawing.Point(491, 25)
+        Me.txtStatus.Name = "txtStatus"
+        Me.txtStatus.ReadOnly = True
+        Me.txtStatus.Size = New System.Drawing.Size(160, 21)
+        Me.Panel1.Controls.Add(Me.txtSearch)
+        Me.Panel1.Controls.Add(Me.txtStatus)
+        '
+        'xeBc10084: the search-command buttons dragged onto the template, on Panel4
+        '
+        Me.xeBc10084.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.xeBc10084.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.BtnNom, Me.BtnTa, Me.BtnIns, Me.BtnMat, Me.BtnMon})
+        Me.xeBc10084.Dock = System.Windows.Forms.DockStyle.None
+        Me.xeBc10084.Name = "xeBc10084"
+        Me.BtnNom.Name = "BtnNom"
+        Me.BtnTa.Name = "BtnTa"
+        Me.BtnIns.Name = "BtnIns"
+        Me.BtnMat.Name = "BtnMat"
+        Me.BtnMon.Name = "BtnMon"
+        Me.Panel1.Controls.Add(Me.xeBc10084)
+        '
+        'ToolBarEB: the strip of complementary controls (label, grid) dragged onto a page, on Panel1
+        '
+        Me.ToolBarEB.Dock = System.Windows.Forms.DockStyle.None
+        Me.ToolBarEB.Name = "ToolBarEB"
+        Me.Panel1.Controls.Add(Me.ToolBarEB)
+        '
+        'tabCONTROLES: the pages that hold the template's fields, on Panel3 above DataGrid1
+        '
+        Me.tabCONTROLES.AllowDrop = True
+        Me.tabCONTROLES.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tabCONTROLES.Name = "tabCONTROLES"
+        Me.tabCONTROLES.Size = New System.Drawing.Size(590, 120)
+        Me.Panel3.Controls.Add(Me.tabCONTROLES)
+        '
+        'lvCampos: the template's field list, on Panel4
+        '
+        Me.lvCampos.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lvCampos.Name = "lvCampos"
+        Me.lvCampos.View = System.Windows.Forms.View.Details
+        Me.Panel4.Controls.Add(Me.lvCampos)
+        '
+        'eTextBoxX1: the template's name, on Panel1 beside its id (txtSearch)
+        '
+        Me.eTextBoxX1.Location = New System.Drawing.Point(491, 3)
+        Me.eTextBoxX1.Name = "eTextBoxX1"
+        Me.eTextBoxX1.Size = New System.Drawing.Size(160, 21)
+        Me.Panel1.Controls.Add(Me.eTextBoxX1)
+        '
+        'btnHorizontal2 (the rotated view, mirrors VerMateria) and btng_Columnas (the grid's columns): on ToolStripOI
+        '
+        Me.btnHorizontal2.CheckOnClick = True
+        Me.btnHorizontal2.Name = "btnHorizontal2"
+        Me.btng_Columnas.Name = "btng_Columnas"
+        Me.ToolStripOI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnHorizontal2, Me.btng_Columnas})
+        '
+        'P_WRN: the progress of a save, on Panel1
+        '
+        Me.P_WRN.AutoSize = True
+        Me.P_WRN.Location = New System.Drawing.Point(663, 40)
+        Me.P_WRN.Name = "P_WRN"
+        Me.P_WRN.Visible = False
+        Me.Panel1.Controls.Add(Me.P_WRN)
+        '
         'xEBC100013
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -738,5 +851,25 @@ Partial Class xEBC100013
     Friend WithEvents BarButtonItem_OI_AUTHORIZED As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarButtonItem_OI_UNDER_EXEC As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BarButtonItem23 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents tsbNavigationQ As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ToolBarEB As System.Windows.Forms.ToolStrip
+    Friend WithEvents tabCONTROLES As System.Windows.Forms.TabControl
+    Friend WithEvents lvCampos As System.Windows.Forms.ListView
+    Friend WithEvents eTextBoxX1 As System.Windows.Forms.TextBox
+    Friend WithEvents P_WRN As System.Windows.Forms.Label
+    Friend WithEvents btnHorizontal2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btng_Columnas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tspProgres As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents tspMessage As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsbStopWork As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbAssistant As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
+    Friend WithEvents txtStatus As System.Windows.Forms.TextBox
+    Friend WithEvents xeBc10084 As System.Windows.Forms.ToolBar
+    Friend WithEvents BtnNom As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnTa As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnIns As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnMat As System.Windows.Forms.ToolBarButton
+    Friend WithEvents BtnMon As System.Windows.Forms.ToolBarButton
 End Class
 End Namespace

@@ -129,7 +129,7 @@ Namespace eBook.Forms
                             Me.iPlantillaId = oBkI.TemplateId
                         End If
 
-                        AddHandler dgData.ColumnSequenceChanged, AddressOf Me.GridColumnStylesCollection_ColumnSequenceChanged
+                        AddHandler dgData.ColumnSequenceChanged, AddressOf Me.DataGrid1_ColumnSequenceChanged
 
                         dgData.DataSource = dtData
 
@@ -302,7 +302,7 @@ Namespace eBook.Forms
         ''' </summary>
         Private Sub xeBc10084_MouseDown(sender As Object, e As MouseEventArgs)
 
-            Dim pt As System.Drawing.Point = xeBc10084.PointToClient(Control.MousePosition)
+            Dim pt As System.Drawing.Point = xeBc10084.PointToClient(System.Windows.Forms.Control.MousePosition)
 
             Dim wb As Integer = xeBc10084.ButtonSize.Width
 
@@ -383,6 +383,382 @@ Namespace eBook.Forms
 
 
 #End Region
+#End Region
+
+#Region "Written for the build from its callers"
+        ' The state and members below are used by the pieces of this form and by the callers that open it
+        ' (xEBD100010, xEBC260010, 006's MenuCommandRouter, DataImportForm, DatabaseSetupWizard,
+        ' ExcelImportForm3); no file held them. Where a piece names a thing another piece holds, the name
+        ' returns that thing; the rest is written from its use.
+
+        Private _esVista As Boolean
+        Private _VistaNueva As Boolean
+        Private _esVirtual As Boolean
+        Private _CVE_BLOQ As Integer
+        Private _ViewTabOrder As Boolean
+        Private _BePrepareForCopyTemplate As Boolean
+
+        ''' <summary>The book whose template Load fetches (callers set it after New).</summary>
+        Public bookId As Integer
+        ''' <summary>The template being edited: New(id) sets it, an external book replaces it.</summary>
+        Private iPlantillaId As Integer
+        Private bLibroExterno As Boolean
+        ''' <summary>The connection the book's data is read on; CheckAndGetExternalBookData changes it for an external book.</summary>
+        Private cnxExterna As String = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Private bNuevaVisualizacion As Boolean = True
+        Private bCmdNom, bCmdTa, bCmdIns, bCmdMat, bCmdMoneda, bBenf As Boolean
+
+        Private dtData As New DataTable
+        Private dtBookNeverins As New DataTable
+        Private dsDump As New DataSet
+        Private dsData As DataSet
+        Private oCnxData As New CLS_SQL_DATA
+        Private oAdapter As New CLS_SQL_DATA
+        Private oAdapterHistory As New CLS_SQL_DATA
+        Private oAdapterPropBook As New CLS_SQL_DATA
+        Private oAdapterCyBook As New CLS_SQL_DATA
+        Private oAdapterBook As New CLS_SQL_DATA
+
+        ' Names of the tables of ds that the field-removal handlers (piece .2) search, as their filters name them
+        ' (inferred from those filters).
+        Private Const edicionidasp As String = "EntONCAMPOXES_RELACION_HIJO_PADRE"
+        Private Const edicionidasp1 As String = "EntONCAMPOXES_CARPETA_ENTIDADES"
+        Private Const edicionidasp2 As String = "EntONCAMPOXES_CARPETA_FUENTES"
+        ' Action ids written to dtCambios (piece .2); values inferred from their names.
+        Private Const eaNO_CAMBIO As Integer = 0
+        Private Const eaREMOVER_CAMPO_COLECCION As Integer = 3
+
+        ''' <summary>The template's fields (CAMPO, ID_CAMPO), which BuscarCampoNomCampo (piece .8) searches for a free name.</summary>
+        Private bni As New DataTable
+        ''' <summary>The adapter CargarCampos (piece .9) reads the template's field definitions through.</summary>
+        Private SqlData As New CLS_SQL_DATA
+        ''' <summary>The form's current id and highest id, which CargarCampos gives each field item (piece .9).</summary>
+        Private ID As Integer
+        Private idMaximo As Integer
+        ''' <summary>Whether the field items CargarCampos builds from the second and third tables count as inserted (piece .9).</summary>
+        Private Inserted As Boolean
+
+        ''' <summary>The tab control whose pages hold the template's fields (pieces .2 and .8 walk its pages).</summary>
+        Private Function x9s4aykghff4a2pmd94hgd3mqlzvctfpPiDK() As TabControl
+            Return tabCONTROLES
+        End Function
+
+        ''' <summary>The template pages under the name pieces .6 and .7 use (the same tab control as tabCONTROLES).</summary>
+        Private ReadOnly Property TabControl1 As TabControl
+            Get
+                Return tabCONTROLES
+            End Get
+        End Property
+
+        ''' <summary>The template id box under the name piece .7 uses (the same box as txtSearch, which Load fills with the id).</summary>
+        Private ReadOnly Property eTextBoxIntControl1 As TextBox
+            Get
+                Return txtSearch
+            End Get
+        End Property
+
+        ''' <summary>After a template is deleted (piece .7): the pages, grid columns and data it showed are cleared.</summary>
+        Private Sub ClearControlValues()
+            tabCONTROLES.TabPages.Clear()
+            TableStyle1.GridColumnStyles.Clear()
+            dtData.Clear()
+            lvCampos.Items.Clear()
+        End Sub
+
+        ''' <summary>After a template is deleted (piece .7): the template list Load read into dsData is read again.</summary>
+        Private Sub RefreshTemplateList()
+            If dsData Is Nothing OrElse oAdapterBook.DataAdapter Is Nothing Then Return
+            For Each t As DataTable In dsData.Tables
+                t.Clear()
+                oAdapterBook.DataAdapter.Fill(t)
+            Next
+        End Sub
+
+        ' Caption and messages of the designer's error boxes (piece .3); texts inferred from their names, each
+        ' format taking the failing method's name and the error text.
+        Private Const TITLE_MODULE As String = "Diseñador de plantillas"
+        Private Const MESSAGE_ERROR_MOUSEDOWN_TOOLBOX As String = "Error en {0} al tomar un campo de la caja de herramientas: {1}"
+        Private Const MSG_ERROR_VER_MATERIA As String = "Error en {0} al cambiar la vista de las páginas: {1}"
+        Private Const MSG_LOAD_TEMPLATE_FIELDS As String = "Cargando los campos de la plantilla..."
+        Private Const MENSAJE_ERROR_DOBLECLICK_GRID As String = "Error en "
+        Private Const MENUSAJE_ERROR_DOBLECLICK_GRID_DESCRIPCION As String = " al hacer doble clic en la grilla: "
+        Private Const MESSAGE_ERROR_ENUMERATE_COLUMNS As String = "Error en {0} al numerar las columnas: {1}"
+        Private Const MESSAGE_ERROR_COLUMN_SEQUENCE_CHANGE As String = "Error en {0} al cambiar el orden de las columnas: {1}"
+        ''' <summary>The section mark NumerosdeRow gives page fields ("E"; grid columns get "D").</summary>
+        Private Const SECTION_TYPE_EXTENDED As String = "E"
+        ''' <summary>The field type whose letter, order and formula NumerosdeRow writes back. Field-type codes are hidden
+        ''' strings in this code (see eBook.FIELD_TYPE), so it stays String.Empty.</summary>
+        Private Shared ReadOnly TIPO_BIBTEXT As String = String.Empty
+
+        ''' <summary>The template pages under the name piece .3 uses (the same tab control as tabCONTROLES).</summary>
+        Private ReadOnly Property PageControlX As TabControl
+            Get
+                Return tabCONTROLES
+            End Get
+        End Property
+
+        ''' <summary>Checks each toolbox item whose field is already on the template (on a page or as a grid column).</summary>
+        Private Sub ChecaItemsyaExistan(ByVal lv As ListView)
+            Dim nombres As New List(Of String)
+            For Each pagina As TabPage In tabCONTROLES.TabPages
+                For Each c As Control In pagina.Controls
+                    If TypeOf c Is CLS_Controles AndAlso DirectCast(c, CLS_Controles).Nombre IsNot Nothing Then nombres.Add(DirectCast(c, CLS_Controles).Nombre.Trim.ToUpper)
+                Next
+            Next
+            For Each col As DataGridColumnStyle In TableStyle1.GridColumnStyles
+                If TypeOf col Is CLS_TextBoxColumn AndAlso DirectCast(col, CLS_TextBoxColumn).Nombre IsNot Nothing Then nombres.Add(DirectCast(col, CLS_TextBoxColumn).Nombre.Trim.ToUpper)
+            Next
+            For Each item As ListViewItem In lv.Items
+                If TypeOf item Is CLS_ListViewItem AndAlso DirectCast(item, CLS_ListViewItem).Nombre IsNot Nothing Then
+                    item.Checked = nombres.Contains(DirectCast(item, CLS_ListViewItem).Nombre.Trim.ToUpper)
+                End If
+            Next
+        End Sub
+
+        ''' <summary>The grid of the template's data under the name Load uses (the designer's DataGrid1, which pieces .3 and .6 use).</summary>
+        Private ReadOnly Property dgData As ECsoft.Windows.Forms.DataGridEx
+            Get
+                Return DataGrid1
+            End Get
+        End Property
+
+        ''' <summary>The grid's data table under the name piece .6 uses (dtData, which Load binds to the grid).</summary>
+        Private ReadOnly Property TablaDatos As DataTable
+            Get
+                Return dtData
+            End Get
+        End Property
+
+        ''' <summary>The template's definition tables under the name piece .6 uses (dsDump: Load adds the same three
+        ''' tables, by the same names, and reads their schema).</summary>
+        Private ReadOnly Property DsFormulario As DataSet
+            Get
+                Return dsDump
+            End Get
+        End Property
+
+        ''' <summary>The view flag the fields and columns are built with (piece .6): what the callers set as esVista.</summary>
+        Private ReadOnly Property ContextoSesion As Boolean
+            Get
+                Return _esVista
+            End Get
+        End Property
+
+        ''' <summary>The names of the fields placed, one row each (piece .6); its column is named by the code's look-up.</summary>
+        Private TablaNombresCampos As New DataTable
+        ''' <summary>Numbering of the fields, grid columns, combos and ids as CrearControlesGenerales places them (piece .6).</summary>
+        Private ContadorControles, ContadorColumnas, ContadorCombos, ContadorIds As Integer
+
+        ''' <summary>A field deleted from its page (it has removed itself) gives its name up for reuse.</summary>
+        Private Sub BorrarCampoTab(ByVal sender As Object, ByVal e As EventArgs)
+            Dim nombre As String = DirectCast(sender, CLS_Controles).Nombre
+            For Each fila As DataRow In TablaNombresCampos.Select()
+                If TablaNombresCampos.Columns.Count > 0 AndAlso String.Compare(fila(0).ToString.Trim, If(nombre, String.Empty).Trim, True) = 0 Then fila.Delete()
+            Next
+        End Sub
+
+        ' Piece .5 (saving the template) names things other pieces hold: the template's name box (eTextBoxX1), its key
+        ' box (txtSearch), its pages (tabCONTROLES) and their panel (Panel3), the loaded template (SelectedTemplate),
+        ' the definition tables (dsDump) with their three adapters, in the pairs Load fills them (oAdapterPropBook,
+        ' oAdapterHistory, oAdapterCyBook), and the data connection (cnxExterna).
+        Private ReadOnly Property txt_nombre As TextBox
+            Get
+                Return eTextBoxX1
+            End Get
+        End Property
+        Private ReadOnly Property tsdDescripcion As TextBox
+            Get
+                Return txtSearch
+            End Get
+        End Property
+        Private ReadOnly Property tab_pLayout As TabControl
+            Get
+                Return tabCONTROLES
+            End Get
+        End Property
+        Private ReadOnly Property pnlControles_ As Panel
+            Get
+                Return Panel3
+            End Get
+        End Property
+        Private Property CLS_Datos_Plantilla As Global.LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Template
+            Get
+                Return SelectedTemplate
+            End Get
+            Set(value As Global.LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Template)
+                SelectedTemplate = value
+            End Set
+        End Property
+        Private ReadOnly Property dts_Ds As DataSet
+            Get
+                Return dsDump
+            End Get
+        End Property
+        Private ReadOnly Property Ds_Adp As CLS_SQL_DATA
+            Get
+                Return oAdapterPropBook
+            End Get
+        End Property
+        Private ReadOnly Property Ds_adp_Grid As CLS_SQL_DATA
+            Get
+                Return oAdapterHistory
+            End Get
+        End Property
+        Private ReadOnly Property Ds_adp_DataXlm As CLS_SQL_DATA
+            Get
+                Return oAdapterCyBook
+            End Get
+        End Property
+        Private ReadOnly Property sLog As String
+            Get
+                Return cnxExterna
+            End Get
+        End Property
+
+        ''' <summary>The template's header pages as the designer holds them: one a tab page, in page order.</summary>
+        Private ReadOnly Property iPages As List(Of Global.LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_TemplateHeaderPageInfo)
+            Get
+                Dim paginas As New List(Of Global.LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_TemplateHeaderPageInfo)
+                For i As Integer = 0 To tabCONTROLES.TabPages.Count - 1
+                    paginas.Add(New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_TemplateHeaderPageInfo With {.TemplateId = iPlantillaId, .Name = tabCONTROLES.TabPages(i).Name, .Description = tabCONTROLES.TabPages(i).Text, .Order = i})
+                Next
+                Return paginas
+            End Get
+        End Property
+
+        ''' <summary>Whether the template is new, the Excel book is new, or an import is running (piece .5 reads them).</summary>
+        Private bNuevaPlantilla, bNuevoExcel, bImportInProgress As Boolean
+        ''' <summary>The Excel import settings of the book and of its sheets that piece .5 saves with the template.</summary>
+        Private dataSonfig As New DataTable
+        Private dts_sheetSonfig As New DataTable
+        ''' <summary>The columns of the template's data tables, which actualizarBD (piece .5) reads before it alters them.</summary>
+        Private Objdt_ModeloTablas As DataTable
+        ''' <summary>How many field changes actualizarBD has applied to the data tables.</summary>
+        Private CamposModificados As Integer
+
+        ''' <summary>The Excel book's import settings of the template being saved are replaced by the form's.</summary>
+        Private Sub actualizarLibroExcel()
+            Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_CONFIGIMPORTEXCEL.replaceConfigInfo(iPlantillaId, dataSonfig)
+        End Sub
+
+        ''' <summary>The Excel sheets' import settings of the template being saved are replaced by the form's.</summary>
+        Private Sub actualizarHojasExcel()
+            Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_EXCEL_IMPORT_CNF.replaceConfigInfo(iPlantillaId, dts_sheetSonfig)
+        End Sub
+
+        ''' <summary>No field or grid column stays selected while the template is saved.</summary>
+        Private Sub restablecerSeleccion()
+            ControlSeleccionado = Nothing
+            ColumnaSeleccionada = -1
+        End Sub
+
+        ''' <summary>A new template is inserted under the name given, its fields and columns saved under its id; returns the id.</summary>
+        Private Function insertarNuevoExcel() As Integer
+            Dim idPlantilla As Integer = (New Global.LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_PLANTILLA With {.DESC_DOC = txt_nombre.Text.Trim, .ALTO_PNLENC = tab_pLayout.Height}).insert
+            If idPlantilla > 0 Then grabarEstructuraTablas(idPlantilla)
+            Return idPlantilla
+        End Function
+
+        ''' <summary>The pages are emptied of their fields and the grid of its columns.</summary>
+        Private Sub limpiarContenedor()
+            For Each pagina As TabPage In tabCONTROLES.TabPages
+                pagina.Controls.Clear()
+            Next
+            TableStyle1.GridColumnStyles.Clear()
+        End Sub
+
+        ''' <summary>The lists of changes and of field names start again empty.</summary>
+        Private Sub limpiarArreglos()
+            dtCambios.Clear()
+            TablaNombresCampos.Clear()
+        End Sub
+
+        ''' <summary>Whether a column of that name is among the template's data-table columns (Objdt_ModeloTablas).</summary>
+        Private Function ExisteCampo(ByVal nombre As String) As Boolean
+            If Objdt_ModeloTablas Is Nothing OrElse nombre Is Nothing Then Return False
+            For Each fila As DataRow In Objdt_ModeloTablas.Rows
+                For Each valor As Object In fila.ItemArray
+                    If String.Compare(valor.ToString.Trim, nombre.Trim, True) = 0 Then Return True
+                Next
+            Next
+            Return False
+        End Function
+
+        ''' <summary>The field (a page field or a grid column) is added to the data table as a text column of its length.</summary>
+        Private Sub agregarCampoTabla(ByVal campo As Object, ByVal tabla As String)
+            Dim nombre As String = CStr(campo.Nombre).Trim
+            Dim longitud As Integer = CInt(campo.Longitud)
+            Dim tipo As String = If(longitud <= 0 OrElse longitud > 4000, "NVARCHAR(MAX)", String.Format("NVARCHAR({0})", longitud))
+            SqlHelper.ExecuteNonQuery(String.Format("ALTER TABLE [{0}] ADD [{1}] {2} NULL", tabla.Replace("]", "]]"), nombre.Replace("]", "]]"), tipo), sLog)
+        End Sub
+
+        ''' <summary>Counts a field change applied to the data tables; the count shows on the warning label.</summary>
+        Private Sub Contador_Campos(ByVal nombre As String)
+            CamposModificados += 1
+            P_WRN.Text = CamposModificados.ToString()
+        End Sub
+
+        ''' <summary>Virtual mode is what the callers set as esVirtual (the same value read under another name).</summary>
+        Private ReadOnly Property bModoVirtual As Boolean
+            Get
+                Return _esVirtual
+            End Get
+        End Property
+
+        ''' <summary>The book key of the view is what the callers set as CVE_BLOQ (the same value read under another name).</summary>
+        Private ReadOnly Property iCveBloqueo As Integer
+            Get
+                Return _CVE_BLOQ
+            End Get
+        End Property
+
+        Public Sub New()
+            MyBase.New()
+            InitializeComponent()
+            dtCambios = New DataTable
+            TablaNombresCampos.Columns.Add(Global.y.a(183451185), GetType(String))
+            AddHandler Me.Load, AddressOf xEBC100013_Load
+            AddHandler Me.xeBc10084.MouseDown, AddressOf xeBc10084_MouseDown
+        End Sub
+
+        ''' <summary>Opens the designer on a template (or view) id.</summary>
+        Public Sub New(ByVal TemplateId As Integer)
+            Me.New()
+            iPlantillaId = TemplateId
+        End Sub
+
+        ''' <summary>The first dump table, the one Load gives no schema, takes the main adapter's schema.</summary>
+        Private Sub PrepararDatos()
+            oAdapter.DataAdapter.FillSchema(dsDump.Tables(0), SchemaType.Mapped)
+        End Sub
+
+        ''' <summary>The key typed in the search box becomes the template id; a key that is no number is cleared.</summary>
+        Private Sub CheckKeyValue()
+            If IsNumeric(txtSearch.Text) Then
+                iPlantillaId = CInt(txtSearch.Text)
+            Else
+                txtSearch.Text = String.Empty
+            End If
+        End Sub
+
+        ''' <summary>Puts the view's template id in the search box and takes it as the template.</summary>
+        Private Sub LoadBookTemplateVista(ByVal TemplateId As Integer)
+            txtSearch.Text = TemplateId.ToString()
+            Call CheckKeyValue()
+        End Sub
+
+        ''' <summary>The grid's table takes the book's rows through the main adapter.</summary>
+        Private Sub LoadBookDataVista()
+            dtData.Clear()
+            oAdapter.DataAdapter.Fill(dtData)
+        End Sub
+
+        ''' <summary>The loaded template is kept and its key dropped, so what is saved is a copy.</summary>
+        Private Sub CopiarPlantilla()
+            iPlantillaId = 0
+            txtSearch.Text = String.Empty
+        End Sub
+
 #End Region
 
     End Class
