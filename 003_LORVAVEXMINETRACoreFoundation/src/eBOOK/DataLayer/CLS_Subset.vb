@@ -444,7 +444,7 @@ Namespace eBook.DataLayer
                         SubSetProject = Nothing
 
                         consulta = String.Format(" where {0}", consulta)
-                        Dim _dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(String.Format("select {0}.* from {0} {1}", dt, consulta), ConnectionString)
+                        Dim _dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(String.Format("select SubSet.* from {0} SubSet {1}", dt, consulta), ConnectionString)
                         Dim configurations As New List(Of CLS_SubsetInfo)
                         If _dt IsNot Nothing Then
                             ' With no matching rows this returns Nothing rather than an empty

@@ -42,7 +42,7 @@ Namespace eBook.EntityObjects.InternalBooks
         Public Property SourceDetail As Boolean
         Public Property RelationShipFieldDet As String = String.Empty
         Public Property RelationShipFieldEnc As String = String.Empty
-        Public Property Processes As New List(Of CLS_SubsetProcessInfo)
+        Public Property Processes As List(Of CLS_SubsetProcessInfo)
     End Class
 
     ''' <summary>
