@@ -800,6 +800,18 @@ Namespace BusinessLayer
 
         End Function
         '
+        ''' <summary>
+        ''' Sends one file from the suite's own mailbox (LorvavexSmtp*) to the signed-in user's
+        ''' address. False, and nothing sent, when the user has no valid address.
+        ''' </summary>
+        Public Shared Function SendSimpleMailWithAttachment(FileName As String) As Boolean
+            If gUsuario Is Nothing OrElse Not IsValidEmailAddress(gUsuario.Correo) Then Return False
+            Dim subject As String = IO.Path.GetFileNameWithoutExtension(FileName)
+            SendEmailMessage(LorvavexSmtpServer, LorvavexSmtpPort, LorvavexSmtpLogin, LorvavexSmtpPass, LorvavexSmtpLogin, subject,
+                             New List(Of String) From {gUsuario.Correo}, subject, IO.Path.GetFileName(FileName), False, True,
+                             New List(Of String) From {FileName}, True)
+            Return True
+        End Function
         Public Shared Function PerformMailTo(EmailAddress As String, Optional Subject As String = "", Optional Body As String = "") As Boolean
             Try
                 Dim _return As Boolean = True

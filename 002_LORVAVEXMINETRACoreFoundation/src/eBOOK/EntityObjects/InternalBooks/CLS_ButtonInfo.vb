@@ -31,6 +31,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             ' The two programs whose buttons sit only in the SAR and CG sections (CTRL_ButtonConfig.CargaProgramas).
             HUD
             Soporte
+            ' The program the dashboard viewer (xEBD460010) keeps its buttons under, by this name.
+            eBOOK
         End Enum
 
         ''' <summary>
