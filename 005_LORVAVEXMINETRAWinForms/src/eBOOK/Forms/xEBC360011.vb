@@ -1,0 +1,21 @@
+' The automatic-actions settings dialog that xEBC350011 opens (AutomaticActionsButton). No file of the
+' suite holds it; written from that one caller: made on the tab to show first, given the caller's
+' AdvancedMode, shown as a dialog.
+Namespace eBook.Forms
+Public Class xEBC360011
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Public Enum Tab
+        Unknown
+    End Enum
+
+    Public Property AdvancedMode As Boolean
+    Public ReadOnly Property StartTab As Tab
+
+    Public Sub New(startTab As Tab)
+        Me.StartTab = startTab
+        Name = "xEBC360011"
+    End Sub
+
+End Class
+End Namespace
