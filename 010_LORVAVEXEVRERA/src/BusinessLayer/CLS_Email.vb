@@ -812,6 +812,18 @@ Namespace BusinessLayer
                              New List(Of String) From {FileName}, True)
             Return True
         End Function
+        ''' <summary>
+        ''' Writes the pivot grid to an Excel book named after Title in the program's Temp folder and
+        ''' sends it as SendSimpleMailWithAttachment does. The report and the last argument that the
+        ''' one caller (xEBC720012) passes are taken and not read.
+        ''' </summary>
+        Public Shared Function ExportToExcelAndSendByMail(PivotGrid As DevExpress.XtraPivotGrid.PivotGridControl, Title As String, Report As Object, Mode As Integer) As Boolean
+            Dim folder As String = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "Temp")
+            IO.Directory.CreateDirectory(folder)
+            Dim fileName As String = IO.Path.Combine(folder, String.Concat(Title.Split(IO.Path.GetInvalidFileNameChars())) & ".xlsx")
+            PivotGrid.ExportToXlsx(fileName)
+            Return SendSimpleMailWithAttachment(fileName)
+        End Function
         Public Shared Function PerformMailTo(EmailAddress As String, Optional Subject As String = "", Optional Body As String = "") As Boolean
             Try
                 Dim _return As Boolean = True

@@ -28,6 +28,26 @@ Public Class xEBC720012
 
 #End Region
 
+#Region "Constants Definition"
+
+    ' The window's messages, each worded as its name reads.
+    Private Const PROGRAM_NAME As String = "Reporte de Costos"
+    Private Const CLASE_CLS_REPORTE As String = "CLS_Reporte"
+    Private Const PREPARANDO_REPORTE_COSTOS As String = "Preparando reporte de costos..."
+    Private Const CARGANDO_OBJETOS_ANALISIS As String = "Cargando objetos de análisis..."
+    Private Const CARGANDO_REPORTES As String = "Cargando reportes..."
+    Private Const CARGANDO_PREGUNTAS_PARAMETRIZABLES As String = "Cargando preguntas parametrizables..."
+    Private Const PARAMETROS_HOMOLOGACION_NO_DEFINIDOS As String = "Parámetros de homologación no definidos."
+    Private Const CARGANDO_VISTA_PRELIMINAR As String = "Cargando vista preliminar..."
+    Private Const CARGANDO_VISTA_PRELIMINAR_ERROR As String = "Error al cargar la vista preliminar: {0}"
+    Private Const GENERANDO_LIBRO_DE_EXCEL As String = "Generando Libro de Excel..."
+    Private Const HA_OCURRIDO_UN_ERROR_AL_INICIAR_EXCEL As String = "Ha ocurrido un error al iniciar Excel: {0}"
+    Private Const REPORTE_ENVIADO_AL_CORREO_ELECTRONICO As String = "Reporte enviado al correo electrónico."
+    Private Const INFORMACION As String = "Información"
+    Private Const ACTUALIZANDO_VISUALIZACION As String = "Actualizando visualización..."
+
+#End Region
+
 #Region "Properties Definition"
 
     ''' <summary>
@@ -205,7 +225,7 @@ Public Class xEBC720012
                 Me.SetProgramMessage(GENERANDO_LIBRO_DE_EXCEL)
                 If Me.SplashScreenManager1.IsSplashFormVisible Then Me.SplashScreenManager1.SetWaitFormDescription(GENERANDO_LIBRO_DE_EXCEL)
 
-                CLS_Excel.ExportAndOpenExcelFile(Me.PivotGridControl1)
+                Common.Classes.CLS_Excel.ExportAndOpenExcelFile(Me.PivotGridControl1)
 
             Catch ex As Exception
                 MessageBox.Show(String.Format(HA_OCURRIDO_UN_ERROR_AL_INICIAR_EXCEL, ex.Message))
