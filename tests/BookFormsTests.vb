@@ -61,3 +61,34 @@ Public Class BookFormsTests
     End Sub
 
 End Class
+
+''' <summary>
+''' Jobs of the eBOOK forms that read the project database, against the SQL Server stand-in.
+''' </summary>
+Public Class BookFormsDatabaseTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+    End Sub
+
+    ' Job 90 (OLAP cube report): a search fills the pivot grid from the report's stored procedure, one filter field a column.
+    <Fact>
+    Public Sub OlapCubeReport_SearchFillsThePivotFromTheReportProcedure()
+        Dim proc = "usp_RPT_Cube" & Guid.NewGuid().ToString("N")
+        ' The unused parameter ends the procedure's name for the stand-in (without one it reads "AS SELECT" as the name).
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE PROCEDURE " & proc & " @Year INT = 0 AS SELECT 'Norte' AS Area, 10 AS Amount UNION ALL SELECT 'Sur', 5", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+        Using f As Form = CType(Activator.CreateInstance(GetType(eBook.Forms.xEBA230020).Assembly.GetType("LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC720012", True, True)), Form)
+            Dim t = f.GetType()
+            t.GetField("mEntityReportObject", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo() With {.StoredProcedure = proc})
+            t.GetField("mEntityObject", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_OLAPCubeInfo())
+            t.GetMethod("FilterBarXtraUserControl1_SearchButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+            Dim pivot = CType(f.Controls.Find("PivotGridControl1", True).Single(), DevExpress.XtraPivotGrid.PivotGridControl)
+            Assert.Equal(2, CType(pivot.DataSource, DataTable).Rows.Count)
+            Assert.Equal({"FieldArea", "FieldAmount"}, pivot.Fields.Cast(Of DevExpress.XtraPivotGrid.PivotGridField).Select(Function(p) p.Name).ToArray())
+        End Using
+    End Sub
+
+End Class
