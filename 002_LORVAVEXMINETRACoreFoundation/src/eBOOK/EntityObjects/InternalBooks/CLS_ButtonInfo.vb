@@ -35,6 +35,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             xEBC870020
             ' The program the integrator list (xEBC820010) opens a configuration's process buttons under.
             xEB_C82_0002
+            ' The program the dashboard viewer (xEBD460010) keeps its buttons under, by this name.
+            eBOOK
         End Enum
 
         ''' <summary>

@@ -1,0 +1,94 @@
+
+''' <summary>
+''' Jobs of the eBOOK forms of part 005 (eBOOK/Forms) that run without a database, one short test a job,
+''' each under Xvfb through the form's own code.
+''' </summary>
+Public Class BookFormsTests
+
+    ' The forms stand in 005 as Friend classes, so they are made and driven by name.
+    Private Shared Function NewForm(name As String) As Object
+        Return Activator.CreateInstance(GetType(eBook.Forms.xEBA230020).Assembly.GetType("LORVAVEX.MINETRA.WinForms.eBOOK.Forms." & name, True, True))
+    End Function
+
+    Private Shared Function Find(Of T As Control)(owner As Control, name As String) As T
+        Return CType(owner.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ' Job 82 (dashboard viewer): a dashboard with a reload interval loads its data again when the timer runs out.
+    <Fact>
+    Public Sub DashboardViewer_ReloadsItsDataWhenTheTimerRunsOut()
+        Using f As Form = NewForm("xEBD460010")
+            CObj(f).DashboardInfo = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_DashboardInfo() With {
+                .ReloadInterval = 1, .XMLContent = "<RootElement/>", .XMLName = "BookFormsTests.xml"}
+            Dim loads As Integer = 0
+            AddHandler Find(Of DevExpress.DashboardWin.DashboardViewer)(f, "DashboardViewer1").DashboardLoaded, Sub(s, e) loads += 1
+            CObj(f).LoadData()
+            Assert.Equal(1, loads)
+            Assert.True(CObj(f).ReloadDataTimer.Enabled)
+            Dim until As Date = Date.Now.AddSeconds(5)
+            While loads < 2 AndAlso Date.Now < until
+                Application.DoEvents()
+                Thread.Sleep(20)
+            End While
+            Assert.Equal(2, loads)
+        End Using
+    End Sub
+
+    ' Closes the first open form of the given name on the next timer tick, handing it to check first.
+    Private Shared Sub CloseWhenOpen(name As String, check As Action(Of Form))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = name)
+                                   If found Is Nothing Then Return
+                                   timer.Stop()
+                                   check(found)
+                                   found.Close()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ' Job 98 (SMTP, LDAP and automatic-action settings): the automatic-actions button opens its dialog in the form's mode.
+    <Fact>
+    Public Sub Settings_AutomaticActionsOpenInTheFormsMode()
+        Using f As Form = NewForm("xEBC350011")
+            CObj(f).AdvancedMode = True
+            Dim advanced As Object = Nothing
+            CloseWhenOpen("xEBC360011", Sub(d) advanced = CObj(d).AdvancedMode)
+            ' The button's handler, run as its Click runs it (showing the form would log its opening to a database).
+            f.GetType().GetMethod("LDAPButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+            Assert.Equal(True, advanced)
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' Jobs of the eBOOK forms that read the project database, against the SQL Server stand-in.
+''' </summary>
+Public Class BookFormsDatabaseTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+    End Sub
+
+    ' Job 90 (OLAP cube report): a search fills the pivot grid from the report's stored procedure, one filter field a column.
+    <Fact>
+    Public Sub OlapCubeReport_SearchFillsThePivotFromTheReportProcedure()
+        Dim proc = "usp_RPT_Cube" & Guid.NewGuid().ToString("N")
+        ' The unused parameter ends the procedure's name for the stand-in (without one it reads "AS SELECT" as the name).
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE PROCEDURE " & proc & " @Year INT = 0 AS SELECT 'Norte' AS Area, 10 AS Amount UNION ALL SELECT 'Sur', 5", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+        Using f As Form = CType(Activator.CreateInstance(GetType(eBook.Forms.xEBA230020).Assembly.GetType("LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC720012", True, True)), Form)
+            Dim t = f.GetType()
+            t.GetField("mEntityReportObject", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo() With {.StoredProcedure = proc})
+            t.GetField("mEntityObject", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_OLAPCubeInfo())
+            t.GetMethod("FilterBarXtraUserControl1_SearchButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+            Dim pivot = CType(f.Controls.Find("PivotGridControl1", True).Single(), DevExpress.XtraPivotGrid.PivotGridControl)
+            Assert.Equal(2, CType(pivot.DataSource, DataTable).Rows.Count)
+            Assert.Equal({"FieldArea", "FieldAmount"}, pivot.Fields.Cast(Of DevExpress.XtraPivotGrid.PivotGridField).Select(Function(p) p.Name).ToArray())
+        End Using
+    End Sub
+
+End Class
