@@ -29,6 +29,7 @@ Namespace Welravia.EntityObjects
             Update = 15
             UpsertSingle = 16
             NativeQuery = 17
+            Header = 19 ' only named by 005 xEBC850010 (integrator capture screen); numbered after the others
         End Enum
         Public Class FieldName
             Public Const Id As String = "Id"

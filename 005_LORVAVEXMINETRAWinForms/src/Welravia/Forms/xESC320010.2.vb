@@ -118,9 +118,9 @@ Namespace Welravia.Forms
                 ' The pieces split on ';' are what gets sent, while validation runs on the unsplit
                 ' text.
                 Dim listemail As List(Of String) = email.Split(";"c).ToList
-                If CLS_Email.IsValidEmailAddress(email) Then
+                If LORVAVEX.EVRERA.BusinessLayer.CLS_Email.IsValidEmailAddress(email) Then
                     ' A result of 0 counts as a failed send; any other value counts as success.
-                    If CLS_Email.SendEmailMessage(cNumberServer.Text, Convert.ToInt32(CLS_Port.Value), cProxyServer.Text, cUserName.Text, cProxyServer.Text, "Envio de de Prueba", listemail, "Servicio de Welravia", "Envio de Prueba", False, True, Nothing, CheckBoxSsn.Checked) = 0 Then
+                    If LORVAVEX.EVRERA.BusinessLayer.CLS_Email.SendEmailMessage(cNumberServer.Text, Convert.ToInt32(CLS_Port.Value), cProxyServer.Text, cUserName.Text, cProxyServer.Text, "Envio de de Prueba", listemail, "Servicio de Welravia", "Envio de Prueba", False, True, Nothing, CheckBoxSsn.Checked) = 0 Then
                         MessageBox.Show("El Email no Envio, Verifique la Parametrización", "Welravia Server")
                     Else
                         MessageBox.Show("El Email Fue Enviado con Exito", "Welravia Server")
@@ -313,7 +313,7 @@ Namespace Welravia.Forms
                     Dim Item As Integer = 0
 
                     While Item < emails.Length
-                        If CLS_Email.IsValidEmailAddress(emails(Item).Trim) Then
+                        If LORVAVEX.EVRERA.BusinessLayer.CLS_Email.IsValidEmailAddress(emails(Item).Trim) Then
                             Item = Item + 1
                         Else
                             MessageBox.Show("El correo electronico de backup no es valido. ")

@@ -168,7 +168,7 @@ Namespace eBook.Forms
                             Me.MailRibbonPageGroup.ItemLinks.Insert(Me.MailRibbonPageGroup.ItemLinks.Count - 1, emailBarButtonItem)
 
                             'Agregar la funcionalidad al botón
-                            AddHandler .ItemClick, AddressOf BarButtonItem_ItemClick
+                            AddHandler .ItemClick, AddressOf SendEmailBarButtonItem_ItemClick
 
                         End With
 
@@ -312,9 +312,9 @@ Namespace eBook.Forms
 
                         ' The loop starts at 1, so tab page 0 is never checked here. Only the
                         ' first control of each later page is inspected.
-                        For idx = 1 To Me.TabControl.TabPages.Count - 1
+                        For idx = 1 To Me.XtraTabControl1.TabPages.Count - 1
 
-                            Dim objControl As Object = Me.TabControl.TabPages(idx).Controls(0)
+                            Dim objControl As Object = Me.XtraTabControl1.TabPages(idx).Controls(0)
 
                             If GetType(BookHeaderXtraUserControl).Equals(objControl.GetType) Then
 

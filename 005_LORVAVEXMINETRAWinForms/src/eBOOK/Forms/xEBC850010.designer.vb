@@ -4,7 +4,7 @@ Partial Class xEBC850010
 
 #Region " Windows Form Designer generated code "
 
-    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent() Handles SaveBarButtonItem.ItemClick
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xEBC850010))
@@ -93,6 +93,23 @@ Partial Class xEBC850010
         Me.BarButtonExportToPdf = New DevExpress.XtraBars.BarButtonItem()
         Me.RibbonPageGroupConfiguration = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.MinetraToolServiceReference1 = New LORVAVEX.MINETRA.CoreFoundation.MinetraToolService.Service1()
+        Me.PanelClave = New DevExpress.XtraEditors.PanelControl()
+        Me.LayoutControl1 = New DevExpress.XtraLayout.LayoutControl()
+        Me.MailRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.EmailBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.AgendaRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.HeaderDataNavigator = New DevExpress.XtraEditors.DataNavigator()
+        Me.HeaderLayoutControlGroup = New DevExpress.XtraLayout.LayoutControlGroup()
+        Me.ElementIdTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.ElementNameTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.CicloIdTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.CicloNombreTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.CicloFechaDesdeTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.CicloFechaHastaTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.CampusIdTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.IsDummyCheckEdit = New DevExpress.XtraEditors.CheckEdit()
+        Me.UploadFileControl = New DevExpress.XtraEditors.PanelControl()
+        Me.ManualEntryControl = New DevExpress.XtraEditors.PanelControl()
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -805,6 +822,33 @@ Partial Class xEBC850010
         '
         'xEBC850010
         '
+        Me.PanelClave.Controls.Add(Me.LayoutControl1)
+        Me.PanelClave.Dock = System.Windows.Forms.DockStyle.Top
+        Me.PanelClave.Name = "PanelClave"
+        Me.PanelClave.Height = 80
+        Me.LayoutControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LayoutControl1.Name = "LayoutControl1"
+        Me.ClientPanel.Controls.Add(Me.PanelClave)
+        Me.EmailBarButtonItem.Caption = "Correo"
+        Me.EmailBarButtonItem.Name = "EmailBarButtonItem"
+        Me.RibbonControl.Items.Add(Me.EmailBarButtonItem)
+        Me.MailRibbonPageGroup.ItemLinks.Add(Me.EmailBarButtonItem)
+        Me.MailRibbonPageGroup.Name = "MailRibbonPageGroup"
+        Me.AgendaRibbonPageGroup.Name = "AgendaRibbonPageGroup"
+        Me.AgendaRibbonPageGroup.Visible = False
+        Me.RibbonPage1.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.MailRibbonPageGroup, Me.AgendaRibbonPageGroup})
+        Me.HeaderDataNavigator.Name = "HeaderDataNavigator"
+        Me.HeaderLayoutControlGroup.Name = "HeaderLayoutControlGroup"
+        Me.HeaderLayoutControlGroup.AddItem("ElementId", Me.ElementIdTextEdit)
+        Me.HeaderLayoutControlGroup.AddItem("ElementName", Me.ElementNameTextEdit)
+        Me.HeaderLayoutControlGroup.AddItem("CicloId", Me.CicloIdTextEdit)
+        Me.HeaderLayoutControlGroup.AddItem("CicloNombre", Me.CicloNombreTextEdit)
+        Me.HeaderLayoutControlGroup.AddItem("CicloFechaDesde", Me.CicloFechaDesdeTextEdit)
+        Me.HeaderLayoutControlGroup.AddItem("CicloFechaHasta", Me.CicloFechaHastaTextEdit)
+        Me.HeaderLayoutControlGroup.AddItem("CampusId", Me.CampusIdTextEdit)
+        Me.HeaderLayoutControlGroup.AddItem("IsDummy", Me.IsDummyCheckEdit)
+        Me.UploadFileControl.Name = "UploadFileControl"
+        Me.ManualEntryControl.Name = "ManualEntryControl"
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.ClientSize = New System.Drawing.Size(1203, 770)
         Me.KeyPreview = True
@@ -907,5 +951,20 @@ Partial Class xEBC850010
     Friend WithEvents BarButtonExportToPdf As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents RibbonPageGroupConfiguration As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents MinetraToolServiceReference1 As LORVAVEX.MINETRA.CoreFoundation.MinetraToolService.Service1
+    Friend WithEvents PanelClave As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents MailRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents HeaderDataNavigator As DevExpress.XtraEditors.DataNavigator
+    Friend WithEvents HeaderLayoutControlGroup As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents ElementIdTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ElementNameTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CicloIdTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CicloNombreTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CicloFechaDesdeTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CicloFechaHastaTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CampusIdTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents IsDummyCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents UploadFileControl As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents ManualEntryControl As DevExpress.XtraEditors.PanelControl
 End Class
 End Namespace

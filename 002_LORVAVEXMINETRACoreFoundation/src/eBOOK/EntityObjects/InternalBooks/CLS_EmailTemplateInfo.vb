@@ -19,6 +19,7 @@ Public Class CLS_EmailTemplateInfo
         Commercial = 5
         IntegradorConfig = 6
         TrackeingInformation = 7
+        Header = 8 ' named by 005 xEBC850010 (the integrator capture screen's header templates)
     End Enum
 
 #Region "Atributos"
