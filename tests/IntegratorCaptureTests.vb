@@ -1,0 +1,48 @@
+''' <summary>
+''' Job of the integrator capture screen of part 005 (xEBC850010, opened by the back office 006 for a client of an
+''' integrator configuration), run against the SQL Server stand-in with its configuration and principal book laid
+''' out in the System database as the code reads them.
+''' </summary>
+Public Class IntegratorCaptureTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly _cs As String
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        _cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+    End Sub
+
+    ''' <summary>A book of the catalogue (tab_mc_blqs) with its table; gives the book's id.</summary>
+    Private Function Book(ByVal name As String, ByVal columns As String) As Integer
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF OBJECT_ID('{0}') IS NULL CREATE TABLE {0} ({1})", name, columns), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF NOT EXISTS (SELECT 1 FROM tab_mc_blqs WHERE NOM_BLQ = '{0}') INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ) SELECT COUNT(*) + 15001, '{0}' FROM tab_mc_blqs", name), _cs)
+        Return CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT CVE_BLOQ FROM tab_mc_blqs WHERE NOM_BLQ = '{0}'", name), _cs))
+    End Function
+
+    ' Back office (006), policy data: the capture screen opens for an integrator configuration and a client, and its
+    ' header book holds that client's row of the configuration's book.
+    <Fact>
+    Public Sub CaptureScreen_OpensForItsConfiguration()
+        Dim bookId = Book("iClientesIntegrador", "BLO_ID_ASOCIADO INT PRIMARY KEY, BLO_ID_BLOQ INT, BLO_FC_CREA INT, BLO_FC_PUBLICA INT, BLO_IN_STATUS INT, CCId INT, Nombre VARCHAR(50)")
+        Book("iIntegradorConfig", "Id INT, Iden INT, Clave VARCHAR(20), Nombre VARCHAR(50), Descripcion VARCHAR(50), StageMigrate INT, BookWork INT, ViewWork INT, ScheduleLog INT, ShowEmailButton BIT, SysAdd BIT, NoAdd BIT, SysEdit BIT, NoEdit BIT, SysDelete BIT, NoDelete BIT, SysTracing BIT, NoTracing BIT, SysTools BIT, NoTools BIT, TipoCifra INT")
+        Dim id As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO iIntegradorConfig (Id, Iden, Clave, Nombre, StageMigrate, BookWork, ShowEmailButton) VALUES ({0}, {0}, 'CLI', 'Clientes', 0, {1}, 0)", id, bookId), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO iClientesIntegrador (BLO_ID_ASOCIADO, CCId, Nombre) VALUES ({0}, {0}, 'Ana')", id), _cs)
+        Dim row As DataRow = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC850010 With {.idConfigIntegrador = id, .ClientId = id}
+                    f.Show()
+                    Application.DoEvents()
+                    If f.BookHeaderXtraUserControlPrincipal.BookDataset IsNot Nothing Then row = f.BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable.Rows(0)
+                End Using
+            End Sub)
+        ' The screen's loading runs to its end (its own books' template errors aside) with the client's row in its header book.
+        Assert.DoesNotContain(seen, Function(m) m.StartsWith("Ocurrió un error al cargar el contenido de la pantalla"))
+        Assert.Equal("Ana", CStr(row("Nombre")))
+    End Sub
+
+End Class
