@@ -31,17 +31,25 @@ Public Class IntegratorCaptureTests
         Dim id As Integer = New Random().Next(100000, 999999)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO iIntegradorConfig (Id, Iden, Clave, Nombre, StageMigrate, BookWork, ShowEmailButton) VALUES ({0}, {0}, 'CLI', 'Clientes', 0, {1}, 0)", id, bookId), _cs)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO iClientesIntegrador (BLO_ID_ASOCIADO, CCId, Nombre) VALUES ({0}, {0}, 'Ana')", id), _cs)
+        ' A back-office user below level 1, whose opening validates the key fields.
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Nivel = 2}
         Dim row As DataRow = Nothing
-        Dim seen = ProgramRunner.Run(
-            Sub()
-                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC850010 With {.idConfigIntegrador = id, .ClientId = id}
-                    f.Show()
-                    Application.DoEvents()
-                    If f.BookHeaderXtraUserControlPrincipal.BookDataset IsNot Nothing Then row = f.BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable.Rows(0)
-                End Using
-            End Sub)
+        Dim seen As List(Of String)
+        Try
+            seen = ProgramRunner.Run(
+                Sub()
+                    Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC850010 With {.idConfigIntegrador = id, .ClientId = id}
+                        f.Show()
+                        Application.DoEvents()
+                        If f.BookHeaderXtraUserControlPrincipal.BookDataset IsNot Nothing Then row = f.BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable.Rows(0)
+                    End Using
+                End Sub)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
         ' The screen's loading runs to its end (its own books' template errors aside) with the client's row in its header book.
-        Assert.DoesNotContain(seen, Function(m) m.StartsWith("Ocurrió un error al cargar el contenido de la pantalla"))
+        Assert.False(seen.Any(Function(m) m.StartsWith("Ocurrió un error al cargar el contenido de la pantalla")), String.Join(" | ", seen))
         Assert.Equal("Ana", CStr(row("Nombre")))
     End Sub
 

@@ -67,7 +67,7 @@ Partial Public Class xEBC850010
                         ' Only users whose Nivel is not 1 get this pass; level 1 users skip it
                         ' entirely.
                         If e_Usuario.Nivel <> 1 Then
-                            For Each layItem As DevExpress.XtraLayout.LayoutControlItem In Me.LayoutControl1.Items
+                            For Each layItem As DevExpress.XtraLayout.LayoutControlItem In Me.LayoutControl1.Items.OfType(Of DevExpress.XtraLayout.LayoutControlItem)()
                                 ' The type comparison is exact, so editors derived from LookUpEdit
                                 ' or TextEdit are not matched and are not validated here.
                                 If GetType(DevExpress.XtraEditors.LookUpEdit).Equals(layItem.Control.GetType) OrElse _
