@@ -2030,6 +2030,15 @@ Namespace DevExpress.XtraEditors
                 EditValue = value
             End Set
         End Property
+        ''' <summary>The value as a time of day (DateTime.MinValue plus the span), as the time editor gives it.</summary>
+        Public Property Time As DateTime
+            Get
+                Return DateTime.MinValue.Add(TimeSpan)
+            End Get
+            Set(value As DateTime)
+                TimeSpan = value.TimeOfDay
+            End Set
+        End Property
     End Class
 
 End Namespace

@@ -218,7 +218,7 @@ Namespace eBOOK.Forms
                                 .XMLContent = DashboardPathTextEdit.Tag.ToString
                                 .UpdateByPrilaza = UpdateByPrilazaBox.Checked
 
-                                .Dashboardtype = CLS_DashboardInfo.eDashboardType.eBook_Generic
+                                .Dashboardtype = CLS_DashboardInfo.eDashboardType.DashboardsInternos
                                 Dim bReload As Boolean = ReloadDashboardCheckEdit.Checked
                                 TimeSpanTime = ReloadDashboardIntervalTextEdit.Time
                                 ' Only the time-of-day part is kept, so intervals are under one

@@ -69,9 +69,9 @@ Namespace eBOOK.Forms
                     Me.bEnableEvents = False
                     Me.Cursor = Cursors.WaitCursor
                     BrQuestionInfo = New List(Of CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo)()
-                    ' TxtDashboard.Tag holds the dashboard XML; an empty Tag means no dashboard is
+                    ' DashboardPathTextEdit.Tag holds the dashboard XML; an empty Tag means no dashboard is
                     ' chosen, so the dialog gets empty content and no questions.
-                    If Not String.IsNullOrEmpty(TxtDashboard.Tag) Then
+                    If Not String.IsNullOrEmpty(DashboardPathTextEdit.Tag) Then
                         If DashboardQuestionInfo.Count > 0 Then
                             For Each BoQuestionInfo In DashboardQuestionInfo
                                 BrQuestionInfo.Add(CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_DashboardBAL.GetAsReportQuestion(BoQuestionInfo))
@@ -80,13 +80,13 @@ Namespace eBOOK.Forms
                     End If
                     Using FormSelDashboard As New xEBD480010 With {
                         .FromDashboard = True,
-                        .DashboardXMLContent = If(Not String.IsNullOrEmpty(TxtDashboard.Tag), TxtDashboard.Tag.ToString(), String.Empty),
-                        .AllQuestions = If(Not String.IsNullOrEmpty(TxtDashboard.Tag), BrQuestionInfo, Nothing)
+                        .DashboardXMLContent = If(Not String.IsNullOrEmpty(DashboardPathTextEdit.Tag), DashboardPathTextEdit.Tag.ToString(), String.Empty),
+                        .AllQuestions = If(Not String.IsNullOrEmpty(DashboardPathTextEdit.Tag), BrQuestionInfo, Nothing)
                     }
                         FormSelDashboard.ShowDialog()
                         If Not String.IsNullOrEmpty(FormSelDashboard.DashboardXMLName) Then
-                            TxtDashboard.Text = FormSelDashboard.DashboardXMLName
-                            TxtDashboard.Tag = FormSelDashboard.DashboardXMLContent
+                            DashboardPathTextEdit.Text = FormSelDashboard.DashboardXMLName
+                            DashboardPathTextEdit.Tag = FormSelDashboard.DashboardXMLContent
                             ' The user is asked only when no questions are loaded yet or the
                             ' dialog returned a different number of them.
                             If DashboardQuestionInfo.Count = 0 Or (DashboardQuestionInfo.Count > 0 AndAlso Not DashboardQuestionInfo.Count = FormSelDashboard.AllQuestions.Count) Then
@@ -118,7 +118,7 @@ Namespace eBOOK.Forms
                 Try
                     Me.bEnableEvents = False
                     Me.Cursor = Cursors.WaitCursor
-                    If String.IsNullOrEmpty(TxtDashboard.Tag) Then
+                    If String.IsNullOrEmpty(DashboardPathTextEdit.Tag) Then
                         Throw New Exception("Necesita seleccionar un dashboard para cargar sus preguntas.")
                     End If
                     BtDshQuestionsTable = New DataTable()
@@ -128,7 +128,7 @@ Namespace eBOOK.Forms
                     BtDshQuestionsTable.Columns.Add(ColumnType)
                     ' The XML must have an OperationResult root; otherwise the chained Element
                     ' call throws and the message box reports it.
-                    Dim BoDoc = XDocument.Parse(TxtDashboard.Tag.ToString())
+                    Dim BoDoc = XDocument.Parse(DashboardPathTextEdit.Tag.ToString())
                     BrReportQuestions = BoDoc.Element("OperationResult").Element("ReportQuestions")
                     If BrReportQuestions IsNot Nothing Then
                         For Each elmParameter As XElement In BrReportQuestions.Elements("ReportQuestionInfo")
@@ -165,11 +165,11 @@ Namespace eBOOK.Forms
                         ' Any type not listed, including a missing one, is treated as text.
                         Select Case hRow(1)
                             Case "Date", "DateTime", "Máscara de Fecha", "Máscara de Hora"
-                                ReportQuestionInfo.FieldType = FieldType.Fecha
+                                ReportQuestionInfo.FieldType = CoreFoundation.eBOOK.DataLayer.FieldType.Fecha
                             Case "Numeric"
-                                ReportQuestionInfo.FieldType = FieldType.Número
+                                ReportQuestionInfo.FieldType = CoreFoundation.eBOOK.DataLayer.FieldType.Numero
                             Case Else
-                                ReportQuestionInfo.FieldType = FieldType.Texto
+                                ReportQuestionInfo.FieldType = CoreFoundation.eBOOK.DataLayer.FieldType.Texto
                         End Select
                         ' A saved question with the same name replaces the defaults above; the
                         ' match is case-sensitive against the upper-cased name.
@@ -181,11 +181,11 @@ Namespace eBOOK.Forms
                         ' Filters already in the grid are kept as they are and not overwritten;
                         ' the DataSource must be a List(Of CLS_DashboardQuestionInfo) for this
                         ' cast.
-                        If Not CType(GridDashboardQuestionInfoControl.DataSource, List(Of InternalBooks.CLS_DashboardQuestionInfo)).Exists(Function(a As InternalBooks.CLS_DashboardQuestionInfo) a.FilterName = ReportQuestionInfo.FilterName) Then
-                            CType(GridDashboardQuestionInfoControl.DataSource, List(Of InternalBooks.CLS_DashboardQuestionInfo)).Add(ReportQuestionInfo)
-                            Me.GridDashboardQuestionInfoControl.RefreshDataSource()
+                        If Not CType(DashboardQuestionGridCtrl.DataSource, List(Of InternalBooks.CLS_DashboardQuestionInfo)).Exists(Function(a As InternalBooks.CLS_DashboardQuestionInfo) a.FilterName = ReportQuestionInfo.FilterName) Then
+                            CType(DashboardQuestionGridCtrl.DataSource, List(Of InternalBooks.CLS_DashboardQuestionInfo)).Add(ReportQuestionInfo)
+                            Me.DashboardQuestionGridCtrl.RefreshDataSource()
                             ' The newest row is focused so the user sees what was added.
-                            Me.GridDashboardQuestionInfoView.MoveLast()
+                            Me.DashboardQuestionGridView.MoveLast()
                         End If
                     Next
                 Catch Ex As Exception
@@ -199,8 +199,8 @@ Namespace eBOOK.Forms
 
         Private Sub PrilazaEnableRefresh_CheckedChanged(sender As Object, e As EventArgs)
             ' The checkbox drives both the interval editor and the timer, so the two stay in step.
-            Me.TxtRefreshInterval.Enabled = Me.PrilazaEnableRefresh.Checked
-            Me.TmRefresh.Enabled = Me.PrilazaEnableRefresh.Checked
+            Me.ReloadDashboardIntervalTextEdit.Enabled = Me.ReloadDashboardCheckEdit.Checked
+            Me.TmRefresh.Enabled = Me.ReloadDashboardCheckEdit.Checked
         End Sub
 #End Region
 

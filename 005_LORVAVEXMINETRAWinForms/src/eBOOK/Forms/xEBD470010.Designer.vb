@@ -1371,6 +1371,7 @@ Partial Class xEBD470010
         CType(Me.LayoutGroup3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LayoutControlItem14, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ImageCollection1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.InitializeEditors()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
