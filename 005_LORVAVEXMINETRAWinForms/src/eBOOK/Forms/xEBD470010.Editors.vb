@@ -76,7 +76,7 @@ Namespace eBOOK.Forms
             SaveDashboardAction = New DevExpress.XtraBars.BarButtonItem With {.Name = "SaveDashboardAction"}
             BtnLoadDashboard = New DevExpress.XtraBars.BarButtonItem With {.Name = "BtnLoadDashboard"}
             BtnLoadReportQuestions = New DevExpress.XtraBars.BarButtonItem With {.Name = "BtnLoadReportQuestions"}
-            TmRefresh = New System.Windows.Forms.Timer(components)
+            TmRefresh = New System.Windows.Forms.Timer()
 
             DashboardQuestionGridCtrl = New DevExpress.XtraGrid.GridControl With {.Name = "DashboardQuestionGridCtrl", .Dock = DockStyle.Fill}
             DashboardQuestionGridView = New DevExpress.XtraGrid.Views.Grid.GridView(DashboardQuestionGridCtrl)

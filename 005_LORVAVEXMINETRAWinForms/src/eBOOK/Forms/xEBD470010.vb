@@ -25,19 +25,19 @@ Namespace eBOOK.Forms
 
         Public Property DashboardInfo As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo
             Get
-                Return Me._DashboardInfo
+                Return Me.oDashboardModel
             End Get
             Set(value As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo)
-                Me._DashboardInfo = value
+                Me.oDashboardModel = value
             End Set
         End Property
 
         Public Property DashboardQuestionInfo As List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo)
             Get
-                Return Me._DashboardQuestionInfo
+                Return Me.oDashboardQuestions
             End Get
             Set(value As List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo))
-                Me._DashboardQuestionInfo = value
+                Me.oDashboardQuestions = value
             End Set
         End Property
 
