@@ -800,30 +800,6 @@ Namespace BusinessLayer
 
         End Function
         '
-        ''' <summary>
-        ''' Sends one file from the suite's own mailbox (LorvavexSmtp*) to the signed-in user's
-        ''' address. False, and nothing sent, when the user has no valid address.
-        ''' </summary>
-        Public Shared Function SendSimpleMailWithAttachment(FileName As String) As Boolean
-            If gUsuario Is Nothing OrElse Not IsValidEmailAddress(gUsuario.Correo) Then Return False
-            Dim subject As String = IO.Path.GetFileNameWithoutExtension(FileName)
-            SendEmailMessage(LorvavexSmtpServer, LorvavexSmtpPort, LorvavexSmtpLogin, LorvavexSmtpPass, LorvavexSmtpLogin, subject,
-                             New List(Of String) From {gUsuario.Correo}, subject, IO.Path.GetFileName(FileName), False, True,
-                             New List(Of String) From {FileName}, True)
-            Return True
-        End Function
-        ''' <summary>
-        ''' Writes the pivot grid to an Excel book named after Title in the program's Temp folder and
-        ''' sends it as SendSimpleMailWithAttachment does. The report and the last argument that the
-        ''' one caller (xEBC720012) passes are taken and not read.
-        ''' </summary>
-        Public Shared Function ExportToExcelAndSendByMail(PivotGrid As DevExpress.XtraPivotGrid.PivotGridControl, Title As String, Report As Object, Mode As Integer) As Boolean
-            Dim folder As String = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "Temp")
-            IO.Directory.CreateDirectory(folder)
-            Dim fileName As String = IO.Path.Combine(folder, String.Concat(Title.Split(IO.Path.GetInvalidFileNameChars())) & ".xlsx")
-            PivotGrid.ExportToXlsx(fileName)
-            Return SendSimpleMailWithAttachment(fileName)
-        End Function
         Public Shared Function PerformMailTo(EmailAddress As String, Optional Subject As String = "", Optional Body As String = "") As Boolean
             Try
                 Dim _return As Boolean = True

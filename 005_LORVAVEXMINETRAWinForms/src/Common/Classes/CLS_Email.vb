@@ -1,5 +1,5 @@
-' CLS_Email (Common.Classes): written for the build from its one caller, 005 xEBC850010 (the integrator capture
-' screen's e-mail button), in no part of the first commit. GetSelectedEmailFields names the header fields marked as
+' CLS_Email (Common.Classes): written for the build from its callers, 005 xEBC850010 (the integrator capture
+' screen's e-mail button), xEBD460010 and xEBC720012 (reports sent by mail), in no part of the first commit. GetSelectedEmailFields names the header fields marked as
 ' e-mail fields; ShowAndEditEmailTemplateConfig shows a template in the e-mail template editor (xFrmMailTemplate)
 ' and gives it back as edited, or Nothing when the user cancels.
 Namespace Common.Classes
@@ -32,5 +32,29 @@ Namespace Common.Classes
             End Using
         End Function
 
+        ''' <summary>
+        ''' Sends one file from the suite's own mailbox (LorvavexSmtp*) to the signed-in user's
+        ''' address. False, and nothing sent, when the user has no valid address.
+        ''' </summary>
+        Public Shared Function SendSimpleMailWithAttachment(FileName As String) As Boolean
+            If LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing OrElse Not LORVAVEX.EVRERA.BusinessLayer.CLS_Email.IsValidEmailAddress(LORVAVEX.EVRERA.GLOBAL.gUsuario.Correo) Then Return False
+            Dim subject As String = IO.Path.GetFileNameWithoutExtension(FileName)
+            LORVAVEX.EVRERA.BusinessLayer.CLS_Email.SendEmailMessage(LORVAVEX.EVRERA.BusinessLayer.CLS_Email.LorvavexSmtpServer, LORVAVEX.EVRERA.BusinessLayer.CLS_Email.LorvavexSmtpPort, LORVAVEX.EVRERA.BusinessLayer.CLS_Email.LorvavexSmtpLogin, LORVAVEX.EVRERA.BusinessLayer.CLS_Email.LorvavexSmtpPass, LORVAVEX.EVRERA.BusinessLayer.CLS_Email.LorvavexSmtpLogin, subject,
+                             New List(Of String) From {LORVAVEX.EVRERA.GLOBAL.gUsuario.Correo}, subject, IO.Path.GetFileName(FileName), False, True,
+                             New List(Of String) From {FileName}, True)
+            Return True
+        End Function
+        ''' <summary>
+        ''' Writes the pivot grid to an Excel book named after Title in the program's Temp folder and
+        ''' sends it as SendSimpleMailWithAttachment does. The report and the last argument that the
+        ''' one caller (xEBC720012) passes are taken and not read.
+        ''' </summary>
+        Public Shared Function ExportToExcelAndSendByMail(PivotGrid As DevExpress.XtraPivotGrid.PivotGridControl, Title As String, Report As Object, Mode As Integer) As Boolean
+            Dim folder As String = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "Temp")
+            IO.Directory.CreateDirectory(folder)
+            Dim fileName As String = IO.Path.Combine(folder, String.Concat(Title.Split(IO.Path.GetInvalidFileNameChars())) & ".xlsx")
+            PivotGrid.ExportToXlsx(fileName)
+            Return SendSimpleMailWithAttachment(fileName)
+        End Function
     End Class
 End Namespace

@@ -262,7 +262,7 @@ Public Class xEBC720012
 
                 ' A False result shows nothing. Only success gets a confirmation, and exceptions
                 ' are reported with the Excel error text.
-                Dim blnExito As Boolean = CLS_Email.ExportToExcelAndSendByMail(Me.PivotGridControl1, Me.Text, mEntityReportObject, 0)
+                Dim blnExito As Boolean = Common.Classes.CLS_Email.ExportToExcelAndSendByMail(Me.PivotGridControl1, Me.Text, mEntityReportObject, 0)
 
                 If blnExito Then
                     MessageBox.Show(REPORTE_ENVIADO_AL_CORREO_ELECTRONICO, INFORMACION, MessageBoxButtons.OK, MessageBoxIcon.Information)
