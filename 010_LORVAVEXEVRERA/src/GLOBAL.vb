@@ -7,6 +7,7 @@ Imports System.IO
 ''' </summary>
 Public Module [GLOBAL]
     Public gUsuario As Classes.CLS_USUARIO
+    Public AppName As String = System.Windows.Forms.Application.ProductName ' prefix of the session variables 005 CTRL_BookCapture reads; value inferred from the name
     Public CONFIG As New CLS_Config99
     Public CONFIG_CORP As New CLS_ConfigCorp
     Public Const MinetraProductVersion As String = "5.2.3.3" 'Version del sistema

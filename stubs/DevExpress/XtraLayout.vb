@@ -364,6 +364,14 @@ Namespace DevExpress.XtraLayout
             Items.Add(g)
             Return g
         End Function
+        Public Function AddGroup(newGroup As LayoutControlGroup) As LayoutControlGroup
+            Items.Add(newGroup)
+            Return newGroup
+        End Function
+        Public Function AddTabbedGroup(newTabbedGroup As TabbedControlGroup) As TabbedControlGroup
+            Items.Add(newTabbedGroup)
+            Return newTabbedGroup
+        End Function
         Public Sub BeginUpdate()
         End Sub
         Public Sub EndUpdate()

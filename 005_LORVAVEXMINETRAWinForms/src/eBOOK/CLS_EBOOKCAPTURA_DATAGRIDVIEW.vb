@@ -8,6 +8,17 @@ Public Class CLS_EBOOKCAPTURA_DATAGRIDVIEW
     Public Property DocumentUI As CLS_Book_Document
     Public Property BookId As Integer
 
+    ''' <summary>The documentation of the detail field whose cell is entered (as the header fields' My_Message).</summary>
+    Public Event MyControlMessaging(ByVal sender As Object, ByVal e As LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs)
+
+    Protected Overrides Sub OnCellEnter(ByVal e As DataGridViewCellEventArgs)
+        MyBase.OnCellEnter(e)
+        If Fields Is Nothing OrElse e.ColumnIndex < 0 Then Return
+        For Each f As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields In Fields
+            If f.FieldName = Columns(e.ColumnIndex).DataPropertyName Then RaiseEvent MyControlMessaging(Me, New LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs(f.Documentation))
+        Next
+    End Sub
+
     Public Sub LoadColumns(ByVal Detail As DataTable)
         AutoGenerateColumns = False
         Columns.Clear()

@@ -18,6 +18,8 @@ Namespace eBOOK
         Friend WithEvents pnlTitles As DevExpress.XtraEditors.PanelControl
         Friend WithEvents lbl_titulo_general As System.Windows.Forms.Label
         Friend WithEvents pic_exhaustive As System.Windows.Forms.PictureBox
+        ''' <summary>Shown while the open document has notes; ClearCapture hides it.</summary>
+        Friend WithEvents NotesIndicator As System.Windows.Forms.PictureBox
         ''' <summary>
         ''' Public, unlike the other header controls, so a host can read the document number or
         ''' handle its events.
@@ -118,6 +120,7 @@ Namespace eBOOK
             Me.pnlTitles = New DevExpress.XtraEditors.PanelControl()
             Me.lbl_titulo_general = New System.Windows.Forms.Label()
             Me.pic_exhaustive = New System.Windows.Forms.PictureBox()
+            Me.NotesIndicator = New System.Windows.Forms.PictureBox() With {.Name = "NotesIndicator", .Location = New System.Drawing.Point(240, 5), .Size = New System.Drawing.Size(25, 25), .Visible = False}
             Me.txtNumDoc = New System.Windows.Forms.TextBox()
             Me.lbl_num_doc = New System.Windows.Forms.Label()
             Me.LayoutControl1 = New DevExpress.XtraLayout.LayoutControl()
@@ -160,6 +163,7 @@ Namespace eBOOK
             '
             Me.pnlTitles.Controls.Add(Me.lbl_titulo_general)
             Me.pnlTitles.Controls.Add(Me.pic_exhaustive)
+            Me.pnlTitles.Controls.Add(Me.NotesIndicator)
             Me.pnlTitles.Controls.Add(Me.txtNumDoc)
             Me.pnlTitles.Controls.Add(Me.lbl_num_doc)
             Me.pnlTitles.Dock = System.Windows.Forms.DockStyle.Top

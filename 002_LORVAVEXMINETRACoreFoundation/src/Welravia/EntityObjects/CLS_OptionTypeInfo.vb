@@ -29,6 +29,7 @@ Namespace Welravia.EntityObjects
             Update = 15
             UpsertSingle = 16
             NativeQuery = 17
+            Window = 19 ' only named by 005 CTRL_BookCapture (log entries of a window); number inferred
         End Enum
         Public Class FieldName
             Public Const Id As String = "Id"

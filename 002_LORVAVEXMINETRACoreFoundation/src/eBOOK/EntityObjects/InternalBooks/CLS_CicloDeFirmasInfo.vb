@@ -17,6 +17,7 @@ Namespace eBook.EntityObjects.InternalBooks
 
             ''' <summary>El orden de los involucrados para firmar está bajo control de un Flujo de Trabajo.</summary>
             FlujoDeTrabajo = 2
+            Actas = 3 ' only named by 005 CTRL_BookCapture (acts are signed group by group in order); number inferred
 
         End Enum ' eTipoDeCiclo
 

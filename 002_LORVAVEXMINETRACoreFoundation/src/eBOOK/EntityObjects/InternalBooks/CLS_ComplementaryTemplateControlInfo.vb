@@ -52,6 +52,7 @@ Namespace eBook.EntityObjects.InternalBooks
       Label
       DataGridViewControl = DataGrid
       labelControl = Label
+      SIMPLE_LABEL = Label
     End Enum
 
     ''' <summary>

@@ -25,6 +25,12 @@ Namespace eBook.EntityObjects.InternalBooks
             Public Const FechaDevolucion = "FechaDevolucion"
         End Class
 
+        ''' <summary>The column names under the names 005 CTRL_BookCapture's signing reads them by (inferred from FieldName).</summary>
+        Public Class sNombresDeColumnas
+            Public Const sUsuario As String = FieldName.Iniciales
+            Public Const sDocId As String = FieldName.docId
+        End Class
+
         'se agrego id(propiedad incremental en la tabla para ser compatible con la exportacion)
         Public Property Id As Integer
         Public Property FechaFirmado As Date

@@ -27,6 +27,13 @@ Namespace eBook.EntityObjects.InternalBooks
             Public Const DeleteDigiFile = "DigiFileDelete"
         End Class
 
+        ''' <summary>The column names under the names 005 CTRL_BookCapture's signing reads them by (inferred from FieldName).</summary>
+        Public Class sNombresDeColumnas
+            Public Const sId As String = FieldName.Id
+            Public Const sIdGrupo As String = FieldName.Id
+            Public Const sOrden As String = FieldName.OrdenJerarquico
+        End Class
+
 
         Public Property Id As Integer
         Public Property Clave As String

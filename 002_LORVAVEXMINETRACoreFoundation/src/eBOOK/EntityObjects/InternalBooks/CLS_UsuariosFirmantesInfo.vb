@@ -58,6 +58,11 @@ Namespace eBook.EntityObjects.InternalBooks
             ''' Identificador de la propiedad que representa el IdGrupo del UsuarioFirmante en el libro seteado en la base de datos
             ''' </summary>
             Public Const IdGrupo As String = "IdGrupo"
+        End Class
+
+        ''' <summary>The column names under the names 005 CTRL_BookCapture's signing reads them by (inferred from FieldName).</summary>
+        Public Class sNombresDeColumnas
+            Public Const sUsuario As String = FieldName.Iniciales
 
 
         End Class
