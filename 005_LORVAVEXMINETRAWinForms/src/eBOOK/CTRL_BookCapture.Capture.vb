@@ -46,6 +46,21 @@ Partial Public Class CTRL_BookCapture
         End Get
     End Property
 
+    ''' <summary>The detail grid under the name the tabular capture (CTRL_TabularBookCapture) reads it by.</summary>
+    Public ReadOnly Property MINETRA_GRIDDETAIL As CLS_EBOOKCAPTURA_DATAGRIDVIEW
+        Get
+            Return BookCaptureDataView
+        End Get
+    End Property
+
+    ''' <summary>The capture's toolbar (the tabular capture hides it).</summary>
+    Public ReadOnly Property MINETRA_TOOLBAR As XtraMinetraToolBar
+        Get
+            If XtraMinetraToolBar1 Is Nothing Then XtraMinetraToolBar1 = New XtraMinetraToolBar
+            Return XtraMinetraToolBar1
+        End Get
+    End Property
+
     ''' <summary>The row under the detail grid that repeats its columns (the totals line).</summary>
     Public ReadOnly Property BookCaptureDetailView As DataGridView
         Get
