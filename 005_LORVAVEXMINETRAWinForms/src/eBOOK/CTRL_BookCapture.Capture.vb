@@ -176,8 +176,8 @@ Partial Public Class CTRL_BookCapture
             Dim NumDoc As Integer = CInt(Val(txtNumDoc.Text.Trim))
             If NumDoc <= 0 Then Return
             ClearCapture()
-            Dim NewFilter As String = If(PredefinedFilter.Trim <> String.Empty, " and (" & PredefinedFilter & ")", String.Empty)
-            m_BookDoc.SetNumDocto(NumDoc, NewFilter)
+            ' The header's data layer joins the filter with " AND ".
+            m_BookDoc.SetNumDocto(NumDoc, PredefinedFilter.Trim)
             If m_BookDoc.dtEnc IsNot Nothing AndAlso m_BookDoc.dtEnc.Rows.Count > 0 Then
                 Me.ButtonStatus = CoreFoundation.eBook.EntityObjects.InternalBooks.Datasets.CLS_BookDataset.ActionCodes.LOAD_DOCUMENT
                 If objDocumentUI IsNot Nothing Then objDocumentUI.SetDocumentNumber(m_BookDoc.dtEnc)
