@@ -17,7 +17,6 @@ Partial Public Class CTRL_BookCapture
     Private dgPop As CLS_EBOOKCAPTURA_DATAGRIDVIEW
     ''' <summary>The totals of the detail's Double columns (one row), built by createTableStyle.</summary>
     Private ReadOnly totals As New DataGridView With {.Name = "totals"}
-    Private m_ButtonStatus As CoreFoundation.eBook.EntityObjects.InternalBooks.Datasets.CLS_BookDataset.ActionCodes
 
     ''' <summary>The book being captured is the one the host sets in BookId.</summary>
     Private ReadOnly Property m_iActualBook As Integer
@@ -87,13 +86,6 @@ Partial Public Class CTRL_BookCapture
 #Region "Botones"
     ''' <summary>The capture's current stage; RefreshButtons sets the buttons from it.</summary>
     Public Property ButtonStatus As CoreFoundation.eBook.EntityObjects.InternalBooks.Datasets.CLS_BookDataset.ActionCodes
-        Get
-            Return m_ButtonStatus
-        End Get
-        Set(value As CoreFoundation.eBook.EntityObjects.InternalBooks.Datasets.CLS_BookDataset.ActionCodes)
-            m_ButtonStatus = value
-        End Set
-    End Property
 
     ''' <summary>Save follows an open header row; delete an open stored document; neither in read-only capture.</summary>
     Public Sub RefreshButtons()
