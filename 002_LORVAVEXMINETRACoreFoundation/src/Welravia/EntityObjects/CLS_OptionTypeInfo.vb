@@ -30,6 +30,7 @@ Namespace Welravia.EntityObjects
             UpsertSingle = 16
             NativeQuery = 17
             Header = 19 ' only named by 005 xEBC850010 (integrator capture screen); numbered after the others
+            Window = 20 ' only named by 005 CTRL_BookCapture (log entries of a window); numbered after the others
         End Enum
         Public Class FieldName
             Public Const Id As String = "Id"
