@@ -36,8 +36,11 @@ Friend Module ProgramRunner
                                Thread.CurrentThread.Abort()
                            End If
                        ElseIf f.Modal Then
-                           If handled.Add(f) Then seen.Add(f.GetType().Name)
+                           Dim first = handled.Add(f)
+                           If first Then seen.Add(f.GetType().Name)
                            If onWindow IsNot Nothing Then onWindow(f)
+                           ' A message that the window shows while it closes runs inside this tick: a new timer reads it.
+                           If first Then StartTimer(tick)
                            f.Close()
                        End If
                    Next
