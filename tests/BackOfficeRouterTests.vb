@@ -15,10 +15,11 @@ Public Class BackOfficeRouterTests
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
     End Sub
 
-    ''' <summary>Runs one key through MenuCommandRouter, as the command line does after sign-in.</summary>
-    Private Shared Function RunKey(ByVal key As String) As List(Of String)
+    ''' <summary>Runs one key through MenuCommandRouter, as the command line does after sign-in, with its parameters.</summary>
+    Private Shared Function RunKey(ByVal key As String, ByVal ParamArray parameters As String()) As List(Of String)
         Dim router = Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), key)
-        Return ProgramRunner.Run(Sub() router.PerformOption())
+        router.ParameterList = New List(Of String)(parameters)
+        Return ProgramRunner.Run(Sub() router.PerformOption(), parameters.Length = 0 AndAlso key Like "OPCION_2[234]")
     End Function
 
     ''' <summary>Keys whose job is a form of their own, opened with no arguments.</summary>
@@ -44,6 +45,41 @@ Public Class BackOfficeRouterTests
     <InlineData("OPCION_10", "BookTemplateForm2")>
     <InlineData("OPCION_11", "BookTemplateForm")>
     <InlineData("OPCION_14", "BookHeaderForm")>
+    <InlineData("EBD030010", "xEBD100010")>
+    <InlineData("EBC260010", "xEBC260010")>
+    <InlineData("EBC440013", "xEBC440013")>
+    <InlineData("EBC590011", "xEBC590011")>
+    <InlineData("OPCION_01", "DatabaseSetupWizard")>
+    <InlineData("EBC570011", "xEBC570011")>
+    <InlineData("EBC730011", "xEBC730011")>
+    <InlineData("EBC750010", "xEBC750010")>
+    <InlineData("EBC800010", "xEBC800010")>
+    <InlineData("EBC760010", "xEBC760010")>
+    <InlineData("EBC820010", "xEBC820010")>
+    <InlineData("EBC820020", "xEBC820020")>
+    <InlineData("EBC930010", "xEBC930010")>
+    <InlineData("EBC970010", "xEBC970010")>
+    <InlineData("EBC280012", "xEBC280012")>
+    <InlineData("EBC280011", "xEBC280012")>
+    <InlineData("EBR160011", "xEBR160011")>
+    <InlineData("OPCION_05", "MainRibbonForm")>
+    <InlineData("EBM240010", "TriggersMinetra")>
+    <InlineData("OPCION_12", "EC550010")>
+    <InlineData("PWC270010", "xPWC270010")>
+    <InlineData("EBC790010", "xEBC790010")>
+    <InlineData("OPCION_26", "xEBR160011")>
+    <InlineData("OPCION_27", "xEBD100010")>
+    <InlineData("PWC280010", "xPWC280010")>
+    <InlineData("PWC290010", "xPWC290010")>
+    <InlineData("ESC150011", "xESC150011")>
+    <InlineData("OPCION_28", "xEBD140010")>
+    <InlineData("EBC400011", "xEBD200010")>
+    <InlineData("EBD070011", "frmEspiritBooks")>
+    <InlineData("OPCION_35", "xEBD350010")>
+    <InlineData("OPCION_36", "xAsisCheckBiblio")>
+    <InlineData("OPCION_39", "xEBD480010")>
+    <InlineData("OPCION_40", "xEBW100010")>
+    <InlineData("OPCION_42", "xEBD600010")>
     Public Sub Router_Key_OpensItsForm(ByVal key As String, ByVal form As String)
         Assert.Contains(form, RunKey(key))
     End Sub
@@ -51,6 +87,24 @@ Public Class BackOfficeRouterTests
     <Fact>
     Public Sub Router_ESC320010_OpensClientSetup()
         Assert.Contains("xESC320010", RunKey("ESC320010"))
+    End Sub
+
+    ''' <summary>Keys whose job ends in a message of its own (the texts are the code's).</summary>
+    <Theory>
+    <InlineData("OPCION_13", "TEXTO_42")>
+    <InlineData("EBR010012", "Funcionalidad aún no disponible, enviar mensaje al desarrollador")>
+    <InlineData("OPCION_15", "El Documento : TEXTO_36")>
+    <InlineData("OPCION_20", "TEXTO_08")>
+    <InlineData("OPCION_22", "TEXTO_01")>
+    Public Sub Router_Key_ShowsItsMessage(ByVal key As String, ByVal message As String)
+        Assert.Equal(message, RunKey(key).FirstOrDefault())
+    End Sub
+
+    ''' <summary>Keys that take parameters from the command line: the policy's integrator screen, a document's note.</summary>
+    <Fact>
+    Public Sub Router_KeysWithParameters_OpenTheirForms()
+        Assert.Contains("xEBC850010", RunKey("OPCION_23", "5"))
+        Assert.Equal({"TEXTO_24"}, RunKey("OPCION_24", "CLAVE", "5").ToArray())
     End Sub
 
     <Fact>
