@@ -17,7 +17,7 @@ Public Class BackOfficeTests
     End Sub
 
     ''' <summary>Runs the start with no arguments in a folder holding "eBook 5.2.xml", the stand-in's settings.</summary>
-    Private Function StartWindows() As List(Of String)
+    Private Function StartWindows(ByVal ParamArray commandLine As String()) As List(Of String)
         Dim folder = Path.Combine(Path.GetTempPath(), "bo-ebook-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         File.Copy(_fixture.ConfigFile, Path.Combine(folder, "eBook 5.2.xml"))
@@ -25,7 +25,8 @@ Public Class BackOfficeTests
         Try
             Environment.CurrentDirectory = folder
             LORVAVEX.EVRERA.GLOBAL.CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
-            Return ProgramRunner.Run(Sub() BackOffice.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
+            ' With a command line the program ends (End) after the key's job: the run stops at its first message.
+            Return ProgramRunner.Run(Sub() BackOffice.EntryPoint.Invoke(Nothing, New Object() {commandLine}), commandLine.Length > 0)
         Finally
             Environment.CurrentDirectory = before
         End Try
@@ -42,6 +43,26 @@ Public Class BackOfficeTests
         Dim message = Assert.Single(seen)
         Assert.StartsWith("Se produjo un error no controlado en MainCoverForm", message)
         Assert.Contains("Guid", message)
+    End Sub
+
+    ''' <summary>The command line `login password KEY`: the user of the Pass database signs in and the key goes to the router.</summary>
+    <Fact>
+    Public Sub Start_CommandLine_SignsInAndHandsTheKeyToTheRouter()
+        Dim settings As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99()
+        settings.ConfigFileName = _fixture.ConfigFile
+        settings.Read()
+        Dim login = "B" & (Environment.TickCount And &HFFFFFF).ToString("X6")
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format(
+            "INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass, Nivel, DiaLIni, DiaLFin, HoraIni, HoraFin, DiasLaborales) " &
+            "VALUES ('BO', 'Usuario eBook', '{0}', '{1}', 1, 1, 31, '1900-01-01 00:00:00', '1900-01-01 23:59:00', 'LMXJVSD')",
+            login, LORVAVEX.EVRERA.Funciones.Codifica_("CLAVE1")), settings.PassConnectionString)
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = Nothing
+        Try
+            Assert.Equal("Es un Libro nuevo", StartWindows(login, "CLAVE1", "NO_SUCH_KEY").FirstOrDefault())
+            Assert.Equal(login, LORVAVEX.EVRERA.GLOBAL.gUsuario.Login)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = Nothing
+        End Try
     End Sub
 
     <Fact>
