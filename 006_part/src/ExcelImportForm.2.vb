@@ -382,11 +382,11 @@ Partial Public NotInheritable Class ExcelImportForm
             (ByVal sender As Object, _
             ByVal e As EventArgs) Handles MyBase.Load
         Me.GetTextBox12().Tag = String.Empty
-        ' With no valid book id the form disposes itself and returns before any panel is set up.
+        ' With no valid book id the form closes itself and returns before any panel is set up.
         If CLS_CONFIGIMPORTEXCEL.getBookId() <= 0 Then
             MessageBox.Show("Debe seleccionar una pestaña antes de invocar el proceso de importación", _
                             "Advertencia")
-            MyBase.Dispose()
+            MyBase.Close()
             Exit Sub
         End If
         Me.GetFooterPanel().Enabled = False

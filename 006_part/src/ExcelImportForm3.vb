@@ -926,7 +926,7 @@ salir:
         If CLS_CONFIGIMPORTEXCEL.getBookId <= 0 Then
 
             MessageBox.Show(CST_IMPORT_EXCEL_NO_BOOK_INFORMATION, CST_MSG_TEMPLATE_INSERT_TITLE_ERROR)
-            Me.Dispose()
+            Me.Close()
 
         End If
 

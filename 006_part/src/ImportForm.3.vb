@@ -450,11 +450,11 @@ Partial Public NotInheritable Class ImportForm
         ' Obtiene el No. de libro configurado
         Me._bookId = CLS_CONFIGIMPORTEXCEL.getBookId()
 
-        ' Without a configured book the form disposes itself and skips the panel setup.
+        ' Without a configured book the form closes itself and skips the panel setup.
         If Me._bookId <= 0 Then
             MessageBox.Show("ERROR: No se encontró una configuración para el archivo apuntado." & vbCrLf & vbCrLf & "Ingrese en el menú Administración >> Importar Atributos XLS.", "Alerta")
 
-            MyBase.Dispose() : Exit Sub
+            MyBase.Close() : Exit Sub
         End If
 
         GetHeaderPanel().Enabled = False
