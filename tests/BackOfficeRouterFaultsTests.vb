@@ -1,0 +1,34 @@
+
+''' <summary>
+''' Program 006 BO_EBOOK: router keys whose jobs read the signed-in user ([GLOBAL].gUsuario, set by the sign-in
+''' that comes before the key on the command line), run through MenuCommandRouter on ProgramRunner's thread.
+''' </summary>
+Public Class BackOfficeRouterFaultsTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private Shared ReadOnly BackOffice As Assembly = GetType(DatabaseHelper).Assembly
+
+    Public Sub New(ByVal fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.ID = 1, .Login = "adm"}
+    End Sub
+
+    Private Shared Function RunKey(ByVal key As String) As List(Of String)
+        Dim router = Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), key)
+        Return ProgramRunner.Run(Sub() router.PerformOption())
+    End Function
+
+    ''' <summary>OPCION_03 opens the user's schedule for the signed-in user.</summary>
+    <Fact>
+    Public Sub Router_OPCION_03_OpensTheUsersSchedule()
+        Assert.Contains("xSCC130011", RunKey("OPCION_03"))
+    End Sub
+
+    ''' <summary>OPCION_19 starts an outside program with the user's login; a program that isn't there is named in a message.</summary>
+    <Fact>
+    Public Sub Router_OPCION_19_MissingProgram_IsNamed()
+        Assert.Contains("El Documento : TEXTO_40", RunKey("OPCION_19"))
+    End Sub
+
+End Class
