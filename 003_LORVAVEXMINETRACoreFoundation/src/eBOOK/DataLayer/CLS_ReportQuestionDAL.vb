@@ -116,9 +116,9 @@ Public Class CLS_ReportQuestionDAL
         Return SqlHelper.ExecuteScalar("INSERT INTO ebs_FilterCatalog (filtername, filterprompt," &
                      "fieldtype,  fieldtable, fieldname,comparetype," &
                      "defaultvalue, reportid,HelpId,environmentvariableid,obligatorio,sololectura,Filtropadre,AyudaMultiple)" &
-   "VALUES('" & Funciones.sqlEscape(ReportQuestionInfo.FilterName) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.FilterPrompt) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.FieldType) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.FieldTable) & "', '" &
-   Funciones.sqlEscape(ReportQuestionInfo.FieldName) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.CompareOperator) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.DefaultValue) &
-                     "'," & ReportQuestionInfo.ReportId & "," & ReportQuestionInfo.HelpId & "," & ReportQuestionInfo.EnvironmentVariable & "," & IIf(ReportQuestionInfo.Obligatorio, 1, 0) & "," & IIf(ReportQuestionInfo.SoloLectura, 1, 0) & ",'" + sqlEscape(ReportQuestionInfo.FiltroPadre) & "'," & IIf(ReportQuestionInfo.AyudaMultiple, 1, 0) & ")" & "select SCOPE_IDENTITY()", ConnectionString)
+   "VALUES(" & Funciones.sqlEscape(ReportQuestionInfo.FilterName) & ", " & Funciones.sqlEscape(ReportQuestionInfo.FilterPrompt) & ", " & Funciones.sqlEscape(ReportQuestionInfo.FieldType) & ", " & Funciones.sqlEscape(ReportQuestionInfo.FieldTable) & ", " &
+   Funciones.sqlEscape(ReportQuestionInfo.FieldName) & ", " & Funciones.sqlEscape(ReportQuestionInfo.CompareOperator) & ", " & Funciones.sqlEscape(ReportQuestionInfo.DefaultValue) &
+                     "," & ReportQuestionInfo.ReportId & "," & ReportQuestionInfo.HelpId & "," & ReportQuestionInfo.EnvironmentVariable & "," & IIf(ReportQuestionInfo.Obligatorio, 1, 0) & "," & IIf(ReportQuestionInfo.SoloLectura, 1, 0) & "," + sqlEscape(ReportQuestionInfo.FiltroPadre) & "," & IIf(ReportQuestionInfo.AyudaMultiple, 1, 0) & ")" & "select SCOPE_IDENTITY()", ConnectionString)
     End Function
 
     ''' <summary>
