@@ -135,3 +135,19 @@ GO
 CREATE PROCEDURE [dbo].[Log_Estaciones] @UserID INT, @ID_Sistema INT, @C_ciclico INT, @Observaciones NVARCHAR(200) AS
 INSERT INTO [dbo].[Clts_Log] ([UserID], [ID_Sistema], [C_ciclico], [Observaciones]) VALUES (@UserID, @ID_Sistema, @C_ciclico, @Observaciones)
 GO
+-- SYSTEM and Permission: the systems and their numbered permissions that CoreFoundation's DORVOVIK data layer reads and
+-- writes (CLS_System by Code, CLS_Permission by SystemId and ButtonIndex); the project's verification (008
+-- VerifyProjectDatabases) registers the signature-cycle and integrator systems there. PermissionByUser: the
+-- permission a user holds (CLS_Permission.CreateSystemPermission updates it).
+IF OBJECT_ID('SYSTEM') IS NULL
+CREATE TABLE [dbo].[SYSTEM] (
+    [iSystemId] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [Code] NVARCHAR(50) NOT NULL, [Description] NVARCHAR(255) NULL,
+    [WorkingPath] NVARCHAR(255) NULL)
+GO
+IF OBJECT_ID('Permission') IS NULL
+CREATE TABLE [dbo].[Permission] (
+    [Id] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [Name] NVARCHAR(255) NULL, [ButtonIndex] INT NOT NULL, [SystemId] INT NOT NULL)
+GO
+IF OBJECT_ID('PermissionByUser') IS NULL
+CREATE TABLE [dbo].[PermissionByUser] ([Id] INT NOT NULL, [Permission] INT NULL)
+GO

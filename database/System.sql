@@ -71,6 +71,16 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'PassBook')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [HEADER_TABLE_NAME]) VALUES ('PassBook', 'PassBook', 'PassBook_Tab')
 GO
+-- tab_mc_blqs: the book catalogue as CoreFoundation's CLS_MAESTRA reads it (GetHeaderTableName, GetDetailTableName,
+-- GetBookIdbyTableName; 010 SqlSentences' trigger scripts): each book's id (CVE_BLOQ), header table (NOM_BLQ) and
+-- detail table (nom_blqdet), read off the books that CLS_Book saves in eBOOK_CONF_BLOQ, under the names that
+-- CLS_Book.CreateNormalBookTables gives a book whose row names no table.
+IF OBJECT_ID('tab_mc_blqs') IS NULL
+EXEC('CREATE VIEW [dbo].[tab_mc_blqs] AS SELECT [ID] AS [CVE_BLOQ],
+    ISNULL(NULLIF([HEADER_TABLE_NAME], ''''), ''eBOOKENC'' + CAST([ID] AS VARCHAR(10))) AS [NOM_BLQ],
+    ISNULL(NULLIF([DETAIL_TABLE_NAME], ''''), ''eBOOKDET'' + CAST([ID] AS VARCHAR(10))) AS [nom_blqdet]
+    FROM [dbo].[eBOOK_CONF_BLOQ]')
+GO
 IF OBJECT_ID('PassBook_Tab') IS NULL
 CREATE TABLE [dbo].[PassBook_Tab] (
     [typTabPassBook] NVARCHAR(50) NULL,

@@ -79,3 +79,34 @@ CREATE TABLE [dbo].[task_list_log] ([taskList_id] INT NULL, [taskList_Name] VARC
     [item_desc] VARCHAR(255) NULL, [item_Order] INT NULL, [event_Type] INT NULL, [event_Date] DATETIME NULL,
     [event_Desc] VARCHAR(1000) NULL, [event_Result] INT NULL, [event_User] VARCHAR(50) NULL)
 GO
+-- Bitacora: the activity log that CoreFoundation's Welravia.DataLayer.CLS_Bitacora writes on the Welravia connection each
+-- time a window opens (PushBitacora: the columns of its INSERT; LogID is what scope_identity() gives back) and reads
+-- (ExisteEnBitacora by LogDate and LogType; GetSimpleReport also reads LogDateSt).
+IF OBJECT_ID('Bitacora') IS NULL
+CREATE TABLE [dbo].[Bitacora] (
+    [LogID] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [UserID] INT NULL, [LogDate] DATETIME NULL, [LogDateSt] VARCHAR(25) NULL,
+    [LogType] INT NULL, [LogMessage] NVARCHAR(MAX) NULL, [StationName] NVARCHAR(100) NULL, [formDesktop] NVARCHAR(100) NULL,
+    [formName] NVARCHAR(100) NULL, [initials] NVARCHAR(10) NULL, [elementType] INT NULL, [Version] NVARCHAR(50) NULL,
+    [nombre] NVARCHAR(100) NULL)
+GO
+-- Task lists (the task-list windows, 006 key EBC760010): their headers as 010 GLOBAL.STATEMENTS reads and writes them
+-- through CLS_TASKLIST_HDR (the INSERT's columns; ID is the CAST(SCOPE_IDENTITY()) it gives back), their items as
+-- CLS_TASKLIST_DET writes them (TASK_LIST_DET; LAST_EXECUTION keeps its default) and reads them (VW_TASK_LIST_DET, the
+-- same thirteen columns); their run log is task_list_log, above.
+IF OBJECT_ID('TBETUDSTASK_HDR') IS NULL
+CREATE TABLE [dbo].[TBETUDSTASK_HDR] (
+    [ID] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [CODE] NVARCHAR(50) NULL, [NAME] NVARCHAR(100) NULL, [DESCRIPTION] NVARCHAR(255) NULL,
+    [ENABLED] INT NULL, [CREATIONUSER] NVARCHAR(50) NULL, [CREATIONDATE] DATETIME NULL, [STEP] INT NULL, [ISSILENCEMODE] INT NULL)
+GO
+IF OBJECT_ID('TASK_LIST_DET') IS NULL
+CREATE TABLE [dbo].[TASK_LIST_DET] (
+    [TASK_LIST_ID] INT NOT NULL, [ITEM_ID] INT NULL, [ITEM_DESC] NVARCHAR(255) NULL, [ITEM_TYPE_ID] INT NULL,
+    [ITEM_PARAM] NVARCHAR(MAX) NULL, [ITEM_ORDER] INT NOT NULL, [ITEM_NEXT_SUCC] INT NULL, [ITEM_NEXT_FAIL] INT NULL,
+    [ENABLED_STATUS] INT NULL, [EXECUTION_STATUS] INT NULL, [LAST_EXECUTION] DATETIME NULL, [INPUT_VARIABLES] NVARCHAR(MAX) NULL,
+    [OUTPUT_VARIABLES] NVARCHAR(MAX) NULL)
+GO
+IF OBJECT_ID('VW_TASK_LIST_DET') IS NULL
+EXEC('CREATE VIEW [dbo].[VW_TASK_LIST_DET] AS SELECT [TASK_LIST_ID], [ITEM_ID], [ITEM_DESC], [ITEM_TYPE_ID], [ITEM_PARAM], [ITEM_ORDER],
+    [ITEM_NEXT_SUCC], [ITEM_NEXT_FAIL], [ENABLED_STATUS], [EXECUTION_STATUS], [LAST_EXECUTION], [INPUT_VARIABLES], [OUTPUT_VARIABLES]
+    FROM [dbo].[TASK_LIST_DET]')
+GO

@@ -21,9 +21,8 @@ Public Class BookCaptureTests
 
     ''' <summary>A book of the catalogue (tab_mc_blqs, where CLS_MAESTRA finds a book's table) with its table.</summary>
     Private Sub Book(ByVal name As String, ByVal columns As String)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, _cs)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF OBJECT_ID('{0}') IS NULL CREATE TABLE {0} ({1})", name, columns), _cs)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF NOT EXISTS (SELECT 1 FROM tab_mc_blqs WHERE NOM_BLQ = '{0}') INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ) SELECT COUNT(*) + 15001, '{0}' FROM tab_mc_blqs", name), _cs)
+        SqlServerFixture.Book(_cs, name)
     End Sub
 
     ' Back office, accounting systems (xEBC800010): the window lists the policy configurations of the captures

@@ -12,10 +12,9 @@ Public Class CoreFoundationMoreTests
     End Sub
 
     ' A book's header table with the fixed columns CLS_MAESTRA gives every header and the book's own columns.
-    Private Sub MakeBook(bookId As Integer, table As String, columns As String)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, _cs)
+    Private Sub MakeBook(table As String, columns As String)
         If LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM tab_mc_blqs WHERE NOM_BLQ = '" & table & "'", _cs).Rows.Count > 0 Then Return
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ, nom_blqdet) VALUES ({0}, '{1}', '')", bookId, table), _cs)
+        SqlServerFixture.Book(_cs, table)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE {0} ({1}, {2})", table, LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields, columns), _cs)
     End Sub
 
@@ -23,7 +22,7 @@ Public Class CoreFoundationMoreTests
     ' confirmed initials, through CLS_GruposFirmantesBAL.
     <Fact>
     Public Sub SignerGroupsSavedAreReadBackByCycleAndInitials()
-        MakeBook(901, "iGruposFirmantes", "Clave NVARCHAR(50), Nombre NVARCHAR(50), Descripcion NVARCHAR(500), OrdenJerarquico INT, CicloId INT, PasoFlujoTrabajo INT, FiltroId INT, DirDigitalizador NVARCHAR(200), ActivarFirma BIT, ActivarCancelar BIT, ActivarDescartar BIT, ActivarAnticipar BIT, ActivarSustitucion BIT, DigiFileDelete BIT, Iniciales NVARCHAR(50)")
+        MakeBook("iGruposFirmantes", "Clave NVARCHAR(50), Nombre NVARCHAR(50), Descripcion NVARCHAR(500), OrdenJerarquico INT, CicloId INT, PasoFlujoTrabajo INT, FiltroId INT, DirDigitalizador NVARCHAR(200), ActivarFirma BIT, ActivarCancelar BIT, ActivarDescartar BIT, ActivarAnticipar BIT, ActivarSustitucion BIT, DigiFileDelete BIT, Iniciales NVARCHAR(50)")
         Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_GruposFirmantesBAL()
         Dim cycle = New Random().Next(1000, 1000000), code = "G" & cycle
         Dim id = bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = code, .Nombre = "Directores", .CicloId = cycle, .OrdenJerarquico = 2, .ActivarFirma = True})
@@ -46,7 +45,7 @@ Public Class CoreFoundationMoreTests
     ' The dashboard editor (005 xEBD470010) saves a dashboard with its questions; saving it again replaces the set.
     <Fact>
     Public Sub DashboardSavedWithQuestionsKeepsTheLastSetOfQuestions()
-        MakeBook(902, "Dashboard", "name NVARCHAR(200), description NVARCHAR(500), XMLContent NVARCHAR(MAX), XMLName NVARCHAR(200), UpdateByPrilaza BIT, DashboardType INT, ReloadInterval INT")
+        MakeBook("Dashboard", "name NVARCHAR(200), description NVARCHAR(500), XMLContent NVARCHAR(MAX), XMLName NVARCHAR(200), UpdateByPrilaza BIT, DashboardType INT, ReloadInterval INT")
         Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_DashboardBAL()
         Dim dash As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo With {.Name = "Ventas" & Guid.NewGuid().ToString("N"), .XMLName = "ventas.xml", .XMLContent = "<Dashboard/>"}
         Dim questions As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo) From {

@@ -16,10 +16,8 @@ Public Class IntegratorCaptureTests
 
     ''' <summary>A book of the catalogue (tab_mc_blqs) with its table; gives the book's id.</summary>
     Private Function Book(ByVal name As String, ByVal columns As String) As Integer
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, _cs)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF OBJECT_ID('{0}') IS NULL CREATE TABLE {0} ({1})", name, columns), _cs)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF NOT EXISTS (SELECT 1 FROM tab_mc_blqs WHERE NOM_BLQ = '{0}') INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ) SELECT COUNT(*) + 15001, '{0}' FROM tab_mc_blqs", name), _cs)
-        Return CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT CVE_BLOQ FROM tab_mc_blqs WHERE NOM_BLQ = '{0}'", name), _cs))
+        Return SqlServerFixture.Book(_cs, name)
     End Function
 
     ' Back office (006), policy data: the capture screen opens for an integrator configuration and a client, and its

@@ -60,8 +60,8 @@ Public Class PrilazaNetProjectDatabaseTests
     ''' <summary>
     ''' The Welravia step of the project switch (step 6 of VerifyProjectDatabases): a new Welravia
     ''' database gets its tables, FORMULAS with its seed row, and the logo written into the
-    ''' program's Files folder. (The switch's later steps read the book catalogue tab_mc_blqs,
-    ''' which only the encoded initial project script makes.)
+    ''' program's Files folder. (The switch's later steps stop where the internal books' templates
+    ''' are saved: CLS_CONF_DOC calls "EXEC p_Conf_doc::: ... :::", a procedure in no part.)
     ''' </summary>
     <Fact>
     Public Sub NewWelraviaDatabaseGetsItsTablesAndTheFormulaSeed()

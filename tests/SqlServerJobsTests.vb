@@ -3,8 +3,12 @@
 
 Public Class SqlServerFixture
     Public ReadOnly ConfigFile As String
-    ''' <summary>The book catalogue (its script is encoded), one shape for every test that names a book in it.</summary>
-    Public Const BookCatalogue As String = "IF OBJECT_ID('tab_mc_blqs') IS NULL CREATE TABLE tab_mc_blqs (CVE_BLOQ INT, NOM_BLQ NVARCHAR(128), nom_blqdet NVARCHAR(100))"
+    ''' <summary>A book's row in the book registry (eBOOK_CONF_BLOQ, which the catalogue tab_mc_blqs lists) named after its
+    ''' header table, once; gives the book's id (CVE_BLOQ).</summary>
+    Public Shared Function Book(ByVal cs As String, ByVal table As String, Optional ByVal detail As String = Nothing) As Integer
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF NOT EXISTS (SELECT 1 FROM eBOOK_CONF_BLOQ WHERE HEADER_TABLE_NAME = '{0}') INSERT INTO eBOOK_CONF_BLOQ (NAME, HEADER_TABLE_NAME, DETAIL_TABLE_NAME) VALUES ('{0}', '{0}', '{1}')", table, detail), cs)
+        Return CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT CVE_BLOQ FROM tab_mc_blqs WHERE NOM_BLQ = '{0}'", table), cs))
+    End Function
 
     Public Sub New()
         ' Config.xml for this machine, written through the programs' own CLS_Config99 (as database/WriteConfig does)

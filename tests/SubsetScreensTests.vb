@@ -9,10 +9,7 @@ Public Class SubsetScreensTests
         LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
         Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, cs)
-        ' Another class may have laid the catalogue out without its detail column first.
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF COL_LENGTH('tab_mc_blqs', 'nom_blqdet') IS NULL ALTER TABLE tab_mc_blqs ADD nom_blqdet NVARCHAR(100)", cs)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT NOM_BLQ FROM tab_mc_blqs WHERE NOM_BLQ = 'SubSet_Sist') INSERT INTO tab_mc_blqs (NOM_BLQ, nom_blqdet) VALUES ('SubSet_Sist', 'SubSetDet_Sist')", cs)
+        SqlServerFixture.Book(cs, "SubSet_Sist", "SubSetDet_Sist")
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('SubSet_Sist') IS NULL CREATE TABLE SubSet_Sist (id_subset int, cod_subset varchar(20), titulo varchar(100), source_id_type int, source_id int, id_filter int, editar_campo int, editar_consulta int, visible_excel int, usa_session int, id_formasn int, visible_correo int, visible_preview int, solo_lectura int, permite_borrar int, permite_edit_in_grid int, id_ciclofirmas int, nivel_abc int, genera_archivo int, source_id_type_det int, source_id_det int, source_det int, relacion_campo_detalle varchar(100), relacion_campo_encabezado varchar(100), estado int)", cs)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('SubSetDet_Sist') IS NULL CREATE TABLE SubSetDet_Sist (id_subset int, directorio varchar(200), proceso varchar(100), parametros varchar(100), actualiza_encabezado int, ver_flujo int)", cs)
     End Sub

@@ -9,7 +9,7 @@
 Public Class TemplateFormsTests
     Implements IClassFixture(Of SqlServerFixture)
 
-    Private Const BookId As Integer = 14001
+    Private Shared BookId As Integer
     Private Const Login As String = "h2_docuser"
 
     Public Sub New(ByVal fixture As SqlServerFixture)
@@ -17,11 +17,8 @@ Public Class TemplateFormsTests
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
         Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
         ' The book's row in the book list (tab_mc_blqs) names its header table; both are made here once.
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(SqlServerFixture.BookCatalogue, cs)
-        If LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM tab_mc_blqs WHERE CVE_BLOQ = " & BookId, cs) = 0 Then
-            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO tab_mc_blqs (CVE_BLOQ, NOM_BLQ) VALUES (" & BookId & ", 'H2_DOCS')", cs)
-            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE H2_DOCS (BLO_ID_ASOCIADO int PRIMARY KEY, BLO_ID_BLOQ int, BLO_FC_CREA int, BLO_FC_PUBLICA int, BLO_IN_STATUS int)", cs)
-        End If
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('H2_DOCS') IS NULL CREATE TABLE H2_DOCS (BLO_ID_ASOCIADO int PRIMARY KEY, BLO_ID_BLOQ int, BLO_FC_CREA int, BLO_FC_PUBLICA int, BLO_IN_STATUS int)", cs)
+        BookId = SqlServerFixture.Book(cs, "H2_DOCS")
     End Sub
 
     ''' <summary>Runs the list's search for a user with the given permissions 0 and 8; returns the messages seen.</summary>

@@ -56,6 +56,7 @@ Namespace eBOOK.DataLayer
                     .Parameters("@ContentType").Value = FileAttachInfo.ContentType
                     .Parameters("@ProgramSec").Value = FileAttachInfo.ProgramSec
                     .Parameters("@IdSec").Value = FileAttachInfo.IdSec
+                    .Parameters.AddWithValue("@AttachDate", FileAttachInfo.AttachDate)
 
 
                     Dim retval As Integer = SqlHelper.ExecuteScalar(cmd, Me.ConnectionString)
@@ -100,6 +101,7 @@ Namespace eBOOK.DataLayer
                     .Parameters("@ContentType").Value = FileAttachInfo.ContentType
                     .Parameters("@ProgramSec").Value = FileAttachInfo.ProgramSec
                     .Parameters("@IdSec").Value = FileAttachInfo.IdSec
+                    .Parameters.AddWithValue("@AttachDate", FileAttachInfo.AttachDate)
 
 
                     Dim retval As Integer = SqlHelper.ExecuteScalar(cmd, Me.ConnectionString)
