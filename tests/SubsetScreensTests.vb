@@ -58,4 +58,30 @@ Public Class SubsetScreensTests
         Assert.Same(subset, GetType(LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC560013).GetField("m_SubSet", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(opened))
     End Sub
 
+    ' The subset's process window, opened by the list's "Procesos" button, lays the subset's processes on its grid.
+    <Fact>
+    Public Sub ProcessWindow_ListsTheSubsetsProcesses()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Dim id As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO SubSet_Sist (id_subset, cod_subset, titulo, estado) VALUES ({0}, 'PRO{0}', 'Procesos', 1)", id), cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO SubSetDet_Sist VALUES ({0}, 'C:\procesos', 'Cierre', 'mes', 1, 0), ({0}, 'C:\procesos', 'Apertura', 'anio', 0, 1)", id), cs)
+        Dim listed As DataTable = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC590011
+                    f.Show()
+                    Application.DoEvents()
+                    GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                    Dim rows = CType(Member(Of DevExpress.XtraGrid.GridControl)(f, "GridControl1").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo))
+                    Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(f, "GridView1").FocusedRowHandle = rows.FindIndex(Function(r) r.Id = id)
+                    Member(Of DevExpress.XtraBars.BarItem)(f, "BarButtonItem2").PerformClick()
+                    Dim opened = Application.OpenForms.OfType(Of LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC560013)().Single()
+                    listed = CType(Member(Of DevExpress.XtraGrid.GridControl)(opened, "GridControl2").DataSource, DataTable)
+                    opened.Close()
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.Equal({"Apertura", "Cierre"}, listed.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ProcessName"))).OrderBy(Function(n) n).ToArray())
+    End Sub
+
 End Class

@@ -1,6 +1,6 @@
 ' CLS_ControlsLayouts: reads the saved layout of a form's control (the eControlLayout book, through
 ' CoreFoundation's CLS_eControlLayout_BAL) and lays it back on the control. It stood in no part;
-' written from its callers (CLS_ProcessButtons), with only the members they call.
+' written from its callers (CLS_ProcessButtons; SaveLayout from xEBC560013's closing), with only the members they call.
 Namespace Common.Classes
     Public Class CLS_ControlsLayouts
 
@@ -13,6 +13,16 @@ Namespace Common.Classes
         Public Shared Sub RestoreLayout(ByVal Target As DevExpress.XtraBars.Docking.DockManager, ByVal LayoutXml As String)
             Using stream As New IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(LayoutXml))
                 Target.RestoreLayoutFromStream(stream)
+            End Using
+        End Sub
+
+        ''' <summary>Keeps a grid view's layout as the signed-in user's layout of the control.</summary>
+        Public Shared Sub SaveLayout(ByVal FormName As String, ByVal LayoutName As String, ByVal ExtraKey As String, ByVal View As DevExpress.XtraGrid.Views.Base.BaseView)
+            Using stream As New IO.MemoryStream()
+                View.SaveLayoutToStream(stream)
+                Dim layout As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eControlLayout_Info With {
+                    .FormName = FormName, .LayoutName = LayoutName, .ExtraKey = ExtraKey, .LayoutXml = System.Text.Encoding.UTF8.GetString(stream.ToArray())}
+                Call New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_eControlLayout_BAL().SaveUserLayout(gUsuario.Login, layout)
             End Using
         End Sub
     End Class
