@@ -8,10 +8,11 @@
 ''' (Mono's MessageBoxForm, its text in msgbox_text) and every window the code opens as a dialog, so no run waits for a hand;
 ''' what it saw is returned in order (a message's text, a window's type name).
 ''' The programs end the process (End) after a refusal: stopAtFirstMessage aborts the thread once the first
-''' message is read, before the code reaches End.
+''' message is read, before the code reaches End. With accept, a message is answered with its accept button (OK, Yes)
+''' rather than closed.
 ''' </summary>
 Friend Module ProgramRunner
-    Public Function Run(ByVal work As Action, Optional ByVal stopAtFirstMessage As Boolean = False, Optional ByVal onWindow As Action(Of Form) = Nothing) As List(Of String)
+    Public Function Run(ByVal work As Action, Optional ByVal stopAtFirstMessage As Boolean = False, Optional ByVal onWindow As Action(Of Form) = Nothing, Optional ByVal accept As Boolean = False) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)
         Dim failure As Exception = Nothing
@@ -26,7 +27,7 @@ Friend Module ProgramRunner
                        If f.InvokeRequired OrElse Not f.Visible Then Continue For
                        If f.GetType().Name = "MessageBoxForm" Then
                            ' Closed again on each tick until it goes: a window under a box, or still loading, stays open at first.
-                           f.Close()
+                           If accept AndAlso f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
                            If Not handled.Add(f) Then Continue For
                            seen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                            If stopAtFirstMessage AndAlso seen.Count = 1 Then

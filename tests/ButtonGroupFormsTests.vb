@@ -1,0 +1,82 @@
+''' <summary>
+''' The button groups (internal book iButtonsGroup, CoreFoundation CLS_ButtonsGroup_BAL) through the windows the button
+''' configuration opens: CTRL_ButtonConfig's groups button opens the list xEBD570010, whose New opens the editor
+''' xEBD560010. The book's table comes from the program's book verification, not from this test.
+''' </summary>
+Public Class ButtonGroupFormsTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Public Sub New(fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+    End Sub
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
+    End Function
+
+    ' Runs the action once, when the runner first closes the window: what it opens or shows is then read by the
+    ' runner's next timer.
+    Private Shared Sub OnFirstClose(w As Form, action As Action)
+        Dim handler As FormClosingEventHandler = Nothing
+        handler = Sub(s, e)
+                      RemoveHandler w.FormClosing, handler
+                      action()
+                  End Sub
+        AddHandler w.FormClosing, handler
+    End Sub
+
+    ' The list saves a new group through the editor, the editor refuses a second group under the same key (with its
+    ' message, nothing saved), and the list deletes the focused group once its question is answered Yes.
+    <Fact>
+    Public Sub ButtonConfig_GroupListSavesRefusesTheSameKeyAndDeletes()
+        Dim key = "G" & New Random().Next(100000, 999999)
+        Dim listSeen As Boolean
+        Dim editors As New List(Of Form)
+        Dim afterSave As List(Of String) = Nothing, afterRefusal As List(Of String) = Nothing, afterDelete As List(Of String) = Nothing
+        Dim drive = Sub(list As Form)
+                        ' Without a window manager the window is not activated: its activation is raised as focus would.
+                        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+                        Dim groups = Function() CType(Member(Of DevExpress.XtraGrid.GridControl)(list, "GroupsGridControl").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info))
+                        Dim keys = Function() groups().Select(Function(g) g.Clave).ToList()
+                        Member(Of DevExpress.XtraBars.BarItem)(list, "NewBarButtonItem").PerformClick()
+                        afterSave = keys()
+                        Member(Of DevExpress.XtraBars.BarItem)(list, "NewBarButtonItem").PerformClick()
+                        afterRefusal = keys()
+                        Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(list, "GroupsGridView").FocusedRowHandle = groups().FindIndex(Function(g) g.Clave = key)
+                        Member(Of DevExpress.XtraBars.BarItem)(list, "DeleteBarButtonItem").PerformClick()
+                        afterDelete = keys()
+                    End Sub
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using host As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC990010
+                    host.Show()
+                    Application.DoEvents()
+                    ' The groups button Q is declared but no designer creates it: its click handler is raised as a click would.
+                    GetType(CTRL_ButtonConfig).GetMethod("Q_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Member(Of CTRL_ButtonConfig)(host, "CTRL_ButtonConfig1"), {Nothing, EventArgs.Empty})
+                End Using
+            End Sub,
+            onWindow:=Sub(w)
+                          If TypeOf w Is LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBD570010 AndAlso Not listSeen Then
+                              listSeen = True
+                              ' Driven as the runner closes it, so that the editors it opens meet the runner's next timer.
+                              OnFirstClose(w, Sub() drive(w))
+                          ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBD560010 AndAlso Not editors.Contains(w) Then
+                              editors.Add(w)
+                              Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtClaveGrupo").Text = key
+                              Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtNombreGrupo").Text = "Ventas"
+                              Dim save = Member(Of DevExpress.XtraBars.BarItem)(w, "CloseButtonItem")
+                              ' The second editor's refusal shows a message: its save runs as the runner closes it.
+                              If editors.Count = 1 Then save.PerformClick() Else OnFirstClose(w, Sub() save.PerformClick())
+                          End If
+                      End Sub,
+            accept:=True)
+        Assert.Equal(1, afterSave.Where(Function(k) k = key).Count())
+        Assert.Equal(1, afterRefusal.Where(Function(k) k = key).Count())
+        Assert.DoesNotContain(key, afterDelete)
+        ' What the configuration shows around the list (its own load and reload fail: no designer builds its
+        ' controls) is not this job's; the last message here is the delete's question, its text hidden (Xl).
+        Assert.Equal({"xEBD570010", "xEBD560010", "xEBD560010", String.Format("El Grupo: '{0}' ya esta definido.", key), ""}, seen.SkipWhile(Function(m) m <> "xEBD570010").Take(5))
+    End Sub
+
+End Class
