@@ -37,7 +37,7 @@ Public Class ButtonGroupFormsTests
         Dim drive = Sub(list As Form)
                         ' Without a window manager the window is not activated: its activation is raised as focus would.
                         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
-                        Dim groups = Function() CType(Member(Of DevExpress.XtraGrid.GridControl)(list, "GroupsGridControl").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info))
+                        Dim groups = Function() If(CType(Member(Of DevExpress.XtraGrid.GridControl)(list, "GroupsGridControl").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info)), New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info))
                         Dim keys = Function() groups().Select(Function(g) g.Clave).ToList()
                         Member(Of DevExpress.XtraBars.BarItem)(list, "NewBarButtonItem").PerformClick()
                         afterSave = keys()
@@ -66,8 +66,8 @@ Public Class ButtonGroupFormsTests
                               Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtClaveGrupo").Text = key
                               Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtNombreGrupo").Text = "Ventas"
                               Dim save = Member(Of DevExpress.XtraBars.BarItem)(w, "CloseButtonItem")
-                              ' The second editor's refusal shows a message: its save runs as the runner closes it.
-                              If editors.Count = 1 Then save.PerformClick() Else OnFirstClose(w, Sub() save.PerformClick())
+                              ' Saved as the runner closes it, so that its messages (the second one's refusal) are read.
+                              OnFirstClose(w, Sub() save.PerformClick())
                           End If
                       End Sub,
             accept:=True)
