@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The button groups (internal book iButtonsGroup, CoreFoundation CLS_ButtonsGroup_BAL) through the windows the button
 ''' configuration opens: CTRL_ButtonConfig's groups button opens the list xEBD570010, whose New opens the editor
-''' xEBD560010. The book's table comes from the program's book verification, not from this test.
+''' xEBD560010. The program's book verification would make the book and its table, but it stops before the internal
+''' books (database/create.sh), so the book's row and header table are made here as CLS_MAESTRA lays a header out.
 ''' </summary>
 Public Class ButtonGroupFormsTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -9,6 +10,9 @@ Public Class ButtonGroupFormsTests
     Public Sub New(fixture As SqlServerFixture)
         LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('iButtonsGroup') IS NULL CREATE TABLE iButtonsGroup (" & LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields & ", Clave NVARCHAR(50), Nombre NVARCHAR(100), Descripcion NVARCHAR(500))", cs)
+        SqlServerFixture.Book(cs, "iButtonsGroup")
     End Sub
 
     Private Shared Function Member(Of T)(owner As Object, name As String) As T
