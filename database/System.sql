@@ -128,3 +128,18 @@ CREATE TABLE [dbo].[DashboardQuestion] (
     [DEFVALUE] NVARCHAR(200) NULL, [ID_CONF] INT NULL, [HELPID] INT NULL, [ENVIRONMENTVARIABLE] INT NULL,
     [Obligatorio] BIT NULL, [SoloLectura] BIT NULL, [FiltroPadre] NVARCHAR(100) NULL, [AyudaMultiple] BIT NULL)
 GO
+-- conf_doc: the templates as CoreFoundation's eBOOK.DataLayer.CLS_CONF_DOC reads them (LoadFromDatabase: the columns it
+-- reads, by Cve_Doc) and 010 GLOBAL's template searches list them (Cve_Doc, Desc_Doc, by Cve_Bloq). Empty: templates are
+-- saved through the server procedure p_Conf_doc, which is in no part.
+IF OBJECT_ID('conf_doc') IS NULL
+CREATE TABLE [dbo].[conf_doc] (
+    [Cve_Doc] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [tipo] INT NULL, [desc_doc] NVARCHAR(255) NULL, [ult_pasw] NVARCHAR(50) NULL,
+    [ult_acc] DATETIME NULL, [alto_pnlenc] INT NULL, [reporte] NVARCHAR(255) NULL, [padre] INT NULL, [cve_bloq] INT NULL,
+    [estatus] NVARCHAR(1) NULL, [common] INT NULL, [Version] NVARCHAR(50) NULL)
+GO
+-- PRB_BLOQUE: the blocks that CoreFoundation's CLS_CONFIGIMPORTEXCEL and ModConfig look up by description ("Consulta",
+-- "Reportes") and code (I_BLOQUE, codigo, and the table kinds tiptablas), for the import windows. Empty.
+IF OBJECT_ID('PRB_BLOQUE') IS NULL
+CREATE TABLE [dbo].[PRB_BLOQUE] (
+    [I_BLOQUE] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [codigo] INT NULL, [Desc_Bloque] NVARCHAR(100) NULL, [tiptablas] NVARCHAR(100) NULL)
+GO
