@@ -81,7 +81,10 @@ Public Class BackOfficeRouterTests
     <InlineData("OPCION_40", "xEBW100010")>
     <InlineData("OPCION_42", "xEBD600010")>
     Public Sub Router_Key_OpensItsForm(ByVal key As String, ByVal form As String)
-        Assert.Contains(form, RunKey(key))
+        Dim seen = RunKey(key)
+        Assert.Contains(form, seen)
+        ' What the window reads on opening is in the shipped schema (database/).
+        Assert.DoesNotContain(seen, Function(message) message.Contains("Invalid object name"))
     End Sub
 
     <Fact>

@@ -52,6 +52,17 @@ Public Class SqlServerJobsTests
         Assert.Equal("-1", CStr(lic.IdLicencia))
     End Sub
 
+    ' Each window a user opens is logged (CoreFoundation's Welravia CLS_Bitacora, as the windows call it): the entry is
+    ' written on the Welravia database, gives its id back and is found by its date and type.
+    <Fact>
+    Public Sub OpeningAWindowIsLogged()
+        Dim user As New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.ID = 1, .Login = "ana", .Iniciales = "AN", .Nombre = "Ana Nava"}
+        Dim log As New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora()
+        Dim type = LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.EnterMenuOption
+        Assert.True(log.PushBitacora(user, type, "Configuración de Polizas", "xEBC800010", LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.None) > 0)
+        Assert.True(log.ExisteEnBitacora(Date.Today, Date.Today.AddDays(1), type))
+    End Sub
+
     <Fact>
     Public Sub FirstRunClientConfigurationHasNoClientName()
         ' 006's start (MainCoverForm.DefaultCilent) reads the first Configuration row and opens the client setup
