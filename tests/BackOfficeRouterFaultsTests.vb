@@ -19,10 +19,13 @@ Public Class BackOfficeRouterFaultsTests
         Return ProgramRunner.Run(Sub() router.PerformOption())
     End Function
 
-    ''' <summary>OPCION_03 opens the user's schedule for the signed-in user.</summary>
+    ''' <summary>OPCION_03 opens the user's schedule for the signed-in user, laid out by its designer (its title).</summary>
     <Fact>
     Public Sub Router_OPCION_03_OpensTheUsersSchedule()
-        Assert.Contains("xSCC130011", RunKey("OPCION_03"))
+        Dim router = Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "OPCION_03")
+        Dim titles As New List(Of String)
+        Assert.Contains("xSCC130011", ProgramRunner.Run(Sub() router.PerformOption(), onWindow:=Sub(f) titles.Add(f.Text)))
+        Assert.Contains("Production Schedule", titles)
     End Sub
 
     ''' <summary>OPCION_19 starts an outside program with the user's login; a program that isn't there is named in a message.</summary>

@@ -2,6 +2,10 @@ Namespace Schedule.Forms
 Partial Public Class xSCC130011
     Inherits eBookGeneralRibbonForm
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
 Me.components = New System.ComponentModel.Container
