@@ -1942,6 +1942,11 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A list of check boxes over Items (or DataSource); checks follow the user's clicks.</summary>
     Public Class CheckedListBoxControl
         Inherits CheckedListBox
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public Shadows Event ItemCheck As ItemCheckEventHandler
         Public Property StyleController As IStyleController
         Public ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
