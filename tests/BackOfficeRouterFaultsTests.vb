@@ -31,4 +31,20 @@ Public Class BackOfficeRouterFaultsTests
         Assert.Contains("El Documento : TEXTO_40", RunKey("OPCION_19"))
     End Sub
 
+    ''' <summary>PWC270010 lists the Pass users: the grid reads each row's UserId from CLS_User's help table, with no message.</summary>
+    <Fact>
+    Public Sub Router_PWC270010_ListsTheUsers()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass) VALUES ('RU', 'Rita Ugalde', 'ru', '')",
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
+        Assert.Equal({"xPWC270010"}, RunKey("PWC270010").ToArray())
+    End Sub
+
+    ''' <summary>OPCION_40 opens the export wizard, whose loading splash sets a transparent BackColor on its layout control;
+    ''' the wizard starts from the configured project (code 1, as the program's settings file gives it).</summary>
+    <Fact>
+    Public Sub Router_OPCION_40_OpensTheExportWizard()
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode = "1"
+        Assert.Equal({"xEBW100010"}, RunKey("OPCION_40").ToArray())
+    End Sub
+
 End Class

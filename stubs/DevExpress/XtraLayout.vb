@@ -457,6 +457,8 @@ Namespace DevExpress.XtraLayout
         Private fRoot As LayoutControlGroup
 
         Public Sub New()
+            ' The real layout control takes a transparent BackColor (it paints its own background).
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Root = New LayoutControlGroup
         End Sub
 
