@@ -15,10 +15,6 @@ Public Class ButtonGroupFormsTests
         SqlServerFixture.Book(cs, "iButtonsGroup")
     End Sub
 
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
-    End Function
-
     ' Runs the action once, when the runner first closes the window: what it opens or shows is then read by the
     ' runner's next timer.
     Private Shared Sub OnFirstClose(w As Form, action As Action)
@@ -41,14 +37,14 @@ Public Class ButtonGroupFormsTests
         Dim drive = Sub(list As Form)
                         ' Without a window manager the window is not activated: its activation is raised as focus would.
                         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
-                        Dim groups = Function() If(CType(Member(Of DevExpress.XtraGrid.GridControl)(list, "GroupsGridControl").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info)), New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info))
+                        Dim groups = Function() If(CType(SubsetScreensTests.Member(Of DevExpress.XtraGrid.GridControl)(list, "GroupsGridControl").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info)), New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info))
                         Dim keys = Function() groups().Select(Function(g) g.Clave).ToList()
-                        Member(Of DevExpress.XtraBars.BarItem)(list, "NewBarButtonItem").PerformClick()
+                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(list, "NewBarButtonItem").PerformClick()
                         afterSave = keys()
-                        Member(Of DevExpress.XtraBars.BarItem)(list, "NewBarButtonItem").PerformClick()
+                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(list, "NewBarButtonItem").PerformClick()
                         afterRefusal = keys()
-                        Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(list, "GroupsGridView").FocusedRowHandle = groups().FindIndex(Function(g) g.Clave = key)
-                        Member(Of DevExpress.XtraBars.BarItem)(list, "DeleteBarButtonItem").PerformClick()
+                        SubsetScreensTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(list, "GroupsGridView").FocusedRowHandle = groups().FindIndex(Function(g) g.Clave = key)
+                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(list, "DeleteBarButtonItem").PerformClick()
                         afterDelete = keys()
                     End Sub
         Dim seen = ProgramRunner.Run(
@@ -57,7 +53,7 @@ Public Class ButtonGroupFormsTests
                     host.Show()
                     Application.DoEvents()
                     ' The groups button Q is declared but no designer creates it: its click handler is raised as a click would.
-                    GetType(CTRL_ButtonConfig).GetMethod("Q_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Member(Of CTRL_ButtonConfig)(host, "CTRL_ButtonConfig1"), {Nothing, EventArgs.Empty})
+                    GetType(CTRL_ButtonConfig).GetMethod("Q_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(SubsetScreensTests.Member(Of CTRL_ButtonConfig)(host, "CTRL_ButtonConfig1"), {Nothing, EventArgs.Empty})
                 End Using
             End Sub,
             onWindow:=Sub(w)
@@ -67,9 +63,9 @@ Public Class ButtonGroupFormsTests
                               OnFirstClose(w, Sub() drive(w))
                           ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBD560010 AndAlso Not editors.Contains(w) Then
                               editors.Add(w)
-                              Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtClaveGrupo").Text = key
-                              Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtNombreGrupo").Text = "Ventas"
-                              Dim save = Member(Of DevExpress.XtraBars.BarItem)(w, "CloseButtonItem")
+                              SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtClaveGrupo").Text = key
+                              SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(w, "txtNombreGrupo").Text = "Ventas"
+                              Dim save = SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(w, "CloseButtonItem")
                               ' Saved as the runner closes it, so that its messages (the second one's refusal) are read.
                               OnFirstClose(w, Sub() save.PerformClick())
                           End If

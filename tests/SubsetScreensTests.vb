@@ -14,12 +14,12 @@ Public Class SubsetScreensTests
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('SubSetDet_Sist') IS NULL CREATE TABLE SubSetDet_Sist (id_subset int, directorio varchar(200), proceso varchar(100), parametros varchar(100), actualiza_encabezado int, ver_flujo int)", cs)
     End Sub
 
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+    Friend Shared Function Member(Of T)(owner As Object, name As String) As T
         Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
     End Function
 
     ' The list shows the subsets in force (a deleted one, estado -1, stays out); its "Procesos" button loads the focused
-    ' subset's processes and opens the subset's process window on it, with layout editing allowed.
+    ' subset's processes and opens the subset's process window on it, with layout editing allowed, listing them.
     <Fact>
     Public Sub SubsetList_ListsSubsetsInForce_ProcesosOpensTheSubset()
         Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
@@ -29,6 +29,7 @@ Public Class SubsetScreensTests
         Dim codes As List(Of String) = Nothing
         Dim subset As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo = Nothing
         Dim opened As LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC560013 = Nothing
+        Dim listed As DataTable = Nothing
         ' Any message the list shows (a failed read or open) is caught here and fails the test.
         Dim seen = ProgramRunner.Run(
             Sub()
@@ -43,7 +44,10 @@ Public Class SubsetScreensTests
                     Member(Of DevExpress.XtraBars.BarItem)(f, "BarButtonItem2").PerformClick()
                     subset = rows.Single(Function(r) r.Id = id)
                     opened = Application.OpenForms.OfType(Of LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC560013)().SingleOrDefault()
-                    If opened IsNot Nothing Then opened.Close()
+                    If opened IsNot Nothing Then
+                        listed = CType(Member(Of DevExpress.XtraGrid.GridControl)(opened, "GridControl2").DataSource, DataTable)
+                        opened.Close()
+                    End If
                 End Using
             End Sub)
         Assert.Empty(seen)
@@ -53,32 +57,7 @@ Public Class SubsetScreensTests
         Assert.NotNull(opened)
         Assert.True(opened.AllowEditLayout)
         Assert.Same(subset, GetType(LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC560013).GetField("m_SubSet", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(opened))
-    End Sub
-
-    ' The subset's process window, opened by the list's "Procesos" button, lays the subset's processes on its grid.
-    <Fact>
-    Public Sub ProcessWindow_ListsTheSubsetsProcesses()
-        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
-        Dim id As Integer = New Random().Next(100000, 999999)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO SubSet_Sist (id_subset, cod_subset, titulo, estado) VALUES ({0}, 'PRO{0}', 'Procesos', 1)", id), cs)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO SubSetDet_Sist VALUES ({0}, 'C:\procesos', 'Cierre', 'mes', 1, 0), ({0}, 'C:\procesos', 'Apertura', 'anio', 0, 1)", id), cs)
-        Dim listed As DataTable = Nothing
-        Dim seen = ProgramRunner.Run(
-            Sub()
-                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC590011
-                    f.Show()
-                    Application.DoEvents()
-                    GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
-                    Dim rows = CType(Member(Of DevExpress.XtraGrid.GridControl)(f, "GridControl1").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo))
-                    Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(f, "GridView1").FocusedRowHandle = rows.FindIndex(Function(r) r.Id = id)
-                    Member(Of DevExpress.XtraBars.BarItem)(f, "BarButtonItem2").PerformClick()
-                    Dim opened = Application.OpenForms.OfType(Of LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC560013)().Single()
-                    listed = CType(Member(Of DevExpress.XtraGrid.GridControl)(opened, "GridControl2").DataSource, DataTable)
-                    opened.Close()
-                End Using
-            End Sub)
-        Assert.Empty(seen)
-        Assert.Equal({"Apertura", "Cierre"}, listed.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ProcessName"))).OrderBy(Function(n) n).ToArray())
+        Assert.Equal({"Cierre"}, listed.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ProcessName"))).ToArray())
     End Sub
 
 End Class
