@@ -2,7 +2,7 @@
 ''' <summary>
 ''' Jobs of the book-scripting library LORVAVEX.MINETRA.xBook (part 009) that need no database.
 ''' The routines reach their book and sender late-bound, so small public stand-ins play the book's
-''' sheet, row, text box and form. A rejection shows a message box; DialogCloser closes it and counts it.
+''' sheet, row, text box and form. A rejection shows a message box; ProgramRunner reads and closes it.
 ''' </summary>
 Public Class xBookTests
 
@@ -48,36 +48,19 @@ Public Class xBookTests
         Public ReadOnly Property ToolBar As New ToolBarStandIn
     End Class
 
-    ''' <summary>Closes every message box the code under test opens and counts them.</summary>
-    Private NotInheritable Class DialogCloser
-        Implements IDisposable
-        Private ReadOnly _timer As New System.Windows.Forms.Timer With {.Interval = 200}
-        Public Shown As Integer
-        Public Sub New()
-            AddHandler _timer.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                            If f.GetType().Name.Contains("MessageBox") Then Shown += 1 : f.Close()
-                                        Next
-                                    End Sub
-            _timer.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _timer.Dispose()
-        End Sub
-    End Class
-
     <Fact>
     Public Sub ValidacionAvanzada_RfcRule_AcceptsValidRejectsInvalid()
         Dim control As New RfcControl
-        Using closer As New DialogCloser
-            control.TextBoxElement.Text = " GODE561231GR8 "
-            Assert.True(xBook.Validacion_Avanzada_(Nothing, control, "DGI_Existencia"))
-            Assert.Equal(0, closer.Shown)
-
-            control.TextBoxElement.Text = "GOD561231GR8"
-            Assert.False(xBook.Validacion_Avanzada_(Nothing, control, "DGI_Existencia"))
-            Assert.Equal(1, closer.Shown)
-        End Using
+        Dim verdicts As New List(Of Boolean)
+        ' On a thread of its own, as the programs run: nothing that another test left on the test thread closes the box unread.
+        Dim seen = ProgramRunner.Run(Sub()
+                                         control.TextBoxElement.Text = " GODE561231GR8 "
+                                         verdicts.Add(xBook.Validacion_Avanzada_(Nothing, control, "DGI_Existencia"))
+                                         control.TextBoxElement.Text = "GOD561231GR8"
+                                         verdicts.Add(xBook.Validacion_Avanzada_(Nothing, control, "DGI_Existencia"))
+                                     End Sub)
+        Assert.Equal({True, False}, verdicts)
+        Assert.Equal({"El RFC (Empresa) no existe o no esta en la estructura correcta ."}, seen)
     End Sub
 
     <Fact>
