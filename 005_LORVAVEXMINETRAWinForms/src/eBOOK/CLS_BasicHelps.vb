@@ -97,21 +97,9 @@ Public Class CLS_BasicHelps
     ''' name goes to the editor's EditValue. With WriteName the control's Text shows it as well.
     ''' </summary>
     Public Shared Sub FieldHelp(ByVal Editor As Object, ByVal TemplateId As Integer, ByVal Section As String, ByVal WriteName As Boolean)
-        Dim fields As CLS_Template_Field_Collection = CLS_Template_Field_Collection.getTemplateFields(TemplateId)
-        Dim table As New DataTable("Campos")
-        table.Columns.Add("Campo", GetType(String))
-        table.Columns.Add("Descripción", GetType(String))
-        If fields IsNot Nothing Then
-            For Each fi As CLS_Template_Fields In fields
-                If fi IsNot Nothing Then table.Rows.Add(fi.FieldName, fi.Description)
-            Next
-        End If
-        Dim row As DataRow = Pick(table, String.Format("Campos ({0})", Section))
-        If row Is Nothing OrElse Editor Is Nothing Then Return
-        Editor.EditValue = row(0).ToString
-        If WriteName AndAlso TypeOf Editor Is Control Then DirectCast(Editor, Control).Tag = row(0).ToString
+        FieldHelp(Editor, TemplateId, Section, Nothing, WriteName)
     End Sub
-    ''' <summary>The same help limited to the section's fields of one type (FieldType, as the field sheet passes its field's).</summary>
+    ''' <summary>The same help limited to the section's fields of one type (FieldType, as the field sheet passes its field's; Nothing: every type).</summary>
     Public Shared Sub FieldHelp(ByVal Editor As Object, ByVal TemplateId As Integer, ByVal Section As String, ByVal FieldType As String, ByVal WriteName As Boolean)
         Dim table As New DataTable("Campos")
         table.Columns.Add("Campo", GetType(String))
@@ -119,7 +107,7 @@ Public Class CLS_BasicHelps
         Dim fields As CLS_Template_Field_Collection = CLS_Template_Field_Collection.getTemplateFields(TemplateId)
         If fields IsNot Nothing Then
             For Each fi As CLS_Template_Fields In fields
-                If fi IsNot Nothing AndAlso String.Compare(Trim(fi.FieldType), FieldType, True) = 0 Then table.Rows.Add(fi.FieldName, fi.Description)
+                If fi IsNot Nothing AndAlso (FieldType Is Nothing OrElse String.Compare(Trim(fi.FieldType), FieldType, True) = 0) Then table.Rows.Add(fi.FieldName, fi.Description)
             Next
         End If
         Dim row As DataRow = Pick(table, String.Format("Campos ({0})", Section))
