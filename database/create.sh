@@ -11,6 +11,7 @@ mono "$exe" run "$port" master "$here/master.sql"
 for db in System Pass Welravia; do
     mono "$exe" run "$port" "$db" "$here/$db.sql"
 done
+mono "$exe" run "$port" System "$here/InternalBooks.sql"
 # The verification stops where the eBook templates are saved (CLS_CONF_DOC's "EXEC p_Conf_doc::: ... :::", a server
 # procedure in no part, called in a form no server takes), so the internal books get no tables; what it did before
 # that stays. Its stop is reported and does not fail the setup.

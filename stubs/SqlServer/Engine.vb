@@ -419,6 +419,8 @@ CREATE VIEW IF NOT EXISTS INFORMATION_SCHEMA_ROUTINES AS
             Case "CREATE", "ALTER"
                 If u1 = "PROC" OrElse u1 = "PROCEDURE" Then CreateProcedure(s, source, u0 = "ALTER") : Return
                 If u1 = "DATABASE" Then CreateDatabase(s(2).Value) : Return
+                ' ALTER TABLE t ALTER COLUMN: SQLite keeps a column's declared type and nullability, so nothing changes
+                If u0 = "ALTER" AndAlso u1 = "TABLE" AndAlso s.Skip(3).Any(Function(x) x.IsWord("ALTER")) Then Return
                 _textColumns = Nothing
             Case "DROP"
                 _textColumns = Nothing

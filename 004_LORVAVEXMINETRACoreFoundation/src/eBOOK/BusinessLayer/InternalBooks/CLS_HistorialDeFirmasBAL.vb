@@ -145,7 +145,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ' Fields are added in form order. TabIndex rises by 5 and Coord_Y by 20 from field to
             ' field, 25 through 205, and the last field sits at 250. A new field has to continue
             ' both sequences to keep its place on the form.
-            Dim TemplateField As CLS_Template_Fields
+            Dim TemplateField As New CLS_Template_Fields
             Dim TemplateFieldCollection As New _
                 CLS_Template_Field_Collection
 
