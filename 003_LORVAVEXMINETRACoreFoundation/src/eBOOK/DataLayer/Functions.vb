@@ -133,6 +133,12 @@ Namespace eBOOK.DataLayer
                     cmd.CommandText &= "; SELECT CAST(SCOPE_IDENTITY() AS int)"
                     cmd.Connection = cn : cmd.Transaction = tr
                     Dim newId As Integer = CInt(cmd.ExecuteScalar())
+                    ' The callers take this key as the row's Id and read it back from NUM_DOC (CLS_MAESTRA's document
+                    ' number) where the book has it and they gave none.
+                    Using num As New SqlCommand(String.Format("IF COL_LENGTH('{0}', 'NUM_DOC') IS NOT NULL UPDATE {0} SET NUM_DOC = @id WHERE CVE_ENC = @id AND NUM_DOC IS NULL", TableName), cn, tr)
+                        num.Parameters.AddWithValue("@id", newId)
+                        num.ExecuteNonQuery()
+                    End Using
                     InsertDetails(m, cn, tr, TableName, bookId, newId, Details)
                     tr.Commit()
                     Return newId
