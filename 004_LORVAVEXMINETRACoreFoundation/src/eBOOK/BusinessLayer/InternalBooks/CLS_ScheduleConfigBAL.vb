@@ -148,9 +148,9 @@ Namespace eBook.BusinessLayer.InternalBooks
             End If
 
             Dim mngBook As New CLS_Conf_Bloq With {.ConnectionString = ConnectionString}
-            ' This literal must stay equal to m_BookName, or the default agenda cannot find its
-            ' own book.
-            Dim LibroAgenda As Integer = mngBook.GetBookId("iScheduleConfig")
+            ' The default agenda's book is the one its appointments are kept in (the data layer of
+            ' CLS_ScheduleAppointment writes and reads a configuration's BookId): the system's agenda book.
+            Dim LibroAgenda As Integer = mngBook.GetBookId(CLS_ScheduleAppointment.m_BookName)
 
             If LibroAgenda > 0 Then
 
