@@ -126,8 +126,8 @@ Public Class xEBC930010
                 ' nothing), the click does nothing and shows no message.
                 If Not Me.GridView1.GetFocusedRow() Is Nothing Then
                     '---------------------------------------------------------------------------------------------------------------------------
-                    Dim CONFIG As Integer = CInt(GridView1.GetFocusedRowCellValue("CONFIG"))
-                    ' CInt throws InvalidCastException if the "CONFIG" cell holds DBNull. The
+                    Dim CONFIG As Integer = CInt(GridView1.GetFocusedRowCellValue("Id"))
+                    ' CInt throws InvalidCastException if the "Id" cell holds DBNull. The
                     ' Catch below turns that into a message box instead of opening the dialog.
                     ContactDirectoryConfigInfo = ContactDirectoryConfigBal.GetDirectoryConfig(CONFIG)
                     '---------------------------------------------------------------------------------------------------------------------------
@@ -238,7 +238,7 @@ Public Class xEBC930010
                 Cursor = Cursors.WaitCursor
                 '-------------------------------------------------------------------------------------------------------------------------------------
                 If Not Me.GridView1.GetFocusedRow Is Nothing Then
-                    Dim CONFIG As Integer = CInt(GridView1.GetFocusedRowCellValue("CONFIG"))
+                    Dim CONFIG As Integer = CInt(GridView1.GetFocusedRowCellValue("Id"))
                     ' Resource 98023 is used as a format string, and the CONFIG number is inserted
                     ' into it so the user sees which record will be deleted.
                     If MessageBox.Show(String.Format(GetResourceString(98023), CONFIG), 
@@ -281,7 +281,7 @@ Public Class xEBC930010
                 '---------------------------------------------------------------------------------------------------------------------------------
                 If Not Me.GridView1.GetFocusedRow() Is Nothing Then
                     '-----------------------------------------------------------------------------------------------------------------------------
-                    Dim CONFIG As Integer = CInt(GridView1.GetFocusedRowCellValue("CONFIG"))
+                    Dim CONFIG As Integer = CInt(GridView1.GetFocusedRowCellValue("Id"))
                     ' The entity is fetched while the grid row is still focused and readable,
                     ' before this form is asked to close.
                     ContactDirectoryConfigInfo = ContactDirectoryConfigBal.GetDirectoryConfig(CONFIG)
@@ -329,8 +329,8 @@ Public Class xEBC930010
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub LoadSourceData()
-        ' Every handler reads the focused row's "CONFIG" cell by name, so the table returned here
-        ' must keep a column with exactly that name.
+        ' Every handler reads the focused row's "Id" cell (the configuration's key, the first column
+        ' of this table) by name.
         dt = ContactDirectoryConfigBal.GetSimpleHelpTable
         GridControl1.DataSource = dt
         ' Column widths are fitted after binding, so they match the rows just loaded. This runs
