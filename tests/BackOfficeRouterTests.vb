@@ -87,6 +87,30 @@ Public Class BackOfficeRouterTests
         Assert.DoesNotContain(seen, Function(message) message.Contains("Invalid object name"))
     End Sub
 
+    ' EBC930010's window, the directory configuration (xEBC930010): it lists the system's default directory that the
+    ' setup's verification installed (CLS_ContactDirectoryConfigBAL.GetOrInstallDefaultDirectory) on its contacts book,
+    ' and its Change button opens the editor (xEBC930110) on that configuration.
+    <Fact>
+    Public Sub DirectoryConfiguration_ListsAndOpensTheInstalledDefaultDirectory()
+        Dim listed As DataRow = Nothing
+        Dim edited As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ContactDirectoryConfigInfo = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.Forms.xEBC930010
+                    f.Show()
+                    Dim grid = CType(f.Controls.Find("GridControl1", True).Single(), DevExpress.XtraGrid.GridControl)
+                    Dim table = CType(grid.DataSource, DataTable)
+                    listed = table.Select("Code = 'iDirectorioSistema'").Single()
+                    CType(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = table.Rows.IndexOf(listed)
+                    CType(GetType(eBook.Forms.xEBC930010).GetProperty("ChangeBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DevExpress.XtraBars.BarButtonItem).PerformClick()
+                End Using
+            End Sub,
+            onWindow:=Sub(w) edited = CType(w, eBook.Forms.xEBC930110).ContactDirectoryConfigInfo)
+        Assert.Equal({"xEBC930110"}, seen)
+        Assert.Equal(New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId("iDirectorioSistema"), CInt(listed("BookId")))
+        Assert.Equal({"iDirectorioSistema", "DirSistema"}, {edited.Code, edited.Name})
+    End Sub
+
     <Fact>
     Public Sub Router_ESC320010_OpensClientSetup()
         Assert.Contains("xESC320010", RunKey("ESC320010"))

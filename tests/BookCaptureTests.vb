@@ -44,10 +44,7 @@ Public Class BookCaptureTests
     <Fact>
     Public Sub PeriodClose_ListsTheUsersStillInTheAccountingSystem()
         Book("eConfigGral", "num_doc INT")
-        Book("Anios", "Anio INT")
-        Book("Meses", "Idice INT, Descripcion VARCHAR(20), seltab VARCHAR(1)")
         Book("ActiveUsers", ActiveUsersColumns)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT 1 FROM Meses) INSERT INTO Meses (Idice, Descripcion, seltab) VALUES (1,'Enero',''),(2,'Febrero',''),(3,'Marzo',''),(4,'Abril',''),(5,'Mayo',''),(6,'Junio',''),(7,'Julio',''),(8,'Agosto',''),(9,'Septiembre',''),(10,'Octubre',''),(11,'Noviembre',''),(12,'Diciembre','')", _cs)
         Dim captura As Integer = New Random().Next(100000, 999999)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO ActiveUsers (UsuarioActivo, FechaDeInicio, Seccion, IdCaptura) VALUES ('ANA', '2024-03-01T08:00:00', 'Polizas', {0})", captura), _cs)
         Dim sistema As New CLS_AccountingSystemInfo() With {.Clave = "EMP1", .IdCapturaContable = captura}

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The schedule windows that the client forms (eBOOK xEBC850010, CRM xCRC150011/150410/150510) open, against the SQL
-''' Server stand-in: the agenda book Agenda_Sistema is laid out here as the schedule's data class reads and writes it.
+''' Server stand-in, on the agenda book Agenda_Sistema that database/ ships.
 ''' </summary>
 Public Class ScheduleCrmFormsTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -8,10 +8,6 @@ Public Class ScheduleCrmFormsTests
     Public Sub New(fixture As SqlServerFixture)
         LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
-        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
-        SqlServerFixture.Book(cs, "Agenda_Sistema")
-        Dim columns = "AGE_PK_CODIGO int, AGE_FECHA_CREACION datetime, AGE_TIPO_ACTIVIDAD varchar(100), AGE_USR_ASIGNADO varchar(50), AGE_FECHA_CANCELACION datetime, AGE_COMENTARIO varchar(1000), AGE_FECHA_FIN datetime, AGE_FECHA_ESTIMADA datetime, AGE_AY1 varchar(200), AGE_AY_CODIGO1 int, AGE_AY2 varchar(200), AGE_AY_CODIGO2 int, AGE_AY3 varchar(200), AGE_AY_CODIGO3 int, AGE_ALTA_PRIORIDAD varchar(20), AGE_FECHA_MODIFICACION datetime, AGE_FECHA_ORIGINAL datetime, AGE_FECHA_REPROGRAMACION datetime, AGE_FECHA_INICIO datetime, AGE_HORA_INICIO int, AGE_MINUTO_INICIO int, AGE_ESTADO int, AGE_SUBTIPO_ACTIVIDAD varchar(100), AGE_USR_Supervisor varchar(50), AGC_PK_Clave varchar(50), AGE_NOTIFY int, AGE_Resultado varchar(200), AGC_FK_Meta varchar(50), AGE_Supervisor2 varchar(50), AGE_AsignadoPor varchar(50), AGE_Enterado varchar(50), AGE_AllDay int, AGE_Location varchar(200), AGE_PercentComplete int, AGE_ReminderInfo varchar(200), AGE_Type int, Age_UserCveOriginal varchar(10), Age_cvedep varchar(10), Age_cvegpo varchar(10), Age_cveunims varchar(10), Age_cveuadmin varchar(10), Age_cvecc varchar(10), Age_ActividadComercial varchar(10)"
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('Agenda_Sistema') IS NULL CREATE TABLE [dbo].[Agenda_Sistema] (CVE_ENC int IDENTITY(1,1) PRIMARY KEY, CVE_BLOQ int, USUARIO varchar(50), FHA_CAMBIO datetime, " & columns & ")", cs)
     End Sub
 
     ' The new-activity window (xSCC150011, as CRM's new-task button opens it): OK saves the activity for the client
