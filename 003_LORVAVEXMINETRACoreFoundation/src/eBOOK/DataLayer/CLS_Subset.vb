@@ -8,7 +8,7 @@ Namespace eBook.DataLayer
         ''' CLS_MAESTRA resolves both the header and the detail table names from this book name.
         ''' Changing it points every method at another book's tables.
         ''' </summary>
-        Public Const BookName As String = "SubSet_Sist"
+        Public Const BookName As String = "SubSet"
 
         Public Property ConnectionString As String
         ''' <summary>
