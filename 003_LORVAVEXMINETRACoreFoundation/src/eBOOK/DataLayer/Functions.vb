@@ -126,6 +126,10 @@ Namespace eBOOK.DataLayer
         Private Function InsertRow(ByVal m As CLS_MAESTRA, ByVal TableName As String, ByVal Book As Object, ByVal Fields As List(Of CLS_FieldValues), ByVal Details As List(Of List(Of CLS_FieldValues))) As Integer
             TableName = CheckTable(TableName, Book)
             Dim bookId As Integer = m.GetBookIdbyTableName(TableName)
+            ' The new document's number (NUM_DOC, which the books' entities read as their Id) is its row's key, in a book
+            ' laid out as CLS_MAESTRA lays one out.
+            Dim Columns As DataColumnCollection = getTableSchema(TableName, m.ConnectionString).Columns
+            Dim Numbered As Boolean = Columns.Contains("NUM_DOC") AndAlso Columns.Contains("CVE_ENC")
             Using cn As New SqlConnection(m.ConnectionString)
                 cn.Open()
                 Using tr As SqlTransaction = cn.BeginTransaction
@@ -133,6 +137,11 @@ Namespace eBOOK.DataLayer
                     cmd.CommandText &= "; SELECT CAST(SCOPE_IDENTITY() AS int)"
                     cmd.Connection = cn : cmd.Transaction = tr
                     Dim newId As Integer = CInt(cmd.ExecuteScalar())
+                    If Numbered Then
+                        Using num As New SqlCommand(String.Format("UPDATE {0} SET NUM_DOC = @id WHERE CVE_ENC = @id AND NUM_DOC IS NULL", TableName), cn, tr)
+                            num.Parameters.AddWithValue("@id", newId) : num.ExecuteNonQuery()
+                        End Using
+                    End If
                     InsertDetails(m, cn, tr, TableName, bookId, newId, Details)
                     tr.Commit()
                     Return newId
