@@ -1,8 +1,7 @@
 ''' <summary>
 ''' The button groups (internal book iButtonsGroup, CoreFoundation CLS_ButtonsGroup_BAL) through the windows the button
 ''' configuration opens: CTRL_ButtonConfig's groups button opens the list xEBD570010, whose New opens the editor
-''' xEBD560010. The program's book verification would make the book and its table, but it stops before the internal
-''' books (database/create.sh), so the book's row and header table are made here as CLS_MAESTRA lays a header out.
+''' xEBD560010, on the book as database/InternalBooks.sql ships it.
 ''' </summary>
 Public Class ButtonGroupFormsTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -10,9 +9,6 @@ Public Class ButtonGroupFormsTests
     Public Sub New(fixture As SqlServerFixture)
         LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
-        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('iButtonsGroup') IS NULL CREATE TABLE iButtonsGroup (" & LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields & ", Clave NVARCHAR(50), Nombre NVARCHAR(100), Descripcion NVARCHAR(500))", cs)
-        SqlServerFixture.Book(cs, "iButtonsGroup")
     End Sub
 
     ' Runs the action once, when the runner first closes the window: what it opens or shows is then read by the

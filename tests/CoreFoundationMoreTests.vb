@@ -1,5 +1,5 @@
 ' Jobs of the CoreFoundation (002-004) business classes brought into the build later, run against the SQL Server
-' stand-in: each book's header table is made as CLS_MAESTRA makes it and named in the book catalogue tab_mc_blqs.
+' stand-in on the internal books as database/InternalBooks.sql ships them.
 Public Class CoreFoundationMoreTests
     Implements IClassFixture(Of SqlServerFixture)
 
@@ -11,18 +11,10 @@ Public Class CoreFoundationMoreTests
         _cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
     End Sub
 
-    ' A book's header table with the fixed columns CLS_MAESTRA gives every header and the book's own columns.
-    Private Sub MakeBook(table As String, columns As String)
-        If LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT * FROM tab_mc_blqs WHERE NOM_BLQ = '" & table & "'", _cs).Rows.Count > 0 Then Return
-        SqlServerFixture.Book(_cs, table)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE {0} ({1}, {2})", table, LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields, columns), _cs)
-    End Sub
-
     ' The signing window (005 xEBD440010) loads the signer groups of a cycle, all of them or those of the
     ' confirmed initials, through CLS_GruposFirmantesBAL.
     <Fact>
     Public Sub SignerGroupsSavedAreReadBackByCycleAndInitials()
-        MakeBook("iGruposFirmantes", "Clave NVARCHAR(50), Nombre NVARCHAR(50), Descripcion NVARCHAR(500), OrdenJerarquico INT, CicloId INT, PasoFlujoTrabajo INT, FiltroId INT, DirDigitalizador NVARCHAR(200), ActivarFirma BIT, ActivarCancelar BIT, ActivarDescartar BIT, ActivarAnticipar BIT, ActivarSustitucion BIT, DigiFileDelete BIT, Iniciales NVARCHAR(50)")
         Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_GruposFirmantesBAL()
         Dim cycle = New Random().Next(1000, 1000000), code = "G" & cycle
         Dim id = bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = code, .Nombre = "Directores", .CicloId = cycle, .OrdenJerarquico = 2, .ActivarFirma = True})
@@ -45,7 +37,6 @@ Public Class CoreFoundationMoreTests
     ' The dashboard editor (005 xEBD470010) saves a dashboard with its questions; saving it again replaces the set.
     <Fact>
     Public Sub DashboardSavedWithQuestionsKeepsTheLastSetOfQuestions()
-        MakeBook("Dashboard", "name NVARCHAR(200), description NVARCHAR(500), XMLContent NVARCHAR(MAX), XMLName NVARCHAR(200), UpdateByPrilaza BIT, DashboardType INT, ReloadInterval INT")
         Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_DashboardBAL()
         Dim dash As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo With {.Name = "Ventas" & Guid.NewGuid().ToString("N"), .XMLName = "ventas.xml", .XMLContent = "<Dashboard/>"}
         Dim questions As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo) From {

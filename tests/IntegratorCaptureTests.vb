@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Job of the integrator capture screen of part 005 (xEBC850010, opened by the back office 006 for a client of an
-''' integrator configuration), run against the SQL Server stand-in with its configuration and principal book laid
-''' out in the System database as the code reads them.
+''' integrator configuration), run against the SQL Server stand-in: its configuration is a row of the shipped book
+''' iIntegradorConfig, its principal book a user book laid out here as the code reads it.
 ''' </summary>
 Public Class IntegratorCaptureTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -25,9 +25,9 @@ Public Class IntegratorCaptureTests
     <Fact>
     Public Sub CaptureScreen_OpensForItsConfiguration()
         Dim bookId = Book("iClientesIntegrador", "BLO_ID_ASOCIADO INT PRIMARY KEY, BLO_ID_BLOQ INT, BLO_FC_CREA INT, BLO_FC_PUBLICA INT, BLO_IN_STATUS INT, CCId INT, Nombre VARCHAR(50)")
-        Book("iIntegradorConfig", "Id INT, Iden INT, Clave VARCHAR(20), Nombre VARCHAR(50), Descripcion VARCHAR(50), StageMigrate INT, BookWork INT, ViewWork INT, ScheduleLog INT, ShowEmailButton BIT, SysAdd BIT, NoAdd BIT, SysEdit BIT, NoEdit BIT, SysDelete BIT, NoDelete BIT, SysTracing BIT, NoTracing BIT, SysTools BIT, NoTools BIT, TipoCifra INT")
-        Dim id As Integer = New Random().Next(100000, 999999)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO iIntegradorConfig (Id, Iden, Clave, Nombre, StageMigrate, BookWork, ShowEmailButton) VALUES ({0}, {0}, 'CLI', 'Clientes', 0, {1}, 0)", id, bookId), _cs)
+        ' The configuration's Id is its row's key; Iden, which the configuration is read back under, is the same.
+        Dim id = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("INSERT INTO iIntegradorConfig (Clave, Nombre, StageMigrate, BookWork, ShowEmailButton) VALUES ('CLI', 'Clientes', 0, {0}, 0); SELECT SCOPE_IDENTITY()", bookId), _cs))
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("UPDATE iIntegradorConfig SET Iden = {0} WHERE CVE_ENC = {0}", id), _cs)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO iClientesIntegrador (BLO_ID_ASOCIADO, CCId, Nombre) VALUES ({0}, {0}, 'Ana')", id), _cs)
         ' A back-office user below level 1, whose opening validates the key fields.
         Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario

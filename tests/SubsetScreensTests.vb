@@ -1,6 +1,6 @@
 ''' <summary>
-''' The subset list xEBC590011 (back office key EBC590011) against the SQL Server stand-in: the subset book SubSet_Sist
-''' and its process detail are laid out here as the subset data class (CoreFoundation CLS_Subset) reads them.
+''' The subset list xEBC590011 (back office key EBC590011) against the SQL Server stand-in, on the subset book SubSet and
+''' its process detail as database/InternalBooks.sql ships them.
 ''' </summary>
 Public Class SubsetScreensTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -8,24 +8,22 @@ Public Class SubsetScreensTests
     Public Sub New(fixture As SqlServerFixture)
         LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
-        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
-        SqlServerFixture.Book(cs, "SubSet_Sist", "SubSetDet_Sist")
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('SubSet_Sist') IS NULL CREATE TABLE SubSet_Sist (id_subset int, cod_subset varchar(20), titulo varchar(100), source_id_type int, source_id int, id_filter int, editar_campo int, editar_consulta int, visible_excel int, usa_session int, id_formasn int, visible_correo int, visible_preview int, solo_lectura int, permite_borrar int, permite_edit_in_grid int, id_ciclofirmas int, nivel_abc int, genera_archivo int, source_id_type_det int, source_id_det int, source_det int, relacion_campo_detalle varchar(100), relacion_campo_encabezado varchar(100), estado int)", cs)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('SubSetDet_Sist') IS NULL CREATE TABLE SubSetDet_Sist (id_subset int, directorio varchar(200), proceso varchar(100), parametros varchar(100), actualiza_encabezado int, ver_flujo int)", cs)
     End Sub
 
     Friend Shared Function Member(Of T)(owner As Object, name As String) As T
         Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
     End Function
 
-    ' The list shows the subsets in force (a deleted one, estado -1, stays out); its "Procesos" button loads the focused
-    ' subset's processes and opens the subset's process window on it, with layout editing allowed, listing them.
+    ' The list shows the subsets in force (a deleted one stays out); its "Procesos" button loads the focused subset's
+    ' processes and opens the subset's process window on it, with layout editing allowed, listing them. The subsets are
+    ' saved and deleted through the subset book's own class.
     <Fact>
     Public Sub SubsetList_ListsSubsetsInForce_ProcesosOpensTheSubset()
-        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
-        Dim id As Integer = New Random().Next(100000, 999999)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO SubSet_Sist (id_subset, cod_subset, titulo, estado) VALUES ({0}, 'VEN{0}', 'Ventas', 1), ({1}, 'BOR{1}', 'Borrado', -1)", id, id + 1), cs)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO SubSetDet_Sist VALUES ({0}, 'C:\procesos', 'Cierre', 'mes', 1, 0)", id), cs)
+        Dim book As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet()
+        Dim key = New Random().Next(100000, 999999)
+        Dim id = book.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo With {.Code = "VEN" & key, .Title = "Ventas", .SourceId = 1,
+            .Processes = New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetProcessInfo) From {New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetProcessInfo With {.ProcessName = "Cierre", .FullPath = "C:\procesos", .Parameters = "mes"}}})
+        book.Delete(book.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo With {.Code = "BOR" & key, .Title = "Borrado", .SourceId = 1}))
         Dim codes As List(Of String) = Nothing
         Dim subset As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo = Nothing
         Dim opened As LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC560013 = Nothing
@@ -51,8 +49,8 @@ Public Class SubsetScreensTests
                 End Using
             End Sub)
         Assert.Empty(seen)
-        Assert.Contains("VEN" & id, codes)
-        Assert.DoesNotContain("BOR" & (id + 1), codes)
+        Assert.Contains("VEN" & key, codes)
+        Assert.DoesNotContain("BOR" & key, codes)
         Assert.Equal("Cierre", subset.Processes.Single().ProcessName)
         Assert.NotNull(opened)
         Assert.True(opened.AllowEditLayout)
