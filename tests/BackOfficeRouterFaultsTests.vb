@@ -11,6 +11,7 @@ Public Class BackOfficeRouterFaultsTests
     Public Sub New(ByVal fixture As SqlServerFixture)
         LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
         LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.ID = 1, .Login = "adm"}
     End Sub
 
@@ -19,13 +20,30 @@ Public Class BackOfficeRouterFaultsTests
         Return ProgramRunner.Run(Sub() router.PerformOption())
     End Function
 
-    ''' <summary>OPCION_03 opens the user's schedule for the signed-in user, laid out by its designer (its title).</summary>
+    ''' <summary>OPCION_03 opens the user's schedule for the signed-in user, laid out by its designer (its title), with the
+    ''' user's schedule settings (saved first through their own class) and the calendars configured: the system's default
+    ''' calendar (installed by the project's verification) listed and checked.</summary>
     <Fact>
     Public Sub Router_OPCION_03_OpensTheUsersSchedule()
         Dim router = Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "OPCION_03")
         Dim titles As New List(Of String)
-        Assert.Contains("xSCC130011", ProgramRunner.Run(Sub() router.PerformOption(), onWindow:=Sub(f) titles.Add(f.Text)))
+        Dim calendars As List(Of String) = Nothing
+        Dim settings As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleUserConfigurationInfo With {.InitialHour = "08:00", .FinalHour = "18:00", .Interval = 30}
+        Dim userId = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass) VALUES ('CA', 'Carla Arias', 'ca', ''); SELECT CAST(SCOPE_IDENTITY() AS INT)",
+            New Hashtable, LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString, 30).Rows(0)(0))
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.ID = userId, .Login = "ca"}
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ScheduleUserBookConfigurationBAL.Save(settings)
+                router.PerformOption()
+            End Sub,
+            onWindow:=Sub(f)
+                          titles.Add(f.Text)
+                          calendars = CType(f.Controls.Find("Collector", True).Single(), CheckedListBox).CheckedItems.Cast(Of Object).Select(Function(c) c.ToString()).ToList()
+                      End Sub)
+        Assert.Contains("xSCC130011", seen)
         Assert.Contains("Production Schedule", titles)
+        Assert.Equal({"Agenda de Sistema"}, calendars)
     End Sub
 
     ''' <summary>OPCION_19 starts an outside program with the user's login; a program that isn't there is named in a message.</summary>

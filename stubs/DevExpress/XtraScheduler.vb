@@ -109,7 +109,18 @@ Namespace DevExpress.XtraScheduler
     End Class
 
     Public Class ResourceStorage
+        Private fDataSource As Object
+        ''' <summary>Raised when DataSource is set (the resource lists reload).</summary>
+        Public Event DataSourceChanged As EventHandler
         Public Property DataSource As Object
+            Get
+                Return fDataSource
+            End Get
+            Set(value As Object)
+                fDataSource = value
+                RaiseEvent DataSourceChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
         Public Property DataMember As String
         Public ReadOnly Property Mappings As New ResourceMappingInfo
         Public ReadOnly Property CustomFieldMappings As New CustomFieldMappingCollection
@@ -807,10 +818,12 @@ Namespace DevExpress.XtraScheduler.UI
         End Function
     End Class
 
-    ''' <summary>Lists the resources of its scheduler's storage, one CheckedListBoxItem (value: a ResourceCheckedListBoxItem) each.</summary>
+    ''' <summary>Lists the resources of its scheduler's storage, one CheckedListBoxItem (value: a ResourceCheckedListBoxItem) each,
+    ''' again whenever the storage's resources get a new source.</summary>
     Public Class ResourcesCheckedListBoxControl
         Inherits DevExpress.XtraEditors.CheckedListBoxControl
         Private fScheduler As DevExpress.XtraScheduler.SchedulerControl
+        Private fStorage As DevExpress.XtraScheduler.SchedulerStorage
         Public Property CheckMode As DevExpress.XtraEditors.CheckMode
         Public Property CheckStyle As DevExpress.XtraEditors.Controls.CheckStyles
         Public Property SchedulerControl As DevExpress.XtraScheduler.SchedulerControl
@@ -830,6 +843,10 @@ Namespace DevExpress.XtraScheduler.UI
             Dim storage As DevExpress.XtraScheduler.SchedulerStorage = Nothing
             If fScheduler IsNot Nothing Then storage = If(fScheduler.DataStorage, fScheduler.Storage)
             If storage Is Nothing Then Return
+            If storage IsNot fStorage Then
+                fStorage = storage
+                AddHandler storage.Resources.DataSourceChanged, Sub() LoadResources()
+            End If
             Items.Clear()
             For Each r As DevExpress.XtraScheduler.Resource In storage.Resources.Items
                 Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem(r), Convert.ToString(r.Caption)))

@@ -222,6 +222,29 @@ Partial Public Class xSCC130011
 #End Region
 
 #Region " Private Methods "
+    ' The window's loading: the user's schedule settings, the user list's builder and the appointments' book from the
+    ' business layer; the calendars (every configured one where the opener hands none, as 006's agenda option) as the
+    ' scheduler's resources; then the loading code above, the appointments last.
+    Private Sub xSCC130011_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            VO_ScheduleUserConfigurationInfo = CLS_ScheduleUserBookConfigurationBAL.GetEntityObject()
+            ClassSchedule = New CLS_Schedule
+            BLL_ScheduleAppointment = New CLS_ScheduleAppointment
+            If ScheduleConfigurationList Is Nothing Then ScheduleConfigurationList = New CLS_ScheduleConfigBAL().FindBy(New CLS_ScheduleConfigInfo)
+            Me.ScheduleDataStorage.Resources.Mappings.Id = "UserResourceId"
+            Me.ScheduleDataStorage.Resources.Mappings.Caption = "Name"
+            Me.ScheduleDataStorage.Resources.DataSource = ScheduleConfigurationList
+            ConfigStatusComboBox()
+            ConfigLabelsComboBox()
+            LoadConfiguationForm()
+            UnCheckCalendarsCheckedListBoxControl()
+            LoadConfigurationList()
+            LoadAppointmentDataGridView()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+    End Sub
+
     Private Sub LoadConfiguationForm()
         Try
             Me.ScheduleControl.Start = Today

@@ -114,9 +114,9 @@ Namespace eBOOK.DataLayer.InternalBooks
             Return name.Trim
         End Function
 
-        ''' <summary>Id and name of every type, for the help (lookup) of the book.</summary>
+        ''' <summary>Id and name (as Description, the column the calendar window's labels read) of every type, for the help (lookup) of the book.</summary>
         Public Function GetSimpleHelpTable() As DataTable
-            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT CVE_ENC AS Id, {0} FROM {1} ORDER BY {0}", CLS_ScheduleActivityTypeInfo.FieldName.Name, Table()), ConnectionString)
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT CVE_ENC AS Id, {0} AS Description FROM {1} ORDER BY {0}", CLS_ScheduleActivityTypeInfo.FieldName.Name, Table()), ConnectionString)
         End Function
 
         Public Function GetActivityType(ByVal Id As Integer) As CLS_ScheduleActivityTypeInfo
