@@ -365,13 +365,13 @@ Namespace eBook.BusinessLayer
                         ' case and surrounding spaces. Each branch builds a throwaway instance
                         ' only to read its BookName.
                         If lBookName = (New BusinessLayer.InternalBooks.CLS_ScheduleActivityTypes).BookName.Trim.ToUpper Then
-                            ' CObj makes this a late-bound call resolved at run time. If the book
-                            ' class lacks the method, the call fails only when this line runs.
-                            CObj(IBook).GetOrInstallDefaultActivityTypes()
+                            ' CObj makes this a late-bound call resolved at run time: the book's
+                            ' defaults, its CreateInitialCatalog.
+                            CObj(IBook).CreateInitialCatalog()
                         ElseIf lBookName = (New BusinessLayer.InternalBooks.CLS_ScheduleUserBookConfigurationBAL).BookName.Trim.ToUpper Then
                             ' This branch calls the same method name as the branch above, on a
                             ' different book class.
-                            CObj(IBook).GetOrInstallDefaultActivityTypes()
+                            CObj(IBook).CreateInitialCatalog()
                         ElseIf lBookName = (New BusinessLayer.InternalBooks.CLS_PasswordsTable).BookName.Trim.ToUpper Then
                             ' Default data is installed through a new instance, not through IBook.
                             Dim lPasswordBookBAL As New InternalBooks.CLS_PasswordsTable
