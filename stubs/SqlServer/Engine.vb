@@ -538,7 +538,7 @@ CREATE VIEW IF NOT EXISTS INFORMATION_SCHEMA_ROUTINES AS
         While nameEnd < s.Count AndAlso (s(nameEnd).IsName OrElse s(nameEnd).Text = ".") AndAlso Not s(nameEnd).IsWord("AS")
             nameEnd += 1
         End While
-        Dim name = ProcName(s.Skip(2).ToList())
+        Dim name = ProcName(s.Skip(2).Take(nameEnd - 2).ToList())
         Dim asAt = s.FindIndex(nameEnd, Function(x) x.IsWord("AS"))
         If asAt < 0 Then Throw New SqlError(102, "Incorrect syntax near '" & name & "'.")
         Dim pars = s.Skip(nameEnd).Take(asAt - nameEnd).ToList()
