@@ -151,3 +151,84 @@ GO
 IF OBJECT_ID('PermissionByUser') IS NULL
 CREATE TABLE [dbo].[PermissionByUser] ([Id] INT NOT NULL, [Permission] INT NULL)
 GO
+-- The user groups that 010's CLS_GROUP (and CLS_USUARIO through it) reads and writes in grupos and GroupUser, each
+-- procedure taking its arguments in the order its caller sends them. Hours come day-first ("dd/MM/yyyy HH:mm", the
+-- date part 01/01/0001 when unset) and only their hour is kept, as 001's own CLS_GROUP stores it.
+-- SP_LISTAR_GROUP: CLS_GROUP.GetAllGroupsDbPass (GetAllGroups_). ID, Clave, Descripcion come first (xPWC320010 and
+-- xPWC100012 read them by position); DESCRIPCION_GROUP for xPWC100011, ClaveConvocatoria and Titulo for xPWC290010's grid.
+IF OBJECT_ID('SP_LISTAR_GROUP') IS NOT NULL DROP PROCEDURE [dbo].[SP_LISTAR_GROUP]
+GO
+CREATE PROCEDURE [dbo].[SP_LISTAR_GROUP] AS
+SELECT [grupo_id] AS [ID], [clave] AS [Clave], [grupo] AS [Descripcion], [grupo] AS [DESCRIPCION_GROUP],
+    [clave] AS [ClaveConvocatoria], [grupo] AS [Titulo] FROM [dbo].[grupos]
+GO
+-- SP_INSERTAR_GRUPO1: CLS_GROUP.Insert; gives the new group's id.
+IF OBJECT_ID('SP_INSERTAR_GRUPO1') IS NOT NULL DROP PROCEDURE [dbo].[SP_INSERTAR_GRUPO1]
+GO
+CREATE PROCEDURE [dbo].[SP_INSERTAR_GRUPO1] @CLAVE NVARCHAR(50), @DESCRIPCION NVARCHAR(100), @NIVEL INT, @DIAINI INT, @DIAFIN INT,
+    @DIAS NVARCHAR(7), @HORAINI NVARCHAR(20), @HORAFIN NVARCHAR(20) AS
+INSERT INTO [dbo].[grupos] ([clave], [grupo], [nivel], [diaini], [diafin], [dias], [horaini], [horafin])
+VALUES (@CLAVE, @DESCRIPCION, @NIVEL, @DIAINI, @DIAFIN, @DIAS, RIGHT(@HORAINI, 5), RIGHT(@HORAFIN, 5))
+SELECT CAST(SCOPE_IDENTITY() AS INT)
+GO
+-- SP_ACTUALIZAR_GRUPO: CLS_GROUP.Update; the group is the one of the code sent last.
+IF OBJECT_ID('SP_ACTUALIZAR_GRUPO') IS NOT NULL DROP PROCEDURE [dbo].[SP_ACTUALIZAR_GRUPO]
+GO
+CREATE PROCEDURE [dbo].[SP_ACTUALIZAR_GRUPO] @DESCRIPCION NVARCHAR(100), @NIVEL INT, @DIAINI INT, @DIAFIN INT, @DIAS NVARCHAR(7),
+    @HORAINI NVARCHAR(20), @HORAFIN NVARCHAR(20), @CLAVE NVARCHAR(50) AS
+UPDATE [dbo].[grupos] SET [grupo] = @DESCRIPCION, [nivel] = @NIVEL, [diaini] = @DIAINI, [diafin] = @DIAFIN, [dias] = @DIAS,
+    [horaini] = RIGHT(@HORAINI, 5), [horafin] = RIGHT(@HORAFIN, 5) WHERE [clave] = @CLAVE
+GO
+-- SP_ELIMINAR_GRUPO: CLS_GROUP.Delete(Code) sends the group's code, Delete(IdGroup) (xPWC290010's delete) its id.
+IF OBJECT_ID('SP_ELIMINAR_GRUPO') IS NOT NULL DROP PROCEDURE [dbo].[SP_ELIMINAR_GRUPO]
+GO
+CREATE PROCEDURE [dbo].[SP_ELIMINAR_GRUPO] @GRUPO NVARCHAR(50) AS
+DELETE FROM [dbo].[grupos] WHERE [clave] = @GRUPO OR CONVERT(NVARCHAR(50), [grupo_id]) = @GRUPO
+GO
+-- SP_ELIMINAR_USER_RELATION_GROUP: CLS_GROUP.Delete (both), the group's users.
+IF OBJECT_ID('SP_ELIMINAR_USER_RELATION_GROUP') IS NOT NULL DROP PROCEDURE [dbo].[SP_ELIMINAR_USER_RELATION_GROUP]
+GO
+CREATE PROCEDURE [dbo].[SP_ELIMINAR_USER_RELATION_GROUP] @GroupId INT AS
+DELETE FROM [dbo].[GroupUser] WHERE [GroupId] = @GroupId
+GO
+-- SP_RECUPERAR_IDGRUPO_CLAVE: CLS_GROUP.GetIdGroup, which names the database ('DBPASS', this one) before the code.
+IF OBJECT_ID('SP_RECUPERAR_IDGRUPO_CLAVE') IS NOT NULL DROP PROCEDURE [dbo].[SP_RECUPERAR_IDGRUPO_CLAVE]
+GO
+CREATE PROCEDURE [dbo].[SP_RECUPERAR_IDGRUPO_CLAVE] @BASE NVARCHAR(50), @CLAVE NVARCHAR(50) AS
+SELECT [grupo_id] FROM [dbo].[grupos] WHERE [clave] = @CLAVE
+GO
+-- SP_RECUPERAR_GROUPSIDS_BY_USERID: CLS_GROUP.GroupsIdsByUserId (CLS_USUARIO.GroupsInfo, CLS_PERMISOS).
+IF OBJECT_ID('SP_RECUPERAR_GROUPSIDS_BY_USERID') IS NOT NULL DROP PROCEDURE [dbo].[SP_RECUPERAR_GROUPSIDS_BY_USERID]
+GO
+CREATE PROCEDURE [dbo].[SP_RECUPERAR_GROUPSIDS_BY_USERID] @UserId INT AS
+SELECT [GroupId] AS [ID_GROUPS] FROM [dbo].[GroupUser] WHERE [UserId] = @UserId
+GO
+-- SP_RECUPERAR_TODADAS_RELACIONES_USUARIO_GRUPO: CLS_GROUP.GetAllRelations.
+IF OBJECT_ID('SP_RECUPERAR_TODADAS_RELACIONES_USUARIO_GRUPO') IS NOT NULL DROP PROCEDURE [dbo].[SP_RECUPERAR_TODADAS_RELACIONES_USUARIO_GRUPO]
+GO
+CREATE PROCEDURE [dbo].[SP_RECUPERAR_TODADAS_RELACIONES_USUARIO_GRUPO] AS
+SELECT [GroupId], [UserId], [CreatorId] FROM [dbo].[GroupUser]
+GO
+-- SP_RECUPERAR_GRUPO: CLS_GROUP.GetGroupByIdDbPass (GetGroupById_), read by CLS_GROUP.GetGroup.
+IF OBJECT_ID('SP_RECUPERAR_GRUPO') IS NOT NULL DROP PROCEDURE [dbo].[SP_RECUPERAR_GRUPO]
+GO
+CREATE PROCEDURE [dbo].[SP_RECUPERAR_GRUPO] @Id INT AS
+SELECT [grupo_id] AS [ID_GROUPS], [clave] AS [CLAVE_GROUP], [grupo] AS [DESCRIPCION_GROUP], [nivel] AS [NIVEL], [diaini] AS [DIAINI],
+    [diafin] AS [DIAFIN], [horaini] AS [HORAINI], [horafin] AS [HORAFIN], [dias] AS [DIAS] FROM [dbo].[grupos] WHERE [grupo_id] = @Id
+GO
+-- SP_RECUPERAR_GRUPO_BY_ID: CLS_GROUP.GetGroupByIdDbMinetra, read by CLS_GROUP.GetGroupDbMinetra (ID_GROUP).
+IF OBJECT_ID('SP_RECUPERAR_GRUPO_BY_ID') IS NOT NULL DROP PROCEDURE [dbo].[SP_RECUPERAR_GRUPO_BY_ID]
+GO
+CREATE PROCEDURE [dbo].[SP_RECUPERAR_GRUPO_BY_ID] @Id INT AS
+SELECT [grupo_id] AS [ID_GROUP], [clave] AS [CLAVE_GROUP], [grupo] AS [DESCRIPCION_GROUP], [nivel] AS [NIVEL], [diaini] AS [DIAINI],
+    [diafin] AS [DIAFIN], [horaini] AS [HORAINI], [horafin] AS [HORAFIN], [dias] AS [DIAS] FROM [dbo].[grupos] WHERE [grupo_id] = @Id
+GO
+-- SP_RECUPERAR_GRUPO_BY_CLAVE: CLS_GROUP.GetGroupByCodeDbPass (GetGroupByCode_, read by GetGroup: ID_GROUPS) and
+-- GetGroupByCodeDbMinetra (read by GetGroupDbMinetra: ID_GROUP).
+IF OBJECT_ID('SP_RECUPERAR_GRUPO_BY_CLAVE') IS NOT NULL DROP PROCEDURE [dbo].[SP_RECUPERAR_GRUPO_BY_CLAVE]
+GO
+CREATE PROCEDURE [dbo].[SP_RECUPERAR_GRUPO_BY_CLAVE] @CLAVE NVARCHAR(50) AS
+SELECT [grupo_id] AS [ID_GROUPS], [grupo_id] AS [ID_GROUP], [clave] AS [CLAVE_GROUP], [grupo] AS [DESCRIPCION_GROUP], [nivel] AS [NIVEL],
+    [diaini] AS [DIAINI], [diafin] AS [DIAFIN], [horaini] AS [HORAINI], [horafin] AS [HORAFIN], [dias] AS [DIAS]
+FROM [dbo].[grupos] WHERE [clave] = @CLAVE
+GO

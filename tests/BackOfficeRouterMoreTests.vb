@@ -24,9 +24,44 @@ Public Class BackOfficeRouterMoreTests
 
     <Theory>
     <InlineData("ESC120011", "xESC120011")>
-    <InlineData("ESC140011", "xESC140011")>
     Public Sub Router_WelraviaKey_OpensItsForm(ByVal key As String, ByVal form As String)
         Assert.Contains(form, RunKey(key))
+    End Sub
+
+    ''' <summary>PWC290010 lists the Pass groups (SP_LISTAR_GROUP): a group saved through CLS_GROUP, as the group editor
+    ''' xPWC170011 saves it, is a row of the grid, with no message on opening.</summary>
+    <Fact>
+    Public Sub Router_PWC290010_ListsTheSavedGroup()
+        ProgramRunner.Run(Sub() Call New LORVAVEX.EVRERA.Classes.CLS_GROUP With {.Clave = "VTA290", .Descripcion = "Ventas"}.Insert())
+        Dim rows As DataTable = Nothing
+        Dim router = DirectCast(Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "PWC290010"), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
+        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(), onWindow:=Sub(f) rows = CType(SubsetScreensTests.Member(Of DevExpress.XtraGrid.GridControl)(f, "GridControl1").DataSource, DataTable))
+        Assert.Equal({"xPWC290010"}, seen.ToArray())
+        Assert.Contains(rows.Rows.Cast(Of DataRow)(), Function(r) CStr(r("ClaveConvocatoria")) = "VTA290" AndAlso CStr(r("Titulo")) = "Ventas")
+    End Sub
+
+    ''' <summary>ESC140011, the menu permissions of a group: the code typed is found among the Pass groups (SP_LISTAR_GROUP),
+    ''' and leaving the field loads that group (SP_RECUPERAR_GRUPO_BY_CLAVE) and shows its description. Typed as the runner
+    ''' closes the window, so that the messages of what follows (the group's menus) are read.</summary>
+    <Fact>
+    Public Sub Router_ESC140011_FindsAPassGroupByItsCode()
+        ProgramRunner.Run(Sub() Call New LORVAVEX.EVRERA.Classes.CLS_GROUP With {.Clave = "VTA140", .Descripcion = "Ventas"}.Insert())
+        Dim description As String = Nothing
+        Dim router = DirectCast(Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "ESC140011"), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
+        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(),
+            onWindow:=Sub(f)
+                          If description IsNot Nothing Then Return
+                          description = String.Empty
+                          AddHandler f.FormClosing,
+                              Sub(s, e)
+                                  If description <> String.Empty Then Return
+                                  SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "TEXTEDITclvGroup").Text = "VTA140"
+                                  f.GetType().GetMethod("TEXTEDITclvGroup_Leave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+                                  description = SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "TEXTEDITdesGroup").Text
+                              End Sub
+                      End Sub)
+        Assert.Equal("xESC140011", seen.First())
+        Assert.Equal("Ventas", description)
     End Sub
 
     <Theory>
