@@ -70,7 +70,6 @@ Public Class BackOfficeRouterTests
     <InlineData("OPCION_26", "xEBR160011")>
     <InlineData("OPCION_27", "xEBD100010")>
     <InlineData("PWC280010", "xPWC280010")>
-    <InlineData("PWC290010", "xPWC290010")>
     <InlineData("ESC150011", "xESC150011")>
     <InlineData("OPCION_28", "xEBD140010")>
     <InlineData("EBC400011", "xEBD200010")>

@@ -18,6 +18,20 @@ Public Class CoreFoundationMoreTests
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE {0} ({1}, {2})", table, LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields, columns), _cs)
     End Sub
 
+    ' OPCION_21 (006) makes the department's auxiliary reports, each saved with its questions through CLS_ReportBAL.Save:
+    ' a question's texts go quoted into ebs_FilterCatalog (in no script of database/ yet: made here). The job then builds
+    ' the report's base procedure, from the code's own SQL that no server takes; BasicReport leaves that step out.
+    <Fact>
+    Public Sub ReportIsSavedWithItsQuestions()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('ebs_FilterCatalog') IS NULL CREATE TABLE [dbo].[ebs_FilterCatalog] ([Id] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [FilterName] NVARCHAR(100) NULL, [FilterPrompt] NVARCHAR(200) NULL, [FieldType] NVARCHAR(50) NULL, [FieldTable] NVARCHAR(100) NULL, [FieldName] NVARCHAR(100) NULL, [CompareType] NVARCHAR(20) NULL, [DefaultValue] NVARCHAR(200) NULL, [ReportId] INT NULL, [HelpId] INT NULL, [EnvironmentVariableId] INT NULL, [Obligatorio] BIT NULL, [SoloLectura] BIT NULL, [FiltroPadre] NVARCHAR(100) NULL, [AyudaMultiple] BIT NULL)", _cs)
+        Dim name = "Balanza " & New Random().Next(1000, 1000000)
+        Dim question As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo With {.FilterName = "MesID", .FilterPrompt = name, .FieldType = "TXT", .CompareOperator = "=", .Obligatorio = True, .DefaultValue = "12"}
+        Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_ReportBAL With {.BasicReport = True}
+        bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = name, .Description = "Balanza mensual"}, New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) From {question})
+        Dim saved = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT FilterName, FieldType, CompareType, DefaultValue FROM ebs_FilterCatalog WHERE FilterPrompt = '" & name & "'", _cs).Rows
+        Assert.Equal({"MesID", "TXT", "=", "12"}, saved.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) CStr(v)))
+    End Sub
+
     ' The signing window (005 xEBD440010) loads the signer groups of a cycle, all of them or those of the
     ' confirmed initials, through CLS_GruposFirmantesBAL.
     <Fact>

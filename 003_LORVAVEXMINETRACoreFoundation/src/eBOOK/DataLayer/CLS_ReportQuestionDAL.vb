@@ -116,9 +116,9 @@ Public Class CLS_ReportQuestionDAL
         Return SqlHelper.ExecuteScalar("INSERT INTO ebs_FilterCatalog (filtername, filterprompt," &
                      "fieldtype,  fieldtable, fieldname,comparetype," &
                      "defaultvalue, reportid,HelpId,environmentvariableid,obligatorio,sololectura,Filtropadre,AyudaMultiple)" &
-   "VALUES(" & Funciones.sqlEscape(ReportQuestionInfo.FilterName) & ", " & Funciones.sqlEscape(ReportQuestionInfo.FilterPrompt) & ", " & Funciones.sqlEscape(ReportQuestionInfo.FieldType) & ", " & Funciones.sqlEscape(ReportQuestionInfo.FieldTable) & ", " &
-   Funciones.sqlEscape(ReportQuestionInfo.FieldName) & ", " & Funciones.sqlEscape(ReportQuestionInfo.CompareOperator) & ", " & Funciones.sqlEscape(ReportQuestionInfo.DefaultValue) &
-                     "," & ReportQuestionInfo.ReportId & "," & ReportQuestionInfo.HelpId & "," & ReportQuestionInfo.EnvironmentVariable & "," & IIf(ReportQuestionInfo.Obligatorio, 1, 0) & "," & IIf(ReportQuestionInfo.SoloLectura, 1, 0) & "," + sqlEscape(ReportQuestionInfo.FiltroPadre) & "," & IIf(ReportQuestionInfo.AyudaMultiple, 1, 0) & ")" & "select SCOPE_IDENTITY()", ConnectionString)
+   "VALUES('" & Funciones.sqlEscape(ReportQuestionInfo.FilterName) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.FilterPrompt) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.FieldType) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.FieldTable) & "', '" &
+   Funciones.sqlEscape(ReportQuestionInfo.FieldName) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.CompareOperator) & "', '" & Funciones.sqlEscape(ReportQuestionInfo.DefaultValue) &
+                     "'," & ReportQuestionInfo.ReportId & "," & ReportQuestionInfo.HelpId & "," & ReportQuestionInfo.EnvironmentVariable & "," & IIf(ReportQuestionInfo.Obligatorio, 1, 0) & "," & IIf(ReportQuestionInfo.SoloLectura, 1, 0) & ",'" + sqlEscape(ReportQuestionInfo.FiltroPadre) & "'," & IIf(ReportQuestionInfo.AyudaMultiple, 1, 0) & ")" & "select SCOPE_IDENTITY()", ConnectionString)
     End Function
 
     ''' <summary>
@@ -130,9 +130,9 @@ Public Class CLS_ReportQuestionDAL
 
         ' Rows are matched by Id only, so ReportQuestionInfo.Id must hold the key of the row to
         ' change. Every other column is overwritten.
-        Return SQLDisconectedSchema.ExecuteScalar("UPDATE EBS_FilterCatalog SET FilterName=" & Funciones.sqlEscape(ReportQuestionInfo.FilterName) & ", FilterPrompt=" & Funciones.sqlEscape(ReportQuestionInfo.FilterPrompt) & ",FieldType=" & Funciones.sqlEscape(ReportQuestionInfo.FieldType) & ", FieldTable=" & Funciones.sqlEscape(ReportQuestionInfo.FieldTable) &
-       ", FieldName=" & Funciones.sqlEscape(ReportQuestionInfo.FieldName) & ",CompareType=" & Funciones.sqlEscape(ReportQuestionInfo.CompareOperator) & ", DefaultValue=" & Funciones.sqlEscape(ReportQuestionInfo.DefaultValue) &
-       ", ReportId=" & ReportQuestionInfo.ReportId & ", HelpId=" & ReportQuestionInfo.HelpId & ",environmentvariableid=" & ReportQuestionInfo.EnvironmentVariable & ",Obligatorio=" & IIf(ReportQuestionInfo.Obligatorio, 1, 0) & ",SoloLectura= " & IIf(ReportQuestionInfo.SoloLectura, 1, 0) & ",FiltroPadre=" & Funciones.sqlEscape(ReportQuestionInfo.FiltroPadre) & ",AyudaMultiple=" & IIf(ReportQuestionInfo.AyudaMultiple, "1", "0") & "  WHERE Id=" & ReportQuestionInfo.Id & "", ConnectionString)
+        Return SQLDisconectedSchema.ExecuteScalar("UPDATE EBS_FilterCatalog SET FilterName='" & Funciones.sqlEscape(ReportQuestionInfo.FilterName) & "', FilterPrompt='" & Funciones.sqlEscape(ReportQuestionInfo.FilterPrompt) & "',FieldType='" & Funciones.sqlEscape(ReportQuestionInfo.FieldType) & "', FieldTable='" & Funciones.sqlEscape(ReportQuestionInfo.FieldTable) &
+       "', FieldName='" & Funciones.sqlEscape(ReportQuestionInfo.FieldName) & "',CompareType='" & Funciones.sqlEscape(ReportQuestionInfo.CompareOperator) & "', DefaultValue='" & Funciones.sqlEscape(ReportQuestionInfo.DefaultValue) &
+       "', ReportId=" & ReportQuestionInfo.ReportId & ", HelpId=" & ReportQuestionInfo.HelpId & ",environmentvariableid=" & ReportQuestionInfo.EnvironmentVariable & ",Obligatorio=" & IIf(ReportQuestionInfo.Obligatorio, 1, 0) & ",SoloLectura= " & IIf(ReportQuestionInfo.SoloLectura, 1, 0) & ",FiltroPadre='" & Funciones.sqlEscape(ReportQuestionInfo.FiltroPadre) & "',AyudaMultiple=" & IIf(ReportQuestionInfo.AyudaMultiple, "1", "0") & "  WHERE Id=" & ReportQuestionInfo.Id & "", ConnectionString)
     End Function
 
     Public Function GetSimpleHelpQuestionTable() As DataTable
