@@ -143,3 +143,12 @@ IF OBJECT_ID('PRB_BLOQUE') IS NULL
 CREATE TABLE [dbo].[PRB_BLOQUE] (
     [I_BLOQUE] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [codigo] INT NULL, [Desc_Bloque] NVARCHAR(100) NULL, [tiptablas] NVARCHAR(100) NULL)
 GO
+-- ebs_FilterCatalog: the questions of the reports (003 CLS_ReportQuestionDAL's Insert, Update, Delete and reads), that
+-- CLS_ReportBAL.Save writes with each report (006 OPCION_21, the department's auxiliary reports).
+IF OBJECT_ID('ebs_FilterCatalog') IS NULL
+CREATE TABLE [dbo].[ebs_FilterCatalog] (
+    [Id] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [FilterName] NVARCHAR(100) NULL, [FilterPrompt] NVARCHAR(200) NULL,
+    [FieldType] NVARCHAR(50) NULL, [FieldTable] NVARCHAR(100) NULL, [FieldName] NVARCHAR(100) NULL, [CompareType] NVARCHAR(20) NULL,
+    [DefaultValue] NVARCHAR(200) NULL, [ReportId] INT NULL, [HelpId] INT NULL, [EnvironmentVariableId] INT NULL,
+    [Obligatorio] BIT NULL, [SoloLectura] BIT NULL, [FiltroPadre] NVARCHAR(100) NULL, [AyudaMultiple] BIT NULL)
+GO

@@ -11,6 +11,19 @@ Public Class CoreFoundationMoreTests
         _cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
     End Sub
 
+    ' OPCION_21 (006) makes the department's auxiliary reports, each saved with its questions through CLS_ReportBAL.Save:
+    ' a question's texts go quoted into ebs_FilterCatalog. The job then builds
+    ' the report's base procedure, from the code's own SQL that no server takes; BasicReport leaves that step out.
+    <Fact>
+    Public Sub ReportIsSavedWithItsQuestions()
+        Dim name = "Balanza " & New Random().Next(1000, 1000000)
+        Dim question As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo With {.FilterName = "MesID", .FilterPrompt = name, .FieldType = "TXT", .CompareOperator = "=", .Obligatorio = True, .DefaultValue = "12"}
+        Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_ReportBAL With {.BasicReport = True}
+        bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = name, .Description = "Balanza mensual"}, New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) From {question})
+        Dim saved = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT FilterName, FieldType, CompareType, DefaultValue FROM ebs_FilterCatalog WHERE FilterPrompt = '" & name & "'", _cs).Rows
+        Assert.Equal({"MesID", "TXT", "=", "12"}, saved.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) CStr(v)))
+    End Sub
+
     ' The signing window (005 xEBD440010) loads the signer groups of a cycle, all of them or those of the
     ' confirmed initials, through CLS_GruposFirmantesBAL.
     <Fact>
