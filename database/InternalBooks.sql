@@ -357,6 +357,16 @@ IF OBJECT_ID('Agenda_Sistema') IS NULL CREATE TABLE [dbo].[Agenda_Sistema] (CVE_
 GO
 IF OBJECT_ID('Agenda_Sistema_DOCS') IS NULL CREATE TABLE [dbo].[Agenda_Sistema_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
+-- Actividades: the activities book that the calendar's appointments join (003 CLS_Activity.BookName; CLS_ScheduleAppointment's
+-- GetAppointments and its list query: AGE_FK_Activity = ACT_PK_HERE, the appointment's Label and the activity's columns).
+-- No part fills it: it ships empty, so the calendar lists the appointments of the activities that a user's data holds.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'Actividades')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('Actividades', 'Actividades', 0, 1, 1, 1, 'Actividades', 'Actividades_DOCS')
+GO
+IF OBJECT_ID('Actividades') IS NULL CREATE TABLE [dbo].[Actividades] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [ACT_PK_HERE] INT, [Label] NVARCHAR(255), [Act_Codigo_Naturaleza] NVARCHAR(50), [Act_Codigo_Tipo] NVARCHAR(50), [Act_Tipoh] NVARCHAR(255), [Act_SubTipo] NVARCHAR(255), [Act_Modoh] NVARCHAR(255), [Act_Asunto] NVARCHAR(500), [Act_DruUsr1] NVARCHAR(255))
+GO
+IF OBJECT_ID('Actividades_DOCS') IS NULL CREATE TABLE [dbo].[Actividades_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
 -- iScheduleConfig (CLS_ScheduleConfigBAL), version 4.2.8.9
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'iScheduleConfig')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('iScheduleConfig', 'Configuracion de Agendas', 0, 1, 1, 1, 'iScheduleConfig', 'iScheduleConfig_DOCS')
