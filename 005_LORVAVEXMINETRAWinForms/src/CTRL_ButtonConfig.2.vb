@@ -11,7 +11,12 @@ Partial Public Class CTRL_ButtonConfig
     Inherits DevExpress.XtraEditors.XtraUserControl
 
     Private cmbAuxiliar As DevExpress.XtraEditors.ComboBoxEdit
-    Private mobjButton As CLS_ButtonInfo
+    ''' <summary>The button being edited: the one ProcessInfo holds.</summary>
+    Private ReadOnly Property mobjButton As CLS_ButtonInfo
+        Get
+            Return ProcessInfo
+        End Get
+    End Property
 
     ''' <summary>
     ''' Old bindings are cleared first because WinForms rejects a second binding on the same

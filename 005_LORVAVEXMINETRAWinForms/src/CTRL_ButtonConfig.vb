@@ -31,6 +31,10 @@ Partial Public Class CTRL_ButtonConfig
   Private W As CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_ButtonInfo
   Private X As MinetraXtraStatusBar
 
+  Public Sub New()
+    InitializeComponent()
+  End Sub
+
 #Region "Property Provider"
   Public Property ProcessInfo As CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_ButtonInfo
     Get

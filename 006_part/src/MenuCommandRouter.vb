@@ -635,7 +635,9 @@ Public NotInheritable Class MenuCommandRouter
 
     Private Sub MUESTRA_OPCION_Ciudad()
 
-        Dim frm As New xEBC750010
+        ' Opened with no button to start from: a new button's program and section are chosen in the editor's
+        ' general group, which the list hands on as shown.
+        Dim frm As New xEBC750010 With {.ShowGeneralInfoGroup = True}
         Me.MostrarForma(frm)
 
     End Sub

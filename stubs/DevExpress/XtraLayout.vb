@@ -459,6 +459,8 @@ Namespace DevExpress.XtraLayout
         Public Sub New()
             ' The real layout control takes a transparent BackColor (it paints its own background).
             SetStyle(ControlStyles.SupportsTransparentBackColor, True)
+            ' Items placed past its edge are scrolled to, as the real layout control does.
+            AutoScroll = True
             Root = New LayoutControlGroup
         End Sub
 

@@ -360,12 +360,11 @@ Partial Public Class CLS_Button
                         End If
                     End With
                     If sSql.ToString.Trim <> String.Empty Then
-                        sSql.Append(" AND ")
+                        sSql.Insert(0, " AND ")
                     End If
-                    sSql.Append(String.Format(Constants.Clausula_OrderBy, enumeradores.CamposGenerales.Id))
-                    ' The filter text and the Orden column name are formatted into
-                    ' FIND_ENTITYOBJECT_BY_CLAUSE after the table name.
-                    Dim HeaderDT As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(FIND_ENTITYOBJECT_BY_CLAUSE, HeaderTable, sSql.ToString, enumeradores.CamposGenerales.Orden), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+                    sSql.Append(" " & String.Format(Constants.Clausula_OrderBy, enumeradores.CamposGenerales.Id))
+                    ' The filter text follows FIND_ALL_ENTITYOBJECTS_BY's WHERE, then the order by Id.
+                    Dim HeaderDT As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format(FIND_ALL_ENTITYOBJECTS_BY, HeaderTable) & sSql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     If HeaderDT IsNot Nothing Then
                         If HeaderDT.Rows.Count > 0 Then
                             Dim lstLibros As New System.Collections.Generic.List(Of CLS_ButtonInfo)
