@@ -29,6 +29,16 @@ Public Class BackOfficeRouterMoreTests
         Assert.Contains(form, RunKey(key))
     End Sub
 
+    ''' <summary>ESC100013 opens the application menu's editor (xESC100013, its tree's images in its resx) on its tree.</summary>
+    <Fact>
+    Public Sub Router_ESC100013_ShowsTheMenuTree()
+        Dim router = DirectCast(Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "ESC100013"), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
+        Dim root As String = Nothing
+        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(), onWindow:=Sub(f) root = CType(f.Controls.Find("tvwGENERAL", True).Single(), TreeView).Nodes(0).Text)
+        Assert.Contains("xESC100013", seen)
+        Assert.Equal("Estructura", root)
+    End Sub
+
     <Theory>
     <InlineData("OPCION_02", "No hay información del libro a importar.")>
     <InlineData("OPCION_08", "Debe seleccionar una pestaña antes de invocar el proceso de importación")>
