@@ -317,4 +317,44 @@ Public Class WinFormsDatabaseTests
         End Try
     End Sub
 
+    ' Welravia (the user's log xESR100010, as the quick-key panel opens it): the window is its designer's, its period
+    ' starting today.
+    <Fact>
+    Public Sub UserLog_OpensOnTodaysMovements()
+        Dim title As String = Nothing, from As Object = Nothing
+        ProgramRunner.Run(Sub()
+                              Using owner As New Form(), f As New Welravia.Forms.xESR100010()
+                                  owner.Show()
+                                  f.Show(owner)
+                                  title = f.Text
+                                  from = SubsetScreensTests.Member(Of DevExpress.XtraBars.BarEditItem)(f, "BarEditItem1").EditValue
+                              End Using
+                          End Sub)
+        Assert.Equal("Movimientos del Usuario", title)
+        Assert.Equal(Date.Today, CDate(from).Date)
+    End Sub
+
+    ' The FAQ tool (010's Preguntas, which the tools bars open): its subjects button opens the subjects window, laid out by
+    ' its designer, listing the subjects (TB_FAQ_SUBJECTS, database/).
+    <Fact>
+    Public Sub FaqTool_SubjectsButtonListsTheSubjects()
+        ' The connection the FAQ windows read, as the suite's main window leaves it.
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS = LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString
+        Dim subject = "Materia " & New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO TB_FAQ_SUBJECTS (ID_SUBJECT, NM_SUBJECT) VALUES ({0}, '{1}')", New Random().Next(100000, 999999), subject), LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
+        Dim listed As New List(Of String)
+        Dim seen = ProgramRunner.Run(Sub()
+                                         Using f As New LORVAVEX.EVRERA.Forms.Preguntas()
+                                             f.Show()
+                                             SubsetScreensTests.Member(Of Button)(f, "btnSubjects").PerformClick()
+                                         End Using
+                                     End Sub,
+                                     onWindow:=Sub(w)
+                                                   Dim list = CType(w.Controls.Find("lstSubject", True).Single(), ListBox)
+                                                   listed.AddRange(list.Items.Cast(Of Object).Select(Function(i) list.GetItemText(i)))
+                                               End Sub)
+        Assert.Equal({"frmFAQSubjects"}, seen)
+        Assert.Contains(subject, listed)
+    End Sub
+
 End Class

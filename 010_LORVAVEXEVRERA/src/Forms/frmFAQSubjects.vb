@@ -5,6 +5,10 @@ Public Class frmFAQSubjects
     Private objData As New CLS_DATA([GLOBAL].CONFIG.CONN_STRING_PASS)
     Private dt As New DataTable()
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub frmFaqSubjects_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadSubjects()
     End Sub

@@ -8,6 +8,10 @@ Public Class xESR100010
     Inherits eBookGeneralRibbonForm
     Private clsBitacora As CLS_Bitacora 'Gestor de Bitacora
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub xESR100010_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Runs the setup only once, even if Load fires again.
