@@ -232,3 +232,8 @@ SELECT [grupo_id] AS [ID_GROUPS], [grupo_id] AS [ID_GROUP], [clave] AS [CLAVE_GR
     [diaini] AS [DIAINI], [diafin] AS [DIAFIN], [horaini] AS [HORAINI], [horafin] AS [HORAFIN], [dias] AS [DIAS]
 FROM [dbo].[grupos] WHERE [clave] = @CLAVE
 GO
+-- TB_FAQ_SUBJECTS: the subjects of the FAQ tool (010 frmFAQSubjects, opened by Preguntas: the subject's key, given by
+-- the window, and its name). Empty.
+IF OBJECT_ID('TB_FAQ_SUBJECTS') IS NULL
+CREATE TABLE [dbo].[TB_FAQ_SUBJECTS] ([ID_SUBJECT] INT NOT NULL PRIMARY KEY, [NM_SUBJECT] NVARCHAR(200) NULL)
+GO
