@@ -73,9 +73,9 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'Configuracione_Libros_Invitado')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('Configuracione_Libros_Invitado', 'Libro para configurar más campos para capturar los libros generados por las aplicaciones extendidas.', 0, 1, 1, 1, 'Configuracione_Libros_Invitado', 'Configuracione_Libros_Invitado_DOCS')
 GO
-IF OBJECT_ID('Configuracione_Libros_Invitado') IS NULL CREATE TABLE [dbo].[Configuracione_Libros_Invitado] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Tipo_App_Extendida] NVARCHAR(50), [Libro_Invitado] NVARCHAR(50), [Documentacion_Libro_Invitado] NVARCHAR(500), [Es_Tolerante_Book] BIT)
+IF OBJECT_ID('Configuracione_Libros_Invitado') IS NULL CREATE TABLE [dbo].[Configuracione_Libros_Invitado] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Tipo_App_Extendida] NVARCHAR(50), [Libro_Invitado] NVARCHAR(50), [Documentacion_Libro_Invitado] NVARCHAR(500), [Es_Tolerante_Book] BIT, [AssemblyName] NVARCHAR(255), [AssemblyBookId] INT, [AssemblyBookName] NVARCHAR(255), [AssemblyBookDescription] NVARCHAR(500))
 GO
-IF OBJECT_ID('Configuracione_Libros_Invitado_DOCS') IS NULL CREATE TABLE [dbo].[Configuracione_Libros_Invitado_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1), [id] NVARCHAR(50), [Campo_App_Extendida] NVARCHAR(50), [Campo_Libro_Invitado] BIT, [Documentacion_Campo] NVARCHAR(500))
+IF OBJECT_ID('Configuracione_Libros_Invitado_DOCS') IS NULL CREATE TABLE [dbo].[Configuracione_Libros_Invitado_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1), [id] NVARCHAR(50), [Campo_App_Extendida] NVARCHAR(50), [Campo_Libro_Invitado] BIT, [Documentacion_Campo] NVARCHAR(500), [AssemblyField] NVARCHAR(128), [BookField] NVARCHAR(128), [SectionType] INT, [FieldDocumentation] NVARCHAR(500))
 GO
 -- Evento Especial (CLS_BookSpecialEvent), version 1.0.0.0
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'Evento Especial')
@@ -129,7 +129,7 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'iCatalogoConfig')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('iCatalogoConfig', 'Configuracion de Catalogos', 0, 1, 1, 1, 'iCatalogoConfig', 'iCatalogoConfig_DOCS')
 GO
-IF OBJECT_ID('iCatalogoConfig') IS NULL CREATE TABLE [dbo].[iCatalogoConfig] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Id] INT, [Code] NVARCHAR(50), [Description] INT, [IdTreeConfig] INT, [Letter] INT)
+IF OBJECT_ID('iCatalogoConfig') IS NULL CREATE TABLE [dbo].[iCatalogoConfig] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Id] AS ([CVE_ENC]), [Code] NVARCHAR(50), [Description] NVARCHAR(500), [IdTreeConfig] INT, [Letter] INT, [Name] NVARCHAR(255), [IdCatalog] INT)
 GO
 IF OBJECT_ID('iCatalogoConfig_DOCS') IS NULL CREATE TABLE [dbo].[iCatalogoConfig_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
@@ -201,7 +201,7 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'eControlLayout')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('eControlLayout', 'Almacena los layouts de las formas para los usuarios y layouts por defecto.', 0, 1, 1, 1, 'eControlLayout', 'eControlLayout_DOCS')
 GO
-IF OBJECT_ID('eControlLayout') IS NULL CREATE TABLE [dbo].[eControlLayout] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [FormName] INT, [LayoutName] INT, [ExtraKey] INT, [LayoutXml] NVARCHAR(MAX), [IsDefault] BIT, [Id] AS ([CVE_ENC]))
+IF OBJECT_ID('eControlLayout') IS NULL CREATE TABLE [dbo].[eControlLayout] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [FormName] NVARCHAR(255), [LayoutName] NVARCHAR(255), [ExtraKey] NVARCHAR(255), [LayoutXml] NVARCHAR(MAX), [IsDefault] BIT, [Id] AS ([CVE_ENC]), [UserLogin] NVARCHAR(50), [fha_adicion] AS ([FHA_ALTA]))
 GO
 IF OBJECT_ID('eControlLayout_DOCS') IS NULL CREATE TABLE [dbo].[eControlLayout_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
@@ -297,7 +297,7 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'iMatriculaConfig')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('iMatriculaConfig', 'Configuracion de matriculas', 0, 1, 1, 1, 'iMatriculaConfig', 'iMatriculaConfig_DOCS')
 GO
-IF OBJECT_ID('iMatriculaConfig') IS NULL CREATE TABLE [dbo].[iMatriculaConfig] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Serie] NVARCHAR(50), [Formato] NVARCHAR(50), [Timer] INT, [DESCRIPCION] NVARCHAR(255), [SIGUIENTE_FOLIO] INT, [Id] AS ([CVE_ENC]))
+IF OBJECT_ID('iMatriculaConfig') IS NULL CREATE TABLE [dbo].[iMatriculaConfig] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Serie] NVARCHAR(50), [Formato] NVARCHAR(50), [Timer] INT, [DESCRIPCION] NVARCHAR(255), [SIGUIENTE_FOLIO] INT, [Id] AS ([CVE_ENC]), [FOLIO_ACTUAL] INT, [Folio] INT, [NOMBRE_SERIE] NVARCHAR(50), [IMPRESO] BIT, [CFD] BIT)
 GO
 IF OBJECT_ID('iMatriculaConfig_DOCS') IS NULL CREATE TABLE [dbo].[iMatriculaConfig_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
@@ -337,7 +337,7 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'ProceduresDb')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('ProceduresDb', 'Procedimientos Almacenados', 0, 1, 1, 1, 'ProceduresDb', 'ProceduresDb_DOCS')
 GO
-IF OBJECT_ID('ProceduresDb') IS NULL CREATE TABLE [dbo].[ProceduresDb] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [NAME] NVARCHAR(50), [DATE_INSERT] NVARCHAR(200), [USER_INSERT] NVARCHAR(50), [DESCRIPTION] NVARCHAR(4000), [DATE_UPDATE] NVARCHAR(20), [USER_UPDATE] NVARCHAR(500), [ProcedureDbCode] NVARCHAR(255), [StoredProcedure] NVARCHAR(255), [InteractiveMode] INT, [ConfirmationMenssage] NVARCHAR(255), [ProcedureDbId] INT)
+IF OBJECT_ID('ProceduresDb') IS NULL CREATE TABLE [dbo].[ProceduresDb] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [NAME] NVARCHAR(50), [DATE_INSERT] NVARCHAR(200), [USER_INSERT] NVARCHAR(50), [DESCRIPTION] NVARCHAR(4000), [DATE_UPDATE] NVARCHAR(20), [USER_UPDATE] NVARCHAR(500), [ProcedureDbCode] NVARCHAR(255), [StoredProcedure] NVARCHAR(255), [InteractiveMode] BIT, [ConfirmationMenssage] NVARCHAR(600), [ProcedureDbId] INT)
 GO
 IF OBJECT_ID('ProceduresDb_DOCS') IS NULL CREATE TABLE [dbo].[ProceduresDb_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
@@ -345,7 +345,7 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'ProgramParameters')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('ProgramParameters', 'Parametros de los programas', 0, 1, 1, 1, 'ProgramParameters', 'ProgramParameters_DOCS')
 GO
-IF OBJECT_ID('ProgramParameters') IS NULL CREATE TABLE [dbo].[ProgramParameters] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Description] NVARCHAR(50), [CommentED] NVARCHAR(50), [CommentEC] NVARCHAR(50), [CommentLR] NVARCHAR(50), [Value] INT, [ValueType] NVARCHAR(50), [FullParameterValue] INT, [CheckList] INT, [CheckValue] INT, [ValueCheckList] INT, [Module] NVARCHAR(500), [Id] AS ([CVE_ENC]))
+IF OBJECT_ID('ProgramParameters') IS NULL CREATE TABLE [dbo].[ProgramParameters] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Description] NVARCHAR(50), [CommentED] NVARCHAR(50), [CommentEC] NVARCHAR(50), [CommentLR] NVARCHAR(50), [Value] INT, [ValueType] NVARCHAR(50), [FullParameterValue] INT, [CheckList] INT, [CheckValue] INT, [ValueCheckList] INT, [Module] NVARCHAR(500), [Id] AS ([CVE_ENC]), [Comparator] NVARCHAR(50), [Name] NVARCHAR(100), [DefaultValue] NVARCHAR(255), [EnvironmentVariable] INT, [FieldType] NVARCHAR(50), [IdHelp] INT, [ProcedureId] INT, [Mandatory] BIT, [Read_Only] BIT, [Type] NVARCHAR(50), [FatherField] NVARCHAR(100), [RecipeId] INT, [Position] INT)
 GO
 IF OBJECT_ID('ProgramParameters_DOCS') IS NULL CREATE TABLE [dbo].[ProgramParameters_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
@@ -409,7 +409,7 @@ GO
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'Parametros_Proyecto')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('Parametros_Proyecto', 'Parametros de Proyecto', 0, 1, 1, 1, 'Parametros_Proyecto', 'Parametros_Proyecto_DOCS')
 GO
-IF OBJECT_ID('Parametros_Proyecto') IS NULL CREATE TABLE [dbo].[Parametros_Proyecto] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [ProgramName] NVARCHAR(50), [SectionName] NVARCHAR(50), [VariableName] NVARCHAR(100), [VariableType] NVARCHAR(50), [NumeroValue] NVARCHAR(50), [StringValue] NVARCHAR(50), [TextoValor] NVARCHAR(1000), [LogicValue] BIT, [FechaValue] DATETIME, [CalculatedAlphabeticField] NVARCHAR(255))
+IF OBJECT_ID('Parametros_Proyecto') IS NULL CREATE TABLE [dbo].[Parametros_Proyecto] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [ProgramName] NVARCHAR(50), [SectionName] NVARCHAR(50), [VariableName] NVARCHAR(100), [VariableType] NVARCHAR(50), [NumeroValue] DECIMAL(18,4), [StringValue] NVARCHAR(50), [TextoValor] NVARCHAR(1000), [LogicValue] BIT, [FechaValue] DATETIME, [CalculatedAlphabeticField] NVARCHAR(255), [ValueType] NVARCHAR(50), [ClaveValue] NVARCHAR(255), [TextoValue] NVARCHAR(1000), [FileValue] NVARCHAR(MAX))
 GO
 IF OBJECT_ID('Parametros_Proyecto_DOCS') IS NULL CREATE TABLE [dbo].[Parametros_Proyecto_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
@@ -420,6 +420,56 @@ GO
 IF OBJECT_ID('TiposAct_Sistema') IS NULL CREATE TABLE [dbo].[TiposAct_Sistema] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Name] NVARCHAR(1000))
 GO
 IF OBJECT_ID('TiposAct_Sistema_DOCS') IS NULL CREATE TABLE [dbo].[TiposAct_Sistema_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
+-- dbCONF_CAPTURAS (CLS_PolicyDAL, the data layer of CLS_PolicyBAL): the accounting capture configurations, a book
+-- of its own ("Catálogo de Polizas" shares none of its columns, and its name, with spaces, is no table the data layer's
+-- SQL can name). Before dbCONF_CAPTURAScampos: the book is looked up by a NOM_BLQ LIKE '%dbCONF_CAPTURAS%' whose first row wins.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'dbCONF_CAPTURAS')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('dbCONF_CAPTURAS', 'Configuraciones de captura contable', 0, 1, 1, 1, 'dbCONF_CAPTURAS', 'dbCONF_CAPTURAS_DOCS')
+GO
+IF OBJECT_ID('dbCONF_CAPTURAS') IS NULL CREATE TABLE [dbo].[dbCONF_CAPTURAS] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [CodSeq_t0] INT, [tabref] INT, [f5_010_text] NVARCHAR(50), [f5_020] NVARCHAR(100), [icref] NVARCHAR(20), [IdMasterF3] INT, [f5_190] INT, [f5_030_real] BIGINT)
+GO
+IF OBJECT_ID('dbCONF_CAPTURAS_DOCS') IS NULL CREATE TABLE [dbo].[dbCONF_CAPTURAS_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
+-- dbCONF_CAPTURAScampos (CLS_PolicyFieldConfigDAL): the fields of each capture configuration, written by CLS_PolicyBAL.Save.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'dbCONF_CAPTURAScampos')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('dbCONF_CAPTURAScampos', 'Campos de las configuraciones de captura contable', 0, 1, 1, 1, 'dbCONF_CAPTURAScampos', 'dbCONF_CAPTURAScampos_DOCS')
+GO
+IF OBJECT_ID('dbCONF_CAPTURAScampos') IS NULL CREATE TABLE [dbo].[dbCONF_CAPTURAScampos] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Num_Configuration] INT, [Txt_fieldName_db] NVARCHAR(128), [Txt_fieldType] NVARCHAR(50), [IsCharge] NVARCHAR(1), [IsCredit] NVARCHAR(1), [IsGroup] NVARCHAR(1), [IsCaptura] NVARCHAR(1), [Txt_sectionType] NVARCHAR(1), [Num_field] INT)
+GO
+IF OBJECT_ID('dbCONF_CAPTURAScampos_DOCS') IS NULL CREATE TABLE [dbo].[dbCONF_CAPTURAScampos_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
+-- iTriggersSQL (CLS_TriggersSQL_DAL, through CLS_TriggersSQL_BAL; 010 SqlSentences.Sp_Sel_iTriggersSQL): the triggers book.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'iTriggersSQL')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('iTriggersSQL', 'Disparadores SQL', 0, 1, 1, 1, 'iTriggersSQL', 'iTriggersSQL_DOCS')
+GO
+IF OBJECT_ID('iTriggersSQL') IS NULL CREATE TABLE [dbo].[iTriggersSQL] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Name] NVARCHAR(128), [Description] NVARCHAR(500), [Code] NVARCHAR(50), [TriggerScript] NVARCHAR(MAX), [BookNameTrigger] NVARCHAR(128), [IsTriggerInserted] INT, [IsTriggerUpdated] INT, [IsTriggerDeleted] INT)
+GO
+IF OBJECT_ID('iTriggersSQL_DOCS') IS NULL CREATE TABLE [dbo].[iTriggersSQL_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
+-- eAviso (CLS_AlertasConfigDAL, through CLS_AlertasConfigBAL): the alerts book.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'eAviso')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('eAviso', 'Avisos', 0, 1, 1, 1, 'eAviso', 'eAviso_DOCS')
+GO
+IF OBJECT_ID('eAviso') IS NULL CREATE TABLE [dbo].[eAviso] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [ID] INT, [Activo] INT, [IdProceso] INT, [Instrucciones] NVARCHAR(MAX), [Titulo] NVARCHAR(255), [Valor] NVARCHAR(255))
+GO
+IF OBJECT_ID('eAviso_DOCS') IS NULL CREATE TABLE [dbo].[eAviso_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
+-- MenuVisual (CLS_MenuVisualBAL): the visual menus, with their background picture. Before MenuVisualBoton (looked up by LIKE).
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'MenuVisual')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('MenuVisual', 'Menús visuales', 0, 1, 1, 1, 'MenuVisual', 'MenuVisual_DOCS')
+GO
+IF OBJECT_ID('MenuVisual') IS NULL CREATE TABLE [dbo].[MenuVisual] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Clave] NVARCHAR(50), [Nombre] NVARCHAR(100), [Descripcion] NVARCHAR(255), [NombreImagen] NVARCHAR(255), [Imagen] VARBINARY(MAX))
+GO
+IF OBJECT_ID('MenuVisual_DOCS') IS NULL CREATE TABLE [dbo].[MenuVisual_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
+-- MenuVisualBoton (CLS_MenuVisualButtonBAL): the buttons of the visual menus.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'MenuVisualBoton')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('MenuVisualBoton', 'Botones de los menús visuales', 0, 1, 1, 1, 'MenuVisualBoton', 'MenuVisualBoton_DOCS')
+GO
+IF OBJECT_ID('MenuVisualBoton') IS NULL CREATE TABLE [dbo].[MenuVisualBoton] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [IdMenuVisual] INT, [Clave] NVARCHAR(50), [Nombre] NVARCHAR(100), [Descricion] NVARCHAR(255), [TipoBoton] INT, [ColorFoco] INT, [CoordenadaX] INT, [CoordenadaY] INT, [IdOpcion] INT)
+GO
+IF OBJECT_ID('MenuVisualBoton_DOCS') IS NULL CREATE TABLE [dbo].[MenuVisualBoton_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
 -- iDirectorioSistema: the end-user book of the system's default directory, which CLS_ContactDirectoryConfigBAL's
 -- GetOrInstallDefaultDirectory looks up by this name before it installs that directory. EndUser.GetEndUserBookStructure

@@ -1,9 +1,11 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 
 ''' <summary>
 ''' Jobs of the book-capture forms of part 005 that the back office (006) opens: the policy configurations
-''' (xEBC800010), the policy editor (xEBC790010) and the fiscal period close (xEBD220010), run against the SQL
-''' Server stand-in, their books laid out in the System database as the code reads them.
+''' (xEBC800010), the policy editor (xEBC790010), the fiscal period close (xEBD220010) and the triggers (TriggersMinetra),
+''' run against the SQL Server stand-in, on the books that database/ ships (the captures book, its fields, the triggers
+''' book, the months and years); the active-users and general-configuration books, which it does not ship, are made here.
 ''' </summary>
 Public Class BookCaptureTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -19,24 +21,49 @@ Public Class BookCaptureTests
     ''' <summary>The active-users book, as CLS_ActiveUsersDAL reads it and the book helper writes it (CVE_BLOQ, USUARIO).</summary>
     Private Const ActiveUsersColumns As String = "Id INT IDENTITY(1,1), CVE_BLOQ INT, USUARIO VARCHAR(50), UsuarioActivo VARCHAR(50), FechaDeInicio DATETIME, Seccion VARCHAR(50), IdCaptura INT"
 
-    ''' <summary>A book of the catalogue (tab_mc_blqs, where CLS_MAESTRA finds a book's table) with its table.</summary>
+    ''' <summary>A book of the catalogue (tab_mc_blqs, where CLS_MAESTRA finds a book's table) with its table, for the books
+    ''' that database/ does not ship.</summary>
     Private Sub Book(ByVal name As String, ByVal columns As String)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("IF OBJECT_ID('{0}') IS NULL CREATE TABLE {0} ({1})", name, columns), _cs)
         SqlServerFixture.Book(_cs, name)
     End Sub
 
-    ' Back office, accounting systems (xEBC800010): the window lists the policy configurations of the captures
-    ' book (dbCONF_CAPTURAS), each with its code, name and book.
+    ' Back office, accounting systems (xEBC800010): a capture configuration saved through the policy business class, with
+    ' its group, charge, credit and capture-id fields, is listed with its code, name, book and the id its fields go by.
     <Fact>
-    Public Sub PolicyConfigurations_ListTheCapturesBook()
-        Book("dbCONF_CAPTURAS", "CodSeq_t0 INT, tabref INT, f5_010_text VARCHAR(50), f5_020 VARCHAR(100), icref VARCHAR(20), IdMasterF3 INT, f5_190 INT, f5_030_real BIGINT")
-        Dim id As Integer = New Random().Next(100000, 999999)
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO dbCONF_CAPTURAS (CodSeq_t0, tabref, f5_010_text, f5_020, icref, IdMasterF3, f5_190, f5_030_real) VALUES ({0}, 7, 'POL{0}', 'Ventas', 'PUBLICADO', 3, 2, 10)", id), _cs)
+    Public Sub PolicyConfigurations_ListASavedConfiguration()
+        Dim code As String = "POL" & New Random().Next(100000, 999999)
+        Dim fields As New List(Of CLS_PolicyFieldConfigInfo) From {
+            New CLS_PolicyFieldConfigInfo With {.FieldName = "Grupo", .SectionType = "H", .IsGroup = True},
+            New CLS_PolicyFieldConfigInfo With {.FieldName = "Cargo", .SectionType = "D", .IsCharge = True},
+            New CLS_PolicyFieldConfigInfo With {.FieldName = "Abono", .SectionType = "D", .IsCredit = True},
+            New CLS_PolicyFieldConfigInfo With {.FieldName = "IdCaptura", .SectionType = "H", .IsIdCaptura = True}}
+        Dim id As Integer = New CLS_PolicyBAL().Save(New CLS_PolicyConfigInfo With {.Code = code, .Name = "Ventas", .BookId = 7}, fields)
         Using f As New LORVAVEX.MINETRA.WinForms.eBook.xEBC800010()
             f.Show()
-            Dim listed = CType(CType(f.Controls.Find("GridControl1", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, List(Of CLS_PolicyConfigInfo)).Single(Function(p) p.Id = id)
-            Assert.Equal({"POL" & id, "Ventas", "7"}, {listed.Code, listed.Name, CStr(listed.BookId)})
+            Dim listed = CType(CType(f.Controls.Find("GridControl1", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, List(Of CLS_PolicyConfigInfo)).Single(Function(p) p.Code = code)
+            Assert.Equal({code, "Ventas", "7", CStr(id), "4"}, {listed.Code, listed.Name, CStr(listed.BookId), CStr(listed.Id), CStr(New CLS_PolicyBAL().GetFieldsConfiguration(CStr(listed.Id)).Count)})
         End Using
+    End Sub
+
+    ' Back office, triggers (EBM240010 opens TriggersMinetra): a trigger saved through the triggers business class is
+    ' listed with its name and the table it is on.
+    <Fact>
+    Public Sub Triggers_ListASavedTrigger()
+        Dim code As String = "TRG" & New Random().Next(100000, 999999)
+        Call New CLS_TriggersSQL_BAL().Save(New CLS_TriggersSQL_Info With {.Name = "tr_" & code, .Code = code, .Description = "Meses", .BookNameTrigger = "Meses", .TriggerScript = "SELECT 1", .IsTriggerInserted = 1})
+        ' As the start does once the licence is checked (CLS_LIC_Local): the books' database, where the list is read.
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK = _cs
+        Dim listed As DataRow = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.TriggersMinetra()
+                    f.Show()
+                    listed = CType(CType(f.Controls.Find("TriggersSQLGridControl", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, DataTable).Rows.Cast(Of DataRow).Single(Function(r) CStr(r("Code")) = code)
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.Equal({"tr_" & code, "Meses"}, {CStr(listed("Name")), CStr(listed("BookNameTrigger"))})
     End Sub
 
     ' Back office, closing process of an accounting system (xEBD220010, opened as 006 opens it): while users work in
@@ -44,8 +71,6 @@ Public Class BookCaptureTests
     <Fact>
     Public Sub PeriodClose_ListsTheUsersStillInTheAccountingSystem()
         Book("eConfigGral", "num_doc INT")
-        Book("Anios", "Anio INT")
-        Book("Meses", "Idice INT, Descripcion VARCHAR(20), seltab VARCHAR(1)")
         Book("ActiveUsers", ActiveUsersColumns)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT 1 FROM Meses) INSERT INTO Meses (Idice, Descripcion, seltab) VALUES (1,'Enero',''),(2,'Febrero',''),(3,'Marzo',''),(4,'Abril',''),(5,'Mayo',''),(6,'Junio',''),(7,'Julio',''),(8,'Agosto',''),(9,'Septiembre',''),(10,'Octubre',''),(11,'Noviembre',''),(12,'Diciembre','')", _cs)
         Dim captura As Integer = New Random().Next(100000, 999999)
@@ -67,7 +92,6 @@ Public Class BookCaptureTests
     ' book under the capture (what the period close checks); closing the editor takes the user out.
     <Fact>
     Public Sub PolicyEditor_HoldsItsUserActiveWhileOpen()
-        Book("dbCONF_CAPTURAS", "CodSeq_t0 INT, tabref INT, f5_010_text VARCHAR(50), f5_020 VARCHAR(100), icref VARCHAR(20), IdMasterF3 INT, f5_190 INT, f5_030_real BIGINT")
         Book("ActiveUsers", ActiveUsersColumns)
         Dim id As Integer = New Random().Next(100000, 999999)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO dbCONF_CAPTURAS (CodSeq_t0, tabref, f5_010_text, f5_020, icref) VALUES ({0}, 7, 'POL{0}', 'Ventas', 'PUBLICADO')", id), _cs)

@@ -7,7 +7,7 @@ Namespace eBOOK.DataLayer
     ''' assembly's fields with the book's fields. Rows are read and written through Functions.
     ''' </summary>
     Public Class CLS_AppExtAssemblyBookConfig
-        Public Const BookName As String = "AppExtAssemblyBookConfig"
+        Public Const BookName As String = "Configuracione_Libros_Invitado"
 
         Public Property Id As Integer
         Public Property AssemblyName As String = String.Empty

@@ -40,7 +40,10 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>An alert without an id is inserted; one with an id is updated.</summary>
         Public Function Save(ByVal Alert As CLS_AlertasConfigInfo) As Integer
             If Alert.Id > 0 Then Return _dal.Update(Alert)
-            Return _dal.Insert(Alert)
+            Alert.Id = _dal.Insert(Alert)
+            ' The book reads an alert by its ID, which Update writes and Insert does not.
+            _dal.Update(Alert)
+            Return Alert.Id
         End Function
 
         ''' <summary>

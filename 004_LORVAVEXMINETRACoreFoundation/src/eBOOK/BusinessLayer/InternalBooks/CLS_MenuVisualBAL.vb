@@ -46,7 +46,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             Return result
         End Function
 
-        ''' <summary>Inserts the menu when its Id is 0 or less (and sets the new Id), else updates it; the picture
+        ''' <summary>Inserts the menu when its Id is 0 or less (and sets the new Id, written as its NUM_DOC), else updates it; the picture
         ''' is written only when Imagen is set. Returns the Id.</summary>
         Public Function Save(ByVal Menu As CLS_MenuVisualInfo) As Integer
             Dim F As String() = {CLS_MenuVisualInfo.FieldName.Clave, CLS_MenuVisualInfo.FieldName.Nombre, CLS_MenuVisualInfo.FieldName.Descripcion,
@@ -55,8 +55,8 @@ Namespace eBook.BusinessLayer.InternalBooks
                 Query(String.Format("UPDATE {0} SET {1} = @p0, {2} = @p1, {3} = @p2, {4} = @p3 WHERE {5} = @p4", HeaderTable, F(0), F(1), F(2), F(3),
                                     CLS_MenuVisualInfo.FieldName.Id), ConnectionString, Menu.Clave, Menu.Nombre, Menu.Descripcion, Menu.NombreImagen, Menu.Id)
             Else
-                Dim dt As DataTable = Query(String.Format("INSERT INTO {0} ({1}, {2}, {3}, {4}) VALUES (@p0, @p1, @p2, @p3); SELECT CAST(SCOPE_IDENTITY() AS INT)",
-                                                          HeaderTable, F(0), F(1), F(2), F(3)), ConnectionString, Menu.Clave, Menu.Nombre, Menu.Descripcion, Menu.NombreImagen)
+                Dim dt As DataTable = Query(String.Format("INSERT INTO {0} ({1}, {2}, {3}, {4}) VALUES (@p0, @p1, @p2, @p3); UPDATE {0} SET {5} = CVE_ENC WHERE CVE_ENC = SCOPE_IDENTITY(); SELECT CAST(SCOPE_IDENTITY() AS INT)",
+                                                          HeaderTable, F(0), F(1), F(2), F(3), CLS_MenuVisualInfo.FieldName.Id), ConnectionString, Menu.Clave, Menu.Nombre, Menu.Descripcion, Menu.NombreImagen)
                 If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)(0)) Then Menu.Id = CInt(dt.Rows(0)(0))
             End If
             If Menu.Imagen IsNot Nothing Then
@@ -119,7 +119,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             Return result
         End Function
 
-        ''' <summary>Inserts the button when its Id is 0 or less (and sets the new Id), else updates it. Returns the Id.</summary>
+        ''' <summary>Inserts the button when its Id is 0 or less (and sets the new Id, written as its NUM_DOC), else updates it. Returns the Id.</summary>
         Public Function Save(ByVal Boton As CLS_MenuVisualBotonInfo) As Integer
             Dim values() As Object = {Boton.IdMenuVisual, Boton.Clave, Boton.Nombre, Boton.Descripcion, CInt(Boton.TipoBoton), CInt(Boton.ColorFoco),
                                       Boton.CoordenadaX, Boton.CoordenadaY, Boton.IdOpcion, Boton.Id}
@@ -134,8 +134,8 @@ Namespace eBook.BusinessLayer.InternalBooks
                 For i As Integer = 0 To Columns.Length - 1
                     names.Add("@p" & i)
                 Next
-                Dim dt As DataTable = CLS_MenuVisualBAL.Query(String.Format("INSERT INTO {0} ({1}) VALUES ({2}); SELECT CAST(SCOPE_IDENTITY() AS INT)", HeaderTable,
-                                                              String.Join(", ", Columns), String.Join(", ", names)), ConnectionString, values)
+                Dim dt As DataTable = CLS_MenuVisualBAL.Query(String.Format("INSERT INTO {0} ({1}) VALUES ({2}); UPDATE {0} SET {3} = CVE_ENC WHERE CVE_ENC = SCOPE_IDENTITY(); SELECT CAST(SCOPE_IDENTITY() AS INT)", HeaderTable,
+                                                              String.Join(", ", Columns), String.Join(", ", names), CLS_MenuVisualBotonInfo.FieldName.Id), ConnectionString, values)
                 If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)(0)) Then Boton.Id = CInt(dt.Rows(0)(0))
             End If
             Return Boton.Id

@@ -282,9 +282,9 @@ Public Class CLS_PolicyBAL
                 ' object before the fields are linked to it.
                 If PolicyConfigInfo.Id = 0 Then
                     PolicyConfigInfo.Id = DAL.Insert(PolicyConfigInfo)
-                Else
-                    DAL.Update(PolicyConfigInfo)
                 End If
+                ' The book reads a configuration by its CodSeq_t0, which Update writes and Insert does not.
+                DAL.Update(PolicyConfigInfo)
 
                 If Fields IsNot Nothing AndAlso Fields.Count > 0 Then
                     ' Field settings are replaced, not merged. All existing fields for the Id are
