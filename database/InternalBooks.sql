@@ -254,6 +254,7 @@ GO
 IF OBJECT_ID('iCicloFirmaDocNotas_DOCS') IS NULL CREATE TABLE [dbo].[iCicloFirmaDocNotas_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
 -- iDigitalizador_Doctos (CLS_iDigitalizador_DoctosBAL), version 4.0.9.5
+-- (iDigitalizador_Doctos_TV and iDigitalizador_Doctos_Bajas_TV are added by the verification itself: AlterTable_iDigitalizador.)
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'iDigitalizador_Doctos')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('iDigitalizador_Doctos', 'Digitalizador de archivos adjuntos durante el ciclo de firmas.', 0, 1, 1, 1, 'iDigitalizador_Doctos', 'iDigitalizador_Doctos_DOCS')
 GO
@@ -334,10 +335,11 @@ GO
 IF OBJECT_ID('Position_DOCS') IS NULL CREATE TABLE [dbo].[Position_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
 -- ProceduresDb (CLS_ProceduresDbBAL), version 4.2.8.2
+-- (InteractiveMode and ConfirmationMenssage are added by the verification itself: CLS_ProceduresDbDAL.UpdateTableShema.)
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'ProceduresDb')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('ProceduresDb', 'Procedimientos Almacenados', 0, 1, 1, 1, 'ProceduresDb', 'ProceduresDb_DOCS')
 GO
-IF OBJECT_ID('ProceduresDb') IS NULL CREATE TABLE [dbo].[ProceduresDb] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [NAME] NVARCHAR(50), [DATE_INSERT] NVARCHAR(200), [USER_INSERT] NVARCHAR(50), [DESCRIPTION] NVARCHAR(4000), [DATE_UPDATE] NVARCHAR(20), [USER_UPDATE] NVARCHAR(500), [ProcedureDbCode] NVARCHAR(255), [StoredProcedure] NVARCHAR(255), [InteractiveMode] BIT, [ConfirmationMenssage] NVARCHAR(600), [ProcedureDbId] INT)
+IF OBJECT_ID('ProceduresDb') IS NULL CREATE TABLE [dbo].[ProceduresDb] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [NAME] NVARCHAR(50), [DATE_INSERT] NVARCHAR(200), [USER_INSERT] NVARCHAR(50), [DESCRIPTION] NVARCHAR(4000), [DATE_UPDATE] NVARCHAR(20), [USER_UPDATE] NVARCHAR(500), [ProcedureDbCode] NVARCHAR(255), [StoredProcedure] NVARCHAR(255), [ProcedureDbId] INT)
 GO
 IF OBJECT_ID('ProceduresDb_DOCS') IS NULL CREATE TABLE [dbo].[ProceduresDb_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO

@@ -1,5 +1,5 @@
 #!/bin/sh
-# Creates the suite's databases (master.sql) and their tables (System.sql, Pass.sql, Welravia.sql) in a SQL Server
+# Creates the suite's databases (master.sql) and their tables (System.sql, Pass.sql, Welravia.sql, InternalBooks.sql) in a SQL Server
 # that is already running, by sending the scripts through System.Data.SqlClient (the stand-in's "run" mode), then
 # runs the project's own verification on them once (VerifyDatabases, under Xvfb: the verification pumps window
 # messages). Starts nothing.  Usage: database/create.sh PORT
@@ -12,9 +12,9 @@ for db in System Pass Welravia; do
     mono "$exe" run "$port" "$db" "$here/$db.sql"
 done
 mono "$exe" run "$port" System "$here/InternalBooks.sql"
-# The verification stops where the eBook templates are saved (CLS_CONF_DOC's "EXEC p_Conf_doc::: ... :::", a server
-# procedure in no part, called in a form no server takes), so the internal books get no tables; what it did before
-# that stays. Its stop is reported and does not fail the setup.
+# The internal books ship in InternalBooks.sql (their templates would be saved through CLS_CONF_DOC's "EXEC p_Conf_doc::: ... :::",
+# a server procedure in no part, called in a form no server takes), so the verification finds them and installs their
+# default rows. Should it stop, where is reported, and the setup does not fail.
 work=$(mktemp -d); mkdir -p "$work/Files"
 mono "$here/WriteConfig/bin/Debug/WriteConfig.exe" "127.0.0.1,$port" "$work/Config.xml"
 (cd "$work" && xvfb-run -a mono "$here/VerifyDatabases/bin/Debug/VerifyDatabases.exe" Config.xml >verify.log 2>stopped.log) ||
