@@ -82,8 +82,8 @@ Public Class BackOfficeRouterTests
     Public Sub Router_Key_OpensItsForm(ByVal key As String, ByVal form As String)
         Dim seen = RunKey(key)
         Assert.Contains(form, seen)
-        ' What the window reads on opening is in the shipped schema (database/).
-        Assert.DoesNotContain(seen, Function(message) message.Contains("Invalid object name"))
+        ' What the window reads on opening is in the shipped schema (database/), the internal books among it.
+        Assert.DoesNotContain(seen, Function(message) message.Contains("Invalid object name") OrElse message.Contains("incomplete input") OrElse message.Contains("no se pudo determinar la tabla maestro"))
     End Sub
 
     ' EBC930010's window, the directory configuration (xEBC930010): it lists the system's default directory that the
