@@ -34,30 +34,21 @@ Public Class BookFormsTests
         End Using
     End Sub
 
-    ' Closes the first open form of the given name on the next timer tick, handing it to check first.
-    Private Shared Sub CloseWhenOpen(name As String, check As Action(Of Form))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = name)
-                                   If found Is Nothing Then Return
-                                   timer.Stop()
-                                   check(found)
-                                   found.Close()
-                               End Sub
-        timer.Start()
-    End Sub
-
     ' Job 98 (SMTP, LDAP and automatic-action settings): the automatic-actions button opens its dialog in the form's mode.
     <Fact>
     Public Sub Settings_AutomaticActionsOpenInTheFormsMode()
-        Using f As Form = NewForm("xEBC350011")
-            CObj(f).AdvancedMode = True
-            Dim advanced As Object = Nothing
-            CloseWhenOpen("xEBC360011", Sub(d) advanced = CObj(d).AdvancedMode)
-            ' The button's handler, run as its Click runs it (showing the form would log its opening to a database).
-            f.GetType().GetMethod("LDAPButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
-            Assert.Equal(True, advanced)
-        End Using
+        Dim advanced As Object = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As Form = NewForm("xEBC350011")
+                    CObj(f).AdvancedMode = True
+                    ' The button's handler, run as its Click runs it (showing the form would log its opening to a database).
+                    f.GetType().GetMethod("LDAPButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+                End Using
+            End Sub,
+            onWindow:=Sub(d) advanced = CObj(d).AdvancedMode)
+        Assert.Equal({"xEBC360011"}, seen)
+        Assert.Equal(True, advanced)
     End Sub
 
 End Class
