@@ -25,9 +25,11 @@ Public Class IntegratorCaptureTests
     <Fact>
     Public Sub CaptureScreen_OpensForItsConfiguration()
         Dim bookId = Book("iClientesIntegrador", "BLO_ID_ASOCIADO INT PRIMARY KEY, BLO_ID_BLOQ INT, BLO_FC_CREA INT, BLO_FC_PUBLICA INT, BLO_IN_STATUS INT, CCId INT, Nombre VARCHAR(50)")
-        ' The configuration's Id is its row's key; Iden, which the configuration is read back under, is the same.
-        Dim id = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("INSERT INTO iIntegradorConfig (Clave, Nombre, StageMigrate, BookWork, ShowEmailButton) VALUES ('CLI', 'Clientes', 0, {0}, 0); SELECT SCOPE_IDENTITY()", bookId), _cs))
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("UPDATE iIntegradorConfig SET Iden = {0} WHERE CVE_ENC = {0}", id), _cs)
+        ' Saved as the configuration editor (xEBC870011) saves it; the capture screen reads it back by its Id.
+        Dim id = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_IntegradorConfigBAL().Save(
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo() With {.Clave = "CLI", .Nombre = "Clientes", .BookId = bookId})
+        ' The integrator list (xEBC820010's LoadGrid) shows it under that Id.
+        Assert.Contains(CStr(id), New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_IntegradorConfigBAL().GetSimpleReport().AsEnumerable().Select(Function(r) CStr(If(IsDBNull(r("Id")), "", r("Id")))))
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO iClientesIntegrador (BLO_ID_ASOCIADO, CCId, Nombre) VALUES ({0}, {0}, 'Ana')", id), _cs)
         ' A back-office user below level 1, whose opening validates the key fields.
         Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario

@@ -57,11 +57,11 @@ Public Class CLS_IntegradorConfigBAL
         Try
             If (Not IntegradorConfigInfo Is Nothing) Then
                 If (IntegradorConfigInfo.Id = 0) Then
-                    Return m_CLS_IntegradorConfigDAL.Insert(IntegradorConfigInfo)
-                Else
-                    m_CLS_IntegradorConfigDAL.Update(IntegradorConfigInfo)
-                    Return IntegradorConfigInfo.Id
+                    IntegradorConfigInfo.Id = m_CLS_IntegradorConfigDAL.Insert(IntegradorConfigInfo)
                 End If
+                ' The book reads a configuration by its Iden, which Update writes and Insert does not.
+                m_CLS_IntegradorConfigDAL.Update(IntegradorConfigInfo)
+                Return IntegradorConfigInfo.Id
             Else
                 ' The Catch below also catches this, so a caller passing Nothing sees "Error
                 ' Grave: El objeto no puede estar vacio." and not this message as written.
