@@ -94,11 +94,11 @@ Public Class ClientConsoleTests
                     work()
                 Catch ex As Exception
                     failure = ex
-                Finally
-                    timer.Dispose()
                 End Try
             End Sub)
         worker.SetApartmentState(ApartmentState.STA)
+        ' A start stuck in a window must not keep the test process alive after the run.
+        worker.IsBackground = True
         worker.Start()
         Assert.True(worker.Join(60000), "the dialog did not close")
         If failure IsNot Nothing Then Throw New Exception("the log-in failed: " & failure.ToString(), failure)
@@ -106,53 +106,63 @@ Public Class ClientConsoleTests
 
     ''' <summary>
     ''' Runs the start on an STA thread with a timer that reads and closes its messages and windows until a
-    ''' message that starts with stopAt shows: that one stays open while another thread aborts the start, so the
+    ''' message that starts with stopAt shows: that one stays open while the timer aborts the start, so the
     ''' code never reaches its End (which would end the test process). Messages shown on the way out are closed.
     ''' </summary>
     Private Shared Function RunUntilMessage(ByVal work As Action, ByVal stopAt As String) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New HashSet(Of Form)
         Dim stopped As Boolean = False
+        Dim stopBox As Form = Nothing
         Dim failure As Exception = Nothing
         Dim worker As Thread = Nothing
+        Dim tick As EventHandler = Nothing
+        tick = Sub(sender, e)
+                   ' A timer that outlives the run is ticked by Mono on a later thread: it stops there.
+                   If Thread.CurrentThread IsNot worker Then DirectCast(sender, System.Windows.Forms.Timer).Stop() : Return
+                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                       ' Only this run's windows (Application.OpenForms holds every thread's), and never the stop message.
+                       If f.InvokeRequired OrElse Not f.Visible OrElse f Is stopBox Then Continue For
+                       If f.GetType().Name = "MessageBoxForm" AndAlso handled.Add(f) AndAlso Not stopped Then
+                           Dim text = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                           seen.Add(text)
+                           If text.StartsWith(stopAt) Then
+                               stopped = True
+                               stopBox = f
+                               ' Mono's timer that throws out of its Tick never ticks again: a new one closes the
+                               ' messages that the start's Catch blocks show on the way out.
+                               StartTimer(tick)
+                               Thread.CurrentThread.Abort()
+                           End If
+                       End If
+                       ' Closed again on each tick until it goes: a box still loading stays open at first.
+                       f.Close()
+                   Next
+               End Sub
         worker = New Thread(
             Sub()
-                Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
-                AddHandler timer.Tick,
-                    Sub()
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If Not f.Visible OrElse handled.Contains(f) Then Continue For
-                            handled.Add(f)
-                            If f.GetType().Name <> "MessageBoxForm" OrElse stopped Then
-                                f.Close()
-                                Continue For
-                            End If
-                            Dim text = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                            seen.Add(text)
-                            If text.StartsWith(stopAt) Then
-                                stopped = True
-                                Call New Thread(Sub() worker.Abort()).Start()
-                            Else
-                                f.Close()
-                            End If
-                        Next
-                    End Sub
-                timer.Start()
+                StartTimer(tick)
                 Try
                     work()
                 Catch ex As ThreadAbortException
                     Thread.ResetAbort()
                 Catch ex As Exception
                     failure = ex
-                Finally
-                    timer.Dispose()
                 End Try
             End Sub)
         worker.SetApartmentState(ApartmentState.STA)
+        ' A start stuck in a window must not keep the test process alive after the run.
+        worker.IsBackground = True
         worker.Start()
-        Assert.True(worker.Join(120000), "the start did not return")
+        Assert.True(worker.Join(120000), "the start did not return; it showed: " & String.Join(" | ", seen))
         If failure IsNot Nothing Then Throw New Exception("the start failed: " & failure.ToString(), failure)
         Return seen
     End Function
+
+    Private Shared Sub StartTimer(ByVal tick As EventHandler)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, tick
+        timer.Start()
+    End Sub
 
 End Class

@@ -58,6 +58,8 @@ Friend Module ProgramRunner
                 End Try
             End Sub)
         worker.SetApartmentState(ApartmentState.STA)
+        ' A start stuck in a window must not keep the test process alive after the run.
+        worker.IsBackground = True
         worker.Start()
         Assert.True(worker.Join(120000), "the program's code did not return")
         If failure IsNot Nothing Then Throw New Exception("the program's code failed: " & failure.ToString(), failure)
