@@ -207,7 +207,8 @@ Public Module TSql
                     If prevOn Then split = False
                 ElseIf u = "END" OrElse u = "ELSE" Then
                     If caseDepth > 0 Then split = False
-                ElseIf u = "ALTER" Then
+                ElseIf u = "ALTER" OrElse u = "DROP" Then
+                    ' ALTER TABLE t ALTER COLUMN / DROP COLUMN
                     If first.IsWord("ALTER") AndAlso i + 1 < nodes.Count AndAlso nodes(i + 1).IsWord("COLUMN") Then split = False
                 ElseIf u = "WITH" Then
                     If i + 1 < nodes.Count AndAlso nodes(i + 1).Kind = "g"c Then split = False

@@ -101,10 +101,9 @@ Namespace eBook.DataLayer.InternalBooks
         ''' <summary>Drops from the header table the line fields that it still holds from older versions.</summary>
         Public Sub DeleteFieldIfExists()
             Dim Table As String = HeaderTableName
-            ' The header's columns are read first, so that only the fields it holds are dropped.
-            Dim Columns As DataColumnCollection = Functions.getTableSchema(Table, ConnectionString).Columns
-            For Each Field As String In DetailOnlyFields.Where(Function(f) Columns.Contains(f))
-                SqlHelper.ExecuteNonQuery(String.Format("ALTER TABLE {0} DROP COLUMN [{1}]", Table, Field), ConnectionString)
+            For Each Field As String In DetailOnlyFields
+                Dim Sql As String = String.Format("IF COL_LENGTH('{0}', '{1}') IS NOT NULL ALTER TABLE {0} DROP COLUMN [{1}]", Table, Field)
+                SqlHelper.ExecuteNonQuery(Sql, ConnectionString)
             Next
         End Sub
 
