@@ -74,6 +74,36 @@ Public Class BackOfficeRouterMoreTests
         Assert.Equal("Estructura", root)
     End Sub
 
+    ''' <summary>ESC140011's group code as a user looks it up: F4 opens the F4 help (Funciones.ayudaF4x_, whose form ayudaF4x
+    ''' reads its resources) on the Pass groups that hold what was typed, and accepting its row fills the code.</summary>
+    <Fact>
+    Public Sub Router_ESC140011_F4HelpFillsTheGroupCode()
+        ProgramRunner.Run(Sub() Call New LORVAVEX.EVRERA.Classes.CLS_GROUP With {.Clave = "F4HLP1", .Descripcion = "Compras"}.Insert())
+        Dim code As String = Nothing, offered As Integer = -1
+        Dim router = DirectCast(Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "ESC140011"), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
+        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(),
+            onWindow:=Sub(f)
+                          If TypeOf f Is LORVAVEX.EVRERA.Forms.ayudaF4x Then
+                              offered = CType(SubsetScreensTests.Member(Of DataGrid)(f, "DataGrid1").DataSource, DataTable).DefaultView.Count
+                              SubsetScreensTests.Member(Of Button)(f, "Button3").PerformClick()
+                          ElseIf code Is Nothing Then
+                              code = String.Empty
+                              AddHandler f.FormClosing, Sub(s, e) If code = String.Empty Then code = PressF4(f, "TEXTEDITclvGroup", "F4HLP")
+                          End If
+                      End Sub)
+        Assert.Equal({"xESC140011", "ayudaF4x"}, seen.ToArray())
+        Assert.Equal(1, offered)
+        Assert.Equal("F4HLP1", code)
+    End Sub
+
+    ''' <summary>Types text into a window's code field and presses F4 there (its KeyDown); gives the field's text after.</summary>
+    Friend Shared Function PressF4(ByVal f As Form, ByVal field As String, ByVal typed As String) As String
+        Dim edit = SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field)
+        edit.Text = typed
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(edit, {New KeyEventArgs(Keys.F4)})
+        Return edit.Text
+    End Function
+
     <Theory>
     <InlineData("OPCION_02", "No hay información del libro a importar.")>
     <InlineData("OPCION_08", "Debe seleccionar una pestaña antes de invocar el proceso de importación")>

@@ -357,4 +357,27 @@ Public Class WinFormsDatabaseTests
         Assert.Contains(subject, listed)
     End Sub
 
+    ' The forms of 010 and 005 whose designers read their own resources (pictures, icons, image lists' streams) are
+    ' created and shown: each finds its resource set, and the tree's image list its three images.
+    <Fact>
+    Public Sub FormsWithDesignerResources_AreCreatedAndShown()
+        Dim forms As New List(Of Func(Of Control)) From {
+            Function() New LORVAVEX.EVRERA.Forms.ayudaMultiplex(), Function() New LORVAVEX.EVRERA.Forms.frmLlenaTabla("SELECT 1", String.Empty),
+            Function() New LORVAVEX.EVRERA.Forms.mensajes_visor(), Function() New LORVAVEX.EVRERA.Controls.CTRL_TOOLHERRAMIENTAS(),
+            Function() New LORVAVEX.EVRERA.Forms.Agenda(), Function() New LORVAVEX.EVRERA.Forms.Calculadora(),
+            Function() New LORVAVEX.EVRERA.Forms.Calendario(), Function() New LORVAVEX.EVRERA.Forms.Mensajes(),
+            Function() New LORVAVEX.MINETRA.WinForms.eBook.FrmFormula(), Function() New LORVAVEX.MINETRA.WinForms.frm_eBook_Tree()}
+        For Each create In forms
+            Dim seen = ProgramRunner.Run(
+                Sub()
+                    Dim c = create()
+                    Dim f = If(TryCast(c, Form), New Form())
+                    If f IsNot c Then f.Controls.Add(c)
+                    f.ShowDialog()
+                End Sub)
+            Assert.DoesNotContain(seen, Function(m) m.Contains("resources"))
+        Next
+        Assert.Equal(3, SubsetScreensTests.Member(Of TreeView)(New LORVAVEX.MINETRA.WinForms.frm_eBook_Tree(), "tree").ImageList.Images.Count)
+    End Sub
+
 End Class

@@ -58,5 +58,21 @@ Public Class customGrid_ : Inherits DataGrid
     End Property
 
 
+    ''' <summary>
+    ''' Expand and NavigateTo as the .NET Framework's DataGrid takes them, which the look-up dialogs call on loading: -1 expands
+    ''' every row, and a name that is no relation of the table leaves the grid on the table. Mono's DataGrid throws on both.
+    ''' </summary>
+    Public Shadows Sub Expand(ByVal row As Integer)
+        If row <> -1 Then MyBase.Expand(row) : Return
+        For i As Integer = 0 To BindingContext(DataSource, DataMember).Count - 1
+            MyBase.Expand(i)
+        Next
+    End Sub
+
+    Public Shadows Sub NavigateTo(ByVal rowNumber As Integer, ByVal relationName As String)
+        If TypeOf DataSource Is DataTable AndAlso Not DirectCast(DataSource, DataTable).ChildRelations.Contains(relationName) Then Return
+        MyBase.NavigateTo(rowNumber, relationName)
+    End Sub
+
 End Class
 End Namespace
