@@ -104,6 +104,58 @@ Public Class BackOfficeRouterMoreTests
         Return edit.Text
     End Function
 
+    ''' <summary>The menu permissions of a user (ESC120011), a group (ESC140011) and a position (ESC150011, whose menus load with
+    ''' its F4 help): the holder's code, once its field is left, shows the menu tree (GetMenuAll, NIVMEN00) with a parent and
+    ''' its two children, a child checked where the holder has its permission row (the business layer's one-item save).</summary>
+    <Theory>
+    <InlineData("ESC120011", "TEXTEDITclvUser")>
+    <InlineData("ESC140011", "TEXTEDITclvGroup")>
+    <InlineData("ESC150011", "TEXTEDITclvPosition")>
+    Public Sub Router_MenuPermissionWindow_ShowsTheMenuTreeWithTheHoldersPermission(ByVal key As String, ByVal field As String)
+        Dim code = "M" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+        ' CLS_MENU.CreateMenuItem writes its Permit into the menu's id column (NIVMENI0): the rows are added as plain rows.
+        Dim add = Function(parentId As Integer, name As String) CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("INSERT INTO NIVMEN00 (NIVMENP0, NIVMENN0) VALUES ({0}, '{1}') SELECT CONVERT(NUMERIC, SCOPE_IDENTITY())", parentId, name), LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString))
+        Dim parent = add(0, "Ventas " & code)
+        Dim orders = add(parent, "Pedidos")
+        add(parent, "Facturas")
+        Dim permissions As New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MenuPermitions()
+        ProgramRunner.Run(
+            Sub()
+                Select Case key
+                    Case "ESC120011"
+                        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass) VALUES ('{0}', 'Rosa Paz', '{0}', '')", code), LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
+                        permissions.SaveMenuPermition(code, orders, True)
+                    Case "ESC140011"
+                        Call New LORVAVEX.EVRERA.Classes.CLS_GROUP With {.Clave = code, .Descripcion = "Ventas"}.Insert()
+                        permissions.SaveGroupMenuPermition(code, orders, True)
+                    Case Else
+                        Call New LORVAVEX.EVRERA.Classes.CLS_PUESTO With {.Clave = code, .Descripcion = "Vendedor"}.Insert()
+                        permissions.SavePositionMenuPermition(code, orders, True)
+                End Select
+            End Sub)
+        Dim shown As String = Nothing
+        Dim router = DirectCast(Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), key), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
+        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(),
+            onWindow:=Sub(f)
+                          If TypeOf f Is LORVAVEX.EVRERA.Forms.ayudaF4x Then
+                              SubsetScreensTests.Member(Of Button)(f, "Button3").PerformClick()
+                          ElseIf shown Is Nothing Then
+                              shown = String.Empty
+                              AddHandler f.FormClosing,
+                                  Sub(s, e)
+                                      If shown <> String.Empty Then Return
+                                      shown = "?"
+                                      If key = "ESC150011" Then PressF4(f, field, code) Else SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field).Text = code
+                                      GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field), {EventArgs.Empty})
+                                      Dim node = SubsetScreensTests.Member(Of TreeView)(f, "TREEVIEWmodules").Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Ventas " & code)
+                                      shown = node.Text & ": " & String.Join(", ", node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & "=" & n.Checked.ToString()))
+                                  End Sub
+                          End If
+                      End Sub)
+        Assert.Equal("x" & key, seen.First())
+        Assert.Equal("Ventas " & code & ": Pedidos=True, Facturas=False", shown)
+    End Sub
+
     <Theory>
     <InlineData("OPCION_02", "No hay información del libro a importar.")>
     <InlineData("OPCION_08", "Debe seleccionar una pestaña antes de invocar el proceso de importación")>

@@ -55,4 +55,27 @@ Public Class DorvovikFormsTests
         Assert.Equal("lv@example.com", mail)
     End Sub
 
+    ' xPWC170011, the group editor (PWC290010's Nuevo and edit): a new group and an edited one save with no message, their
+    ' permissions under the program's system (CONFIG.CLAVE_SISTEMA); the edited group keeps its own permission rows, and
+    ' no other group takes them.
+    <Fact>
+    Public Sub GroupEditor_SavesNewAndEditedGroup_KeepingItsPermissions()
+        Dim code = "G" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+        Dim system = LORVAVEX.EVRERA.Classes.CLS_SISTEMA.GetSistemaId(LORVAVEX.EVRERA.GLOBAL.CONFIG.CLAVE_SISTEMA)
+        ' A group before this one, so that the edited group is not the first: an update that wrote under another id shows.
+        ProgramRunner.Run(Sub() Call New LORVAVEX.EVRERA.Classes.CLS_GROUP With {.Clave = code & "0", .Descripcion = "Compras"}.Insert())
+        Dim save = Sub(f As Form, description As String)
+                       Find(Of Control)(f, "CodeTextEdit").Text = code
+                       Find(Of Control)(f, "DescriptionTextEdit").Text = description
+                       Find(Of Button)(f, "SaveButton").PerformClick()
+                   End Sub
+        Assert.Equal({"xPWC170011"}, ProgramRunner.Run(Sub() Call New LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC170011().ShowDialog(), onWindow:=Sub(f) save(f, "Ventas")).ToArray())
+        Dim id = LORVAVEX.EVRERA.Classes.CLS_GROUP.GetGroupByCode_(code).ID
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO SEG_PERMISOS_GRUPO (ID_GROU, ID_SIST, ID_PERM) VALUES ({0}, {1}, 77)", id, system), _passCs)
+        Assert.Equal({"xPWC170011"}, ProgramRunner.Run(Sub() Call New LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC170011 With {.GroupCodeParm = code}.ShowDialog(), onWindow:=Sub(f) save(f, "Ventas y cobranza")).ToArray())
+        Assert.Equal("Ventas y cobranza", LORVAVEX.EVRERA.Classes.CLS_GROUP.GetGroupByCode_(code).Descripcion)
+        Dim holders = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT ID_GROU FROM SEG_PERMISOS_GRUPO WHERE ID_SIST = {0} AND ID_PERM = 77", system), _passCs)
+        Assert.Equal({id}, holders.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
 End Class

@@ -135,12 +135,12 @@ Namespace Classes
             Try
 
                 ' Clave goes last because it identifies the group to change. NextCode holds the
-                ' count returned by ExecuteNonQuery, not a group id.
+                ' count returned by ExecuteNonQuery, not a group id: the permissions go under ID.
                 NextCode = SqlHelper.ExecuteNonQuery("SP_ACTUALIZAR_GRUPO '" & EscapeSql(Me.Descripcion) & "', " & Me.m_NIVEL.ToString & ", " & Me.m_DIAINI.ToString & ", " & Me.m_DIAFIN.ToString & ", '" & EscapeSql(Me.m_DIAS) & "', '" & Format(Me.m_HORAINI, "dd/MM/yyyy HH:mm") & "', '" & Format(Me.m_HORAFIN, "dd/MM/yyyy HH:mm") & "', '" & EscapeSql(Me.Clave) & "'", [GLOBAL].CONFIG.CONN_STRING_PASS)
 
                 'Actualizar Permisos'
 
-                Me.m_PERMISOS.SetPermGroup_(NextCode)
+                Me.m_PERMISOS.SetPermGroup_(Me.ID)
 
                 Return NextCode
 

@@ -1,7 +1,8 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
 ''' Group editor, written from its callers (the console's menu router, the group list xPWC290010, the user forms xPWC100011 and xPWC100012):
-''' GroupCodeParm names the group to edit, unset for a new one. Saving inserts or updates it through CLS_GROUP.
+''' GroupCodeParm names the group to edit, unset for a new one. Saving inserts or updates it through CLS_GROUP, whose
+''' permissions are those of the program's system (CONFIG.CLAVE_SISTEMA): an edited group keeps its own rows.
 ''' </summary>
 Public Class xPWC170011
     Inherits DevExpress.XtraEditors.XtraForm
@@ -24,6 +25,7 @@ Public Class xPWC170011
                 CodeTextEdit.Text = _item.Clave
                 DescriptionTextEdit.Text = _item.Descripcion
                 CodeTextEdit.Properties.ReadOnly = True
+                _item.Permisos = CLS_PERMISOS.GetPermByGroupAndSystem_(CLS_SISTEMA.GetSistemaId([GLOBAL].CONFIG.CLAVE_SISTEMA), _item.ID)
             Else
                 _item = Nothing
             End If
@@ -40,6 +42,7 @@ Public Class xPWC170011
         Try
             If _item Is Nothing Then
                 _item = New CLS_GROUP With {.Clave = CodeTextEdit.Text.Trim, .Descripcion = DescriptionTextEdit.Text.Trim}
+                _item.Permisos.Sistema = CStr(CLS_SISTEMA.GetSistemaId([GLOBAL].CONFIG.CLAVE_SISTEMA))
                 _item.Insert()
             Else
                 _item.Descripcion = DescriptionTextEdit.Text.Trim

@@ -64,7 +64,7 @@ Public Class xESC150011
                 SetProgramMessage(String.Empty)
                 If TEXTEDITclvPosition.Text.Trim <> String.Empty Then
                     If _dt_Positions.Select( _
-                        String.Concat("codpst='", TEXTEDITclvPosition.Text.Trim.Replace("'", "''"), "'")).Length > 0 Then
+                        String.Concat("Clave='", TEXTEDITclvPosition.Text.Trim.Replace("'", "''"), "'")).Length > 0 Then
                         ' The code is first checked against the cached positions table, so the
                         ' full record is only fetched for a code that exists there.
                         _PosicionSeleccionada = LORVAVEX.EVRERA.Classes.CLS_PUESTO.GetPuestoByClave_(Me.TEXTEDITclvPosition.Text.Trim)
@@ -168,7 +168,7 @@ Public Class xESC150011
                 ' Call the procedure with the ID of the current row
                 ' to find out if it has children and fill the current row's nodes.
                 Dim idprogram As Integer = currentRow.Item("idprogram")
-                Dim aTable As DataRow() = _dtMenuPermitions.Select("menumodule=" & idprogram.ToString & " order by idprogram")
+                Dim aTable As DataRow() = _dtMenuPermitions.Select("menumodule=" & idprogram.ToString)
 
                 Dim drName As String = IIf(Not IsDBNull(currentRow("nommenu")), currentRow("nommenu"), String.Empty)
                 Dim currentChildNode As New TreeNode(drName)
@@ -201,11 +201,11 @@ Public Class xESC150011
         Dim aRow As DataRow
         Try
             aRow = LORVAVEX.EVRERA.Funciones.ayudaF4x_(_dt_Positions, Me.TEXTEDITclvPosition.Text, "Tabla de puestos disponibles", _
-                             "codpst", "despst", String.Empty, "Código", String.Empty, String.Empty, String.Empty, String.Empty)
+                             "Clave", "Descripcion", String.Empty, "Código", String.Empty, String.Empty, String.Empty, String.Empty)
 
 
             If Not aRow Is Nothing Then
-                Me.TEXTEDITclvPosition.Text = aRow.Item("codpst")
+                Me.TEXTEDITclvPosition.Text = aRow.Item("Clave")
             End If
 
 
