@@ -40,30 +40,6 @@ Public Class BackOfficeRouterMoreTests
         Assert.Contains(rows.Rows.Cast(Of DataRow)(), Function(r) CStr(r("ClaveConvocatoria")) = "VTA290" AndAlso CStr(r("Titulo")) = "Ventas")
     End Sub
 
-    ''' <summary>ESC140011, the menu permissions of a group: the code typed is found among the Pass groups (SP_LISTAR_GROUP),
-    ''' and leaving the field loads that group (SP_RECUPERAR_GRUPO_BY_CLAVE) and shows its description. Typed as the runner
-    ''' closes the window, so that the messages of what follows (the group's menus) are read.</summary>
-    <Fact>
-    Public Sub Router_ESC140011_FindsAPassGroupByItsCode()
-        ProgramRunner.Run(Sub() Call New LORVAVEX.EVRERA.Classes.CLS_GROUP With {.Clave = "VTA140", .Descripcion = "Ventas"}.Insert())
-        Dim description As String = Nothing
-        Dim router = DirectCast(Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "ESC140011"), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
-        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(),
-            onWindow:=Sub(f)
-                          If description IsNot Nothing Then Return
-                          description = String.Empty
-                          AddHandler f.FormClosing,
-                              Sub(s, e)
-                                  If description <> String.Empty Then Return
-                                  SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "TEXTEDITclvGroup").Text = "VTA140"
-                                  f.GetType().GetMethod("TEXTEDITclvGroup_Leave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
-                                  description = SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "TEXTEDITdesGroup").Text
-                              End Sub
-                      End Sub)
-        Assert.Equal("xESC140011", seen.First())
-        Assert.Equal("Ventas", description)
-    End Sub
-
     ''' <summary>ESC100013 opens the application menu's editor (xESC100013, its tree's images in its resx) on its tree.</summary>
     <Fact>
     Public Sub Router_ESC100013_ShowsTheMenuTree()
@@ -105,13 +81,14 @@ Public Class BackOfficeRouterMoreTests
     End Function
 
     ''' <summary>The menu permissions of a user (ESC120011), a group (ESC140011) and a position (ESC150011, whose menus load with
-    ''' its F4 help): the holder's code, once its field is left, shows the menu tree (GetMenuAll, NIVMEN00) with a parent and
-    ''' its two children, a child checked where the holder has its permission row (the business layer's one-item save).</summary>
+    ''' its F4 help): the holder's code, once its field is left, is found and loaded (its description shows) and shows the menu
+    ''' tree (GetMenuAll, NIVMEN00) with a parent and its two children, a child checked where the holder has its permission row
+    ''' (the business layer's one-item save).</summary>
     <Theory>
-    <InlineData("ESC120011", "TEXTEDITclvUser")>
-    <InlineData("ESC140011", "TEXTEDITclvGroup")>
-    <InlineData("ESC150011", "TEXTEDITclvPosition")>
-    Public Sub Router_MenuPermissionWindow_ShowsTheMenuTreeWithTheHoldersPermission(ByVal key As String, ByVal field As String)
+    <InlineData("ESC120011", "TEXTEDITclvUser", "Rosa Paz")>
+    <InlineData("ESC140011", "TEXTEDITclvGroup", "Ventas")>
+    <InlineData("ESC150011", "TEXTEDITclvPosition", "Vendedor")>
+    Public Sub Router_MenuPermissionWindow_ShowsTheMenuTreeWithTheHoldersPermission(ByVal key As String, ByVal field As String, ByVal description As String)
         Dim code = "M" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
         ' CLS_MENU.CreateMenuItem writes its Permit into the menu's id column (NIVMENI0): the rows are added as plain rows.
         Dim add = Function(parentId As Integer, name As String) CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("INSERT INTO NIVMEN00 (NIVMENP0, NIVMENN0) VALUES ({0}, '{1}') SELECT CONVERT(NUMERIC, SCOPE_IDENTITY())", parentId, name), LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString))
@@ -148,12 +125,13 @@ Public Class BackOfficeRouterMoreTests
                                       If key = "ESC150011" Then PressF4(f, field, code) Else SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field).Text = code
                                       GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field), {EventArgs.Empty})
                                       Dim node = SubsetScreensTests.Member(Of TreeView)(f, "TREEVIEWmodules").Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Ventas " & code)
-                                      shown = node.Text & ": " & String.Join(", ", node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & "=" & n.Checked.ToString()))
+                                      shown = SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field.Replace("clv", "des")).Text & " / " & node.Text & ": " &
+                                          String.Join(", ", node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & "=" & n.Checked.ToString()))
                                   End Sub
                           End If
                       End Sub)
         Assert.Equal("x" & key, seen.First())
-        Assert.Equal("Ventas " & code & ": Pedidos=True, Facturas=False", shown)
+        Assert.Equal(description & " / Ventas " & code & ": Pedidos=True, Facturas=False", shown)
     End Sub
 
     <Theory>
