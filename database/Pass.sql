@@ -23,6 +23,11 @@ CREATE TABLE [dbo].[XP_USUARIOS] (
     [Position_Code] NVARCHAR(50) NULL,
     [ADUserGUID] NVARCHAR(50) NULL)
 GO
+-- USUARIOS: the users as CLS_PUESTO.Delete reads them (IdPuesto, their position), so that a position that a user holds
+-- is not deleted.
+IF OBJECT_ID('USUARIOS') IS NULL
+EXEC('CREATE VIEW [dbo].[USUARIOS] AS SELECT [ID], [Login], [Puesto] AS [IdPuesto] FROM [dbo].[XP_USUARIOS]')
+GO
 IF OBJECT_ID('XP_PERMISOS') IS NULL
 CREATE TABLE [dbo].[XP_PERMISOS] ([UserID] INT NOT NULL, [Permiso] INT NULL)
 GO

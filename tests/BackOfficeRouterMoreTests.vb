@@ -40,6 +40,65 @@ Public Class BackOfficeRouterMoreTests
         Assert.Contains(rows.Rows.Cast(Of DataRow)(), Function(r) CStr(r("ClaveConvocatoria")) = "VTA290" AndAlso CStr(r("Titulo")) = "Ventas")
     End Sub
 
+    ''' <summary>PWC280010, the positions list: Guardar saves a new position through the editor xPWC120011 (no message), listed
+    ''' under its ID and description; Modificar opens the editor on its code, and a changed description saves, the position
+    ''' keeping its permission rows; Catálogos opens the specifications on its code; Eliminar, answered Yes, refuses a position
+    ''' that a user holds (the code's own message) and deletes it once unused.</summary>
+    <Fact>
+    Public Sub Router_PWC280010_SavesEditsAndDeletesAPosition()
+        Dim code = "P" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+        Dim pass = LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString
+        Dim sql = Function(text As String) LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(text, pass)
+        Dim id As Integer, permissions As Object = Nothing, specification As String = Nothing, listSeen As Boolean
+        Dim listed As New List(Of String), opened As New List(Of String)
+        Dim drive = Sub(list As Form)
+                        Dim rows = Function() CType(SubsetScreensTests.Member(Of DevExpress.XtraGrid.GridControl)(list, "GCPuestos").DataSource, DataTable).Rows.Cast(Of DataRow)().ToList()
+                        Dim shown = Sub() listed.Add(String.Join(",", rows().Where(Function(r) CInt(r("ID")) = id).Select(Function(r) CStr(r("Descripcion")))))
+                        Dim click = Sub(button As String)
+                                        SubsetScreensTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(list, "GVPuestos").FocusedRowHandle = rows().FindIndex(Function(r) CInt(r("ID")) = id)
+                                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(list, button).PerformClick()
+                                    End Sub
+                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(list, "btnNew").PerformClick()
+                        id = CInt(sql(String.Format("SELECT ID FROM TPUESTOS WHERE Clave = '{0}'", code)))
+                        shown()
+                        sql(String.Format("INSERT INTO SEG_PERMISOS_PUES (ID_PUES, ID_SIST, ID_PERM) VALUES ({0}, {1}, 77)", id, LORVAVEX.EVRERA.Classes.CLS_SISTEMA.GetSistemaId(LORVAVEX.EVRERA.GLOBAL.CONFIG.CLAVE_SISTEMA)))
+                        click("btnEdit")
+                        shown()
+                        permissions = sql(String.Format("SELECT COUNT(*) FROM SEG_PERMISOS_PUES WHERE ID_PUES = {0} AND ID_PERM = 77", id))
+                        click("btnCatalogos")
+                        sql(String.Format("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass, Puesto) VALUES ('{0}', 'Eva Ruiz', '{0}', '', {1})", code, id))
+                        click("btnDel")
+                        shown()
+                        sql(String.Format("UPDATE XP_USUARIOS SET Puesto = 0 WHERE Login = '{0}'", code))
+                        click("btnDel")
+                        shown()
+                    End Sub
+        Dim router = DirectCast(Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "PWC280010"), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
+        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(),
+            onWindow:=Sub(f)
+                          If TypeOf f Is LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC280010 AndAlso Not listSeen Then
+                              listSeen = True
+                              ButtonGroupFormsTests.OnFirstClose(f, Sub() drive(f))
+                          ElseIf TypeOf f Is LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC120011 Then
+                              Dim field = SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "CodeTextEdit")
+                              opened.Add(field.Text)
+                              field.Text = code
+                              SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "DescriptionTextEdit").Text = If(opened.Count = 1, "Vendedor", "Vendedor de piso")
+                              ' Saved as the runner closes it, so that a message that the save shows is read.
+                              ButtonGroupFormsTests.OnFirstClose(f, AddressOf SubsetScreensTests.Member(Of DevExpress.XtraEditors.SimpleButton)(f, "SaveButton").PerformClick)
+                          ElseIf TypeOf f Is LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC190011 Then
+                              specification = f.Text
+                          End If
+                      End Sub,
+            accept:=True)
+        Dim question = "Realmente desea eliminar el Puesto?"
+        Assert.Equal({"xPWC280010", "xPWC120011", "xPWC120011", "xPWC190011", question, "Error al Eliminar el Puesto. El Elemento no Puede ser Eliminado ya que Tiene Objetos Dependientes", question}, seen)
+        Assert.Equal({"Vendedor", "Vendedor de piso", "Vendedor de piso", ""}, listed)
+        Assert.Equal({"", code}, opened)
+        Assert.Equal(1, CInt(permissions))
+        Assert.Equal(code, specification)
+    End Sub
+
     ''' <summary>ESC100013 opens the application menu's editor (xESC100013, its tree's images in its resx) on its tree.</summary>
     <Fact>
     Public Sub Router_ESC100013_ShowsTheMenuTree()

@@ -14,7 +14,7 @@ Public Class ButtonGroupFormsTests
 
     ' Runs the action once, when the runner first closes the window: what it opens or shows is then read by the
     ' runner's next timer.
-    Private Shared Sub OnFirstClose(w As Form, action As Action)
+    Friend Shared Sub OnFirstClose(w As Form, action As Action)
         Dim handler As FormClosingEventHandler = Nothing
         handler = Sub(s, e)
                       RemoveHandler w.FormClosing, handler

@@ -1,7 +1,8 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
 ''' Position (puesto) editor, written from its callers (the console's menu router, the position list xPWC280010, the user form xPWC100011):
-''' PositionCodeParm names the position to edit, unset for a new one. Saving inserts or updates it through CLS_PUESTO.
+''' PositionCodeParm names the position to edit, unset for a new one. Saving inserts or updates it through CLS_PUESTO, whose
+''' permissions are those of the program's system (CONFIG.CLAVE_SISTEMA): an edited position keeps its own rows.
 ''' </summary>
 Public Class xPWC120011
     Inherits DevExpress.XtraEditors.XtraForm
@@ -24,6 +25,7 @@ Public Class xPWC120011
                 CodeTextEdit.Text = _item.Clave
                 DescriptionTextEdit.Text = _item.Descripcion
                 CodeTextEdit.Properties.ReadOnly = True
+                _item.Permisos = CLS_PERMISOS.GetPermisosByPuestoAndSystem_(CLS_SISTEMA.GetSistemaId([GLOBAL].CONFIG.CLAVE_SISTEMA), _item.ID)
             Else
                 _item = Nothing
             End If
@@ -40,6 +42,7 @@ Public Class xPWC120011
         Try
             If _item Is Nothing Then
                 _item = New CLS_PUESTO With {.Clave = CodeTextEdit.Text.Trim, .Descripcion = DescriptionTextEdit.Text.Trim}
+                _item.Permisos.Sistema = CStr(CLS_SISTEMA.GetSistemaId([GLOBAL].CONFIG.CLAVE_SISTEMA))
                 _item.Insert()
             Else
                 _item.Descripcion = DescriptionTextEdit.Text.Trim

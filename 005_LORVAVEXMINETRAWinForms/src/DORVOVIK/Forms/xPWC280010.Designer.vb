@@ -220,7 +220,7 @@ Partial Class xPWC280010
         'colPOSITION_CODE
         '
         Me.colPOSITION_CODE.Caption = "POSITION_CODE"
-        Me.colPOSITION_CODE.FieldName = "POSITION_CODE"
+        Me.colPOSITION_CODE.FieldName = "ID"
         Me.colPOSITION_CODE.Name = "colPOSITION_CODE"
         Me.colPOSITION_CODE.OptionsColumn.AllowEdit = False
         Me.colPOSITION_CODE.OptionsColumn.ReadOnly = True
@@ -230,7 +230,7 @@ Partial Class xPWC280010
         'colPOSITION_DESCRIPTION
         '
         Me.colPOSITION_DESCRIPTION.Caption = "POSITION_DESCRIPTION"
-        Me.colPOSITION_DESCRIPTION.FieldName = "POSITION_DESCRIPTION"
+        Me.colPOSITION_DESCRIPTION.FieldName = "Descripcion"
         Me.colPOSITION_DESCRIPTION.Name = "colPOSITION_DESCRIPTION"
         Me.colPOSITION_DESCRIPTION.OptionsColumn.AllowEdit = False
         Me.colPOSITION_DESCRIPTION.OptionsColumn.ReadOnly = True
