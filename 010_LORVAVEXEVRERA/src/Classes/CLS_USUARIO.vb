@@ -2,8 +2,8 @@
 Namespace Classes
     ''' <summary>
     ''' A user of the Pass database (table XP_USUARIOS, the columns that DORVOVIK's CLS_USUARIO
-    ''' reads), with the look-ups the suite calls. DORVOVIK inherits it and adds Insert, Update and
-    ''' Delete. Passwords are stored through Funciones.Codifica_.
+    ''' reads), with the look-ups the suite calls, Insert, Update and Delete (DORVOVIK's
+    ''' own class overrides these three). Passwords are stored through Funciones.Codifica_.
     ''' </summary>
     <Serializable()> Public Class CLS_USUARIO
         Inherits CLS_ELEMENTO
@@ -142,16 +142,24 @@ Namespace Classes
 
 #Region "Overridables"
 
+        ''' <summary>Adds the user to XP_USUARIOS (the columns FromTable reads, the password coded); gives the new ID.</summary>
         Public Overridable Function Insert() As Integer
-            Return 0
+            Dim cmd As SqlClient.SqlCommand = UserCommand("INSERT INTO XP_USUARIOS (" & String.Join(", ", UserColumns) & ") VALUES (@" &
+                                                          String.Join(", @", UserColumns) & "); SELECT CAST(SCOPE_IDENTITY() AS INT)")
+            Return CInt(SqlHelper.ExecuteScalar(cmd, [GLOBAL].CONFIG.CONN_STRING_PASS))
         End Function
 
+        ''' <summary>Writes the same columns to the user's row; gives the rows written.</summary>
         Public Overridable Function Update() As Integer
-            Return 0
+            Return Execute(UserCommand("UPDATE XP_USUARIOS SET " & String.Join(", ", UserColumns.Select(Function(c) c & " = @" & c)) & " WHERE ID = @ID"),
+                           [GLOBAL].CONFIG.CONN_STRING_PASS)
         End Function
 
+        ''' <summary>Removes the user's permission rows (XP_PERMISOS) and the user; gives the rows deleted.</summary>
         Public Overridable Function Delete() As Integer
-            Return 0
+            Dim cmd As New SqlClient.SqlCommand("DELETE FROM XP_PERMISOS WHERE UserID = @ID; DELETE FROM XP_USUARIOS WHERE ID = @ID")
+            cmd.Parameters.AddWithValue("@ID", m_ID)
+            Return Execute(cmd, [GLOBAL].CONFIG.CONN_STRING_PASS)
         End Function
 
 #End Region
@@ -294,6 +302,23 @@ Namespace Classes
                 End If
                 Return SqlHelper.ExecuteNonQuery(cmd, connectionString)
             End Using
+        End Function
+
+        Private Shared ReadOnly UserColumns As String() = {"Inicial", "Nombre", "Login", "Pass", "Email", "Codigo", "Puesto", "Jefe", "Nivel",
+                                                           "DiaLIni", "DiaLFin", "HoraIni", "HoraFin", "DiasLaborales", "UseEmail", "GroupId"}
+
+        ''' <summary>
+        ''' The command with this user's values as parameters, one for each of UserColumns (hours as their time of day), and @ID.
+        ''' </summary>
+        Private Function UserCommand(ByVal sql As String) As SqlClient.SqlCommand
+            Dim cmd As New SqlClient.SqlCommand(sql)
+            Dim values As Object() = {m_INICIALES, m_NOMBRE, m_LOGIN, Funciones.Codifica_(If(m_PASS, String.Empty)), m_EMAIL, m_CODIGO, m_PUESTO, m_IdJefe,
+                                      m_NIVEL, m_DIAINI, m_DIAFIN, Format(m_HORAINI, "HH:mm:ss"), Format(m_HORAFIN, "HH:mm:ss"), m_DIAS, m_UseEmail, m_GroupId}
+            For i As Integer = 0 To UserColumns.Length - 1
+                cmd.Parameters.AddWithValue("@" & UserColumns(i), If(values(i), DBNull.Value))
+            Next
+            cmd.Parameters.AddWithValue("@ID", m_ID)
+            Return cmd
         End Function
 
         Private Shared Function Query(ByVal sql As String, ByVal name As String, ByVal value As Object, ByVal connectionString As String) As DataTable

@@ -83,7 +83,7 @@ Public Class xPWC270010
                 "DORVOVIK", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
                 ' This is an exact, case-sensitive match on the cell's display text.
-                If GridView.GetFocusedRowCellDisplayText(GridColumnIniciales) <> "VC" Then
+                If GridView.GetFocusedRowCellDisplayText(GridColumnInitials) <> "VC" Then
 
                     Dim userId As Integer = CInt(GridView.GetFocusedRowCellValue(GridColumnUserId))
 
@@ -177,7 +177,7 @@ Public Class xPWC270010
 
         If GridView.GetFocusedRow IsNot Nothing Then
 
-            Dim Initials = GridView.GetFocusedRowCellDisplayText(GridColumnIniciales).ToString()
+            Dim Initials = GridView.GetFocusedRowCellDisplayText(GridColumnInitials).ToString()
 
             Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
 
@@ -222,7 +222,7 @@ Public Class xPWC270010
 
             If GridView.GetFocusedRow IsNot Nothing Then
 
-                Dim Initials = GridView.GetFocusedRowCellDisplayText(GridColumnIniciales).ToString()
+                Dim Initials = GridView.GetFocusedRowCellDisplayText(GridColumnInitials).ToString()
 
                 Dim _clsuser As CoreFoundation.DORVOVIK.BusinessLayer.CLS_User = New CoreFoundation.DORVOVIK.BusinessLayer.CLS_User(LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
 
@@ -283,7 +283,7 @@ Public Class xPWC270010
 
                     Dim _Project As CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project = New CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project
                     _projectsByUser.Projects = _Project.DeserializeProjects
-                    _projectsByUser.Iniciales = CStr(GridView.GetFocusedRowCellValue(GridColumnIniciales))
+                    _projectsByUser.Iniciales = CStr(GridView.GetFocusedRowCellValue(GridColumnInitials))
 
                 Catch
 
