@@ -1,7 +1,10 @@
 ' Stand-in for DevExpress (DevExpress.XtraGrid.Views.Base, .Views.Grid, .Views.Grid.ViewInfo): the views of a
 ' GridControl. A view's rows are the rows of its grid's DataSource, row handles their indexes (a new row added by
 ' AddNewRow has GridControl.NewItemRowHandle until UpdateCurrentRow). Cell values are read and written in the
-' source itself. Options and appearances keep what is set.
+' source itself. Options and appearances keep what is set. The find panel is a text box above the grid's rows, shown
+' by ShowFindPanel or while OptionsFind.AlwaysVisible is set, hidden (and emptied) by HideFindPanel: while it holds
+' text, the view's rows are only those in which a visible column's displayed text contains it (case ignored), and
+' row handles, RowCount and the focused row refer to the rows shown.
 Namespace DevExpress.XtraGrid.Views.Base
 
     Public Enum ShowFilterPanelMode
@@ -178,6 +181,22 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property RemoveOldColumns As Boolean = True
     End Class
 
+    ''' <summary>The rows that a view's find panel leaves, with the fields of its source's rows (the grid binds them alike).</summary>
+    Friend Class FoundRows
+        Inherits ArrayList
+        Implements ITypedList
+        Private ReadOnly fSource As IList
+        Friend Sub New(source As IList)
+            fSource = source
+        End Sub
+        Public Function GetItemProperties(listAccessors As PropertyDescriptor()) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+            Return ListBindingHelper.GetListItemProperties(fSource)
+        End Function
+        Public Function GetListName(listAccessors As PropertyDescriptor()) As String Implements ITypedList.GetListName
+            Return String.Empty
+        End Function
+    End Class
+
     ''' <summary>The base of all views: the grid it belongs to, its layout and its mouse and key events.</summary>
     Public MustInherit Class BaseView
         Inherits Component
@@ -292,7 +311,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             WriteWorkbook(filePath)
         End Sub
 
-        ''' <summary>Writes the view's visible columns and rows, as displayed, to a workbook (through ClosedXML).</summary>
+        ''' <summary>Writes the view's visible columns and rows, as displayed, to a workbook (through ClosedXML): Office Open XML under whatever name is given, .xls too.</summary>
         Protected Overridable Sub WriteWorkbook(filePath As String)
             Dim v As ColumnView = TryCast(Me, ColumnView)
             Using wb As New ClosedXML.Excel.XLWorkbook
@@ -308,7 +327,10 @@ Namespace DevExpress.XtraGrid.Views.Base
                         Next
                     Next
                 End If
-                wb.SaveAs(filePath)
+                Using ms As New IO.MemoryStream()
+                    wb.SaveAs(ms)
+                    IO.File.WriteAllBytes(filePath, ms.ToArray())
+                End Using
             End Using
         End Sub
         Public Sub ExportToPdf(filePath As String)
@@ -357,6 +379,9 @@ Namespace DevExpress.XtraGrid.Views.Base
         Inherits BaseView
 
         Private fFocused As Integer
+        Private fFindShown As Boolean
+        ' The rows that the find panel's text leaves shown; Nothing while it holds none.
+        Private fFound As IList
         Private fFocusedColumn As DevExpress.XtraGrid.Columns.GridColumn
         Private ReadOnly fSelected As New List(Of Integer)
         Private fNewRow As Object
@@ -397,10 +422,18 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
 
         ''' <summary>The rows of the grid's data source.</summary>
-        Public ReadOnly Property Rows As IList
+        Friend ReadOnly Property SourceRows As IList
             Get
                 If GridControl Is Nothing Then Return New ArrayList
                 Return DevExpress.Data.GetList(GridControl.DataSource, GridControl.DataMember)
+            End Get
+        End Property
+
+        ''' <summary>The rows shown: those of the source, or those that the find panel's text leaves.</summary>
+        Public ReadOnly Property Rows As IList
+            Get
+                If fFound IsNot Nothing Then Return fFound
+                Return SourceRows
             End Get
         End Property
 
@@ -445,7 +478,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property IsFindPanelVisible As Boolean
             Get
-                Return OptionsFind.AlwaysVisible
+                Return fFindShown OrElse OptionsFind.AlwaysVisible
             End Get
         End Property
 
@@ -462,7 +495,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Function GetDataSourceRowIndex(rowHandle As Integer) As Integer
-            If IsDataRow(rowHandle) Then Return rowHandle
+            If IsDataRow(rowHandle) Then Return If(fFound Is Nothing, rowHandle, SourceRows.IndexOf(fFound(rowHandle)))
             Return -1
         End Function
 
@@ -471,8 +504,11 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Function GetRowHandle(dataSourceIndex As Integer) As Integer
-            If dataSourceIndex >= 0 AndAlso dataSourceIndex < Rows.Count Then Return dataSourceIndex
-            Return GridControl.InvalidRowHandle
+            Dim list As IList = SourceRows
+            If dataSourceIndex < 0 OrElse dataSourceIndex >= list.Count Then Return GridControl.InvalidRowHandle
+            If fFound Is Nothing Then Return dataSourceIndex
+            Dim h As Integer = fFound.IndexOf(list(dataSourceIndex))
+            Return If(h < 0, GridControl.InvalidRowHandle, h)
         End Function
 
         Public Function GetVisibleIndex(rowHandle As Integer) As Integer
@@ -681,7 +717,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If TypeOf row Is DataRowView Then
                 DirectCast(row, DataRowView).Delete()
             Else
-                Dim list As IList = Rows
+                Dim list As IList = SourceRows
                 If Not list.IsFixedSize AndAlso Not list.IsReadOnly Then list.Remove(row)
             End If
             RaiseEvent RowDeleted(Me, EventArgs.Empty)
@@ -697,7 +733,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         ''' <summary>Starts a new row (handle GridControl.NewItemRowHandle) and raises InitNewRow.</summary>
         Public Sub AddNewRow()
-            Dim list As IList = Rows
+            Dim list As IList = SourceRows
             If TypeOf list Is DataView Then
                 fNewRow = DirectCast(list, DataView).AddNew()
             ElseIf TypeOf list Is IBindingList AndAlso DirectCast(list, IBindingList).AllowNew Then
@@ -767,9 +803,28 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Public Sub ShowFindPanel()
+            fFindShown = True
+            RefreshData()
         End Sub
 
         Public Sub HideFindPanel()
+            fFindShown = False
+            If GridControl IsNot Nothing AndAlso Not IsFindPanelVisible Then GridControl.FindBox.Text = String.Empty
+            RefreshData()
+        End Sub
+
+        ''' <summary>Keeps, while the find panel is shown and holds text, the source's rows in which a visible column's
+        ''' displayed text contains it (case ignored).</summary>
+        Friend Sub ApplyFind()
+            fFound = Nothing
+            Dim text As String = If(GridControl IsNot Nothing AndAlso IsFindPanelVisible, GridControl.FindBox.Text, String.Empty)
+            If text = String.Empty Then Return
+            Dim found As New FoundRows(Rows)
+            Dim cols As List(Of DevExpress.XtraGrid.Columns.GridColumn) = VisibleColumns
+            For h As Integer = 0 To Rows.Count - 1
+                If cols.Any(Function(c) GetRowCellDisplayText(h, c).IndexOf(text, StringComparison.CurrentCultureIgnoreCase) >= 0) Then found.Add(GetRow(h))
+            Next
+            fFound = found
         End Sub
 
         Public Sub SetColumnError(column As DevExpress.XtraGrid.Columns.GridColumn, errorText As String)
@@ -798,6 +853,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Friend Overrides Sub OnDataSourceChanged()
             If Columns.Count = 0 AndAlso OptionsBehavior.AutoPopulateColumns AndAlso DataSource IsNot Nothing Then PopulateColumns()
+            ApplyFind()
             MyBase.OnDataSourceChanged()
             fSelected.Clear()
             Dim now As Integer = FocusedRowHandle

@@ -2,8 +2,9 @@
 ' main view's columns over its DataSource in a WinForms DataGridView. The view's rows are the rows of that source
 ' (a DataTable or DataView gives DataRowViews, a list its items); row handles are their indexes. Focused and
 ' selected rows, cell values and the events the code handles follow the user's clicks, keys and edits.
-' Appearance and options objects keep what is set. Export to Excel writes the visible columns and rows (through
-' ClosedXML); printing draws nothing.
+' Appearance and options objects keep what is set. The main view's find panel is a text box above the rows (see the
+' views). Export to Excel writes the visible columns and rows (through ClosedXML) as Office Open XML whatever the name,
+' also under a .xls name (Excel opens it after a warning); printing draws nothing.
 Namespace DevExpress.XtraGrid
 
     Public Enum GridMenuType
@@ -28,6 +29,8 @@ Namespace DevExpress.XtraGrid
         Private fMainView As DevExpress.XtraGrid.Views.Base.BaseView
         Private fInit As Integer
         Friend ReadOnly Grid As DataGridView
+        ''' <summary>The main view's find panel, shown above the rows while the view's IsFindPanelVisible.</summary>
+        Friend ReadOnly FindBox As New TextBox With {.Dock = DockStyle.Top, .Visible = False}
 
         Public Event DataSourceChanged As EventHandler
 
@@ -35,6 +38,8 @@ Namespace DevExpress.XtraGrid
             Grid = New DataGridView With {.Dock = DockStyle.Fill, .AutoGenerateColumns = False, .AllowUserToAddRows = False,
                 .AllowUserToDeleteRows = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .RowHeadersWidth = 24, .ReadOnly = True}
             Controls.Add(Grid)
+            Controls.Add(FindBox)
+            AddHandler FindBox.TextChanged, Sub(s, e) RefreshView()
             AddHandler Grid.CurrentCellChanged, Sub(s, e) If fMainView IsNot Nothing Then fMainView.OnGridCurrentChanged()
             AddHandler Grid.SelectionChanged, Sub(s, e) If fMainView IsNot Nothing Then fMainView.OnGridSelectionChanged()
             AddHandler Grid.CellValueChanged, Sub(s, e) If fMainView IsNot Nothing AndAlso e.RowIndex >= 0 Then fMainView.OnGridCellValueChanged(e.RowIndex, e.ColumnIndex)
@@ -163,6 +168,8 @@ Namespace DevExpress.XtraGrid
             Grid.DataSource = Nothing
             Grid.Columns.Clear()
             If view Is Nothing Then Return
+            FindBox.Visible = view.IsFindPanelVisible
+            view.ApplyFind()
             Dim rows As IList = view.Rows
             For Each c As DevExpress.XtraGrid.Columns.GridColumn In view.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn)().Where(Function(x) x.Visible).OrderBy(Function(x) x.VisibleIndex)
                 Dim gc As New DataGridViewTextBoxColumn With {.DataPropertyName = c.FieldName, .HeaderText = c.Caption, .Name = If(String.IsNullOrEmpty(c.Name), c.FieldName, c.Name), .Tag = c,
@@ -518,7 +525,7 @@ Namespace DevExpress.XtraGrid.Columns
         Public ReadOnly Property ColumnType As Type
             Get
                 If View Is Nothing Then Return GetType(Object)
-                Dim list As IList = View.Rows
+                Dim list As IList = View.SourceRows
                 If TypeOf list Is DataView Then
                     Dim t As DataTable = DirectCast(list, DataView).Table
                     If t.Columns.Contains(FieldName) Then Return t.Columns(FieldName).DataType
