@@ -128,7 +128,9 @@ End Module
 <SqliteFunction(Name:="GETDATE", Arguments:=0, FuncType:=FunctionType.Scalar)>
 Public Class FnGetDate : Inherits SqliteFunction
     Public Overrides Function Invoke(args As Object()) As Object
-        Return Conv.DateText(DateTime.Now)
+        ' A datetime, as SQL Server's: to the 1/300 of a second (a row read back finds itself by its value).
+        Dim d = DateTime.Now
+        Return Conv.DateText(d.Date.AddMilliseconds(Math.Round(d.TimeOfDay.TotalMilliseconds * 0.3) / 0.3))
     End Function
 End Class
 

@@ -300,6 +300,8 @@ Public Class TdsReader
             Case &H29, &H2A, &H2B : t.Scale = B()
             Case &HA5, &HAD : t.Size = U16()
             Case &HA7, &HAF, &HE7, &HEF : t.Size = U16() : t.Collation = Bytes(5)
+            Case &H22 : t.Size = BitConverter.ToInt32(Bytes(4), 0)
+            Case &H23, &H63 : t.Size = BitConverter.ToInt32(Bytes(4), 0) : t.Collation = Bytes(5)
             Case Else : Throw New NotSupportedException("parameter type 0x" & Hex(t.Code))
         End Select
         Return t
@@ -329,6 +331,10 @@ Public Class TdsReader
                     Dim n = U16()
                     raw = If(n = &HFFFF, Nothing, Bytes(n))
                 End If
+            Case &H22, &H23, &H63
+                ' image, text, ntext (the client sends a statement longer than 4000 characters as ntext)
+                Dim n = BitConverter.ToInt32(Bytes(4), 0)
+                raw = If(n = -1, Nothing, Bytes(n))
             Case Else
                 Dim n = B()
                 raw = If(n = 0, Nothing, Bytes(n))
@@ -366,8 +372,8 @@ Public Class TdsReader
                 If t.Code = &H29 Then Return TimeSpan.FromTicks(ticks)
                 Dim days = raw(tlen) Or (CInt(raw(tlen + 1)) << 8) Or (CInt(raw(tlen + 2)) << 16)
                 Return New DateTime(1, 1, 1).AddDays(days).AddTicks(ticks)
-            Case &HE7, &HEF : Return Encoding.Unicode.GetString(raw)
-            Case &HA7, &HAF : Return Encoding.GetEncoding(28591).GetString(raw)
+            Case &HE7, &HEF, &H63 : Return Encoding.Unicode.GetString(raw)
+            Case &HA7, &HAF, &H23 : Return Encoding.GetEncoding(28591).GetString(raw)
             Case Else : Return raw
         End Select
     End Function
