@@ -498,3 +498,21 @@ IF OBJECT_ID('iDirectorioSistema') IS NULL CREATE TABLE [dbo].[iDirectorioSistem
 GO
 IF OBJECT_ID('iDirectorioSistema_DOCS') IS NULL CREATE TABLE [dbo].[iDirectorioSistema_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
 GO
+-- eCuentaContable (CLS_CuentaContableDAL, through CLS_CuentaContableBAL): the chart of accounts, a default book (not
+-- internal). Its columns: those its data layer writes and reads (CLS_CuentaContableInfo.FieldNames), and the BLO_ ones
+-- that the book data set (DataLayer.Datasets.CLS_BookDataset, through EstructuraCatalago and SaveCatalogo) orders by,
+-- defaults and stamps. Its accounts: the three major accounts CLS_CuentaContableBAL names (CtaMayorBancos,
+-- CtaMayorClientes, CtaMayorProducts), each a root (NivelSum 1) of the type its key's first digit gives.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'eCuentaContable')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('eCuentaContable', 'Libro que contiene las Cuentas Contables.', 0, 1, 1, 0, 'eCuentaContable', 'eCuentaContable_DOCS')
+GO
+IF OBJECT_ID('eCuentaContable') IS NULL CREATE TABLE [dbo].[eCuentaContable] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [BLO_ID_ASOCIADO] INT, [BLO_ID_BLOQ] INT, [BLO_FC_CREA] INT, [BLO_FC_PUBLICA] INT, [BLO_IN_STATUS] INT, [BLO_ID_USUA_CREA] NVARCHAR(50), [BLO_FC_MODI] DATETIME, [BLO_ID_USUA_MODI] NVARCHAR(50), [CveCtaContable] NVARCHAR(50), [Descripcion] NVARCHAR(255), [TipoCuenta] INT, [NivelSum] INT, [CategoriaCuenta] NVARCHAR(50), [CveCtaEquivalencia] NVARCHAR(50), [CodAgrupacionSAT] NVARCHAR(50), [CodigoBancoSAT] NVARCHAR(50), [CtaBeneficiario] NVARCHAR(50), [IdCuentaPadre] INT, [Nivel1] NVARCHAR(50), [Nivel2] NVARCHAR(50), [Nivel3] NVARCHAR(50), [Nivel4] NVARCHAR(50), [Nivel5] NVARCHAR(50), [Nivel6] NVARCHAR(50), [Nivel7] NVARCHAR(50), [Nivel8] NVARCHAR(50), [TextoNivel1] NVARCHAR(255), [TextoNivel2] NVARCHAR(255), [TextoNivel3] NVARCHAR(255), [TextoNivel4] NVARCHAR(255), [TextoNivel5] NVARCHAR(255), [TextoNivel6] NVARCHAR(255), [TextoNivel7] NVARCHAR(255), [TextoNivel8] NVARCHAR(255), [EsDolares] BIT, [CveCtaComplementaria] NVARCHAR(50))
+GO
+IF OBJECT_ID('eCuentaContable_DOCS') IS NULL CREATE TABLE [dbo].[eCuentaContable_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
+IF NOT EXISTS (SELECT 1 FROM [dbo].[eCuentaContable] WHERE [NUM_DOC] = 1) INSERT INTO [dbo].[eCuentaContable] ([NUM_DOC], [CveCtaContable], [Descripcion], [TipoCuenta], [NivelSum]) VALUES (1, '1120000000', 'Bancos', 1, 1)
+GO
+IF NOT EXISTS (SELECT 1 FROM [dbo].[eCuentaContable] WHERE [NUM_DOC] = 2) INSERT INTO [dbo].[eCuentaContable] ([NUM_DOC], [CveCtaContable], [Descripcion], [TipoCuenta], [NivelSum]) VALUES (2, '1140000000', 'Clientes', 1, 1)
+GO
+IF NOT EXISTS (SELECT 1 FROM [dbo].[eCuentaContable] WHERE [NUM_DOC] = 3) INSERT INTO [dbo].[eCuentaContable] ([NUM_DOC], [CveCtaContable], [Descripcion], [TipoCuenta], [NivelSum]) VALUES (3, '4140000000', 'Productos', 4, 1)
+GO

@@ -53,7 +53,7 @@ Namespace eBook.BusinessLayer
             Public Function EstructuraCatalago() As CLS_BookDataset
                 Try
 
-                    Dim CatalogoCuentasDataset As New CLS_BookDataset(CatalogoCuentasTable, CatalogoCuentasTable, PrimaryKeyCatalogoCuentasTable)
+                    Dim CatalogoCuentasDataset As New CLS_BookDataset(CatalogoCuentasTable, String.Empty, PrimaryKeyCatalogoCuentasTable)
                     Dim PrimaryKeyTableValue As String = String.Empty
                     Dim Descripcion As String = String.Empty
                     Dim TipoCuenta As String = String.Empty
@@ -91,7 +91,7 @@ Namespace eBook.BusinessLayer
                                 ' NIVELSUM is read as text and converted to Integer, so a
                                 ' non-numeric value throws here.
                                 Nivel = RowFinaciero("NIVELSUM").ToString.Trim
-                                If Nivel <> " " Then
+                                If Nivel <> 0 Then
                                     Dim rowCatalogoCuentasDataset() As DataRow = CatalogoCuentasDataset.HeaderTable.Select("CVECTACONTABLE ='" & PrimaryKeyTableValue.ToString.Trim & "' and NIVELSUM =" & Nivel.ToString.Trim & " and TipoCuenta=" & TipoCuenta.ToString.Trim, " CVECTACONTABLE ")
                                     If rowCatalogoCuentasDataset IsNot Nothing Then
                                         If rowCatalogoCuentasDataset.Length > 0 Then
