@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The block wizard (router key OPCION_41), written from its caller, MenuCommandRouter, which
-''' creates it with no arguments and shows it as a dialog. No file of the suite holds its layout,
-''' so it opens empty under its caption.
+''' creates it with no arguments and shows it as a dialog. It stands for a form in no part: no
+''' file of the suite holds its data, layout or code, so it opens empty under its caption.
 ''' </summary>
 Public NotInheritable Class BlockWizardForm
     Inherits DevExpress.XtraEditors.XtraForm
