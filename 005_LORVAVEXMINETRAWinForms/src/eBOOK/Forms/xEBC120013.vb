@@ -16,7 +16,7 @@ Public Class xEBC120013
 
     Public Sub New()
         MyBase.New()
-        Me.CuentasGrid = New DataGridView With {.Dock = DockStyle.Fill}
+        Me.CuentasGrid = New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False}
         Me.GuardarButton = New Button With {.Text = "Guardar", .Dock = DockStyle.Bottom}
         Me.Controls.Add(Me.CuentasGrid)
         Me.Controls.Add(Me.GuardarButton)
