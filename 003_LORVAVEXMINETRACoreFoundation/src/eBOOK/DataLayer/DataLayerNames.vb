@@ -47,11 +47,13 @@ Namespace eBOOK.DataLayer.InternalBooks
         ' {0} is the procedures book's header table.
         Private Const TABLENAME_ERROR As String = "No se encontró la tabla del libro de procedimientos: {0}"
         Private Const SQL_SELECT_ALL As String = "SELECT * FROM {0}"
-        Private Const SQL_SIMPLE_SELECT_ALL As String = "SELECT num_doc, Name FROM {0}"
+        ' The list's columns under the names its grid binds; the book has no order, status or object name of a procedure.
+        Private Const SQL_SIMPLE_SELECT_ALL As String = "SELECT num_doc AS ID, Name AS ProcedureName, Description, NULL AS OrderBy, NULL AS Status, NULL AS ObjectName FROM {0} ORDER BY num_doc"
         Private Const SQL_SELECT_BY_ID As String = "SELECT * FROM {0} WHERE num_doc = {1}"
         Private Const SQL_SELECT_BY_Code As String = "SELECT * FROM {0} WHERE {1} = '{2}'"
         Private Const SQL_SELECT_BY_LIST_Code As String = "SELECT * FROM {0} WHERE {1} LIKE '{2}%'"
-        Private Const SQL_DELETE As String = "DELETE FROM {0} WHERE num_doc = {1}"
+        ' The scalar read back is the number of rows deleted (the list reloads when it is above 0).
+        Private Const SQL_DELETE As String = "DELETE FROM {0} WHERE num_doc = {1}; SELECT @@ROWCOUNT;"
         ''' <summary>1 when a procedure of that name ({0}) is in the table ({1}).</summary>
         Private Const SQL_VERIFICA_EXISTENCIA As String = "SELECT CASE WHEN EXISTS (SELECT 1 FROM {1} WHERE Name = '{0}') THEN 1 ELSE 0 END"
     End Class

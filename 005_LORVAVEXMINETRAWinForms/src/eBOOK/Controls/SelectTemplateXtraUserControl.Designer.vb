@@ -68,7 +68,7 @@ Partial Class SelectTemplateXtraUserControl
         'GridColumnId
         '
         Me.GridColumnId.Caption = "Id"
-        Me.GridColumnId.FieldName = "Id_Template"
+        Me.GridColumnId.FieldName = "cve_doc"
         Me.GridColumnId.Name = "GridColumnId"
         Me.GridColumnId.Visible = True
         Me.GridColumnId.VisibleIndex = 0
@@ -77,7 +77,7 @@ Partial Class SelectTemplateXtraUserControl
         'GridColumnName
         '
         Me.GridColumnName.Caption = "Name"
-        Me.GridColumnName.FieldName = "Name"
+        Me.GridColumnName.FieldName = "desc_doc"
         Me.GridColumnName.Name = "GridColumnName"
         Me.GridColumnName.Visible = True
         Me.GridColumnName.VisibleIndex = 1

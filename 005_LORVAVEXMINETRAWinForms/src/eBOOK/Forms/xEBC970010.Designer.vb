@@ -175,7 +175,7 @@ Partial Class xEBC970010
         'gc_AlertaDesc
         '
         Me.gc_AlertaDesc.Caption = "Descripcion"
-        Me.gc_AlertaDesc.FieldName = "Descripcion"
+        Me.gc_AlertaDesc.FieldName = "Valor"
         Me.gc_AlertaDesc.Name = "gc_AlertaDesc"
         Me.gc_AlertaDesc.OptionsColumn.AllowEdit = False
         Me.gc_AlertaDesc.OptionsColumn.ReadOnly = True

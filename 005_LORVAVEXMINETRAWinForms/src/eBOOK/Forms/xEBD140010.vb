@@ -189,9 +189,9 @@ Public Class xEBD140010
                             If Not Regex.IsMatch(If(Reportinfo.Name, String.Empty), "^[\w\.\[\]]+$") Then
                                 Throw New ArgumentException("Invalid procedure name.")
                             End If
-                            ' The procedure is called with the literal 0 as its only argument, and
-                            ' no parameter table is passed.
-                            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteStoredProcedure(String.Format("EXEC {0} 0", Reportinfo.Name), param, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString, 0)
+                            ' The procedure is called by its EXEC statement, with the literal 0 as its
+                            ' only argument, run as a statement (as a procedure's name no server finds it).
+                            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("EXEC {0} 0", Reportinfo.Name), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString, 0)
                             MessageBox.Show("Process complete.", "Application Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     End If
