@@ -94,8 +94,9 @@ Public Class ListColumnsTests
     End Sub
 
     ''' <summary>OPCION_28, Procedures List: the procedures saved are listed by id, name and description, and the buttons
-    ''' act on the focused one: Properties opens the editor on it, the execute button runs it (a procedure of the stand-in
-    ''' that marks its row), and the delete (answered Yes) removes it from the book and the list.</summary>
+    ''' act on the focused one: Properties opens the editor on it and saves it changed (no copy of it is left), the execute
+    ''' button runs it (a procedure of the stand-in that marks its row), and the delete (answered Yes) removes it from the
+    ''' book and the list.</summary>
     <Fact>
     Public Sub Router_OPCION_28_ListsTheProceduresAndActsOnTheFocusedOne()
         Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
@@ -127,13 +128,16 @@ Public Class ListColumnsTests
                                                                     End Sub)
                           ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBD130010 Then
                               edited = CType(w.Controls.Find("txtName", True).Single(), TextBox).Text
+                              CType(w.Controls.Find("txtDescription", True).Single(), TextBox).Text = "Cierre mensual"
+                              ' Saved as the runner closes it, so that a message that the save shows is read.
+                              ButtonGroupFormsTests.OnFirstClose(w, AddressOf SubsetScreensTests.Member(Of Button)(w, "btnSave").PerformClick)
                           End If
                       End Sub,
             accept:=True)
         Assert.Equal({"xEBD140010", "xEBD130010", "Process complete.", String.Format("Are you want to delete Data {0}?", id), "Successfully deleted"}, seen)
         Assert.Equal(name, edited)
         Assert.Equal("Ejecutado", ran)
-        Assert.Equal({name & " Cierre del mes", name & " Cierre del mes", name & " Cierre del mes", ""}, rows)
+        Assert.Equal({name & " Cierre del mes", name & " Cierre mensual", name & " Cierre mensual", ""}, rows)
         Assert.Null(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT NAME FROM ProceduresDb WHERE NAME = '{0}'", name), cs))
     End Sub
 

@@ -49,7 +49,9 @@ Namespace eBOOK.DataLayer.InternalBooks
         Private Const SQL_SELECT_ALL As String = "SELECT * FROM {0}"
         ' The list's columns under the names its grid binds; the book has no order, status or object name of a procedure.
         Private Const SQL_SIMPLE_SELECT_ALL As String = "SELECT num_doc AS ID, Name AS ProcedureName, Description, NULL AS OrderBy, NULL AS Status, NULL AS ObjectName FROM {0} ORDER BY num_doc"
-        Private Const SQL_SELECT_BY_ID As String = "SELECT * FROM {0} WHERE num_doc = {1}"
+        ' The columns GetEntityObjects(Row) reads, the procedure's Id being its num_doc (the key that the insert gives back
+        ' and the list shows; only an update writes ProcedureDbId).
+        Private Const SQL_SELECT_BY_ID As String = "SELECT num_doc AS ProcedureDbId, ProcedureDbCode, Description, Name, StoredProcedure, InteractiveMode, ConfirmationMenssage FROM {0} WHERE num_doc = {1}"
         Private Const SQL_SELECT_BY_Code As String = "SELECT * FROM {0} WHERE {1} = '{2}'"
         Private Const SQL_SELECT_BY_LIST_Code As String = "SELECT * FROM {0} WHERE {1} LIKE '{2}%'"
         ' The scalar read back is the number of rows deleted (the list reloads when it is above 0).
