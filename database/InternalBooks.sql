@@ -181,6 +181,15 @@ IF OBJECT_ID('LOCKING_FIELDS_BOOK') IS NULL CREATE TABLE [dbo].[LOCKING_FIELDS_B
 GO
 IF OBJECT_ID('LOCKING_FIELDS_BOOK_DOCS') IS NULL CREATE TABLE [dbo].[LOCKING_FIELDS_BOOK_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1), [Field_Name] NVARCHAR(50), [Control_Name] NVARCHAR(50))
 GO
+-- iDBConnection (005 xEBC730011's servers, users and machines; 003 CLS_DatabaseConnection, which is no IInternalBook, so
+-- the verification leaves it alone): the columns that class writes and reads; Id is the row's key, written after the insert.
+IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'iDBConnection')
+INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('iDBConnection', 'Conexiones a bases de datos', 0, 1, 1, 1, 'iDBConnection', 'iDBConnection_DOCS')
+GO
+IF OBJECT_ID('iDBConnection') IS NULL CREATE TABLE [dbo].[iDBConnection] (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), CONT_ENC int DEFAULT (1), [Id] INT, [Database] NVARCHAR(128), [DatabaseType] INT, [Password] NVARCHAR(128), [ProgramName] NVARCHAR(100), [ProgramSectionName] NVARCHAR(100), [Server] NVARCHAR(255), [UserName] NVARCHAR(128))
+GO
+IF OBJECT_ID('iDBConnection_DOCS') IS NULL CREATE TABLE [dbo].[iDBConnection_DOCS] (idDet numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), CVE_ENC numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), FHA_CAMBIO datetime, ACTUALIZADO bit, USUARIO char(20), CONT_DET int DEFAULT (1))
+GO
 -- iDirectoryConfig (CLS_ContactDirectoryConfigBAL), version 4.2.0.0
 IF NOT EXISTS (SELECT [ID] FROM [dbo].[eBOOK_CONF_BLOQ] WHERE [NAME] = 'iDirectoryConfig')
 INSERT INTO [dbo].[eBOOK_CONF_BLOQ] ([NAME], [DESCRIPTION], [TEMPLATE_ID], [INITIAL_FOLIO], [ACTUAL_FOLIO], [IS_INTERNAL_BOOK], [HEADER_TABLE_NAME], [DETAIL_TABLE_NAME]) VALUES ('iDirectoryConfig', 'Configuracion de Directorios', 0, 1, 1, 1, 'iDirectoryConfig', 'iDirectoryConfig_DOCS')

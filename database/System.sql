@@ -81,6 +81,14 @@ EXEC('CREATE VIEW [dbo].[tab_mc_blqs] AS SELECT [ID] AS [CVE_BLOQ],
     ISNULL(NULLIF([DETAIL_TABLE_NAME], ''''), ''eBOOKDET'' + CAST([ID] AS VARCHAR(10))) AS [nom_blqdet]
     FROM [dbo].[eBOOK_CONF_BLOQ]')
 GO
+-- A902BLQ: the books as CoreFoundation's CLS_BLOQUE.GetAllDescBloques reads them (the F4 help of the book fields in 006's
+-- BookHeaderForm, OPCION_14, and of the template forms): each book's id (CVE_BLOQ), name (DES_BLOQ) and status (STATUS, 'A'
+-- while the book is not deleted), read off the book registry as tab_mc_blqs is.
+IF OBJECT_ID('A902BLQ') IS NULL
+EXEC('CREATE VIEW [dbo].[A902BLQ] AS SELECT [ID] AS [CVE_BLOQ], [NAME] AS [DES_BLOQ],
+    CASE WHEN ISNULL([ELIMINADO], 0) = 0 THEN ''A'' ELSE ''B'' END AS [STATUS]
+    FROM [dbo].[eBOOK_CONF_BLOQ]')
+GO
 IF OBJECT_ID('PassBook_Tab') IS NULL
 CREATE TABLE [dbo].[PassBook_Tab] (
     [typTabPassBook] NVARCHAR(50) NULL,

@@ -468,14 +468,14 @@ Public NotInheritable Class BookHeaderForm
 
         Try
 
-            rowbteOrigen = LORVAVEX.EVRERA.Funciones.ayudaF4x_(CLS_BLOQUE.GetAllDescBloques(), xbteOrigen, "Indicador", "Indicadores", "IdIndicador", "Indicador", "IdIndicador", String.Empty, String.Empty, String.Empty, String.Empty)
+            rowbteOrigen = LORVAVEX.EVRERA.Funciones.ayudaF4x_(CLS_BLOQUE.GetAllDescBloques(), xbteOrigen, "Indicador", "DES_BLOQ", "IdIndicador", "CVE_BLOQ", "IdIndicador", String.Empty, String.Empty, String.Empty, String.Empty)
 
             ' With no selection, an empty string is returned and xbteOrigen is left unchanged.
             If rowbteOrigen Is Nothing Then Exit Try
 
-            xbteOrigen = rowbteOrigen("IdIndicador").ToString.Trim
-            Dim xdesc As String = rowbteOrigen("Descripcion").ToString.Trim
-            datosActualesBTE = xdesc
+            xbteOrigen = rowbteOrigen("DES_BLOQ").ToString.Trim
+            Dim xid As String = rowbteOrigen("CVE_BLOQ").ToString.Trim
+            datosActualesBTE = xid
 
         Catch ex As Exception
 
@@ -499,8 +499,9 @@ Public NotInheritable Class BookHeaderForm
     Private Sub ayudaf4x(ByVal coso As Object)
 
         Dim valor As String = coso.Text
-        ' valor is replaced ByRef with the chosen IdIndicador. result is its Descripcion, or empty
-        ' when nothing is chosen or the lookup fails.
+        ' valor is replaced ByRef with the chosen book's name (DES_BLOQ), shown; result is its id
+        ' (CVE_BLOQ), kept in Tag as the form's load keeps it, or empty when nothing is chosen or the
+        ' lookup fails.
         Dim result As String = Me.f4x_bteOrigen(valor)
 
         If valor.Length > 0 Then

@@ -1,6 +1,7 @@
 ' Part of the SQL Server stand-in (see Program.vb): runs T-SQL batches and procedures of one session on the SQLite
 ' file of its current database. Handles control flow (IF/ELSE, WHILE, BEGIN..END, BEGIN TRY/CATCH, RETURN),
-' DECLARE/SET/SELECT @var, EXEC of procedures, CREATE/ALTER/DROP PROCEDURE (kept as T-SQL in __procs),
+' DECLARE/SET/SELECT @var, EXEC of procedures, CREATE/ALTER/DROP PROCEDURE (kept as T-SQL in __procs), CREATE/ALTER
+' TRIGGER (made SQLite triggers, one per action, the rows of inserted/deleted read from NEW/OLD),
 ' CREATE/DROP DATABASE, USE, BEGIN/COMMIT/ROLLBACK TRAN, SET NOCOUNT/FMTONLY/DATEFORMAT/LANGUAGE, RAISERROR;
 ' every other statement is rewritten (TSql.vb) and run by SQLite.
 
@@ -86,7 +87,7 @@ Public Class Engine
     End Function
 
     ' What the programs look up about a database's objects, as views over SQLite's own catalogue.
-    Private Const Hidden = "name NOT LIKE 'sqlite%' AND name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT IN ('sysobjects','sys_objects','sys_tables','sys_procedures','sys_views','INFORMATION_SCHEMA_TABLES','INFORMATION_SCHEMA_COLUMNS','INFORMATION_SCHEMA_ROUTINES','INFORMATION_SCHEMA_VIEWS')"
+    Private Const Hidden = "name NOT LIKE 'sqlite%' AND name NOT LIKE '\_\_%' ESCAPE '\' AND name NOT IN ('sysobjects','sys_objects','sys_tables','sys_procedures','sys_views','sys_triggers','INFORMATION_SCHEMA_TABLES','INFORMATION_SCHEMA_COLUMNS','INFORMATION_SCHEMA_ROUTINES','INFORMATION_SCHEMA_VIEWS')"
     Private Shared ReadOnly SystemObjects As String = "
 CREATE TABLE IF NOT EXISTS __procs (name TEXT PRIMARY KEY COLLATE NOCASE, params TEXT, body TEXT);
 CREATE VIEW IF NOT EXISTS sysobjects AS
@@ -98,6 +99,11 @@ CREATE VIEW IF NOT EXISTS sys_objects AS SELECT id AS object_id, name, xtype AS 
 CREATE VIEW IF NOT EXISTS sys_tables AS SELECT id AS object_id, name, 1 AS schema_id FROM sysobjects WHERE xtype = 'U';
 CREATE VIEW IF NOT EXISTS sys_views AS SELECT id AS object_id, name, 1 AS schema_id FROM sysobjects WHERE xtype = 'V';
 CREATE VIEW IF NOT EXISTS sys_procedures AS SELECT id AS object_id, name, 1 AS schema_id FROM sysobjects WHERE xtype = 'P';
+CREATE VIEW IF NOT EXISTS sys_triggers AS
+  SELECT t.rowid AS object_id, t.name COLLATE NOCASE AS name, p.rowid AS parent_id, 1 AS parent_class, 0 AS is_disabled,
+         NULL AS create_date, NULL AS modify_date
+  FROM sqlite_master t LEFT JOIN sqlite_master p ON p.name = t.tbl_name AND p.type IN ('table','view')
+  WHERE t.type = 'trigger' AND t.name NOT LIKE '%\_\_%' ESCAPE '\';
 CREATE VIEW IF NOT EXISTS INFORMATION_SCHEMA_TABLES AS
   SELECT 'dbo' AS TABLE_SCHEMA, name COLLATE NOCASE AS TABLE_NAME, CASE type WHEN 'table' THEN 'BASE TABLE' ELSE 'VIEW' END AS TABLE_TYPE
   FROM sqlite_master WHERE type IN ('table','view') AND " & Hidden & ";
@@ -418,6 +424,7 @@ CREATE VIEW IF NOT EXISTS INFORMATION_SCHEMA_ROUTINES AS
             Case "EXEC", "EXECUTE" : ExecStatement(s) : Return
             Case "CREATE", "ALTER"
                 If u1 = "PROC" OrElse u1 = "PROCEDURE" Then CreateProcedure(s, source, u0 = "ALTER") : Return
+                If u1 = "TRIGGER" Then CreateTrigger(s, u0 = "ALTER") : Return
                 If u1 = "DATABASE" Then CreateDatabase(s(2).Value) : Return
                 ' ALTER TABLE t ALTER COLUMN: SQLite keeps a column's declared type and nullability, so nothing changes
                 If u0 = "ALTER" AndAlso u1 = "TABLE" AndAlso s.Skip(3).Any(Function(x) x.IsWord("ALTER")) Then Return
@@ -558,6 +565,48 @@ CREATE VIEW IF NOT EXISTS INFORMATION_SCHEMA_ROUTINES AS
             cmd.ExecuteNonQuery()
         End Using
     End Sub
+
+    ' CREATE/ALTER TRIGGER name ON table {FOR | AFTER | INSTEAD OF} actions AS body: one SQLite trigger per action (the
+    ' first under the trigger's name, the others under name__ACTION, which sys.triggers leaves out), each running the
+    ' body's statements for each row, inserted and deleted standing for the row's NEW and OLD values.
+    Private Sub CreateTrigger(s As List(Of Node), isAlter As Boolean)
+        Dim onAt = s.FindIndex(2, Function(x) x.IsWord("ON"))
+        Dim asAt = If(onAt < 0, -1, s.FindIndex(onAt, Function(x) x.IsWord("AS")))
+        If asAt < 0 Then Throw New SqlError(102, "Incorrect syntax near 'TRIGGER'.")
+        Dim name = ProcName(s.Skip(2).Take(onAt - 2).ToList())
+        Dim tableEnd = onAt + 2
+        While tableEnd + 1 < s.Count AndAlso s(tableEnd).Text = "." AndAlso s(tableEnd + 1).IsName
+            tableEnd += 2
+        End While
+        Dim table = ProcName(s.Skip(onAt + 1).Take(tableEnd - onAt - 1).ToList())
+        Dim head = s.Skip(onAt).Take(asAt - onAt).ToList()
+        Dim timing = If(head.Any(Function(x) x.IsWord("INSTEAD")), "INSTEAD OF", "AFTER")
+        Dim actions = head.Where(Function(x) x.IsWord("INSERT", "UPDATE", "DELETE")).Select(Function(x) x.Upper).ToList()
+        Dim quoted = Function(n As String) """" & n.Replace("""", """""") & """"
+        Dim literal = Function(v As String) "'" & v.Replace("'", "''") & "'"
+        Dim existing = Query("SELECT name FROM sqlite_master WHERE type = 'trigger' AND (name = " & literal(name) & " COLLATE NOCASE OR name LIKE " & literal(name) & " || '\_\_%' ESCAPE '\')", Nothing)
+        If existing.Count > 0 AndAlso Not isAlter Then Throw New SqlError(2714, "There is already an object named '" & name & "' in the database.")
+        If existing.Count = 0 AndAlso isAlter Then Throw New SqlError(208, "Invalid object name '" & name & "'.")
+        Dim columns = Query("SELECT name FROM pragma_table_info(" & literal(table) & ")", Nothing).Select(Function(r) quoted(CStr(r(0)))).ToList()
+        If columns.Count = 0 Then Throw New SqlError(8197, "The object '" & table & "' does not exist or is invalid for this operation.")
+        Dim rowOf = Function(prefix As String) Node.Grp(TSql.Parse("SELECT " & String.Join(", ", columns.Select(Function(c) prefix & "." & c & " AS " & c))))
+        Dim body As New List(Of String)
+        For Each st In TSql.SplitStatements(s.Skip(asAt + 1).ToList())
+            If st.Count = 1 AndAlso st(0).IsWord("BEGIN", "END") Then Continue For
+            body.Add(TSql.RewriteStatement(ReplaceRowTables(st, rowOf("NEW"), rowOf("OLD")), Me))
+        Next
+        For Each row In existing
+            Sqlite("DROP TRIGGER " & quoted(CStr(row(0))))
+        Next
+        For k = 0 To actions.Count - 1
+            Sqlite(String.Format("CREATE TRIGGER {0} {1} {2} ON {3} FOR EACH ROW BEGIN {4}; END", quoted(If(k = 0, name, name & "__" & actions(k))), timing, actions(k), quoted(table), String.Join("; ", body)))
+        Next
+    End Sub
+
+    Private Shared Function ReplaceRowTables(nodes As List(Of Node), inserted As Node, deleted As Node) As List(Of Node)
+        Return nodes.Select(Function(x) If(x.IsName AndAlso x.Upper = "INSERTED", inserted, If(x.IsName AndAlso x.Upper = "DELETED", deleted,
+            If(x.Kind = "g"c, Node.Grp(ReplaceRowTables(x.Items, inserted, deleted)), x)))).ToList()
+    End Function
 
     Private Sub ExecStatement(s As List(Of Node))
         Dim i = 1

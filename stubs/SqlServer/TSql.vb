@@ -2,8 +2,8 @@
 ' rewrites the T-SQL forms the suite sends into SQLite. Handled: TOP n, [bracketed] and dbo./db.dbo. names, N'..',
 ' ISNULL, LEN, SUBSTRING, LEFT/RIGHT, CHARINDEX, GETDATE, CONVERT/CAST (with date styles), DATEADD/DATEDIFF/DATEPART,
 ' + between strings, SCOPE_IDENTITY/@@IDENTITY/IDENT_CURRENT, @@ROWCOUNT/@@TRANCOUNT, table hints (NOLOCK ...),
-' IDENTITY columns, (max), CLUSTERED, ON [PRIMARY], COLLATE, #temp tables, OBJECT_ID/OBJECTPROPERTY, DB_NAME,
-' sysobjects, sys.objects/tables/procedures/databases and INFORMATION_SCHEMA views, INSERT without INTO, DELETE without FROM.
+' IDENTITY columns, (max), CLUSTERED, ON [PRIMARY], COLLATE, #temp tables, OBJECT_ID/OBJECT_NAME/OBJECTPROPERTY, DB_NAME,
+' sysobjects, sys.objects/tables/procedures/triggers/databases and INFORMATION_SCHEMA views, INSERT without INTO, DELETE without FROM.
 
 Public Class Node
     Public Kind As Char   ' w word, q quoted name, s string, n number, v @var, x @@var, o operator, g (group)
@@ -437,6 +437,10 @@ Public Module TSql
                     Case "OBJECT_ID"
                         Dim q = Parse("(SELECT id FROM (SELECT id, name FROM sysobjects UNION ALL SELECT rowid + 2000000, name FROM sqlite_temp_master) WHERE name = TSQL_OBJNAME(X))")
                         q(0).Items(q(0).Items.Count - 1).Items = Rewrite(args(0), ctx)
+                        o.AddRange(q) : i += 2 : Continue While
+                    Case "OBJECT_NAME"
+                        Dim q = Parse("(SELECT name FROM sysobjects WHERE id = X)")
+                        ReplaceWord(q, "X", Node.Grp(Rewrite(args(0), ctx)))
                         o.AddRange(q) : i += 2 : Continue While
                     Case "COL_LENGTH"
                         ' stands for the column's presence: 1 when the table has it, NULL when not

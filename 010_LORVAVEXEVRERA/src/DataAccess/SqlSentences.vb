@@ -29,8 +29,12 @@ Namespace DataAccess
             Public Const PrintStartingMsg As String = "/**************************************************************"
             ''' <summary>{0} the time the script is generated; closes the comment header.</summary>
             Public Const Print_Date As String = "Insert Update Trigger Script" & vbCrLf & "Generated at  : {0}" & vbCrLf & "**************************************************************/"
-            Public Const Go As String = "GO"
-            ''' <summary>Nothing may stand between GO and CREATE/ALTER TRIGGER: the trigger must open its batch.</summary>
+            ''' <summary>
+            ''' Set between the comment header and CREATE/ALTER TRIGGER of a script sent as one command: SQL
+            ''' Server takes no GO there (a client tool's batch separator), so it is empty.
+            ''' </summary>
+            Public Const Go As String = ""
+            ''' <summary>Nothing may stand before CREATE/ALTER TRIGGER but the comment header: the trigger must open its batch.</summary>
             Public Const AutoInc As String = ""
             ''' <summary>Follows "ON " and the table.</summary>
             Public Const filterIUD As String = ""

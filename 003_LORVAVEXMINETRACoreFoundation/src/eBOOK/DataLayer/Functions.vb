@@ -106,7 +106,9 @@ Namespace eBOOK.DataLayer
 
         ''' <summary>
         ''' Updates the header row Id of the book with the given values. When Details is given, the
-        ''' row's detail rows are replaced by it. Returns the number of header rows changed.
+        ''' row's detail rows are replaced by it. Returns the number of header rows changed. A negative Id
+        ''' (a record deleted by saving it with its Id negated) addresses the row of key -Id, which takes the
+        ''' values given, its Id field negated among them.
         ''' </summary>
         Public Function UpdateinBook(ByVal BookName As String, ByVal Fields As List(Of CLS_FieldValues), Optional ByVal Details As List(Of List(Of CLS_FieldValues)) = Nothing, Optional ByVal Id As Long = 0, Optional ByVal ConnectionString As String = Nothing) As Integer
             Dim m As CLS_MAESTRA = Maestra(ConnectionString)
@@ -148,6 +150,7 @@ Namespace eBOOK.DataLayer
 
         Private Function UpdateRow(ByVal m As CLS_MAESTRA, ByVal TableName As String, ByVal Book As Object, ByVal Fields As List(Of CLS_FieldValues), ByVal Details As List(Of List(Of CLS_FieldValues)), ByVal Id As Long) As Integer
             TableName = CheckTable(TableName, Book)
+            Id = Math.Abs(Id)
             Dim bookId As Integer = m.GetBookIdbyTableName(TableName)
             Using cn As New SqlConnection(m.ConnectionString)
                 cn.Open()

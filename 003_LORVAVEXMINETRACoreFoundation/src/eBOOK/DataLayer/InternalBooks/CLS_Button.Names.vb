@@ -39,7 +39,8 @@ Namespace eBOOK.DataLayer.InternalBooks
     Partial Public Class CLS_Button
         ' Statements of the buttons' look-ups ({0} the table), in the forms their String.Format calls fill.
         Private Const FIND_ENTITYOBJECT_BY_CLAUSE As String = "SELECT * FROM {0} WHERE {1} = {2}"
-        Private Const FIND_ALL_ENTITYOBJECTS_BY As String = "SELECT * FROM {0} WHERE 1 = 1"
+        ' The buttons in force: a deleted one keeps its row under its Id negated (xEBC750010 saves it so).
+        Private Const FIND_ALL_ENTITYOBJECTS_BY As String = "SELECT * FROM {0} WHERE " & EntityObjects.InternalBooks.CLS_ButtonInfo.FieldName.Id & " > 0"
         Private Const FIND_ALL_ENTITYOBJECTS_BY_FIELDLIKE As String = "{0} LIKE '%{1}%'"
         Private Const FIND_ALL_ENTITYOBJECTS_BY_FIELDEQUAL As String = "{0} = {1}"
         Private Const FIND_ID_BY_CLAUSE As String = "SELECT " & EntityObjects.InternalBooks.CLS_ButtonInfo.FieldName.Id & " FROM {0} WHERE " &

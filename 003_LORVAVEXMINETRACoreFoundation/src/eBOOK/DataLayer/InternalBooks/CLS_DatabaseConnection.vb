@@ -220,6 +220,8 @@ Public Class CLS_DatabaseConnection
     Public Function Save(ConnInfo As MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DatabaseConnectionInfo) As Integer
         If ConnInfo.Id = 0 Then
             ConnInfo.Id = Insert(ConnInfo)
+            ' Insert writes no Id, which FindBy and GetEntityObject read: the new row takes its key as its Id.
+            Update(ConnInfo)
         ElseIf ConnInfo.Id > 0 Then
             Update(ConnInfo)
         Else

@@ -308,6 +308,8 @@ Namespace eBOOK.DataLayer.InternalBooks
                     sQuery.AppendLine(String.Format("SELECT CONVERT(nvarchar(10),{0}) AS Id,", "Iden"))
                     sQuery.AppendLine(String.Format("CONVERT(nvarchar(50),{0}) as Clave, CONVERT(nvarchar(75),{1}) as Nombre, {2} as Descripcion", "Clave", "Nombre", "Descripcion"))
                     sQuery.AppendLine(String.Format("FROM {0}", TableName))
+                    ' A deleted configuration keeps its row under its Iden negated (xEBC820010 saves it so).
+                    sQuery.AppendLine(String.Format("WHERE {0} > 0", "Iden"))
                     ' The sort uses the raw Iden column, not the text alias, so record 10 follows
                     ' record 9 instead of record 1.
                     sQuery.AppendLine(String.Format("ORDER BY {0}", "Iden"))

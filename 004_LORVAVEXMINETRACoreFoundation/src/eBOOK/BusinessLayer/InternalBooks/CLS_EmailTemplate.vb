@@ -136,7 +136,8 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Function
 
         ''' <summary>
-        ''' Inserts the template when its Id is 0, else updates it. Returns the template's Id.
+        ''' Inserts the template when its Id is 0, updates it when its Id is above 0, and removes the
+        ''' template -Id when its Id is negated (xEBC570011 deletes so). Returns the template's Id, 0 once removed.
         ''' </summary>
         Public Function Save(ByVal Template As CLS_EmailTemplateInfo) As Integer
             Dim Values As New List(Of CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
@@ -150,6 +151,13 @@ Namespace eBook.BusinessLayer.InternalBooks
                 New CoreFoundation.Common.DataLayer.CLS_FieldValues(FieldName.SendViaWebService, Template.SendViaMinetraWebService, eBOOK.DataLayer.ModEnums.FieldType.SiNo)}
             If Template.Id > 0 Then
                 eBOOK.DataLayer.Functions.UpdateinBook(m_BookName, Values, Nothing, Template.Id, Me.ConnectionString)
+            ElseIf Template.Id < 0 Then
+                Using cn As New SqlConnection(Me.ConnectionString), cmd As New SqlCommand(String.Format("DELETE FROM {0} WHERE {1} = @id", TableName(), FieldName.Id), cn)
+                    cmd.Parameters.AddWithValue("@id", -Template.Id)
+                    cn.Open()
+                    cmd.ExecuteNonQuery()
+                End Using
+                Return 0
             Else
                 Template.Id = eBOOK.DataLayer.Functions.InsertinBook(m_BookName, Values, Nothing, Me.ConnectionString)
             End If
