@@ -31,7 +31,7 @@ Public Class DeletesAndBooksTests
                                               End Sub)
     End Sub
 
-    Private Shared Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+    Friend Shared Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
         Return CType(owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(owner), T)
     End Function
 
@@ -162,7 +162,7 @@ Public Class DeletesAndBooksTests
     End Sub
 
     ' OPCION_14 "Cruce de Libros": F4 on each book field lists the registry's books (A902BLQ) and fills the field with the
-    ' book's name, its Tag with its id; Pegar Estatus then compares the two books' tables and shows the code's own result.
+    ' book's name, its Tag with its id, the window enabled again; Pegar Estatus then compares the two books' tables and shows the code's own result.
     <Fact>
     Public Sub Router_OPCION_14_F4FillsTheBooksAndPegarEstatusRuns()
         Dim key = New Random().Next(100000, 999999)
@@ -178,6 +178,11 @@ Public Class DeletesAndBooksTests
                           If TypeOf w Is LORVAVEX.EVRERA.Forms.ayudaF4x Then
                               Dim helped = TryCast(SubsetScreensTests.Member(Of DataGrid)(w, "DataGrid1").DataSource, DataTable)
                               offered.Add(If(helped Is Nothing OrElse Not helped.Columns.Contains("DES_BLOQ"), "", String.Join(",", helped.AsEnumerable().Select(Function(r) CStr(r("DES_BLOQ"))).Where(Function(n) n.EndsWith(CStr(key))))))
+                              ' A search that leaves no rows, then the book's name again.
+                              Dim search = SubsetScreensTests.Member(Of TextBox)(w, "TextBox1")
+                              Dim typed = search.Text
+                              search.Text = "ninguno"
+                              search.Text = typed
                               SubsetScreensTests.Member(Of Button)(w, "Button3").PerformClick()
                           ElseIf TypeOf w Is BookHeaderForm Then
                               ButtonGroupFormsTests.OnFirstClose(w, Sub()
@@ -185,7 +190,8 @@ Public Class DeletesAndBooksTests
                                                                             Dim box = SubsetScreensTests.Member(Of TextBox)(w, pair.Item1)
                                                                             box.Text = pair.Item2 & key
                                                                             GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.F4)})
-                                                                            fields.Add(box.Text & "=" & CStr(box.Tag))
+                                                                            ' The help accepted, the window takes input again.
+                                                                            fields.Add(box.Text & "=" & CStr(box.Tag) & "/" & w.Enabled)
                                                                         Next
                                                                         ' Pegar Estatus (the button's click, as a user's)
                                                                         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(SubsetScreensTests.Member(Of Button)(w, "btnBT1"), {EventArgs.Empty})
@@ -194,7 +200,7 @@ Public Class DeletesAndBooksTests
                       End Sub)
         Dim both = String.Format("CruceDestino{0},CruceOrigen{0}", key)
         Assert.Equal({both, both}, offered)
-        Assert.Equal({"CruceOrigen" & key & "=" & books(0), "CruceDestino" & key & "=" & books(1)}, fields)
+        Assert.Equal({"CruceOrigen" & key & "=" & books(0) & "/True", "CruceDestino" & key & "=" & books(1) & "/True"}, fields)
         Assert.Equal({"BookHeaderForm", "ayudaF4x", "ayudaF4x", "El LIBRO DESTINO contiene todos los registros del LIBRO ORIGEN."}, seen)
     End Sub
 

@@ -74,5 +74,19 @@ Public Class customGrid_ : Inherits DataGrid
         MyBase.NavigateTo(rowNumber, relationName)
     End Sub
 
+    ''' <summary>
+    ''' Select as the .NET Framework's DataGrid takes it when a filter has left the read-only grid with no rows and then
+    ''' brought some back (the look-up dialogs' search box): Mono's DataGrid, holding none of them, throws; its list is read
+    ''' again and the row selected.
+    ''' </summary>
+    Public Overloads Sub [Select](ByVal row As Integer)
+        Try
+            MyBase.Select(row)
+        Catch ex As IndexOutOfRangeException
+            DirectCast(BindingContext(DataSource, DataMember), CurrencyManager).Refresh()
+            MyBase.Select(row)
+        End Try
+    End Sub
+
 End Class
 End Namespace

@@ -132,6 +132,7 @@ Public Class AyudaF1
                 End If
             End If
 
+            Me.DialogResult = DialogResult.OK
             Me.Dispose(True)
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)

@@ -296,6 +296,7 @@ Public Class AyudaF4
     Private Sub Aceptar(ByVal sender As Object, ByVal e As EventArgs) Handles btnAceptar.Click
         If Me.tablaVirtual.Rows.Count = 0 Then 'Cuando no hay ningun registro
             ' Closing on an empty grid leaves RowSelected as Nothing.
+            Me.DialogResult = DialogResult.OK
             MyBase.Dispose()
             Return
         End If
@@ -334,7 +335,8 @@ Public Class AyudaF4
         ' Without a match RowSelected keeps its previous value.
         If listaColumnas.Length <> 0 Then RowSelected = listaColumnas(0)
 
-        ' Closes through Dispose rather than setting DialogResult.
+        ' Sets DialogResult before Dispose, so the calling window is enabled again.
+        Me.DialogResult = DialogResult.OK
         MyBase.Dispose()
 
     End Sub

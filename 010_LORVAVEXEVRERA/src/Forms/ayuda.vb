@@ -253,7 +253,7 @@ Partial Public Class ayuda
     Handles customGrid_1.GridEnterPressed_
         ' The grid's selected row is stored before the form is disposed, so the caller can still
         ' read SelectedRow.
-        mSelectedRow = Me.customGrid_1.RowSelected : MyBase.Dispose()
+        mSelectedRow = Me.customGrid_1.RowSelected : Me.DialogResult = DialogResult.OK : MyBase.Dispose()
     End Sub
 End Class
 End Namespace

@@ -351,6 +351,7 @@ Partial Public Class ayudaF4x
             Else
                 Me.mFilaSeleccionada = Nothing
             End If
+            Me.DialogResult = DialogResult.OK
             MyBase.Dispose()
         End If
     End Sub

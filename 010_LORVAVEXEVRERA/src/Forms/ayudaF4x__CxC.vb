@@ -521,6 +521,7 @@ Public Class ayudaF4x__CxC
                 Me.fSelectedRow = Nothing
             End If
 
+            Me.DialogResult = DialogResult.OK
             MyBase.Dispose()
         End If
     End Sub
