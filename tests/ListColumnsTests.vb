@@ -141,4 +141,58 @@ Public Class ListColumnsTests
         Assert.Null(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT NAME FROM ProceduresDb WHERE NAME = '{0}'", name), cs))
     End Sub
 
+    ''' <summary>OPCION_28: a procedure saved through the editor (New) with one parameter keeps it: Properties shows the
+    ''' parameter and saves it again as the same row, and the execute button asks for its value in the parameter form, whose
+    ''' Ejecutar runs the procedure with the value typed.</summary>
+    <Fact>
+    Public Sub Router_OPCION_28_SavedParameterIsShownKeptAndAskedOnExecute()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Dim name = "Cargo" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE {0}Log (Monto INT)", name), cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE PROCEDURE {0} @Monto INT AS INSERT INTO {0}Log (Monto) VALUES (@Monto)", name), cs)
+        Dim id As String = Nothing, shown As New List(Of String), asked As New List(Of String)
+        Dim listSeen As Boolean
+        Dim seen = ProgramRunner.Run(Sub() Router("OPCION_28").PerformOption(),
+            onWindow:=Sub(w)
+                          If TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBD140010 AndAlso Not listSeen Then
+                              listSeen = True
+                              ButtonGroupFormsTests.OnFirstClose(w, Sub()
+                                                                        Dim view = SubsetScreensTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(w, "GridViewData")
+                                                                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(w, "btnNew").PerformClick()
+                                                                        For Each button In {"btnEdit", "btnPrint"}
+                                                                            Dim i = Cells(view, "GridColumn3").IndexOf(name)
+                                                                            id = Cells(view, "GridColumnID")(i)
+                                                                            view.FocusedRowHandle = i
+                                                                            SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(w, button).PerformClick()
+                                                                        Next
+                                                                    End Sub)
+                          ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBD130010 Then
+                              Dim grid = DeletesAndBooksTests.Field(Of DataGridView)(w, "gridParameters")
+                              shown.Add(String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Name").Value & " " & r.Cells("Description").Value)))
+                              If shown.Count = 1 Then
+                                  ' New: the procedure's name and one parameter typed into the grid's new row.
+                                  For Each box In {"txtCode", "txtName"}
+                                      DeletesAndBooksTests.Field(Of TextBox)(w, box).Text = name
+                                  Next
+                                  Dim row = grid.Rows(grid.Rows.Add())
+                                  row.Cells("Name").Value = "@Monto"
+                                  row.Cells("Description").Value = "Monto"
+                              End If
+                              ButtonGroupFormsTests.OnFirstClose(w, AddressOf SubsetScreensTests.Member(Of Button)(w, "btnSave").PerformClick)
+                          ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBD190010 AndAlso asked.Count = 0 Then
+                              ' (The runner hands it in again while its message is open.)
+                              Dim grid = SubsetScreensTests.Member(Of DataGridView)(w, "ParametersGrid")
+                              asked.AddRange(grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                              grid.Rows(0).Cells(1).Value = "125"
+                              ButtonGroupFormsTests.OnFirstClose(w, AddressOf SubsetScreensTests.Member(Of DevExpress.XtraEditors.SimpleButton)(w, "ExecuteButton").PerformClick)
+                          End If
+                      End Sub,
+            accept:=True)
+        Assert.Equal({"xEBD140010", "xEBD130010", "xEBD130010", "xEBD190010", "Process complete."}, seen)
+        Assert.Equal({"", "@Monto Monto"}, shown)
+        Assert.Equal({"Monto"}, asked)
+        Assert.Equal(1, CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM ProgramParameters WHERE ProcedureId = " & id, cs)))
+        Assert.Equal("125", String.Join(",", LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT Monto FROM {0}Log", name), cs).AsEnumerable().Select(Function(r) CStr(r(0)))))
+    End Sub
+
 End Class
