@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Program 006 BO_EBOOK's windows as its MenuCommandRouter opens them, on the schema database/ ships: the deletes that keep
 ''' the row under its Id negated (EBC750010's buttons, EBC820010's integrator configurations) or remove it (EBC570011's
-''' e-mail templates), the database connections book (EBC730011), the book cross (OPCION_14) and the triggers (EBM240010).
+''' e-mail templates), the database connections book (EBC730011), the book cross (OPCION_14), the triggers (EBM240010) and the
+''' cataloguing lists (EBC760010).
 ''' </summary>
 Public Class DeletesAndBooksTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -204,31 +205,97 @@ Public Class DeletesAndBooksTests
         Assert.Equal({"BookHeaderForm", "ayudaF4x", "ayudaF4x", "El LIBRO DESTINO contiene todos los registros del LIBRO ORIGEN."}, seen)
     End Sub
 
-    ' EBM240010 "Creación de Disparadores": a trigger saved in its editor (book Meses, its script, on Insert) is listed with
-    ' no message, and stands in the database on its book's table.
+    ' Types each (column, text) into the grid's new row as a user does: the cell made current, edited, the edit ended.
+    Friend Shared Sub TypeRow(ByVal grid As DataGridView, ByVal ParamArray cells As Tuple(Of String, String)())
+        Dim row = grid.NewRowIndex
+        For Each c In cells
+            grid.CurrentCell = grid.Rows(row).Cells(c.Item1)
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = c.Item2
+            grid.EndEdit()
+        Next
+    End Sub
+
+    ' EBM240010 "Creación de Disparadores": a trigger saved in its editor (book Meses, its script, on Insert, a parameter typed
+    ' into its grid) is listed with no message, and stands in the database on its book's table; Crear/Configuar Triggers on
+    ' it shows its parameter, and saving again keeps one parameter row.
     <Fact>
     Public Sub Router_EBM240010_SavedTriggerIsListedAndInstalled()
         Dim code = "TR" & New Random().Next(100000, 999999)
-        Dim listed As New List(Of String)
+        Dim listed As New List(Of String), shown As New List(Of String)
+        Dim id As Integer
         Dim seen = ProgramRunner.Run(Sub() Router("EBM240010").PerformOption(),
             onWindow:=Sub(w)
                           If TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.TriggersMinetra Then
                               ButtonGroupFormsTests.OnFirstClose(w, Sub()
                                                                         SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(w, "ConsultarRegistrosBarButtonItem").PerformClick()
-                                                                        listed.AddRange(CType(SubsetScreensTests.Member(Of DevExpress.XtraGrid.GridControl)(w, "TriggersSQLGridControl").DataSource, DataTable).AsEnumerable().Select(Function(r) CStr(r("Code"))))
+                                                                        Dim rows = CType(SubsetScreensTests.Member(Of DevExpress.XtraGrid.GridControl)(w, "TriggersSQLGridControl").DataSource, DataTable).AsEnumerable().ToList()
+                                                                        listed.AddRange(rows.Select(Function(r) CStr(r("Code"))))
+                                                                        Dim i = listed.IndexOf(code)
+                                                                        id = CInt(rows(i)("NUM_DOC"))
+                                                                        SubsetScreensTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(w, "TriggersSQLGridView").FocusedRowHandle = i
+                                                                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(w, "AccesoRapidoBarButtonItem").PerformClick()
                                                                     End Sub)
-                          ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBT130010 Then
-                              Field(Of TextBox)(w, "txtCode").Text = code
-                              Field(Of TextBox)(w, "txtName").Text = "trg_" & code
-                              Field(Of TextBox)(w, "txtBookName").Text = "Meses"
-                              Field(Of TextBox)(w, "txtTriggerScript").Text = "UPDATE Meses SET ACTUALIZADO = 1 WHERE CVE_ENC IN (SELECT CVE_ENC FROM inserted)"
-                              Field(Of CheckBox)(w, "chkInserted").Checked = True
+                          ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBT130010 AndAlso w.Tag Is Nothing Then
+                              w.Tag = "seen"
+                              ' (Procedures keep their parameters under the same ProcedureId: only this trigger's are read.)
+                              Dim grid = Field(Of DataGridView)(w, "gridParameters")
+                              shown.Add(String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells("Name").Value) = "@Mes").Select(Function(r) r.Cells("Name").Value & " " & r.Cells("Description").Value)))
+                              If shown.Count = 1 Then
+                                  Field(Of TextBox)(w, "txtCode").Text = code
+                                  Field(Of TextBox)(w, "txtName").Text = "trg_" & code
+                                  Field(Of TextBox)(w, "txtBookName").Text = "Meses"
+                                  Field(Of TextBox)(w, "txtTriggerScript").Text = "UPDATE Meses SET ACTUALIZADO = 1 WHERE CVE_ENC IN (SELECT CVE_ENC FROM inserted)"
+                                  Field(Of CheckBox)(w, "chkInserted").Checked = True
+                                  TypeRow(grid, Tuple.Create("Name", "@Mes"), Tuple.Create("Description", "Mes"))
+                              End If
                               ButtonGroupFormsTests.OnFirstClose(w, AddressOf SubsetScreensTests.Member(Of Button)(w, "btnSave").PerformClick)
                           End If
                       End Sub)
-        Assert.Equal({"TriggersMinetra", "xEBT130010"}, seen)
+        Assert.Equal({"TriggersMinetra", "xEBT130010", "xEBT130010"}, seen)
         Assert.Contains(code, listed)
         Assert.Equal("Meses", CStr(Scalar(String.Format("SELECT OBJECT_NAME(parent_id) FROM sys.triggers WHERE name = 'TRG_{0}'", code))))
+        Assert.Equal({"", "@Mes Mes"}, shown)
+        Assert.Equal(1, CInt(Scalar(String.Format("SELECT COUNT(*) FROM ProgramParameters WHERE ProcedureId = {0} AND Name = '@Mes'", id))))
+        Scalar(String.Format("DELETE FROM ProgramParameters WHERE ProcedureId = {0} AND Name = '@Mes'", id))
+    End Sub
+
+    ' EBC760010 "Operaciones Grupo Catalogación": Adicionar, a list with two items typed into the editor's grid, Aceptar: it is
+    ' listed; Modificar on it shows both items in order, and Aceptar again keeps two item rows.
+    <Fact>
+    Public Sub Router_EBC760010_ItemsTypedAreSavedAndShownAgain()
+        Dim code = "CAT" & New Random().Next(100000, 999999)
+        ' (the signed-in user, whom the list's save records)
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.ID = 1, .Login = "adm", .Iniciales = "AD"}
+        Dim listed As New List(Of String), shown As New List(Of String)
+        Dim seen = ProgramRunner.Run(Sub() Router("EBC760010").PerformOption(),
+            onWindow:=Sub(w)
+                          If TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.xEBC760010 Then
+                              ButtonGroupFormsTests.OnFirstClose(w, Sub()
+                                                                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(w, "DxBtAdd").PerformClick()
+                                                                        Dim lists = CType(SubsetScreensTests.Member(Of DevExpress.XtraGrid.GridControl)(w, "dvdPrintGrid1").DataSource, List(Of LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_TaskListInfo))
+                                                                        listed.AddRange(lists.Select(Function(l) l.Code))
+                                                                        SubsetScreensTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(w, "dvdPrintView1").FocusedRowHandle = listed.IndexOf(code)
+                                                                        SubsetScreensTests.Member(Of DevExpress.XtraBars.BarItem)(w, "DxBtModify").PerformClick()
+                                                                    End Sub)
+                          ElseIf TypeOf w Is LORVAVEX.MINETRA.WinForms.eBook.xEBC770010 AndAlso w.Tag Is Nothing Then
+                              w.Tag = "seen"
+                              Dim grid = SubsetScreensTests.Member(Of DataGridView)(w, "dgvElementos")
+                              shown.Add(String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("ItemDescription").Value)))
+                              If shown.Count = 1 Then
+                                  SubsetScreensTests.Member(Of TextBox)(w, "txtCodigo").Text = code
+                                  SubsetScreensTests.Member(Of TextBox)(w, "txtNombre").Text = "Catalogo uno"
+                                  For Each item In {"Paso uno", "Paso dos"}
+                                      TypeRow(grid, Tuple.Create("ItemDescription", item), Tuple.Create("ItemTypeId", "1"), Tuple.Create("ItemParam", "p"))
+                                  Next
+                              End If
+                              ButtonGroupFormsTests.OnFirstClose(w, AddressOf SubsetScreensTests.Member(Of Button)(w, "btnOk").PerformClick)
+                          End If
+                      End Sub)
+        Assert.Equal({"xEBC760010", "xEBC770010", "xEBC770010"}, seen)
+        Assert.Contains(code, listed)
+        Assert.Equal({"", "Paso uno,Paso dos"}, shown)
+        Assert.Equal(2, CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT COUNT(*) FROM TASK_LIST_DET WHERE TASK_LIST_ID = (SELECT ID FROM TBETUDSTASK_HDR WHERE CODE = '{0}')", code), LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString)))
     End Sub
 
 End Class

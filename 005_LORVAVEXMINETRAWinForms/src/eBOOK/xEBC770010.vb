@@ -15,7 +15,7 @@ Public Class xEBC770010
     Friend WithEvents btnCancela As System.Windows.Forms.Button
 
     Private oTaskList As CLS_TaskList
-    Private oItems As System.ComponentModel.BindingList(Of CLS_TaskItemInfo)
+    Private oItems As List(Of CLS_TaskItemInfo)
 
     ''' <summary>The list to modify; 0 (the default) adds a new one.</summary>
     Public Property TaskListId As Integer
@@ -85,8 +85,9 @@ Public Class xEBC770010
             Else
                 oTaskList = New CLS_TaskList
             End If
-            oItems = New System.ComponentModel.BindingList(Of CLS_TaskItemInfo)(If(oTaskList.ListDetail, New List(Of CLS_TaskItemInfo)))
-            dgvElementos.DataSource = oItems
+            ' Unbound (EntityGridRows): the list's Id and the items' order are set by SaveTaskList.
+            oItems = New List(Of CLS_TaskItemInfo)(If(oTaskList.ListDetail, New List(Of CLS_TaskItemInfo)))
+            EntityGridRows.ShowItems(dgvElementos, oItems, "TaskListId", "ItemOrder")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -98,6 +99,7 @@ Public Class xEBC770010
             oTaskList.Name = txtNombre.Text.Trim
             oTaskList.Description = txtDescripcion.Text.Trim
             oTaskList.IsSilenceMode = chkSilencioso.Checked
+            EntityGridRows.ReadItems(dgvElementos, oItems, Function() New CLS_TaskItemInfo)
             oTaskList.ListDetail = New List(Of CLS_TaskItemInfo)(oItems)
             ' SaveTaskList checks the list and throws its reason when it is not valid.
             TaskListId = oTaskList.SaveTaskList()

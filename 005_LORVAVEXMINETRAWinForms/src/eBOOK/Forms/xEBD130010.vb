@@ -14,10 +14,8 @@ Namespace eBook.Forms
         Friend ReadOnly txtStoredProcedure As New TextBox With {.Name = "txtStoredProcedure", .Multiline = True, .Height = 80, .ScrollBars = ScrollBars.Vertical}
         Friend ReadOnly chkInteractiveMode As New CheckBox With {.Name = "chkInteractiveMode", .Text = "Interactive mode", .AutoSize = True}
         Friend ReadOnly txtConfirmationMessage As New TextBox With {.Name = "txtConfirmationMessage"}
-        ' Unbound: Mono's DataGridView loses a row typed into the new row of a grid bound to a list. One column per
-        ' property of the parameter; Id and ProcedureId are the editor's to set.
+        ' Unbound (EntityGridRows): Id and ProcedureId are the editor's to set.
         Friend ReadOnly gridParameters As New DataGridView With {.Name = "gridParameters", .Dock = DockStyle.Fill}
-        Private Shared ReadOnly ParameterProperties As System.Reflection.PropertyInfo() = GetType(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo).GetProperties()
         Friend WithEvents btnSave As New Button With {.Name = "btnSave", .Text = "Save", .DialogResult = DialogResult.None}
         Friend ReadOnly btnClose As New Button With {.Name = "btnClose", .Text = "Close", .DialogResult = DialogResult.Cancel}
 
@@ -38,11 +36,6 @@ Namespace eBook.Forms
             Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .AutoSize = True, .FlowDirection = FlowDirection.RightToLeft}
             buttons.Controls.AddRange({btnClose, btnSave})
             Me.Controls.AddRange({gridParameters, fields, buttons})
-            For Each p In ParameterProperties
-                gridParameters.Columns.Add(p.Name, p.Name)
-            Next
-            gridParameters.Columns("Id").ReadOnly = True
-            gridParameters.Columns("ProcedureId").ReadOnly = True
         End Sub
 
         Private Sub xEBD130010_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -56,15 +49,12 @@ Namespace eBook.Forms
                 chkInteractiveMode.Checked = .InteractiveMode
                 txtConfirmationMessage.Text = .ConfirmationMenssage
             End With
-            For Each parameter In ProgramParametersInfo
-                gridParameters.Rows.Add(ParameterProperties.Select(Function(p) p.GetValue(parameter, Nothing)).ToArray())
-            Next
+            EntityGridRows.ShowItems(gridParameters, ProgramParametersInfo, "Id", "ProcedureId")
         End Sub
 
         ''' <summary>Stores the procedure, then each parameter under the procedure's Id: the grid's rows are read back into
         ''' the parameters, a row past them is a new parameter (Id 0, inserted; the entity starts at -1).</summary>
         Public Sub SaveProcedure()
-            gridParameters.EndEdit()
             With ProceduresDbInfo
                 .Code = txtCode.Text
                 .Name = txtName.Text
@@ -74,15 +64,7 @@ Namespace eBook.Forms
                 .ConfirmationMenssage = txtConfirmationMessage.Text
             End With
             ProceduresDbInfo.Id = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProceduresDbBAL().Save(ProceduresDbInfo)
-            For Each row As DataGridViewRow In gridParameters.Rows
-                If row.IsNewRow Then Continue For
-                If row.Index >= ProgramParametersInfo.Count Then ProgramParametersInfo.Add(New CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo With {.Id = 0})
-                For Each p In ParameterProperties
-                    Dim value = row.Cells(p.Name).Value
-                    If gridParameters.Columns(p.Name).ReadOnly OrElse value Is Nothing OrElse (p.PropertyType IsNot GetType(String) AndAlso CStr(value) = String.Empty) Then Continue For
-                    p.SetValue(ProgramParametersInfo(row.Index), Convert.ChangeType(value, p.PropertyType), Nothing)
-                Next
-            Next
+            EntityGridRows.ReadItems(gridParameters, ProgramParametersInfo, Function() New CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo With {.Id = 0})
             Dim parametersBAL As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProgramParametersBAL
             For Each p In ProgramParametersInfo
                 p.ProcedureId = ProceduresDbInfo.Id

@@ -16,7 +16,8 @@ Namespace eBook.Forms
         Friend ReadOnly chkInserted As New CheckBox With {.Name = "chkInserted", .Text = "Insert", .AutoSize = True}
         Friend ReadOnly chkUpdated As New CheckBox With {.Name = "chkUpdated", .Text = "Update", .AutoSize = True}
         Friend ReadOnly chkDeleted As New CheckBox With {.Name = "chkDeleted", .Text = "Delete", .AutoSize = True}
-        Friend ReadOnly gridParameters As New DataGridView With {.Name = "gridParameters", .Dock = DockStyle.Fill, .AutoGenerateColumns = True}
+        ' Unbound (EntityGridRows): Id and ProcedureId are the editor's to set.
+        Friend ReadOnly gridParameters As New DataGridView With {.Name = "gridParameters", .Dock = DockStyle.Fill}
         Friend WithEvents btnSave As New Button With {.Name = "btnSave", .Text = "Save"}
         Friend ReadOnly btnClose As New Button With {.Name = "btnClose", .Text = "Close", .DialogResult = DialogResult.Cancel}
 
@@ -54,12 +55,11 @@ Namespace eBook.Forms
                 chkUpdated.Checked = .IsTriggerUpdated <> 0
                 chkDeleted.Checked = .IsTriggerDeleted <> 0
             End With
-            gridParameters.DataSource = New System.ComponentModel.BindingList(Of CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo)(ProgramParametersInfo) With {.AllowNew = True}
+            EntityGridRows.ShowItems(gridParameters, ProgramParametersInfo, "Id", "ProcedureId")
         End Sub
 
         ''' <summary>Stores the trigger, installs it from its script, then stores each parameter under its Id.</summary>
         Public Sub SaveTrigger()
-            gridParameters.EndEdit()
             With TriggersSQLInfo
                 .Code = txtCode.Text
                 .Name = txtName.Text
@@ -73,6 +73,7 @@ Namespace eBook.Forms
             Dim triggersBAL As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TriggersSQL_BAL
             TriggersSQLInfo.Id = triggersBAL.Save(TriggersSQLInfo)
             If Not String.IsNullOrEmpty(TriggersSQLInfo.TriggerScript) Then triggersBAL.UpdateSQLBDD_Trigger(TriggersSQLInfo)
+            EntityGridRows.ReadItems(gridParameters, ProgramParametersInfo, Function() New CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo With {.Id = 0})
             Dim parametersBAL As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProgramParametersBAL
             For Each p In ProgramParametersInfo
                 p.ProcedureId = TriggersSQLInfo.Id
