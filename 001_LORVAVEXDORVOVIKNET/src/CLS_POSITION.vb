@@ -33,7 +33,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
             ' positive id.
             If bookinfo.Id > 0 And lID > 0 Then
                 Dim sSQL As String
-                sSQL = "Select top 0 *, " & lID & " as Estructura From "
+                sSQL = "Select top 0 *, " & lID & " as Estructura From TAB_PUESTOS_RH"
                 CType(oDA, CLS_SQL_DATA).SetDataAdapter_(sSQL)
                 CType(oDA, CLS_SQL_DATA).DataAdapter.Fill(dt)
                 insertTabPuessBook(dt, bookinfo.HeaderTableName, bookinfo.Id)
@@ -61,7 +61,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
         Try
             Dim lID As Integer
             ' The result is the affected-row count from the procedure, and that count is what gets
-            ' returned and passed to the permissions step. The key is the last argument.
+            ' returned. The key is the last argument.
             lID = SqlHelper.ExecuteNonQuery("spUpdatePuesto '" & Replace(Descripcion, "'", "''") & "'," & _
                                             "'" & m_NIVEL.ToString & "'," & _
                                             "'" & m_DIAINI.ToString & "'," & _
@@ -74,7 +74,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
             Dim bookinfo As CLS_BookInfo = New CLS_Book().GetBook(bookName)
             If bookinfo.Id > 0 Then
                 Dim sSQL As String
-                sSQL = "Select top 0 *, '" & Replace(Clave, "'", "''") & "'"
+                sSQL = "Select top 0 *, '" & Replace(Clave, "'", "''") & "' as Estructura From TAB_PUESTOS_RH"
 
                 CType(oDA, CLS_SQL_DATA).SetDataAdapter_(sSQL)
                 CType(oDA, CLS_SQL_DATA).DataAdapter.Fill(dt)
@@ -85,7 +85,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
             'CONTROL DE ACCESO 
             'Guarda los permisos del pueto actual
             '************************************************************
-            Me.m_PERMISOS.SetPermisosPuesto_(lID)
+            Me.m_PERMISOS.SetPermisosPuesto_(Me.ID)
             '*************************************************************
             Return lID
         Catch ex As Exception
