@@ -118,7 +118,7 @@ Public Class MainForm
 
     Private Sub ResultsGrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResultsGrid.DoubleClick
         Dim frmUser As UserInitialsForm = Nothing
-        If CType(ResultsGrid.DataSource, DataTable).Rows.Count <> 0 Then
+        If ResultsGrid.DataSource IsNot Nothing AndAlso CType(ResultsGrid.DataSource, DataTable).Rows.Count <> 0 Then
             Try
                 frmUser = New UserInitialsForm
                 ' Column 0 is the first column of the grid's table style, which maps to Initials;
