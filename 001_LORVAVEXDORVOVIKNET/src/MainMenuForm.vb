@@ -25,6 +25,7 @@ Public Class MainMenuForm
                     oVentana.Show()
                 Else
                     oVentana.ShowDialog()
+                    oVentana.Dispose()
                 End If
 
             Catch ex As Exception
