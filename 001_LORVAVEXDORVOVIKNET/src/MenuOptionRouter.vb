@@ -95,6 +95,7 @@ Public NotInheritable Class MenuOptionRouter
         ' Always modal, whether or not a parent form is set.
         Dim dfConceptos As New csWinForms.DORVOVIK.Forms.xPWC170011
         dfConceptos.ShowDialog()
+        dfConceptos.Dispose()
 
     End Sub
     Private Sub m_ESC140011()
