@@ -25,7 +25,7 @@ Namespace My
                 ' If the pass database cannot be reached, the application ends without a message.
                 If SqlHelper.VerifyDatabaseConnection(CONFIG.PassConnectionString) Then
                     ' Command-line sign-in runs only when no user is signed in yet.
-                    If (gUsuario Is Nothing OrElse gUsuario.Login.Trim = String.Empty) AndAlso e.CommandLine.Count > 0 Then
+                    If (gUsuario Is Nothing OrElse gUsuario.Login.Trim = String.Empty) AndAlso e.CommandLine.Count > 1 Then
                         If CLS_USUARIO.ExistUsuario_(e.CommandLine(0), e.CommandLine(1)) Then
                             gUsuario = CLS_USUARIO.GetUsuaurioByLogin_(e.CommandLine(0))
                         Else
