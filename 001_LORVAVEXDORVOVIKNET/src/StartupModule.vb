@@ -19,7 +19,7 @@ Module StartupModule
 
             ' Arguments are expected as login at position 0, password at position 1, then an
             ' option key and its parameters.
-            If args.Length > 0 Then
+            If args.Length > 1 Then
                 loginName = args(0)
                 password = args(1)
 
@@ -134,7 +134,7 @@ Module StartupModule
             End Try
 
             Try
-                sqlConn = New SqlClient.SqlConnection(CONFIG.PassConnectionString)
+                sqlConn = New SqlClient.SqlConnection(CONFIG.SystemConnectionString)
                 sqlConn.Open()
                 sqlConn.Close()
             Catch ex As Exception
