@@ -63,6 +63,58 @@ Public Class DorvovikTests
         Assert.Equal({"El registro ha sido agregado con éxito."}, seen)
         Assert.Equal("Caja 7", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT Estacion FROM Clts WHERE ID_Sistema = @i AND C_ciclico = 7", New Hashtable From {{"@i", id}}, _passCs, 30).Rows(0)(0)))
         Assert.Equal(1, LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT ID FROM Clts_Log WHERE UserID = @u AND ID_Sistema = @i AND C_ciclico = 7", New Hashtable From {{"@u", userId}, {"@i", id}}, _passCs, 30).Rows.Count)
+
+        ' Another station stores code 8 once the form is open: the addition fails, and no log entry tells of it.
+        seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.DORVOVIK_NET.SystemMaintenanceForm
+                    f.Show()
+                    LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO Clts (ID_Sistema, C_ciclico, Estacion) VALUES (" & id & ", 8, 'Caja 8')", _passCs)
+                    DirectCast(f.Controls.Find("cmbSistema", True)(0), ComboBox).SelectedValue = id
+                    f.Controls.Find("txtC_ciclico", True)(0).Text = "8"
+                    DirectCast(f.Controls.Find("btnAgregar", True)(0), Button).PerformClick()
+                End Using
+            End Sub)
+        Assert.StartsWith("Error: ", seen.Single())
+        Assert.Equal(0, LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT ID FROM Clts_Log WHERE ID_Sistema = @i AND C_ciclico = 8", New Hashtable From {{"@i", id}}, _passCs, 30).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SystemMaintenance_Quitar_CodeTheChosenSystemLacks_SaysNothingRemoved()
+        ' Remove, enabled by code 7 of system A, is clicked after the user has picked system B, which has no code 7.
+        Dim newSystem = Function() CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("INSERT INTO IN_Sistema (Clave, Sistema) VALUES (@s, @s); SELECT CAST(SCOPE_IDENTITY() AS INT)", New Hashtable From {{"@s", "S" & Guid.NewGuid().ToString("N").Substring(0, 8)}}, _passCs, 30).Rows(0)(0))
+        Dim a = newSystem(), b = newSystem()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO Clts (ID_Sistema, C_ciclico, Estacion) VALUES (" & a & ", 7, 'Caja 7')", _passCs)
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.DORVOVIK_NET.SystemMaintenanceForm
+                    f.Show()
+                    Dim cmb = DirectCast(f.Controls.Find("cmbSistema", True)(0), ComboBox), code = f.Controls.Find("txtC_ciclico", True)(0), quitar = DirectCast(f.Controls.Find("btnQuitar", True)(0), Button)
+                    cmb.SelectedValue = a
+                    cmb.Focus() : code.Focus() : code.Text = "7" : cmb.Focus()
+                    cmb.SelectedValue = b
+                    quitar.Focus()
+                    quitar.PerformClick()
+                End Using
+            End Sub, accept:=True)
+        Assert.Equal({"Está seguro que desea quitar la estación?"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub SystemMaintenance_Editar_FromTheCodeBox_OpensTheHelp()
+        ' A code typed, then Tab or a click on Edit: Edit's help runs (its list, or its note that the system has no stations).
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.DORVOVIK_NET.SystemMaintenanceForm
+                    f.Show()
+                    Dim code = f.Controls.Find("txtC_ciclico", True)(0), editar = DirectCast(f.Controls.Find("btnEditar", True)(0), Button)
+                    code.Focus()
+                    code.Text = "7"
+                    editar.Focus()
+                    editar.PerformClick()
+                End Using
+            End Sub)
+        Assert.Single(seen)
     End Sub
 
 End Class

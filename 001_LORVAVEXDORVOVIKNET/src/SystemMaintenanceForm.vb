@@ -95,6 +95,7 @@ Partial Public NotInheritable Class SystemMaintenanceForm
                 dr_Nueva.Item("estacion") = Me.txtEstacion.Text
 
                 Me.ds.Tables(0).Rows.Add(dr_Nueva)
+                Me.adp.Update(Me.ds.Tables(0))
                 Dim usuario As LORVAVEX.DORVOVIK_NET.CLS_USUARIO = LORVAVEX.DORVOVIK_NET.CLS_USUARIO.GetByLogin(gUsuario.Login)
 
                 ' The log call is made only when the current login resolves to a user.
@@ -121,6 +122,7 @@ Partial Public NotInheritable Class SystemMaintenanceForm
             Me.cmbSistema.Focus()
 
         Catch ex As Exception
+            If Not Me.ds Is Nothing Then Me.ds.Tables(0).RejectChanges()
             MessageBox.Show("Error: " & ex.Message)
         End Try
     End Sub
@@ -149,7 +151,7 @@ Partial Public NotInheritable Class SystemMaintenanceForm
 
     End Sub
     ''' <summary>
-    ''' Edit is enabled only while the code box has focus. Its LostFocus handler disables it again.
+    ''' Edit is enabled only while the code box has focus. Its LostFocus handler disables it again unless focus has moved to Edit.
     ''' </summary>
     Private Sub Editar(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtC_ciclico.GotFocus
         Me.btnEditar.Enabled = True
@@ -164,7 +166,8 @@ Partial Public NotInheritable Class SystemMaintenanceForm
             If Me.txtC_ciclico.Text.Trim <> String.Empty Then
                 ' Se accede a la matriz de datos DataTable, a la colección
                 ' de objetos DataRowCollection con la propiedad Rows
-                Dim drs() As DataRow = Me.ds.Tables(0).Select("id_sistema = " & Me.cmbSistema.SelectedValue.ToString & " AND c_ciclico = " & Me.txtC_ciclico.Text)
+                Dim codigo As Integer
+                Dim drs() As DataRow = If(Integer.TryParse(Me.txtC_ciclico.Text, codigo), Me.ds.Tables(0).Select("id_sistema = " & Me.cmbSistema.SelectedValue.ToString & " AND c_ciclico = " & codigo.ToString), New DataRow() {})
 
                 ' Shows the stored station and allows deletion only when the code already exists
                 ' for this system.
@@ -179,12 +182,13 @@ Partial Public NotInheritable Class SystemMaintenanceForm
             End If
         End If
 
-        Me.btnEditar.Enabled = False
+        If Not (Me.btnEditar.Focused OrElse Me.ActiveControl Is Me.btnEditar) Then Me.btnEditar.Enabled = False
         Me.StatusBar1.Panels(1).Text = String.Empty
     End Sub
 
     Private Sub Quitar(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuitar.Click
 
+        Try
 
         If ValidarCampos() Then
             If MessageBox.Show("Está seguro que desea quitar la estación?", "Pregunta", MessageBoxButtons.YesNo _
@@ -196,9 +200,11 @@ Partial Public NotInheritable Class SystemMaintenanceForm
                 Dim drs() As DataRow = Me.ds.Tables(0).Select("id_sistema = " & Me.cmbSistema.SelectedValue.ToString & " AND c_ciclico = " & Me.txtC_ciclico.Text)
 
                 If drs.Length > 0 Then
-                    ' When no row matches, nothing is marked deleted and Update has no change to
-                    ' send.
+                    ' When no row matches, nothing is marked deleted and the sub returns without
+                    ' reporting a removal.
                     drs(0).Delete()
+                Else
+                    Exit Sub
                 End If
                 'Actualiza la base con los datos del ds
                 Me.adp.Update(Me.ds.Tables(0))
@@ -213,6 +219,10 @@ Partial Public NotInheritable Class SystemMaintenanceForm
             End If
         End If
 
+        Catch ex As Exception
+            If Not Me.ds Is Nothing Then Me.ds.Tables(0).RejectChanges()
+            MessageBox.Show("Error: " & ex.Message)
+        End Try
 
     End Sub
 
