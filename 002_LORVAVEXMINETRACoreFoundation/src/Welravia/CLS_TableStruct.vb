@@ -163,7 +163,7 @@ Public Class CLS_TableStruct
             rowa.SQLTypeName = "NVARCHAR(5)"
             rowa.DefaultValue = String.Empty
             rowa.AllowNull = False
-            rowa.IsIdentity = True
+            rowa.IsIdentity = False
             rowa.InitializeQuery = String.Empty
             tblinv.Rows.Add(rowa)
             rowa = tblinv.NewRow
