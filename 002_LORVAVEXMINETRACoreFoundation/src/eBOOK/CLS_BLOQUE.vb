@@ -379,7 +379,7 @@ Namespace eBook
                 If plantilla.Trim <> String.Empty Then
                     Const strsql As String = "SELECT TAB_ENC, CVE_TAB FROM A910TAB WHERE TAB_ENC = '{0}'"
                     Dim sqlstr As String = String.Format(strsql, EscapeSql(plantilla))
-                    Dim econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                    Using econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                     econ.Open()
                     Dim sqlcmd As New SqlCommand
                     sqlcmd.Connection = econ
@@ -394,6 +394,7 @@ Namespace eBook
                     Else
                         Return False
                     End If
+                    End Using
                 Else
                     MessageBox.Show("Ingrese una plantilla de tabla", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -459,12 +460,12 @@ Namespace eBook
                                     If oTabEst.CAMPO1.Trim <> String.Empty AndAlso oTabEst.TABNOM.Trim <> String.Empty Then
                                         StrSql = "SELECT " & oTabEst.CAMPO1 & IIf(oTabEst.CAMPO2.Trim <> String.Empty, ", " & oTabEst.CAMPO2, String.Empty) & IIf(oTabEst.CAMPO3.Trim <> String.Empty, ", " & oTabEst.CAMPO3, String.Empty) & IIf(oTabEst.CAMPO4.Trim <> String.Empty, ", " & oTabEst.CAMPO4, String.Empty) & " FROM " & oTabEst.TABNOM
 
-                                        dtWhere = SqlHelper.ExecuteDatatable(StrSql & " LIMIT 1", CONFIG.CONN_STRING_BOOK)
+                                        dtWhere = SqlHelper.ExecuteDatatable(StrSql & " WHERE 1 = 0", CONFIG.CONN_STRING_BOOK)
                                         If dtWhere IsNot Nothing AndAlso dtWhere.Columns.Count > 0 Then
                                             If GetType(String).Equals(dtWhere.Columns(oTabEst.CAMPO1).DataType) OrElse GetType(DateTime).Equals(dtWhere.Columns(oTabEst.CAMPO1).DataType) Then
                                                 StrWhere = " WHERE " & oTabEst.CAMPO1 & " = '" & EscapeSql(StrCampo) & "'"
                                             Else
-                                                StrWhere = " WHERE " & oTabEst.CAMPO1 & " = " & StrCampo
+                                                StrWhere = " WHERE " & oTabEst.CAMPO1 & " = " & SqlNumericLiteral(StrCampo)
                                             End If
 
                                         End If
@@ -551,7 +552,7 @@ Namespace eBook
                     End If
                     Dim SQL As String = "SELECT * FROM A968RPS WHERE CVE_BLOQ = " & mCveBloq
 
-                    Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                    Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                     Dim cmd As SqlCommand
 
                     conn.Open()
@@ -561,6 +562,7 @@ Namespace eBook
                     cmd.CommandText = SQL
                     Dim sqlda As SqlDataAdapter = New SqlDataAdapter(cmd)
                     sqlda.Fill(dt)
+                    End Using
 
                     If dt.Rows.Count > 0 Then
                         Dim dw As DataRow = dt.Rows(0)
@@ -640,7 +642,7 @@ Namespace eBook
                     If VistaId > 0 Then
                         Dim metsql As String = "SELECT CVE_DOC, DES_BLOQ FROM A910DOC WHERE INTERNO = 0 AND CVE_DOC =" & VistaId
 
-                        Dim econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                        Using econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                         econ.Open()
                         Dim sqlcmd As New SqlCommand
                         sqlcmd.Connection = econ
@@ -650,6 +652,7 @@ Namespace eBook
                         Dim sqlda As New SqlDataAdapter(sqlcmd)
                         sqlda.Fill(dtVistas)
                         dtVista = dtVistas
+                        End Using
 
                     End If
                 Else
@@ -678,7 +681,7 @@ Namespace eBook
                 If dtSelect IsNot Nothing AndAlso dtSelect.Rows.Count > 0 Then
                     dtSec = dtSelect.Clone
 
-                    Dim drsel() As DataRow = dtSelect.Select("SECTION = '" & tipo_Sec & "'", String.Empty, DataViewRowState.CurrentRows)
+                    Dim drsel() As DataRow = dtSelect.Select("TIPO_SEC = '" & tipo_Sec & "'", String.Empty, DataViewRowState.CurrentRows)
                     For i As Integer = 0 To drsel.Length - 1
                         Dim dr As DataRow = drsel(i)
                         dtSec.ImportRow(dr)
@@ -805,7 +808,7 @@ Namespace eBook
                     End If
 
                     Dim sqlstr As String
-                    Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                    Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                     conn.Open()
                     Dim sqlcmd As New SqlCommand
                     sqlcmd.Connection = conn
@@ -875,6 +878,7 @@ Namespace eBook
                     Next
 
 
+                    End Using
                     dtt = dtBookView
                 Else
                     MessageBox.Show("No se encuentra el libro", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -899,29 +903,31 @@ Namespace eBook
                                                          & "BOOKVIRTUAL, AREATRABAJO, INTERNO, EXCEL, " _
                                                          & "partialName1, partialName2, partialName3, " _
                                                          & "partialName4, partialName5, List_id1, List_id2, ARCHIVO_REL) VALUES (" _
-                                                         & EscapeSql(mDesBloq) _
-                                                         & EscapeSql(mDesBloq) & ", " _
-                                                         & mCveDoc & ", " _
+                                                         & "'" & EscapeSql(mDesBloq) & "', " _
+                                                         & mCveDoc & ", '" _
+                                                         & mFhaCrea.ToString("yyyy-MM-dd'T'HH:mm:ss", CultureInfo.InvariantCulture) & "', '" _
+                                                         & mFhaCierr.ToString("yyyy-MM-dd'T'HH:mm:ss", CultureInfo.InvariantCulture) & "', " _
                                                          & mFolInit & ", " _
                                                          & mFolAct & ", '" _
                                                          & mEstatus & "', '" _
-                                                         & EscapeSql(mUltPasw) & "', " _
+                                                         & EscapeSql(mUltPasw) & "', '" _
+                                                         & mUltAcc.ToString("yyyy-MM-dd'T'HH:mm:ss", CultureInfo.InvariantCulture) & "', '" _
                                                          & EscapeSql(mReporte) & "', '" _
                                                          & EscapeSql(mBlqXMes) & "', '" _
                                                          & EscapeSql(REPBLQ) & "', '" _
                                                          & EscapeSql(mProOpc) & "', '" _
                                                          & EscapeSql(mParOpc) & "', '" _
                                                          & EscapeSql(mProObg) & "', '" _
-                                                         & EscapeSql(mParObg) & ", " _
+                                                         & EscapeSql(mParObg) & "', " _
                                                          & mBookVirtual & ", " _
                                                          & IIf(mAreaTrabajo, 1, 0) & ", " _
                                                          & IIf(mInterno, 1, 0) & ", " _
                                                          & IIf(mExcel, 1, 0) & ", '" _
-                                                         & EscapeSql(mPartialName1) & ", " _
-                                                         & EscapeSql(mPartialName2) & ", " _
-                                                         & EscapeSql(mPartialName3) & ", " _
-                                                         & EscapeSql(mPartialName4) & ", " _
-                                                         & EscapeSql(mPartialName5) & ", " _
+                                                         & EscapeSql(mPartialName1) & "', '" _
+                                                         & EscapeSql(mPartialName2) & "', '" _
+                                                         & EscapeSql(mPartialName3) & "', '" _
+                                                         & EscapeSql(mPartialName4) & "', '" _
+                                                         & EscapeSql(mPartialName5) & "', " _
                                                          & mListId1 & ", " _
                                                          & mListId2 & ", '" _
                                                          & EscapeSql(mFolder) & "')", CONFIG.CONN_STRING_BOOK)
@@ -975,7 +981,7 @@ Namespace eBook
                 If NomBloque.Trim <> String.Empty Then
                     Dim SQL As String = "SELECT * FROM A902BLQ WHERE DES_BLOQ = '" & EscapeSql(NomBloque.Trim()) & "'"
 
-                    Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                    Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                     Dim cmd As SqlCommand
 
                     conn.Open()
@@ -985,6 +991,7 @@ Namespace eBook
                     cmd.CommandText = SQL
                     Dim sqlda As SqlDataAdapter = New SqlDataAdapter(cmd)
                     sqlda.Fill(dt)
+                    End Using
 
                     If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0).Item("CVE_BLOQ")) Then
                         Return dt.Rows(0).Item("CVE_BLOQ")
@@ -1005,7 +1012,7 @@ Namespace eBook
 
                 Dim SQL As String = "SELECT * FROM A944TBS WHERE NOMCMP = '" & EscapeSql(NomPlantilla.Trim()) & "'"
 
-                Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                 Dim cmd As SqlCommand
 
                 conn.Open()
@@ -1015,6 +1022,7 @@ Namespace eBook
                 cmd.CommandText = SQL
                 Dim sqlda As SqlDataAdapter = New SqlDataAdapter(cmd)
                 sqlda.Fill(dt)
+                End Using
 
                 If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0).Item("CVE_DOC")) Then
                     Return dt.Rows(0).Item("CVE_DOC")
@@ -1072,7 +1080,7 @@ Namespace eBook
 
                     End If
 
-                    species_historic.SetDataAdapter_("SELECT * FROM A968RPS WHERE TAB_ENC = " & dtIdsBloque.Rows(0).Item("NUMBER"))
+                    species_historic.SetDataAdapter_("SELECT * FROM A968RPS WHERE TAB_ENC = " & dtIdsBloque.Rows(0).Item("TAB_ENC"))
 
                     dtfilter = New DataTable("FiltroSP")
 
@@ -1109,13 +1117,13 @@ Namespace eBook
 
                     Dim dt_temp As New DataTable("Seleccion")
                     Try
-                        strSql = "DELETE FROM A967SEC WHERE CVE_BLOQ = " & Me.TAB_ENC.Trim & Me.TAB_ENC.Trim
+                        strSql = "DELETE FROM A967SEC WHERE CVE_BLOQ = " & Me.TAB_ENC.Trim
                         SqlHelper.ExecuteNonQuery(strSql, CONFIG.CONN_STRING_BOOK)
                     Catch
                     End Try
 
                     '---------- Substring hasta encontrar el From
-                    strSql = Mid(strQuery.Trim.ToUpper, 1, InStr(strQuery.Trim.ToUpper, "FROM") - 1) & ", CAST(decode(SubCatCampo,0, SUBSTRING(ID," & Me.TAB_ENC.Trim & ", LEN(ID)-2),  ) AS INT) AS CVE_BLOQ FROM " & Mid(strQuery.Trim.ToUpper, InStr(strQuery.Trim.ToUpper, "FROM"))
+                    strSql = Mid(strQuery.Trim.ToUpper, 1, InStr(strQuery.Trim.ToUpper, "FROM") - 1) & ", CAST(CASE SubCatCampo WHEN 0 THEN SUBSTRING(ID," & Me.TAB_ENC.Trim & ", LEN(ID)-2) END AS INT) AS CVE_BLOQ FROM " & Mid(strQuery.Trim.ToUpper, InStr(strQuery.Trim.ToUpper, "FROM"))
 
                     dt_temp.Clear()
 
@@ -1129,8 +1137,10 @@ Namespace eBook
                         cmd1.CommandText = strSql
                         Dim sql_da = New SqlClient.SqlDataAdapter(cmd1)
                         sql_da.Fill(dt_temp)
+                        cn.Close()
 
                     Catch ex As Exception
+                        If cmd1 IsNot Nothing AndAlso cmd1.Connection IsNot Nothing Then cmd1.Connection.Close()
                         MessageBox.Show("Error al traer los datos a la tabla de trabajo: " + ex.Message, gAppNameLong, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Exit Sub
 
@@ -1149,8 +1159,7 @@ Namespace eBook
 
                         strSql = "UPDATE A967SEC SET CVE_BLOQ = " & Me.TAB_ENC.Trim &
                             ", NUMENC = " & dt_SecFields.Rows(0).Item("NUMCMP").ToString.Trim &
-                            " WHERE [Number] = " & dt_SecFields.Rows(0).Item("NUMCMP").ToString.Trim &
-                            " ORDER BY NUMENC"
+                            " WHERE [Number] = " & dt_SecFields.Rows(0).Item("NUMCMP").ToString.Trim
                         SqlHelper.ExecuteNonQuery(strSql, CONFIG.CONN_STRING_BOOK)
 
                         strSql = "SELECT DISTINCT * FROM A967SEC WHERE CVE_BLOQ = " & Me.TAB_ENC.Trim &
@@ -1166,7 +1175,7 @@ Namespace eBook
                     'Aseguramos el desplegado inmediato
                     Application.DoEvents()
 
-                    strSql = "SELECT DISTINCT * FROM A967SEC WHERE CVE_BLOQ = " & Me.TAB_ENC.Trim & sqlCamposENC & " ORDER BY NUMENC"
+                    strSql = "SELECT DISTINCT * FROM A967SEC WHERE CVE_BLOQ = " & Me.TAB_ENC.Trim & " ORDER BY NUMENC"
                     cmd1.CommandText = strSql
 
                     sdaBloque = New SqlDataAdapter(cmd1)
@@ -1175,8 +1184,9 @@ Namespace eBook
 
                     strSql = "UPDATE A967SEC SET CVE_BLOQ = " & Me.TAB_ENC.Trim _
                         & ", FOL_ACT = " & Me.CVE_BLOQ _
-                        & ", FOL_INIT = " & Now.ToShortDateString _
-                        & ", ULT_PAS = '" & gUsuario.Iniciales & "'"
+                        & ", FOL_INIT = '" & Now.ToString("yyyyMMdd", CultureInfo.InvariantCulture) & "'" _
+                        & ", ULT_PAS = '" & gUsuario.Iniciales & "'" _
+                        & " WHERE CVE_BLOQ = " & Me.TAB_ENC.Trim
 
                     SqlHelper.ExecuteNonQuery(strSql, CONFIG.CONN_STRING_BOOK)
 
@@ -1221,7 +1231,7 @@ Namespace eBook
 
                 Const strsql As String = "SELECT CVE_BLOQ, DES_BLOQ FROM A902BLQ WHERE ISNULL(STATUS,'A') = 'A' ORDER BY 2"
 
-                Dim econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                Using econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                 econ.Open()
                 Dim sqlcmd As New SqlCommand
                 sqlcmd.Connection = econ
@@ -1231,6 +1241,7 @@ Namespace eBook
                 Dim sqlda As New SqlDataAdapter(sqlcmd)
                 sqlda.Fill(mnstdt)
                 dtBloque = mnstdt
+                End Using
 
             Catch ex As Exception
                 MessageBox.Show("Error in : " + ex.TargetSite.Name + ControlChars.NewLine + ex.Message, gAppNameLong, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1248,7 +1259,7 @@ Namespace eBook
 
             Dim mnedt_RPS As New DataTable
             Try
-                Dim econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                Using econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                 econ.Open()
                 Dim sqlcmd As New SqlCommand
                 sqlcmd.Connection = econ
@@ -1262,6 +1273,7 @@ Namespace eBook
                 Else
                     Return -1
                 End If
+                End Using
 
             Catch ex As Exception
                 MessageBox.Show("Error in: " + ex.TargetSite.Name + ControlChars.NewLine + ex.Message, gAppNameLong, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1275,7 +1287,7 @@ Namespace eBook
 
             Dim mnedt_RPS As New DataTable
             Try
-                Dim econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                Using econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                 econ.Open()
                 Dim sqlcmd As New SqlCommand
                 sqlcmd.Connection = econ
@@ -1289,6 +1301,7 @@ Namespace eBook
                 Else
                     Return -1
                 End If
+                End Using
 
             Catch ex As Exception
                 MessageBox.Show("Error in: " + ex.TargetSite.Name + ControlChars.NewLine + ex.Message, gAppNameLong, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1305,7 +1318,7 @@ Namespace eBook
             Dim dtBook As New DataTable
             Dim dtret As DataTable = Nothing
             Try
-                Dim econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                Using econ As New SqlConnection(CONFIG.CONN_STRING_BOOK)
 
                 econ.Open()
                 Dim sqlcmd As New SqlCommand
@@ -1316,6 +1329,7 @@ Namespace eBook
                 sqlda.Fill(dtBook)
 
                 dtret = dtBook
+                End Using
 
             Catch ex As Exception
                 MessageBox.Show("Error in: " + ex.TargetSite.Name + ControlChars.NewLine + ex.Message, gAppNameLong, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1328,9 +1342,9 @@ Namespace eBook
             Dim dt As DataTable = New DataTable
             Try
 
-                Dim SQL As String = "SELECT CVE_BLOQ FROM A902BLQ AS BL INNER JOIN A864GLT AS G ON BL.CVE_DOC = G.CVE_DOC WHERE G.CVE_GLOB IN(SELECT CVE_GLOB FROM A864GLT WHERE NOMGLB = '" & EscapeSql(TableName.Trim) & EscapeSql(TableName.Trim) & "'"
+                Dim SQL As String = "SELECT CVE_BLOQ FROM A902BLQ AS BL INNER JOIN A864GLT AS G ON BL.CVE_DOC = G.CVE_DOC WHERE G.CVE_GLOB IN(SELECT CVE_GLOB FROM A864GLT WHERE NOMGLB = '" & EscapeSql(TableName.Trim) & "')"
 
-                Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
                 Dim cmd As SqlCommand
 
                 conn.Open()
@@ -1340,6 +1354,7 @@ Namespace eBook
                 cmd.CommandText = SQL
                 Dim sqlda As SqlDataAdapter = New SqlDataAdapter(cmd)
                 sqlda.Fill(dt)
+                End Using
 
                 If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0).Item("CVE_BLOQ")) Then
                     Return dt.Rows(0).Item("CVE_BLOQ")
