@@ -82,6 +82,25 @@ Public Class CoreFoundationMoreTests
         Assert.All(bs.Template.Fields.Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)(), Sub(f) Assert.Equal("TXT", f.FieldType))
     End Sub
 
+    ' The report's question panels (002 CTRL_REPPROMPT, frmInputRepPrompts) read a template's questions from the question
+    ' book's table (PRB_BLOQUE 'Consulta', its tiptablas less three letters) through CLS_CONFIGIMPORTEXCEL.getConfigTable2,
+    ' numbered from 1 in ListOrder.
+    <Fact>
+    Public Sub ReportQuestionsOfATemplateAreReadNumberedInListOrder()
+        Dim table = "Preguntas" & New Random().Next(1000, 1000000)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE " & table & " (ID INT IDENTITY(1,1), helpid NVARCHAR(10), Prompt NVARCHAR(50), ListOrder INT, id_template INT)", _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO " & table & " (helpid, Prompt, ListOrder, id_template) VALUES ('7', 'Mes', 2, 5), ('8', 'Anio', 1, 5), ('9', 'Otra', 1, 6)", _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO PRB_BLOQUE (codigo, Desc_Bloque, tiptablas) VALUES (901, 'Consulta', '" & table & "ENC')", _cs)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK = _cs
+        Try
+            Dim dt As DataTable = Nothing
+            Assert.Empty(ProgramRunner.Run(Sub() dt = LORVAVEX.MINETRA.CoreFoundation.eBook.CLS_CONFIGIMPORTEXCEL.getConfigTable2(5)))
+            Assert.Equal({"1 Anio", "2 Mes"}, dt.Rows.Cast(Of DataRow)().Select(Function(r) r("ID") & " " & r("Prompt")))
+        Finally
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("DELETE FROM PRB_BLOQUE WHERE Desc_Bloque = 'Consulta'", _cs)
+        End Try
+    End Sub
+
     ' A voucher (CLS_PolizaDAL) is stored only when its charges and credits balance within 2, and no line may be
     ' negative or zero on both sides.
     <Fact>

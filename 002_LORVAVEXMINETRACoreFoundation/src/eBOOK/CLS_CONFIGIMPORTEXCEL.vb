@@ -59,7 +59,7 @@ Public Class CLS_CONFIGIMPORTEXCEL
             Dim sql As String = "Insert into " & _tabla & " (I_BLOQUE,USUARIO,ORDEN,GlosasIMPORT,HELPID, Id_Template)" &
             " VALUES(" & _bookId & ",'" & Replace(gUsuario.Iniciales, "'", "''") & "','" & _orderBy & "','" & Replace(Me._prompt, "'", "''") & "','" & Replace(Me._helpId, "'", "''") & "','" & Me._TemplateId & "') " &
             " Select Max(ID) From " & _tabla
-            Return SqlHelper.ExecuteNonQuery(sql, CONFIG.CONN_STRING_BOOK)
+            Return CInt(SqlHelper.ExecuteScalar(sql, CONFIG.CONN_STRING_BOOK))
         Catch ex As Exception
             MessageBox.Show("Ocurrió el siguiente error" & ex.Message)
             Return -1
@@ -84,7 +84,7 @@ Public Class CLS_CONFIGIMPORTEXCEL
                 ' ListOrder is read as text and converted to Integer. A non-numeric value throws,
                 ' and the import returns -1 with earlier rows already inserted.
                 oConfig.ListOrder = dt.Rows(i - 1)("ListOrder").ToString.Trim
-                oConfig.insert()
+                If (oConfig.insert() < 0) Then Return -1
             Next
             Return 0
         Catch ex As Exception
@@ -159,7 +159,7 @@ Public Class CLS_CONFIGIMPORTEXCEL
                 If (Not dtbookInfo Is Nothing) AndAlso (dtbookInfo.Rows.Count > 0 AndAlso dtbookInfo.Rows(0)("tiptablas").ToString.Trim <> String.Empty) Then
                     ' insertPromptsinReport builds its column names from the ID column returned
                     ' here.
-                    Dim dt = SqlHelper.ExecuteDatatable("Select IDENTITY(INT,1,1) as ID,helpid,Prompt,ListOrder From " & dtbookInfo.Rows(0)("tiptablas").ToString.Trim & " Where id_template=" & CStr(templateId) & " Order By ListOrder Asc", CONFIG.CONN_STRING_BOOK)
+                    Dim dt = SqlHelper.ExecuteDatatable("Select CAST(ROW_NUMBER() OVER (ORDER BY ListOrder Asc) AS INT) as ID,helpid,Prompt,ListOrder From " & dtbookInfo.Rows(0)("tiptablas").ToString.Trim & " Where id_template=" & CStr(templateId) & " Order By ListOrder Asc", CONFIG.CONN_STRING_BOOK)
                     Return dt
                 Else
                     MessageBox.Show("No hay preguntas cargadas/Cargue las variables generales", "BIP", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -179,7 +179,7 @@ Public Class CLS_CONFIGIMPORTEXCEL
             If (Not CONFIG Is Nothing AndAlso CONFIG.CONN_STRING_BOOK <> String.Empty) Then
                 Dim dtbookInfo As DataTable = SqlHelper.ExecuteDatatable("SELECT SUBSTRING(tiptablas, 1, LEN(RTRIM(LTRIM(tiptablas))) - 3) AS tiptablas  FROM PRB_BLOQUE Where codigo=" & BOOK_CODE, CONFIG.CONN_STRING_BOOK)
                 If (Not dtbookInfo Is Nothing) AndAlso (dtbookInfo.Rows.Count > 0 AndAlso dtbookInfo.Rows(0)("tiptablas").ToString.Trim <> String.Empty) Then
-                    Dim dt = SqlHelper.ExecuteDatatable("Select IDENTITY(INT,1,1) as ID,helpid,Prompt,ListOrder From " & dtbookInfo.Rows(0)("tiptablas").ToString.Trim & " Order By ListOrder Asc", CONFIG.CONN_STRING_BOOK)
+                    Dim dt = SqlHelper.ExecuteDatatable("Select CAST(ROW_NUMBER() OVER (ORDER BY ListOrder Asc) AS INT) as ID,helpid,Prompt,ListOrder From " & dtbookInfo.Rows(0)("tiptablas").ToString.Trim & " Order By ListOrder Asc", CONFIG.CONN_STRING_BOOK)
                     Return dt
                 Else
                     MessageBox.Show("No hay preguntas cargadas/Cargue las variables generales", "BIP", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -199,7 +199,7 @@ Public Class CLS_CONFIGIMPORTEXCEL
             If (Not CONFIG Is Nothing AndAlso CONFIG.CONN_STRING_BOOK <> String.Empty) Then
                 Dim dtbookInfo As DataTable = SqlHelper.ExecuteDatatable("SELECT SUBSTRING(tiptablas, 1, LEN(RTRIM(LTRIM(tiptablas))) - 3) AS tiptablas  FROM PRB_BLOQUE Where codigo=" & BOOK_CODE, CONFIG.CONN_STRING_BOOK)
                 If (Not dtbookInfo Is Nothing) AndAlso (dtbookInfo.Rows.Count > 0 AndAlso dtbookInfo.Rows(0)("tiptablas").ToString.Trim <> String.Empty) Then
-                    Dim dt = SqlHelper.ExecuteDatatable("Select IDENTITY(INT,1,1) as ID,helpid,Prompt,ListOrder From " & dtbookInfo.Rows(0)("tiptablas").ToString.Trim & " Order By ListOrder Asc", CONFIG.CONN_STRING_BOOK)
+                    Dim dt = SqlHelper.ExecuteDatatable("Select CAST(ROW_NUMBER() OVER (ORDER BY ListOrder Asc) AS INT) as ID,helpid,Prompt,ListOrder From " & dtbookInfo.Rows(0)("tiptablas").ToString.Trim & " Order By ListOrder Asc", CONFIG.CONN_STRING_BOOK)
                     If Not dt Is Nothing Then
                         If (dt.Rows.Count > 0) Then
                             For Each dr As DataRow In dt.Rows
@@ -274,7 +274,7 @@ Public Class CLS_CONFIGIMPORTEXCEL
                         Dim dtTablesVariables As DataTable = CLS_CONFIGIMPORTEXCEL.getConfigTable2(templateId)
                         ' If getConfigTable2 returns Nothing, this line throws, and the catch
                         ' below shows the error without inserting anything.
-                        For i As Integer = 0 To dtTablesVariables.Rows.Count - 1
+                        For i As Integer = 0 To Math.Min(dtTablesVariables.Rows.Count, valueVariables.Length) - 1
                             valueVariables(i) = "Prompt" & dtTablesVariables.Rows(i)("id")
                         Next
                         ' The empty filter keeps all current rows, and the sort makes the inserts
