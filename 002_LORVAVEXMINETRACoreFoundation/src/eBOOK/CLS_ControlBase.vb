@@ -189,9 +189,8 @@ Public Class CLS_ControlBase
 
     Public Property ActualizaChecka() As String
         Get
-            ' The field has no initial value and Trim is called on it, so it must be assigned
-            ' before this getter is read.
-            Return (privaActualizaChecka.Trim)
+            ' The field has no initial value, so an unassigned field is read as an empty string.
+            Return (If(privaActualizaChecka, String.Empty).Trim)
         End Get
         Set(ByVal Value As String)
             privaActualizaChecka = Mid(Value, 1, 2)
