@@ -266,8 +266,8 @@ Namespace eBook
                     .Rows.Add(row)
                     row = .NewRow
                     row.FieldName = "EFI_FILE_PIC_TMB"
-                    ' This field is declared as date, unlike the int picture fields above it.
-                    row.SQLTypeName = "date"
+                    ' This field holds the thumbnail bytes, so it is declared as image, unlike the int picture fields above it.
+                    row.SQLTypeName = "image"
                     row.DefaultValue = String.Empty
                     row.AllowNull = True
                     row.IsIdentity = False
