@@ -73,7 +73,7 @@ Partial Public Class CLS_EBOOKSTRUCT
 
                 w0 = .NewRow()
                 w0.FieldName = "DESCRIPCION_WIDGET"
-                w0.SQLTypeName = My.Resources.TYPE_PRIMARYKEY
+                w0.SQLTypeName = My.Resources.TYPE_VARCHAR150_
                 w0.DefaultValue = String.Empty
                 w0.AllowNull = True
                 w0.IsIdentity = False
