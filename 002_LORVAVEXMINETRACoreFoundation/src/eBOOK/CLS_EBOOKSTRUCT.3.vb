@@ -267,7 +267,7 @@ Namespace eBook
                 DR = DT.NewRow
                 With DR
                     .FieldName = DatabaseNames.FIELD_DigitizingCenter_Label
-                    .SQLTypeName = DatabaseNames.TYPE_SQL_COUNTER
+                    .SQLTypeName = DatabaseNames.TYPE_SQL_Subscriber_Name
                     .DefaultValue = String.Empty
                     .AllowNull = False
                     .IsIdentity = False
@@ -291,7 +291,7 @@ Namespace eBook
                 DR = DT.NewRow
                 With DR
                     .FieldName = DatabaseNames.FIELD_DigitizingCenterAdministratorName
-                    .SQLTypeName = DatabaseNames.TYPE_SQL_COUNTER
+                    .SQLTypeName = DatabaseNames.TYPE_SQL_Subscriber_Name
                     .DefaultValue = String.Empty
                     .AllowNull = True
                     .IsIdentity = False
@@ -405,7 +405,7 @@ Namespace eBook
                 DR = DT.NewRow
                 With DR
                     .FieldName = DatabaseNames.FIELD_OpenArchiveDocumentTypeDefinitionFormat
-                    .SQLTypeName = DatabaseNames.TYPE_SQL_COUNTER
+                    .SQLTypeName = DatabaseNames.TYPE_SQL_Subscriber_Name
                     .DefaultValue = String.Empty
                     .AllowNull = True
                     .IsIdentity = False
@@ -438,7 +438,7 @@ Namespace eBook
                 DR = DT.NewRow
                 With DR
                     .FieldName = DatabaseNames.FIELD_eBookName
-                    .SQLTypeName = DatabaseNames.TYPE_SQL_COUNTER
+                    .SQLTypeName = DatabaseNames.TYPE_SQL_Subscriber_Name
                     .DefaultValue = String.Empty
                     .AllowNull = True
                     .IsIdentity = False
@@ -471,7 +471,7 @@ Namespace eBook
                 DR = DT.NewRow
                 With DR
                     .FieldName = DatabaseNames.FIELD_eBookDescription
-                    .SQLTypeName = DatabaseNames.TYPE_SQL_COUNTER
+                    .SQLTypeName = DatabaseNames.TYPE_SQL_Subscriber_Name
                     .DefaultValue = String.Empty
                     .AllowNull = True
                     .IsIdentity = False
@@ -596,11 +596,11 @@ Namespace eBook
                 DR = DT.NewRow
                 With DR
                     ' This is the same field name constant as in the subscriber table, but here it
-                    ' has its own type constant, a non-empty default and a setup query. It is one
-                    ' of the few columns in this table that sets both a default and a setup query.
+                    ' has its own type constant and a setup query. Its value comes from the setup
+                    ' query rather than from a default.
                     .FieldName = DatabaseNames.FIELD_CreatedDate
                     .SQLTypeName = DatabaseNames.TYPE_SQL_TIME
-                    .DefaultValue = DatabaseValues.STR_VALID_FALSE
+                    .DefaultValue = String.Empty
                     .AllowNull = True
                     .IsIdentity = False
                     .InitializeQuery = DatabaseNames.FIELD_CurrentDateTime
