@@ -213,7 +213,7 @@ Namespace eBook
 					drsq.DefaultValue = "100"
 					drsq.AllowNull = True
 					drsq.IsIdentity = False
-					drsq.InitializeQuery = "LEFT JOIN TB_COLUMNS ON COL_NUM_KEY = CHPTY_NUM_KEY"
+					drsq.InitializeQuery = String.Empty
 					.Rows.Add(drsq)
 
 					Dim dtoffa As GeneralTables.DatabaseSchemaRow = .NewRow
