@@ -155,7 +155,7 @@ Partial Public Class CLS_EBOOKSTRUCT
 
                 tmpRow = .NewRow
                 tmpRow.FieldName = EBOOKTABLES.trshdr_cfo.TRS_CREAT_BY
-                tmpRow.SQLTypeName = CFOTABLES.TypeName.DateType
+                tmpRow.SQLTypeName = CFOTABLES.TypeName.MediumStringType
                 tmpRow.DefaultValue = String.Empty
                 tmpRow.AllowNull = True
                 tmpRow.IsIdentity = False
@@ -164,7 +164,7 @@ Partial Public Class CLS_EBOOKSTRUCT
 
                 tmpRow = .NewRow
                 tmpRow.FieldName = EBOOKTABLES.trshdr_cfo.TRS_CREAT_DT
-                tmpRow.SQLTypeName = CFOTABLES.TypeName.MemoType_ntext
+                tmpRow.SQLTypeName = CFOTABLES.TypeName.DateType
                 tmpRow.DefaultValue = String.Empty
                 tmpRow.AllowNull = True
                 tmpRow.IsIdentity = False
@@ -182,7 +182,7 @@ Partial Public Class CLS_EBOOKSTRUCT
 
                 tmpRow = .NewRow
                 tmpRow.FieldName = EBOOKTABLES.trshdr_cfo.TRS_UPDT_DT
-                tmpRow.SQLTypeName = CFOTABLES.TypeName.MemoType
+                tmpRow.SQLTypeName = CFOTABLES.TypeName.DateType
                 tmpRow.DefaultValue = String.Empty
                 tmpRow.AllowNull = True
                 tmpRow.IsIdentity = False
