@@ -537,7 +537,7 @@ Namespace eBook
                 Return iRow
 
             Catch ex As Exception
-                MessageBox.Show(LocalText.IDS_CLS_EBOOKSTRUCT_DBGeneralTable_DBST_ARTIFACTS_VERSIONS_0 + ex.Message)
+                MessageBox.Show(LocalText.IDS_CLS_EBOOKSTRUCT_DBGeneralTable_DBST_ARTIFACTS_COMMENTS_0 + ex.Message)
             End Try
 
             ' This line is reached only after the Catch, so callers get Nothing after the message
