@@ -149,7 +149,7 @@ Namespace eBook
 
                     Me.m_worksheetName = ds_data.Tables(_LS(-1911025696)).Rows(0).Item(_LS(-1911025673)).ToString().Trim()
                     Me.m_bookName = ds_data.Tables(_LS(-1911025696)).Rows(0).Item(_LS(-1910986329)).ToString().Trim()
-                    Me.m_bookCode = bookCode
+                    Me.m_bookCode = booknumber
                     Me.m_templateCode = templatecode
                     Me.m_lastImportDate = ds_data.Tables(_LS(-1911025696)).Rows(0).Item(_LS(-1911025726))
                     Me.m_lastFileImported = ds_data.Tables(_LS(-1911025696)).Rows(0).Item(_LS(-1911025709))
@@ -394,6 +394,7 @@ Namespace eBook
                 SQLHelper.ExecuteNonQuery(sql_cmd, CONFIG.CONN_STRING_BOOK)
             Catch ex As Exception
                 MessageBox.Show(_LS(-1911027651) & ex.Message)
+                Throw
             End Try
         End Sub
 

@@ -254,7 +254,7 @@ Public Class CLS_EXCEL_IMPORT_CNF
     ''' Sends one command: a header with book code, template and book name, then one parenthesised
     ''' group per column. Each group repeats book, template, sheet, book name and last file, and
     ''' ends with the include, name and type of that column. ColumnName and ColumnType must be at
-    ''' least as long as IncludeColumn, or the indexing throws and only a message is shown. The last
+    ''' least as long as IncludeColumn, or the indexing throws; a message is shown and the error passed on. The last
     ''' import date is not sent.
     ''' </summary>
     Public Sub saveConf()
@@ -281,6 +281,7 @@ Public Class CLS_EXCEL_IMPORT_CNF
             SqlHelper.ExecuteNonQuery(strSql, CONFIG.SystemConnectionString)
         Catch ex As Exception
             MessageBox.Show("Error al intentar guardar la configuración:" & ex.Message)
+            Throw
         End Try
 
     End Sub
