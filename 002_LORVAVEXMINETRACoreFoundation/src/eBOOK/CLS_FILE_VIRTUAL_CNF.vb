@@ -59,15 +59,17 @@ Namespace eBook
                     Me.BookName = dataset.Tables("vconf").Rows(0).Item("bookname").ToString.Trim
                     Me.bookCode = bookCode
                     Me.templateCode = templatecode
-                    Me.lastImportDate = dataset.Tables("vconf").Rows(0).Item("lastimportdate")
-                    Me.lastFileImported = dataset.Tables("vconf").Rows(0).Item("lastfileimported")
+                    If Not IsDBNull(dataset.Tables("vconf").Rows(0).Item("lastimportdate")) Then Me.lastImportDate = dataset.Tables("vconf").Rows(0).Item("lastimportdate")
+                    Me.lastFileImported = dataset.Tables("vconf").Rows(0).Item("lastfileimported").ToString
                     ReDim Me.IncludeColumn(rec - 1)
                     ReDim Me.ColumnName(rec - 1)
                     ReDim Me.ColumnType(rec - 1)
+                    ReDim Me.KeyColumn(rec - 1)
                     For i = 1 To rec
                         Me.IncludeColumn(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("IncludeColumns")
                         Me.ColumnName(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("ColumnNames")
                         Me.ColumnType(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("ColumnTypes")
+                        Me.KeyColumn(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("Primarykey").ToString
                     Next
                     n = 0
                     For i = 1 To rec
@@ -83,6 +85,7 @@ Namespace eBook
                 End If
             Catch ex As Exception
                 MessageBox.Show("Co loi khi setConf: " & ex.Message)
+                Throw
             End Try
 
         End Sub
@@ -123,7 +126,7 @@ Namespace eBook
                 End If
 
 
-                Dim strSql As String = "select book_id from fact_boook where template_id=" & templatecode & " and book_id=" & book_id & " and bookname='virtual_config'"
+                Dim strSql As String = "select book_id,template_id,worksheetname,bookname,lastfileimported,lastimportdate,IncludeColumns,ColumnNames,ColumnTypes,Primarykey from Fact_virtualcnf where book_id=" & book_id & " and template_id=" & templatecode & " and bookname='virtual_config' order by cnf_id asc"
 
                 clsdat.SetDataAdapter_(strSql)
                 clsdat.DataAdapter.Fill(dataset, "vconf")
@@ -133,15 +136,17 @@ Namespace eBook
                     Me.BookName = dataset.Tables("vconf").Rows(0).Item("bookname").ToString.Trim
                     Me.bookCode = book_id
                     Me.templateCode = templatecode
-                    Me.lastImportDate = dataset.Tables("vconf").Rows(0).Item("lastimportdate")
-                    Me.lastFileImported = dataset.Tables("vconf").Rows(0).Item("lastfileimported")
+                    If Not IsDBNull(dataset.Tables("vconf").Rows(0).Item("lastimportdate")) Then Me.lastImportDate = dataset.Tables("vconf").Rows(0).Item("lastimportdate")
+                    Me.lastFileImported = dataset.Tables("vconf").Rows(0).Item("lastfileimported").ToString
                     ReDim Me.IncludeColumn(rec - 1)
                     ReDim Me.ColumnName(rec - 1)
                     ReDim Me.ColumnType(rec - 1)
+                    ReDim Me.KeyColumn(rec - 1)
                     For i = 1 To rec
                         Me.IncludeColumn(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("IncludeColumns")
                         Me.ColumnName(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("ColumnNames")
                         Me.ColumnType(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("ColumnTypes")
+                        Me.KeyColumn(i - 1) = dataset.Tables("vconf").Rows(i - 1).Item("Primarykey").ToString
                     Next
                     n = 0
                     For i = 1 To rec
@@ -157,6 +162,7 @@ Namespace eBook
                 End If
             Catch ex As Exception
                 MessageBox.Show("Co loi khi setConf: " & ex.Message)
+                Throw
             End Try
 
         End Sub
@@ -173,16 +179,17 @@ Namespace eBook
 
                 For i = 1 To Me.IncludeColumn.Length
                     strSql = strSql & strSql_insert _
-                    & Me.bookCode & ",'" _
+                    & Me.bookCode & "," _
                     & Me.templateCode & ",'" _
                     & Replace(Me.WorkSheetName, "'", "''") & "','" _
                     & Replace(Me.BookName, "'", "''") & "','" _
                     & Replace(Me.lastFileImported, "'", "''") & "','" _
+                    & Me.lastImportDate.ToString("s") & "','" _
                     & Replace(Me.IncludeColumn(i - 1), "'", "''") & "','" _
                     & Replace(Me.ColumnName(i - 1), "'", "''") & "','" _
                     & Replace(Me.ColumnType(i - 1), "'", "''") & "','" _
                     & Replace(Me.KeyColumn(i - 1), "'", "''") & "','" _
-                    & Replace(Me.OriginalName(i - 1), "'", "''") & "')"
+                    & Replace(If(Me.OriginalName Is Nothing, "", Me.OriginalName(i - 1)), "'", "''") & "')"
                 Next
 
 
@@ -193,6 +200,7 @@ Namespace eBook
 
             Catch ex As Exception
                 MessageBox.Show("Co loi khi delete conf: " & ex.Message)
+                Throw
             End Try
         End Sub
         Public Shared Function getConfigInfo(ByVal templateId As Integer) As DataTable
@@ -212,9 +220,9 @@ Namespace eBook
                 End If
                 Dim i As Integer
                 Dim strSQL As String = "delete from fact_virtualcnf where template_id =" & templateId & ";"
-                Dim strSQL_insert As String = "insert into fact_virtualcnf(template_id,bookname,primarykey,columnnames,columntypes) values"
+                Dim strSQL_insert As String = "insert into fact_virtualcnf(template_id,worksheetname,bookname,lastfileimported,IncludeColumns,columnnames,columntypes,primarykey) values"
                 For i = 1 To dt.Rows.Count
-                    strSQL = strSQL & strSQL_insert & "(" & templateId & ",'" & Replace(dt.Rows(i - 1).Item("worksheetname").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("lastfileimported").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("IncludeColumns").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("ColumnNames").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("ColumnTypes").ToString.Trim, "'", "''") & "')"
+                    strSQL = strSQL & strSQL_insert & "(" & templateId & ",'" & Replace(dt.Rows(i - 1).Item("worksheetname").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("bookname").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("lastfileimported").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("IncludeColumns").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("ColumnNames").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("ColumnTypes").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("primarykey").ToString.Trim, "'", "''") & "')"
                 Next
                 SqlHelper.ExecuteNonQuery(strSQL, CONFIG.CONN_STRING_BOOK)
 
