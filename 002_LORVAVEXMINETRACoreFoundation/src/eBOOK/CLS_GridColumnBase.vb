@@ -320,9 +320,9 @@ Public Class CLS_GridColumnBase
                         ' 0/1 flags are concatenated bare.
                         q = "INSERT INTO GRD_DATOS_COLUMNA " _
                             & "(GRD_ID_ArchivoPrincipal ,GRD_Descripcion ,GRD_TIPO_DATO,GRD_Configuracion, GRD_Obligatorior, " _
-                            & "GRD_Tabindex, GRD_ColumnaVirtual,GRD_Padre,GRD_Filtro,GRD_MetodoInsercion,GRD_Archivo_ID_Plantilla, " _
+                            & "GRD_Longitud, GRD_Tabindex, GRD_Ancho, GRD_ColumnaVirtual,GRD_Padre,GRD_Filtro,GRD_Archivo_ID_Plantilla, " _
                             & "GRD_CampoBDG ,GPD_EsLlave ,BNG_ID_Archivo, GRD_Ocultar ,GRD_ActualizaFiltro, GRD_Duplicado, " _
-                            & "GRD_Multiple, GRD_Relacional, " _
+                            & "GRD_Multiple, GRD_SoloLectura, GRD_Relacional, " _
                             & "Nombre, Documentacion, ValidacionEspecial,FuncionEspecial, FuncionAutomatica, Valor_Defecto, " _
                             & "Totalizable, " _
                             & "IdVariable,NombreDespliegue, FunctionInParameters,FunctionOutParameters" _
@@ -339,8 +339,10 @@ Public Class CLS_GridColumnBase
                     Case "PASSWD"
                         q = "INSERT INTO GRD_DATOS_COLUMNA " _
                         & "(GRD_ID_ArchivoPrincipal ,GRD_Descripcion ,GRD_Configuracion, GRD_Obligatorior, " _
-                        & "GRD_Tabindex, GRD_Padre,GRD_Filtro,GRD_Archivo_ID_Plantilla, " _
-                        & "GRD_CampoBDG ,GPD_EsLlave,BNG_ID_Archivo, GRD_Ocultar ,GRD_ActualizaFiltro, GRD_ForzarGuardar, GRD_Valor, GRD_TipoPassword, GRD_ValorProperties, GRD_ForzarUnico) " _
+                        & "GRD_Tabindex, GRD_ColumnaVirtual, GRD_Padre,GRD_Filtro,GRD_Archivo_ID_Plantilla, " _
+                        & "GRD_CampoBDG ,GPD_EsLlave,BNG_ID_Archivo, GRD_Valor, GRD_Ocultar ,GRD_ActualizaFiltro, GRD_TipoPassword, GRD_ValorProperties, GRD_ForzarGuardar, " _
+                        & "GRD_SoloLectura, Relacional, Nombre, Documentacion, ValidacionEspecial, FuncionEspecial, FuncionAutomatica, Valor_Defecto, " _
+                        & "EnvironmentVariable, NombreDespliegue, FunctionInParameters, FunctionOutParameters) " _
                         & " VALUES(" & ID_Plantilla & ",'" & ModFunciones.sqlEscape(_Descripcion) & "'," & Configuracion & ",'" & ModFunciones.sqlEscape(Obligatorio) & "', " _
                         & TabIndex & ",'" & ModFunciones.sqlEscape(_NombreColumna) & "','" & ModFunciones.sqlEscape(_Campo_Padre) & "','" & ModFunciones.sqlEscape(_Campo_Filtro) & "'," & ID_Plantilla & ",'" & ModFunciones.sqlEscape(_Nombre_Campo_BNG) & "','" & ModFunciones.sqlEscape(_Es_Campo_Llave_BNG) & "'," & Tabla_BNG & ",'" & ModFunciones.sqlEscape(_Password) & "','" & ModFunciones.sqlEscape(_Oculto) & "','" & ModFunciones.sqlEscape(_ActualizaCheca) & "'," & TablaPassword & ",'" & ModFunciones.sqlEscape(_WebService) & "','" & ModFunciones.sqlEscape(_Duplicado) & "','" & ModFunciones.sqlEscape(_SoloLectura) & "','" & ModFunciones.sqlEscape(_Relacional) & "','" & ModFunciones.sqlEscape(_Nombre) & "','" & ModFunciones.sqlEscape(_Documentacion) & "','" & ModFunciones.sqlEscape(_ValidacionEspecial) & "','" & ModFunciones.sqlEscape(_FuncionEspecial) & "','" & ModFunciones.sqlEscape(_FuncionAutomatica) & "','" & ModFunciones.sqlEscape(_DefValue) & "'," & CInt(EnvironmentVariable) & ",'" & ModFunciones.sqlEscape(DisplayFormat) & "','" & ModFunciones.sqlEscape(Me.FunctionInParameters) & "','" & ModFunciones.sqlEscape(Me.FunctionOutParameters) & "')"
 
@@ -357,13 +359,15 @@ Public Class CLS_GridColumnBase
                        & "then 1 else 0 end)"
 
                             'Insertar la nueva Columna para el template 
-                            q &= "INSERT INTO GRD_DATOS_COLUMNA " _
+                            q &= ";IF NOT EXISTS(SELECT GRD_Descripcion FROM GRD_DATOS_COLUMNA " _
+                    & "WHERE GRD_Descripcion ='" & ModFunciones.sqlEscape(_Nombre.Trim) & "' AND GRD_ID_ArchivoPrincipal = " & ID_Plantilla & ") " _
+                    & "INSERT INTO GRD_DATOS_COLUMNA " _
                     & "(GRD_ID_ArchivoPrincipal ,GRD_Descripcion ,GRD_TIPO_DATO,GRD_Configuracion, GRD_Obligatorior,GRD_Tabindex,GRD_ColumnaVirtual,GRD_Padre,GRD_Filtro,GRD_Archivo_ID_Plantilla, " _
                     & "GRD_CampoBDG ,GPD_EsLlave,GRD_ActualizaFiltro,GRD_Simbolo,GRD_Posicion,GRD_Duplicado,Multiple,GRD_SoloLectura,Relacional,Nombre, Documentacion, ValidacionEspecial,FuncionEspecial, FuncionAutomatica,BNG_ID_Archivo,LinkToBook,UseColor,LinkaVista,Valor_Defecto,Totalizable,EnvironmentVariable) " _
                     & " VALUES(" & ID_Plantilla & ",'" & ModFunciones.sqlEscape(_Descripcion) & "','" & ModFunciones.sqlEscape(Obligatorio) & "'," & Configuracion & "," & TabIndex & ",'" & ModFunciones.sqlEscape(_NombreColumna) & "','" & ModFunciones.sqlEscape(_Validacion) & "','" & ModFunciones.sqlEscape(_Campo_Padre) & "','" & ModFunciones.sqlEscape(_Campo_Filtro) & "'," & ID_Plantilla & ",'" & ModFunciones.sqlEscape(_Nombre_Campo_BNG) & "','" & ModFunciones.sqlEscape(_Es_Campo_Llave_BNG) & "'," & Tabla_BNG & ",'" & ModFunciones.sqlEscape(_Oculto) & "','" & ModFunciones.sqlEscape(_ActualizaCheca) & "','" & ModFunciones.sqlEscape(_Formula) & "','" & ModFunciones.sqlEscape(_Letra) & "'," & OrdenCalculo & ",'" & ModFunciones.sqlEscape(_Duplicado) & "','" & ModFunciones.sqlEscape(_SoloLectura) & "','" & ModFunciones.sqlEscape(_Relacional) & "','" & ModFunciones.sqlEscape(_Nombre) & "','" & ModFunciones.sqlEscape(_Documentacion) & "','" & ModFunciones.sqlEscape(_ValidacionEspecial) & "','" & ModFunciones.sqlEscape(_FuncionEspecial) & "','" & ModFunciones.sqlEscape(_FuncionAutomatica) & "'," & LinkToBook & "," & If(UseColor, 1, 0) & "," & LinkaVista & ",'" & ModFunciones.sqlEscape(_DefValue) & "'," & IIf(Totalizable, 1, 0) & "," & EnvironmentVariable & ",'" & ModFunciones.sqlEscape(DisplayFormat) & "','" & ModFunciones.sqlEscape(Me.FunctionInParameters) & "','" & ModFunciones.sqlEscape(Me.FunctionOutParameters) & "')"
 
                             ' At this point the batch holds the existence SELECT followed by the
-                            ' INSERT. The INSERT runs whether or not the name already exists. The
+                            ' INSERT. The INSERT runs only when the name does not already exist. The
                             ' scalar handed back to the caller is the SELECT's flag: 1 when
                             ' template ID_Plantilla already has a column whose GRD_Descripcion
                             ' equals Nombre, else 0.
