@@ -2,8 +2,8 @@ Imports System.Data.SqlClient
 
 Namespace eBook
 ''' <summary>
-''' Both methods open a new connection per call and run one stored procedure. Errors never reach the
-''' caller.
+''' Both methods open a new connection per call and run one stored procedure. Errors are shown and
+''' then passed on to the caller.
 ''' </summary>
 Public Class CLS_IDRELACIONAL
 
@@ -32,9 +32,10 @@ Public Class CLS_IDRELACIONAL
 
 
         Catch ex As Exception
-            ' The exception is not rethrown, so the caller cannot tell that the link was not
+            ' The exception is rethrown so the caller can tell that the link was not
             ' saved.
             MessageBox.Show("Error al obtener clave de encuesta: " + ex.Message)
+            Throw
         Finally
             ' Either object may still be Nothing if the constructor or Open threw.
             If sqlDAOConn IsNot Nothing Then sqlDAOConn.Close()
@@ -73,8 +74,9 @@ Public Class CLS_IDRELACIONAL
 
 
         Catch ex As Exception
-            ' As in GUARDAR_, the caller is not told of the failure.
+            ' As in GUARDAR_, the caller is told of the failure.
             MessageBox.Show("Error al obtener clave de encuesta: " + ex.Message)
+            Throw
         Finally
             If sqlDAOConn IsNot Nothing Then sqlDAOConn.Close()
             If sqlCmd IsNot Nothing Then sqlCmd.Dispose()
