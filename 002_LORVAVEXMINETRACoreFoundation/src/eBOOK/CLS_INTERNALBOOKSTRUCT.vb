@@ -90,7 +90,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
                 qUERY = qUERY & (" INSERT into CAMPOSXTITULO (CVE_CAM,CVE_DOC,CVE_TIT,DES_CAM,DET_RPC,TIP_CAR,NOM_CAM) VALUES( " & titId & ", " & insCLS_bloque.sqlCamposDET & IIf(sqlDetailCamp.Trim <> String.Empty, "," & sqlDetailCamp, String.Empty) & ");" & vbCrLf)
 
                 ' All inserts go out as one batch in a single ExecuteNonQuery call.
-                qUERY = qUERY & " INSERT into DOCUMENTOXTITULO (CVE_TDOC,CVE_TIT) VALUES(" & bookId & "," & titId & "); INSERT INTO CATALOGOXDOCUM (CVE_MOD, CVE_CAT,CVE_TDOC) values ('R','" & titId & "', '" & titId & "'); "
+                qUERY = qUERY & " INSERT into DOCUMENTOXTITULO (CVE_TDOC,CVE_TIT) VALUES(" & bookId & "," & titId & "); INSERT INTO CATALOGOXDOCUM (CVE_MOD, CVE_CAT,CVE_TDOC) values ('R','" & titId & "', '" & bookId & "'); "
 
                 LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(qUERY, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
@@ -578,10 +578,11 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
                                     ' default, so a stored name that differs only in case counts
                                     ' as present and is not added again.
                                     If Not dr("DET_RPC").ToString.Trim = String.Empty AndAlso dtDetail.Select("NOM_CAM='" & dr("NOM_CAM").ToString.Trim & "'", String.Empty, DataViewRowState.CurrentRows).Length = 0 Then
-                                        ' Same triple format as getCampQuery. Only names not
+                                        ' Triples follow getCampQuery's format, but each later
+                                        ' one begins its own INSERT for this key. Only names not
                                         ' already in INFO_DBC for this key are added. The VALUES
                                         ' text at the insert below supplies the outer quotes.
-                                        ret = ret & IIf(ret.Trim = String.Empty, dr("NOM_CAM").ToString.Trim & "','" & dr("DET_RPC").ToString.Trim & "','" & dr("TIP_CAR").ToString.Trim, "," & dr("NOM_CAM").ToString.Trim & "','" & dr("DET_RPC").ToString.Trim & "','" & dr("TIP_CAR").ToString.Trim)
+                                        ret = ret & IIf(ret.Trim = String.Empty, dr("NOM_CAM").ToString.Trim & "','" & dr("DET_RPC").ToString.Trim & "','" & dr("TIP_CAR").ToString.Trim, "'); INSERT INTO INFO_DBC (DOC_SCRIPT,NOM_CAM,DET_RPC,TIP_CAR) VALUES( '" & bookID & "','" & dr("NOM_CAM").ToString.Trim & "','" & dr("DET_RPC").ToString.Trim & "','" & dr("TIP_CAR").ToString.Trim)
                                     End If
                                 End If
 
@@ -617,7 +618,7 @@ Partial Public Class CLS_INTERNALBOOKSTRUCT
                                 If drd("DET_RPC").ToString.Trim <> String.Empty Then
 
                                     If dtDetail.Select("NOM_CAM='" & drd("NOM_CAM").ToString.Trim & "'", String.Empty, DataViewRowState.CurrentRows).Length = 0 Then
-                                        ret = ret & IIf(ret.Trim = String.Empty, drd("NOM_CAM").ToString.Trim & "','" & drd("DET_RPC").ToString.Trim & "','" & drd("TIP_CAR").ToString.Trim, "," & drd("NOM_CAM").ToString.Trim & "','" & drd("DET_RPC").ToString.Trim & "','" & drd("TIP_CAR").ToString.Trim)
+                                        ret = ret & IIf(ret.Trim = String.Empty, drd("NOM_CAM").ToString.Trim & "','" & drd("DET_RPC").ToString.Trim & "','" & drd("TIP_CAR").ToString.Trim, "'); INSERT INTO INFO_DBC (DOC_SCRIPT,NOM_CAM,DET_RPC,TIP_CAR) VALUES( '" & tipoID & "','" & drd("NOM_CAM").ToString.Trim & "','" & drd("DET_RPC").ToString.Trim & "','" & drd("TIP_CAR").ToString.Trim)
                                     End If
                                 End If
                             End If
