@@ -317,7 +317,7 @@ Public Class CLS_PLANTILLA
         Try
             strQuery = "select * from ENC_TEMPLATECONF where CVE_DOC =  " & CStr(CVE_DOC)
 
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
 
             tb_com = New SqlCommand
@@ -328,6 +328,7 @@ Public Class CLS_PLANTILLA
             Dim da As New SqlDataAdapter(tb_com)
             da.Fill(tabla)
             dt = tabla
+            End Using
 
 
         Catch ex As Exception
@@ -352,7 +353,7 @@ Public Class CLS_PLANTILLA
         Dim dt As DataSet = Nothing
 
         Try
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
 
             tb_com = New SqlCommand
@@ -377,6 +378,7 @@ Public Class CLS_PLANTILLA
             Dim dar As New SqlDataAdapter(tb_com)
             dar.Fill(tabla, "POSTABLEWCOLUMNSFIELDS")
             dt = tabla
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.TargetSite.Name & " : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -394,7 +396,7 @@ Public Class CLS_PLANTILLA
         Dim dt As DataSet = Nothing
 
         Try
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
 
             tb_com = New SqlCommand
@@ -420,6 +422,7 @@ Public Class CLS_PLANTILLA
             Dim dar As New SqlDataAdapter(tb_com)
             dar.Fill(tabla, "POSTABLEWCOLUMNSFIELDS")
             dt = tabla
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.TargetSite.Name & " : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -439,7 +442,7 @@ Public Class CLS_PLANTILLA
         Try
             strQuery = "SET ANSI_WARNINGS ON SELECT * FROM ENC_TEMPLATECONF"
 
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
 
             tb_com = New SqlCommand
@@ -450,6 +453,7 @@ Public Class CLS_PLANTILLA
             Dim da As New SqlDataAdapter(tb_com)
             da.Fill(tabla)
             dt = tabla
+            End Using
 
 
         Catch ex As Exception
@@ -472,7 +476,7 @@ Public Class CLS_PLANTILLA
         Try
             strQuery = "SET LANGUAGE spanish;SET ANSI_WARNINGS ON SELECT CVE_DOC,DESC_DOC FROM ENC_TEMPLATECONF where CVE_DOC > 0 order by CVE_DOC ASC"
 
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
 
             tb_com = New SqlCommand
@@ -483,6 +487,7 @@ Public Class CLS_PLANTILLA
             Dim da As New SqlDataAdapter(tb_com)
             da.Fill(tabla)
             dt = tabla
+            End Using
 
 
         Catch ex As Exception
@@ -505,7 +510,7 @@ Public Class CLS_PLANTILLA
         tabId = 0
 
         Try
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
             tb_com = New SqlCommand
             tb_com.Connection = conn
@@ -526,6 +531,7 @@ Public Class CLS_PLANTILLA
             Else
                 Return String.Empty
             End If
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.TargetSite.Name & " : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -547,7 +553,7 @@ Public Class CLS_PLANTILLA
         Dim tabla As New DataTable
 
         Try
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
 
             conn.Open()
             tb_com = New SqlCommand
@@ -558,6 +564,7 @@ Public Class CLS_PLANTILLA
             Dim da As New SqlDataAdapter(tb_com)
             da.Fill(tabla)
             Return (True)
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.TargetSite.Name & " : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -575,7 +582,7 @@ Public Class CLS_PLANTILLA
         Dim tabla As New DataTable
 
         Try
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
             tb_com = New SqlCommand
             tb_com.Connection = conn
@@ -611,6 +618,7 @@ Public Class CLS_PLANTILLA
                     Return False
                 End If
             End If
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.TargetSite.Name & " : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -635,7 +643,7 @@ Public Class CLS_PLANTILLA
             ' Hay que traer todas las vistas asociadas al template
             strQuery = "SELECT TemplateViewID from TAB_TEMPLATES_VIEWS where TemplateID=" & CStr(TemplateID)
 
-            Dim conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection(CONFIG.CONN_STRING_BOOK)
             conn.Open()
 
             tb_com = New SqlCommand
@@ -646,6 +654,7 @@ Public Class CLS_PLANTILLA
             da.Fill(tabla)
 
             Return tabla
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.TargetSite.Name & " : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
