@@ -140,8 +140,10 @@ Namespace eBook
 
             Try
                 SqlHelper.ExecuteNonQuery(sql, Me.ConnectionString)
+                Return True
             Catch ex As Exception
                 MessageBox.Show("Guardando variable de sesion" & ex.Message)
+                Return False
             End Try
         End Function
 

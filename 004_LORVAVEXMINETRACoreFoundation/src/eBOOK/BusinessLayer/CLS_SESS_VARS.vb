@@ -138,9 +138,11 @@ Namespace eBook.BusinessLayer
                         .Insert()
                     End If
                 End With
+                Return True
             Catch ex As Exception
                 Dim msg As String = ResourceStrings2.Lookup(889441531) & ex.TargetSite.Name & ResourceStrings2.Lookup(889366693) & ex.Message
                 Console.WriteLine(msg)
+                Return False
             End Try
         End Function
 
