@@ -567,7 +567,9 @@ Namespace eBook
             Dim dtResult As DataTable = Nothing
             getConfigTable()
             If _DtConfigurationFileTable IsNot Nothing Then
-                ValidateConfigFile()
+                If Not ValidateConfigFile() Then
+                    Return dtResult
+                End If
                 ExecutePrincipalSP()
                 CreateDTStructureDashBoard()
                 CreateDTDashBoardAcumulator()
@@ -596,7 +598,9 @@ Namespace eBook
             _SourcePrincipal = SourcePrincipal
             getConfigTable()
             If _DtConfigurationFileTable IsNot Nothing Then
-                ValidateConfigFile()
+                If Not ValidateConfigFile() Then
+                    Return dtResult
+                End If
                 ExecutePrincipalSP()
                 CreateDTStructureDashBoard()
                 CreateDTDashBoardAcumulator()
@@ -628,6 +632,7 @@ Namespace eBook
                         Return False
                     End If
                 End If
+                Return True
             Catch ex As Exception
                 MessageBox.Show(MSG_TB_AN_ERROR & ex.TargetSite.Name.Trim & MSG_TB_ENDERROR & ex.Message, MSG_TB_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -639,7 +644,7 @@ Namespace eBook
                     If CreateDashBoardBaseSP(getTablaNiveles(), getTablaDeptos(), getTablaDatos(), _WorkSpace.TableName, _archConfiguracion, _storedkproccedure & clsBook.TAB_TMP & gUsuario.Iniciales) >= 0 Then
                         _DtSourceDatStoredProcedure = GetTablefromStoredProcedure(_storedkproccedure & clsBook.TAB_TMP & gUsuario.Iniciales)
                     End If
-                Else
+                ElseIf _storedkproccedure.Trim <> String.Empty Then
                     _DtSourceDatStoredProcedure = GetTablefromStoredProcedure(_storedkproccedure.Trim)
                 End If
             Catch ex As Exception
@@ -968,7 +973,7 @@ Namespace eBook
                         _DSCatalogos.Tables.Add(ConDT)
                     Else
                         _DSCatalogos.Tables(NameImportes).Rows.Clear()
-                        For Each objrow As DataRow In _DSAcumulador.Tables(0).Rows
+                        For Each objrow As DataRow In DtSaldos.Rows
                             _DSCatalogos.Tables(NameImportes).ImportRow(objrow)
                         Next
                     End If
@@ -1080,7 +1085,7 @@ Namespace eBook
                         For Each objColumn As DataColumn In _DSAcumulador.Tables(_IdxSaldo - 1).Columns
                             Try
                                 Dim objRow As DataRow = _DSAcumulador.Tables(_IdxSaldo - 1).Rows(0)
-                                objRow(objColumn.ColumnName.Trim) = objRow(objColumn.ColumnName.Trim) + _DtSaldos.Rows(0)(objColumn.ColumnName.Trim)
+                                objRow(objColumn.ColumnName.Trim) = IIf(Not IsDBNull(objRow(objColumn.ColumnName.Trim)), objRow(objColumn.ColumnName.Trim), 0) + IIf(Not IsDBNull(_DtSaldos.Rows(0)(objColumn.ColumnName.Trim)), _DtSaldos.Rows(0)(objColumn.ColumnName.Trim), 0)
                             Catch ex As Exception
                             End Try
                         Next
@@ -1106,7 +1111,7 @@ Namespace eBook
                     For Each objColumn As DataColumn In _DtSaldos.Columns
                         Try
                             objRowDashBoard(objColumn.ColumnName.Trim) = IIf(Not IsDBNull(_DtSaldos.Rows(0)(objColumn.ColumnName.Trim)) AndAlso Not Double.IsNaN(CDbl(_DtSaldos.Rows(0)(objColumn.ColumnName.Trim))), _DtSaldos.Rows(0)(objColumn.ColumnName.Trim), 0)
-                            If Not IsDBNull(_DtSaldos.Rows(0)(objColumn.ColumnName.Trim)) AndAlso IsNumeric(_DtSaldos.Rows(0)(objColumn.ColumnName.Trim)) AndAlso _DtDivisor IsNot Nothing AndAlso _DtDivisor.Rows.Count > 0 AndAlso Not IsDBNull(_DtDivisor.Rows(0)(objColumn.ColumnName.Trim)) AndAlso IsNumeric(_DtDivisor.Rows(0)(objColumn.ColumnName.Trim)) AndAlso CInt(_DtDivisor.Rows(0)(objColumn.ColumnName.Trim)) <> 0 Then
+                            If Not IsDBNull(_DtSaldos.Rows(0)(objColumn.ColumnName.Trim)) AndAlso IsNumeric(_DtSaldos.Rows(0)(objColumn.ColumnName.Trim)) AndAlso _DtDivisor IsNot Nothing AndAlso _DtDivisor.Rows.Count > 0 AndAlso Not IsDBNull(_DtDivisor.Rows(0)(objColumn.ColumnName.Trim)) AndAlso IsNumeric(_DtDivisor.Rows(0)(objColumn.ColumnName.Trim)) AndAlso CDbl(_DtDivisor.Rows(0)(objColumn.ColumnName.Trim)) <> 0 Then
                                 objRowDashBoard(objColumn.ColumnName.Trim & MSG_TBA_PER) = _DtSaldos.Rows(0)(objColumn.ColumnName.Trim) / _DtDivisor.Rows(0)(objColumn.ColumnName.Trim)
                             Else
                                 objRowDashBoard(objColumn.ColumnName.Trim & MSG_TBA_PER) = 0
@@ -1353,14 +1358,14 @@ Namespace eBook
                     Next
                 End If
 
-                frmPath.txtArchivoConfiguracion().Text = CStr(IIf(Not boolisSame, ModFunciones.sqlEscape(Mid(MSG_TB_NAME2COPY & _cveareatrabajo & iniciales, 1, 19)), ModFunciones.sqlEscape(Mid(_archConfiguracion, 1, 19))))
+                frmPath.txtArchivoConfiguracion().Text = CStr(IIf(Not boolisSame, Mid(MSG_TB_NAME2COPY & _cveareatrabajo & iniciales, 1, 19), Mid(_archConfiguracion, 1, 19)))
                 frmPath.txtArchivoConfiguracion().ReadOnly = boolisSame
-                frmPath.txtNombreTablero().Text = ModFunciones.sqlEscape(Mid(_nombre & clsBook.TAB_TMP & iniciales, 1, 49))
+                frmPath.txtNombreTablero().Text = Mid(_nombre & clsBook.TAB_TMP & iniciales, 1, 49)
                 frmPath.ShowDialog()
 
                 If frmPath.SELECCIONOK Then
-                    NewName = frmPath.txtArchivoConfiguracion().Text.Trim
-                    strNEwName = frmPath.txtNombreTablero().Text.Trim
+                    NewName = Funciones.sqlEscape(frmPath.txtArchivoConfiguracion().Text.Trim)
+                    strNEwName = Funciones.sqlEscape(frmPath.txtNombreTablero().Text.Trim)
                     '' se crea la nueva tabla 
                     sqlCommand = MSG_TB_INSERT_INTO & strNEwName & MSG_TB_INSERT_CONFIG & NewName
                     sqlCommand = sqlCommand & MSG_TB_ROW_FROM2COPY & _idtablero & MSG_TB_ROW_FROM2SELECT & _idtablero & MSG_TB_ROW_FROM2ENDI
@@ -1389,9 +1394,12 @@ Namespace eBook
                         MessageBox.Show(ERR_TMPLCR8, MSG_TB_UPANDERROR_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
+                frmPath.Dispose()
                 frmPath = Nothing
             Catch ex As Exception
                 MessageBox.Show(MSG_TB_SAVEACOPY & ex.TargetSite.Name & MSG_TB_ENDERROR & ex.Message, MSG_TB_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                If frmPath IsNot Nothing Then frmPath.Dispose()
             End Try
         End Sub
 
@@ -1473,7 +1481,7 @@ Namespace eBook
                         Next
                     Else
                         MessageBox.Show(STORED_SUBPRC_02)
-                        Return 0
+                        Return -1
                     End If
 
                     Rowlist = dtDepartamento.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
@@ -1518,7 +1526,7 @@ Namespace eBook
                         Next
                     Else
                         MessageBox.Show(STORED_SUBPRC_24, MSG_TB_CO_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Return 0
+                        Return -1
                     End If
 
                     Dim HasBase As Object = SqlHelper.ExecuteScalar(STORED_SUBPRC_25 & SPName & STORED_SUBPRC_26 & STORED_SUBPRC_95, [GLOBAL].CONFIG.CONN_STRING_BOOK)
@@ -1556,9 +1564,11 @@ Namespace eBook
                     Return 0
                 Else
                     MessageBox.Show(STORED_SUBPRC_94, MSG_TB_CO_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return -1
                 End If
             Catch ex As Exception
                 MessageBox.Show(MSG_TB_BASE_SP & ex.TargetSite.Name & MSG_TB_ENDERROR & ex.Message, MSG_TB_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return -1
             End Try
         End Function
 
