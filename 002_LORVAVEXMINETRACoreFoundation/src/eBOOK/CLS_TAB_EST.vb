@@ -234,11 +234,11 @@ Public Class CLS_TAB_EST
                 If _descrip.Trim() <> String.Empty AndAlso _CAMPO1.Trim() <> String.Empty Then
 
                     SqlQuery &= _CAMPO1 _
-                                        & IIf(_CAMPO2.Trim <> String.Empty, ",'" & _CAMPO2.Trim, String.Empty) _
-                                        & IIf(_CAMPO3.Trim <> String.Empty, ",'" & _CAMPO3.Trim, String.Empty) _
-                                        & IIf(_CAMPO4.Trim <> String.Empty, ",'" & _CAMPO4.Trim, String.Empty)
+                                        & IIf(_CAMPO2.Trim <> String.Empty, "," & _CAMPO2.Trim, String.Empty) _
+                                        & IIf(_CAMPO3.Trim <> String.Empty, "," & _CAMPO3.Trim, String.Empty) _
+                                        & IIf(_CAMPO4.Trim <> String.Empty, "," & _CAMPO4.Trim, String.Empty)
 
-                    DtResultado = DataAccess.SqlHelper.ExecuteDatatable("SELECT " & IIf(Not (SqlQuery.ToUpper.Contains("ORDER BY")), " * FROM", String.Empty) & SqlQuery & " FROM " & _TABNOM & " ORDER BY ", [GLOBAL].CONFIG.CONN_STRING_BOOK)
+                    DtResultado = DataAccess.SqlHelper.ExecuteDatatable("SELECT " & SqlQuery & " FROM " & _TABNOM & IIf(Not (SqlQuery.ToUpper.Contains("ORDER BY")), " ORDER BY " & _CAMPO1, String.Empty), [GLOBAL].CONFIG.CONN_STRING_BOOK)
 
                     If Not _CAMPO3 = String.Empty Then
                         RespuestaAyuda = Funciones.ayudaF4x_(DtResultado, String.Empty, _descrip, _CAMPO1, _HEADER1, _CAMPO2, _HEADER2, _CAMPO3, _HEADER3, String.Empty, String.Empty) 'con tres campos
