@@ -346,7 +346,7 @@ Public Class CLS_WORKSPACE
             If dtUtilityTable IsNot Nothing Then
                 If dtUtilityTable.Rows.Count > 0 Then
                     ' Only the first row of the utility table is used.
-                    TAB_DETAIL = CType(dtUtilityTable(0).Item("DES_TABLA_DET").ToString.Trim, String)
+                    TAB_DETAIL = CType(dtUtilityTable.Rows(0).Item("DES_TABLA_DET").ToString.Trim, String)
 
                 End If
             End If
