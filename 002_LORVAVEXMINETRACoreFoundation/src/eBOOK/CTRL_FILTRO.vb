@@ -104,14 +104,17 @@ Public Class CTRL_FILTRO
                 If Me.Cve_bloq > 0 AndAlso Me.Tab_Enc.Trim <> String.Empty Then
                     ' tipoSec "Enc" selects Tab_Enc; any other value selects Tab_Det.
                     Dim sSql As String = "SELECT " & Me.nomCampo & " FROM " & IIf(Me.tipoSec = "Enc", Me.Tab_Enc, Me.Tab_Det) & "." & Me.nomCampo
-                    Dim cnt As New SqlConnection(CONFIG.CONN_STRING_BOOK)
-                    cnt.Open()
-                    Dim cmd As New SqlCommand
-                    cmd.Connection = cnt
-                    cmd.CommandType = CommandType.Text
-                    cmd.CommandText = sSql
-                    Dim da As New SqlDataAdapter(cmd)
-                    Call da.Fill(dt)
+                    Using cnt As New SqlConnection(CONFIG.CONN_STRING_BOOK)
+                        cnt.Open()
+                        Using cmd As New SqlCommand
+                            cmd.Connection = cnt
+                            cmd.CommandType = CommandType.Text
+                            cmd.CommandText = sSql
+                            Using da As New SqlDataAdapter(cmd)
+                                Call da.Fill(dt)
+                            End Using
+                        End Using
+                    End Using
                     ' An empty result opens no lookup.
                     If dt.Rows.Count > 0 Then
                         Dim dtRow As DataRow = ayudaF4x_(dt, String.Empty, "Mantenimiento:" & Me.descCampos _
