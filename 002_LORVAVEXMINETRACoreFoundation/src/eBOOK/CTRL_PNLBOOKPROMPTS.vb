@@ -26,8 +26,8 @@ Public Class CTRL_PNLBOOKPROMPTS
         _idReport = idReport
         _REPORTQUERY = ReportQuery
         ' MODIFYQUERY starts as a copy of the query and collects every table swap. REPORTQUERY
-        ' keeps the text as passed in, and nothing here resets MODIFYQUERY from it, so each run
-        ' builds on the swaps already made.
+        ' keeps the text as passed in, and validateTables resets MODIFYQUERY from it, so each run
+        ' starts from the original text.
         _MODIFYQUERY = ReportQuery
 
     End Sub
@@ -189,6 +189,8 @@ Public Class CTRL_PNLBOOKPROMPTS
             ' The lookups work on a copy, and that copy, not _DTBOOKS, is what CTRL_PNLBOOKINFO
             ' receives.
             Dim dtModBooks As DataTable = _DTBOOKS.Copy()
+            _MODIFYQUERY = _REPORTQUERY
+            _bookList.Clear()
             Dim CtrlRep As CTRL_REPPROMPT
             Dim rowsAux() As DataRow
 
@@ -219,13 +221,11 @@ Public Class CTRL_PNLBOOKPROMPTS
                                             If Not FrFilters.CTRL_FILTERS Is Nothing Then
                                                 FrFilters.CTRL_FILTERS.ModifyTable(rowAux("bloque"), blqNuevo)
                                             End If
-                                            ' VB Replace compares case-sensitively by default, so
-                                            ' only table names written in upper case in the query
-                                            ' text get swapped; for example, a query holding "FROM
-                                            ' T1_ENC" matches a TAB_ENC of "t1_enc", but one
-                                            ' holding "from t1_enc" does not.
-                                            _MODIFYQUERY = Replace(_MODIFYQUERY, CType(rowAux("bloque"), CLS_BLOQUE).TAB_ENC.Trim.ToUpper, blqNuevo.TAB_ENC.Trim.ToUpper)
-                                            _MODIFYQUERY = Replace(_MODIFYQUERY, CType(rowAux("bloque"), CLS_BLOQUE).TAB_DET.Trim.ToUpper, blqNuevo.TAB_DET.Trim.ToUpper)
+                                            ' Table names are matched ignoring case; for example,
+                                            ' a TAB_ENC of "t1_enc" matches both "FROM T1_ENC"
+                                            ' and "from t1_enc" in the query text.
+                                            _MODIFYQUERY = Replace(_MODIFYQUERY, CType(rowAux("bloque"), CLS_BLOQUE).TAB_ENC.Trim.ToUpper, blqNuevo.TAB_ENC.Trim.ToUpper, 1, -1, CompareMethod.Text)
+                                            _MODIFYQUERY = Replace(_MODIFYQUERY, CType(rowAux("bloque"), CLS_BLOQUE).TAB_DET.Trim.ToUpper, blqNuevo.TAB_DET.Trim.ToUpper, 1, -1, CompareMethod.Text)
                                             ' These ids feed the parent and sibling summary in
                                             ' getPromptValues, which clears the list after use.
                                             _bookList.Add(idNewBook)
@@ -399,6 +399,7 @@ Public Class CTRL_PNLBOOKPROMPTS
     Private Sub getPromptValues()
         Try
             _PROMPTSSELECTED = String.Empty
+            Me._AditionalInfo3 = String.Empty
             Dim ctrlAux As CTRL_SELPROMPT
             Dim myHelp As CLS_TAB_EST
 
@@ -422,6 +423,8 @@ Public Class CTRL_PNLBOOKPROMPTS
                             If ctrlAux.Visible Then
                                 If ctrlAux.TxtPrompt.Text.Trim <> String.Empty AndAlso ctrlAux.HELP IsNot Nothing Then
                                     myHelp = ctrlAux.HELP
+                                    columnValue = String.Empty
+                                    sqlConditions = String.Empty
                                     If Not myHelp.CAMPO1.Trim = String.Empty AndAlso Not myHelp.TABNOM.Trim = String.Empty Then 'si el prompt tiene seleccionada una tabla..
                                         'se consilda el query de la consulta 
                                         '"Select " & CAMPO1 & (CAMPO2,CAMPO3,CAMPO4 si hay mas campos) from " & Tabla
@@ -447,7 +450,8 @@ Public Class CTRL_PNLBOOKPROMPTS
                                                 sqlConditions = " where " & myHelp.CAMPO1 & " = " & valorNum
                                             End If
                                         End If
-                                        rsAux = SqlHelper.ExecuteDatatable(sqlQuery & sqlConditions, CONFIG.CONN_STRING_BOOK)
+                                        rsAux = Nothing
+                                        If sqlConditions <> String.Empty Then rsAux = SqlHelper.ExecuteDatatable(sqlQuery & sqlConditions, CONFIG.CONN_STRING_BOOK)
                                         If Not rsAux Is Nothing AndAlso rsAux.Rows.Count > 0 Then
                                             columnValue = String.Empty
                                             columnValue &= rsAux.Rows(0)(myHelp.CAMPO1)
