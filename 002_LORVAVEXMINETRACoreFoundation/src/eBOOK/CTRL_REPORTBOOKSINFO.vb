@@ -97,7 +97,7 @@ Public Class CTRL_REPORTBOOKSINFO
                                 ' prefix is taken as five characters: "BOOK=12" gives book 12.
                                 ' BOOK is tested before TABLE, so a segment containing both is
                                 ' read only as a main book.
-                                If InStr(strBook.Trim, "BOOK", CompareMethod.Binary) > 0 AndAlso strBook.Length > 5 AndAlso Mid(strBook, 6).Trim <> String.Empty AndAlso IsNumeric(Mid(strBook, 6)) Then
+                                If InStr(strBook.Trim, "BOOK", CompareMethod.Binary) > 0 AndAlso strBook.Trim.Length > 5 AndAlso Mid(strBook.Trim, 6).Trim <> String.Empty AndAlso IsNumeric(Mid(strBook.Trim, 6)) Then
                                     Dim intIDBloque As Integer = CInt(Mid(strBook.Trim, 6))
                                     objBloque = New CLS_BLOQUE(intIDBloque)
                                     Label1.Text = objBloque.getDetailDescription()
@@ -107,11 +107,11 @@ Public Class CTRL_REPORTBOOKSINFO
                                     dr.Item("des_bloq") = objBloque.DES_BLOQ
                                     dr.Item("FirstBook") = True
                                     Me.m_Books.Rows.Add(dr)
-                                ElseIf InStr(strBook.Trim, "TABLE", CompareMethod.Binary) > 0 AndAlso strBook.Length > 5 AndAlso Mid(strBook, 6).Trim <> String.Empty Then
+                                ElseIf InStr(strBook.Trim, "TABLE", CompareMethod.Binary) > 0 AndAlso strBook.Trim.Length > 5 AndAlso Mid(strBook.Trim, 6).Trim <> String.Empty Then
                                     ' "TABLE" is five characters, so the text after it is the id
                                     ' list: "TABLE3,7,9" adds three rows. Non-numeric or blank
                                     ' items are skipped.
-                                    strvalores = Split(Mid(strBook, 6), ",", -1)
+                                    strvalores = Split(Mid(strBook.Trim, 6), ",", -1)
                                     If strvalores.Length > 0 Then
                                         For Each strTemp In strvalores
                                             If Not strTemp Is Nothing AndAlso strTemp.Trim <> String.Empty AndAlso IsNumeric(strTemp) Then
@@ -169,7 +169,7 @@ Public Class CTRL_REPORTBOOKSINFO
             datRowBooks = Me.m_Books.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
 
             For i = 0 To datRowBooks.Length - 1
-                If datRowBooks(i).Item("obj") IsNot Nothing Then
+                If datRowBooks(i).Item("obj") IsNot Nothing AndAlso Not IsDBNull(datRowBooks(i).Item("obj")) Then
                     ' Label1 is not reset, so without a FirstBook row it keeps its earlier text.
                     If datRowBooks(i).Item("FirstBook") = True Then
                         Me.Label1.Text = DirectCast(datRowBooks(i).Item("obj"), CLS_BLOQUE).getDetailDescription
