@@ -106,6 +106,7 @@ Public Class CTRL_SELPROMPT
                     If Not My_Help.ExisteenAyuda(sender.Text.Trim) Then
                         MessageBox.Show(MESSAGE_69, "Mensaje", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         sender.SelectAll()
+                        e.Cancel = True
                         ' A rejected answer selects the text for retyping and does not notify
                         ' dependents.
                         Exit Sub
