@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.DataModel
 
@@ -76,20 +77,19 @@ Namespace eBook.EntityObjects.DefaultBooks
 
         Public Property FechaInicioRelLaboral() As Date
             Set(value As Date)
-                ' The date is stored as text made by CStr under the current culture, so the getter
-                ' reads it back correctly only while the culture stays the same. A midnight time
-                ' is dropped from the text, and CDate restores it as midnight.
-                mFechaInicioRelLaboral = CStr(value)
+                ' The date is stored as round-trip text under the invariant culture, so the getter
+                ' reads it back the same way whatever the current culture is.
+                mFechaInicioRelLaboral = value.ToString("o", CultureInfo.InvariantCulture)
             End Set
             Get
-                ' CDate parses the stored text with the current culture. Before any assignment the
-                ' text is empty, so reading this property then throws an InvalidCastException
-                ' instead of returning a default date.
-                Return CDate(mFechaInicioRelLaboral)
+                ' The stored text is parsed with the invariant culture. Before any assignment the
+                ' text is empty, and reading this property then returns the default date.
+                If String.IsNullOrEmpty(mFechaInicioRelLaboral) Then Return Date.MinValue
+                Return Date.Parse(mFechaInicioRelLaboral, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind)
             End Get
         End Property
         ''' <summary>
-        ''' Starts empty, so the date has no readable value until the setter has run once.
+        ''' Starts empty, so the date reads as the default date until the setter has run once.
         ''' </summary>
         Private mFechaInicioRelLaboral As String = String.Empty
 
