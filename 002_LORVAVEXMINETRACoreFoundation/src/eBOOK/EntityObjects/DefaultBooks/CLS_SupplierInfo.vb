@@ -25,7 +25,7 @@ Public Class CLS_SupplierInfo
     Public Property NombreComercial() As String = String.Empty
     Public Property RazonSocial() As String = String.Empty
     Public Property Calle() As String = String.Empty
-    Public Property CodigoPostal() As String = 0
+    Public Property CodigoPostal() As String = String.Empty
     Public Property NoExterior() As String = String.Empty
     Public Property NoInterior() As String = String.Empty
     Public Property Referencia() As String = String.Empty
