@@ -195,7 +195,7 @@ Public Module ModFunciones
         End Select
     End Function
     Public Function CaracteresPermitidos(ByVal texto As String) As String
-        Dim lista As String = String.Format("1234567890.-+:,;{0}¡!¿?!#$%&/\()>...<[]{}*+_aábcdeéfghiíjklmnoópqrstuúvwxyzAÁBCDEÉFGHIÍJKLMNOÓPQRSTUÚVWXYZ", Space(1))
+        Dim lista As String = String.Format("1234567890.-+:,;{0}¡!¿?!#$%&/\()>...<[]{{}}*+_aábcdeéfghiíjklmnoópqrstuúvwxyzAÁBCDEÉFGHIÍJKLMNOÓPQRSTUÚVWXYZ", Space(1))
         Dim Compuesto As String = String.Empty
         For x = 1 To texto.Trim.Length
             If InStr(lista, Mid(texto.Trim, x, 1)) Then Compuesto &= Mid(texto.Trim, x, 1)
@@ -372,6 +372,8 @@ Public Module ModFunciones
         Catch ex As Exception
             MessageBox.Show("Error al reconstruir la encriptación. Error (" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
+        Finally
+            If cmdReconstruct IsNot Nothing AndAlso cmdReconstruct.Connection IsNot Nothing Then cmdReconstruct.Connection.Dispose()
         End Try
 
 
@@ -414,6 +416,8 @@ Public Module ModFunciones
             Return String.Empty
         Catch ex As Exception
             MessageBox.Show("Error (" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            frm.Dispose()
         End Try
 
     End Function
@@ -462,7 +466,7 @@ Public Module ModFunciones
                         "'" & sqlEscape(dataRow.Item("APELLIDOMUJERCASADA").ToString.Trim) & "','" & sqlEscape(dataRow.Item("NOMBRES").ToString.Trim) & "')", CONFIG.CONN_STRING_BOOK)
                 Next
                 SqlHelper.ExecuteNonQuery("UPDATE T SET T.[TabPassBook]=((Select top 1 typTabPassBook FROM " & QuoteIdentifier(tableName) &
-                            " WHERE typTabPassBook='typTabPassBook') +'  personas: '+ '" & dtTabPass.Rows.Count &
+                            " WHERE typTabPassBook='" & NameType & "') +'  personas: '+ '" & dtTabPass.Rows.Count &
                             "' )FROM Books T WHERE T.CVE_BLOQ=" & bookCode & "", CONFIG.CONN_STRING_BOOK)
             End If
         Catch ex As Exception
@@ -572,7 +576,7 @@ Public Module ModFunciones
                         sqlEscape(dataRow.Item("ID_VIAJE").ToString.Trim) & "','" & sqlEscape(dataRow.Item("NOMBRES").ToString.Trim) & "')", CONFIG.CONN_STRING_BOOK)
                 Next
                 SqlHelper.ExecuteNonQuery("UPDATE T SET T.[TabPassBook]=((Select top 1 typTabPassBook FROM " & QuoteIdentifier(tableName) &
-                            " WHERE typTabPassBook='typTabPassBook') +'  personas: '+ '" & dtTabPass.Rows.Count &
+                            " WHERE typTabPassBook='" & NameType & "') +'  personas: '+ '" & dtTabPass.Rows.Count &
                             "' )FROM Books T WHERE T.CVE_BLOQ=" & bookCode & "", CONFIG.CONN_STRING_BOOK)
             End If
 
