@@ -55,10 +55,12 @@ Public Class frmCopiarTablero
 
         If Not CLS_TABLEROCONTROL.validateDashBoardConfigFileName(txtNombreTablero.Text.Trim) Then
             If MessageBox.Show("El nombre específicado no es un nombre válido para el tablero!" & ControlChars.NewLine & _
-                                "Desea intentar nuevamente?", "Crear tablero", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                                "Desea intentar nuevamente?", "Crear tablero", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 txtNombreTablero.Focus()
                 Exit Sub
             End If
+            Me.Close()
+            Exit Sub
         End If
 
         ' Set before Close so the flag is already True when the caller reads it.
