@@ -124,7 +124,7 @@ Public Class frmRemplaceBooksinWS
 
                 If dataInf IsNot Nothing Then
                     If dataInf.Rows.Count > 0 Then
-                        Dim FORM As New frmInputRepPrompts(dataInf, tbBookTypeKeys)
+                        Using FORM As New frmInputRepPrompts(dataInf, tbBookTypeKeys)
                         FORM.ShowDialog()
                         ' When the prompt dialog is cancelled or holds no prompt controls, no row
                         ' changes and the query comes back unchanged.
@@ -155,6 +155,7 @@ Public Class frmRemplaceBooksinWS
                                                         Else
                                                             MessageBox.Show("BOOK [" & newBookID & "] NOT FOUND IN DATABASE... " & vbCrLf & "This report will be not executed", "replace Book Prompt", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                                             Me.Close()
+                                                            Exit Sub
                                                         End If
                                                     End If
                                                 End If
@@ -184,6 +185,7 @@ Public Class frmRemplaceBooksinWS
                                                         Else
                                                             MessageBox.Show("BOOK [" & newBookID & "] NOT FOUND IN DATABASE... " & vbCrLf & "This report will be not executed", "replace Book Prompt", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                                             Me.Close()
+                                                            Exit Sub
                                                         End If
                                                     End If
                                                 End If
@@ -193,10 +195,11 @@ Public Class frmRemplaceBooksinWS
                                 Next
                             End If
                         End If
+                        End Using
                     End If
                 End If
             End If
-            ' Every pass ends as if Aceptar were pressed: the query is rewritten, SeleccionOk
+            ' Every pass that finds all new books ends as if Aceptar were pressed: the query is rewritten, SeleccionOk
             ' becomes True and the form closes. This happens even when there is no report data or
             ' no prompt.
             Me.Button1_Click(sender:=Me.Button1, e:=New EventArgs)
@@ -346,6 +349,8 @@ Public Class frmRemplaceBooksinWS
 
                                 ' The replacement book is looked up by name, and only the first
                                 ' match is used.
+                                TAB_ENC = String.Empty
+                                TAB_DET = String.Empty
                                 Dim ary() As DataRow = tbBookTypeKeys.Select("bookName='" & r("dynmicValue").ToString.Trim & "'")
 
                                 If ary.Length > 0 Then
@@ -372,7 +377,7 @@ Public Class frmRemplaceBooksinWS
             End If
 
         Catch ex As Exception
-            MessageBox.Show("ERROR IN [" & ex.TargetSite.Name & "]: " & ex.Message, "eBook", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
