@@ -17,10 +17,13 @@ Public Class CLS_BaseDataObject
 
     Public Function ExecuteNonQuery(CommandText As String, ParamNames As String(), ParamValues As Object()) As Integer
         Dim cn As SqlConnection = New SqlConnection(ConnectionString)
+        Dim cmd As SqlCommand = Nothing
+        Dim rows As Integer
 
+        Try
         cn.Open()
 
-        Dim cmd As SqlCommand = New SqlCommand(CommandText, cn)
+        cmd = New SqlCommand(CommandText, cn)
 
         ' Timeout in seconds; ExecuteDatatable allows 480.
         cmd.CommandTimeout = 120 ' COMMANDTIMEOUT
@@ -31,9 +34,10 @@ Public Class CLS_BaseDataObject
             AddSqlParameters(cmd, ParamNames, ParamValues)
         End If
 
-        Dim rows As Integer = cmd.ExecuteNonQuery()
+        rows = cmd.ExecuteNonQuery()
 
         cn.Close()
+        Finally
 
         If cn IsNot Nothing Then
             cn.Dispose()
@@ -42,6 +46,7 @@ Public Class CLS_BaseDataObject
         If cmd IsNot Nothing Then
             cmd.Dispose()
         End If
+        End Try
 
         Return rows
     End Function
@@ -51,11 +56,13 @@ Public Class CLS_BaseDataObject
     ''' </summary>
     Public Function ExecuteScalar(CommandText As String, ParamNames As String(), ParamValues As Object()) As Object
         Dim cn As SqlConnection = New SqlConnection(ConnectionString)
-        Dim value As Object
+        Dim value As Object = Nothing
+        Dim cmd As SqlCommand = Nothing
 
+        Try
         cn.Open()
 
-        Dim cmd As SqlCommand = New SqlCommand(CommandText, cn)
+        cmd = New SqlCommand(CommandText, cn)
 
         cmd.CommandTimeout = 120 ' COMMANDTIMEOUT
 
@@ -65,6 +72,7 @@ Public Class CLS_BaseDataObject
 
         value = cmd.ExecuteScalar()
         cn.Close()
+        Finally
 
         If cn IsNot Nothing Then
             cn.Dispose()
@@ -73,6 +81,7 @@ Public Class CLS_BaseDataObject
         If cmd IsNot Nothing Then
             cmd.Dispose()
         End If
+        End Try
 
         Return value
     End Function
@@ -80,10 +89,13 @@ Public Class CLS_BaseDataObject
     Public Function ExecuteDatatable(CommandText As String, ParamNames As String(), ParamValues As Object()) As DataTable
         Dim dt As DataTable = New DataTable
         Dim cn As SqlConnection = New SqlConnection(ConnectionString)
+        Dim cmd As SqlCommand = Nothing
+        Dim da As SqlDataAdapter = Nothing
 
+        Try
         cn.Open()
 
-        Dim cmd As SqlCommand = New SqlCommand(CommandText, cn)
+        cmd = New SqlCommand(CommandText, cn)
 
         ' Longer timeout, 480 seconds, for reads that fill a whole table.
         cmd.CommandTimeout = 480 ' COMMANDTIMEOUT
@@ -92,10 +104,11 @@ Public Class CLS_BaseDataObject
             AddSqlParameters(cmd, ParamNames, ParamValues)
         End If
 
-        Dim da As New SqlDataAdapter(cmd)
+        da = New SqlDataAdapter(cmd)
 
         da.Fill(dt)
         cn.Close()
+        Finally
 
         If cn IsNot Nothing Then
             cn.Dispose()
@@ -108,6 +121,7 @@ Public Class CLS_BaseDataObject
         If da IsNot Nothing Then
             da.Dispose()
         End If
+        End Try
 
         Return dt
     End Function
