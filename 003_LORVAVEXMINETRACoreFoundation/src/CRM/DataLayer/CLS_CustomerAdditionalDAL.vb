@@ -212,6 +212,10 @@ Public Class CLS_CustomerAdditionalDAL
                             If Not String.IsNullOrEmpty(Criteria.ToString().Trim()) Then Criteria.Append(" AND ")
                             Criteria.Append(String.Format(" [{0}] = {1}", EmptyObject.RelationTypeAlias, CInt(.RelationType)))
                         End If
+                        If .ViewId <> EmptyObject.ViewId Then
+                            If Not String.IsNullOrEmpty(Criteria.ToString().Trim()) Then Criteria.Append(" AND ")
+                            Criteria.Append(String.Format(" [{0}] = {1}", EmptyObject.ViewIdAlias, .ViewId))
+                        End If
                     End With
                     ' The trailing " 1 = 1 " keeps the WHERE clause valid when no filter was set,
                     ' and AND is added only if a criterion exists. Example: with only PageName
