@@ -59,18 +59,18 @@ Namespace Common.DataLayer.DataAccess
 
         Public Shared Function ExecuteDataTable(ByVal Connection As OleDbConnection, ByVal Query As String, ByRef ProgressMaximum As Integer, ByRef ProgressValue As Integer) As DataTable
             Try
-                ' The count query is built from the text starting at the first "FROM". For
+                ' The count query is built from the text starting at the first word "FROM". For
                 ' example, "SELECT a, b FROM T WHERE x=1" becomes "SELECT COUNT(*) FROM T WHERE
-                ' x=1". If there is no "FROM", InStr returns 0, Mid throws, and the whole call
+                ' x=1". If there is no "FROM", the count query is malformed and the whole call
                 ' fails before any row is read.
-                Dim CountQuery As String = "SELECT COUNT(*) " & Mid(Query, InStr(Query.Trim.ToUpper, "FROM"))
+                Dim CountQuery As String = "SELECT COUNT(*) " & Mid(Query.Trim, System.Text.RegularExpressions.Regex.Match(Query.Trim, "\bFROM\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index + 1)
                 ' Progress values are written here and in the read loop, and the caller reads them
                 ' back through ByRef.
                 ProgressMaximum = ExecuteScalar(Connection, CountQuery)
                 ProgressValue = 0
 
                 Using Command As New OleDbCommand(Query, Connection)
-                    Dim OleReader As OleDbDataReader = Command.ExecuteReader
+                    Using OleReader As OleDbDataReader = Command.ExecuteReader
                     Dim SchemaTable As DataTable = OleReader.GetSchemaTable
 
                     If SchemaTable IsNot Nothing AndAlso SchemaTable.Rows.Count > 0 Then
@@ -104,6 +104,7 @@ Namespace Common.DataLayer.DataAccess
                         ' overload wraps it once more, so the prefix appears twice.
                         Throw New Exception("There are not schema available for the current query.")
                     End If
+                    End Using
                 End Using
             Catch Ex As Exception
                 Dim Message As String = String.Format("There was an error trying to ExecuteDataTable. {0}", Ex.Message)
@@ -168,8 +169,9 @@ Namespace Common.DataLayer.DataAccess
             Dim dtSchemaTable As DataTable = Nothing
             Try
                 Using cmdCommand As New OleDbCommand(Query, Connection)
-                    Dim oleReader As OleDbDataReader = cmdCommand.ExecuteReader
-                    dtSchemaTable = oleReader.GetSchemaTable
+                    Using oleReader As OleDbDataReader = cmdCommand.ExecuteReader
+                        dtSchemaTable = oleReader.GetSchemaTable
+                    End Using
                 End Using
             Catch Ex As Exception
                 Dim Message As String = String.Format("There was an error trying to get the Schema Table. {0}", Ex.Message)

@@ -158,7 +158,7 @@ Namespace Common.DataLayer.DataAccess
                     ' A failed count is ignored here, unlike in the DBF version. ProgressMaximum
                     ' and ProgressValue then keep whatever the caller passed in, and if the value
                     ' is already at or above the maximum, the loop never advances it.
-                    Dim CountQuery As String = String.Format("SELECT COUNT(*) {0}", Mid(Query, InStr(Query.Trim.ToUpper, "FROM")))
+                    Dim CountQuery As String = String.Format("SELECT COUNT(*) {0}", Mid(Query.Trim, InStr(Query.Trim.ToUpper, "FROM")))
                     ProgressMaximum = ExecuteScalar(Connection, CountQuery)
                     ProgressValue = 0
                 Catch ex As System.Exception
