@@ -22,7 +22,7 @@ Namespace Common.DataLayer.DataAccess.SQL
 
                 If Not SelectStatement Is Nothing AndAlso SelectStatement.Trim <> String.Empty AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> String.Empty Then
 
-                    Dim cn As New SqlConnection(ConnectionString)
+                    Using cn As New SqlConnection(ConnectionString)
 
                     cn.Open()
 
@@ -37,7 +37,13 @@ Namespace Common.DataLayer.DataAccess.SQL
                         Dt = New DataTable
                         For Each DrSchema As DataRow In DtSchema.Rows
 
-                            Dt.Columns.Add(DrSchema("ColumnName").ToString, Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
+                            Dim ColumnName As String = DrSchema("ColumnName").ToString
+                            Dim ColumnIndex As Integer = 1
+                            While Dt.Columns.Contains(ColumnName)
+                                ColumnIndex += 1
+                                ColumnName = DrSchema("ColumnName").ToString & ColumnIndex.ToString
+                            End While
+                            Dt.Columns.Add(ColumnName, Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
 
                         Next
 
@@ -62,6 +68,7 @@ Namespace Common.DataLayer.DataAccess.SQL
                     cn.Dispose()
 
                     Return Dt
+                    End Using
 
                 Else
 
@@ -96,12 +103,12 @@ Namespace Common.DataLayer.DataAccess.SQL
 
                 If Not SelectStatement Is Nothing AndAlso SelectStatement.Trim <> String.Empty AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> String.Empty Then
 
-                    Dim cn As New SqlConnection(ConnectionString)
+                    Using cn As New SqlConnection(ConnectionString)
 
                     cn.Open()
 
 
-                    Dim cmd As New SqlCommand("SELECT COUNT(*)" & Mid(SelectStatement, InStr(SelectStatement.Trim.ToUpper, "FROM")), cn)
+                    Dim cmd As New SqlCommand("SELECT COUNT(*)" & Mid(SelectStatement.Trim, InStr(SelectStatement.Trim.ToUpper, "FROM")), cn)
                     ProgressMaximum = cmd.ExecuteScalar
                     ProgressValue = 0
 
@@ -115,7 +122,13 @@ Namespace Common.DataLayer.DataAccess.SQL
                         Dt = New DataTable
                         For Each DrSchema As DataRow In DtSchema.Rows
 
-                            Dt.Columns.Add(DrSchema("ColumnName").ToString, Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
+                            Dim ColumnName As String = DrSchema("ColumnName").ToString
+                            Dim ColumnIndex As Integer = 1
+                            While Dt.Columns.Contains(ColumnName)
+                                ColumnIndex += 1
+                                ColumnName = DrSchema("ColumnName").ToString & ColumnIndex.ToString
+                            End While
+                            Dt.Columns.Add(ColumnName, Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
 
                         Next
 
@@ -142,6 +155,7 @@ Namespace Common.DataLayer.DataAccess.SQL
                     cn.Dispose()
 
                     Return Dt
+                    End Using
 
                 Else
 
@@ -293,9 +307,9 @@ Namespace Common.DataLayer.DataAccess.SQL
         Public Shared Function GetTableFromStoredProcedure(ByVal SPName As String, ByVal ParameterValues As Hashtable, ByVal ConnectionString As String) As DataTable
 
             Dim DTOutPut As DataTable
-            Dim cn As SqlConnection
+            Dim cn As SqlConnection = Nothing
             Dim cmd As SqlCommand
-            Dim Dr As SqlDataReader
+            Dim Dr As SqlDataReader = Nothing
 
             Try
 
@@ -374,6 +388,9 @@ Namespace Common.DataLayer.DataAccess.SQL
                 Dim Message As String = "Error leyendo la Base de Datos " & ex.Message
                 Console.WriteLine(message)
                 Throw New Exception(Message)
+            Finally
+                If Dr IsNot Nothing Then Dr.Close()
+                If cn IsNot Nothing Then cn.Dispose()
             End Try
 
         End Function
@@ -388,7 +405,7 @@ Namespace Common.DataLayer.DataAccess.SQL
 
             ExecuteStoredProcedure = Nothing
 
-            Dim cn As SqlConnection
+            Dim cn As SqlConnection = Nothing
 
             Try
                 If Not String.IsNullOrEmpty(SPName) AndAlso Not String.IsNullOrEmpty(ConnectionString) Then
@@ -424,6 +441,8 @@ Namespace Common.DataLayer.DataAccess.SQL
                 Dim msj As String = String.Format("Error al ejecutar el alamacendo procedure .{0}", ex.Message)
                 Console.WriteLine(msj)
                 Throw New Exception(msj)
+            Finally
+                If cn IsNot Nothing Then cn.Dispose()
             End Try
 
         End Function
