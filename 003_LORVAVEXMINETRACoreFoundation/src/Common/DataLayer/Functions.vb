@@ -42,9 +42,9 @@ Public Module Functions
         Try
             If Not SQLStatement Is Nothing AndAlso SQLStatement.Trim <> String.Empty _
             AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> String.Empty Then
-                Dim oConn As New SqlConnection(ConnectionString)
+                Using oConn As New SqlConnection(ConnectionString)
                 oConn.Open()
-                Dim oCmd As New SqlCommand("SELECT COUNT(*) " & Mid(SQLStatement, InStr(SQLStatement.Trim.ToUpper, "FROM")), oConn)
+                Dim oCmd As New SqlCommand("SELECT COUNT(*) " & Mid(SQLStatement.Trim, InStr(SQLStatement.Trim.ToUpper, "FROM")), oConn)
                 ProgressMaximum = CInt(oCmd.ExecuteScalar)
                 ProgressValue = 0
                 oCmd = New SqlCommand(SQLStatement, oConn)
@@ -74,6 +74,7 @@ Public Module Functions
                 Else
                     Throw New Exception("El valor del campo 'SQLStatement' no contiene una setencia SQL válida.")
                 End If
+                End Using
             End If
             Throw New Exception("El valor de los campos 'SQLStatement' y 'ConnectionString' no pueden ser NULOS o EMPTY.")
 
@@ -89,7 +90,7 @@ Public Module Functions
         Try
             If Not SQLStatement Is Nothing AndAlso SQLStatement.Trim <> String.Empty _
             AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> String.Empty Then
-                Dim oConn As New SqlConnection(ConnectionString)
+                Using oConn As New SqlConnection(ConnectionString)
                 oConn.Open()
 
                 Dim oCmd As New SqlCommand(SQLStatement, oConn)
@@ -116,6 +117,7 @@ Public Module Functions
                 Else
                     Throw New Exception("El valor del campo 'SQLStatement' no contiene una setencia SQL válida.")
                 End If
+                End Using
             End If
             Throw New Exception("El valor de los campos 'SQLStatement' y 'ConnectionString' no pueden ser NULOS o EMPTY.")
 
