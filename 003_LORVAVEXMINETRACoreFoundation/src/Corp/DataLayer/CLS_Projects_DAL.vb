@@ -16,7 +16,9 @@ Public Class CLS_Projects_DAL
             Dim SQL As String = "SELECT Id, Prefijo, Descripcion, isnull(Aplica2Mensajes, 0) AS Aplica2Mensajes FROM CORP_Proyecto"
             Dim dt As New DataTable
 
-            If [GLOBAL].ConnectionExistsDbMinetra Then
+            If Not String.IsNullOrEmpty(connectionString) Then
+                dt = SqlHelper.ExecuteDatatable(SQL, connectionString)
+            ElseIf [GLOBAL].ConnectionExistsDbMinetra Then
                 dt = SqlHelper.ExecuteDatatable(SQL, [GLOBAL].CONFIG_CORP.DbMinetraConnectionString)
             End If
 
