@@ -87,4 +87,16 @@ Public Class PrilazaNetProjectDatabaseTests
         Assert.True(File.Exists(Path.Combine(programFolder, "Files", "LogoBlack.jpg")))
     End Sub
 
+    ''' <summary>
+    ''' The integrator-permits step of VerifyProjectDatabases, on a project whose integrator system is
+    ''' registered: its five permissions are created (one without a user default) and the step passes.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegratorPermitStepCreatesTheSystemsFivePermissions()
+        Dim pass = LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT * FROM SYSTEM WHERE Code = 'eIntegractorConfig') INSERT INTO SYSTEM (Code, Description) VALUES ('eIntegractorConfig', 'eIntegractorConfig')", pass)
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.InternalBooks.CLS_IntegratorConfig_BAL().VerifyIntegratorPermits()
+        Assert.Equal(5, CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM Permission P JOIN SYSTEM S ON P.SystemId = S.iSystemId WHERE S.Code = 'eIntegractorConfig'", pass)))
+    End Sub
+
 End Class

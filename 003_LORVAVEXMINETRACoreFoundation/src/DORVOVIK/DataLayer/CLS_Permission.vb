@@ -136,7 +136,8 @@ Public Class CLS_Permission
                 S.AppendLine(String.Format("BEGIN", "ButtonIndex", "Name", "SystemId"))
                 ' Single quotes are doubled so the description stays one T-SQL literal, for
                 ' example it's becomes 'it''s'. A Nothing description is written as ''.
-                S.Append(String.Format("UPDATE Permission SET ButtonIndex = {0}, Name = '{1}' WHERE ButtonIndex = {0} AND SystemId = {2} SELECT 1 END", PermissionInfo.Index, If(PermissionInfo.Description, String.Empty).Replace("'", "''"), PermissionInfo.SystemId))
+                S.AppendLine(String.Format("UPDATE Permission SET ButtonIndex = {0}, Name = '{1}' WHERE ButtonIndex = {0} AND SystemId = {2} SELECT 1 END", PermissionInfo.Index, If(PermissionInfo.Description, String.Empty).Replace("'", "''"), PermissionInfo.SystemId))
+                S.Append(String.Format("ELSE BEGIN INSERT INTO Permission ({0}, {1}, {2}) VALUES ({3}, '{4}', {5}) SELECT SCOPE_IDENTITY() END", "ButtonIndex", "Name", "SystemId", PermissionInfo.Index, If(PermissionInfo.Description, String.Empty).Replace("'", "''"), PermissionInfo.SystemId))
 
                 Return S.ToString
             Else
@@ -244,8 +245,8 @@ Public Class CLS_Permission
                 If UserDefault Then
                     Script.AppendLine("ELSE BEGIN")
                     Script.AppendLine(String.Format("UPDATE PermissionByUser SET Permission = (SELECT Id FROM Permission WHERE SystemId = {0} AND ButtonIndex = {1}) WHERE Id = 0", SystemId, Index))
+                    Script.AppendLine("END")
                 End If
-                Script.AppendLine("END")
                 Script.AppendLine("COMMIT TRAN")
 
                 ' The result is whatever the last SELECT in the batch yields, converted with CInt.
