@@ -73,7 +73,6 @@ Public Class CLS_ProjectPermit
         Dim safeIniciales As String = If(Iniciales, String.Empty).Replace("'", "''")
         ' A Nothing ProjectPermitions throws NullReferenceException here, before any SQL is built.
         For Each key As Integer In ProjectPermitions.Keys
-            script.AppendLine(String.Format("DELETE FROM PermisoProyecto WHERE Id = '{0}' AND ButtonIndex = {1}", safeIniciales, key))
             ' Valor is written as 1 or 0 from CBool of the stored value.
             script.AppendLine(String.Format("UPDATE PermisoProyecto SET Valor = {0} WHERE Id = '{1}' AND ButtonIndex = {2}", IIf(CBool(ProjectPermitions(key)), 1, 0), safeIniciales, key))
             script.AppendLine(String.Format("IF @@ROWCOUNT = 0"))
