@@ -40,7 +40,7 @@ Public Class CLS_SuperUser
             sBuilder.AppendFormat("'{0}',{1},'{2}',", LORVAVEX.EVRERA.Funciones.sqlEscape(User.Email), User.FinalDay, Format(User.FinalHour, "MM/dd/yyyy hh:mm:ss tt"))
             sBuilder.AppendFormat("{0},'{1}','{2}',", User.InitialDay, Format(User.InitialHour, "MM/dd/yyyy hh:mm:ss tt"), LORVAVEX.EVRERA.Funciones.sqlEscape(User.Initials))
             sBuilder.AppendFormat("{0},'{1}','{2}',", User.Level, LORVAVEX.EVRERA.Funciones.sqlEscape(User.Login), LORVAVEX.EVRERA.Funciones.sqlEscape(User.Name))
-            sBuilder.AppendFormat("'{0}',{1},{2},", Components.CLS_AES.Encrypt(LORVAVEX.EVRERA.Funciones.sqlEscape(User.Password)), User.PositionId, IIf(User.UseMail, 1, 0))
+            sBuilder.AppendFormat("'{0}',{1},{2},", LORVAVEX.EVRERA.Funciones.sqlEscape(LORVAVEX.EVRERA.Funciones.Codifica_(User.Password)), User.PositionId, IIf(User.UseMail, 1, 0))
             sBuilder.AppendFormat("'{0}')", LORVAVEX.EVRERA.Funciones.sqlEscape(User.Telefono))
 
             Return sBuilder.ToString
@@ -71,8 +71,8 @@ Public Class CLS_SuperUser
             sBuilder.AppendFormat("'{0}',{1},'{2}',", LORVAVEX.EVRERA.Funciones.sqlEscape(User.Email), User.FinalDay, Format(User.FinalHour, "MM/dd/yyyy hh:mm:ss tt"))
             sBuilder.AppendFormat("{0},'{1}','{2}',", User.InitialDay, Format(User.InitialHour, "MM/dd/yyyy hh:mm:ss tt"), LORVAVEX.EVRERA.Funciones.sqlEscape(User.Initials))
             sBuilder.AppendFormat("{0},'{1}','{2}',", User.Level, LORVAVEX.EVRERA.Funciones.sqlEscape(User.Login), LORVAVEX.EVRERA.Funciones.sqlEscape(User.Name))
-            sBuilder.AppendFormat("'{0}','{1}',{2},", LORVAVEX.EVRERA.Funciones.Codifica_( _
-                                  LORVAVEX.EVRERA.Funciones.sqlEscape(User.Password)), "0", IIf(User.UseMail, 1, 0))
+            sBuilder.AppendFormat("'{0}','{1}',{2},", LORVAVEX.EVRERA.Funciones.sqlEscape(LORVAVEX.EVRERA.Funciones.Codifica_( _
+                                  User.Password)), "0", IIf(User.UseMail, 1, 0))
             sBuilder.AppendFormat("'{0}','{1}')", LORVAVEX.EVRERA.Funciones.sqlEscape(User.Telefono), LORVAVEX.EVRERA.Funciones.sqlEscape(License))
 
             Return sBuilder.ToString
@@ -100,8 +100,8 @@ Public Class CLS_SuperUser
             sBuilder.AppendFormat("{0}={1} ,", "LEVEL1", User.Level)
             sBuilder.AppendFormat("{0}='{1}' ,", "LOGIN", LORVAVEX.EVRERA.Funciones.sqlEscape(User.Login))
             sBuilder.AppendFormat("{0}='{1}' ,", "NAME_", LORVAVEX.EVRERA.Funciones.sqlEscape(User.Name))
-            sBuilder.AppendFormat("{0}='{1}' ,", "PASSWORD", LORVAVEX.EVRERA.Funciones.Codifica_( _
-                                  LORVAVEX.EVRERA.Funciones.sqlEscape(User.Password)))
+            sBuilder.AppendFormat("{0}='{1}' ,", "PASSWORD", LORVAVEX.EVRERA.Funciones.sqlEscape(LORVAVEX.EVRERA.Funciones.Codifica_( _
+                                  User.Password)))
             sBuilder.AppendFormat("{0}={1} ,", "POSITION_ID", "0")
             sBuilder.AppendFormat("{0}={1} ,", "USE_MAIL", IIf(User.UseMail, 1, 0))
             sBuilder.AppendFormat("{0}='{1}' ,", "TELEFONO", LORVAVEX.EVRERA.Funciones.sqlEscape(User.Telefono))
@@ -129,7 +129,7 @@ Public Class CLS_SuperUser
             End If
 
 
-            Dim InsertedId = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("{0};", GetInsertScript(User)), ConnectionString))
+            Dim InsertedId = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("{0}; SELECT SCOPE_IDENTITY();", GetInsertScript(User)), ConnectionString))
             Return InsertedId
         Catch ex As Exception
             Dim err = String.Format("Error to insert object to database:{0}", ex.Message)
@@ -146,7 +146,7 @@ Public Class CLS_SuperUser
             End If
 
 
-            Dim InsertedId = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("{0};", GetInsertScript(User, License)), ConnectionString))
+            Dim InsertedId = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("{0}; SELECT SCOPE_IDENTITY();", GetInsertScript(User, License)), ConnectionString))
             Return InsertedId
         Catch ex As Exception
             Dim err = String.Format("Error to insert object to database:{0}", ex.Message)
@@ -269,8 +269,8 @@ Public Class CLS_SuperUser
                     If sBuilder.ToString.Trim <> String.Empty Then
                         sBuilder.Append(" AND ")
                     End If
-                    sBuilder.Append(String.Format("{0}='{1}' ", "PASSWORD", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt( _
-                                                  LORVAVEX.EVRERA.Funciones.sqlEscape(.Password))))
+                    sBuilder.Append(String.Format("{0}='{1}' ", "PASSWORD", LORVAVEX.EVRERA.Funciones.sqlEscape(LORVAVEX.EVRERA.Funciones.Codifica_( _
+                                                  .Password))))
                 End If
 
                 If .PositionId = userFilter.PositionId Then
@@ -284,7 +284,7 @@ Public Class CLS_SuperUser
 
             Dim dt As DataTable = Nothing
 
-            dt = DataAccess.SqlHelper.ExecuteDatatable(String.Format("select * from CONSFT_ENGINE.SUPER_USERS where {0}", sBuilder.ToString), ConnectionString)
+            dt = DataAccess.SqlHelper.ExecuteDatatable(String.Format("select * from CONSFT_ENGINE.SUPER_USERS{0}", If(sBuilder.Length > 0, " where " & sBuilder.ToString, String.Empty)), ConnectionString)
 
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                 list = New List(Of CLS_SuperUserInfo)
