@@ -107,7 +107,7 @@ Public Class CLS_User
                 sb.Append(String.Format(My.Resources.UserValues2, sqlEscape(User.Email), User.FinalDay, Format(User.FinalHour, My.Resources.HourFormat)))
                 sb.Append(String.Format(My.Resources.UserValues3, User.InitialDay, Format(User.InitialHour, My.Resources.HourFormat), sqlEscape(User.Initials)))
                 sb.Append(String.Format(My.Resources.UserValues3, User.Level, sqlEscape(User.Login), sqlEscape(User.Name)))
-                sb.Append(String.Format(My.Resources.UserValues4, Codifica_(sqlEscape(User.Password)), User.PositionId, IIf(User.UseMail, 1, 0)))
+                sb.Append(String.Format(My.Resources.UserValues4, sqlEscape(Codifica_(User.Password)), User.PositionId, IIf(User.UseMail, 1, 0)))
                 Return sb.ToString
             Else
                 Throw New Exception(My.Resources.objNullMsg)
@@ -133,7 +133,7 @@ Public Class CLS_User
             sb.Append(String.Format(My.Resources.UserUpdate3, My.Resources.Level, User.Level))
             sb.Append(String.Format(My.Resources.UserUpdate2, My.Resources.Login, sqlEscape(User.Login)))
             sb.Append(String.Format(My.Resources.UserUpdate2, My.Resources.Name, sqlEscape(User.Name)))
-            sb.Append(String.Format(My.Resources.UserUpdate2, My.Resources.Password, Codifica_(sqlEscape(User.Password))))
+            sb.Append(String.Format(My.Resources.UserUpdate2, My.Resources.Password, sqlEscape(Codifica_(User.Password))))
             sb.Append(String.Format(My.Resources.UserUpdate3, My.Resources.PositionId, User.PositionId))
             sb.Append(String.Format(My.Resources.UserUpdate4, My.Resources.UseMail, IIf(User.UseMail, 1, 0)))
             sb.Append(String.Format(My.Resources.UserUpdate5, My.Resources.Id, User.Id))
@@ -253,7 +253,7 @@ Public Class CLS_User
                         If where.ToString.Trim <> String.Empty Then
                             where.Append(My.Resources.SEPARATOR_AND)
                         End If
-                        where.Append(String.Format(My.Resources.WhereString, My.Resources.Password, CLS_Encryption.Encrypt(sqlEscape(.Password))))
+                        where.Append(String.Format(My.Resources.WhereString, My.Resources.Password, sqlEscape(Codifica_(.Password))))
                     End If
                     If .PositionId <> criteria.PositionId Then
                         If where.ToString.Trim <> String.Empty Then
@@ -262,7 +262,7 @@ Public Class CLS_User
                         where.Append(String.Format(My.Resources.WhereInt, My.Resources.PositionId, .PositionId))
                     End If
                 End With
-                Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(My.Resources.FindByIdTemplate, where.ToString), Me.ConnectionString)
+                Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(My.Resources.FindByIdTemplate, If(where.Length > 0, where.ToString, "1=1")), Me.ConnectionString)
                 If dt IsNot Nothing Then
                     If dt.Rows.Count > 0 Then
                         List = New List(Of CLS_UserInfo)
