@@ -213,13 +213,13 @@ Public Class CLS_StatisticReportsDAL
                         ' refused with the message below.
                         If Per IsNot Nothing AndAlso IsNumeric(Per) AndAlso CInt(Per) > 0 Then
 
-                            wCod = String.Format(" (Cod = {0})", Per)
+                            wCod = CInt(Per).ToString()
                             wCod2 = String.Empty
 
                             ' A second code that is not found, or not above zero, is dropped
                             ' silently rather than rejected.
                             If Cod IsNot Nothing AndAlso IsNumeric(Cod) AndAlso CInt(Cod) > 0 Then
-                                wCod2 = String.Format(" (Cod = {0})", Cod)
+                                wCod2 = CInt(Cod).ToString()
                             End If
 
                             con = String.Format("({0}.Cod ='{1}')", TableNameFRC, wCod)
