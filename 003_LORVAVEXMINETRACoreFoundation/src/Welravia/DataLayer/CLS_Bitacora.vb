@@ -182,10 +182,10 @@ Public Class CLS_Bitacora
             ' The style 103 round trip cuts GETDATE() to midnight. With Dias = 30 the cutoff is
             ' 00:00 thirty days before today.
             st.AppendFormat("DECLARE @LOGDATE AS DATETIME; SET @LOGDATE = DATEADD(day, -{0}, CONVERT(DATETIME,CONVERT(VARCHAR(10),GETDATE(),103), 103)); ", Dias)
-            st.AppendLine("SELECT COUNT(*) AS CNT FROM dbo.Bitacora WHERE LogDate < @LOGDATE")
             ' Page counts are corrected first so sp_spaceused does not report stale sizes.
             st.AppendLine("DBCC UPDATEUSAGE (0) WITH NO_INFOMSGS;")
             st.AppendLine("EXEC sp_spaceused [Bitacora]")
+            st.AppendLine("SELECT COUNT(*) AS CNT FROM dbo.Bitacora WHERE LogDate < @LOGDATE")
             Dim dt As DataTable = SqlHelper.ExecuteDatatable(st.ToString(), ConnectionString, 3600)
             Dim reg As New Regex("(KB.*)")
             Return CSng(reg.Replace(dt.Rows(0)("reserved").ToString(), String.Empty)) / 1024
