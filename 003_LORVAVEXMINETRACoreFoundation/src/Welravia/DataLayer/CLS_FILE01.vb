@@ -32,8 +32,8 @@ Public Class CLS_FILE01
     Public Function GetInsertString(MenuOption As EntityObjects.CLS_MenuOptionInfo) As String
         If Not MenuOption Is Nothing Then
             With MenuOption
-                Return "insert into MenuOption(" & IIf(Not .Icon Is Nothing, "Icon,", "") & "" & IIf(Not .FileData Is Nothing, "FileData,", "") &
-                    "MenuId,Clave,ItemType,FileFullPath,ShortDescription,LongDescription,Parameters,CreationDate,ModificationDate,CreationUser,ModificationUser,FileDate,FileSize,UrlDocumentation,ProgramCode" &
+                Return "insert into MenuOption(" &
+                    "MenuId,Clave,ItemType,FileFullPath,ShortDescription,LongDescription,Parameters,CreationDate,ModificationDate,CreationUser,ModificationUser,FileDate,FileSize,UrlDocumentation,ProgramCode" & IIf(Not .Icon Is Nothing, ",Icon", "") & "" & IIf(Not .FileData Is Nothing, ",FileData", "") &
                     ") values (" & .MenuId & ",'" & sqlEscape(.Clave) & "'," & .ItemType & ",'" & sqlEscape(.FileFullPath) & "','" & sqlEscape(.ShortDescription) & "','" & sqlEscape(.LongDescription) & "','" & sqlEscape(.Parameters) & "','" &
                     Format(.CreationDate, STANDARD_DATE_FORMAT) & "','" & Format(.ModificationDate, STANDARD_DATE_FORMAT) & "','" & sqlEscape(.CreationUser) & "','" & sqlEscape(.ModificationUser) & "','" &
                     Format(.FileDate, STANDARD_DATE_FORMAT) & "'," & .FileSize & ",'" & sqlEscape(.UrlDocumentation) & "','" & sqlEscape(.ProgramCode) & "'" &
@@ -90,12 +90,12 @@ Public Class CLS_FILE01
             If Not MenuOption Is Nothing Then
                 With MenuOption
                     Dim Id As Integer
-                    Id = SqlHelper.ExecuteScalar(String.Format("update MenuOption  set MenuId = {0}, ItemType = {1}, FileFullPath = '{2}', ShortDescription = '{3}',LongDescription = '{4}',Parameters = '{5}',CreationDate = '{6}', ModificationDate = '{7}', CreationUser = '{8}', ModificationUser = '{9}', FileDate = '{10}', FileSize = {11}, UrlDocumentation = '{12}', ProgramCode = '{13}'  where Clave = '{14}' or Id = {15}",
+                    Id = SqlHelper.ExecuteScalar(String.Format("update MenuOption  set MenuId = {0}, ItemType = {1}, FileFullPath = '{2}', ShortDescription = '{3}',LongDescription = '{4}',Parameters = '{5}',CreationDate = '{6}', ModificationDate = '{7}', CreationUser = '{8}', ModificationUser = '{9}', FileDate = '{10}', FileSize = {11}, UrlDocumentation = '{12}', ProgramCode = '{13}'  where Clave = '{14}' or Id = {15}; select @@ROWCOUNT",
                          .MenuId, .ItemType, sqlEscape(.FileFullPath), sqlEscape(.ShortDescription), sqlEscape(.LongDescription), sqlEscape(.Parameters), Format(.CreationDate, STANDARD_DATE_FORMAT), Format(.ModificationDate, STANDARD_DATE_FORMAT), sqlEscape(.CreationUser), sqlEscape(.ModificationUser), Format(.FileDate, STANDARD_DATE_FORMAT), .FileSize, sqlEscape(.UrlDocumentation), sqlEscape(.ProgramCode), sqlEscape(.Clave), .Id), m_ConnectionString)
                     If Id > 0 Then
                         If ((Not .Icon Is Nothing AndAlso .Icon.Length > 0) _
                             OrElse (Not .FileData Is Nothing AndAlso .FileData.Length > 0)) Then
-                            Dim _data As New CLS_DATA(CONFIG.WelraviaConnectionString)
+                            Dim _data As New CLS_DATA(m_ConnectionString)
                             _data.SetDataAdapter_("select Id, FileData, Icon from MenuOption where Id = " & .Id)
                             Dim dt As New DataTable
                             _data.DataAdapter.Fill(dt)
@@ -142,7 +142,7 @@ Public Class CLS_FILE01
 
             If Id > 0 AndAlso ((Not IconData Is Nothing AndAlso IconData.Length > 0) _
                         OrElse (Not BinaryData Is Nothing AndAlso BinaryData.Length > 0)) Then
-                Dim _data As New CLS_DATA(CONFIG.WelraviaConnectionString)
+                Dim _data As New CLS_DATA(m_ConnectionString)
                 _data.SetDataAdapter_("select Id, FileData, Icon from MenuOption where Id = " & Id)
                 Dim dt As New DataTable
                 _data.DataAdapter.Fill(dt)
@@ -361,7 +361,7 @@ Public Class CLS_FILE01
             Next
             _groups = _groups.TrimEnd(",")
             _groups = _groups & " "
-            _Cmd.AppendLine(String.Format("grupos del usuario {0}", _groups))
+            _Cmd.AppendLine(String.Format("-- grupos del usuario {0}", _groups))
         End If
 
         _Cmd.AppendLine("")
@@ -380,7 +380,7 @@ Public Class CLS_FILE01
     End Function
     Public Function GetOptionTable(IncludeFileData As Boolean) As DataTable
         Try
-            Dim _dt As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable("select MenuOption.ProgramCode," & IIf(IncludeFileData, "FileData,", String.Empty) & "Icon, (MenuOption.ProgramCode --) as Nombre, (MenuOption.ProgramCode --) as NOMBRE2, MenuOption.* from MenuOption", m_ConnectionString)
+            Dim _dt As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable("select MenuOption.ProgramCode," & IIf(IncludeFileData, "FileData,", String.Empty) & "Icon, (MenuOption.ProgramCode) as Nombre, (MenuOption.ProgramCode) as NOMBRE2, MenuOption.* from MenuOption", m_ConnectionString)
             Return _dt
         Catch ex As Exception
             Dim msg As String = String.Format("Error: {0}", ex.Message)
