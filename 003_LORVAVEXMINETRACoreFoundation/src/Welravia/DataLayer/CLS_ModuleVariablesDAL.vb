@@ -37,7 +37,7 @@ Namespace Welravia.DataLayer
                                                               " VARIABLENAME = '" & sqlEscape(ModuleVariablesInfo.VariableName) & "' , " &
                                                               " DESCRIPTION = '" & sqlEscape(ModuleVariablesInfo.Description) & "' , " &
                                                               " TYPE = '" & sqlEscape(ModuleVariablesInfo.Type) & "' , " &
-                                                              " CREATEDATE = " & ModuleVariablesInfo.CreateDate & ", " &
+                                                              " CREATEDATE = '" & ModuleVariablesInfo.CreateDate & "', " &
                                                               " MODE_ = '" & sqlEscape(ModuleVariablesInfo.Mode) & "' " &
                                        " WHERE MODULENAME = '" & sqlEscape(ModuleVariablesInfo.ModuleName) & "'" &
                                        " AND VARIABLENAME = '" & sqlEscape(ModuleVariablesInfo.VariableName) & "' ", [GLOBAL].CONFIG.WelraviaConnectionString)
@@ -109,7 +109,7 @@ Namespace Welravia.DataLayer
             Catch ex As Exception
                 Dim mensaje As String = "Method: " & ex.TargetSite.Name & ". Error: " & ex.Message
                 Console.WriteLine(mensaje)
-                Return
+                Throw
             End Try
 
         End Sub
@@ -173,11 +173,13 @@ Namespace Welravia.DataLayer
 
 
                     If Not querySQL.Trim = String.Empty Then
-                        querySQL = "WHERE " + querySQL
+                        querySQL = "WHERE (" + querySQL.Substring(0, querySQL.Length - 5).Replace(" AND  OR ", " OR ") + ") AND "
+                    Else
+                        querySQL = "WHERE "
                     End If
 
                     Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT * FROM TBL_MODULEVARIABLES " _
-                                                               & " " & querySQL & " AND ROWNUM < 4000", [GLOBAL].CONFIG.WelraviaConnectionString)
+                                                               & " " & querySQL & " ROWNUM < 4000", [GLOBAL].CONFIG.WelraviaConnectionString)
 
                     If Not dt Is Nothing Then
                         If dt.Rows.Count > 0 Then
@@ -185,6 +187,16 @@ Namespace Welravia.DataLayer
                             For Each r As DataRow In dt.Rows
                                 ReDim Preserve listVariables(listVariables.Length)
                                 listVariables(listVariables.Length - 1) = New EntityObjects.CLS_ModuleVariablesInfo
+                                With listVariables(listVariables.Length - 1)
+                                    .ModuleName = r.Item("MODULENAME").ToString.Trim
+                                    .VariableName = r.Item("VARIABLENAME").ToString.Trim
+                                    .Description = r.Item("DESCRIPTION").ToString.Trim
+                                    .Type = r.Item("TYPE").ToString.Trim
+                                    If (Not IsDBNull(r.Item("CREATEDATE"))) Then
+                                        .CreateDate = CDate(r.Item("CREATEDATE"))
+                                    End If
+                                    .Mode = r.Item("MODE_").ToString.Trim
+                                End With
                             Next
                             Return listVariables
                         End If
