@@ -130,7 +130,8 @@ Public Class CLS_ProductInfo
                 With ProductInfo
                     Dim _sql As New StringBuilder
                     _sql.Append(String.Format("UPDATE IN_Product_Information SET {0} = '{1}' ", "IP_Pro_Version", sqlEscape(.WelraviaVersion)))
-                    _sql.Append(String.Format("WHERE {0} = {1}", "IP_Pro_Id", .Id))
+                    _sql.Append(String.Format("WHERE {0} = {1} ", "IP_Pro_Id", .Id))
+                    _sql.Append("SELECT @@ROWCOUNT")
                     Return CInt(SqlHelper.ExecuteScalar(_sql.ToString(), ConnectionString))
                 End With
             Else
