@@ -517,7 +517,7 @@ Namespace Welravia.DataLayer
           Dim Code As String = SqlHelper.ExecuteScalar(String.Format("SELECT NIVMEN00.NIVMENC1 FROM NIVMEN00 WHERE (NIVMEN00.NIVMENI0 = {0})", ItemId), ConnectionString)
           Return Code
         Else
-          Return False
+          Return Nothing
         End If
       Catch ex As Exception
         Throw New Exception(String.Format("ExistProgramCodeItem: {0}", ex.Message))

@@ -38,6 +38,7 @@ Namespace Welravia.DataLayer
             Dim sb As New Text.StringBuilder("select Id as item_id, Description, ProgramCode ")
             sb.AppendLine()
             sb.AppendLine("from OPCION_MENU")
+            sb.AppendLine("where Id not in (select MenuOptionId from RIBBON_CONFIG where MenuOptionId is not null)")
             Dim query = sb.ToString()
 
             Return SqlHelper.ExecuteDatatable(query, ConnectionString)
@@ -47,11 +48,11 @@ Namespace Welravia.DataLayer
             Dim q As New StringBuilder()
 
             ' Single quotes are doubled so the name stays inside its literal, e.g. it's becomes
-            ' 'it''s'. AND binds before OR, so this ON clause matches the Description test with
-            ' the join, or the ProgramCode test together with ItemType 0.
+            ' 'it''s'. A page matches on its own Description or on its parent's ProgramCode, and
+            ' must have ItemType 0; the left join keeps pages that have no parent row.
             q.AppendLine(String.Format("select count(p.Id)  FROM RIBBON_CONFIG p 
-join RIBBON_CONFIG a ON(a.Id = p.ParentId)
-and p.{0} = '{1}' OR a.{2} ='{3}'
+left join RIBBON_CONFIG a ON(a.Id = p.ParentId)
+where (p.{0} = '{1}' OR a.{2} ='{3}')
 and p.{4} = {5}", "Description", Replace(PageName, "'", "''"), "ProgramCode", Replace(PageName, "'", "''"), "ItemType", 0))
 
             q.AppendLine(String.Format("select count(p.Id)  FROM RIBBON_CONFIG p 
@@ -250,8 +251,8 @@ and p.{2} = {3}", "Description", Replace(PageName, "'", "''"), "ItemType", 0))
             Dim items As String = String.Empty & "delete RIBBON_CONFIG where Id in(select DISTINCT a.id from RIBBON_CONFIG a"
             items &= String.Format(" left join RIBBON_CONFIG b on a.id = b.ParentId  where a.ParentId = {0}", PageId)
             items &= " AND b.id is null)"
-            ' Runs on the global Welravia connection string, not on the ConnectionString property.
-            SqlHelper.ExecuteNonQuery(items, [GLOBAL].CONFIG.WelraviaConnectionString)
+            ' Runs on the ConnectionString property, like the other queries.
+            SqlHelper.ExecuteNonQuery(items, ConnectionString)
         End Sub
 
         Public Sub RibbonRemoveMissingItems(GroupId As Integer, CurrentOptionsList As List(Of String))
@@ -270,8 +271,8 @@ and p.{2} = {3}", "Description", Replace(PageName, "'", "''"), "ItemType", 0))
             If String.IsNullOrWhiteSpace(includeItems) Then
                 includeItems = "''"
             End If
-            ' Deletes the group's children whose ProgramCode is in the list.
-            Dim query As String = String.Format("delete RIBBON_CONFIG where ParentId = {0}", GroupId, "RIBBON_CONFIG") + String.Format(" and {0}.ProgramCode", "RIBBON_CONFIG") + String.Format(" in({0})", includeItems, "RIBBON_CONFIG") + ";"
+            ' Deletes the group's children whose ProgramCode is not in the list.
+            Dim query As String = String.Format("delete RIBBON_CONFIG where ParentId = {0}", GroupId, "RIBBON_CONFIG") + String.Format(" and {0}.ProgramCode", "RIBBON_CONFIG") + String.Format(" not in({0})", includeItems, "RIBBON_CONFIG") + ";"
             SqlHelper.ExecuteNonQuery(query, ConnectionString)
         End Sub
 
@@ -288,7 +289,7 @@ and p.{2} = {3}", "Description", Replace(PageName, "'", "''"), "ItemType", 0))
                 If ItemId > 0 Then
                     Return SqlHelper.ExecuteScalar(String.Format("select ProgramCode from RIBBON_CONFIG where ID ={0}", ItemId), ConnectionString)
                 End If
-                Return False
+                Return Nothing
             Catch ex As Exception
                 Throw New Exception(String.Format("Error obteniendo dato FindProgramCodeItem() Error: [{0}]", ex.Message))
             End Try
