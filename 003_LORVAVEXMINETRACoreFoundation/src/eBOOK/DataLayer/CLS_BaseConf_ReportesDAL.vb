@@ -250,7 +250,7 @@ Public Class CLS_BaseConf_ReportesDAL
 
         Dim Conteo As Integer = SqlHelper.ExecuteScalar("SELECT COUNT(ID) FROM BK_QUESTION WHERE IDREPORT = " & Id & "AND ACTIVE = 'y'", ConnectionString)
 
-        If Conteo = 1 Then
+        If Conteo > 0 Then
 
             Result = True
 

@@ -360,10 +360,10 @@ Namespace eBOOK.DataLayer
 
         Public Function HasQuestion() As Boolean
             Try
-                ' Returns True only when exactly one top-level question (IdPadre = 0) is attached.
-                ' A count of zero, or two or more, falls through to the default False.
+                ' Returns True when at least one top-level question (IdPadre = 0) is attached.
+                ' A count of zero falls through to the default False.
                 If CInt(LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar( _
-                    "SELECT COUNT(*) FROM REP_QUES WHERE conf_report_id = " & Me._conf_report_id & " AND IdPadre = 0", [GLOBAL].CONFIG.SystemConnectionString)) = 1 Then
+                    "SELECT COUNT(*) FROM REP_QUES WHERE conf_report_id = " & Me._conf_report_id & " AND IdPadre = 0", [GLOBAL].CONFIG.SystemConnectionString)) > 0 Then
 
                     Return True
                 End If
