@@ -97,7 +97,7 @@ Namespace eBOOK.DataLayer
 
                 ' Only Message goes through sqlEscape. LogDate is written as text in the pattern
                 ' shown, and the MMM month abbreviation follows the current culture.
-                sb.Append(String.Format("values ('{0}','{1}',{2}", Format(Bitacora.LogDate, "dd/MMM/yyyy hh:mm:ss"), Funciones.sqlEscape(Bitacora.Message), Bitacora.LogType))
+                sb.Append(String.Format("values ('{0}','{1}',{2}", Format(Bitacora.LogDate, "dd/MMM/yyyy HH:mm:ss"), Funciones.sqlEscape(Bitacora.Message), Bitacora.LogType))
 
                 sb.Append(String.Format(",{0}) ", Bitacora.UserId))
 
