@@ -360,6 +360,7 @@ Public Class CLS_BookVirtual
                         End If
                     Else
                         Console.WriteLine(p.a(7000723))
+                        Return -1
                     End If
                 Else
                     Console.WriteLine(p.a(7000784))
@@ -372,6 +373,7 @@ Public Class CLS_BookVirtual
         Catch ex As Exception
             Dim msg As String = p.a(7001409) + ex.TargetSite.Name.Trim + p.a(7045168) + ex.Message
             MessageBox.Show(msg, p.a(7077008), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
         End Try
     End Function
 
@@ -385,6 +387,7 @@ Public Class CLS_BookVirtual
             End If
         Catch ex As Exception
             MessageBox.Show(p.a(7001527) + ex.TargetSite.Name.Trim + p.a(7045168) + ex.Message, p.a(7077008), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Function
 
@@ -665,6 +668,7 @@ Public Class CLS_BookVirtual
                             Exit For
                         End If
                     Next
+                    workbook.Close()
                     If hojaAEncontrar Then
                         dt = ds.Tables(a - 1)
                     Else
@@ -809,7 +813,7 @@ Public Class CLS_BookVirtual
             detailID = CInt(fKeys(0).Item(p.a(7062497)))
             Return True
         Catch
-            Return False
+            Throw
         End Try
     End Function
 
