@@ -45,6 +45,7 @@ Namespace eBOOK.DataLayer
                         Me.Tipo = dr("COL_TYPE").ToString.ToUpper
                         If Not IsDBNull(dr("ORDEN")) Then Me.Orden = CInt(dr("ORDEN"))
                         If Not IsDBNull(dr("Tablero")) Then Me.Tablero = CInt(dr("Tablero"))
+                        Me.Estatus = dr("ESTADO").ToString.Trim
 
                         If Not IsDBNull(dr("Ocultar")) Then Me.Ocultar = CBool(dr("Ocultar"))
                         If Not IsDBNull(dr("ShowPercentage")) Then Me.ShowPercentage = CBool(dr("ShowPercentage"))
@@ -79,23 +80,23 @@ Namespace eBOOK.DataLayer
                             If where.Trim = String.Empty Then
                                 ' LIKE with % on both sides matches the text anywhere in the
                                 ' column.
-                                where = where & " UPPER(COL_DESCRI) LIKE '%" & sqlEscape(.Col_Descri.Trim()) & "%'"
+                                where = where & " UPPER(COL_DESCRI) LIKE '%" & sqlEscape(.Col_Descri.Trim().ToUpper()) & "%'"
                             Else
-                                where = where & " AND UPPER(COL_DESCRI) LIKE '%" & sqlEscape(.Col_Descri.Trim()) & "%'"
+                                where = where & " AND UPPER(COL_DESCRI) LIKE '%" & sqlEscape(.Col_Descri.Trim().ToUpper()) & "%'"
                             End If
                         End If
                         If .Columna.Trim().ToUpper <> FiltroIni.Columna.Trim().ToUpper Then
                             If where.Trim = String.Empty Then
-                                where = where & " UPPER(COLNAME) LIKE '%" & sqlEscape(.Columna.Trim()) & "%'"
+                                where = where & " UPPER(COLNAME) LIKE '%" & sqlEscape(.Columna.Trim().ToUpper()) & "%'"
                             Else
-                                where = where & " AND UPPER(COLNAME) LIKE '%" & sqlEscape(.Columna.Trim()) & "%'"
+                                where = where & " AND UPPER(COLNAME) LIKE '%" & sqlEscape(.Columna.Trim().ToUpper()) & "%'"
                             End If
                         End If
                         If .Estatus.Trim().ToUpper <> FiltroIni.Estatus.Trim().ToUpper Then
                             If where.Trim = String.Empty Then
-                                where = where & " UPPER(ESTADO) LIKE '%" & sqlEscape(.Estatus.Trim()) & "%'"
+                                where = where & " UPPER(ESTADO) LIKE '%" & sqlEscape(.Estatus.Trim().ToUpper()) & "%'"
                             Else
-                                where = where & " AND UPPER(ESTADO) LIKE '%" & sqlEscape(.Estatus.Trim()) & "%'"
+                                where = where & " AND UPPER(ESTADO) LIKE '%" & sqlEscape(.Estatus.Trim().ToUpper()) & "%'"
                             End If
                         End If
                         If .IdTablero <> FiltroIni.IdTablero Then
@@ -121,9 +122,9 @@ Namespace eBOOK.DataLayer
                         End If
                         If .Tipo.Trim.ToUpper <> FiltroIni.Tipo.Trim.ToUpper Then
                             If where.Trim = String.Empty Then
-                                where = where & " UPPER(COL_TYPE) LIKE '%" & sqlEscape(.Tipo.Trim()) & "%'"
+                                where = where & " UPPER(COL_TYPE) LIKE '%" & sqlEscape(.Tipo.Trim().ToUpper()) & "%'"
                             Else
-                                where = where & " AND UPPER(COL_TYPE) LIKE '%" & sqlEscape(.Tipo.Trim()) & "%'"
+                                where = where & " AND UPPER(COL_TYPE) LIKE '%" & sqlEscape(.Tipo.Trim().ToUpper()) & "%'"
                             End If
 
                         End If
