@@ -185,12 +185,12 @@ Namespace eBOOK.DataLayer
                     "com_tem_flag, genera_XLS, genera_XML) OUTPUT INSERTED.conf_report_id " & _
                     "VALUES ('" & Funciones.sqlEscape(Me._nombre_reporte) & "', " & _
                                 "'" & Funciones.sqlEscape(Mid(Me._cadena_reporte, 1, 4000)) & "', " & _
-                                "'" & Funciones.sqlEscape(Mid(Me._cadena_reporte, 4001, 8000)) & "', " & _
-                                "'" & Funciones.sqlEscape(Mid(Me._cadena_reporte, 8001, 12000)) & "', " & _
+                                "'" & Funciones.sqlEscape(Mid(Me._cadena_reporte, 4001, 4000)) & "', " & _
+                                "'" & Funciones.sqlEscape(Mid(Me._cadena_reporte, 8001, 4000)) & "', " & _
                                 "" & IIf(Me._Basico, 1, 0) & ", " & _
                                 "'" & Funciones.sqlEscape(Mid(Me._sentencia_sql, 1, 4000)) & "', " & _
-                                "'" & Funciones.sqlEscape(Mid(Me._sentencia_sql, 4001, 8000)) & "', " & _
-                                "'" & Funciones.sqlEscape(Mid(Me._sentencia_sql, 8001, 12000)) & "', " & _
+                                "'" & Funciones.sqlEscape(Mid(Me._sentencia_sql, 4001, 4000)) & "', " & _
+                                "'" & Funciones.sqlEscape(Mid(Me._sentencia_sql, 8001, 4000)) & "', " & _
                                 "" & IIf(Me._report_type <> 0, 1, 0) & ", " & _
                                 "" & Me._tablero & ", " & _
                                 "'" & Funciones.sqlEscape(Me._stored_proc) & "', " & _
@@ -214,12 +214,12 @@ Namespace eBOOK.DataLayer
                     "UPDATE CONF_REP SET " & _
                         "nombre='" & Funciones.sqlEscape(Me._nombre_reporte) & "'," & _
                         "cadena='" & Funciones.sqlEscape(Mid(Cadena, 1, 4000)) & "'," & _
-                        "cadena2='" & Funciones.sqlEscape(Mid(Cadena, 4001, 8000)) & "'," & _
-                        "cadena3='" & Funciones.sqlEscape(Mid(Cadena, 8001, 12000)) & "'," & _
+                        "cadena2='" & Funciones.sqlEscape(Mid(Cadena, 4001, 4000)) & "'," & _
+                        "cadena3='" & Funciones.sqlEscape(Mid(Cadena, 8001, 4000)) & "'," & _
                         "basico='" & IIf(Me._Basico, 1, 0) & "'," & _
                         "sentencia_sql='" & Funciones.sqlEscape(Mid(SentenciaSql, 1, 4000)) & "'," & _
-                        "sentencia_sql2='" & Funciones.sqlEscape(Mid(SentenciaSql, 4001, 8000)) & "'," & _
-                        "sentencia_sql3='" & Funciones.sqlEscape(Mid(SentenciaSql, 8001, 12000)) & "'," & _
+                        "sentencia_sql2='" & Funciones.sqlEscape(Mid(SentenciaSql, 4001, 4000)) & "'," & _
+                        "sentencia_sql3='" & Funciones.sqlEscape(Mid(SentenciaSql, 8001, 4000)) & "'," & _
                         "report_type='" & IIf(Me._report_type <> 0, 1, 0) & "'," & _
                         "tablero=" & Me._tablero & "," & _
                         "stored_proc='" & Funciones.sqlEscape(Me._stored_proc) & "'," & _
