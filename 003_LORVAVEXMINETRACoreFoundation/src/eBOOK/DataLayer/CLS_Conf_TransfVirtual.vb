@@ -274,7 +274,7 @@ Namespace eBOOK.DataLayer
 
                 ' This column list has no Id, so the table gives the new row its Id.
                 Dim sqlBuilder As New Text.StringBuilder("INSERT INTO dbo.Conf_ConeccionVirtual" &
-                                                        " (Bu_bloq,Uservidor, Uusuario, Upassword, Udatabase, Uschema, Utable, Ukeycol, Utabequiv, SpSearch_BookData, UAvanceAct, UseFile, FileName, WorkSheet, Service_Name, Protocolo, Puerto, ProveedorBD)")
+                                                        " (Bu_bloq,Uservidor, Uusuario, Upassword, Udatabase, Uschema, Utable, Ukeycol, Utabequiv, SpSearch_BookData, Avance, UseFile, FileName, WorkSheet, Service_Name, Protocolo, Puerto, ProveedorBD)")
                 sqlBuilder.Append(" VALUES (")
                 ' Integers go in without quotes. For example, m_bu_bloq = 3 and m_uservidor =
                 ' "srv" give "VALUES (3,'srv','...".
@@ -490,9 +490,9 @@ Namespace eBOOK.DataLayer
                         Else
                             Me.m_WorkSheet = tblData.Rows(0)("WorkSheet").ToString().Trim()
                         End If
-                        ReDim Me.m_KeyColNames(tblData.Rows.Count)
+                        ReDim Me.m_KeyColNames(tblData.Rows.Count - 1)
                         For i As Integer = 1 To tblData.Rows.Count
-                            Me.m_KeyColNames(i - 1) = tblData.Rows(0)("Ukeycol").ToString().Trim()
+                            Me.m_KeyColNames(i - 1) = tblData.Rows(i - 1)("Ukeycol").ToString().Trim()
                         Next
 
                         If IsDBNull(tblData.Rows(0)("Protocolo")) Then
@@ -716,72 +716,72 @@ Namespace eBOOK.DataLayer
                     End If
                     If Conf.UDatabase <> DefaultValues.UDatabase Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE UseName = '" & Funciones.sqlEscape(Conf.UDatabase) & "'"
+                            where = where & " WHERE UDatabase = '" & Funciones.sqlEscape(Conf.UDatabase) & "'"
                         Else
-                            where = where & " AND UseName = '" & Funciones.sqlEscape(Conf.UDatabase) & "'"
+                            where = where & " AND UDatabase = '" & Funciones.sqlEscape(Conf.UDatabase) & "'"
                         End If
                     End If
                     If Conf.UId <> DefaultValues.UId Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE PRFId = " & Conf.UId
+                            where = where & " WHERE Id = " & Conf.UId
                         Else
-                            where = where & " AND PRFId = " & Conf.UId
+                            where = where & " AND Id = " & Conf.UId
                         End If
                     End If
                     If Conf.UKeyCol <> DefaultValues.UKeyCol Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE KeyCol LIKE '" & Funciones.sqlEscape(Conf.UKeyCol) & "'"
+                            where = where & " WHERE Ukeycol LIKE '" & Funciones.sqlEscape(Conf.UKeyCol) & "'"
                         Else
-                            where = where & " AND KeyCol LIKE '" & Funciones.sqlEscape(Conf.UKeyCol) & "'"
+                            where = where & " AND Ukeycol LIKE '" & Funciones.sqlEscape(Conf.UKeyCol) & "'"
                         End If
                     End If
                     If Conf.UPassword <> DefaultValues.UPassword Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE Pasword LIKE '" & Funciones.sqlEscape(Conf.UPassword) & "'"
+                            where = where & " WHERE Upassword LIKE '" & Funciones.sqlEscape(Conf.UPassword) & "'"
                         Else
-                            where = where & " AND Pasword LIKE '" & Funciones.sqlEscape(Conf.UPassword) & "'"
+                            where = where & " AND Upassword LIKE '" & Funciones.sqlEscape(Conf.UPassword) & "'"
                         End If
                     End If
                     If Conf.UServidor <> DefaultValues.UServidor Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE Server LIKE '" & Funciones.sqlEscape(Conf.UServidor) & "'"
+                            where = where & " WHERE Uservidor LIKE '" & Funciones.sqlEscape(Conf.UServidor) & "'"
                         Else
-                            where = where & " AND Server LIKE '" & Funciones.sqlEscape(Conf.UServidor) & "'"
+                            where = where & " AND Uservidor LIKE '" & Funciones.sqlEscape(Conf.UServidor) & "'"
                         End If
                     End If
                     If Conf.UStoredProcedure <> DefaultValues.UStoredProcedure Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE Stored LIKE '" & Funciones.sqlEscape(Conf.UStoredProcedure) & "'"
+                            where = where & " WHERE SpSearch_BookData LIKE '" & Funciones.sqlEscape(Conf.UStoredProcedure) & "'"
                         Else
-                            where = where & " AND Stored LIKE '" & Funciones.sqlEscape(Conf.UStoredProcedure) & "'"
+                            where = where & " AND SpSearch_BookData LIKE '" & Funciones.sqlEscape(Conf.UStoredProcedure) & "'"
                         End If
                     End If
                     If Conf.UTabEquiv <> DefaultValues.UTabEquiv Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE TableEquiv LIKE '" & Funciones.sqlEscape(Conf.UTabEquiv) & "'"
+                            where = where & " WHERE Utabequiv LIKE '" & Funciones.sqlEscape(Conf.UTabEquiv) & "'"
                         Else
-                            where = where & " AND TableEquiv LIKE '" & Funciones.sqlEscape(Conf.UTabEquiv) & "'"
+                            where = where & " AND Utabequiv LIKE '" & Funciones.sqlEscape(Conf.UTabEquiv) & "'"
                         End If
                     End If
                     If Conf.UTable <> DefaultValues.UTable Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE TableName LIKE '" & Funciones.sqlEscape(Conf.UTable) & "'"
+                            where = where & " WHERE Utable LIKE '" & Funciones.sqlEscape(Conf.UTable) & "'"
                         Else
-                            where = where & " AND TableName LIKE '" & Funciones.sqlEscape(Conf.UTable) & "'"
+                            where = where & " AND Utable LIKE '" & Funciones.sqlEscape(Conf.UTable) & "'"
                         End If
                     End If
                     If Conf.UTableSchema <> DefaultValues.UTableSchema Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE SchemaName LIKE '" & Funciones.sqlEscape(Conf.UTableSchema) & "'"
+                            where = where & " WHERE Uschema LIKE '" & Funciones.sqlEscape(Conf.UTableSchema) & "'"
                         Else
-                            where = where & " AND SchemaName LIKE '" & Funciones.sqlEscape(Conf.UTableSchema) & "'"
+                            where = where & " AND Uschema LIKE '" & Funciones.sqlEscape(Conf.UTableSchema) & "'"
                         End If
                     End If
                     If Conf.UUsuario <> DefaultValues.UUsuario Then
                         If where.Trim() = String.Empty Then
-                            where = where & " WHERE Uid LIKE '" & Funciones.sqlEscape(Conf.UUsuario) & "'"
+                            where = where & " WHERE Uusuario LIKE '" & Funciones.sqlEscape(Conf.UUsuario) & "'"
                         Else
-                            where = where & " AND Uid LIKE '" & Funciones.sqlEscape(Conf.UUsuario) & "'"
+                            where = where & " AND Uusuario LIKE '" & Funciones.sqlEscape(Conf.UUsuario) & "'"
                         End If
                     End If
                     ' Because VB treats Nothing and "" as equal, an empty Protocolo or
@@ -815,7 +815,7 @@ Namespace eBOOK.DataLayer
                         End If
                     End If
 
-                    If where.Trim() <> String.Empty Then
+                    If where.Trim() <> String.Empty AndAlso Not where.TrimStart().StartsWith("WHERE") Then
                         where = " WHERE " & where
                     End If
 
