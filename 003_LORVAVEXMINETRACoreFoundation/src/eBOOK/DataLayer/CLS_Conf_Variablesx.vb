@@ -118,6 +118,7 @@ Namespace eBOOK.DataLayer
                 Dim msg As String
                 msg = "Error Actualizando Variable " + ex.Message
                 Console.WriteLine(msg)
+                Throw ex
             End Try
         End Function
 
