@@ -973,6 +973,7 @@ Namespace eBOOK.DataLayer
                                     .Tipo_Sec = CChar(Row("Tipo_Sec").ToString.Trim)
                                     If Not IsDBNull(Row("Idx_Tab")) Then .Idx_Tab = CShort(Row("Idx_Tab"))
                                     .F_Obs = CChar(Row("F_Obs").ToString.Trim)
+                                    If Not Row("Unico").ToString.Trim = String.Empty Then .m_Unico = CChar(Row("Unico").ToString.Trim)
                                     .Multiple = CChar(Row("Multiple").ToString.Trim)
                                 End With
                             Next
@@ -1056,6 +1057,7 @@ Namespace eBOOK.DataLayer
                                     .Tipo_Sec = CChar(Row("Tipo_Sec").ToString.Trim)
                                     If Not IsDBNull(Row("Idx_Tab")) Then .Idx_Tab = CShort(Row("Idx_Tab"))
                                     .F_Obs = CChar(Row("F_Obs").ToString.Trim)
+                                    If Not Row("Unico").ToString.Trim = String.Empty Then .m_Unico = CChar(Row("Unico").ToString.Trim)
                                     .Multiple = CChar(Row("Multiple").ToString.Trim)
                                 End With
                             Next
