@@ -164,21 +164,21 @@ Namespace eBOOK.DataLayer
                      & "CMP_FILTRO='" & ModFunciones.sqlEscape(Me.Cmp_Filtro) & "', " _
                      & "PLANTILLA=" & Me.Plantilla & ", " _
                      & "CMP_BINDING='" & ModFunciones.sqlEscape(Me.Cmp_Binding) & "', " _
-                     & "LLAVE='" & Me.Llave & "', " _
+                     & "LLAVE='" & ModFunciones.sqlEscape(Me.Llave) & "', " _
                      & "TAB_BNG=" & Me.Tab_Bng & ", " _
-                     & "OCULTO='" & Me.Oculto & "', " _
+                     & "OCULTO='" & ModFunciones.sqlEscape(Me.Oculto) & "', " _
                      & "REGISTROS=0, " _
                      & "FORMULA='" & ModFunciones.sqlEscape(Me.Formula) & "', " _
-                     & "LETRA='" & Me.Letra & "', " _
+                     & "LETRA='" & ModFunciones.sqlEscape(Me.Letra) & "', " _
                      & "ORDEN_CALCULO=" & Me.OrdenCalculo & ", " _
-                     & "SOLO_LECTURA='" & Me.SoloLectura & "', " _
+                     & "SOLO_LECTURA='" & ModFunciones.sqlEscape(Me.SoloLectura) & "', " _
                      & "CMP_BASE='" & Me.CmpBase & "', " _
                      & "REL_DEF='" & Me.Rel_Def & "', " _
                      & "NOMBRE='" & ModFunciones.sqlEscape(Me.m_Nombre) & "', " _
                      & "DOCUMENTACION='" & ModFunciones.sqlEscape(Me.Documentacion) & "', " _
                      & "VAL_ESPEC='" & ModFunciones.sqlEscape(Me.ValidacionEsp) & "', " _
                      & "FUN_ESPEC='" & ModFunciones.sqlEscape(Me.FuncionEsp) & "', " _
-                     & "FUN_AUTO='" & Me.FuncionAutomatica & "', " _
+                     & "FUN_AUTO='" & ModFunciones.sqlEscape(Me.FuncionAutomatica) & "', " _
                      & "ID_ADD_TABLE=" & Me.LinkBook & ", " _
                      & "USE_COLOR=" & IIf(Me.UseColor, 1, 0) _
                      & ", ID_VISTA=" & Me.LinkVista _
@@ -198,15 +198,15 @@ Namespace eBOOK.DataLayer
                      & "', CMP_PADRE='" & ModFunciones.sqlEscape(Me.Cmp_Padre) _
                      & "', CMP_FILTRO='" & ModFunciones.sqlEscape(Me.Cmp_Filtro) _
                      & "', CMP_BINDING='" & ModFunciones.sqlEscape(Me.Cmp_Binding) _
-                     & "', LLAVE='" & Me.Llave _
+                     & "', LLAVE='" & ModFunciones.sqlEscape(Me.Llave) _
                      & "', TAB_BNG=" & Me.Tab_Bng _
                      & ", FORMULA='" & ModFunciones.sqlEscape(Me.Formula) _
-                     & "', ACTUALIZA_CHECKA = '" & Me.OrdenCalculo _
+                     & "', ACTUALIZA_CHECKA = '" & IIf(Me.ActualizaChecka, "1", "0") _
                      & "', REL_DEF='" & Me.Rel_Def _
                      & "', DOCUMENTACION='" & ModFunciones.sqlEscape(Me.Documentacion) _
                      & "', VAL_ESPEC='" & ModFunciones.sqlEscape(Me.ValidacionEsp) _
                      & "', FUN_ESPEC='" & ModFunciones.sqlEscape(Me.FuncionEsp) _
-                     & "', FUN_AUTO='" & Me.FuncionAutomatica _
+                     & "', FUN_AUTO='" & ModFunciones.sqlEscape(Me.FuncionAutomatica) _
                      & "', ID_ADD_TABLE=" & Me.LinkBook _
                      & ", USE_COLOR=" & If(Me.UseColor, 1, 0) _
                      & ", ID_VISTA=" & Me.LinkVista _
@@ -253,21 +253,21 @@ Namespace eBOOK.DataLayer
                          & "CMP_FILTRO='" & ModFunciones.sqlEscape(Me.Cmp_Filtro) & "', " _
                          & "PLANTILLA=" & Me.Plantilla & ", " _
                          & "CMP_BINDING='" & ModFunciones.sqlEscape(Me.Cmp_Binding) & "', " _
-                         & "LLAVE='" & Me.Llave & "', " _
+                         & "LLAVE='" & ModFunciones.sqlEscape(Me.Llave) & "', " _
                          & "TAB_BNG=" & Me.Tab_Bng & ", " _
-                         & "OCULTO='" & Me.Oculto & "', " _
+                         & "OCULTO='" & ModFunciones.sqlEscape(Me.Oculto) & "', " _
                          & "REGISTROS=0, " _
                          & "FORMULA='" & ModFunciones.sqlEscape(Me.Formula) & "', " _
-                         & "LETRA='" & Me.Letra & "', " _
+                         & "LETRA='" & ModFunciones.sqlEscape(Me.Letra) & "', " _
                          & "ORDEN_CALCULO=" & Me.OrdenCalculo & ", " _
-                         & "SOLO_LECTURA='" & Me.SoloLectura & "', " _
+                         & "SOLO_LECTURA='" & ModFunciones.sqlEscape(Me.SoloLectura) & "', " _
                          & "CMP_BASE='" & Me.CmpBase & "', " _
                          & "REL_DEF='" & Me.Rel_Def & "', " _
                          & "NOMBRE='" & ModFunciones.sqlEscape(Me.m_Nombre) & "', " _
                          & "DOCUMENTACION='" & ModFunciones.sqlEscape(Me.Documentacion) & "', " _
                          & "VAL_ESPEC='" & ModFunciones.sqlEscape(Me.ValidacionEsp) & "', " _
                          & "FUN_ESPEC='" & ModFunciones.sqlEscape(Me.FuncionEsp) & "', " _
-                         & "FUN_AUTO='" & Me.FuncionAutomatica & "', " _
+                         & "FUN_AUTO='" & ModFunciones.sqlEscape(Me.FuncionAutomatica) & "', " _
                          & "ID_ADD_TABLE=" & Me.LinkBook & ", " _
                          & "USE_COLOR=" & IIf(Me.UseColor, 1, 0) _
                          & ", ID_VISTA=" & Me.LinkVista _
@@ -289,16 +289,16 @@ Namespace eBOOK.DataLayer
                          & "', CMP_PADRE='" & ModFunciones.sqlEscape(Me.Cmp_Padre) _
                          & "', CMP_FILTRO='" & ModFunciones.sqlEscape(Me.Cmp_Filtro) _
                          & "', CMP_BINDING='" & ModFunciones.sqlEscape(Me.Cmp_Binding) _
-                         & "', LLAVE='" & Me.Llave _
+                         & "', LLAVE='" & ModFunciones.sqlEscape(Me.Llave) _
                          & "', TAB_BNG=" & Me.Tab_Bng _
                          & ", FORMULA='" & ModFunciones.sqlEscape(Me.Formula) _
-                         & "', ACTUALIZA_CHECKA = '" & Me.OrdenCalculo _
+                         & "', ACTUALIZA_CHECKA = '" & IIf(Me.ActualizaChecka, "1", "0") _
                          & "', REL_DEF='" & Me.Rel_Def _
                          & "', DOCUMENTACION='" & ModFunciones.sqlEscape(Me.Documentacion) _
                          & "', VAL_ESPEC='" & ModFunciones.sqlEscape(Me.ValidacionEsp) _
                          & "', FUN_ESPEC='" & ModFunciones.sqlEscape(Me.FuncionEsp) _
-                         & "', FUN_AUTO='" & Me.FuncionAutomatica _
-                         & "', ID_ADD_TABLE=" & IIf(Me.LinkBook <> 0, 1, 0) _
+                         & "', FUN_AUTO='" & ModFunciones.sqlEscape(Me.FuncionAutomatica) _
+                         & "', ID_ADD_TABLE=" & Me.LinkBook _
                          & ", USE_COLOR=" & If(Me.UseColor, 1, 0) _
                          & ", ID_VISTA=" & Me.LinkVista _
                          & ", DISPLAY_FORMAT='" & ModFunciones.sqlEscape(Me.m_DisplayFormat) _
@@ -348,21 +348,21 @@ Namespace eBOOK.DataLayer
                          & "CMP_FILTRO='" & ModFunciones.sqlEscape(Me.Cmp_Filtro) & "', " _
                          & "PLANTILLA=" & Me.Plantilla & ", " _
                          & "CMP_BINDING='" & ModFunciones.sqlEscape(Me.Cmp_Binding) & "', " _
-                         & "LLAVE='" & Me.Llave & "', " _
+                         & "LLAVE='" & ModFunciones.sqlEscape(Me.Llave) & "', " _
                          & "TAB_BNG=" & Me.Tab_Bng & ", " _
-                         & "OCULTO='" & Me.Oculto & "', " _
+                         & "OCULTO='" & ModFunciones.sqlEscape(Me.Oculto) & "', " _
                          & "REGISTROS=0, " _
                          & "FORMULA='" & ModFunciones.sqlEscape(Me.Formula) & "', " _
-                         & "LETRA='" & Me.Letra & "', " _
+                         & "LETRA='" & ModFunciones.sqlEscape(Me.Letra) & "', " _
                          & "ORDEN_CALCULO=" & Me.OrdenCalculo & ", " _
-                         & "SOLO_LECTURA='" & Me.SoloLectura & "', " _
+                         & "SOLO_LECTURA='" & ModFunciones.sqlEscape(Me.SoloLectura) & "', " _
                          & "CMP_BASE='" & Me.CmpBase & "', " _
                          & "REL_DEF='" & Me.Rel_Def & "', " _
                          & "NOMBRE='" & ModFunciones.sqlEscape(Me.m_Nombre) & "', " _
                          & "DOCUMENTACION='" & ModFunciones.sqlEscape(Me.Documentacion) & "', " _
                          & "VAL_ESPEC='" & ModFunciones.sqlEscape(Me.ValidacionEsp) & "', " _
                          & "FUN_ESPEC='" & ModFunciones.sqlEscape(Me.FuncionEsp) & "', " _
-                         & "FUN_AUTO='" & Me.FuncionAutomatica & "', " _
+                         & "FUN_AUTO='" & ModFunciones.sqlEscape(Me.FuncionAutomatica) & "', " _
                          & "ID_ADD_TABLE=" & Me.LinkBook & ", " _
                          & "USE_COLOR=" & IIf(Me.UseColor, 1, 0) _
                          & ", ID_VISTA=" & Me.LinkVista _
@@ -386,15 +386,15 @@ Namespace eBOOK.DataLayer
                          & "', CMP_PADRE='" & ModFunciones.sqlEscape(Me.Cmp_Padre) _
                          & "', CMP_FILTRO='" & ModFunciones.sqlEscape(Me.Cmp_Filtro) _
                          & "', CMP_BINDING='" & ModFunciones.sqlEscape(Me.Cmp_Binding) _
-                         & "', LLAVE='" & Me.Llave _
+                         & "', LLAVE='" & ModFunciones.sqlEscape(Me.Llave) _
                          & "', TAB_BNG=" & Me.Tab_Bng _
                          & ", FORMULA='" & ModFunciones.sqlEscape(Me.Formula) _
-                         & "', ACTUALIZA_CHECKA = '" & Me.OrdenCalculo _
+                         & "', ACTUALIZA_CHECKA = '" & IIf(Me.ActualizaChecka, "1", "0") _
                          & "', REL_DEF='" & Me.Rel_Def _
                          & "', DOCUMENTACION='" & ModFunciones.sqlEscape(Me.Documentacion) _
                          & "', VAL_ESPEC='" & ModFunciones.sqlEscape(Me.ValidacionEsp) _
                          & "', FUN_ESPEC='" & ModFunciones.sqlEscape(Me.FuncionEsp) _
-                         & "', FUN_AUTO='" & Me.FuncionAutomatica _
+                         & "', FUN_AUTO='" & ModFunciones.sqlEscape(Me.FuncionAutomatica) _
                          & "', ID_ADD_TABLE=" & Me.LinkBook _
                          & ", USE_COLOR=" & If(Me.UseColor, 1, 0) _
                          & ", ID_VISTA=" & Me.LinkVista _
@@ -522,7 +522,7 @@ Namespace eBOOK.DataLayer
                     If Row("LLAVE").ToString.Trim <> String.Empty Then Me.Llave = Row("LLAVE").ToString.Trim
                     If Not IsDBNull(Row("TAB_BNG")) Then Me.Tab_Bng = CType(Row("TAB_BNG"), Integer)
                     If Row("OCULTO").ToString.Trim <> String.Empty Then Me.Oculto = Row("OCULTO").ToString.Trim
-                    If Row("ACTUALIZA_CHECKA").ToString.Trim.ToUpper = "TRUE" Then Me.ActualizaChecka = True
+                    If Row("ACTUALIZA_CHECKA").ToString.Trim <> String.Empty Then Me.ActualizaChecka = (Row("ACTUALIZA_CHECKA").ToString.Trim.ToUpper = "TRUE" OrElse Row("ACTUALIZA_CHECKA").ToString.Trim = "1")
                     If Row("UNICO").ToString.Trim <> String.Empty Then Me.m_Unico = CType(Row("UNICO").ToString.Trim, Char)
                     Me.Formula = Row("FORMULA").ToString.Trim
                     Me.Letra = Row("LETRA").ToString.Trim
@@ -1683,10 +1683,10 @@ Namespace eBOOK.DataLayer
         Public Shared Function GetLetter(ByVal Counter As Short) As String
             Dim iPos1, iPos2 As UInt16
             Try
-                If Counter >= 0 AndAlso Counter <= 26 Then
+                If Counter >= 0 AndAlso Counter < 26 Then
                     Return CType(Chr(65 + Counter), String)
                 End If
-                iPos1 = CType(Counter / 26, UInt16)
+                iPos1 = CType(Counter \ 26, UInt16)
                 iPos2 = CType(Counter Mod 26, UInt16)
                 Return CType(Chr(64 + iPos1), String) & CType(Chr(65 + iPos2), String)
             Catch ex As Exception
