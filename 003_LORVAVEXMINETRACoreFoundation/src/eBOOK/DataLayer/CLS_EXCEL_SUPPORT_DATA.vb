@@ -42,6 +42,7 @@ Public Class CLS_EXCEL_SUPPORT_DATA
         Try
             Dim factory = SpreadsheetGear.Factory.GetWorkbookSet()
             Dim wb = SpreadsheetGear.Factory.GetWorkbook(fileName)
+            wb.Close()
             Return True
         Catch ex As Exception
             Return False
