@@ -14,7 +14,7 @@ Public Class CLS_MenuPermitions
     End Sub
     Public Function SaveMenuPermition(Initials As String, ItemId As Integer, Permition As Boolean) As Boolean
         Dim query = My.Resources.SaveMenuPermitionByUser
-        SqlHelper.ExecuteNonQuery(String.Format(query, EscapeSql(Initials), ItemId, IIf(Permition, 1, 0)), ConnectionString)
+        SqlHelper.ExecuteNonQuery(String.Format(query, sqlEscape(Initials), ItemId, IIf(Permition, 1, 0)), ConnectionString)
         Return True
     End Function
     Public Function SaveMenuPermition(Initials As String, Data As DataTable, tipo As Integer) As Boolean
@@ -45,12 +45,12 @@ Public Class CLS_MenuPermitions
             If Convert.ToBoolean(row.Item("PERMITION")) Then
                 p = 1
             End If
-            sb.AppendLine(String.Format(My.Resources.InsertUserPermitioBuilder, Convert.ToInt32(row.Item("ID_MENU_ITEM")), EscapeSql(Initials), p))
+            sb.AppendLine(String.Format(My.Resources.InsertUserPermitioBuilder, Convert.ToInt32(row.Item("ID_MENU_ITEM")), sqlEscape(Initials), p))
         Next
         sb.AppendLine()
         sb.AppendLine(String.Format(My.Resources.DeletePositionPermitionsBuilder, queryD, queryD, queryI))
         sb.AppendLine()
-        sb.AppendLine(String.Format(My.Resources.PositionPermitionInsert, queryD, EscapeSql(Initials), queryD, queryI))
+        sb.AppendLine(String.Format(My.Resources.PositionPermitionInsert, queryD, sqlEscape(Initials), queryD, queryI))
         sb.AppendLine(My.Resources.WhenOthersBlock)
         SqlHelper.ExecuteNonQuery(sb.ToString(), ConnectionString)
         Return True
@@ -60,7 +60,7 @@ Public Class CLS_MenuPermitions
         If dtMenu IsNot Nothing AndAlso dtMenu.Rows.Count > 0 Then
             Dim sb As New System.Text.StringBuilder()
             For Each row As DataRow In dtMenu.Rows
-                sb.AppendLine(String.Format(My.Resources.SaveMenuPermitionByUser, EscapeSql(Initials), row("ID_MENU_ITEM"), 1))
+                sb.AppendLine(String.Format(My.Resources.SaveMenuPermitionByUser, sqlEscape(Initials), row("ID_MENU_ITEM"), 1))
             Next
             SqlHelper.ExecuteNonQuery(sb.ToString(), ConnectionString)
             Return True
@@ -69,34 +69,34 @@ Public Class CLS_MenuPermitions
     End Function
     Public Function SavePositionMenuPermition(PositionCode As String, ItemId As Integer, Permition As Boolean) As Boolean
         Dim query = My.Resources.SavePositionMenuPermition
-        SqlHelper.ExecuteNonQuery(String.Format(query, EscapeSql(PositionCode.Trim), ItemId, IIf(Permition, 1, 0)), ConnectionString)
+        SqlHelper.ExecuteNonQuery(String.Format(query, sqlEscape(PositionCode.Trim), ItemId, IIf(Permition, 1, 0)), ConnectionString)
         Return True
     End Function
     Public Function SaveGroupMenuPermition(GroupCode As String, ItemId As Integer, Permition As Boolean) As Boolean
         Dim query = My.Resources.SaveGroupPermition
-        SqlHelper.ExecuteNonQuery(String.Format(query, EscapeSql(GroupCode.Trim), ItemId, IIf(Permition, 1, 0)), ConnectionString)
+        SqlHelper.ExecuteNonQuery(String.Format(query, sqlEscape(GroupCode.Trim), ItemId, IIf(Permition, 1, 0)), ConnectionString)
         Return True
     End Function
     Public Function GetMenuPermitionsByUser(Initials As String) As DataTable
         Dim query = My.Resources.GetMenuPermitionByUser
-        Return SqlHelper.ExecuteDatatable(String.Format(query, EscapeSql(Initials.Trim)), ConnectionString)
+        Return SqlHelper.ExecuteDatatable(String.Format(query, sqlEscape(Initials.Trim)), ConnectionString)
     End Function
     Public Function GetMenuPermitionByPositionCode(PositionCode As String) As DataTable
         Dim query = My.Resources.MenuPermitionByPositionCode
-        Return SqlHelper.ExecuteDatatable(String.Format(query, EscapeSql(PositionCode.Trim)), ConnectionString)
+        Return SqlHelper.ExecuteDatatable(String.Format(query, sqlEscape(PositionCode.Trim)), ConnectionString)
     End Function
     Public Function GetMenuPermitionByGroupCode(GroupCode As String) As DataTable
         Dim query = My.Resources.GetMenuPermitionByGroupCode
-        Return SqlHelper.ExecuteDatatable(String.Format(query, EscapeSql(GroupCode.Trim)), ConnectionString)
+        Return SqlHelper.ExecuteDatatable(String.Format(query, sqlEscape(GroupCode.Trim)), ConnectionString)
     End Function
     Public Function GetAllUserPermitions(Initials As String, PositionCode As String, GroupCode As String) As DataTable
-        Dim query = String.Format(My.Resources.GetAllUserPermitions, EscapeSql(Initials))
+        Dim query = String.Format(My.Resources.GetAllUserPermitions, sqlEscape(Initials))
         Dim dtUserPermitions As DataTable = SqlHelper.ExecuteDatatable(query, ConnectionString)
-        query = String.Format(My.Resources.GetAllPositionPermitions, EscapeSql(PositionCode))
+        query = String.Format(My.Resources.GetAllPositionPermitions, sqlEscape(PositionCode))
         Dim dtPositionPermitions As DataTable = SqlHelper.ExecuteDatatable(query, ConnectionString)
 
         If String.IsNullOrWhiteSpace(Initials) Then
-            query = String.Format(My.Resources.GetAllGroupPermitions, EscapeSql(GroupCode))
+            query = String.Format(My.Resources.GetAllGroupPermitions, sqlEscape(GroupCode))
         Else
             Dim usr = CLS_USUARIO.GetUsuaurioByIniciales_(Initials)
             Dim inClause As String = "IN ("
@@ -121,10 +121,10 @@ Public Class CLS_MenuPermitions
     Public Function GetAllUserPermitionsv2(Initials As String, PositionCode As String, GroupCode As String) As DataTable
         Dim sb As New Text.StringBuilder(My.Resources.GetAllPermitions)
         sb.AppendLine()
-        sb.AppendLine(String.Format(My.Resources.ADDUserCode, EscapeSql(Initials)))
-        sb.AppendLine(String.Format(My.Resources.ADDPositionCode, EscapeSql(PositionCode)))
+        sb.AppendLine(String.Format(My.Resources.ADDUserCode, sqlEscape(Initials)))
+        sb.AppendLine(String.Format(My.Resources.ADDPositionCode, sqlEscape(PositionCode)))
         If String.IsNullOrWhiteSpace(Initials) Then
-            sb.AppendLine(String.Format(My.Resources.ADDGroupCode, EscapeSql(GroupCode)))
+            sb.AppendLine(String.Format(My.Resources.ADDGroupCode, sqlEscape(GroupCode)))
         Else
             Dim dtGroups = GetGroupUser(Initials)
             Dim inClause As String = "IN ("
@@ -143,10 +143,10 @@ Public Class CLS_MenuPermitions
     Public Function GetAllUserPermitionsMenu(Initials As String, PositionCode As String, GroupCode As String) As DataTable
         Dim sb As New Text.StringBuilder(My.Resources.GetAllPermitionsMenu)
         sb.AppendLine()
-        sb.AppendLine(String.Format(My.Resources.ADDUserCode, EscapeSql(Initials)))
-        sb.AppendLine(String.Format(My.Resources.ADDPositionCode, EscapeSql(PositionCode)))
+        sb.AppendLine(String.Format(My.Resources.ADDUserCode, sqlEscape(Initials)))
+        sb.AppendLine(String.Format(My.Resources.ADDPositionCode, sqlEscape(PositionCode)))
         If String.IsNullOrWhiteSpace(Initials) Then
-            sb.AppendLine(String.Format(My.Resources.ADDGroupCode, EscapeSql(GroupCode)))
+            sb.AppendLine(String.Format(My.Resources.ADDGroupCode, sqlEscape(GroupCode)))
         Else
             Dim dtGroups = GetGroupUser(Initials)
             Dim inClause As String = "IN ("
@@ -163,17 +163,13 @@ Public Class CLS_MenuPermitions
     End Function
     Public Function GetGroupUser(INICPW As String) As DataTable
         Dim sb As New Text.StringBuilder
-        sb.AppendLine(String.Format(My.Resources.GetUserGroupString, EscapeSql(INICPW)))
+        sb.AppendLine(String.Format(My.Resources.GetUserGroupString, sqlEscape(INICPW)))
         Return SqlHelper.ExecuteDatatable(sb.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
     End Function
     Public Function GetMenuAll() As DataTable
         Dim sb As New Text.StringBuilder(My.Resources.GetAllMenu)
         sb.AppendLine()
         Return SqlHelper.ExecuteDatatable(sb.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_SIST)
-    End Function
-    Private Shared Function EscapeSql(value As String) As String
-        If value Is Nothing Then Return Nothing
-        Return value.Replace("'", "''")
     End Function
 End Class
 End Namespace

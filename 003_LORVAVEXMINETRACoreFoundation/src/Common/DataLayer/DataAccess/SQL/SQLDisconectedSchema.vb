@@ -37,13 +37,7 @@ Namespace Common.DataLayer.DataAccess.SQL
                         Dt = New DataTable
                         For Each DrSchema As DataRow In DtSchema.Rows
 
-                            Dim ColumnName As String = DrSchema("ColumnName").ToString
-                            Dim ColumnIndex As Integer = 1
-                            While Dt.Columns.Contains(ColumnName)
-                                ColumnIndex += 1
-                                ColumnName = DrSchema("ColumnName").ToString & ColumnIndex.ToString
-                            End While
-                            Dt.Columns.Add(ColumnName, Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
+                            Dt.Columns.Add(UniqueColumnName(Dt, DrSchema("ColumnName").ToString), Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
 
                         Next
 
@@ -122,13 +116,7 @@ Namespace Common.DataLayer.DataAccess.SQL
                         Dt = New DataTable
                         For Each DrSchema As DataRow In DtSchema.Rows
 
-                            Dim ColumnName As String = DrSchema("ColumnName").ToString
-                            Dim ColumnIndex As Integer = 1
-                            While Dt.Columns.Contains(ColumnName)
-                                ColumnIndex += 1
-                                ColumnName = DrSchema("ColumnName").ToString & ColumnIndex.ToString
-                            End While
-                            Dt.Columns.Add(ColumnName, Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
+                            Dt.Columns.Add(UniqueColumnName(Dt, DrSchema("ColumnName").ToString), Type.GetType(DrSchema("DataType").ToString))  'Set the DataType
 
                         Next
 
@@ -175,6 +163,17 @@ Namespace Common.DataLayer.DataAccess.SQL
             End Try
 
 
+        End Function
+
+        ' A name the query returns twice gets a number the second time: ProgramCode, ProgramCode2.
+        Private Shared Function UniqueColumnName(ByVal Dt As DataTable, ByVal Name As String) As String
+            Dim ColumnName As String = Name
+            Dim ColumnIndex As Integer = 1
+            While Dt.Columns.Contains(ColumnName)
+                ColumnIndex += 1
+                ColumnName = Name & ColumnIndex.ToString
+            End While
+            Return ColumnName
         End Function
 
         ''' <summary>
