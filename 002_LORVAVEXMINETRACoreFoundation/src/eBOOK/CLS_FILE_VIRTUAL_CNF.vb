@@ -43,6 +43,7 @@ Namespace eBook
             ReDim Me.IncludeColumn(0)
             ReDim Me.ColumnName(0)
             ReDim Me.ColumnType(0)
+            ReDim Me.KeyColumn(0)
             Me.bookCode = -1
             Me.templateCode = -1
             Me.i = 1
@@ -103,6 +104,7 @@ Namespace eBook
             ReDim Me.IncludeColumn(0)
             ReDim Me.ColumnName(0)
             ReDim Me.ColumnType(0)
+            ReDim Me.KeyColumn(0)
             Me.bookCode = -1
             Me.templateCode = -1
             Me.i = 1

@@ -47,6 +47,7 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
         Me._includeColumn = New String(0) {}
         Me._ColumnName = New String(0) {}
         Me._ColumnType = New String(0) {}
+        Me._keyColumn = New String(0) {}
         Me._originalName = New String(0) {}
         Me._bookCode = -1
         Me._templateCode = -1
@@ -81,10 +82,10 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
                 ReDim Me._originalName(n - 1)
 
                 For i As Integer = 1 To n
-                    Me._includeColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Name"))
-                    Me._ColumnName(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Type"))
-                    Me._ColumnType(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_key"))
-                    Me._keyColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("fvcol_include"))
+                    Me._includeColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("fvcol_include"))
+                    Me._ColumnName(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Name"))
+                    Me._ColumnType(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Type"))
+                    Me._keyColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_key"))
                     Me._originalName(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_origin_name"))
 
                 Next
@@ -133,8 +134,8 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
             If n > 0 Then
                 Me._workSheetName = obj_Dataset.Tables("CNF").Rows(0).Item("FVData_SheetName").ToString().Trim()
                 Me._BookName = obj_Dataset.Tables("CNF").Rows(0).Item("FVData_Name").ToString().Trim()
-                Me._bookCode = bookCode
-                Me._templateCode = templateCode
+                Me._bookCode = BookId
+                Me._templateCode = CInt(obj_Dataset.Tables("CNF").Rows(0).Item("tmpl_cd"))
                 Me._lastImportDate = obj_Dataset.Tables("CNF").Rows(0).Item("fvcol_lastUpdate")
                 Me._lastFileImported = obj_Dataset.Tables("CNF").Rows(0).Item("fvcol_lastFile")
 
@@ -146,10 +147,10 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
                 ReDim Me._originalName(n - 1)
 
                 For i = 1 To n
-                    Me._includeColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Name"))
-                    Me._ColumnName(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Type"))
-                    Me._ColumnType(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_key"))
-                    Me._keyColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("fvcol_include"))
+                    Me._includeColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("fvcol_include"))
+                    Me._ColumnName(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Name"))
+                    Me._ColumnType(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_Type"))
+                    Me._keyColumn(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_key"))
                     Me._originalName(i - 1) = CStr(obj_Dataset.Tables("CNF").Rows(i - 1).Item("FVCol_origin_name"))
 
                 Next
@@ -202,18 +203,21 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
 
             ' The delete uses the same key the constructor reads by, so saving again replaces rows
             ' instead of adding duplicates.
-            Dim a As String = "delete from bk_cnf_file_Virtual " + " where bok_cd=" + CStr(Me._bookCode) + " and tmpl_cd=" + CStr(Me._templateCode) + " and FVDATA_NAME='" + Replace(Me._BookName, "'", "''") + "' ; коммит;" + vbCrLf
+            Dim a As String = "delete from bk_cnf_file_Virtual " + " where bok_cd=" + CStr(Me._bookCode) + " and tmpl_cd=" + CStr(Me._templateCode) + " and FVDATA_NAME='" + Replace(Me._BookName, "'", "''") + "'"
 
-            Dim sqlInsert As String = "insert all " + vbCrLf + " into bk_cnf_file_virtual (BOK_CD,TMPL_CD,FVDATA_SHEETNAME,FVDATA_NAME,FVDATA_FNAME,FVCOL_NAME,FVCOL_ORIGIN_NAME,FVCOL_TYPE,FVCOL_KEY,FVCOL_INCLUDE) " + vbCrLf + " values ("
+            Dim sqlInsert As String = " into bk_cnf_file_virtual (BOK_CD,TMPL_CD,FVDATA_SHEETNAME,FVDATA_NAME,FVDATA_FNAME,FVCOL_NAME,FVCOL_ORIGIN_NAME,FVCOL_TYPE,FVCOL_KEY,FVCOL_INCLUDE) " + vbCrLf + " values ("
+            Dim b As String = "insert all " + vbCrLf
 
             For h = 1 To Me._IncludeColumn.Length
-                a = a + sqlInsert + CStr(Me._BookCode) + "," + CStr(Me._templateCode) + ",'" + Replace(Me._workSheetName, "'", "''") + "','" + Replace(Me._BookName, "'", "''") + "','" + Replace(Me._lastFileImported, "'", "''") + "','" + Replace(Me._IncludeColumn(h - 1), "'", "''") _
-                        + "','" + Replace(Me._columnname(h - 1), "'", "''") + "','" + Replace(Me._columnType(h - 1), "'", "''") + "','" _
-                           + Replace(Me._keyColumn(h - 1), "'", "''") + "','" + Replace(Me._originalName(h - 1), "'", "''") + "')" & vbCrLf
+                b = b + sqlInsert + CStr(Me._BookCode) + "," + CStr(Me._templateCode) + ",'" + Replace(Me._workSheetName, "'", "''") + "','" + Replace(Me._BookName, "'", "''") + "','" + Replace(Me._lastFileImported, "'", "''") + "','" + Replace(Me._columnname(h - 1), "'", "''") _
+                        + "','" + Replace(Me._originalName(h - 1), "'", "''") + "','" + Replace(Me._columnType(h - 1), "'", "''") + "','" _
+                           + Replace(Me._keyColumn(h - 1), "'", "''") + "','" + Replace(Me._IncludeColumn(h - 1), "'", "''") + "')" & vbCrLf
             Next
+            b = b + "select * from dual"
 
-            ' Delete and inserts go to the database as a single command string.
+            ' Delete and inserts go to the database as two commands, the delete first.
             LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(a, CONFIG.CONN_STRING_BOOK)
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(b, CONFIG.CONN_STRING_BOOK)
         Catch ex As Exception
 
             ' Failures are shown to the user only; the caller gets no result.
@@ -259,10 +263,12 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
             Dim cantRows As Integer = dt.Rows.Count
             Dim i As Integer
             For i = 1 To cantRows
-                sqlDelete &= sqlInsert & " select " & templateId & ",'" & Replace(dt.Rows(i - 1).Item("FVData_SheetName").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("fvcol_lastFile").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("FVCol_Name").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("FVCol_Type").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("FVCol_key").ToString.Trim, "'", "''") & " from dual union " & vbCrLf
+                If i > 1 Then sqlInsert &= " union " & vbCrLf
+                sqlInsert &= " select " & templateId & ",'" & Replace(dt.Rows(i - 1).Item("FVData_SheetName").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("fvcol_lastFile").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("FVCol_Name").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("FVCol_Type").ToString.Trim, "'", "''") & "','" & Replace(dt.Rows(i - 1).Item("FVCol_key").ToString.Trim, "'", "''") & "' from dual " & vbCrLf
             Next
 
             SqlHelper.ExecuteNonQuery(sqlDelete, CONFIG.CONN_STRING_BOOK)
+            If cantRows > 0 Then SqlHelper.ExecuteNonQuery(sqlInsert, CONFIG.CONN_STRING_BOOK)
             Return 0
         Catch ex As Exception
             MessageBox.Show("Error replaceConfigInfo:" & ex.Message)
