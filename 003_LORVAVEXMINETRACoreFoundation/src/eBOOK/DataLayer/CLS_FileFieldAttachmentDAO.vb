@@ -66,6 +66,7 @@ Namespace eBook.DataLayer
                         .SetConnection_()
                         .Command.Connection = .Connection
                         .Command.Connection.Open()
+                        Try
 
                         .Command.CommandText = insertQuery
 
@@ -99,6 +100,9 @@ Namespace eBook.DataLayer
                         ' SCOPE_IDENTITY comes back as a numeric value and is converted to Integer
                         ' here.
                         Return CType(.Command.ExecuteScalar(), Integer)
+                        Finally
+                            .Command.Connection.Close()
+                        End Try
                     End With
                 Else
                     Throw New Exception("El archivo que está intentando guardar no tiene datos especificados. No se puede guardar.")
@@ -131,13 +135,14 @@ Namespace eBook.DataLayer
                              ",FieldName = @FieldName" &
                              ",UserInitials = @UserInitials" &
                              " WHERE (BookId=@BookId) AND (SectionType=@SectionType) AND (RowId=@RowId) AND (FieldName=@FieldName)" &
-                            "; SELECT SCOPE_IDENTITY(); "
+                            "; SELECT @@ROWCOUNT; "
 
                     Dim Data As New CLS_DATA(ConnectionString)
                     With Data
                         .SetConnection_()
                         .Command.Connection = .Connection
                         .Command.Connection.Open()
+                        Try
 
                         .Command.CommandText = String.Format(updateQuery, FileFieldInfo.BookId, FileFieldInfo.SectionType, FileFieldInfo.RowId, FileFieldInfo.FieldName)
 
@@ -162,6 +167,9 @@ Namespace eBook.DataLayer
                         .Command.Parameters("@UserInitials").Value = FileFieldInfo.UserInitials
 
                         Return CType(.Command.ExecuteScalar(), Integer)
+                        Finally
+                            .Command.Connection.Close()
+                        End Try
                     End With
                 Else
                     Throw New Exception("El Registro que está intentando modificar no tiene datos especificados. No se puede actualizar.")
