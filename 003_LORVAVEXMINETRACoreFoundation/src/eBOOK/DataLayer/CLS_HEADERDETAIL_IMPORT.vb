@@ -32,7 +32,7 @@ Partial Public Class CLS_HEADERDETAIL_IMPORT
 #Region "Database Logic"
     ''' <summary>
     ''' Saves a new setting as one header row plus one row per non-null field mapping, all in one
-    ''' transaction. Returns MAX(ID) of HdrDetImport_Sist read inside that transaction. Throws when
+    ''' transaction. Returns the ID of the header row inserted in that transaction. Throws when
     ''' there is no connection string, no row in [Variables Generales], or either table name is
     ''' blank.
     ''' </summary>
@@ -65,22 +65,22 @@ Partial Public Class CLS_HEADERDETAIL_IMPORT
                             & Funciones.sqlEscape(UserId) & _
                             "', " & Me.HeaderBook & ", " _
                             & Me.DetailBook & ", " _
-                            & Me.ImportBook & ", GETDATE()) "
+                            & Me.ImportBook & ", GETDATE()); DECLARE @HdrId INT; SET @HdrId = SCOPE_IDENTITY(); "
                         If Me.FieldConfig IsNot Nothing AndAlso Me.FieldConfig.Count > 0 Then
                             For Each cfg As CLS_HeaderDetailImportFieldConfiguration In Me.FieldConfig
                                 If cfg IsNot Nothing Then
                                     With cfg
-                                        ' Each field row takes its ImportId from @@identity, so it
+                                        ' Each field row takes its ImportId from @HdrId, so it
                                         ' depends on the header INSERT coming first in the same
                                         ' batch. Text values go through Funciones.sqlEscape, and
                                         ' the book numbers are Integers concatenated as they are.
-                                        sql += "INSERT INTO " & cfgDetTable & " ([ImportId], [UserName], [ConfigType], [SourceField], [TargetField]) VALUES (@@identity, '" & Funciones.sqlEscape(UserId) & "', '" & Funciones.sqlEscape(.ConfigType) & "', '" & Funciones.sqlEscape(.SourceField) & "', '" & Funciones.sqlEscape(.TargetField) & "') "
+                                        sql += "INSERT INTO " & cfgDetTable & " ([ImportId], [UserName], [ConfigType], [SourceField], [TargetField]) VALUES (@HdrId, '" & Funciones.sqlEscape(UserId) & "', '" & Funciones.sqlEscape(.ConfigType) & "', '" & Funciones.sqlEscape(.SourceField) & "', '" & Funciones.sqlEscape(.TargetField) & "') "
                                     End With
                                 End If
                             Next cfg
                         End If
                         sql += "; "
-                        sql += "SELECT MAX(ID) AS ID FROM [HdrDetImport_Sist] "
+                        sql += "SELECT @HdrId AS ID "
                         sql = "BEGIN TRANSACTION " & sql & " COMMIT TRANSACTION"
                         Return CInt(SqlHelper.ExecuteScalar(sql, [GLOBAL].CONFIG.SystemConnectionString))
                     Else
@@ -137,7 +137,7 @@ Partial Public Class CLS_HEADERDETAIL_IMPORT
                                 For Each cfg As CLS_HeaderDetailImportFieldConfiguration In Me.FieldConfig
                                     If cfg IsNot Nothing Then
                                         With cfg
-                                            sql += "INSERT INTO " & cfgDetTable & " ([ImportId], [UserName], [ConfigType], [SourceField], [TargetField]) VALUES (@@identity, '" & Funciones.sqlEscape(UserId) & "', '" & Funciones.sqlEscape(.ConfigType) & "', '" & Funciones.sqlEscape(.SourceField) & "', '" & Funciones.sqlEscape(.TargetField) & "') "
+                                            sql += "INSERT INTO " & cfgDetTable & " ([ImportId], [UserName], [ConfigType], [SourceField], [TargetField]) VALUES (" & Math.Abs(Me.Id) & ", '" & Funciones.sqlEscape(UserId) & "', '" & Funciones.sqlEscape(.ConfigType) & "', '" & Funciones.sqlEscape(.SourceField) & "', '" & Funciones.sqlEscape(.TargetField) & "') "
                                         End With
                                     End If
                                 Next cfg
@@ -289,29 +289,25 @@ Partial Public Class CLS_HEADERDETAIL_IMPORT
                             ' Builds the join condition between the detail book's header table and
                             ' the import header table. TargetField "Code" with SourceField "Ref"
                             ' gives "<detail>.[Code] = <import>.[Ref]", and several pairs are
-                            ' joined with ", ".
-                            sqlResult &= IIf(sqlResult.Trim = String.Empty, headerDetailInsertTable & "." & BracketIdentifier(cfg.TargetField) & " = " & importHeaderTable & "." & BracketIdentifier(cfg.SourceField), ", " & headerDetailInsertTable & "." & BracketIdentifier(cfg.TargetField) & " = " & importHeaderTable & "." & BracketIdentifier(cfg.SourceField))
+                            ' joined with " AND ".
+                            sqlResult &= IIf(sqlResult.Trim = String.Empty, headerDetailInsertTable & "." & BracketIdentifier(cfg.TargetField) & " = " & importHeaderTable & "." & BracketIdentifier(cfg.SourceField), " AND " & headerDetailInsertTable & "." & BracketIdentifier(cfg.TargetField) & " = " & importHeaderTable & "." & BracketIdentifier(cfg.SourceField))
                             ' Each DETAIL/PIVOT source gets a numbered alias from fieldCount,
                             ' which counts only pivot entries and starts at 0. Two entries with
-                            ' SourceField "Ref" give "[Ref 0], [Ref 1]". These aliased columns
+                            ' SourceField "Ref" give "[Ref] AS [Ref 0], [Ref] AS [Ref 1]". These aliased columns
                             ' lead the SELECT INTO #HdrDetTmp.
-                            sqlPivot &= IIf(sqlPivot.Trim = String.Empty, BracketIdentifier(cfg.SourceField & " " & fieldCount), ", " & BracketIdentifier(cfg.SourceField & " " & fieldCount))
+                            sqlPivot &= IIf(sqlPivot.Trim = String.Empty, BracketIdentifier(cfg.SourceField) & " AS " & BracketIdentifier(cfg.SourceField & " " & fieldCount), ", " & BracketIdentifier(cfg.SourceField) & " AS " & BracketIdentifier(cfg.SourceField & " " & fieldCount))
                             fieldCount += 1
                         End If
                     End If
                 Next
                 'Prepare inserts
-                sqlResult = "SELECT NAME, ID, " & sqlResult & ", " & headerDetailInsertTable & ".ID "
 
                 ' When the header book's table name is blank, nothing runs and the function
                 ' returns 0, the default Integer value.
                 If headerInsertTable IsNot Nothing AndAlso headerInsertTable.Trim <> String.Empty Then
-                    sql = "SELECT NAME, ID FROM HdrDET_" & Me.ImportBook & "; "
-                    res = CInt(SqlHelper.ExecuteScalar(sql, [GLOBAL].CONFIG.SystemConnectionString))
-
                     'And now insert fetched data into database
                     sql = IIf(TruncateTables, "TRUNCATE TABLE " & importHeaderTable & "; TRUNCATE TABLE " & importTable & "; ", String.Empty) & " " & _
-                            "SELECT " & sqlPivot & ", " & sqlInsert & " INTO #HdrDetTmp FROM " & headerInsertTable & ";" & " " & _
+                            "SELECT " & IIf(sqlPivot.Trim = String.Empty, String.Empty, sqlPivot & ", ") & sqlInsert & " INTO #HdrDetTmp FROM " & headerInsertTable & ";" & " " & _
                             "SET NOCOUNT ON;" & " " & _
                             "INSERT INTO " & importHeaderTable & " ([Book], [User], " & sqlImport & ")" & " " & _
                             "SELECT " & Me.ImportBook & ", '" & Funciones.sqlEscape([GLOBAL].gUsuario.Login) & "', " & sqlInsert & " FROM #HdrDetTmp;" & " " & _
@@ -320,7 +316,7 @@ Partial Public Class CLS_HEADERDETAIL_IMPORT
                     ' exists; otherwise only header rows are imported. The temp table is dropped
                     ' in both cases.
                     sql &= IIf(readField.Trim <> String.Empty, "INSERT INTO " & importTable & _
-                                            " (" & readValue & ", [HeaderID], [Book], [User]) SELECT " & importHeaderTable & ".[ID], " & _
+                                            " ([HeaderID], [Book], [User], " & readValue & ") SELECT " & importHeaderTable & ".[ID], " & _
                                             importHeaderTable & ".[Book], " & importHeaderTable & ".[User] + '" & _
                                             Funciones.sqlEscape([GLOBAL].gUsuario.Login) & "', " & readField & " FROM " & _
                                             headerDetailInsertTable & " INNER JOIN " & importHeaderTable & " ON " & _
