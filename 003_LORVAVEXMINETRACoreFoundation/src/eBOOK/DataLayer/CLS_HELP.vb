@@ -58,7 +58,7 @@ Partial Public Class CLS_HELP
                     End If
                 End If
                 Dim sSql As String = "SELECT COUNT(" & .Field1 & ") CONT FROM " & .TableName & " WHERE " & .Field1 & " = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(sOption) & "' " & IIf(sFilter.Trim <> String.Empty, "and " & sFilter, String.Empty) & " "
-                If CInt(SqlHelper.ExecuteScalar(sSql, ConnectionString)) = 1 Then
+                If CInt(SqlHelper.ExecuteScalar(sSql, ConnectionString)) >= 1 Then
                     Return True
                 Else
                     Return False
@@ -112,7 +112,7 @@ Partial Public Class CLS_HELP
                     If sFields.Trim <> String.Empty Then
 
                         If Not sFilter Is Nothing AndAlso sFilter.Trim <> String.Empty Then
-                            sFilter = sFilter & " AND "
+                            sFilter = sFilter & " AND 1=1"
                         Else
                             sFilter = "1=1"
                         End If
@@ -147,7 +147,7 @@ Partial Public Class CLS_HELP
                     If sFields.Trim <> String.Empty Then
 
                         If Not sFilter Is Nothing AndAlso sFilter.Trim <> String.Empty Then
-                            sFilter = sFilter & " AND "
+                            sFilter = sFilter & " AND 1=1"
                         Else
                             sFilter = "1=1"
                         End If
