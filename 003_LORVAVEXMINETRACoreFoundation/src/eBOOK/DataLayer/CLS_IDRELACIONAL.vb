@@ -106,12 +106,12 @@ Public Class CLS_IDRELACIONAL
             cmd.Parameters.AddWithValue("@CVE_BLOQ", CVE_BLOQ)
             cmd.Parameters.AddWithValue("@NUM_DOC", NUM_DOC)
 
-            ' Any failure is only written to the console. The caller gets no exception and no
-            ' result.
+            ' Any failure is written to the console and then passed on to the caller.
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
             Console.WriteLine("CLS_IDRELACIONAL.ACTUALIZAR_ :: Error ::" & ex.Message)
+            Throw ex
         Finally
             ' Runs on success and on failure, so the connection is closed and released either way.
             If cnn IsNot Nothing Then cnn.Close()
@@ -141,7 +141,7 @@ Public Class CLS_IDRELACIONAL
             cmd.Connection = cnn
             Dim TIME As Integer = cmd.Connection.ConnectionTimeout
             cmd.CommandTimeout = 99
-            ' Same pattern as GUARDAR_. Errors are logged to the console and not passed to the
+            ' Same pattern as GUARDAR_. Errors are logged to the console and passed on to the
             ' caller.
             cmd.CommandText = "SP_EB_Upd_IdRel"
             cmd.CommandType = System.Data.CommandType.StoredProcedure
@@ -154,6 +154,7 @@ Public Class CLS_IDRELACIONAL
 
         Catch ex As Exception
             Console.WriteLine("CLS_IDRELACIONAL.ACTUALIZAR_ :: Error ::" & ex.Message)
+            Throw ex
         Finally
             If cnn IsNot Nothing Then cnn.Close()
             If cmd IsNot Nothing Then cmd.Dispose()
@@ -266,9 +267,9 @@ Public Class CLS_IDRELACIONAL
                     ' which is 0.
                     If .Tipo_Ayuda <> ObjComparer.Tipo_Ayuda Then
                         If str.Trim = String.Empty Then
-                            str += " WHERE TipoAyuda = " & IIf(.Tipo_Ayuda = HelpType.Multiple, "S", "N") & "'"
+                            str += " WHERE TipoAyuda = '" & IIf(.Tipo_Ayuda = HelpType.Multiple, "S", "N") & "'"
                         Else
-                            str += " AND TipoAyuda = " & IIf(.Tipo_Ayuda = HelpType.Multiple, "S", "N") & "'"
+                            str += " AND TipoAyuda = '" & IIf(.Tipo_Ayuda = HelpType.Multiple, "S", "N") & "'"
                         End If
                     End If
 
@@ -282,7 +283,7 @@ Public Class CLS_IDRELACIONAL
                         End If
                     End If
 
-                    str = IIf(str.Trim = String.Empty, " ", " WHERE " & str & ";")
+                    str = IIf(str.Trim = String.Empty, " ", str & ";")
 
                     ' Only the ids are selected. Each match is then fully reloaded through the Id
                     ' constructor, which costs one extra query per row.
@@ -324,7 +325,7 @@ Public Class CLS_IDRELACIONAL
             If HeaderTablename IsNot Nothing AndAlso HeaderTablename.Trim <> String.Empty AndAlso Enc_Det > 0 Then
                 ' The table name is quote-escaped for the SQL literal. Enc_Det is an Integer, so
                 ' it is appended as is.
-                Dim exist As Boolean = CType(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM EB_ID_REL WHERE TAB_BLOQ = '" & HeaderTablename.Replace("'", "''") & "' AND ENC_DET = " & CStr(Enc_Det) & ";", CONFIG.SystemConnectionString), Integer) = 1
+                Dim exist As Boolean = CType(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM EB_ID_REL WHERE TAB_BLOQ = '" & HeaderTablename.Replace("'", "''") & "' AND ENC_DET = " & CStr(Enc_Det) & ";", CONFIG.SystemConnectionString), Integer) > 0
                 Return exist
             Else
                 Throw New Exception("No se ha definido la tarea")
