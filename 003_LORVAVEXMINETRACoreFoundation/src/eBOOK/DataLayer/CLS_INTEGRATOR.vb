@@ -44,22 +44,22 @@ Namespace eBOOK.DataLayer
 
                 Dim sb As New System.Text.StringBuilder
                 sb.AppendFormat("UPDATE {0} SET ", _tableName)
-                Dim _set As New StringBuilder("DOCUMENT_ID_RELATIONAL="), _where As New StringBuilder("DOCUMENT_ID=")
+                Dim _set As New StringBuilder("DOCUMENT_ID_RELATIONAL=CASE DOCUMENT_ID"), _where As New StringBuilder("DOCUMENT_ID IN (")
                 _set.AppendLine()
                 _where.AppendLine()
                 Dim _whereIn As Boolean = True
 
                 For Each dr As DataRow In dt.Rows
                     If Not _whereIn Then
-                        _set.Append(" WHEN MATCH ")
-                        _where.Append(" ")
+                        _set.Append(" ")
+                        _where.Append(",")
                     End If
-                    _set.AppendFormat("({0}={1})", dr("DOCUMENT_ID").ToString().Trim(), dr("DOCUMENT_ID_RELATIONAL").ToString().Trim())
-                    _where.AppendFormat("({0}={1})", dr("DOCUMENT_ID").ToString().Trim(), dr("DOCUMENT_ID_INDEXED").ToString().Trim())
+                    _set.AppendFormat(" WHEN {0} THEN {1}", dr("DOCUMENT_ID").ToString().Trim(), dr("DOCUMENT_ID_RELATIONAL").ToString().Trim())
+                    _where.AppendFormat("{0}", dr("DOCUMENT_ID").ToString().Trim())
                     _whereIn = False
                 Next
 
-                sb.AppendFormat("{0} WHERE {1}", _set.ToString(), _where.ToString())
+                sb.AppendFormat("{0} END WHERE {1})", _set.ToString(), _where.ToString())
                 SqlHelper.ExecuteNonQuery(sb.ToString(), ConnectionString)
 
             Catch ex As Exception
