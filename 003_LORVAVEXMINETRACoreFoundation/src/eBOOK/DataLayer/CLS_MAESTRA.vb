@@ -55,6 +55,11 @@ Namespace eBOOK.DataLayer
             Return String.Join(".", parts)
         End Function
 
+        Private Shared Function ToIdentity(ByVal value As Object) As Integer
+            If value Is Nothing OrElse IsDBNull(value) Then Return 0
+            Return CInt(value)
+        End Function
+
         ''' <summary>
         ''' Creates a book's header table from the catalog fields of document cve_doc and returns
         ''' the scalar from SELECT SCOPE_IDENTITY() in the same batch. TableName must be non-empty
@@ -74,7 +79,7 @@ Namespace eBOOK.DataLayer
                         ' flag is 'True'. The third part always yields one extra row with
                         ' CVE_CAMPO 0 and CVE_TIP_COMP 'null'. That value becomes "NULL" in the
                         ' loop below, matches no Case and so adds no column.
-                        dtDefKey = SqlHelper.ExecuteDatatable("SELECT A.CVE_CAMPO,B.CVE_TIP_COMP,B.LNG_COMP,A.LLAVE,A.DES_CAMPO," &
+                        dtDefKey = SqlHelper.ExecuteDatatable("SELECT A.CVE_CAMPO,B.CVE_TIP_COMP,B.LNG_COMP,A.LLAVE,A.DES_CAMPO,A.COMP_NOM," &
                                                                 "CASE " &
                                                                     "WHEN A.CVE_TIP_OBJ=1 AND A.CVE_TIP_ARC=1 AND (B.CVE_TIP_COMP=1 OR B.CVE_TIP_COMP=0) THEN " &
                                                                     "'CONSTRAINT PK_' + (SELECT COMP_NOM from tab_td_elem WHERE CVE_CAMPO=1 AND CVE_DOC=" & cve_doc & ") + '_' + A.COMP_NOM + ' PRIMARY KEY'  " &
@@ -88,20 +93,20 @@ Namespace eBOOK.DataLayer
                                                                 "A.CVE_DOC=" & cve_doc & " AND " &
                                                                 "A.CVE_DOC=B.CVE_DOC AND A.CVE_DOC=C.CVE_DOC AND (A.CVE_TIP_ARC=1) " &
                                                                 " UNION ALL " &
-                                                                "SELECT B.CVE_CAMPO,c.CVE_TIP_COMP,c.LNG_COMP,d.LLAVE,d.DES_CAMPO,CASE WHEN c.CVE_TIP_COMP IN (9) AND a.cve_tip_arc=1 THEN " &
+                                                                "SELECT B.CVE_CAMPO,c.CVE_TIP_COMP,c.LNG_COMP,d.LLAVE,d.DES_CAMPO,a.COMP_NOM,CASE WHEN c.CVE_TIP_COMP IN (9) AND a.cve_tip_arc=1 THEN " &
                                                                 "'CONSTRAINT REF ' + " &
                                                                     "'FOREIGN KEY (' + ' (' + b.comp_nom + ') '" &
                                                                     "+ 'REFERENCES ' + " &
                                                                     "    CASE WHEN c.TAB_REFER_N1 in ( select 'tab_md_' + NOM_COMP from tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo = 'true') ) " &
                                                     "   THEN (Select 'tab_md_' + NOM_COMP + '_' + (select cast (valor as nvarchar(5)) from tab_tr_docs_rel_en where ultimo='True' and cve_doc=" & cve_doc & " and CAMPO_DEP=c.cve_campo) from tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & ") and CVE_CAMPO=(select COMP_DEP from tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo='True'))) " &
-                                                    " ELSE isnull(tab_md_' + (Select NOM_COMP from TAB_TD_ELEM where CVE_CAMPO=c.TAB_REFER_N1), '') " &
+                                                    " ELSE isnull('tab_md_' + (Select NOM_COMP from TAB_TD_ELEM where CVE_CAMPO=c.TAB_REFER_N1), '') " &
                                                                     " END " &
                                                                     "ELSE '' " &
                                                                 "END as opt_CREATE " &
                                                                 "FROM tab_td_elem a inner join tab_td_comp b on a.cve_campo=b.cve_campo and a.cve_doc=b.cve_doc inner join tab_rc_cat_comp c on b.TAB_CAT_COMP=c.CVE_COMP inner join TAB_TD_ELEM d on c.TAB_REFER_N1=d.cve_campo " &
                                                                 "WHERE a.cve_doc=" & cve_doc & "  and a.CVE_DOC_REL=(select valor from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo='True') " &
                                                                 "Union all " &
-                                                                "SELECT 0 AS CVE_CAMPO,'null' AS CVE_TIP_COMP,0 as LNG_COMP,'0' AS LLAVE,'null' AS DES_CAMPO, " &
+                                                                "SELECT 0 AS CVE_CAMPO,'null' AS CVE_TIP_COMP,0 as LNG_COMP,'0' AS LLAVE,'null' AS DES_CAMPO,'null' AS COMP_NOM, " &
                                                                 "'CONSTRAINT ' + " &
                                                                     "CASE WHEN (select count(*) from tab_tr_docs_rel_en where ultimo='True' and cve_doc=" & cve_doc & ")=1 " &
                                                     "    THEN 'REF ' + (Select 'tab_md_' + NOM_COMP from TAB_TD_ELEM where valor=cve_campo and cve_doc=" & cve_doc & ") + ' FOREIGN KEY (' + " &
@@ -113,7 +118,7 @@ Namespace eBOOK.DataLayer
                                                     "    WHEN (select count(*) from tab_tr_docs_rel_en where ultimo='True' and cve_doc=" & cve_doc & ")>1 " &
                                                     "       THEN " &
                                                                                 "( " &
-                                                                                    "SELECT top 1 'REF ' + LEFT(b.NOM_COMP,29) from TAB_TD_ELEM a INNER JOIN TAB_TD_COMP b ON a.CVE_CAMPO=b.cve_campo INNER JOIN TAB_RC_CAT_COMP c ON b.TAB_CAT_COMP=c.CVE_COMP " &
+                                                                                    "(SELECT top 1 'REF ' + LEFT(b.NOM_COMP,29) from TAB_TD_ELEM a INNER JOIN TAB_TD_COMP b ON a.CVE_CAMPO=b.cve_campo INNER JOIN TAB_RC_CAT_COMP c ON b.TAB_CAT_COMP=c.CVE_COMP " &
                                                                                         "WHERE a.cve_doc=" & cve_doc & " and a.cve_campo=(SELECT comp_dep FROM tab_tr_campos_dependientes where CVE_CAMPO=(SELECT COMP_DEP FROM TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO=(SELECT COMP_DEP FROM TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO=(SELECT COMP_DEP FROM TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO=(Select comp_dep from TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO IN (Select valor from tab_tr_docs_rel_en where cve_doc in (Select cve_doc from TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO in (select valor from TAB_TR_DOCS_REL_EN where cve_doc=" & cve_doc & ")) and ultimo='True'))))))  and c.LNG_COMP>0 )+ '(' + " &
                                                                                     "( " &
                                                                                         "SELECT top 1 LEFT(b.NOM_COMP,29) from TAB_TD_ELEM a INNER JOIN TAB_TD_COMP b ON a.CVE_CAMPO=b.cve_campo INNER JOIN TAB_RC_CAT_COMP c ON b.TAB_CAT_COMP=c.CVE_COMP " &
@@ -144,11 +149,11 @@ Namespace eBOOK.DataLayer
                                         Case "1", "2"
                                             sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} varchar({1})", QuoteIdentifier(row("COMP_NOM").ToString.Trim), If(row("LNG_COMP") > 4000, "max", row("LNG_COMP").ToString.Trim)), String.Format(",{0} varchar({1})", QuoteIdentifier(row("COMP_NOM").ToString.Trim), If(row("LNG_COMP") > 4000, "max", row("LNG_COMP").ToString.Trim)))
                                         Case "3"
-                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} as varchar(8)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), String.Format(",{0} as varchar(8)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)))
+                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} varchar(8)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), String.Format(",{0} varchar(8)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)))
                                         Case "5"
                                             sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} nvarchar(1)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), String.Format(",{0} nvarchar(1)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)))
                                         Case "7"
-                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} as bit", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), String.Format(",{0} as bit", QuoteIdentifier(row("COMP_NOM").ToString.Trim)))
+                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} bit", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), String.Format(",{0} bit", QuoteIdentifier(row("COMP_NOM").ToString.Trim)))
                                     End Select
                                 Next
                             End If
@@ -158,13 +163,10 @@ Namespace eBOOK.DataLayer
                         ' varchar(10)" gives "CREATE TABLE [tab_x] (CVE_ENC ... CONT_ENC int
                         ' DEFAULT (1) ,[A] varchar(10));SELECT SCOPE_IDENTITY();". When sqlTemp is
                         ' empty, no comma is added and only the fixed columns are created.
-                        Dim NewTableId As Integer = CInt(SqlHelper.ExecuteScalar(String.Format("CREATE TABLE {0} ({1}{2});SELECT SCOPE_IDENTITY();", QuoteIdentifier(TableName), sqlEncCreateFields _
+                        Dim NewTableId As Integer = ToIdentity(SqlHelper.ExecuteScalar(String.Format("CREATE TABLE {0} ({1}{2});SELECT SCOPE_IDENTITY();", QuoteIdentifier(TableName), sqlEncCreateFields _
                                                                                       , IIf(sqlTemp.Trim() <> String.Empty, "," & sqlTemp, String.Empty)), ConnectionString))
 
 
-                        ' This runs as a separate call after the CREATE TABLE. If it throws, the
-                        ' new table stays in place.
-                        SqlHelper.ExecuteNonQuery(String.Format("ALTER TABLE {0} ADD UNIQUE(CVE_DOC)", QuoteIdentifier(TableName)), ConnectionString)
                         Return NewTableId
                     Else
                         Throw New Exception("El Id del Documento no puede ser menor o igual a cero.")
@@ -188,12 +190,9 @@ Namespace eBOOK.DataLayer
         Public Function CreateBookTablesOnlyFixedFields(ByVal BookId As Integer) As Boolean
             Try
                 'Codigo nuevo para introducir campos fijos cuando el usuario no tenga datos el libro.
-                Dim Tab_mc_docs_Id As Integer = CInt(SQLDisconectedSchema.ExecuteScalar(String.Format("CREATE TABLE tab_mc_docs_{0} ({1});SELECT SCOPE_IDENTITY();", BookId, sqlEncCreateFields), ConnectionString))
-                SQLDisconectedSchema.ExecuteNonQuery(String.Format("ALTER TABLE tab_mc_docs_{0} ADD UNIQUE(CVE_DOC)", BookId), ConnectionString)
+                Dim Tab_mc_docs_Id As Integer = ToIdentity(SQLDisconectedSchema.ExecuteScalar(String.Format("CREATE TABLE tab_mc_docs_{0} ({1});SELECT SCOPE_IDENTITY();", BookId, sqlEncCreateFields), ConnectionString))
                 'End Code
-                Dim Tab_movdocs_Id As Integer = CInt(SQLDisconectedSchema.ExecuteScalar(String.Format("CREATE TABLE tab_movdocs_{0} ({1});SELECT SCOPE_IDENTITY();", BookId, sqlDetCreateFields), ConnectionString))
-
-                SQLDisconectedSchema.ExecuteNonQuery(String.Format("ALTER TABLE tab_movdocs_{0} ADD UNIQUE(REFER)", BookId), ConnectionString)
+                Dim Tab_movdocs_Id As Integer = ToIdentity(SQLDisconectedSchema.ExecuteScalar(String.Format("CREATE TABLE tab_movdocs_{0} ({1});SELECT SCOPE_IDENTITY();", BookId, sqlDetCreateFields), ConnectionString))
 
                 'End : Code
                 Return True
@@ -219,7 +218,7 @@ Namespace eBOOK.DataLayer
                         ' difference is that the first part here also takes fields of file type 3
                         ' (CVE_TIP_ARC 3), not only type 1. The third part again gives one row
                         ' typed 'null' that adds no column.
-                        dtDefKey = SqlHelper.ExecuteDatatable("SELECT A.CVE_CAMPO,B.CVE_TIP_COMP,B.LNG_COMP,A.LLAVE,A.DES_CAMPO," &
+                        dtDefKey = SqlHelper.ExecuteDatatable("SELECT A.CVE_CAMPO,B.CVE_TIP_COMP,B.LNG_COMP,A.LLAVE,A.DES_CAMPO,A.COMP_NOM," &
                                                                 "CASE " &
                                                                     "WHEN A.CVE_TIP_OBJ=1 AND A.CVE_TIP_ARC=1 AND (B.CVE_TIP_COMP=1 OR B.CVE_TIP_COMP=0) THEN " &
                                                                         "'CONSTRAINT PK_' + " & "(SELECT COMP_NOM from tab_td_elem WHERE CVE_CAMPO=1 AND CVE_DOC=" & cve_doc & ")" & " + '_' + A.COMP_NOM + ' PRIMARY KEY'  " &
@@ -233,11 +232,11 @@ Namespace eBOOK.DataLayer
                                                                 "A.CVE_DOC=" & cve_doc & " AND " &
                                                                 "A.CVE_DOC=B.CVE_DOC AND A.CVE_DOC=C.CVE_DOC AND (A.CVE_TIP_ARC=1 OR A.CVE_TIP_ARC=3) " &
                                                                 "UNION ALL " &
-                                                                "SELECT B.CVE_CAMPO,c.CVE_TIP_COMP,c.LNG_COMP,d.LLAVE,d.DES_CAMPO,CASE WHEN c.CVE_TIP_COMP IN (9) AND a.cve_tip_arc=1 THEN " &
+                                                                "SELECT B.CVE_CAMPO,c.CVE_TIP_COMP,c.LNG_COMP,d.LLAVE,d.DES_CAMPO,a.COMP_NOM,CASE WHEN c.CVE_TIP_COMP IN (9) AND a.cve_tip_arc=1 THEN " &
                                                                                           "'FOREIGN KEY REFERENCES  ref_' + LEFT(REPLACE(REPLACE(b.NOM_COMP ,'''',''),'-',''),20) " &
                                                                                                   "+ '(cve_campo) ' + " &
-                                                                                                  "CASE WHEN c.TAB_REFER_N1 in (select tab_md_' + NOM_COMP from tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo='True') ) " &
-                                                                "    THEN (Select REPLACE(REPLACE(CVE_CAMPO + '_' + (select cast (valor as nvarchar(5)) from tab_tr_docs_rel_en where ultimo='True' and cve_doc=" & cve_doc & " and CAMPO_DEP=c.cve_campo),'''',''),'-','') from  tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & ") and CVE_CAMPO=(select COMP_DEP from tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo='True')))) " & "" &
+                                                                                                  "CASE WHEN c.TAB_REFER_N1 in (select 'tab_md_' + NOM_COMP from tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo='True') ) " &
+                                                                "    THEN (Select REPLACE(REPLACE(CVE_CAMPO + '_' + (select cast (valor as nvarchar(5)) from tab_tr_docs_rel_en where ultimo='True' and cve_doc=" & cve_doc & " and CAMPO_DEP=c.cve_campo),'''',''),'-','') from  tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & ") and CVE_CAMPO=(select COMP_DEP from tab_tr_campos_dependientes where COMP_DEP in (Select cve_campo from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo='True'))) " & "" &
                                                                     " ELSE LEFT(REPLACE(REPLACE(c.TAB_REFER_N1 ,'''',''),'-',''),20) " & "" &
                                                                 "END + '(cve_campo) ' " &
                                                                    "ELSE '' " &
@@ -245,7 +244,7 @@ Namespace eBOOK.DataLayer
                                                             "FROM tab_td_elem a inner join tab_td_comp b on a.cve_campo=b.cve_campo and a.cve_doc=b.cve_doc inner join tab_rc_cat_comp c on b.TAB_CAT_COMP=c.CVE_COMP inner join TAB_TD_ELEM d on c.TAB_REFER_N1=d.cve_campo " &
                                                                 "WHERE a.cve_doc=" & cve_doc & " and a.CVE_DOC_REL=(select valor from tab_tr_docs_rel_en where cve_doc=" & cve_doc & " and ultimo='True') " &
                                                                 "Union all " &
-                                                                "SELECT 0 AS CVE_CAMPO,'null' AS CVE_TIP_COMP,0 as LNG_COMP,'0' AS LLAVE,'null' AS DES_CAMPO, " &
+                                                                "SELECT 0 AS CVE_CAMPO,'null' AS CVE_TIP_COMP,0 as LNG_COMP,'0' AS LLAVE,'null' AS DES_CAMPO,'null' AS COMP_NOM, " &
                                                                 "'CONSTRAINT ' + " &
                                                                 "CASE WHEN (select count(*) from tab_tr_docs_rel_en where ultimo='True' and cve_doc=" & cve_doc & ")=1 " &
                                                    "  THEN 'REF_' + " & "(Select NOM_COMP FROM TAB_TD_ELEM WHERE valor=cve_campo and cve_doc=" & cve_doc & ")" & " + ' FOREIGN KEY (' + " &
@@ -257,7 +256,7 @@ Namespace eBOOK.DataLayer
                                                                 "WHEN (select count(*) from tab_tr_docs_rel_en where ultimo='True' and cve_doc=" & cve_doc & ")>1 " &
                                                                 "    THEN" &
                                                                 " ( " &
-                                                                    "SELECT top 1 'REF_' + LEFT(b.NOM_COMP,29) from TAB_TD_ELEM a INNER JOIN TAB_TD_COMP b ON a.CVE_CAMPO=b.cve_campo INNER JOIN TAB_RC_CAT_COMP c ON b.TAB_CAT_COMP=c.CVE_COMP " &
+                                                                    "(SELECT top 1 'REF_' + LEFT(b.NOM_COMP,29) from TAB_TD_ELEM a INNER JOIN TAB_TD_COMP b ON a.CVE_CAMPO=b.cve_campo INNER JOIN TAB_RC_CAT_COMP c ON b.TAB_CAT_COMP=c.CVE_COMP " &
                                                                         "WHERE a.cve_doc=" & cve_doc & " and a.cve_campo=(SELECT comp_dep FROM tab_tr_campos_dependientes where CVE_CAMPO=(SELECT COMP_DEP FROM TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO=(SELECT COMP_DEP FROM TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO=(SELECT COMP_DEP FROM TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO=(Select comp_dep from TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO IN (Select valor from tab_tr_docs_rel_en where cve_doc in (Select cve_doc from TAB_TR_CAMPOS_DEPENDIENTES where CVE_CAMPO in (select valor from TAB_TR_DOCS_REL_EN where cve_doc=" & cve_doc & ")) and ultimo='True'))))))  and c.LNG_COMP>0) " &
                                                                             "+ '(' + " &
                                                                                   "( " &
@@ -283,19 +282,18 @@ Namespace eBOOK.DataLayer
                                             ' LNG_COMP above 4000 becomes varchar(max).
                                             sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} varchar({1})", QuoteIdentifier(row("COMP_NOM").ToString.Trim), If(row("LNG_COMP") > 4000, "max", row("LNG_COMP").ToString.Trim)), "," & QuoteIdentifier(row("COMP_NOM").ToString.Trim) & " varchar(" & If(row("LNG_COMP") > 4000, "max", row("LNG_COMP").ToString.Trim) & ")")
                                         Case "3"
-                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} as varchar(8)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), "," & QuoteIdentifier(row("COMP_NOM").ToString.Trim) & " as varchar(8)")
+                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} varchar(8)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), "," & QuoteIdentifier(row("COMP_NOM").ToString.Trim) & " varchar(8)")
                                         Case "5"
                                             sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} nvarchar(1)", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), "," & QuoteIdentifier(row("COMP_NOM").ToString.Trim) & " nvarchar(1)")
                                         Case "7"
-                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} as bit", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), "," & QuoteIdentifier(row("COMP_NOM").ToString.Trim) & " as bit")
+                                            sqlTemp &= IIf(sqlTemp.Trim() = String.Empty, String.Format("{0} bit", QuoteIdentifier(row("COMP_NOM").ToString.Trim)), "," & QuoteIdentifier(row("COMP_NOM").ToString.Trim) & " bit")
                                     End Select
                                 Next
                             End If
                         End If
-                        Dim NewTableId As Integer = CInt(SqlHelper.ExecuteScalar(String.Format("CREATE TABLE {0} ({1}{2});SELECT SCOPE_IDENTITY();", QuoteIdentifier(TableName), sqlDetCreateFields _
+                        Dim NewTableId As Integer = ToIdentity(SqlHelper.ExecuteScalar(String.Format("CREATE TABLE {0} ({1}{2});SELECT SCOPE_IDENTITY();", QuoteIdentifier(TableName), sqlDetCreateFields _
                                                                                       , IIf(sqlTemp.Trim() <> String.Empty, "," & sqlTemp, String.Empty)), ConnectionString))
 
-                        SqlHelper.ExecuteNonQuery(String.Format("ALTER TABLE {0} ADD UNIQUE(CVE_DOC)", QuoteIdentifier(TableName)), ConnectionString)
 
 
                         Return NewTableId
@@ -509,7 +507,7 @@ Namespace eBOOK.DataLayer
                     End If
                 Next
 
-                ResultOp = CBool(SqlHelper.ExecuteScalar(String.Format("UPDATE top(1) usuario set CVE_USR = {2}, NOMBRE = '{3}' where CVE_USR='{4}')", FieldsID, FieldsInsID.Replace("b.", "a."), FieldsInsID.Replace("b.", "c."), BookName.ToString().Replace("'", "''"), NewBookId.ToString()), ConnectionString))
+                ResultOp = CBool(SqlHelper.ExecuteScalar(String.Format("UPDATE top(1) usuario set CVE_USR = {4} where NOMBRE = '{3}'", FieldsID, FieldsInsID.Replace("b.", "a."), FieldsInsID.Replace("b.", "c."), BookName.ToString().Replace("'", "''"), NewBookId.ToString()), ConnectionString))
 
             Catch ex As Exception
                 Dim Message As String = String.Format("ChangeDocumentSCOPE_IDENTITY() :{0}", ex.Message)
@@ -545,7 +543,8 @@ Namespace eBOOK.DataLayer
                         If HeaderTableName = String.Format("Fld{0}_Tab", NewNameId) Then
                             ResultOp = False
                         Else
-                            ResultOp = SqlHelper.ExecuteScalar(String.Format("EXEC sp_rename '{0}', 'Fld{2}_Tab';ALTER TABLE {1} ADD CVE_TSK numeric(9);SELECT SCOPE_IDENTITY();", HeaderTableName.Replace("'", "''"), QuoteIdentifier(DetailTableName), NewNameId), ConnectionString)
+                            SqlHelper.ExecuteNonQuery(String.Format("EXEC sp_rename '{0}', 'Fld{2}_Tab';ALTER TABLE {1} ADD CVE_TSK numeric(9);SELECT SCOPE_IDENTITY();", HeaderTableName.Replace("'", "''"), QuoteIdentifier(DetailTableName), NewNameId), ConnectionString)
+                            ResultOp = True
                         End If
                     Else
                         ResultOp = False
