@@ -35,7 +35,7 @@ Public Class CLS_NOTAS_CAMPO
     Public Function Insert() As Integer
         Try
             Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("Insert into T_Notas_Campos(cve_bloq,num_doc,campo,tipo_sec,renglon,nota)" &
-                                                            " values(" & Cve_Bloq & "," & Num_Doc & "," & LORVAVEX.EVRERA.Funciones.sqlEscape(Campo) & "," & Tipo_Sec & "," & Renglon & "," & LORVAVEX.EVRERA.Funciones.sqlEscape(Nota) & ")", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+                                                            " values(" & Cve_Bloq & "," & Num_Doc & ",'" & LORVAVEX.EVRERA.Funciones.sqlEscape(Campo) & "','" & LORVAVEX.EVRERA.Funciones.sqlEscape(Tipo_Sec) & "'," & Renglon & ",'" & LORVAVEX.EVRERA.Funciones.sqlEscape(Nota) & "')", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
         Catch ex As Exception
             Console.WriteLine("Function Insert" & ex.TargetSite.Name & "failed because" & ex.Message)
             Return -1
@@ -47,7 +47,7 @@ Public Class CLS_NOTAS_CAMPO
     ''' </summary>
     Public Function Update() As Integer
         Try
-            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("update  t_notas_campos set renglon= " & Me.Renglon & ",nota = " & LORVAVEX.EVRERA.Funciones.sqlEscape(Me.Nota) &
+            Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("update  t_notas_campos set renglon= " & Me.Renglon & ",nota = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(Me.Nota) & "'" &
                                                 " where cve_nota_c= " & Id & "", LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
         Catch ex As Exception
             Console.WriteLine("Function Update exception: " & ex.TargetSite.Name & "failed because" & ex.Message)
@@ -126,9 +126,9 @@ Public Class CLS_NOTAS_CAMPO
                     If .Campo.Trim.ToUpper = objTemplate.Campo.Trim.ToUpper Then
                     Else
                         If stringSQL.Trim = String.Empty Then
-                            stringSQL = stringSQL & " Campo = " & LORVAVEX.EVRERA.Funciones.sqlEscape(.Campo) & " "
+                            stringSQL = stringSQL & " Campo = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Campo) & "' "
                         Else
-                            stringSQL = stringSQL & " and Campo = " & LORVAVEX.EVRERA.Funciones.sqlEscape(.Campo) & " "
+                            stringSQL = stringSQL & " and Campo = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Campo) & "' "
                         End If
                     End If
                     If .Cve_Bloq = objTemplate.Cve_Bloq Then
@@ -151,9 +151,9 @@ Public Class CLS_NOTAS_CAMPO
                     ' Nota is compared exactly, so a whitespace-only Nota still becomes a filter.
                     If .Nota <> objTemplate.Nota Then
                         If stringSQL.Trim = String.Empty Then
-                            stringSQL = stringSQL & " Nota = " & LORVAVEX.EVRERA.Funciones.sqlEscape(.Nota) & " "
+                            stringSQL = stringSQL & " Nota = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Nota) & "' "
                         Else
-                            stringSQL = stringSQL & " and Nota = " & LORVAVEX.EVRERA.Funciones.sqlEscape(.Nota) & " "
+                            stringSQL = stringSQL & " and Nota = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Nota) & "' "
                         End If
                     End If
 
@@ -179,9 +179,9 @@ Public Class CLS_NOTAS_CAMPO
                     If .Tipo_Sec = objTemplate.Tipo_Sec Then
                     Else
                         If stringSQL.Trim = String.Empty Then
-                            stringSQL = stringSQL & " Tipo_Sec = " & LORVAVEX.EVRERA.Funciones.sqlEscape(.Tipo_Sec) & " "
+                            stringSQL = stringSQL & " Tipo_Sec = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Tipo_Sec) & "' "
                         Else
-                            stringSQL = stringSQL & " and Tipo_Sec = " & LORVAVEX.EVRERA.Funciones.sqlEscape(.Tipo_Sec) & " "
+                            stringSQL = stringSQL & " and Tipo_Sec = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(.Tipo_Sec) & "' "
                         End If
                     End If
 
