@@ -67,7 +67,7 @@ Partial Public Class CLS_Report
                     Next
                 End If
             End If
-            SentenciaSQL = "SELECT COUNT(*) FROM sys.procedures WHERE [Name]=N'" & Replace(Me.Nombre.Trim.ToUpper, "'", "''") & "'"
+            SentenciaSQL = "SELECT COUNT(*) FROM sys.procedures WHERE [Name]=N'" & Replace(SPBaseName & Me.Nombre.Trim.ToUpper, "'", "''") & "'"
             Dim Existe As Integer = CInt(DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(SentenciaSQL, CONFIG.SystemConnectionString))
             Dim SentenciaAplicar As String
             If Existe = 1 Then
@@ -92,6 +92,7 @@ Partial Public Class CLS_Report
             Using oConn As New System.Data.SqlClient.SqlConnection(CONFIG.SystemConnectionString)
                 oConn.Open()
                 Dim oTrans As System.Data.SqlClient.SqlTransaction = oConn.BeginTransaction(IsolationLevel.ReadCommitted)
+                Existe = -1
                 Try
 
                     Using SPCommand As New SqlClient.SqlCommand(Sentencia_SP.ToString, oConn, oTrans)
@@ -138,11 +139,6 @@ Partial Public Class CLS_Report
                         SentenciaFind = SentenciaFind & " OR Common_Template=" & Reporte.Common_Template
                     End If
                 End If
-                If SentenciaFind.Trim = String.Empty Then
-                    SentenciaFind = SentenciaFind & "Estatus=N'" & Replace(Reporte.Estatus, "'", "''") & "'"
-                Else
-                    SentenciaFind = SentenciaFind & " OR Estatus=N'" & Replace(Reporte.Estatus, "'", "''") & "'"
-                End If
                 If Reporte.Id <> oReporteTmp.Id Then
                     If SentenciaFind.Trim = String.Empty Then
                         SentenciaFind = SentenciaFind & "IDReporte=" & Reporte.Id
@@ -172,10 +168,9 @@ Partial Public Class CLS_Report
                     End If
                 End If
                 If SentenciaFind.Trim <> String.Empty Then
-                    SentenciaFind = "(" & SentenciaFind & ")"
-                Else
-                    SentenciaFind = "1=1"
+                    SentenciaFind = "(" & SentenciaFind & ") AND "
                 End If
+                SentenciaFind = SentenciaFind & "Estatus=N'" & Replace(Reporte.Estatus, "'", "''") & "'"
                 Dim FindQuery As DataTable
                 FindQuery = DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format("SELECT * FROM CONF_REPORTES WHERE {0}", SentenciaFind), CONFIG.SystemConnectionString)
 
@@ -221,11 +216,6 @@ Partial Public Class CLS_Report
                         SentenciaFind = SentenciaFind & " OR Common_Template=" & Report.Common_Template
                     End If
                 End If
-                If SentenciaFind.Trim = String.Empty Then
-                    SentenciaFind = SentenciaFind & "Estatus=N'" & Replace(Report.Estatus, "'", "''") & "'"
-                Else
-                    SentenciaFind = SentenciaFind & " OR Estatus=N'" & Replace(Report.Estatus, "'", "''") & "'"
-                End If
                 If Report.Id <> oReporteTmp.Id Then
                     If SentenciaFind.Trim = String.Empty Then
                         SentenciaFind = SentenciaFind & "IDReporte=" & Report.Id
@@ -255,10 +245,9 @@ Partial Public Class CLS_Report
                     End If
                 End If
                 If SentenciaFind.Trim <> String.Empty Then
-                    SentenciaFind = "(" & SentenciaFind & ")"
-                Else
-                    SentenciaFind = "1=1"
+                    SentenciaFind = "(" & SentenciaFind & ") AND "
                 End If
+                SentenciaFind = SentenciaFind & "Estatus=N'" & Replace(Report.Estatus, "'", "''") & "'"
                 Dim FindQuery As DataTable
                 FindQuery = SqlHelper.ExecuteDatatable("SELECT IDReporte, Reporte FROM CONF_REPORTES WHERE " & SentenciaFind, CONFIG.SystemConnectionString)
 
