@@ -158,7 +158,7 @@ Public Class CLS_ReportQuestionDAL
     ''' Builds a WHERE clause from every property that differs from a freshly constructed instance,
     ''' so a property left at its default value is never searched on. Text properties match as LIKE
     ''' '%value%' and numeric ones as exact equality. For example, FieldName "cli" and ReportId 5
-    ''' give " where  FN_Campo like '%cli%'  AND FN_ReporteId = 5".
+    ''' give " where  FieldName like '%cli%'  AND ReportId = 5".
     ''' </summary>
     Public Function FindBy(Variable As CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) As List(Of CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo)
         Dim StringConditions As String
@@ -176,38 +176,38 @@ Public Class CLS_ReportQuestionDAL
                     If StringConditions = String.Empty Then
                         ' Single quotes in the search text are doubled so they stay inside the SQL
                         ' string literal.
-                        StringConditions = StringConditions & " FN_Campo like '%" & Replace(InstanceReportQuestionInfo.FieldName, "'", "''") & "%' "
+                        StringConditions = StringConditions & " FieldName like '%" & Replace(InstanceReportQuestionInfo.FieldName, "'", "''") & "%' "
                     Else
-                        StringConditions = StringConditions & " AND FN_Campo like '%" & Replace(InstanceReportQuestionInfo.FieldName, "'", "''") & "%' "
+                        StringConditions = StringConditions & " AND FieldName like '%" & Replace(InstanceReportQuestionInfo.FieldName, "'", "''") & "%' "
                     End If
                 End If
                 If String.Compare(InstanceReportQuestionInfo.CompareOperator, DataBaseReportQuestionInfo.CompareOperator, True) <> 0 Then
                     If StringConditions = String.Empty Then
-                        StringConditions = StringConditions & " FC_Operador like '%" & Replace(InstanceReportQuestionInfo.CompareOperator, "'", "''") & "%' "
+                        StringConditions = StringConditions & " CompareType like '%" & Replace(InstanceReportQuestionInfo.CompareOperator, "'", "''") & "%' "
                     Else
-                        StringConditions = StringConditions & " AND FC_Operador like '%" & Replace(InstanceReportQuestionInfo.CompareOperator, "'", "''") & "%' "
+                        StringConditions = StringConditions & " AND CompareType like '%" & Replace(InstanceReportQuestionInfo.CompareOperator, "'", "''") & "%' "
                     End If
                 End If
                 If String.Compare(InstanceReportQuestionInfo.DefaultValue, DataBaseReportQuestionInfo.DefaultValue, True) <> 0 Then
                     If StringConditions = String.Empty Then
-                        StringConditions = StringConditions & " FC_ValorPorDefecto like '%" & Replace(InstanceReportQuestionInfo.DefaultValue, "'", "''") & "%' "
+                        StringConditions = StringConditions & " DefaultValue like '%" & Replace(InstanceReportQuestionInfo.DefaultValue, "'", "''") & "%' "
                     Else
-                        StringConditions = StringConditions & " AND FC_ValorPorDefecto like '%" & Replace(InstanceReportQuestionInfo.DefaultValue, "'", "''") & "%' "
+                        StringConditions = StringConditions & " AND DefaultValue like '%" & Replace(InstanceReportQuestionInfo.DefaultValue, "'", "''") & "%' "
                     End If
                 End If
                 If String.Compare(InstanceReportQuestionInfo.FilterPrompt, DataBaseReportQuestionInfo.FilterPrompt, True) <> 0 Then
                     If StringConditions = String.Empty Then
-                        StringConditions = StringConditions & " FC_TextoFiltro like '%" & Replace(InstanceReportQuestionInfo.FilterPrompt, "'", "''") & "%' "
+                        StringConditions = StringConditions & " FilterPrompt like '%" & Replace(InstanceReportQuestionInfo.FilterPrompt, "'", "''") & "%' "
                     Else
-                        StringConditions = StringConditions & " AND FC_TextoFiltro like '%" & Replace(InstanceReportQuestionInfo.FilterPrompt, "'", "''") & "%' "
+                        StringConditions = StringConditions & " AND FilterPrompt like '%" & Replace(InstanceReportQuestionInfo.FilterPrompt, "'", "''") & "%' "
                     End If
                 End If
                 ' HelpId, Id and ReportId are compared as numbers and matched with "=", not LIKE.
                 If InstanceReportQuestionInfo.HelpId <> DataBaseReportQuestionInfo.HelpId Then
                     If StringConditions = String.Empty Then
-                        StringConditions = StringConditions & " ayudaid = " & InstanceReportQuestionInfo.HelpId
+                        StringConditions = StringConditions & " HelpId = " & InstanceReportQuestionInfo.HelpId
                     Else
-                        StringConditions = StringConditions & " AND ayudaid = " & InstanceReportQuestionInfo.HelpId
+                        StringConditions = StringConditions & " AND HelpId = " & InstanceReportQuestionInfo.HelpId
                     End If
                 End If
                 If InstanceReportQuestionInfo.Id <> DataBaseReportQuestionInfo.Id Then
@@ -219,30 +219,30 @@ Public Class CLS_ReportQuestionDAL
                 End If
                 If InstanceReportQuestionInfo.ReportId <> DataBaseReportQuestionInfo.ReportId Then
                     If StringConditions.Trim = String.Empty Then
-                        StringConditions = StringConditions & " FN_ReporteId = " & InstanceReportQuestionInfo.ReportId
+                        StringConditions = StringConditions & " ReportId = " & InstanceReportQuestionInfo.ReportId
                     Else
-                        StringConditions = StringConditions & " AND FN_ReporteId = " & InstanceReportQuestionInfo.ReportId
+                        StringConditions = StringConditions & " AND ReportId = " & InstanceReportQuestionInfo.ReportId
                     End If
                 End If
                 If String.Compare(InstanceReportQuestionInfo.FieldTable, DataBaseReportQuestionInfo.FieldTable, True) <> 0 Then
                     If StringConditions = String.Empty Then
-                        StringConditions = StringConditions & " FC_Tabla like '%" & Replace(InstanceReportQuestionInfo.FieldTable, "'", "''") & "%' "
+                        StringConditions = StringConditions & " FieldTable like '%" & Replace(InstanceReportQuestionInfo.FieldTable, "'", "''") & "%' "
                     Else
-                        StringConditions = StringConditions & " AND FC_Tabla like '%" & Replace(InstanceReportQuestionInfo.FieldTable, "'", "''") & "%' "
+                        StringConditions = StringConditions & " AND FieldTable like '%" & Replace(InstanceReportQuestionInfo.FieldTable, "'", "''") & "%' "
                     End If
                 End If
                 If String.Compare(InstanceReportQuestionInfo.FieldType, DataBaseReportQuestionInfo.FieldType, True) <> 0 Then
                     If StringConditions = String.Empty Then
-                        StringConditions = StringConditions & " FC_tipo like '%" & Replace(InstanceReportQuestionInfo.FieldType, "'", "''") & "%' "
+                        StringConditions = StringConditions & " FieldType like '%" & Replace(InstanceReportQuestionInfo.FieldType, "'", "''") & "%' "
                     Else
-                        StringConditions = StringConditions & " AND FC_tipo like '%" & Replace(InstanceReportQuestionInfo.FieldType, "'", "''") & "%' "
+                        StringConditions = StringConditions & " AND FieldType like '%" & Replace(InstanceReportQuestionInfo.FieldType, "'", "''") & "%' "
                     End If
                 End If
                 If String.Compare(InstanceReportQuestionInfo.FilterName, DataBaseReportQuestionInfo.FilterName, True) <> 0 Then
                     If StringConditions.Trim = String.Empty Then
-                        StringConditions = StringConditions & " FC_NombreFiltro like '%" & Replace(InstanceReportQuestionInfo.FilterName, "'", "''") & "%' "
+                        StringConditions = StringConditions & " FilterName like '%" & Replace(InstanceReportQuestionInfo.FilterName, "'", "''") & "%' "
                     Else
-                        StringConditions = StringConditions & " AND FC_NombreFiltro like '%" & Replace(InstanceReportQuestionInfo.FilterName, "'", "''") & "%' "
+                        StringConditions = StringConditions & " AND FilterName like '%" & Replace(InstanceReportQuestionInfo.FilterName, "'", "''") & "%' "
                     End If
                 End If
 
