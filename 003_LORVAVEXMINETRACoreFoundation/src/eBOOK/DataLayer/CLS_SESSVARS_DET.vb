@@ -110,6 +110,7 @@ Public Class CLS_SESSVARS_DET
 
         Catch ex As Exception
             Console.WriteLine("CLS_SESSVARS_DET.load[ERROR] : " & ex.TargetSite.Name & " - " & ex.Message)
+            Throw
         End Try
 
     End Sub
@@ -189,6 +190,7 @@ Public Class CLS_SESSVARS_DET
 
         Catch ex As Exception
             Console.WriteLine("CLS_SESSVARS_DET.findBy[ERROR] : " & ex.TargetSite.Name & " - " & ex.Message)
+            Throw
         End Try
 
         Return _Result
