@@ -50,7 +50,7 @@ Public Class CLS_SESSVARS_HDR
 
             Dim _UP_Stat As Integer =
                 SqlHelper.ExecuteScalar("UPDATE CS_SESSVARS_HDR" & _
-                                        " SET CREATE_DATE = '" & Me.Create_Date & _
+                                        " SET CREATE_DATE = '" & Me.Create_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & _
                                         "', SESSION_STATUS = " & Me.Session_Status & _
                                         ", CREATE_USER = " & sqlEscape(Me.Create_User) & _
                                         " WHERE SESSION_ID = " & Me.Session_Id,
@@ -118,6 +118,7 @@ Public Class CLS_SESSVARS_HDR
 
         Catch ex As Exception
             Console.WriteLine("CLS_SESSVARS_HDR.load[ERROR] : " & ex.TargetSite.Name & " - " & ex.Message)
+            Throw
         End Try
 
     End Sub
@@ -140,9 +141,9 @@ Public Class CLS_SESSVARS_HDR
 
                 If Not Session.Create_Date = _Empty_Det.Create_Date Then
                     If _Find_Str.Trim = String.Empty Then
-                        _Find_Str = _Find_Str & " CREATE_DATE >= '" & Session.Create_Date & "'"
+                        _Find_Str = _Find_Str & " CREATE_DATE >= '" & Session.Create_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     Else
-                        _Find_Str = _Find_Str & " AND CREATE_DATE >= '" & Session.Create_Date & "'"
+                        _Find_Str = _Find_Str & " AND CREATE_DATE >= '" & Session.Create_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     End If
 
                 End If
@@ -204,6 +205,7 @@ Public Class CLS_SESSVARS_HDR
 
         Catch ex As Exception
             Console.WriteLine("CLS_SESSVARS_DET.findBy[ERROR] : " & ex.TargetSite.Name & " - " & ex.Message)
+            Throw
         End Try
 
         Return _Result
