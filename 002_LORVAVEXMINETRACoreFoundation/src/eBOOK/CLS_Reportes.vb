@@ -132,7 +132,7 @@ Public Class CLS_Reportes
       Dim _dt As DataTable = getReportConf(Me._idReporte)
       If IsNothing(_dt) = False AndAlso _dt.Rows.Count > 0 Then
         Me._nombre = _dt.Rows(0)("reporte").ToString.Trim()
-        Me._cadena = _dt.Rows(0)("cad_reporte").ToString.Trim() & _dt.Rows(0)("cad_reporte1").ToString.Trim() & _dt.Rows(0)("cad_reporte2").ToString.Trim()
+        Me._cadena = (_dt.Rows(0)("cad_reporte").ToString & _dt.Rows(0)("cad_reporte1").ToString & _dt.Rows(0)("cad_reporte2").ToString).Trim()
         Me._basico = IIf(If(IsDBNull(_dt.Rows(0)("basico")), True, _dt.Rows(0)("basico") = 0), False, True)
         Me._sentenciaSql = _dt.Rows(0)("stm_sql").ToString & _dt.Rows(0)("stm_sql1").ToString & _dt.Rows(0)("stm_sql2").ToString
         If IsDBNull(_dt.Rows(0)("rpt")) = False Then Me._reporteX = _dt.Rows(0)("rpt")

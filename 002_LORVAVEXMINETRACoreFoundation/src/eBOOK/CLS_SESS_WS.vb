@@ -129,8 +129,8 @@ Namespace eBook
                 If Not dt Is Nothing Then
                     If dt.Rows.Count > 0 Then
                         _id = dt.Rows(0)("ID")
-                        _chain = dt.Rows(0)("V2200_1").ToString.Trim & dt.Rows(0)("V2200_2").ToString.Trim & dt.Rows(0)("V2200_3").ToString.Trim
-                        _sqlstatement = dt.Rows(0)("SQL1").ToString.Trim & dt.Rows(0)("SQL2").ToString.Trim & dt.Rows(0)("SQL3").ToString.Trim
+                        _chain = (dt.Rows(0)("V2200_1").ToString & dt.Rows(0)("V2200_2").ToString & dt.Rows(0)("V2200_3").ToString).Trim
+                        _sqlstatement = (dt.Rows(0)("SQL1").ToString & dt.Rows(0)("SQL2").ToString & dt.Rows(0)("SQL3").ToString).Trim
                         _actualPrompts = dt.Rows(0)("PROMPT").ToString.Trim
                         _filterselection = dt.Rows(0)("FILTERSSELECTION").ToString.Trim
                         _aditionalinfo1 = dt.Rows(0)("INFO_ADICIONAL_1").ToString.Trim

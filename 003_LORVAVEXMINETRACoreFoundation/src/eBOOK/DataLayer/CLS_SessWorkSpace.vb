@@ -46,13 +46,13 @@ Public Class CLS_SessWorkSpace
                         Aditional_Info3 = .Item("AD_INFO3").ToString.Trim
                         ' The three chunks are joined in column order to rebuild the text written
                         ' by the insert and update scripts.
-                        Chain = .Item("CHAIN").ToString.Trim & .Item("CHAIN1").ToString.Trim & .Item("CHAIN2").ToString.Trim
+                        Chain = (.Item("CHAIN").ToString & .Item("CHAIN1").ToString & .Item("CHAIN2").ToString).Trim
                         Filter_Selection = .Item("FILTER_SELECTION").ToString.Trim
                         If Not IsDBNull(.Item("Ws_Sess_ID")) Then
                             Id = .Item("Ws_Sess_ID")
                         End If
 
-                        SqlStatement = .Item("Sql_Statement0").ToString.Trim & .Item("Sql_Statement1").ToString.Trim & .Item("Sql_Statement2").ToString.Trim
+                        SqlStatement = (.Item("Sql_Statement0").ToString & .Item("Sql_Statement1").ToString & .Item("Sql_Statement2").ToString).Trim
                         User_Ini = .Item("USER_INI").ToString.Trim
                         If Not IsDBNull(.Item("REPORT_ID")) Then
                             WsReport_Id = .Item("REPORT_ID")
