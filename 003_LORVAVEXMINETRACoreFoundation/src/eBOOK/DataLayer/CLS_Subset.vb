@@ -375,7 +375,7 @@ Namespace eBook.DataLayer
                 ' This is a soft delete: the header row stays and only its Estado becomes -1.
                 ' Detail rows are not touched. If no header table is configured nothing runs and 0
                 ' is returned.
-                result = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("update {0} set {1}=-1 where id_subset ={2} ", dt, "Estado", ConfigurationID), ConnectionString))
+                result = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("update {0} set {1}=-1 where id_subset ={2}; select @@ROWCOUNT ", dt, "Estado", ConfigurationID), ConnectionString))
             End If
             Return result
         End Function
@@ -499,7 +499,7 @@ Namespace eBook.DataLayer
             If Not String.IsNullOrEmpty(dt) Then
                 ' Unlike the header Delete, this removes the detail row for good. It is keyed on
                 ' id_sub_subset, not on id_subset.
-                result = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("delete from {0} where id_sub_subset ={1} ", dt, ProcessId), ConnectionString))
+                result = CInt(DataAccess.SqlHelper.ExecuteScalar(String.Format("delete from {0} where id_sub_subset ={1}; select @@ROWCOUNT ", dt, ProcessId), ConnectionString))
             End If
             Return result
         End Function
