@@ -72,7 +72,7 @@ Namespace eBook.DataLayer
                                                         "IdRefFirma=" & .MultipleBookId & ", " &
                                                         "Activo='" & IIf(.Status = CLS_TabEstInfo.eStatus.Active, "S", "N") & "', " &
                                                         "FiltroId=" & .FilterId &
-                                                        " Where Id = " & .Id, ConnectionString))
+                                                        " Where Id = " & .Id & "; Select @@ROWCOUNT", ConnectionString))
                 End With
             End If
 
@@ -81,12 +81,12 @@ Namespace eBook.DataLayer
         End Function
 
         Public Function Delete(ByVal TabEstId As Integer) As Integer
-            Return CInt(SqlHelper.ExecuteScalar("Delete From BloqTabEst Where Id = " & TabEstId, ConnectionString))
+            Return CInt(SqlHelper.ExecuteScalar("Delete From BloqTabEst Where Id = " & TabEstId & "; Select @@ROWCOUNT", ConnectionString))
         End Function
 
         Public Function DeleteLogic(ByVal TabEstId As Integer) As Integer
             ' Soft delete: the row stays in BloqTabEst and only Activo changes to "N".
-            Return CInt(SqlHelper.ExecuteScalar("Update BloqTabEst Set Activo = 'N' Where Id = " & TabEstId, ConnectionString))
+            Return CInt(SqlHelper.ExecuteScalar("Update BloqTabEst Set Activo = 'N' Where Id = " & TabEstId & "; Select @@ROWCOUNT", ConnectionString))
         End Function
 
         ''' <summary>
@@ -254,7 +254,7 @@ Namespace eBook.DataLayer
                     End If
                 End With
 
-                Condicion = " Where " & Condicion
+                If Condicion.Trim <> String.Empty Then Condicion = " Where " & Condicion
                 Dim dtTabEst As DataTable = SqlHelper.ExecuteDatatable("Select * from BloqTabEst " & Condicion, ConnectionString)
 
                 ' Returns Nothing, not an empty list, when nothing matches. Callers must check for
