@@ -96,16 +96,16 @@ Namespace eBOOK.DataLayer
                         End If
 
 
-                        If eBookName.Trim <> String.Empty AndAlso UserBook.Trim <> String.Empty Then
+                        If eBookName.Trim <> String.Empty AndAlso UserBook.Trim <> String.Empty AndAlso Not String.IsNullOrWhiteSpace(UserIni) Then
 
                             sSql = " INSERT" & vbCrLf
-                            sSql = sSql & " INTO " & eBookName & "_" & UserIni & "_Enc(WS_Id" & vbCrLf & ", DetailBookId, DetailViewId, NumDocColumn)" & vbCrLf & " VALUES (" & Me.WS_Id & ", " & Me.DetailBookId & ", " & Me.DetailViewId & ", " & Funciones.sqlEscape(Me.NumDocColumn) & ")" & vbCrLf
+                            sSql = sSql & " INTO " & eBookName & "_" & UserIni & "_Enc(WS_Id" & vbCrLf & ", DetailBookId, DetailViewId, NumDocColumn)" & vbCrLf & " VALUES (" & Me.WS_Id & ", " & Me.DetailBookId & ", " & Me.DetailViewId & ", '" & Funciones.sqlEscape(Me.NumDocColumn) & "')" & vbCrLf
 
                             sSql &= " DECLARE @iid integer" & vbCrLf
 
                             sSql &= " SET @iid = SCOPE_IDENTITY()" & vbCrLf & " SELECT @iid" & vbCrLf
 
-                            sSql = " EXEC('" & sSql & "')"
+                            sSql = " EXEC('" & sSql.Replace("'", "''") & "')"
 
                             result = SqlHelper.ExecuteScalar(sSql, CONFIG.SystemConnectionString)
                         Else
@@ -149,13 +149,13 @@ Namespace eBOOK.DataLayer
                         End If
 
 
-                        If eBookName.Trim <> String.Empty AndAlso UserBook.Trim <> String.Empty Then
+                        If eBookName.Trim <> String.Empty AndAlso UserBook.Trim <> String.Empty AndAlso Not String.IsNullOrWhiteSpace(UserIni) Then
 
-                            sSql = " DECLARE @iid integer" & vbCrLf & " SELECT @iid = Id FROM " & eBookName & "_Enc WHERE Id = " & Me.Id & vbCrLf
-                            sSql = sSql & " UPDATE " & eBookName & "_" & UserIni & "_Enc" & vbCrLf & " SET @iid = " & Me.Id & ", WS_Id = " & Me.WS_Id & ", DetailBookId = " & Me.DetailBookId & ", DetailViewId = " & Me.DetailViewId & vbCrLf & " , NumDocColumn = " & Funciones.sqlEscape(Me.NumDocColumn) & " WHERE Id = " & Math.Abs(Me.Id) & vbCrLf
+                            sSql = " DECLARE @iid integer" & vbCrLf & " SELECT @iid = Id FROM " & eBookName & "_" & UserIni & "_Enc WHERE Id = " & Me.Id & vbCrLf
+                            sSql = sSql & " UPDATE " & eBookName & "_" & UserIni & "_Enc" & vbCrLf & " SET @iid = " & Me.Id & ", WS_Id = " & Me.WS_Id & ", DetailBookId = " & Me.DetailBookId & ", DetailViewId = " & Me.DetailViewId & vbCrLf & " , NumDocColumn = '" & Funciones.sqlEscape(Me.NumDocColumn) & "' WHERE Id = " & Math.Abs(Me.Id) & vbCrLf
                             sSql &= " SELECT @iid" & vbCrLf
 
-                            sSql = " EXEC('" & sSql & "')"
+                            sSql = " EXEC('" & sSql.Replace("'", "''") & "')"
 
                             result = SqlHelper.ExecuteScalar(sSql, CONFIG.SystemConnectionString)
                         Else
