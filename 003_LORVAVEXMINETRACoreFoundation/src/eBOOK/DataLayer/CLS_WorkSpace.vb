@@ -39,7 +39,10 @@ Namespace eBOOK.DataLayer
                 Dim BuildTableSql As New StringBuilder()
                 BuildTableSql.AppendLine("IF OBJECT_ID('" & TableName & "_tmp') IS NOT NULL")
                 BuildTableSql.AppendLine(" DROP TABLE " & TableName & "_tmp;")
-                BuildTableSql.AppendLine(Mid(SqlStatement.Trim.ToUpper, 1, InStr(SqlStatement.Trim.ToUpper, " FROM ") - 1) & " INTO " & TableName & "_tmp " & Mid(SqlStatement.Trim.ToUpper, InStr(SqlStatement.Trim.ToUpper, " FROM ")) & ";")
+                Dim Stmt As String = SqlStatement.Trim
+                Dim FromPos As Integer = InStr(Stmt, " FROM ", CompareMethod.Text)
+                If FromPos = 0 Then FromPos = Stmt.Length + 1
+                BuildTableSql.AppendLine(Mid(Stmt, 1, FromPos - 1) & " INTO " & TableName & "_tmp " & Mid(Stmt, FromPos) & ";")
                 SqlHelper.ExecuteNonQuery(BuildTableSql.ToString, CONFIG.SystemConnectionString, 90)
                 BuildTableSql = New StringBuilder("SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.COLUMNS WHERE table_name = '" & TableName & "_tmp' AND COLUMNPROPERTY(OBJECT_ID(table_name), COLUMN_NAME, 'ISIDENTITY') = 1")
                 Using cn As New SqlConnection(CONFIG.SystemConnectionString)
@@ -58,7 +61,10 @@ Namespace eBOOK.DataLayer
                         End If
                     End Using
                 End Using
-            Catch
+            Catch ex As Exception
+                Dim msg As String = "ERROR BUILDING TABLE: " & ex.Message
+                Console.WriteLine(msg)
+                Throw New Exception(msg)
             End Try
         End Sub
 
