@@ -475,7 +475,7 @@ Public Class CLS_BookDataset
 
             mySql.AppendFormat("Select * from {0} ", TableNameDet)
 
-            mySql.AppendFormat("where BLO_ID_BLOQ = (Select BLO_ID_BLOQ from {0} {1} ", TableName, If(String.IsNullOrWhiteSpace(OrderString), String.Empty, String.Format("where {0}", OrderString)))
+            mySql.AppendFormat("where BLO_ID_BLOQ in (Select BLO_ID_BLOQ from {0} {1} ", TableName, If(String.IsNullOrWhiteSpace(OrderString), String.Empty, String.Format("where {0}", OrderString)))
             mySql.AppendLine(")")
 
             Dim diConfAsociado As SqlDataAdapter = New SqlDataAdapter
@@ -589,7 +589,7 @@ Public Class CLS_BookDataset
                 For Each detailRec In detailsRecords
 
                     detailRec.Item("BLO_FC_MODI") = dNow
-                    detailRec.Item("BLO_ID_USUA_CREA") = [GLOBAL].gUsuario.Login
+                    detailRec.Item("BLO_ID_USUA_MODI") = [GLOBAL].gUsuario.Login
 
                 Next
             End If
