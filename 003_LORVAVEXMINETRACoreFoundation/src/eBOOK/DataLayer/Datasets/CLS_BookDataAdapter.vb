@@ -17,9 +17,9 @@ Public Class CLS_BookDataAdapter
             Dim S_SqlComm As New StringBuilder("INSERT INTO Books" & vbCrLf) 'Inserta en Tabla Books
             S_SqlComm.AppendLine()
             S_SqlComm.AppendLine(N_BaseComm.CommandText)
-            ' The key returned is the highest id in Books once the insert has run; the next SELECT
-            ' hands it back as the single column Q_ID.
-            S_SqlComm.AppendLine("Select @id = Max(id) From Books")
+            ' The key returned is the identity value created by this insert in this scope; the next
+            ' SELECT hands it back as the single column Q_ID.
+            S_SqlComm.AppendLine("Select @id = SCOPE_IDENTITY()")
             S_SqlComm.AppendLine("Select @id as Q_ID")
             Dim O_CmdInsert As New SqlCommand()
             With O_CmdInsert
@@ -68,7 +68,7 @@ Public Class CLS_BookDataAdapter
             Dim S_SqlComm As New StringBuilder("INSERT INTO Books" & vbCrLf) 'Inserta en Tabla Books
             S_SqlComm.AppendLine()
             S_SqlComm.AppendLine(N_BaseComm.CommandText)
-            S_SqlComm.AppendLine("Select @id = Max(id) From Books")
+            S_SqlComm.AppendLine("Select @id = SCOPE_IDENTITY()")
             S_SqlComm.AppendLine("Select @id as Q_ID")
             Dim O_CmdInsert As New SqlCommand()
             With O_CmdInsert
@@ -213,7 +213,7 @@ Public Class CLS_BookDataAdapter
             Dim O_Delcomm As New SqlCommand
             O_Delcomm.CommandText = String.Format("DELETE FROM {0} Where Id = @Id", TableName)
             O_Delcomm.Connection = BaseDeleteCommand.Connection
-            O_Delcomm.Parameters.Add(New SqlParameter("@Id", SqlDbType.BigInt, 0, "@Id"))
+            O_Delcomm.Parameters.Add(New SqlParameter("@Id", SqlDbType.BigInt, 0, "Id"))
             Return O_Delcomm
         Catch ex As Exception
             Dim S_ErrorDescripcion As String = (String.Format("Error en : {0} ", ex.Message))
