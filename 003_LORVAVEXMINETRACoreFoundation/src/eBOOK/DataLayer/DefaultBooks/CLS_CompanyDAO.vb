@@ -35,7 +35,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         ' same Id to pick the row to change.
                         If Not IsDBNull(drItem("ContactID")) Then .Id = CInt(drItem("ContactID"))
                         .Localidad = drItem("Municipio").ToString.Trim
-                        .Municipio = drItem("Municipio").ToString.Trim
+                        .Municipio = drItem("County").ToString.Trim
                         .NoExterior = drItem("NumeroExterior").ToString.Trim
                         .NoInterior = drItem("NumeroInterior").ToString.Trim
                         .NombreComercial = drItem("ContactName").ToString.Trim
