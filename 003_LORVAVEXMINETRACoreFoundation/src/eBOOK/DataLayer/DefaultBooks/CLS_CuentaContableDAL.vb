@@ -197,7 +197,7 @@ Namespace eBook.DataLayer.DefaultBooks
             Try
                 Dim strHeaderTableName As String = Functions.GetHeaderTableName(IIf(BookId > 0, BookId, BookName), ConnectionString)
                 res = SqlHelper.ExecuteDatatable( _
-                     String.Format("SELECT IdEstado, CveCtaContable, Descripcion FROM eCuentaContable", strHeaderTableName), ConnectionString)
+                     String.Format("SELECT IdEstado, CveCtaContable, Descripcion FROM {0}", strHeaderTableName), ConnectionString)
             Catch ex As Exception
                 Console.WriteLine($"GetSimpleHelpTable:{vbNewLine}{ex.Message}")
                 Throw New Exception($"GetSimpleHelpTable:{vbNewLine}{ex.Message}")
@@ -300,7 +300,7 @@ Namespace eBook.DataLayer.DefaultBooks
                 Dim strHeaderTableNameAccountingCatalog As String = Functions.GetHeaderTableName(IIf(BookId > 0, BookId, BookName), CONFIG.SystemConnectionString)
                 Dim strSelect As String = String.Format("Select * From {0} Where CveCtaContable = '{1}'", strHeaderTableNameAccountingCatalog, SqlText(CveCtaContable))
 
-                If CInt(SqlHelper.ExecuteScalar(strSelect, CONFIG.SystemConnectionString)) = eBook.DataLayer.Enums.TipoCuentaContable.Personalisada Then
+                If CInt(SqlHelper.ExecuteScalar(String.Format("Select {0} From {1} Where CveCtaContable = '{2}'", eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.TipoCuenta, strHeaderTableNameAccountingCatalog, SqlText(CveCtaContable)), CONFIG.SystemConnectionString)) = eBook.DataLayer.Enums.TipoCuentaContable.Personalisada Then
                     strHeaderTableName = Functions.GetHeaderTableName(ModEnums.BookName.eRelacCuentaDepto)
 
                     Dim strQueryRelaciones As String = String.Format("Select * From {0}", strHeaderTableName) 'relaciones 
@@ -433,7 +433,7 @@ Namespace eBook.DataLayer.DefaultBooks
                 Dim strHeaderTableName As String = Functions.GetHeaderTableName(IIf(BookId > 0, BookId, BookName), CONFIG.SystemConnectionString)
 
                 '2016/08/30
-                dt = SqlHelper.ExecuteDatatable("Select IdCuentaPadre From " + strHeaderTableName + String.Format(" Where CveCtaContable = '{0}' and Nivel{1} = '{0}'", SqlText(CveCtaContable), Nivel) + " and IdCuentaPadre is not null order by id", CONFIG.SystemConnectionString)
+                dt = SqlHelper.ExecuteDatatable("Select CveCtaContable, IdCuentaPadre From " + strHeaderTableName + String.Format(" Where CveCtaContable = '{0}' and Nivel{1} = '{0}'", SqlText(CveCtaContable), Nivel) + " and IdCuentaPadre is not null order by id", CONFIG.SystemConnectionString)
                 If dt IsNot Nothing Then
                     If dt.Rows.Count > 0 Then
                         strPadre = dt.Rows(0)(eBook.EntityObjects.DefaultBooks.CLS_CuentaContableInfo.FieldNames.CveCtaContable).ToString.Trim
@@ -501,7 +501,7 @@ Namespace eBook.DataLayer.DefaultBooks
                         sb.AppendLine(String.Format("update #tmpTableTCta set IdCuentaContable = @Id0 where IdCuentaContable = {0}", BookRelacionCuentaDepto))
                         sb.AppendLine("declare @numColumns int = (select count(*) from sys.columns where object_id = Object_Id('tempdb..#tmpTableTCta'))")
 
-                        sb.AppendLine("Select @numColumns")
+                        sb.AppendLine(String.Format("Select top 1 Id From {0} Where IdCuentaContable = @Id0", detail))
                         Dim Res = SqlHelper.ExecuteScalar(sb.ToString(), ConnectionString)
 
                         If Res IsNot Nothing Then
@@ -513,7 +513,7 @@ Namespace eBook.DataLayer.DefaultBooks
                                     If GetType(Boolean).Equals(col.DataType) Then
                                         If Not IsDBNull(row.Item(col)) AndAlso row.Item(col) = True Then
                                             sb.AppendLine(String.Format("update {0} set {1} = 1 where Id = {2}", detail, col.ColumnName, CInt(Res)))
-                                            sb.AppendLine(String.Format("update #tmpTableTCta set {2} = {3} where IdCuentaContable = {0} and {1} = {2}", detail, BookRelacionCuentaDepto, CInt(Res), col.ColumnName))
+                                            sb.AppendLine(String.Format("if Object_Id('tempdb..#tmpTableTCta') is not null update #tmpTableTCta set {3} = 1 where IdCuentaContable = {1}", detail, BookRelacionCuentaDepto, CInt(Res), col.ColumnName))
                                         Else
                                             sb.AppendLine(String.Format("update {0} set {2} = 0 where Id = {1}", detail, CInt(Res), col.ColumnName))
                                         End If
