@@ -239,7 +239,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Fields.Add(New CLS_FieldValues(FieldNames.NameField, .Name, ModEnums.FieldType.Texto))
                     Fields.Add(New CLS_FieldValues(FieldNames.PasswordField, .Password, ModEnums.FieldType.Texto))
                     Fields.Add(New CLS_FieldValues(FieldNames.PositionField, .Position, ModEnums.FieldType.Texto))
-                    Fields.Add(New CLS_FieldValues(FieldNames.PostCodeField, .PostCode, ModEnums.FieldType.Numero))
+                    Fields.Add(New CLS_FieldValues(FieldNames.PostCodeField, .PostCode, ModEnums.FieldType.Texto))
                     Fields.Add(New CLS_FieldValues(FieldNames.StateIdField, .StateId, ModEnums.FieldType.Numero))
                     Fields.Add(New CLS_FieldValues(FieldNames.StreetField, .Street, ModEnums.FieldType.Texto))
                     Fields.Add(New CLS_FieldValues(FieldNames.TelephoneField, .Telephone, ModEnums.FieldType.Texto))
@@ -464,12 +464,16 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 Dim ClientTableName As String
                 Dim ClientProjectTableName As String
                 Dim CompanyTableName As String
+                Dim StateTableName As String
+                Dim CountryTableName As String
 
                 With New CLS_MAESTRA() With {.ConnectionString = ConnectionString}
                     EmployeeTableName = .GetHeaderTableName(BookName)
                     ClientTableName = .GetHeaderTableName(eClientBPGDaL.BookName)
                     ClientProjectTableName = .GetHeaderTableName(EmployeeProjectDAL.BookName)
                     CompanyTableName = .GetHeaderTableName(CompaniesDAL.BookName)
+                    StateTableName = .GetHeaderTableName(State.BookName)
+                    CountryTableName = .GetHeaderTableName(Country.BookName)
                 End With
 
                 Dim CondicionWhere As New StringBuilder()
@@ -491,8 +495,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Query += String.Format(" FROM [{0}] U LEFT JOIN [{1}] C ON U.[{2}] = C.[" + FieldNames.IdField + "]" + _
                                            " LEFT JOIN [" + ClientProjectTableName + "] P ON P.[{2}] = C.[" + FieldNames.IdField + "]" + _
                                            " LEFT JOIN [" + CompanyTableName + "] Cmp ON U.[" + FieldNames.CompanyIdField + "] = Cmp.[" + FieldNames.IdField + "]" + _
-                                           " LEFT JOIN [" + State.BookName + "] S ON U.[" + FieldNames.StateIdField + "] = S.[" + FieldNames.IdField + "]" + _
-                                           " LEFT JOIN [" + Country.BookName + "] Pais ON S.[" + State.CountryIdField + "] = Pais.[" + FieldNames.IdField + "]", EmployeeTableName, ClientTableName, FieldNames.ClientIdField)
+                                           " LEFT JOIN [" + StateTableName + "] S ON U.[" + FieldNames.StateIdField + "] = S.[" + FieldNames.IdField + "]" + _
+                                           " LEFT JOIN [" + CountryTableName + "] Pais ON S.[" + State.CountryIdField + "] = Pais.[" + FieldNames.IdField + "]", EmployeeTableName, ClientTableName, FieldNames.ClientIdField)
                     Query += String.Format(" WHERE U.[" + FieldNames.IsActiveField + "]=1{0} ORDER BY U.[{1}]", CondicionWhere, FieldNames.NameField)
 
                     Tabla = SqlHelper.ExecuteDatatable(Query, ConnectionString)
