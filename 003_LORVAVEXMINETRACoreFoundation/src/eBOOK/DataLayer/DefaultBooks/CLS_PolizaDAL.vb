@@ -116,7 +116,7 @@ Public Class CLS_PolizaDAL
 
 		query = "SELECT numPoliza " +
 							"FROM [ePoliza].accounting" +
-						   " WHERE (UUID = '{1}') AND (numPoliza <> '{0}' OR numPoliza IS NOT NULL)"
+						   " WHERE (UUID = '{1}') AND (numPoliza <> '{0}' AND numPoliza IS NOT NULL)"
 		Return CStr(SqlHelper.ExecuteScalar(String.Format(query, Replace(PolizaAIgnorar, "'", "''"), Replace(UUID, "'", "''")), Me.ConnectionString))
 
 	End Function
@@ -171,6 +171,8 @@ Public Class CLS_PolizaDAL
 						End If
 					Next
 
+				Else
+					Throw New Exception("La póliza no está cuadrada o contiene datos inválidos. Verifique los datos e intente nuevamente.")
 				End If
 
 				Dim script As String = sb.ToString
@@ -224,6 +226,8 @@ Public Class CLS_PolizaDAL
 				Next
 
 				Transaction.ExecuteScalar(sb.ToString)
+			Else
+				Throw New Exception("La póliza no está cuadrada o contiene datos inválidos. Verifique los datos e intente nuevamente.")
 			End If
 
 
@@ -370,7 +374,7 @@ Public Class CLS_PolizaDAL
 		sqlValues += String.Format("{0}={1}", "[MotivoEdicion]", If(PolizaDetalleInfo.MotivoEdicion IsNot Nothing, String.Format(SQLSTRING, LORVAVEX.EVRERA.Funciones.sqlEscape(PolizaDetalleInfo.MotivoEdicion)), NULLSTRING))
 
 		Dim query = "UPDATE [ePoliza].[{0}] SET {1} WHERE imprts_id={2}"
-		Return String.Format(query, Me.HeaderTableName, sqlValues, Me.IdBookPolizas)
+		Return String.Format(query, Me.HeaderTableName, sqlValues, PolizaDetalleInfo.Id)
 
 	End Function
 
@@ -406,7 +410,7 @@ Public Class CLS_PolizaDAL
 						Throw New Exception(String.Format("Tanto el cargo como el abono, en la cuenta contable {0}, no pueden ser cero. Verifique los datos e intente nuevamente.", TmpPolizaDetalleInfo.CveCtaContable))
 					End If
 					If detalle.CveDepartamento Is Nothing Then
-						If detalle.CveDepartamento <> "" Or detalle.CveDepartamento <> "N/A" Then
+						If detalle.CveDepartamento <> "" And detalle.CveDepartamento <> "N/A" Then
 							contCtas = contCtas + 1
 						End If
 					End If
