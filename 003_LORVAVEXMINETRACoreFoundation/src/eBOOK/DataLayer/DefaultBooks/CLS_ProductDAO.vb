@@ -587,10 +587,9 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 If Not String.IsNullOrEmpty(TableHeaderName) Then
 
                     Dim sbScript As System.Text.StringBuilder = New System.Text.StringBuilder()
-                    ' This uses SQL Server's table.index form of DROP INDEX. If the index does not
-                    ' exist, the drop raises an error, and that error surfaces through the handler
-                    ' below.
-                    sbScript.AppendLine(String.Format("drop index {0}.producto_num_doc_clave_idx", TableHeaderName))
+                    ' This uses SQL Server's table.index form of DROP INDEX. The drop runs only
+                    ' when the index already exists on the table.
+                    sbScript.AppendLine(String.Format("if exists (select 1 from sys.indexes where name = 'producto_num_doc_clave_idx' and object_id = object_id('{0}')) drop index {0}.producto_num_doc_clave_idx", TableHeaderName))
                     sbScript.AppendLine(String.Format("create index producto_num_doc_clave_idx on {0} ({1},{2})", TableHeaderName, "id_prod".ToString, "clave".ToString))
                     ' 900 is passed to ExecuteNonQuery as the command timeout value for this
                     ' script.
