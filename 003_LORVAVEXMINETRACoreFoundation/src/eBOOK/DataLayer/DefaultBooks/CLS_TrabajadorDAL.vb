@@ -656,9 +656,11 @@ Public Class CLS_TrabajadorDAL
             Config = CLS_GeneralConfigDAL.GetEntityObject
             Dim HotelCMD As New StringBuilder
             If HotelId > 0 Then
-                HotelCMD.Append(String.Format("WHERE IdHotel={0}", HotelId))
+                HotelCMD.Append(String.Format("WHERE IdHotel={0} AND", HotelId))
+            Else
+                HotelCMD.Append("WHERE")
             End If
-            HotelCMD.Append(String.Format(" AND FechaSalida>='{0}' AND FechaSalida<='{1}'", _
+            HotelCMD.Append(String.Format(" FechaSalida>='{0}' AND FechaSalida<='{1}'", _
                                           Format(InitialDate, "yyyy-MM-dd"), _
                                           Format(FinalDate, "yyyy-MM-dd")))
             With New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
