@@ -84,11 +84,11 @@ Public Class Sucursal
             If Row IsNot Nothing Then
                 Calle = Row.Item(StreetField).ToString.Trim
                 Colonia = Row.Item(DistrictField).ToString.Trim
-                CP = Row.Item(PostalCodeField).ToString.Trim
+                If Row.Item(PostalCodeField).ToString.Trim <> String.Empty Then CP = Row.Item(PostalCodeField).ToString.Trim
                 Email = Row.Item(EmailField).ToString.Trim
                 Fax = Row.Item(FaxField).ToString.Trim
                 If Not IsDBNull(Row.Item(p.a(7072027))) Then Id = Row.Item(p.a(7072027))
-                If Not IsDBNull(Row.Item(PostalCodeField)) Then Estado = Row.Item(PostalCodeField)
+                If Not IsDBNull(Row.Item(StateIdField)) Then IdEstado = Row.Item(StateIdField)
                 If Not IsDBNull(Row.Item(StateIdField)) Then Estado = Row.Item(StateIdField)
                 Localidad = Row.Item(LocalityField).ToString.Trim
                 Municipio = Row.Item(CityField).ToString.Trim
