@@ -65,10 +65,11 @@ Namespace eBook.DataLayer.Facturak
                     ' The query is empty when no table is listed or every table name is blank. In
                     ' that case nothing runs and the method returns Nothing.
                     If Not String.IsNullOrEmpty(sql.ToString.Trim) Then
+                        sql.AppendLine("ORDER BY FolioDocumento DESC")
                         dtDocumentos = SqlHelper.ExecuteDatatable(sql.ToString, ConnectionString, 600)
                         If dtDocumentos IsNot Nothing AndAlso dtDocumentos.Rows.Count > 0 Then
-                            ' Only the first row is read, and a UNION gives no fixed row order
-                            ' across tables. A NULL folio comes back as an empty string through
+                            ' Only the first row is read, and rows with a folio sort ahead of a
+                            ' NULL folio. A NULL folio comes back as an empty string through
                             ' ToString.
                             Return dtDocumentos.Rows(0).Item("FolioDocumento").ToString.Trim
                         End If
@@ -117,6 +118,7 @@ Namespace eBook.DataLayer.Facturak
                     End If
 
                     If Not String.IsNullOrEmpty(sql.ToString.Trim) Then
+                        sql.AppendLine("ORDER BY IdRegistro DESC")
                         dtDocumentos = SqlHelper.ExecuteDatatable(sql.ToString, ConnectionString, 600)
                         If dtDocumentos IsNot Nothing AndAlso dtDocumentos.Rows.Count > 0 Then
                             Return dtDocumentos.Rows(0)
