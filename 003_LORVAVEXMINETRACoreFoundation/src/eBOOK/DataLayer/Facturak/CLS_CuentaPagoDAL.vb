@@ -119,8 +119,8 @@ Namespace eBook.DataLayer.Facturak
             Try
                 Dim sqlquery As New StringBuilder
                 sqlquery.AppendLine(String.Format("SELECT EB.RecepcionPagosCuenta.CuentaContable"))
-                sqlquery.AppendLine(String.Format("WHERE Descripcion = '{0}'", Replace(Descripcion, "'", "''")))
                 sqlquery.AppendLine(String.Format("FROM EB.RecepcionPagosCuenta"))
+                sqlquery.AppendLine(String.Format("WHERE Descripcion = '{0}'", Replace(Descripcion, "'", "''")))
 
                 ' This query names EB.RecepcionPagosCuenta directly and runs through
                 ' SQLDisconectedSchema, not through CLS_MAESTRA and SqlHelper.
