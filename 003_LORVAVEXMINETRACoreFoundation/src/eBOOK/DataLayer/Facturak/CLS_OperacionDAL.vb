@@ -35,7 +35,7 @@ Namespace eBook.DataLayer.Facturak
                 ' DocumentosPorContabilizar is added after the month filter, inside the same
                 ' WHERE. For example, books 3 and 7 give "Select … from <table of 3> WHERE Anio =
                 ' … and Mes = … UNION Select … from <table of 7> …".
-                query &= IIf(Not String.IsNullOrEmpty(query), "UNION ", String.Empty) & "Select Id, Serie, Folio,NomClienteProveedor RFCClienteProveedor,Operacion,Fha,RF, Debe as Total ,NumeroProceso, Mes, Anio,  Contabilizacion ,Comentario, NumDOK DoctoOrigen from " & _headerTableName & " WHERE Anio = " & AnioProceso & " and Mes = " & MesProceso & (" " & DocumentosPorContabilizar)
+                query &= IIf(Not String.IsNullOrEmpty(query), "UNION ", String.Empty) & "Select Id, Serie, Folio,NomClienteProveedor, RFCClienteProveedor,Operacion,Fha,RF, Debe as Total ,NumeroProceso, Mes, Anio,  Contabilizacion ,Comentario, NumDOK DoctoOrigen from " & _headerTableName & " WHERE Anio = " & AnioProceso & " and Mes = " & MesProceso & (" " & DocumentosPorContabilizar)
 
             Next
 
