@@ -54,7 +54,7 @@ Namespace eBook.DataLayer.Facturak
 
             ' Both sides are trimmed, so a series padded with spaces still matches. Returns
             ' invoice series that have no entry in the ePAG book.
-            Dim series As DataTable = SqlHelper.ExecuteDatatable($"Select Distinct LTRIM(RTRIM(Serie)) as Serie from {tableName} where Serie not in (SELECT distinct LTRIM(RTRIM(Serie)) FROM {pagTableName})", ConnectionString)
+            Dim series As DataTable = SqlHelper.ExecuteDatatable($"Select Distinct LTRIM(RTRIM(Serie)) as Serie from {tableName} where LTRIM(RTRIM(Serie)) not in (SELECT distinct LTRIM(RTRIM(Serie)) FROM {pagTableName})", ConnectionString)
 
             Return series
 
