@@ -135,7 +135,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 ' check for Nothing before they loop.
                 Dim oRecord As List(Of CLS_AccountingSystemInfo) = Nothing
                 Dim oEntitites As New List(Of CLS_AccountingSystemInfo)
-                If Not bwTableName Is Nothing Then
+                If Not String.IsNullOrEmpty(bwTableName) Then
                     Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(CT_General.GetEntityObject_All, bwTableName), ConnectionString)
                     If Not dt Is Nothing Then
                         If dt.Rows.Count > 0 Then
@@ -288,7 +288,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         Public Function VerifyCodeField(ByVal Code As String) As Boolean
             Dim CodigoId As String = CType(SqlHelper.ExecuteScalar(String.Format(CT_General.VerifyNameCodeOR, bwTableName, If(Code, String.Empty).Replace("'", "''")), ConnectionString), String)
             If Not String.IsNullOrWhiteSpace(CodigoId) Then
-                If String.Compare(Code.ToUpper(), CodigoId.ToUpper()) = 0 Then
+                If String.Compare(If(Code, String.Empty).ToUpper(), CodigoId.ToUpper()) = 0 Then
                     Return True
                 Else
                     Return False
