@@ -173,9 +173,9 @@ Namespace eBook.DataLayer.InternalBooks
                 ' An unregistered book deletes nothing and returns 0.
                 If Not String.IsNullOrEmpty(pvt_TableName) Then
                     ' Single quotes in the name are doubled so that a name such as O'Neil stays
-                    ' inside the SQL literal. The method returns whatever ExecuteScalar yields,
-                    ' with 0 passed as its last argument.
-                    Dim rows As Integer = SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE UsuarioActivo='{1}'",
+                    ' inside the SQL literal. The method returns the number of rows deleted; the 0
+                    ' passed last is the command timeout.
+                    Dim rows As Integer = SqlHelper.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE UsuarioActivo='{1}'",
                             pvt_TableName, Replace(UserName, "'", "''")), ConnectionString, 0)
                     Return rows
                 End If
