@@ -277,7 +277,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                             End If
                         End With
                         If Not criteriaStr.ToString.Trim = String.Empty Then
-                            criteriaStr.Append(" OR ")
+                            criteriaStr.Insert(0, "(").Append(") AND ")
                         End If
                         criteriaStr.Append(String.Format("{0} > 0", "ID"))
                         dt = SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1} ORDER BY ID DESC", v_tableName, criteriaStr.ToString), ConnectionString)
