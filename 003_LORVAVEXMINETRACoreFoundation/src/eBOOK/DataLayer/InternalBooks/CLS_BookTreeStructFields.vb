@@ -18,7 +18,7 @@ Public Class CLS_BookTreeStructFields
 
         Try
             TableName = GetHeaderTableName(BookName)
-            If Not String.IsInterned(TableName) Then
+            If Not String.IsNullOrEmpty(TableName) Then
                 DtResults = LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format(Ctes.SQLSELECTFROMTABLECONDITION, TableName, Ctes.ID, Id), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
                 If Not DtResults Is Nothing Then
                     ' Only the first row is used; with no rows the result stays Nothing.
