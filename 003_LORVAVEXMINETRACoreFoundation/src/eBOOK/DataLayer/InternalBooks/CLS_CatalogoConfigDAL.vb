@@ -229,7 +229,7 @@ Public Class CLS_CatalogoConfigDAL
     Public Function Delete(ByVal Id As Integer) As Integer
         Try
             Dim newid As Integer = SqlHelper.ExecuteScalar(String.Format("delete from {0} where Id = {1}", HeaderTableName, Id), ConnectionString)
-            Return newid
+            Return Id
         Catch ex As Exception
             Console.WriteLine(ex.Message)
             Throw New Exception(ex.Message)
