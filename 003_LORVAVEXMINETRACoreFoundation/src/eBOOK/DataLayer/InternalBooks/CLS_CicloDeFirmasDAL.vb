@@ -141,7 +141,7 @@ Public Class CLS_CicloDeFirmasDAL
     Public Function GetEntityObject(ByVal Id As Integer) As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo
 
         Dim CicloDeFirmasDT As DataTable = ExecuteDatatable(String.Format("SELECT * FROM [Cls_CicloDeFirmas] {0} WHERE Id='{1}' ", HeaderTableName, Id), ConnectionString)
-        Return GetEntityObject(CicloDeFirmasDT.Rows(0))
+        Return GetEntityObject(If(CicloDeFirmasDT.Rows.Count > 0, CicloDeFirmasDT.Rows(0), Nothing))
 
     End Function
 
@@ -250,7 +250,7 @@ Public Class CLS_CicloDeFirmasDAL
         Dim entitylayer As New CLS_MAESTRA
         entitylayer.ConnectionString = ConnectionString
         Dim MaestraHeaderTableName As String = GetHeaderTableName(BookName2)
-        If Not String.IsNullOrEmpty(HeaderTableName) Then
+        If Not String.IsNullOrEmpty(MaestraHeaderTableName) Then
             _Result = ExecuteDatatable(String.Format("SELECT {0},{1},{2} from [ClsCP_Processes] {3}", "Id", "Clave", "DisplayName", MaestraHeaderTableName), ConnectionString)
         End If
         Return _Result
