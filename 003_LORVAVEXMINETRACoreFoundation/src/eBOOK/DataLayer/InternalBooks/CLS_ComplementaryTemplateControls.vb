@@ -128,12 +128,13 @@ Public Class CLS_ComplementaryTemplateControls
                             strCmd = "SET NOCOUNT ON"
                             strCmd &= ";INSERT INTO " & TableName & " (USR, NAME, CAPTION, CONTROLTYPE, COORDX, COORDY, CONTROLTEMPLATEID, PAGEINDEX, HEIGHT, WIDTH, SOURCETYPE, SOURCEID, TABINDEX) VALUES " & _
                                    "('" & USR & "','" & Funciones.sqlEscape(.Name) & "','" & Funciones.sqlEscape(.Caption) & "'," & .ControlType & "," & .CoordX & "," & .CoordY & "," & .TemplateId & "," & .PageIndex & "," & .Height & "," & .Width & "," & .SourceType & "," & .SourceId & "," & .TabIndex & ")"
+                            strCmd &= ";DECLARE @CTRLID INT;SET @CTRLID = SCOPE_IDENTITY()"
 
                             If .Relations Is Nothing = False AndAlso .Relations.Count > 0 Then
                                 For Each Rel As CLS_ComplementaryTemplateControlRelationInfo In .Relations
                                     ' Nothing entries in Relations are skipped; each remaining
                                     ' relation becomes one detail insert in the same batch.
-                                    If Rel Is Nothing = False Then strCmd &= ";INSERT INTO " & DetailTableName & " (USR, BOOKSOURCEFIELD, DESCRIPTION) VALUES ('" & USR & "','" & Funciones.sqlEscape(Rel.BookSourceField) & "','" & Funciones.sqlEscape(Rel.TargetPrompt) & "')"
+                                    If Rel Is Nothing = False Then strCmd &= ";INSERT INTO " & DetailTableName & " (ID, USR, BOOKSOURCEFIELD, DESCRIPTION) VALUES (@CTRLID,'" & USR & "','" & Funciones.sqlEscape(Rel.BookSourceField) & "','" & Funciones.sqlEscape(Rel.TargetPrompt) & "')"
                                 Next
                             End If
                         End With
@@ -188,7 +189,7 @@ Public Class CLS_ComplementaryTemplateControls
                             ' batch's first result set, so the scalar read below returns the
                             ' existing Id rather than @@IDENTITY.
                             strCmd = "SELECT ID FROM " & TableName & " WHERE ID = " & Math.Abs(.Id) & ""
-                            strCmd &= ";UPDATE " & TableName & " SET USR = '" & USR & "', ID = " & .Id & ", NAME = '" & Funciones.sqlEscape(.Name) & "', CAPTION = '" & Funciones.sqlEscape(.Caption) & "', CONTROLTYPE = " & .ControlType & ", COORDX = '" & .CoordX & "', COORDY = '" & .CoordY & "', CONTROLTEMPLATEID = " & .TemplateId & ", PAGEINDEX = '" & .PageIndex & "', HEIGHT = '" & .Height & "', WIDTH = '" & .Width & "', SOURCETYPE = '" & .SourceType & "', TABINDEX = '" & .TabIndex & "', SOURCEID = '" & .SourceId & " WHERE ID = " & Math.Abs(.Id) & "'"
+                            strCmd &= ";UPDATE " & TableName & " SET USR = '" & USR & "', ID = " & .Id & ", NAME = '" & Funciones.sqlEscape(.Name) & "', CAPTION = '" & Funciones.sqlEscape(.Caption) & "', CONTROLTYPE = " & .ControlType & ", COORDX = '" & .CoordX & "', COORDY = '" & .CoordY & "', CONTROLTEMPLATEID = " & .TemplateId & ", PAGEINDEX = '" & .PageIndex & "', HEIGHT = '" & .Height & "', WIDTH = '" & .Width & "', SOURCETYPE = '" & .SourceType & "', TABINDEX = '" & .TabIndex & "', SOURCEID = '" & .SourceId & "' WHERE ID = " & Math.Abs(.Id)
                             ' Relations are replaced wholesale: every detail row for the control
                             ' is deleted, then the current list is reinserted. A Nothing or empty
                             ' Relations therefore leaves the control with no relations.
