@@ -105,7 +105,8 @@ Namespace eBook.DataLayer.InternalBooks
 
             Dim dtbl As DataTable = SqlHelper.ExecuteDatatable(sql, ConnectionString)
 
-            ' An Id with no matching row leaves the table empty, and Rows(0) then throws.
+            ' An Id with no matching row leaves the table empty, and Nothing is returned.
+            If dtbl Is Nothing OrElse dtbl.Rows.Count = 0 Then Return Nothing
             Return GetEntityObject(dtbl.Rows(0))
         End Function
 
@@ -170,7 +171,7 @@ Namespace eBook.DataLayer.InternalBooks
 
         Public Function Delete(ByVal Id As Integer) As Integer
             Dim sql As String = String.Format("DELETE FROM {0} WHERE Id = {1}", _masterTableName, Id)
-            Return SqlHelper.ExecuteScalar(sql, ConnectionString)
+            Return SqlHelper.ExecuteNonQuery(sql, ConnectionString)
         End Function
 
         Public Function GetEntityObjectByGrupo(ByVal GroupCode As Integer) As DataTable
