@@ -213,7 +213,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 
         Public Function DeleteDET(ByVal Id As Integer, ByVal CicloId As Integer, ByVal Paso As Integer) As Boolean
             ' Returns False when the statement affects no row.
-            If SqlHelper.ExecuteNonQuery(String.Format("delete from {0} where id_lote = {1} and cicloFirmaId = {2} and Paso = {3}", HeaderTableName, DetailTableName, Id, CicloId, Paso), ConnectionString) <= 0 Then
+            If SqlHelper.ExecuteNonQuery(String.Format("delete from {0} where id_lote = {1} and cicloFirmaId = {2} and Paso = {3}", DetailTableName, Id, CicloId, Paso), ConnectionString) <= 0 Then
                 Return False
             End If
 
@@ -222,7 +222,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 
         Public Function MarcarDevueltoLoteDet(ByVal Id As Integer, ByVal CicloId As Integer, ByVal Paso As Integer) As Boolean
             ' Returns False when the statement affects no row.
-            If SqlHelper.ExecuteNonQuery(String.Format("update {0} set devuelto = 1 where id_lote = {1} and cicloFirmaId = {2} and Paso = {3}", HeaderTableName, DetailTableName, Id, CicloId, Paso), ConnectionString) <= 0 Then
+            If SqlHelper.ExecuteNonQuery(String.Format("update {0} set devuelto = 1 where id_lote = {1} and cicloFirmaId = {2} and Paso = {3}", DetailTableName, Id, CicloId, Paso), ConnectionString) <= 0 Then
                 Return False
             End If
 
