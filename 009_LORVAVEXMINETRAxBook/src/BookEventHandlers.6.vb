@@ -180,7 +180,7 @@ Partial Public Class BookEventHandlers
                                 ' Placeholders: {0} is the book status, {1} is actualizado and
                                 ' filters the row, {2} is idlectivo, and {3} is the numeric
                                 ' OutParameters matFolio.
-                                Dim rowsAffected As Integer = SqlHelper.ExecuteScalar(String.Format("UPDATE dbo.BK15_Books SET FolioForaneo = '{0}', IdLectivo= {2},IdBookIns = {3} WHERE FolioBook = '{1}'",
+                                Dim rowsAffected As Integer = SqlHelper.ExecuteNonQuery(String.Format("UPDATE dbo.BK15_Books SET FolioForaneo = '{0}', IdLectivo= {2},IdBookIns = {3} WHERE FolioBook = '{1}'",
                                                                                                     Replace(status, "'", "''"), actualizado, idlectivo, Val(folio)), CONFIG.SystemConnectionString)
 
                                 ' UpdateFol runs only after the book row update reports a positive

@@ -177,7 +177,7 @@ Public Class CLS_MatriculaDal
             Dim Maestra As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
             Dim TableName As String = Maestra.GetHeaderTableName(BookName)
             'SIGUIENTE_FOLIO
-            Return CInt(SqlHelper.ExecuteScalar(String.Format("UPDATE {0} SET {1} = {2} + 1 WHERE {3} = '{4}'", TableName, "SIGUIENTE_FOLIO", "SIGUIENTE_FOLIO", "SERIE", Replace(Serie, "'", "''")), ConnectionString))
+            Return CInt(SqlHelper.ExecuteNonQuery(String.Format("UPDATE {0} SET {1} = {2} + 1 WHERE {3} = '{4}'", TableName, "SIGUIENTE_FOLIO", "SIGUIENTE_FOLIO", "SERIE", Replace(Serie, "'", "''")), ConnectionString))
         Catch ex As Exception
             Console.WriteLine(String.Format("ERROR: {0}", ex.Message))
             Throw New Exception(ex.Message)
@@ -191,7 +191,7 @@ Public Class CLS_MatriculaDal
 
             Dim Maestra As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
             Dim TableName As String = Maestra.GetHeaderTableName(BookName)
-            Return CInt(SqlHelper.ExecuteScalar("UPDATE " & TableName & " SET FOLIO_ACTUAL = FOLIO_ACTUAL - 1 WHERE NOMBRE_SERIE = '" & Replace(Serie, "'", "''") & "' AND IMPRESO = 1 AND CFD <> 1", ConnectionString))
+            Return CInt(SqlHelper.ExecuteNonQuery("UPDATE " & TableName & " SET FOLIO_ACTUAL = FOLIO_ACTUAL - 1 WHERE NOMBRE_SERIE = '" & Replace(Serie, "'", "''") & "' AND IMPRESO = 1 AND CFD <> 1", ConnectionString))
         Catch ex As Exception
             Console.WriteLine(String.Format("ERROR: {0}", ex.Message))
             Throw New Exception(ex.Message)
