@@ -258,7 +258,7 @@ Public Class CLS_OLAPCubeFieldCfg
                 If SQL.ToString.Trim <> String.Empty Then
                     SQL.Append(" and ")
                 End If
-                SQL.Append(String.Format("({0} is null)", Fields.Id))
+                SQL.Append(String.Format("({0} is not null)", Fields.Id))
 
                 DT = ExecuteDatatable(String.Format("select * from {0} where {1}", HeaderTableName, SQL.ToString), LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
 
