@@ -247,6 +247,7 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
                 ' constructor default instead.
                 .OrdenDelPaso = If(Not IsDBNull(Row("OrdenDelPaso")), Row("OrdenDelPaso"), 1)
                 .PermiteImportarDocto = If(Not IsDBNull(Row("PermiteImportarDocto")), Row("PermiteImportarDocto"), False)
+                .DigitalizaParaFirmar = If(Not IsDBNull(Row("DigitalizaParaFirmar")), Row("DigitalizaParaFirmar"), False)
                 .ReglasPaso = If(Not IsDBNull(Row("ReglasPaso")), Row("ReglasPaso"), False)
             End With
         End If
@@ -347,7 +348,7 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
     Public Function Delete(Id As Integer) As Integer
         ' There is no Try here, so database errors reach the caller as raised, not rewrapped.
         Dim sHeaderTableName = Functions.GetHeaderTableName("iPasosFlujoDeTrabajo", Global_PROCNASA.CONFIG.SystemConnectionString)
-        Return SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE IdPasosFlujoDeTrabajo = {1}", sHeaderTableName, Id), ConnectionString)
+        Return SqlHelper.ExecuteNonQuery(String.Format("DELETE FROM {0} WHERE IdPasosFlujoDeTrabajo = {1}", sHeaderTableName, Id), ConnectionString)
     End Function
 
     Public Function GetSimpleHelpTable(CicloId As Integer) As DataTable
@@ -377,10 +378,10 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
         Try
             Dim sHeaderTableNameIPFT = Functions.GetHeaderTableName("iPasosFlujoDeTrabajo", Global_PROCNASA.CONFIG.SystemConnectionString)
             Dim sHeaderTableNameRolesPasos = Functions.GetHeaderTableName("P_Roles_Pasos", Global_PROCNASA.CONFIG.SystemConnectionString)
-            Dim CicloIniID As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT MIN(IdPasosFlujoDeTrabajo) FROM {0} WHERE IdCiclo = {1}", sHeaderTableNameIPFT, CicloId.ToString), ConnectionString)
+            Dim CicloIniID As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT COALESCE(MIN(IdPasosFlujoDeTrabajo), 0) FROM {0} WHERE IdCiclo = {1}", sHeaderTableNameIPFT, CicloId.ToString), ConnectionString)
 
             ' Consulta la información para Pasos flujo trabajo
-            Dim objectInfoTemp As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT MIN(IdPasoFlujoTrabajo) FROM P_Roles_Pasos WHERE IdPasoFlujoTrabajo >= {0}", CicloIniID), Me.ConnectionString)
+            Dim objectInfoTemp As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT MIN(IdPasoFlujoTrabajo) FROM {1} WHERE IdPasoFlujoTrabajo >= {0}", CicloIniID, sHeaderTableNameRolesPasos), Me.ConnectionString)
 
             Dim objectInfoTemp1 As New CLS_PasosFlujoDeTrabajoInfo
 
@@ -407,7 +408,7 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
             Dim vart1 As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT MIN(IdPasosFlujoDeTrabajo) FROM {0} WHERE IdCiclo = {1}", sHeaderTableNameiPaso, CicloId.ToString), ConnectionString)
 
             ' Consulta la informacion para Pasos flujo trabajo
-            Dim var2 As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT MIN(IdPasoFlujoTrabajo) FROM P_Roles_Pasos WHERE IdPasoFlujoTrabajo >= {0}", vart1), Me.ConnectionString)
+            Dim var2 As Integer = SqlHelper.ExecuteScalar(String.Format("SELECT MIN(IdPasoFlujoTrabajo) FROM {1} WHERE IdPasoFlujoTrabajo >= {0}", vart1, sHeaderTableNamera), Me.ConnectionString)
 
             dtResulta = SqlHelper.ExecuteDatatable(String.Format("SELECT IPFT.IdPasosFlujoDeTrabajo, IPFT.ClavePaso, IPFT.Nombre, IPFT.Descripcion FROM {0} IPFT, {1} DR WHERE IPFT.IdCiclo = {2} AND DR.IdPasoFlujoTrabajo>'{4}' AND IPFT.IdPasosFlujoDeTrabajo = DR.IdPasoFlujoTrabajo AND DR.IdPasoFlujoTrabajo = '{3}'", sHeaderTableNameiPaso, sHeaderTableNamera, CicloId, FilterId, var2.ToString), ConnectionString)
         Catch ex As Exception
@@ -518,7 +519,8 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
     Public Function ValidateDigitGruposUsuario(IdCiclo As Integer, IdGrupo As Integer, IdDoc As Integer) As Boolean
         Dim bObjectResult As Boolean
         Try
-            bObjectResult = CBool(SqlHelper.ExecuteScalar(String.Format("SELECT Count(*) FROM {0} WHERE IdPasoFlujoTrabajo = '{1}' AND IdRol='{2}' AND Digitalizador=1", IdDoc, IdGrupo, IdCiclo), ConnectionString))
+            Dim sHeaderTableNameRolesPasos = Functions.GetHeaderTableName("P_Roles_Pasos", Global_PROCNASA.CONFIG.SystemConnectionString)
+            bObjectResult = CBool(SqlHelper.ExecuteScalar(String.Format("SELECT Count(*) FROM {0} WHERE IdPasoFlujoTrabajo = '{1}' AND IdRol='{2}' AND Digitalizador=1", sHeaderTableNameRolesPasos, IdCiclo, IdGrupo), ConnectionString))
             Return bObjectResult
         Catch ex As Exception
             Dim sMsg As String = String.Format("GetDatosPasosFlujoTrabajo.Error al cargar los datos de Pasos de flujo de trabajo '{0}'.", ex.Message)
