@@ -358,7 +358,7 @@ Namespace eBook.DataLayer.InternalBooks
 
             End If
 
-            ret = SqlHelper.ExecuteScalar("SELECT OBJECT_ID('" + Funciones.sqlEscape(ProcedureInfo.Name.Trim.ToUpper) + "','P')", ConnectionString)
+            ret = SqlHelper.ExecuteScalar("SELECT CASE WHEN OBJECT_ID('" + Funciones.sqlEscape(CLS_ProceduresDbDAL.SPBaseName + ProcedureInfo.Name.Trim.ToUpper) + "','P') IS NULL THEN 0 ELSE 1 END", ConnectionString)
             procName = String.Empty
 
             If ret = 1 Then
@@ -374,14 +374,14 @@ Namespace eBook.DataLayer.InternalBooks
             sql.AppendLine(String.Format("Insert Update Procedure Script         " + vbCrLf +
                            "Generated at  : {0}", Now))
             sql.AppendLine("**************************************************************/")
-            sql.AppendLine("GO")
+            sql.AppendLine()
             sql.AppendLine(procName)
             If values.ToString.Trim <> String.Empty Then sql.AppendLine(values.ToString)
             sql.AppendLine("AS")
             sql.AppendLine("set nocount on")
             sql.Append(ProcedureInfo.StoredProcedure)
             sql.AppendLine()
-            sql.AppendLine("GO")
+            sql.AppendLine()
 
             If SqlHelper.PRILAZAConnections Is Nothing Then
 
@@ -395,6 +395,9 @@ Namespace eBook.DataLayer.InternalBooks
                         Using cmd As New SqlCommand(sql.ToString(), conn, tran)
                             cmd.ExecuteNonQuery()
                         End Using
+                    Catch
+                        ret = -1
+                        Throw
                     Finally
                         If ret >= 0 Then
                             tran.Commit()
@@ -408,6 +411,7 @@ Namespace eBook.DataLayer.InternalBooks
                 SqlHelper.ExecuteNonQuery(sql.ToString, ConnectionString)
             End If
 
+            Return True
         End Function
 
         Public Shared Function UpdateTableShema() As String
