@@ -420,7 +420,7 @@ Namespace eBook.DataLayer.InternalBooks
                 If Not String.IsNullOrEmpty(Me._strTableName) Then
 
 
-                    intResult = SqlHelper.ExecuteScalar(String.Format(SQL_DELETE, Me._strTableName, Id), Me.ConnectionString)
+                    intResult = SqlHelper.ExecuteNonQuery(String.Format(SQL_DELETE, Me._strTableName, Id), Me.ConnectionString)
 
                     Return intResult
 
