@@ -326,49 +326,49 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_TIPO_ACTIVIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.ActivityTypeName)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_TIPO_ACTIVIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.ActivityTypeName)))
 							End If
 
 							If .AssignedUser.Trim.ToUpper <> ExistingEntity.AssignedUser.Trim.ToUpper Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_USR_ASIGNADO", LORVAVEX.EVRERA.Funciones.sqlEscape(.AssignedUser)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_USR_ASIGNADO", LORVAVEX.EVRERA.Funciones.sqlEscape(.AssignedUser)))
 							End If
 
 							If .CancelationDate <> ExistingEntity.CancelationDate Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_FECHA_CANCELACION", .CancelationDate))
+								Filter.Append(String.Format("{0}='{1:s}'", "AGE_FECHA_CANCELACION", .CancelationDate))
 							End If
 
 							If .Comment.Trim.ToUpper <> ExistingEntity.Comment.Trim.ToUpper Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_COMENTARIO", LORVAVEX.EVRERA.Funciones.sqlEscape(.Comment)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_COMENTARIO", LORVAVEX.EVRERA.Funciones.sqlEscape(.Comment)))
 							End If
 
 							If .EndDate <> ExistingEntity.EndDate Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_FECHA_FIN", .EndDate))
+								Filter.Append(String.Format("{0}='{1:s}'", "AGE_FECHA_FIN", .EndDate))
 							End If
 
 							If .EstimatedDate <> ExistingEntity.EstimatedDate Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_FECHA_ESTIMADA", .EstimatedDate))
+								Filter.Append(String.Format("{0}='{1:s}'", "AGE_FECHA_ESTIMADA", .EstimatedDate))
 							End If
 
 							If .Help1.Trim.ToUpper <> ExistingEntity.Help1.Trim.ToUpper Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_AY1", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help1)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_AY1", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help1)))
 							End If
 
 							If .HelpId1 <> ExistingEntity.HelpId1 Then
@@ -382,7 +382,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_AY2", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help2)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_AY2", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help2)))
 							End If
 
 							If .HelpId2 <> ExistingEntity.HelpId2 Then
@@ -396,7 +396,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_AY3", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help3)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_AY3", LORVAVEX.EVRERA.Funciones.sqlEscape(.Help3)))
 							End If
 
 							If .HelpId3 <> ExistingEntity.HelpId3 Then
@@ -410,7 +410,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_ALTA_PRIORIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.HighPriority)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_ALTA_PRIORIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.HighPriority)))
 							End If
 
 							If .Id <> ExistingEntity.Id Then
@@ -424,28 +424,28 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_FECHA_MODIFICACION", .ModificationDate))
+								Filter.Append(String.Format("{0}='{1:s}'", "AGE_FECHA_MODIFICACION", .ModificationDate))
 							End If
 
 							If .OriginalDate <> ExistingEntity.OriginalDate Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_FECHA_ORIGINAL", .OriginalDate))
+								Filter.Append(String.Format("{0}='{1:s}'", "AGE_FECHA_ORIGINAL", .OriginalDate))
 							End If
 
 							If .ReprogDate <> ExistingEntity.ReprogDate Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_FECHA_REPROGRAMACION", .ReprogDate))
+								Filter.Append(String.Format("{0}='{1:s}'", "AGE_FECHA_REPROGRAMACION", .ReprogDate))
 							End If
 
 							If .StartDate <> ExistingEntity.StartDate Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_FECHA_INICIO", .StartDate))
+								Filter.Append(String.Format("{0}='{1:s}'", "AGE_FECHA_INICIO", .StartDate))
 							End If
 
 							If .StartHour <> ExistingEntity.StartHour Then
@@ -473,21 +473,21 @@ Namespace eBOOK.DataLayer.InternalBooks
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_SUBTIPO_ACTIVIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.SubActivityTypeName)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_SUBTIPO_ACTIVIDAD", LORVAVEX.EVRERA.Funciones.sqlEscape(.SubActivityTypeName)))
 							End If
 
 							If .Supervisor.Trim.ToUpper <> ExistingEntity.Supervisor.Trim.ToUpper Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGE_USR_Supervisor", LORVAVEX.EVRERA.Funciones.sqlEscape(.Supervisor)))
+								Filter.Append(String.Format("{0}='{1}'", "AGE_USR_Supervisor", LORVAVEX.EVRERA.Funciones.sqlEscape(.Supervisor)))
 							End If
 
 							If String.Compare(.ScheduleConfigCode, ExistingEntity.ScheduleConfigCode, True) <> 0 Then
 								If Filter.ToString.Trim <> String.Empty Then
 									Filter.Append(" AND ")
 								End If
-								Filter.Append(String.Format("{0}={1}", "AGC_PK_Clave", LORVAVEX.EVRERA.Funciones.sqlEscape(.ScheduleConfigCode)))
+								Filter.Append(String.Format("{0}='{1}'", "AGC_PK_Clave", LORVAVEX.EVRERA.Funciones.sqlEscape(.ScheduleConfigCode)))
 							End If
 						End With
 
@@ -578,7 +578,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 			End If
 
 			Dim Query As String = String.Format("SELECT Count(*) FROM {0} AS H WHERE ", TableName)
-			If ScheduleConfigInfo.IsPublic Then
+			If ScheduleConfigInfo Is Nothing = False AndAlso ScheduleConfigInfo.IsPublic Then
 				Query &= String.Format("AGE_FECHA_ESTIMADA<='{0}' AND {1}='{2}'", Format(ReferenceDate, "dd/MM/yyyy"), "AGC_PK_Clave", EscapeSqlText(ScheduleCode))
 			Else
 				Query &= String.Format("AGE_USR_ASIGNADO='{0}' AND " & _
@@ -803,7 +803,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 					Query &= String.Format("SELECT *{0}", "")
 					Query &= String.Format(" FROM {0}", "")
 					Query &= String.Format("{0} AS A INNER JOIN {1} AS B ON A.AGE_FK_Activity = B.ACT_PK_HERE {2}", ScheduleTableName, TableName, "")
-					Query &= String.Format("WHERE AGC_PK_Clave='{0}'", EscapeSqlText(ScheduleConfig.Code), UserLogin)
+					Query &= String.Format("WHERE AGC_PK_Clave='{0}' AND A.AGE_USR_ASIGNADO='{1}'", EscapeSqlText(ScheduleConfig.Code), EscapeSqlText(UserLogin))
 
 				Next
 				oReturn = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(Query, Me.ConnectionString)
