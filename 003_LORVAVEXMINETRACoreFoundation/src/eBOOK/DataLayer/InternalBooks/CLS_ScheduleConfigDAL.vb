@@ -219,7 +219,7 @@ Namespace eBook.DataLayer.InternalBooks
                 If Not String.IsNullOrEmpty(ConfigurationTable) Then
                     ' This runs against the global system connection string, not the
                     ' ConnectionString property that the lookup above used.
-                    rResult = SqlHelper.ExecuteScalar(String.Format("DELETE [{0}] WHERE {1} = {2}", ConfigurationTable, iScheduleConfig.Id, ConfigurationID), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+                    rResult = SqlHelper.ExecuteNonQuery(String.Format("DELETE [{0}] WHERE {1} = {2}", ConfigurationTable, iScheduleConfig.Id, ConfigurationID), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 End If
             End With
 
@@ -333,7 +333,7 @@ Namespace eBook.DataLayer.InternalBooks
                 If .Id <> ComparationInfo.Id Then SQL_Select_Where &= String.Format("AND [{0}] = {1}", iScheduleConfig.Id, .Id)
                 If String.Compare(.Name, ComparationInfo.Name, True) <> 0 Then SQL_Select_Where &= String.Format("AND [{0}] LIKE '%{1}%' ", iScheduleConfig.Name, Funciones.sqlEscape(.Name))
                 If String.Compare(.ViewName, ComparationInfo.ViewName, True) <> 0 Then SQL_Select_Where &= String.Format("AND [{0}] LIKE '%{1}%' ", iScheduleConfig.ViewName, Funciones.sqlEscape(.ViewName))
-                If String.Compare(.EsAvanzada, ComparationInfo.EsAvanzada, True) <> 0 Then SQL_Select_Where &= String.Format("OR [{0}] LIKE '%{1}%' ", iScheduleConfig.EsAvanzada, Funciones.sqlEscape(.EsAvanzada))
+                If String.Compare(.EsAvanzada, ComparationInfo.EsAvanzada, True) <> 0 Then SQL_Select_Where &= String.Format("AND [{0}] LIKE '%{1}%' ", iScheduleConfig.EsAvanzada, Funciones.sqlEscape(.EsAvanzada))
             End With
             Dim rScheduleConfigInfoList As New List(Of CLS_ScheduleConfigInfo)
             Dim ScheduleConfigTable As String = New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}.GetHeaderTableName(ObjectName)
