@@ -117,7 +117,7 @@ Public Class CLS_ContactDirectoryConfigDAL
         Dim Tabla = MaestraDAL.GetHeaderTableName(CLS_ContactDirectoryConfigDAL.BookName)
         ' When the table name cannot be resolved, nothing is deleted and 0 is returned.
         If Not String.IsNullOrEmpty(Tabla) Then
-            Result = SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1} = {2}", Tabla, "Id", ConfigurationID), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+            Result = SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1} = {2}", Tabla, "Id", ConfigurationID), Me.ConnectionString)
         End If
         Return Result
     End Function

@@ -290,10 +290,9 @@ Namespace eBOOK.DataLayer.InternalBooks
             ' function ends without a Return, so it yields 0, while the other methods throw in
             ' this case.
             If Not String.IsNullOrEmpty(tabla) Then
-                ' This statement runs on [GLOBAL].CONFIG.SystemConnectionString, not on the
-                ' ConnectionString property. A connection string set by the caller is not used for
-                ' deletes.
-                Return CType(SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1}={2}", tabla, "Id_Config", ConfigurationID), [GLOBAL].CONFIG.SystemConnectionString), Integer)
+                ' This statement runs on the ConnectionString property, the same connection used
+                ' for the table lookup above.
+                Return CType(SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE {1}={2}", tabla, "Id_Config", ConfigurationID), ConnectionString), Integer)
             End If
         End Function
 
@@ -373,7 +372,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     ' CLS_SemaphoreConfigInfo objects.
                     Dim Sql As New StringBuilder
                     Sql.AppendLine(String.Format("SELECT {0}, ", "Id_Config"))
-                    Sql.AppendLine(String.Format("{0}, {1}, ", "Cod_Config", "Relacion", "Descripcion"))
+                    Sql.AppendLine(String.Format("{0}, {1}, {2}, ", "Cod_Config", "Relacion", "Descripcion"))
                     Sql.AppendLine(String.Format("{0}, {1}, {2}, ", "Id_Libro_Origen", "Id_Horario", "Id_Filtro_Verde"))
                     Sql.AppendLine(String.Format("{0}, {1} ", "Id_Filtro_Amarillo", "Id_Filtro_Rojo"))
                     Sql.AppendLine(String.Format("FROM {0} ", tableName))
