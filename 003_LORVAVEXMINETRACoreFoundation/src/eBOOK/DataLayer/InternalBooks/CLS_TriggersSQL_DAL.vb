@@ -287,6 +287,9 @@ Namespace eBook.DataLayer.InternalBooks
             Try
                 ' Get table definitions
                 Dim HeaderTable As String = GetHeaderTableName(TriggersSQLInfo.BookNameTrigger)
+                If (String.IsNullOrEmpty(HeaderTable)) Then
+                    Throw New Exception(String.Format(LORVAVEX.EVRERA.Errors.BookAccessErrorTableNotFound, TriggersSQLInfo.BookNameTrigger))
+                End If
 
                 Dim sql As StringBuilder ' SQL Sentence to execute.
                 Dim verb As String = String.Empty ' String to fix the CREATE or ALTER word
@@ -352,7 +355,7 @@ Namespace eBook.DataLayer.InternalBooks
                             rowsAffected = 1
                         End Using
                     Finally
-                        If (rowsAffected >= 0) Then
+                        If (rowsAffected > 0) Then
                             trans.Commit()
                         Else
                             trans.Rollback()
@@ -364,6 +367,7 @@ Namespace eBook.DataLayer.InternalBooks
                     End Try
 
                 End Using
+                Result = True
 
             Catch ex As Exception
                 Dim msg As String = String.Format(LORVAVEX.EVRERA.Errors.GenericErrorEntityInfo, ex.Message)
