@@ -143,8 +143,8 @@ Namespace eBOOK.DataLayer.InternalBooks
                                 _SQLString = "SELECT Id FROM " & _Owner & ".TemplateFilters WHERE Id=" & Math.Abs(Me.FilterId) & ";"
 
                                 _SQLString &= "UPDATE " & _Owner & ".Templatefilters set ib_login = '" & _Usuario & "'," &
-                                                    "Templateid = " & CStr(Me.FilterId) & "," &
-                                                    "FilterSelection = '" & Funciones.sqlEscape(Mid(Me.FilterSelection, 1, 4000)) & "'," & "Modifiedquery = " & IIf(Me.ModifiedQuery, "1", "0") &
+                                                    "Templateid = " & CStr(Me.TemplateId) & "," &
+                                                    "FilterSelection = '" & Funciones.sqlEscape(Mid(Me.FilterSelection, 1, 4000)) & "'," & "FilterDescription = '" & Funciones.sqlEscape(Mid(Me.FilterDescription, 1, 1000)) & "'," & "Modifiedquery = " & IIf(Me.ModifiedQuery, "1", "0") &
                                                     " where id = " & Math.Abs(Me.FilterId) & ";" & vbCrLf & " " & vbCrLf
 
                                 _SQLString = _SQLString & "Delete from " & _scheme & ".TemplateFiltersDetail where FilterId=" & Math.Abs(Me.FilterId) & ";"
@@ -243,7 +243,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 End If
             Catch ex As Exception
                 Console.WriteLine("Class = Cls_TemplateFilters; Method = Cargar_datos(A); Error = " & ex.TargetSite.Name & " " & ex.Message)
-                Exit Sub
+                Throw
             End Try
         End Sub
 
@@ -358,7 +358,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     Select Case fieldType.ToString.Trim.ToUpper
                         Case bkFieldType.FieldType_Caracter, bkFieldType.FieldType_CaracterGlobal
                             _bClause &= fieldName.ToString.Trim & " " &
-                                        IIf(operatorValue.ToString.Trim = bkOperator.EqualTo_IgualComparacion, "'", operatorValue.ToString.Trim & " '") &
+                                        IIf(operatorValue.ToString.Trim = bkOperator.EqualTo_IgualComparacion, "= '", operatorValue.ToString.Trim & " '") &
                                         Replace(filterValue.ToString.Trim, "'", "''") &
                                         IIf(operatorValue.ToString.Trim = bkOperator.EqualTo_IgualComparacion, "' ", "' ")
                         Case bkFieldType.FieldType_Fecha
@@ -416,7 +416,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                                         End If
 
                                     Else
-                                        _filterClause = " (" & .FieldName & " " & .Operator & " " & .DefValue
+                                        _filterClause = " (" & .FieldName & " " & .Operator & " " & .DefValue & ") "
                                     End If
                                 End If
                             End With
@@ -456,8 +456,8 @@ Namespace eBOOK.DataLayer.InternalBooks
                     Exit Try
                 End If
 
-                Dim _SQLString As String = "Select COUNT(*) FROM " & _headTable & " where templateid = " _
-                    + CStr(TemplateId) + " or templateid not in ( Select id FROM MinetraBookModels where FOLDERCATALOGOID = " + CStr(TemplateId) + " ) and id=" + CStr(FilterId) + " "
+                Dim _SQLString As String = "Select COUNT(*) FROM " & _headTable & " where (templateid = " _
+                    + CStr(TemplateId) + " or templateid not in ( Select id FROM MinetraBookModels where FOLDERCATALOGOID = " + CStr(TemplateId) + " ) ) and id=" + CStr(FilterId) + " "
 
                 Dim _count As Integer = CInt(SqlHelper.ExecuteScalar(_SQLString, [GLOBAL].CONFIG.CONN_STRING_BOOK))
 
@@ -533,7 +533,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     End If
 
                     If _Where.Trim <> String.Empty Then
-                        _Where = " WHERE ( " & _Where & " ) "
+                        _Where = " WHERE ( " & _Where.Trim.Substring(5) & " ) "
                     Else
                         _Where = " WHERE (1=1) "
                     End If
@@ -639,7 +639,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     Exit Try
                 End If
 
-                Dim _Table As DataTable = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format("Select * from {0} o where 1=1 group by o.FilterSelection,o.FilterDescription", _headerTable), [GLOBAL].CONFIG.SystemConnectionString)
+                Dim _Table As DataTable = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(String.Format("Select o.FilterSelection,o.FilterDescription from {0} o where 1=1 group by o.FilterSelection,o.FilterDescription", _headerTable), [GLOBAL].CONFIG.SystemConnectionString)
 
                 _result = _Table
 
