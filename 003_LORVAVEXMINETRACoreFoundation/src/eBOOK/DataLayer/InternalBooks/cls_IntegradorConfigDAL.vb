@@ -256,7 +256,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         ' Iden appears in the field list and is also passed on its own to
                         ' UpdateinBook as the id of the record to change.
                         fields.Add(New Common.DataLayer.CLS_FieldValues("Iden", .Id, FieldType.Numero))
-                        fields.Add(New Common.DataLayer.CLS_FieldValues("Clave", .Clave, FieldType.Numero))
+                        fields.Add(New Common.DataLayer.CLS_FieldValues("Clave", .Clave, FieldType.Texto))
                         fields.Add(New Common.DataLayer.CLS_FieldValues("Nombre", .Nombre, FieldType.Texto))
                         fields.Add(New Common.DataLayer.CLS_FieldValues("Descripcion", .Descripcion, FieldType.Texto))
                         fields.Add(New Common.DataLayer.CLS_FieldValues("BookWork", .BookId, FieldType.Numero))
