@@ -157,6 +157,7 @@ Namespace CRM.BusinessLayer
         Public Shared Function ReplicationProcessIsCorrect() As Boolean
             Try
                 Dim HotelList As List(Of CLS_HotelInfo) = FindBy(New CLS_HotelInfo)
+                Dim AllCorrect As Boolean = True
                 If HotelList IsNot Nothing AndAlso HotelList.Count > 0 Then
                     For Each Hotel As CLS_HotelInfo In HotelList
                         ' Para cada hotel se verificará si el último proceso de replicación se haya ejecutado en el día anterior
@@ -169,6 +170,7 @@ Namespace CRM.BusinessLayer
                         Dim NotifyConfig As Welravia.EntityObjects.CLS_WelraviaConfigurationInfo = NotifyBL.GetConfig
                         ' Only the first returned report's HasError is checked.
                         If ReportList Is Nothing OrElse ReportList.Count = 0 OrElse ReportList.Item(0).HasError Then
+                            AllCorrect = False
                             Dim Subject As String = String.Format("Verificación remota de procnas --> {0}", Hotel.Name)
                             Dim Body As String = String.Format("No se logró realizar una replicación en el día {0}", ProcessDate.ToShortDateString)
                             ' Addresses are separated by ";". Empty entries are skipped, and each
@@ -186,10 +188,10 @@ Namespace CRM.BusinessLayer
                                                 ' the next address. The password is masked in the
                                                 ' log text.
                                                 Dim ExceptionBuilder As New StringBuilder("Error al tratar de enviar el correo electrónico")
-                                                ExceptionBuilder.Append(String.Format("\nSmtpServer = '{0}' \nSmtpPort = '{1}' \nSmtpLogin = '{2}'", .SmtpServer, .SmtpPort, .SmtpLogin))
-                                                ExceptionBuilder.Append(String.Format("\nSmtpPass = '{0}' \nFromName = '{1}' \nFromEmail = '{2}'", "********", "", .SmtpLogin))
-                                                ExceptionBuilder.Append(String.Format("\nSubject = '{0}' \nBody = '{1}' \nToEmail = '{2}'", Subject, Body, Account.Trim))
-                                                ExceptionBuilder.Append(String.Format("\nErrorMessage = '{0}' \nStackTrace = '{1}'", ex.Message, ex.StackTrace))
+                                                ExceptionBuilder.Append(String.Format(vbCrLf & "SmtpServer = '{0}' " & vbCrLf & "SmtpPort = '{1}' " & vbCrLf & "SmtpLogin = '{2}'", .SmtpServer, .SmtpPort, .SmtpLogin))
+                                                ExceptionBuilder.Append(String.Format(vbCrLf & "SmtpPass = '{0}' " & vbCrLf & "FromName = '{1}' " & vbCrLf & "FromEmail = '{2}'", "********", "", .SmtpLogin))
+                                                ExceptionBuilder.Append(String.Format(vbCrLf & "Subject = '{0}' " & vbCrLf & "Body = '{1}' " & vbCrLf & "ToEmail = '{2}'", Subject, Body, Account.Trim))
+                                                ExceptionBuilder.Append(String.Format(vbCrLf & "ErrorMessage = '{0}' " & vbCrLf & "StackTrace = '{1}'", ex.Message, ex.StackTrace))
                                                 CLS_EventLog.WriteToEventLog(ExceptionBuilder.ToString, "", EventLogEntryType.Error, "")
                                             End Try
                                         End With
@@ -199,6 +201,7 @@ Namespace CRM.BusinessLayer
                         End If
                     Next
                 End If
+                Return AllCorrect
             Catch ex As Exception
                 ' Unlike the other methods, this wraps the error without writing it to the
                 ' console.
