@@ -52,9 +52,9 @@ Namespace Common.BusinessLayer
             ' example, host "PC01" and server "PC01\SQLEXPRESS" match, so the result is True.
             Dim Host As String = System.Environment.MachineName
             Dim DataServer As String = SQLFunctions.GetSQLServerName(Server, UserName, Password, Database)
-            ' A reported name shorter than the host name can never match, so it returns False
-            ' without comparing.
-            If DataServer.Length >= Host.Length Then
+            ' A reported name that is not the host name alone or followed by "\" and an instance
+            ' name can never match, so it returns False without comparing.
+            If DataServer.Length = Host.Length OrElse (DataServer.Length > Host.Length AndAlso DataServer.Chars(Host.Length) = "\"c) Then
                 DataServer = DataServer.Substring(0, Host.Length)
             Else
                 Return False
