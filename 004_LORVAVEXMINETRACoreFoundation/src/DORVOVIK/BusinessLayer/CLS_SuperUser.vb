@@ -65,7 +65,7 @@ Public Class CLS_SuperUser
         Dim UserInfo As CLS_SuperUserInfo
         If UserInfo Is Nothing Then
             UserInfo = New CLS_SuperUserInfo()
-            UserInfo.Id = 1
+            UserInfo.Id = 0
             UserInfo.ChiefId = 1
             UserInfo.Code = String.Empty
             UserInfo.Days = "1|2|3|4|5"
