@@ -17,6 +17,8 @@ Friend NotInheritable Class EmailClient
 				' and hide the original error.
 				If m_SC_Support.State = CommunicationState.Opened Then
 					m_SC_Support.Close()
+				Else
+					m_SC_Support.Abort()
 				End If
 			End Try
 			Return n_cls_email_info

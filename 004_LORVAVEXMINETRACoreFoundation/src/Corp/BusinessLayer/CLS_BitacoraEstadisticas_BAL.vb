@@ -129,10 +129,11 @@ Namespace Corp.BusinessLayer
                     CleanSentData()
 
                 Finally
-                    ' The client is closed only when it is Opened; in any other state it is left
-                    ' as is.
+                    ' The client is closed when it is Opened; in any other state it is aborted.
                     If _client.State = CommunicationState.Opened Then
                         _client.Close()
+                    Else
+                        _client.Abort()
                     End If
                 End Try
             Catch ex As Exception
