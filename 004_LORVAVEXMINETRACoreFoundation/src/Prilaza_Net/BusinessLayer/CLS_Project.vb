@@ -1271,13 +1271,13 @@ Namespace Prilaza_Net.BusinessLayer
                         Dim dtaPass As String
                         Dim dtaEstud As String
 
-                        ' The suffix holds the date plus minutes and seconds, with no hour. For
-                        ' example, a run at 10:05:09 ends in _0509. Now is read separately for
+                        ' The suffix holds the date plus hours, minutes and seconds. For
+                        ' example, a run at 10:05:09 ends in _100509. Now is read separately for
                         ' each name, so the three suffixes can differ when a second boundary
                         ' passes between them.
-                        dta = String.Format("{0}_{1}.bak", eBookDatabase, Format(Now, "yyyyMMdd_mmss"))
-                        dtaPass = String.Format("{0}_{1}.bak", PassDatabase, Format(Now, "yyyyMMdd_mmss"))
-                        dtaEstud = String.Format("{0}_{1}.bak", WelraviaDatabase, Format(Now, "yyyyMMdd_mmss"))
+                        dta = String.Format("{0}_{1}.bak", eBookDatabase, Format(Now, "yyyyMMdd_HHmmss"))
+                        dtaPass = String.Format("{0}_{1}.bak", PassDatabase, Format(Now, "yyyyMMdd_HHmmss"))
+                        dtaEstud = String.Format("{0}_{1}.bak", WelraviaDatabase, Format(Now, "yyyyMMdd_HHmmss"))
 
                         ' Funciones.mod_path_ prepares the folder path that goes in front of each
                         ' file name.
@@ -1351,6 +1351,7 @@ Namespace Prilaza_Net.BusinessLayer
                 If Not infoTable Is Nothing Then
                     If infoTable.Rows.Count > 0 Then
                         SQLFunctions.RestoreDatabase(nombreBase, archivoBAK, directRestauro, infoTable)
+                        Return True
                     End If
                 End If
 
