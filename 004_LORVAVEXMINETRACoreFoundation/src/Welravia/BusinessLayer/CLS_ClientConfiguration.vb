@@ -64,7 +64,7 @@ Namespace Welravia.BusinessLayer
                         ' Storing the default name makes GetPublishedImageName take the
                         ' default-image branch from now on.
                         item.ImageName = C_DEFAULT_IMAGE_NAME
-                        rt.Update(item)
+                        Return rt.Update(item)
                     End If
                 End If
             Catch ex As Exception
@@ -218,7 +218,7 @@ Namespace Welravia.BusinessLayer
                         ' Logo counterpart of ClearImage. Storing the default logo name lets
                         ' InstallLogoImage accept a new logo.
                         item.LogoFileName = C_DEFAULT_IMAGE_LOGO_NAME
-                        rt.Update(item)
+                        Return rt.Update(item)
                     End If
                 End If
             Catch ex As Exception
@@ -233,7 +233,7 @@ Namespace Welravia.BusinessLayer
         ''' <param name="ConfigInfo">Item de configuración</param>
         ''' <returns>Nombre de archivo completo de la imagen de fondo a desplegar en el QuickLaunch</returns>
         Public Function GetPublishedLogoImageName(ByVal ConfigInfo As CLS_WelraviaConfigurationInfo) As String
-            Dim sRes As String = C_DEFAULT_IMAGE_NAME
+            Dim sRes As String = C_DEFAULT_IMAGE_LOGO_NAME
             Dim sImageName As String
             Try
                 If ConfigInfo Is Nothing Then
