@@ -128,7 +128,7 @@ Public Class CLS_MENU
                     ' is the prefix, a colon and the id, e.g. OptionId 42 gives "DOCUMENTO:42" or
                     ' "REPORTE:42".
                     Select Case OptionType.Trim().ToUpper()
-                        Case "FORMULARIO", "DOCUMENTO", "REPORTE"
+                        Case "FORMULARIO", "DOCUMENTO"
                             DefaultOption.Parameters = String.Format("DOCUMENTO:{0}", OptionId)
                         Case Else
                             DefaultOption.Parameters = String.Format("REPORTE:{0}", OptionId)
