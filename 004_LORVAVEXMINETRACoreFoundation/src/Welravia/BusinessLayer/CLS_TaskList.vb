@@ -371,6 +371,7 @@ Public Class CLS_TaskList
             'inserta nuevo registro en  el maestro y despues en el detalle. 
             Dim NewId As Integer = ht.Insert(mTaskListInfo)
             If NewId > 0 Then
+                Me.Id = NewId
                 ' mMenuItems, ItemDesc, ItemTypes, ItemParams and mItemPrologue are read by the
                 ' same index, so they must be at least as long as mMenuItems. ListDetail must
                 ' already exist.
@@ -429,6 +430,7 @@ Public Class CLS_TaskList
                         det.Delete(itm.TaskListId, itm.ItemOrder)
                     End If
                 Next
+                Me.ListDetail.Clear()
             End If
             'Insertar los elementos actuales. 
             For iItem As Integer = 0 To Me.mMenuItems.Length - 1
@@ -445,7 +447,7 @@ Public Class CLS_TaskList
                 itm.InputVariables = Me.mItemPrologue(iItem)
                 det.Insert(itm)
                 ' New items are appended to the same ListDetail that was iterated above. The
-                ' entries deleted from the database stay in this list in front of the new ones.
+                ' entries deleted from the database were removed from this list first.
                 Me.ListDetail.Add(itm)
             Next
             Return Result
@@ -488,6 +490,7 @@ Public Class CLS_TaskList
                 ' it is kept so the detail rows can point to it.
                 If mTaskListInfo.Id = 0 Then
                     mTaskListInfo.Id = ht.Insert(mTaskListInfo)
+                    Me.Id = mTaskListInfo.Id
                 Else
                     ht.Update(mTaskListInfo)
                 End If
