@@ -38,11 +38,11 @@ Namespace eBook.BusinessLayer
             ' record's Id is not positive.
             GetBindingBookTableFromId = Nothing
             If BindingId > 0 Then
-                ' A new data-layer instance is created here instead of _BindingDAL.
-                Dim Params As EntityObjects.CLS_TabEstInfo = New DataLayer.CLS_TAB_EST().GetTab_Est(BindingId)
+                ' The instance's own data-layer object, _BindingDAL, is used here.
+                Dim Params As EntityObjects.CLS_TabEstInfo = _BindingDAL.GetTab_Est(BindingId)
                 If Params IsNot Nothing Then
                     If Params.Id > 0 Then
-                        Dim BookBO As New CLS_Book
+                        Dim BookBO As New CLS_Book With {.ConnectionString = ConnectionString}
                         ' The value returned is the book id found by the record's TableName,
                         ' converted to text.
                         GetBindingBookTableFromId = CStr(BookBO.GetBookId(Params.TableName))
