@@ -553,7 +553,7 @@ Namespace eBOOK.BusinessLayer
                         Try
                             'Save book properties
 
-                            Dim tmpBook As CLS_Book = New CLS_Book
+                            Dim tmpBook As CLS_Book = New CLS_Book With {.ConnectionString = m_connectionString}
 
                             tmpBook.Save(currentBook)
                         Catch ex As Exception
