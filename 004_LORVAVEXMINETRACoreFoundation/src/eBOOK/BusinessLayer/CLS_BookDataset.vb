@@ -139,17 +139,19 @@ Public Class CLS_BookDataset
     End Sub
 
     ''' <summary>
-    ''' pConnectionString goes only to the data layer here, so the ConnectionString property still
-    ''' reads Nothing.
+    ''' pConnectionString goes to the data layer here and is recorded, so the ConnectionString property
+    ''' matches.
     ''' </summary>
     Public Sub New(ByVal BookId As Integer, ByVal DesiredFilter As String, ByVal OrderString As String, ByVal pConnectionString As String)
         _BookDataset = New DataLayer.Datasets.CLS_BookDataset(BookId, DesiredFilter, OrderString, pConnectionString)
         _HeaderTable = _BookDataset.HeaderTable
+        _ConnectionString = pConnectionString
     End Sub
 
     Public Sub New(ByVal BookName As String, ByVal DesiredFilter As String, ByVal OrderString As String, ByVal pConnectionString As String)
         _BookDataset = New DataLayer.Datasets.CLS_BookDataset(BookName, DesiredFilter, OrderString, pConnectionString)
         _HeaderTable = _BookDataset.HeaderTable
+        _ConnectionString = pConnectionString
     End Sub
 
     ''' <summary>
