@@ -29,6 +29,9 @@ Public Class CLS_Book_Document
     End Property
     Property dtDet() As DataTable
         Get
+            If Doc_Det Is Nothing Then
+                Return Nothing
+            End If
             Return Doc_Det.dtDocument
         End Get
         Set(ByVal value As DataTable)
@@ -344,6 +347,10 @@ Public Class CLS_Book_Document
                                     Next row
                                 End If
                                 Result1 = Doc_Det.Update(False)
+                                If Result1 < 0 Then
+                                    result = Result1
+                                    Return result
+                                End If
 
                                 ' Errors from the relation table are ignored, so they block
                                 ' neither the log entry nor the return of cve_doc.
@@ -392,7 +399,7 @@ Public Class CLS_Book_Document
                     If Me.dtDet IsNot Nothing Then
                         Me.dtDet.Clear()
                         Me.dtDet.AcceptChanges()
-                    Else
+                    ElseIf Doc_Det IsNot Nothing Then
                         Throw New Exception("No fue pisible obtener una tabla de Documentos de detalle")
                     End If
 
@@ -478,12 +485,15 @@ Public Class CLS_Book_Document
         Return DocumentResult
     End Function
     ''' <summary>
-    ''' Delete runs only if the copy did not throw, because an exception from CopyDocumentTo ends
-    ''' the call first. The result of Delete is ignored, and this document is soft-deleted, not
+    ''' Delete runs only if the copy did not throw and did not return a negative code, because an
+    ''' exception from CopyDocumentTo ends the call first. The result of Delete is ignored, and this document is soft-deleted, not
     ''' removed.
     ''' </summary>
     Public Function MoveDocumentTo(ByVal DestinationBook As Integer) As Integer
         Dim result As Integer = CopyDocumentTo(DestinationBook)
+        If result < 0 Then
+            Return result
+        End If
         Delete()
         Return result
     End Function
