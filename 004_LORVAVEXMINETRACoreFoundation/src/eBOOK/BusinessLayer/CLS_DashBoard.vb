@@ -505,6 +505,9 @@ Public Class CLS_DashBoard
                         ' Header-only row with no amounts. The current accumulator is still stored
                         ' under nVar.
                         Case ResourceStrings2.Lookup(889345346)
+                            If config.nVar > 0 Then
+                                insert_in_dataset(Me._acumulator, config.nVar, ds_File)
+                            End If
                             If config.Print_Row Then
                                 Dim newRow As DataRow = Me._Presentation.NewRow
                                 ' The heading falls back to the level coordinate when Encabezado
@@ -516,9 +519,6 @@ Public Class CLS_DashBoard
                                 ' A nonempty Anexo also writes a fixed marker into the next
                                 ' column.
                                 If newRow(ResourceStrings2.Lookup(889325627)).ToString.Trim <> String.Empty Then : newRow(ResourceStrings2.Lookup(889326023)) = ResourceStrings2.Lookup(889327353) : End If
-                                If config.nVar > 0 Then
-                                    insert_in_dataset(Me._acumulator, config.nVar, ds_File)
-                                End If
                                 ' agregar la descripcion de la cuenta contable 
                                 newRow(ResourceStrings2.Lookup(889326038)) = config.CampoCrystal1.ToString.Trim
                                 newRow(ResourceStrings2.Lookup(889326058)) = config.CampoCrystal2.ToString.Trim
@@ -936,7 +936,7 @@ Public Class CLS_DashBoard
                     Dim newRow As DataRow = Me._acumulator.NewRow
                     For Each col As DataColumn In Me._acumulator.Columns
                         Try
-                            newRow(col.ColumnName.Trim) = dt_Nivel.Rows(0)(col.ColumnName.Trim) * -1
+                            newRow(col.ColumnName.Trim) = If(IsDBNull(dt_Nivel.Rows(0)(col.ColumnName.Trim)), 0, dt_Nivel.Rows(0)(col.ColumnName.Trim) * -1)
                         Catch ex As Exception
 
                         End Try
@@ -1161,9 +1161,9 @@ Public Class CLS_DashBoard
                         ' and the Catch below sets both the value and its percentage to 0.
                         newRow(col.ColumnName.Trim) = IIf(Not IsDBNull(dt_Valores.Rows(0)(col.ColumnName.Trim)) AndAlso Not Double.IsNaN(CDbl(dt_Valores.Rows(0)(col.ColumnName.Trim))), dt_Valores.Rows(0)(col.ColumnName.Trim), 0)
                         ' The percentage is computed only when both values are numeric and the
-                        ' total, after CInt, is nonzero. A total such as 0.4 rounds to 0 and gives
+                        ' total, rounded to an integer, is nonzero. A total such as 0.4 rounds to 0 and gives
                         ' a 0 percentage.
-                        If Not IsDBNull(dt_Valores.Rows(0)(col.ColumnName.Trim)) AndAlso IsNumeric(dt_Valores.Rows(0)(col.ColumnName.Trim)) AndAlso Not dt_Total Is Nothing AndAlso dt_Total.Rows.Count > 0 AndAlso Not IsDBNull(dt_Total.Rows(0)(col.ColumnName.Trim)) AndAlso IsNumeric(dt_Total.Rows(0)(col.ColumnName.Trim)) AndAlso CInt(dt_Total.Rows(0)(col.ColumnName.Trim)) <> 0 Then
+                        If Not IsDBNull(dt_Valores.Rows(0)(col.ColumnName.Trim)) AndAlso IsNumeric(dt_Valores.Rows(0)(col.ColumnName.Trim)) AndAlso Not dt_Total Is Nothing AndAlso dt_Total.Rows.Count > 0 AndAlso Not IsDBNull(dt_Total.Rows(0)(col.ColumnName.Trim)) AndAlso IsNumeric(dt_Total.Rows(0)(col.ColumnName.Trim)) AndAlso Math.Round(CDbl(dt_Total.Rows(0)(col.ColumnName.Trim))) <> 0 Then
                             ' Percentages are stored as fractions, not hundreds: a value of 250
                             ' against a total of 1000 stores 0.25.
                             newRow(col.ColumnName.Trim & ResourceStrings2.Lookup(889326004)) = dt_Valores.Rows(0)(col.ColumnName.Trim) / dt_Total.Rows(0)(col.ColumnName.Trim)
@@ -1284,10 +1284,10 @@ Public Class CLS_DashBoard
                                 If drUnico(ResourceStrings2.Lookup(889325571)).ToString.Trim = String.Empty Then
                                     ' hacer el acumulado 
                                     For Each colAcum As DataColumn In Me._acumulator.Columns
-                                        ' CInt rounds to the nearest integer, with halves going to
+                                        ' Math.Round rounds to the nearest integer, with halves going to
                                         ' even. An amount of 0.4 or 0.5 therefore counts as zero
                                         ' here and does not trigger the recursion.
-                                        If Not IsDBNull(drUnico.Item(colAcum.ColumnName.Trim)) AndAlso IsNumeric(drUnico.Item(colAcum.ColumnName.Trim)) AndAlso CInt(drUnico.Item(colAcum.ColumnName.Trim)) <> 0 Then
+                                        If Not IsDBNull(drUnico.Item(colAcum.ColumnName.Trim)) AndAlso IsNumeric(drUnico.Item(colAcum.ColumnName.Trim)) AndAlso Math.Round(CDbl(drUnico.Item(colAcum.ColumnName.Trim))) <> 0 Then
                                             dtFill = Acumulator.Clone
 
                                             Dim drFill As DataRow = dtFill.NewRow
