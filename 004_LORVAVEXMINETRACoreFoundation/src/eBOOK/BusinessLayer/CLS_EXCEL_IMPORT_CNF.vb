@@ -78,7 +78,7 @@ Public Class CLS_EXCEL_IMPORT_CNF
 
     ''' <summary>
     ''' Loads the default book of a template. The first query only finds that book's code; the
-    ''' second, ordered by column_code, supplies the mapping rows.
+    ''' second, called with that code, supplies the mapping rows.
     ''' </summary>
     Public Sub New(templatecode As Integer)
 
@@ -110,8 +110,7 @@ Public Class CLS_EXCEL_IMPORT_CNF
             sSql = _
                 "SELECT_IMPORT2BOOK_TEMPLATE_DEFAULT " _
                 & templatecode & "," _
-                & bookCode & _
-            " ORDER BY column_code "
+                & bookCode
             db.SetDataAdapter_(sSql)
             db.DataAdapter.Fill(ds, "importBookConf")
             rowCount = ds.Tables("importBookConf").Rows.Count
