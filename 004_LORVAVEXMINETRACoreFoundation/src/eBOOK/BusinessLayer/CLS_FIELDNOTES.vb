@@ -53,6 +53,7 @@ Public Class CLS_FIELDNOTES
             End If
         Catch ex As Exception
             Console.WriteLine("Class_FieldNotes--load: " + ex.TargetSite.Name + " " + ex.Message)
+            Throw
         End Try
     End Sub
     ''' <summary>
