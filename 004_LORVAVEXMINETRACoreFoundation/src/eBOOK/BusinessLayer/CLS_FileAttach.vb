@@ -159,7 +159,7 @@ Namespace eBook.BusinessLayer
                 If FileInfoInstance.Exists Then
                     Dim Data As Byte()
                     Dim FileReaderStream As New IO.FileStream(FileInfoInstance.FullName, IO.FileMode.Open, IO.FileAccess.Read)
-                    ReDim Data(CInt(FileReaderStream.Length))
+                    ReDim Data(CInt(FileReaderStream.Length) - 1)
                     FileReaderStream.Read(Data, 0, CInt(FileReaderStream.Length))
 
                     ' The limit is 10 * 1024 * 1024 = 10,485,760 bytes. A larger file throws and
