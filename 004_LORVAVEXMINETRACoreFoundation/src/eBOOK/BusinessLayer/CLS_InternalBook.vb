@@ -125,7 +125,7 @@ Public Class CLS_RH_FORMACION_ACADEMICA
                 .Coord_X = 5 : .Coord_Y = 105
                 .Description = "formedObservacion"
                 .FieldName = "formedObservacion"
-                .FieldType = "DATETIME"
+                .FieldType = "VARCHAR"
                 .isMandatory = False
                 .Length = 250
                 .Letter = String.Empty
@@ -291,7 +291,7 @@ Public Class CLS_RH_Giro
                 .Coord_X = 5 : .Coord_Y = 25
                 .Description = "Giro Nethgocio"
                 .FieldName = "giroNombre"
-                .FieldType = "DATETIME"
+                .FieldType = "VARCHAR"
                 .isMandatory = False
                 ' The two text fields in this book use Length 250, and the number field uses 50.
                 .Length = 250
@@ -307,7 +307,7 @@ Public Class CLS_RH_Giro
                 .Coord_X = 5 : .Coord_Y = 45
                 .Description = "giroDescripcion"
                 .FieldName = "giroDescripcion"
-                .FieldType = "DATETIME"
+                .FieldType = "VARCHAR"
                 .isMandatory = False
                 .Length = 250
                 .Letter = String.Empty
@@ -485,7 +485,7 @@ Public Class CLS_RH_HIST_ASOCIACIONES
                 .Coord_X = 5 : .Coord_Y = 25
                 .Description = "Asociaciones"
                 .FieldName = "asocNombre"
-                .FieldType = "DATETIME"
+                .FieldType = "VARCHAR"
                 .isMandatory = True
                 .Length = 250
                 .Letter = String.Empty
@@ -500,7 +500,7 @@ Public Class CLS_RH_HIST_ASOCIACIONES
                 .Coord_X = 5 : .Coord_Y = 45
                 .Description = "asocNombreGerente"
                 .FieldName = "asocNombreGerente"
-                .FieldType = "DATETIME"
+                .FieldType = "VARCHAR"
                 .isMandatory = False
                 .Length = 250
                 .Letter = String.Empty
@@ -562,7 +562,7 @@ Public Class CLS_RH_HIST_ASOCIACIONES
                 .Coord_X = 5 : .Coord_Y = 125
                 .Description = "Dirección"
                 .FieldName = "asocDireccion"
-                .FieldType = "DATETIME"
+                .FieldType = "VARCHAR"
                 .isMandatory = False
                 .Length = 250
                 .Letter = String.Empty
@@ -669,7 +669,7 @@ Public Class CLS_RH_HORARIO_DISP
                 .Coord_X = 5 : .Coord_Y = 65
                 .Description = "Hora Fin"
                 .FieldName = "getHoraFin"
-                .FieldType = "INT"
+                .FieldType = "DATETIME"
                 .isMandatory = False
                 .Length = 50
                 .Letter = String.Empty
