@@ -263,7 +263,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
                 Dim iEndIndex As Integer = SQLFileText.IndexOf("*/")
                 ' shead holds the whole header block. It is cut out of the working copy so its own
                 ' tokens are not replaced, and it is put back in front of the result at the end.
-                Dim shead As String = SQLFileText.Substring(SQLFileText.IndexOf("/*@Header"), iEndIndex + 9).Trim()
+                Dim shead As String = SQLFileText.Substring(SQLFileText.IndexOf("/*@Header"), iEndIndex + 2 - SQLFileText.IndexOf("/*@Header")).Trim()
                 SQLFileText = SQLFileText.Substring(iIndex, iEndIndex - iIndex).Trim()
                 SQLTextAUX = SQLTextAUX.Replace(shead, String.Empty)
                 ' Arguments are separated by commas. An argument containing two spaces in a row is
@@ -417,7 +417,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             'Asigna el padre obtener el menu
             oMenuInfo.Code = Me.GetCodeMenu(oMenuInfo.ParentId, oMenuInfo.Id, oMenuInfo.ProgramCode)
             oMenuInfo.ParentId = iParent
-            oMenuInfo.ProgramCode = ProgramCode
+            If Not String.IsNullOrEmpty(ProgramCode) Then oMenuInfo.ProgramCode = ProgramCode
 
             'Crear o actualizar el menu
             Dim istring As Integer = CreateOrUpdateMenuItem(oMenuInfo, OldConfig99Info, NewConfig99Info, Overwrite)
@@ -848,19 +848,16 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             Dim ultimo_crencter As String
             ' First pass covers only siblings whose code ends in a digit. The first one becomes
             ' "100" under the root, or the parent's code plus "00" under a parent; each later one
-            ' bumps the last character.
+            ' bumps the last two digits.
             For Each Brother As DataRow In ListMenuBrothers
                 ' An empty MenuCode throws here, because Substring needs at least one character.
                 ultimo_crencter = Brother("MenuCode").ToString.Substring(Brother("MenuCode").ToString.Length - 1, 1)
                 If MenuRegex.IsMatch(ultimo_crencter) Then
 
                     If OCode IsNot Nothing AndAlso Not IsDBNull(OCode) AndAlso CStr(OCode).Length > 0 Then
-                        Dim OArrayCode() As Char = CStr(OCode).ToCharArray
-                        ' Only the last character changes, by one character code and with no
-                        ' carry. "100" becomes "101", "10500" becomes "10501", and after "109"
-                        ' comes "10:".
-                        OArrayCode.SetValue(Chr(Asc(CStr(OCode).Chars(CStr(OCode).Length - 1)) + 1), OArrayCode.Length - 1)
-                        OCode = New String(OArrayCode)
+                        ' The last two digits are increased by one, with carry. "100" becomes
+                        ' "101", "10500" becomes "10501", and after "109" comes "110".
+                        OCode = CStr(OCode).Substring(0, CStr(OCode).Length - 2) & (CInt(CStr(OCode).Substring(CStr(OCode).Length - 2)) + 1).ToString("00")
                         If Not Codes.Keys.Contains(Brother("IdMenu")) Then
                             Codes.Add(Brother("IdMenu"), CStr(OCode))
                         End If
@@ -891,9 +888,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
                 ultimo_crencter = Brother("MenuCode").ToString.Substring(Brother("MenuCode").ToString.Length - 1, 1)
                 If Not MenuRegex.IsMatch(ultimo_crencter) Then
                     If OCode IsNot Nothing AndAlso Not IsDBNull(OCode) AndAlso CStr(OCode).Length > 0 Then
-                        Dim OArrayCode() As Char = CStr(OCode).ToCharArray
-                        OArrayCode.SetValue(Chr(Asc(CStr(OCode).Chars(CStr(OCode).Length - 1)) + 1), OArrayCode.Length - 1)
-                        OCode = New String(OArrayCode)
+                        OCode = CStr(OCode).Substring(0, CStr(OCode).Length - 2) & (CInt(CStr(OCode).Substring(CStr(OCode).Length - 2)) + 1).ToString("00")
                         If Not Codes.Keys.Contains(Brother("IdMenu")) Then
                             Codes.Add(Brother("IdMenu"), CStr(OCode))
                         End If
@@ -1109,7 +1104,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
                 If ParameterBookStruct IsNot Nothing AndAlso ParameterBookStruct.Id > 0 Then
                     EBookInfo.TemplateId = ParameterBookStruct.Id
                 End If
-                EBookNewBAL.VerifyBookStruct(EBookInfo, BookStruct, CreateParameterTables)
+                iPastBookId = EBookNewBAL.VerifyBookStruct(EBookInfo, BookStruct, CreateParameterTables)
                 Return iPastBookId
             End If
         Catch ex As Exception
@@ -1175,6 +1170,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             If oView Is Nothing OrElse oView.Id <= 0 Then
                 Throw New Exception(String.Format("No se ha encontrado la vista {0}", Id))
             End If
+            Dim iSourceBookId As Integer = oView.BookId
             oView.BookId = GetOrAddInternalBook(oView.BookId, OldConnectionString, NewConnectionString, False)
             [GLOBAL].CONFIG.SystemConnectionString = NewConnectionString
             Dim oNewView As New CLS_View With {.ConnectionString = NewConnectionString}
@@ -1193,11 +1189,12 @@ Partial Public Class CLS_PrilazaLibrary_BAL
                     oParentView.Id = 0
                     oParentView.ConnectionString = NewConnectionString
                     oParentView.BookId = GetOrAddInternalBook(oParentView.BookId, OldConnectionString, NewConnectionString, False)
+                    oParentView.Save()
                     oView.ParentTemplate = oNewView.GetId(oParentView.Description)
                 End If
             End If
-            If oView.BookId > 0 Then
-                oView.BookId = GetOrAddInternalBook(oView.BookId, OldConnectionString, NewConnectionString, False)
+            If iSourceBookId > 0 Then
+                oView.BookId = GetOrAddInternalBook(iSourceBookId, OldConnectionString, NewConnectionString, False)
             End If
             oView.ConnectionString = NewConnectionString
             oView.Save()
@@ -1210,7 +1207,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
     'Archivos 
     Private Function GetOrCreateReport(ByVal Id As Integer, ByVal OldConnectionString As String, ByVal NewConnectionString As String, ByVal OverWrite As Boolean) As Integer
         Try
-            If String.IsNullOrEmpty(Id) Then Return 0
+            If Id <= 0 Then Return 0
             Dim ReportBal As New CLS_ReportBAL
             ReportBal.ConnectionString = OldConnectionString
             Dim OReportInfo As CLS_ReportInfo = ReportBal.GetReport(Id)
@@ -1306,7 +1303,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             ' A table name containing HEADER holds a template id once that word is removed:
             ' "HEADER12" becomes template 12, whose name is then looked up.
             If oHelpInfo.TableName.ToUpper.Contains("HEADER") Or oHelpInfo.TableName.ToUpper.Contains("DETAIL") Then
-                TableName = bookBal.GetBookName(Convert.ToInt32(oHelpInfo.TableName.ToUpper.Replace("HEADER", String.Empty)))
+                TableName = bookBal.GetBookName(Convert.ToInt32(oHelpInfo.TableName.ToUpper.Replace("HEADER", String.Empty).Replace("DETAIL", String.Empty)))
             Else
                 TableName = GetHeaderTableName(oHelpInfo.TableName, String.Empty)
             End If
@@ -1317,7 +1314,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             End If
             ' The linked filter is always overwritten in the target.
             oHelpInfo.FilterId = GetOrCreateFilter(oHelpInfo.FilterId, OldConnectionString, NewConnectionString, True)
-            HelpBal.Save(oHelpInfo)
+            If oHelpInfo.Id = 0 Then oHelpInfo.Id = HelpBal.Save(oHelpInfo) Else HelpBal.Save(oHelpInfo)
             Return oHelpInfo.Id
         Catch ex As Exception
             Throw New Exception(String.Format("Error al obtener o crear la ayuda. {0}", ex.Message))
@@ -1493,7 +1490,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             If SourceNewId <= 0 Then SourceNewId = GetOrCreateSourceTypeId(oSubsetInfo.SourceType, oSubsetInfo.SourceId, OldConnectionString, NewConnectionString, False)
             oSubsetInfo.SourceId = SourceNewId
             If oSubsetInfo.SourceDetail = True Then
-                Dim SourceDetailNewId As Integer = SubSetNew.GetDetailBookId(oSubsetInfo.SourceType, TableNameSourcetype)
+                Dim SourceDetailNewId As Integer = SubSetNew.GetDetailBookId(oSubsetInfo.SourceTypeDetail, TableNameSourceDetail)
                 If SourceDetailNewId <= 0 Then SourceDetailNewId = GetOrCreateSourceTypeId(oSubsetInfo.SourceTypeDetail, oSubsetInfo.SourceIdDetail, OldConnectionString, NewConnectionString, False)
                 oSubsetInfo.SourceIdDetail = SourceDetailNewId
             End If
@@ -1534,8 +1531,7 @@ Partial Public Class CLS_PrilazaLibrary_BAL
             TemplateFilter.TemplateId = GetOrCreateView(TemplateFilter.TemplateId, OldConnectionString, NewConnectionString, False)
             TemplateFilter.FilterId = FilterIdLocal
             [GLOBAL].CONFIG.SystemConnectionString = NewConnectionString
-            TemplateFilter.Save()
-            Return FilterIdLocal
+            Return TemplateFilter.Save()
         Catch ex As Exception
             Throw New Exception(String.Format("Error al obtener o crear filtros. {0}", ex.Message))
         End Try
