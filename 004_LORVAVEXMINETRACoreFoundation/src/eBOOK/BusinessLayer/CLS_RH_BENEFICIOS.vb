@@ -135,7 +135,7 @@ Public Class CLS_RH_BENEFICIOS
                 .Coord_Y = 105
                 .Description = "show all places:"                '*
                 .FieldName = "show_all_places"                              '*
-                .FieldType = APP_DATE
+                .FieldType = APP_BOOLEAN
                 .isMandatory = False                               '*
                 .Length = 50
                 .Letter = String.Empty
@@ -154,7 +154,7 @@ Public Class CLS_RH_BENEFICIOS
                 .Coord_Y = 125
                 .Description = "Mostrar todas las clases:"                '*
                 .FieldName = "show_all_classes"                              '*
-                .FieldType = APP_DATE
+                .FieldType = APP_BOOLEAN
                 .isMandatory = False                               '*
                 .Length = 50
                 .Letter = String.Empty
