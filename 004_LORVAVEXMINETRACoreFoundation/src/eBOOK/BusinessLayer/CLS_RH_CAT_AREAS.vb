@@ -62,7 +62,7 @@ Public Class CLS_RH_CAT_AREAS
                 .Coord_X = 5
                 .Coord_Y = 25
                 .Description = "Area"
-                .FieldName = "Area"
+                .FieldName = "Area_Flag"
                 .FieldType = APP_BOOLEAN
                 .isMandatory = False
                 .Length = 250
