@@ -117,7 +117,7 @@ Public Class CLS_RH_CAT_CERT
             '-------------------------------------------------
             With l_template_Field5
                 .Coord_X = 5
-                .Coord_Y = 5
+                .Coord_Y = 85
                 .Description = "Nombre"
                 .FieldName = "Nombre"
                 .FieldType = APP_STRING
