@@ -48,9 +48,11 @@ Public Class CLS_RH_INST_DOMICILIO
                 .SectionType = "E"
                 .TabIndex = 0
                 tColl.Add(f)
+            End With
 
                 Dim x As New CLS_Template_Fields
                 f = x
+            With f
                 .Coord_X = 5
                 ' Second row, 20 units below the first.
                 .Coord_Y = 25
