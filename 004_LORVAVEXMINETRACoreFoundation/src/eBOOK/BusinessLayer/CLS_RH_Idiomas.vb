@@ -49,9 +49,11 @@ Public Class CLS_RH_Idiomas
                 .SectionType = "E"
                 .TabIndex = 0
                 tColl.Add(f)
+            End With
 
                 Dim x As New CLS_Template_Fields
                 f = x
+            With f
                 .Coord_X = 5
                 .Coord_Y = 25
                 .Description = "Nombre"
@@ -64,9 +66,11 @@ Public Class CLS_RH_Idiomas
                 .SectionType = "E"
                 .TabIndex = 4
                 tColl.Add(f)
+            End With
 
                 Dim y As New CLS_Template_Fields
                 f = y
+            With f
                 .Coord_X = 5
                 .Coord_Y = 45
                 .Description = "Nombre Idioma"
