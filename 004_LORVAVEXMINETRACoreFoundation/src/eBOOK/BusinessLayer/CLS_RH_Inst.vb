@@ -50,6 +50,8 @@ Public Class CLS_RH_Inst
 
                 Dim x As New CLS_Template_Fields
                 f = x
+            End With
+            With f
                 .Coord_X = 5
                 .Coord_Y = 25
                 .Description = "Nombre de la institución"
@@ -66,6 +68,8 @@ Public Class CLS_RH_Inst
 
                 Dim y As New CLS_Template_Fields
                 f = y
+            End With
+            With f
                 .Coord_X = 5
                 .Coord_Y = 45
                 .Description = "Descripcion"
