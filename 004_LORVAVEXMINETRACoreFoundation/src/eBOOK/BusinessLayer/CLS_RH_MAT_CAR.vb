@@ -50,9 +50,11 @@ Public Class CLS_RH_MAT_CAR
                 .SectionType = "E"
                 .TabIndex = 0
                 tColl.Add(f)
+            End With
 
-                Dim x As New CLS_Template_Fields
-                f = x
+            Dim x As New CLS_Template_Fields
+            f = x
+            With f
                 .Coord_X = 5
                 ' Rows are placed 20 units apart on Y, starting at 5.
                 .Coord_Y = 25
