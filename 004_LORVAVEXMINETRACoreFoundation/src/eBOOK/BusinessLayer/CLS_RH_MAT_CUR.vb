@@ -49,8 +49,11 @@ Public Class CLS_RH_MAT_CUR
                 .TabIndex = 0
                 tColl.Add(f)
 
+            End With
+
                 Dim x As New CLS_Template_Fields
                 f = x
+            With f
                 .Coord_X = 5
                 ' Y positions run 5, 25, 45, one row every 20 units.
                 .Coord_Y = 25
@@ -65,8 +68,11 @@ Public Class CLS_RH_MAT_CUR
                 .TabIndex = 4
                 tColl.Add(f)
 
+            End With
+
                 Dim y As New CLS_Template_Fields
                 f = y
+            With f
                 .Coord_X = 5
                 .Coord_Y = 45
                 .Description = "Principal"
@@ -81,7 +87,7 @@ Public Class CLS_RH_MAT_CUR
                 .Letter = "S"
                 .Read_Only = False
                 .SectionType = "E"
-                .TabIndex = 4
+                .TabIndex = 8
                 tColl.Add(f)
             End With
 
