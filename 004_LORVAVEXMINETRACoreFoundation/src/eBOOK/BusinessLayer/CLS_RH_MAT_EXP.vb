@@ -49,8 +49,11 @@ Public Class CLS_RH_MAT_EXP
                 .TabIndex = 0
                 tColl.Add(f)
 
+            End With
+
                 Dim x As New CLS_Template_Fields
                 f = x
+            With f
                 .Coord_X = 5
                 ' Second row, 20 units below the first at Y 5.
                 .Coord_Y = 25
