@@ -49,8 +49,11 @@ Public Class CLS_RH_Materia
                 .TabIndex = 0
                 tColl.Add(f)
 
+            End With
+
                 Dim x As New CLS_Template_Fields
                 f = x
+            With f
                 .Coord_X = 5
                 .Coord_Y = 25
                 .Description = "Nombre de la materia"
@@ -64,8 +67,11 @@ Public Class CLS_RH_Materia
                 .TabIndex = 4
                 tColl.Add(f)
 
+            End With
+
                 Dim y As New CLS_Template_Fields
                 f = y
+            With f
                 .Coord_X = 5
                 .Coord_Y = 45
                 .Description = "Descripcion"
@@ -80,8 +86,11 @@ Public Class CLS_RH_Materia
                 .TabIndex = 8
                 tColl.Add(f)
 
+            End With
+
                 Dim z As New CLS_Template_Fields
                 f = z
+            With f
                 .Coord_X = 5
                 ' Y keeps the 20-unit step: 5, 25, 45, 65, 85.
                 .Coord_Y = 65
@@ -98,8 +107,11 @@ Public Class CLS_RH_Materia
                 .TabIndex = 12
                 tColl.Add(f)
 
+            End With
+
                 Dim zz As New CLS_Template_Fields
                 f = zz
+            With f
                 .Coord_X = 5
                 .Coord_Y = 85
                 .Description = "Clave de la unidad academica"
