@@ -50,8 +50,10 @@ Public Class CLS_RH_Nivel_Est
                 .TabIndex = 0
                 tColl.Add(f)
 
-                Dim x As New CLS_Template_Fields
-                f = x
+            End With
+            Dim x As New CLS_Template_Fields
+            f = x
+            With f
                 .Coord_X = 5
                 .Coord_Y = 25
                 .Description = "Nombre del nivel de estudio"
@@ -67,8 +69,10 @@ Public Class CLS_RH_Nivel_Est
                 .TabIndex = 4
                 tColl.Add(f)
 
-                Dim y As New CLS_Template_Fields
-                f = y
+            End With
+            Dim y As New CLS_Template_Fields
+            f = y
+            With f
                 .Coord_X = 5
                 .Coord_Y = 45
                 .Description = "Descripcion"
@@ -83,10 +87,12 @@ Public Class CLS_RH_Nivel_Est
                 .TabIndex = 8
                 tColl.Add(f)
 
-                Dim z As New CLS_Template_Fields
-                f = z
+            End With
+            Dim z As New CLS_Template_Fields
+            f = z
+            With f
                 .Coord_X = 5
-                .Coord_Y = 45
+                .Coord_Y = 65
                 .Description = "Siglas del nivel de estudio"
                 .FieldName = "f_siglas"
 
