@@ -48,8 +48,11 @@ Public Class CLS_RH_POSIBILIDAD_IMPARTIR
                 .TabIndex = 0
                 tColl.Add(f)
 
-                Dim x As New CLS_Template_Fields
-                f = x
+            End With
+
+            Dim x As New CLS_Template_Fields
+            f = x
+            With f
                 .Coord_X = 5
                 .Coord_Y = 25
                 .Description = "Clave tipo nombramiento"
@@ -64,8 +67,11 @@ Public Class CLS_RH_POSIBILIDAD_IMPARTIR
                 .TabIndex = 4
                 tColl.Add(f)
 
-                Dim y As New CLS_Template_Fields
-                f = y
+            End With
+
+            Dim y As New CLS_Template_Fields
+            f = y
+            With f
                 .Coord_X = 5
                 .Coord_Y = 45
                 .Description = "Clave materia"
@@ -79,8 +85,11 @@ Public Class CLS_RH_POSIBILIDAD_IMPARTIR
                 .TabIndex = 8
                 tColl.Add(f)
 
-                Dim z As New CLS_Template_Fields
-                f = z
+            End With
+
+            Dim z As New CLS_Template_Fields
+            f = z
+            With f
                 .Coord_X = 5
                 .Coord_Y = 65
                 .Description = "Confirma"
