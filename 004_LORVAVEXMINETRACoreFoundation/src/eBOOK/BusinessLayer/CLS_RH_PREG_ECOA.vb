@@ -106,7 +106,7 @@ Namespace eBook.BusinessLayer
                 l_Field = field65
 
                 l_Field.Coord_X = 5
-                l_Field.Coord_Y = 65
+                l_Field.Coord_Y = 85
                 l_Field.Description = ResourceStrings2.Lookup(889438400)
                 l_Field.FieldName = ResourceStrings2.Lookup(889438426)
                 l_Field.FieldType = ResourceStrings2.Lookup(889378241)
