@@ -67,7 +67,7 @@ Namespace eBook.BusinessLayer
                 l_Field = field08
 
                 l_Field.Coord_X = 5
-                l_Field.Coord_Y = 25
+                l_Field.Coord_Y = 45
                 l_Field.Description = ResourceStrings2.Lookup(889361450)
                 ' Description and FieldName come from the same lookup key, so the shown label and
                 ' the field name are the same text.
