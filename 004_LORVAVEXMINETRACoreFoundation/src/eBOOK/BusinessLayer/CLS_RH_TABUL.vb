@@ -97,7 +97,7 @@ Public Class CLS_RH_TABUL
             mobj_Row.Coord_X = 5
             mobj_Row.Coord_Y = 65
             mobj_Row.Description = "Alguna Pregunta"
-            mobj_Row.FieldName = "Nombre_Tabulador"
+            mobj_Row.FieldName = "Alguna_Pregunta"
             mobj_Row.FieldType = "TX"
             mobj_Row.isMandatory = True
             mobj_Row.Length = 50
