@@ -129,7 +129,7 @@ Namespace eBook.BusinessLayer
                 l_Temp_field.Coord_Y = 85
                 l_Temp_field.Description = "Proficiencia en Ingles"
                 l_Temp_field.FieldName = "Proficiencia_Ingles"
-                l_Temp_field.FieldType = "DateTime"
+                l_Temp_field.FieldType = "Varchar"
                 l_Temp_field.isMandatory = False
                 l_Temp_field.Length = 250
                 l_Temp_field.Letter = String.Empty
@@ -145,7 +145,7 @@ Namespace eBook.BusinessLayer
                 l_Temp_field.Coord_Y = 105
                 l_Temp_field.Description = "Proficiencia en Español"
                 l_Temp_field.FieldName = "Proficiencia_Español"
-                l_Temp_field.FieldType = "DateTime"
+                l_Temp_field.FieldType = "Varchar"
                 l_Temp_field.isMandatory = False
                 l_Temp_field.Length = 250
                 l_Temp_field.Letter = String.Empty
