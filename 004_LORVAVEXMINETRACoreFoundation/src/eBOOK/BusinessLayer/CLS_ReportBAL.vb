@@ -165,9 +165,16 @@ Namespace eBook.BusinessLayer
                     m_DAL.Update(ReportInfo)
                     m_Id = ReportInfo.Id
                     ' On update all questions are cleared first and then reinserted through
-                    ' SaveQuestion, which resets each Id to 0. If a question fails Validate, the
-                    ' exception is raised after the clear, and only the questions before it
-                    ' remain.
+                    ' SaveQuestion, which resets each Id to 0. Every question is validated before
+                    ' the clear, so one that fails Validate leaves the stored questions untouched.
+                    If Not ReportQuestionInfo Is Nothing Then
+                        For Each Question As CLS_ReportQuestionInfo In ReportQuestionInfo
+                            If Not Question Is Nothing Then
+                                Question.ReportId = ReportInfo.Id
+                                Validate(Question)
+                            End If
+                        Next
+                    End If
                     m_DAL.ClearQuestions(ReportInfo)
                     If Not ReportQuestionInfo Is Nothing Then
                         For Each Question As CLS_ReportQuestionInfo In ReportQuestionInfo
