@@ -207,9 +207,10 @@ Namespace eBook.BusinessLayer
                     .User_Ini = UserInitials
                     .WsReport_Id = ReportId
 
-                    ' Returns whatever Insert or Update returns. Id is not changed here.
+                    ' Returns whatever Insert or Update returns. After Insert, Id takes the new key that Insert returns.
                     If Id = 0 Then
-                        Return .Insert
+                        Id = .Insert
+                        Return Id
                     Else
                         Return .Update
                     End If
