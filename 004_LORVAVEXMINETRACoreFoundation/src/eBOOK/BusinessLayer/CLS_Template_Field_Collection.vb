@@ -748,11 +748,11 @@ Public Class CLS_Template_Field_Collection
                 Dim rows() As DataRow = dtAux.Select(String.Empty, "TabIndex", DataViewRowState.CurrentRows)
                 If rows.Length > 0 Then
                     For Each _row In rows
-                        ' Each sorted row is matched back to the first field whose trimmed,
+                        ' Each sorted row is matched back to the first field not yet added whose trimmed,
                         ' case-insensitive name and whose TabIndex both equal the row's values.
                         For Each _Field As CLS_Template_Fields In Fields
                             If _row("FieldName").ToString.Trim.ToUpper = _Field.FieldName.Trim.ToUpper AndAlso _
-                            _row("TabIndex") = _Field.TabIndex Then
+                            _row("TabIndex") = _Field.TabIndex AndAlso _Fields.IndexOf(_Field) < 0 Then
                                 _Fields.Add(_Field)
                                 Exit For
                             End If
