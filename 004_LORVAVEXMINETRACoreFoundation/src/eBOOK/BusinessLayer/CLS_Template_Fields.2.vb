@@ -644,6 +644,7 @@ Partial Public Class CLS_Template_Fields
                 If helpInfo.Id > 0 Then
                     Return helpInfo
                 Else
+                    helpInfo = Nothing
                     Return Nothing
                 End If
             Else
@@ -669,6 +670,7 @@ Partial Public Class CLS_Template_Fields
                 If helpInfo.Id > 0 Then
                     Return helpInfo
                 Else
+                    helpInfo = Nothing
                     Return Nothing
                 End If
             Else
@@ -835,7 +837,7 @@ Partial Public Class CLS_Template_Fields
                         'Si la validacion es de tipo 'mayor o igual a'
                         If Me.Validation.Trim.LastIndexOf(">") > -1 Then
                             'Si es de rango
-                            If Me.Validation.Trim.LastIndexOf(">") > -1 Then
+                            If Me.Validation.Trim.LastIndexOf(">") > 0 Then
                                 ' This branch is reached only when Validation has no "<". Any ">"
                                 ' ends the method here, so the range and list checks below run
                                 ' only when Validation has neither "<" nor ">".
@@ -925,7 +927,8 @@ Partial Public Class CLS_Template_Fields
     ''' <remarks></remarks>
     Public Function LookforDuplicateData(ByVal ActualNumDoc As String, ByVal TableName As String, ByVal ActualData As String) As Integer
         ' Returns 0 when there is no duplicate, when Unique is False, when ActualData is blank, or
-        ' when no table is given. Otherwise it returns the f0000 value of the first matching row.
+        ' when no table is given. Otherwise it returns the f0000 value of the first matching row
+        ' of another document.
         Dim duplicateNum As Integer = 0
         Try
             Dim returnedColumns As String() = {Tables.TemplateStandardFields.f0000}
@@ -941,13 +944,15 @@ Partial Public Class CLS_Template_Fields
                     ' passed through, so they act as LIKE wildcards.
                     Dim duplicateNumTable As DataTable = GetSimpleQueryTable(returnedColumns, TableName, String.Format("{0} Like '{1}'", Me.FieldName, ActualData.Trim.Replace("'", "''")))
                     If Not duplicateNumTable Is Nothing AndAlso duplicateNumTable.Rows.Count > 0 Then
-                        If Not IsDBNull(duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.f0000)) Then
-                            ' A match on the current document's own number is not reported as a
-                            ' duplicate.
-                            If duplicateNum <> duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.NumDoc) Then
-                                Return CInt(duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.f0000))
+                        For Each dupRow As DataRow In duplicateNumTable.Rows
+                            If Not IsDBNull(dupRow.Item(Tables.TemplateStandardFields.f0000)) Then
+                                ' A match on the current document's own number is not reported as a
+                                ' duplicate.
+                                If duplicateNum <> dupRow.Item(Tables.TemplateStandardFields.NumDoc) Then
+                                    Return CInt(dupRow.Item(Tables.TemplateStandardFields.f0000))
+                                End If
                             End If
-                        End If
+                        Next
                     End If
                 End If
             Else
@@ -982,11 +987,13 @@ Partial Public Class CLS_Template_Fields
                 If Me.Unique AndAlso Not ActualData Is Nothing AndAlso Not ActualData.Trim = String.Empty Then
                     Dim duplicateNumTable As DataTable = GetSimpleQueryTable(returnedColumns, TableName, String.Format("{0} Like '{1}'", Me.FieldName, ActualData.Trim.Replace("'", "''")), ConnectionString)
                     If Not duplicateNumTable Is Nothing AndAlso duplicateNumTable.Rows.Count > 0 Then
-                        If Not IsDBNull(duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.f0000)) Then
-                            If duplicateNum <> duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.NumDoc) Then
-                                Return CInt(duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.f0000))
+                        For Each dupRow As DataRow In duplicateNumTable.Rows
+                            If Not IsDBNull(dupRow.Item(Tables.TemplateStandardFields.f0000)) Then
+                                If duplicateNum <> dupRow.Item(Tables.TemplateStandardFields.NumDoc) Then
+                                    Return CInt(dupRow.Item(Tables.TemplateStandardFields.f0000))
+                                End If
                             End If
-                        End If
+                        Next
                     End If
                 End If
             Else
@@ -1022,11 +1029,13 @@ Partial Public Class CLS_Template_Fields
                 If Me.Unique AndAlso Not ActualData Is Nothing AndAlso Not ActualData.Trim = String.Empty Then
                     Dim duplicateNumTable As DataTable = GetSimpleQueryTable(returnedColumns, TableName, String.Format("{0} Like '{1}'", Me.FieldName, ActualData.Trim.Replace("'", "''")), ConnectionString)
                     If Not duplicateNumTable Is Nothing AndAlso duplicateNumTable.Rows.Count > 0 Then
-                        If Not IsDBNull(duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.f0000)) Then
-                            If duplicateNum <> duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.NumDoc) Then
-                                Return CInt(duplicateNumTable.Rows(0).Item(Tables.TemplateStandardFields.f0000))
+                        For Each dupRow As DataRow In duplicateNumTable.Rows
+                            If Not IsDBNull(dupRow.Item(Tables.TemplateStandardFields.f0000)) Then
+                                If duplicateNum <> dupRow.Item(Tables.TemplateStandardFields.NumDoc) Then
+                                    Return CInt(dupRow.Item(Tables.TemplateStandardFields.f0000))
+                                End If
                             End If
-                        End If
+                        Next
                     End If
                 End If
             Else
@@ -1142,12 +1151,12 @@ Partial Public Class CLS_Template_Fields
                         End Select
                         ' LoadField reads 1 as True and anything else as False.
                         .Field_is_Email = IIf(Me.IsEmail, 1, 0)
-                        .FuncionAutomatica = IIf(Me.AutomaticSpecialFunction, "Y", "N")
+                        .FuncionAutomatica = IIf(Me.AutomaticSpecialFunction, "SI", "NO")
                         .FuncionEsp = Me.SpecialFunction
                         .HourType = Me.HourType
                         .Id_Dato01 = Me.Id
                         .Idx_Tab = Me.TabIndex
-                        .Llave = IIf(Me.isKeyField, "Y", "N")
+                        .Llave = IIf(Me.isKeyField, "SI", "NO")
                         .Longitud = Me.Length
                         .Multilinea = Me.MultiLine
                         .Multiple = IIf(Me.Multiple, "Y", "''")
@@ -1157,11 +1166,11 @@ Partial Public Class CLS_Template_Fields
                         ' LoadField treats only "Y" as True for this flag, and likewise for
                         ' Rel_Def, Multiple and Unico.
                         .O_Dato = IIf(Me.isMandatory, "Y", "''")
-                        .Oculto = IIf(Me.Hide, "Y", "N")
+                        .Oculto = IIf(Me.Hide, "SI", "NO")
                         .Page_Index = Me.PageIndex
                         .Plantilla = Me.TemplateId
                         .Rel_Def = IIf(Me.Definitive, "Y", "''")
-                        .SoloLectura = IIf(Me.Read_Only, "Y", "N")
+                        .SoloLectura = IIf(Me.Read_Only, "SI", "NO")
                         .Tab_Bng = Me.BindingTable
                         .Tipo_Sec = Me.SectionType
                         .Unico = IIf(Me.Unique, "Y", "''")
@@ -1171,7 +1180,7 @@ Partial Public Class CLS_Template_Fields
                         .DisplayFormat = Me.DisplayFormat
                         .FunctionInParameters = Me.FunctionInParameters
                         .FunctionOutParameters = Me.FunctionOutParameters
-                        .ActualizaChecka = IIf(Me.ActualizaChecka, "Y", "N")
+                        .ActualizaChecka = IIf(Me.ActualizaChecka, "SI", "NO")
                         Return item
                     End With
                 Case "INT" 'ALF
@@ -1231,7 +1240,7 @@ Partial Public Class CLS_Template_Fields
                         .DefValue = Me.DefaultValue
                         .Documentacion = Me.Documentation
                         .Formula = Me.Formula
-                        .FuncionAutomatica = IIf(Me.AutomaticSpecialFunction, "Y", "N")
+                        .FuncionAutomatica = IIf(Me.AutomaticSpecialFunction, "SI", "NO")
                         .FuncionEsp = Me.SpecialFunction
                         .Id_Num = Me.Id
                         .Idx_Tab = Me.TabIndex
@@ -1239,16 +1248,16 @@ Partial Public Class CLS_Template_Fields
                         .LinkBook = Me.LinkToBook
                         .UseColor = Me.UseColor
                         .LinkVista = Me.View
-                        .Llave = IIf(Me.isKeyField, "Y", "N")
+                        .Llave = IIf(Me.isKeyField, "SI", "NO")
                         .Nom_Col = Me.FieldName
                         .Nombre = Me.FieldName
                         .O_Num = IIf(Me.isMandatory, "Y", "''")
-                        .Oculto = IIf(Me.Hide, "Y", "N")
+                        .Oculto = IIf(Me.Hide, "SI", "NO")
                         .OrdenCalculo = Me.CalculationOrder
                         .Page_Index = Me.PageIndex
                         .Plantilla = Me.TemplateId
                         .Rel_Def = IIf(Me.Definitive, "Y", "''")
-                        .SoloLectura = IIf(Me.Read_Only, "Y", "N")
+                        .SoloLectura = IIf(Me.Read_Only, "SI", "NO")
                         .Tab_Bng = Me.BindingTable
                         .Tipo_Sec = Me.SectionType
                         .Totalizable = Me.isTotalizable
@@ -1284,7 +1293,7 @@ Partial Public Class CLS_Template_Fields
             If Me.FieldType.Trim = String.Empty Then
                 Throw New Exception(My.Resources.Resources.MSG_ERR_NO_TYPE_SPECIFIED)
             End If
-            If Me.SectionType = String.Empty Then
+            If Me.SectionType = Char.MinValue Then
                 Throw New Exception(My.Resources.Resources.MSG_ERR_NO_SECTION_TYPE_SPECIFIED)
             End If
             If Me.TemplateId <= 0 Then
