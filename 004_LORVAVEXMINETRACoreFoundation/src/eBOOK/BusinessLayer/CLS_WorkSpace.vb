@@ -152,17 +152,22 @@ Namespace eBook.BusinessLayer
                         'SI YA EXISTE REVISA SI CAMBIO EL BODY POR OTRO TABLERO Y ACTUALIZA LOS DATOS
                         Dim BookBc As CLS_Book = New CLS_Book()
                         Dim existbook As CLS_BookInfo = BookBc.GetBook(ReportInfo.BookWorkSpaceId)
+                        If existbook Is Nothing Then Throw New Exception($"El libro {ReportInfo.BookWorkSpaceId} asociado al tablero no existe.")
                         If (String.IsNullOrEmpty(SQLStatement)) Then SQLStatement = ReportInfo.SQLStatement
                         DataLayer.CLS_WorkSpace.ReBuildTable(SQLStatement, existbook.HeaderTableName)
 
                         'RECREACION DE LOS CAMPOS PUEDE GENERAR ERROR SI EXISTEN RELACIONES(FKEY) POR EJEMPLO
                         fieldCollection = CLS_Template_Fields.GetFieldCollection(LORVAVEX.EVRERA.DataAccess.SqlHelper.GetSchemaTable(SQLStatement, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString))
+                        Dim reservedFields As List(Of CLS_Template_Fields) = New List(Of CLS_Template_Fields)
                         For Each tabbaks As CLS_Template_Fields In fieldCollection
                             ' Reserved field names are left out of the template fields that
                             ' replace the existing book's fields.
                             If DataLayer.CLS_Book.isReservedName(tabbaks.FieldName) Then
-                                fieldCollection.Remove(tabbaks)
+                                reservedFields.Add(tabbaks)
                             End If
+                        Next
+                        For Each reservedField As CLS_Template_Fields In reservedFields
+                            fieldCollection.Remove(reservedField)
                         Next
                         Dim BookTemplate As CLS_Template = New CLS_Template(existbook.TemplateId)
                         BookTemplate.Fields = fieldCollection
