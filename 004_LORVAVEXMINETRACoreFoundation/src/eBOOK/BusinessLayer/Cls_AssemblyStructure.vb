@@ -73,9 +73,6 @@ Public MustInherit Class CLS_AssemblyStructure
                 End If
                 Dim ProgressRow As EVRERA.Data.GeneralTables.ProgressTableRow = CType(ProgressTable.Rows(0), EVRERA.Data.GeneralTables.ProgressTableRow)
                 With ProgressRow
-                    ' CInt rounds the step, so the final value is Count × step and not always 100.
-                    ' With 3 books each step is 33 and the bar ends at 99.
-                    Dim IterationValue As Integer = CInt(100 / BookList.Count)
                     .Value = 0
                     .Maximum = 100
                     ' Lets the form repaint the reset bar before the first book is processed. This
@@ -119,7 +116,7 @@ Public MustInherit Class CLS_AssemblyStructure
                             ' The result counts processed books. It stays 0 when
                             ' GetDefaultBookStruct returns Nothing or an empty list.
                             ExecuteAssemblyBookStructure += 1
-                            ProgressRow.Value += IterationValue
+                            ProgressRow.Value = CInt(ExecuteAssemblyBookStructure * 100 / BookList.Count)
                             Application.DoEvents()
                             RaiseEvent ProgressPercent(ProgressRow.Value)
                         End With
