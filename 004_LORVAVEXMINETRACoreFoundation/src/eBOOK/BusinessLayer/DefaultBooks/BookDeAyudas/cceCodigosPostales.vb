@@ -136,6 +136,7 @@ Namespace eBook.BusinessLayer.DefaultBooks.BookDeAyudas
                 ' All seeded rows are written in one Update after the loop.
                 bak.Update()
             End If
+            Return Not bak.HeaderTable Is Nothing
         End Function
 
         Public Function GetorCreateHelp() As Integer

@@ -145,6 +145,7 @@ Namespace eBook.BusinessLayer.DefaultBooks.BookDeAyudas
                     ' any statement leaves the loop before this line.
                     DataCommand.CommitTransaction()
                 End If
+                Return True
             End If
 
         End Function

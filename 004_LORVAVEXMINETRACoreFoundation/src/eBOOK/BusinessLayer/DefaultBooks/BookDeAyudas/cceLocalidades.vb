@@ -138,6 +138,7 @@ Namespace eBook.BusinessLayer.DefaultBooks.BookDeAyudas
                     ' throws before this point, so none of that call's rows are saved.
                     BD.Update()
                 End If
+                Return True
             End If
 
         End Function
