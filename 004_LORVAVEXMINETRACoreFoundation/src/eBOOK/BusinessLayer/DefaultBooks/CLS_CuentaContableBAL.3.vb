@@ -82,7 +82,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             oCuentaContableInfo.CategoriaCuenta = "PASIVO"
 
           Case "CAPITAL"
-            oCuentaContableInfo.CategoriaCuenta = "ACTIVO"
+            oCuentaContableInfo.CategoriaCuenta = "CAPITAL"
 
           Case Else
             oCuentaContableInfo.CategoriaCuenta = "PASIVO"
@@ -114,13 +114,12 @@ Namespace eBook.BusinessLayer.DefaultBooks
           ' The account is saved before the document is stamped. If oDocument.Save fails, the
           ' account already exists, and a retry finds that key taken and moves to the next one.
           Save(oCuentaContableInfo, CveCtaMayorInfo)
+          oDocument.dtEnc.Rows(0).Item("CVECTACONT") = NewCveCtaContable
+          oDocument.Save()
         Else
           ' With no header row the account is still saved, with an empty description.
           Save(oCuentaContableInfo, CveCtaMayorInfo)
         End If
-
-        oDocument.dtEnc.Rows(0).Item("CVECTACONT") = NewCveCtaContable
-        oDocument.Save()
 
         Return True
 
@@ -211,7 +210,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
         HelperDataTable.Rows.Add(drNewRow)
         ' Persists the CVECTACOMP value written to the header row above.
-        BookDataSet.Update()
+        If Not BookDataSet Is Nothing Then BookDataSet.Update()
 
         Return oCuentaContableInfo.CveCtaContable
 
@@ -290,7 +289,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
         drNewRow.Item("CVECTACONT") = oCuentaContableInfo.CveCtaContable.ToString.Trim
 
         HelperDataTable.Rows.Add(drNewRow)
-        BookDataSet.Update()
+        If Not BookDataSet Is Nothing Then BookDataSet.Update()
 
         Return oCuentaContableInfo.CveCtaContable
 
