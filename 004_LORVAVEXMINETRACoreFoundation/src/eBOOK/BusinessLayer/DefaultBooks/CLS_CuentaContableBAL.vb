@@ -341,7 +341,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             oTemplateFld = New CLS_Template_Fields
 
             oTemplateFld.Coord_X = 5
-            oTemplateFld.Coord_Y = 145
+            oTemplateFld.Coord_Y = 165
             oTemplateFld.Description = "Es Estimacion"
             oTemplateFld.FieldName = "EsEstimacion"
             oTemplateFld.FieldType = "CHECKBOX"
