@@ -87,10 +87,10 @@ Namespace eBook.BusinessLayer.DefaultBooks
             Dim _Id As Integer = _Book.GetId(BookName)
             If _Id > 0 Then
                 Dim _IsStructOK As Boolean
-                ' The account catalogue book structure is checked before the tree config is read,
+                ' This book's structure is checked before the tree config is read,
                 ' so this book's shared template fields exist first. The result flag is not
                 ' consulted here.
-                _Book.VerifyBookStruct(New CLS_CuentaContableBAL().GetBookStructure("eCataloguesCore"), _IsStructOK)
+                _Book.VerifyBookStruct(Me.GetBookStructure("eCataloguesCore"), _IsStructOK)
 
                 Dim _Deptos As New CLS_BookTreeStructCfg
                 Dim _List As List(Of CLS_BookTreeStructCfgInfo)
