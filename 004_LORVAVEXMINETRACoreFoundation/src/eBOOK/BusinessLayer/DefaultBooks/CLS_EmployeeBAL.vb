@@ -234,7 +234,7 @@ Public Class CLS_EmployeeBAL
                 ' GetEmployeeByNumEmpleado looks employees up by this number.
                 .Documentation = "No. de Empleado único por empresa"
                 .FieldName = "Numero de Empleado"
-                .FieldType = "Integer"
+                .FieldType = "Caracter"
                 .isMandatory = True
                 .Length = 50
                 .Letter = String.Empty
@@ -487,7 +487,7 @@ Public Class CLS_EmployeeBAL
                 .Description = "CURP"
                 .Documentation = "CURP"
                 .FieldName = "CURP"
-                .FieldType = "Sin/No"
+                .FieldType = "Caracter"
                 .isMandatory = False
                 .Length = 300
                 .Letter = String.Empty
@@ -506,7 +506,7 @@ Public Class CLS_EmployeeBAL
                 .Description = "NSS"
                 .Documentation = "NSS"
                 .FieldName = "NSS"
-                .FieldType = "Sin/No"
+                .FieldType = "Caracter"
                 .isMandatory = False
                 .Length = 300
                 .Letter = String.Empty
