@@ -41,7 +41,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
         End Function
 
         Public Function GetContactInfoByNumEmpleado(ByVal NumEmpleado As String) As CLS_EmployeeUserInfo
-            Return _eEmployeeDAL.GetContactInfo(NumEmpleado)
+            Return _eEmployeeDAL.GetContactInfoByNumEmpleado(NumEmpleado)
         End Function
 
         Public Function GetContactsList() As List(Of CLS_EmployeeUserInfo)
@@ -333,7 +333,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             Try
                 'El nombre de usuario debe ser de entre 6 y 15 caracteres
                 If Not String.IsNullOrEmpty(UserName) Then
-                    If UserName.Length > 6 AndAlso UserName.Length < 15 Then
+                    If UserName.Length >= 6 AndAlso UserName.Length <= 15 Then
                         Dim _User As New CLS_EmployeeUserInfo
                         _User.UserName = UserName
                         Dim _Users As List(Of CLS_EmployeeUserInfo) = _eEmployeeDAL.FindBy(_User)
@@ -424,8 +424,8 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
         Public Overrides Sub VerifyHelpinFields()
             Try
-                Dim _HelpId As Int32 = Client.GetOrCreateHelp()
-                'Set the  Client code with help
+                Dim _HelpId As Int32 = CLS_EndUserEmployeeBAL.GetOrCreateHelp()
+                'Set the  employee field with help
                 Dim _eBook As New CLS_Book
                 Dim _eBookInfo As CLS_BookInfo = _eBook.GetBook(CLS_EndUserEmployeeBAL.BookName)
 
