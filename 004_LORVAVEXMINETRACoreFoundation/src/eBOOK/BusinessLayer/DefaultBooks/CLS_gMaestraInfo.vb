@@ -53,7 +53,7 @@ Public Class CLS_gMaestraInfo
                     Return True
                 Case "PROVEEDORES".ToUpper
                     Return True
-                Case "RECIBOS DE NOMINA".ToUpper
+                Case "RECIBOS DE NOMINA".ToUpper, ReciboNET.ToUpper
                     Return True
             End Select
             Return False
