@@ -1098,6 +1098,7 @@ Namespace eBOOK.BusinessLayer.DefaultBooks
                 Field.Read_Only = False
                 Field.SectionType = "E"
                 Field.TabIndex = 165
+                FieldCollection.Add(Field)
 
 
                 Field = New eBook.BusinessLayer.CLS_Template_Fields
@@ -1449,6 +1450,7 @@ Namespace eBOOK.BusinessLayer.DefaultBooks
                 ' GetOrCreateDefaultSchedule returns Nothing when the conSolicitudesCliente book
                 ' is not registered, so that book must exist before this path runs.
                 Dim ScheduleInfo = GetOrCreateDefaultSchedule()
+                If ScheduleInfo Is Nothing Then Throw New Exception(String.Format("No se pudo crear la agenda {0}: el libro {1} no se encuentra dado de alta.", m_DefaultScheduleCode, conSolicitudesCliente))
 
                 If IntegradorInfo Is Nothing Then
                     IntegradorInfo = New eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo
