@@ -774,7 +774,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
                 If Not String.IsNullOrEmpty(UserName) Then
                     'validar lenght
-                    If UserName.Length > 6 AndAlso UserName.Length < 15 Then
+                    If UserName.Length >= 6 AndAlso UserName.Length <= 15 Then
                         Dim User As New CLS_ContactUserInfo
                         With User
 

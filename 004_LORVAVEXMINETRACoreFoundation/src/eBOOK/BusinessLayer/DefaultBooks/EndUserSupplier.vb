@@ -332,7 +332,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 oTemplateField.FieldName = "AssistantWebPage"
                 oTemplateField.FieldType = "Text"
                 oTemplateField.isMandatory = False
-                oTemplateField.IsEmail = True
+                oTemplateField.IsEmail = False
                 oTemplateField.Length = 0
                 oTemplateField.Letter = "Helvetica"
                 oTemplateField.Read_Only = False
@@ -349,7 +349,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 oTemplateField.FieldName = "WebPage"
                 oTemplateField.FieldType = "String"
                 oTemplateField.isMandatory = False
-                oTemplateField.IsEmail = True
+                oTemplateField.IsEmail = False
                 oTemplateField.Length = 100
                 oTemplateField.Letter = String.Empty
                 oTemplateField.Read_Only = False
@@ -366,7 +366,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 oTemplateField.FieldName = "WebPage2"
                 oTemplateField.FieldType = "Text"
                 oTemplateField.isMandatory = False
-                oTemplateField.IsEmail = True
+                oTemplateField.IsEmail = False
                 oTemplateField.Length = 100
                 oTemplateField.Letter = "Helvetica"
                 oTemplateField.Read_Only = False
@@ -655,7 +655,7 @@ se tomará como dirección de correo la que se coloque como principal."
         Public Function UserIsValid(ByVal UserName As String) As Boolean
             Try
                 If Not String.IsNullOrEmpty(UserName) Then
-                    If UserName.Length > 6 AndAlso UserName.Length < 15 Then
+                    If UserName.Length >= 6 AndAlso UserName.Length <= 15 Then
                         Dim oUser As New CLS_ContactUserInfo
                         Dim oFind As List(Of CLS_ContactUserInfo)
                         With oUser
