@@ -271,7 +271,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
         End Sub
         ''' <summary>
         ''' Pushes all properties into SucursalCfg and then inserts or updates. It returns whatever
-        ''' Insert or Update returns. The m_Id field is not changed here.
+        ''' Insert or Update returns. After an insert, m_Id takes the value that Insert returns.
         ''' </summary>
         Public Overridable Function Save() As Integer
             Dim ItemId As Integer
@@ -301,6 +301,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     ' updated; a new object with Id 0 is inserted.
                     If Me.Id = 0 Then
                         ItemId = .Insert
+                        Me.Id = ItemId
                     Else
                         ItemId = .Update
                     End If
