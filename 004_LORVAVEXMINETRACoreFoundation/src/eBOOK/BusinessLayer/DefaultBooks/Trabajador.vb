@@ -797,7 +797,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 TField = New CLS_Template_Fields
                 TField.Coord_X = 538
                 TField.Coord_Y = 180
-                TField.Description = "SecondName"
+                TField.Description = "CountryId"
                 TField.Documentation = "CountryId"
                 ' This FieldName is the key that VerifyHelpinFields searches for and that the
                 ' State field uses as its ParentField. Renaming it breaks the country help link.
@@ -817,7 +817,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 TField = New CLS_Template_Fields
                 TField.Coord_X = 538
                 TField.Coord_Y = 200
-                TField.Description = "FirstName"
+                TField.Description = "StateId"
                 TField.Documentation = "StateId"
                 ' This FieldName must match the name VerifyHelpinFields searches for when
                 ' attaching the state help.
@@ -1104,6 +1104,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             If BookId > 0 Then
                 ' Obtiene o crea la agenda trabajador.
                 Dim ScheduleInfo As CLS_ScheduleConfigInfo = GetOrCreateDefaultSchedule()
+                If ScheduleInfo Is Nothing Then Throw New Exception(String.Format("No se pudo crear la agenda {0}: el libro eTareas no se encuentra dado de alta.", m_DefaultScheduleCode))
 
                 ' Si no existe, lo crea.
                 If IntegradorInfo Is Nothing Then
