@@ -86,6 +86,7 @@ Public Module Functions
 	Public Function NumeroALetra(ByVal Cantidad As Double) As String
 		Dim Centavos As Double = Math.Floor(Cantidad)
 		Dim resu As Double = CInt((Cantidad - Centavos) * 100)
+		If resu >= 100 Then Centavos += 1 : resu = 0
 		If resu > 0 Then
 			Return Num2Text(CLng(Centavos)) & " pesos " & Format(resu, "00") & "/100 M.N."
 		Else
