@@ -46,6 +46,18 @@ Public Class BookCaptureControlTests
         Assert.Empty(seen)
     End Sub
 
+    ' The capture screen's import (CTRL_BookCapture.Capture) takes a document of a book that has no detail table.
+    <Fact>
+    Public Sub Import_FromBookWithoutDetail()
+        Dim run As Integer = New Random().Next(100000, 999999)
+        Execute(String.Format("CREATE TABLE ImpEnc{0} (CVE_ENC INT, Nombre VARCHAR(50))", run))
+        Execute(String.Format("INSERT INTO ImpEnc{0} VALUES (5, 'Cinco')", run))
+        Dim bookId = SqlServerFixture.Book(_cs, "ImpEnc" & run)
+        Dim doc As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBook(bookId))
+        doc.ImportDocument(bookId, 5)
+        Assert.Equal("Cinco", CStr(doc.dtEnc.Rows(0)("Nombre")))
+    End Sub
+
     Private Sub Execute(ByVal sql As String)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(sql, _cs)
     End Sub

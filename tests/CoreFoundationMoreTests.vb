@@ -113,4 +113,80 @@ Public Class CoreFoundationMoreTests
         Assert.Contains("no pueden ser cero", Assert.ThrowsAny(Of Exception)(Sub() dal.PolizaEsValida({Line(0, 0)}.ToList())).Message)
     End Sub
 
+    ' A help's options (CLS_HELP, the F4 lists) are read, and counted, with the filter the caller gives.
+    <Fact>
+    Public Sub HelpOptionsAreReadWithTheCallersFilter()
+        Dim help As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {.TableName = "A902BLQ", .Field1 = "DES_BLOQ"}
+        Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_HELP()
+        Assert.Equal({"Meses"}, bal.GetHelpTable(help, "CVE_BLOQ = 2").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+        Assert.Equal(1, bal.GetHelpTableLength(help, "CVE_BLOQ = 2"))
+    End Sub
+
+    ' A virtual book's column settings (CLS_VirtualBookField.FindBy over ebook_conf, one row per column) come back
+    ' one per stored column.
+    <Fact>
+    Public Sub VirtualBookColumnsAreFoundOnePerStoredColumn()
+        Dim book = New Random().Next(1000, 1000000)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('ebook_conf') IS NULL CREATE TABLE ebook_conf (ID INT IDENTITY(1,1), CVE_BLOQ INT, ID_DOC INT, DES_HO_TRAB NVARCHAR(50), DES_BLOQ NVARCHAR(50), ULT_IMPORT DATETIME, ULT_ARCHIVO NVARCHAR(50), INC_COL NVARCHAR(5), NOM_COL NVARCHAR(50), TIP_COL NVARCHAR(10), KEY_COL NVARCHAR(5), ORG_COL NVARCHAR(50))", _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO ebook_conf (CVE_BLOQ, INC_COL, NOM_COL, TIP_COL, KEY_COL) VALUES (" & book & ", 'Si', 'Clave', 'TEXTO', 'Si'), (" & book & ", 'Si', 'Fecha', 'FECHA', 'No')", _cs)
+        Dim found = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_VirtualBookField.FindBy(New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_VirtualBookField With {.VirtualBookId = book})
+        Assert.Equal({"Clave", "Fecha"}, found.Select(Function(f) f.ColumnName).OrderBy(Function(n) n).ToArray())
+    End Sub
+
+    ' The report windows (005 xEBR110014, xEBR120011 and others) read a report's questions through
+    ' CLS_ReportBAL.GetReportVariables: a search of ebs_FilterCatalog on the report's id.
+    <Fact>
+    Public Sub ReportQuestionsAreReadBackByReportId()
+        Dim reportId = New Random().Next(1000, 1000000)
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_ReportQuestionDAL().Insert(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo With {.FilterName = "Anio", .FieldType = "NMR", .ReportId = reportId})
+        Assert.Equal({"Anio"}, New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_ReportBAL().GetReportVariables(reportId).Select(Function(q) q.FilterName))
+    End Sub
+
+    ' A report's workspace session (CLS_SessWorkSpace) stores its SQL in three 2000-character columns and reads it
+    ' back whole: a space that falls at the end of a column stays between its tokens.
+    <Fact>
+    Public Sub WorkspaceSessionSqlIsReadBackWholeAcrossItsColumns()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('EB_SESSWorkspace') IS NULL CREATE TABLE EB_SESSWorkspace (Ws_Sess_ID INT IDENTITY(1,1), Report_id INT, User_ini NVARCHAR(10), Chain NVARCHAR(2000), Chain1 NVARCHAR(2000), Chain2 NVARCHAR(2000), Sql_Statement0 NVARCHAR(2000), Sql_Statement1 NVARCHAR(2000), Sql_Statement2 NVARCHAR(2000), Prompts NVARCHAR(200), FILTER_SELECTION NVARCHAR(200), Ad_Info1 NVARCHAR(200), Ad_Info2 NVARCHAR(200), Ad_Info3 NVARCHAR(200))", _cs)
+        Dim sql = "SELECT " & New String("x"c, 1992) & " FROM Ventas"
+        Dim id = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_SessWorkSpace With {.WsReport_Id = 7, .User_Ini = "ABC", .SqlStatement = sql}.Insert()
+        Assert.Equal(sql, New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_SessWorkSpace(id).SqlStatement)
+    End Sub
+
+    ' The report designer publishes a report's file into EF_FileAttach (CLS_ReportBAL.PublishDxReportFile, through
+    ' CLS_FileAttach.UploadFileData); the stored file is the file, byte for byte.
+    <Fact>
+    Public Sub PublishedReportFileIsStoredByteForByte()
+        Dim file = IO.Path.GetTempFileName(), id = New Random().Next(1000, 1000000)
+        IO.File.WriteAllBytes(file, New Byte() {7, 8, 9})
+        Assert.True(New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_ReportBAL().PublishDxReportFile(id, file))
+        Dim stored = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT FileData FROM EF_FileAttach WHERE ProgramSec = 'CONF_REPORTES_DX' AND IdSec = " & id, _cs)
+        Assert.Equal(New Byte() {7, 8, 9}, CType(stored, Byte()))
+    End Sub
+
+    ' A numeric field's rule ">100" (CLS_Template_Fields.dataIsValid, as the capture forms check a field) takes 100 as its limit.
+    <Fact>
+    Public Sub NumericFieldRuleGreaterThanKeepsItsWholeLimit()
+        Dim f As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldType = "NMR", .Validation = ">100"}
+        Assert.Equal(String.Empty, f.dataIsValid("50"))
+        Assert.EndsWith("100", f.dataIsValid("150"))
+    End Sub
+
+    ' The capture forms order a template's fields by TabIndex (SortFieldsByTabIndex); two fields of one name and tab stop both stay.
+    <Fact>
+    Public Sub FieldsSortedByTabIndexKeepFieldsOfTheSameName()
+        Dim fields As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
+        Dim a As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = "Nombre", .TabIndex = 0, .SectionType = "E"c}
+        Dim b As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = "Nombre", .TabIndex = 0, .SectionType = "D"c}
+        fields.Add(a) : fields.Add(b)
+        Assert.Equal({"E"c, "D"c}, LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection.SortFieldsByTabIndex(fields).Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)().Select(Function(x) x.SectionType))
+    End Sub
+
+    ' The client book (Client.ClientsFieldCollection, also the suppliers' template) holds the checklist's document path.
+    <Fact>
+    Public Sub ClientBookHoldsTheChecklistDocumentPathField()
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "adm"}
+        Dim fields = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.Client.ClientsFieldCollection().Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)()
+        Assert.Single(fields, Function(f) f.FieldName = "DocumentPathChecklist")
+    End Sub
+
 End Class

@@ -53,4 +53,13 @@ Public Class IntegratorCaptureTests
         Assert.Equal("Ana", CStr(row("Nombre")))
     End Sub
 
+    ' The configuration editor (xEBC870011) saves a key of digits as typed, so the key still finds it.
+    <Fact>
+    Public Sub ConfigurationKeyOfDigits_IsStoredAsTyped()
+        Dim clave = "0" & New Random().Next(100, 999)
+        Dim id = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_IntegradorConfigBAL().Save(
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo() With {.Clave = clave, .Nombre = "Ceros"})
+        Assert.Equal(clave, CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT Clave FROM iIntegradorConfig WHERE CVE_ENC = {0}", id), _cs)).Trim())
+    End Sub
+
 End Class

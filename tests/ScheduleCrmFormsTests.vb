@@ -112,4 +112,20 @@ Public Class ScheduleCrmFormsTests
         Return CType(GetType(CRM.Forms.xCRC150011).GetProperty("btnNewTask", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(client), DevExpress.XtraBars.BarButtonItem)
     End Function
 
+    ' The calendar (xSCC130011) reads the appointments of the user picked in it: another user's appointment in the same
+    ' schedule stays out.
+    <Fact>
+    Public Sub Appointments_ListOnlyThePickedUsers()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Dim activity As Integer = New Random().Next(100000, 999999)
+        Dim code = "T" & activity
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO Actividades (ACT_PK_HERE) VALUES ({0})", activity), cs)
+        For Each user In {"ana", "luis"}
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO Agenda_Sistema (AGE_USR_ASIGNADO, AGC_PK_Clave, AGE_FK_Activity) VALUES ('{0}', '{1}', {2})", user, code, activity), cs)
+        Next
+        Dim schedule As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.BookId = SqlServerFixture.Book(cs, "Agenda_Sistema"), .Code = code}
+        Dim listed = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.InternalBooks.CLS_ScheduleAppointment().GetAppointments("ana", New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo) From {schedule})
+        Assert.Equal({"ana"}, listed.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("AGE_USR_ASIGNADO"))).ToArray())
+    End Sub
+
 End Class
