@@ -516,10 +516,10 @@ Namespace eBook.BusinessLayer
                     bCreated = True
                 End If
                 Dim retId As Integer = 0
-                ' Version is compared as case-insensitive text, not as a number. "1.10" against
-                ' "1.9" gives a negative result because '1' sorts before '9', so no save happens.
+                ' Versions are compared by number when both parse, so "1.10" counts as newer than
+                ' "1.9"; otherwise they are compared as text.
                 ' An empty own Version always saves, and so does a newly created template.
-                If bCreated OrElse (String.IsNullOrEmpty(Me.Version) OrElse String.Compare(Me.Version, AuxTemplate.Version, True) > 0) Then
+                If bCreated OrElse (String.IsNullOrEmpty(Me.Version) OrElse CLS_InternalBook_StructVerification.IsNewerVersion(Me.Version, AuxTemplate.Version)) Then
                     retId = Me.Save(ConnectionString)
                 End If
                 If bCreated Then
@@ -552,7 +552,7 @@ Namespace eBook.BusinessLayer
                     bCreated = True
                 End If
                 Dim retId As Integer = 0
-                If bCreated OrElse (String.IsNullOrEmpty(Me.Version) OrElse String.Compare(Me.Version, AuxTemplate.Version, True) > 0) Then
+                If bCreated OrElse (String.IsNullOrEmpty(Me.Version) OrElse CLS_InternalBook_StructVerification.IsNewerVersion(Me.Version, AuxTemplate.Version)) Then
                     retId = Me.Save(ConnectionString, byCheckaModule)
                 End If
                 If bCreated Then

@@ -452,10 +452,10 @@ Namespace eBook.BusinessLayer
                         ' The new field list and template type stay in memory only. They reach
                         ' storage only when the version test below calls Save.
                         lTmp.Fields = Fields
-                        ' Versions are compared as text, case-insensitively, not as numbers.
-                        ' "1.10" sorts before "1.9", so it counts as older and is not saved. A
+                        ' Versions are compared by number when both parse, so "1.10" counts as
+                        ' newer than "1.9"; otherwise they are compared as text. A
                         ' null or empty BookVersion always forces the save.
-                        If String.IsNullOrEmpty(BookVersion) OrElse String.Compare(BookVersion, lTmp.Version, True) > 0 Then
+                        If String.IsNullOrEmpty(BookVersion) OrElse IsNewerVersion(BookVersion, lTmp.Version) Then
                             lTmp.Version = BookVersion
                             lTmp.Save()
                         End If
@@ -511,6 +511,14 @@ Namespace eBook.BusinessLayer
                 End If
             End If
 
+        End Function
+
+        Friend Shared Function IsNewerVersion(ByVal NewVersion As String, ByVal OldVersion As String) As Boolean
+            Dim lNew As System.Version = Nothing, lOld As System.Version = Nothing
+            If System.Version.TryParse(NewVersion, lNew) AndAlso System.Version.TryParse(OldVersion, lOld) Then
+                Return lNew > lOld
+            End If
+            Return String.Compare(NewVersion, OldVersion, True) > 0
         End Function
 #End Region
     End Class
@@ -607,13 +615,16 @@ Namespace eBook.BusinessLayer
 
                     m_Notes = New LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_NOTAS(TableName, Num_Doc)
 
-                    ' Values are copied only when a stored note exists (Id above 0). Otherwise the
-                    ' fields keep their defaults.
+                    ' Values are copied when a stored note exists (Id above 0). Otherwise the
+                    ' requested table and document are kept so Save can insert a new note.
                     If m_Notes.Id > 0 Then
                         m_TableName = m_Notes.TabName
                         m_Num_Doc = m_Notes.Num_Doc
                         m_Note = m_Notes.Nota
 
+                    Else
+                        m_TableName = TableName
+                        m_Num_Doc = Num_Doc
                     End If
 
                 End If
