@@ -192,7 +192,9 @@ Namespace eBook.BusinessLayer.InternalBooks
 
                     'INVOCACIÓN A LAS FUNCIONES DE PERSISTENCIA CORRESPONDIENTE PARA INSERTAR O ACTUALIZAR.
                     If Me.Id = 0 Then
-                        Return .Insert
+                        Dim Result As Integer = .Insert
+                        Me.Id = .Id
+                        Return Result
                     Else
                         Return .Update
                     End If
@@ -548,10 +550,10 @@ Namespace eBook.BusinessLayer.InternalBooks
                         .Coord_Y = 0
                         .Description = "Campo del Libro Invitado"
                         .FieldName = "Campo_Libro_Invitado"
-                        .FieldType = "7"
+                        .FieldType = "1"
                         .isMandatory = True
                         .Length = 50
-                        .Letter = "Si"
+                        .Letter = String.Empty
                         .Read_Only = False
                         .SectionType = "D"c
                         .TabIndex = 8
