@@ -59,9 +59,9 @@ Namespace eBook.BusinessLayer.InternalBooks
 
 
                             If x IsNot Nothing Then
-                                ' Each row takes the element's own BookId and BookField, not the
-                                ' BookId argument.
-                                intId = New DataLayer.CLS_BOOK_GLOBALVARS With {.BOOK_Id = x.BookId, .Book_Field = x.BookField}.insert
+                                ' Each row takes the BookId argument and the element's own
+                                ' BookField.
+                                intId = New DataLayer.CLS_BOOK_GLOBALVARS With {.BOOK_Id = BookId, .Book_Field = x.BookField}.insert
                             End If
                         Next
                     End If
