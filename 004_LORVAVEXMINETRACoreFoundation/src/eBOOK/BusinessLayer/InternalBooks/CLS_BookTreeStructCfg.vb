@@ -147,12 +147,15 @@ Namespace eBook.BusinessLayer.InternalBooks
                 Dim TmpBook As New CLS_Book
                 Dim BookDesc = TmpBook.GetBook(TreeCfg.BookId)
                 ' Only the first 20 characters of the book name are kept, so books whose names
-                ' share those characters get the same description and reuse the same table.
+                ' share those characters get the same description; a table is reused only when
+                ' its code also belongs to this book.
                 ' Example: "Balance General Consolidado" gives "TreeStruct-Balance General Cons".
                 Dim Description = String.Format("TreeStruct-{0}", Mid(BookDesc.Name, 1, 20))
                 Dim Help As New CLS_HELP
                 Dim Filter As New CLS_TabEstInfo
                 Filter.Description = Description
+                ' Example: BookId 42 gives the code "TM42".
+                Filter.Code = String.Format("TM{0}", TreeCfg.BookId)
                 Dim LstHelps = Help.FindBy(Filter)
                 If Not LstHelps Is Nothing Then
                     If LstHelps.Count > 0 Then
@@ -160,8 +163,6 @@ Namespace eBook.BusinessLayer.InternalBooks
                     End If
                 End If
 
-                ' Example: BookId 42 gives the code "TM42".
-                Filter.Code = String.Format("TM{0}", TreeCfg.BookId)
                 ' Only the first three child fields become lookup columns (Field1 to Field3). Any
                 ' further entries in FieldCfg are not part of the table.
                 Filter.Field1 = TreeCfg.FieldCfg(0).FieldName
