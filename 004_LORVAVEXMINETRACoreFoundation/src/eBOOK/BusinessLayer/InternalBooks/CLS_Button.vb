@@ -283,7 +283,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     .Coord_Y = 45
                     .Description = "Nombre del Programa"
                     .FieldName = "ProgramName"
-                    .FieldType = D_Field_Header_Type.D_Int
+                    .FieldType = D_Field_Header_Type.D_String
                     .isMandatory = True
                     .Length = 50
                     .Letter = "M"
@@ -463,7 +463,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     .Letter = String.Empty
                     .Read_Only = False
                     .SectionType = eBOOK.Constants.D_Section_Types.D_Enc
-                    .TabIndex = 36
+                    .TabIndex = 46
                     .Width = 300
                     FieldCollection.Add(fld)
                 End With
