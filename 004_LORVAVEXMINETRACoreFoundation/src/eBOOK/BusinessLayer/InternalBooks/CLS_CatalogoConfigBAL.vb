@@ -195,7 +195,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 .Coord_Y = 45
                 .Description = "Descripcion"
                 .FieldName = "Description"
-                .FieldType = "int"
+                .FieldType = "string"
                 .isMandatory = False
                 .Letter = String.Empty
                 .Length = 500
