@@ -135,7 +135,7 @@ Public Class CLS_CicloDeFirmasBAL
         Dim sSelectFrm As StringBuilder
         Dim sTableAlias As String = "m"
         Dim oMaestra As New CLS_MAESTRA
-        Dim sCicloMaestraTableName As String = oMaestra.GetHeaderTableName(CicloInfo.Id)
+        Dim sCicloMaestraTableName As String = oMaestra.GetHeaderTableName(CSglobales.enumBooks.CicloDocente)
         Dim sInscripMaestraTableName As String = oMaestra.GetHeaderTableName(CSglobales.enumBooks.InscripDocente)
         Dim sPlanDocenteTableName As String = oMaestra.GetHeaderTableName(CSglobales.enumBooks.PlanDocente)
 
@@ -237,10 +237,10 @@ Public Class CLS_CicloDeFirmasBAL
         Select Case TipoFirma
             Case 1
                 sSubSetCode = "SUB_CF_POLITICAS_PEND_FIRMA_" & CicloInfo.Nombre.Replace(" ", String.Empty)
-                sTitulo = "Políticas Pendientes Para la Firma"
+                sTitulo = "Pendientes Para la Firma"
             Case 2
                 sSubSetCode = "SUB_CF_POLITICAS_FIRMAR_" & CicloInfo.Nombre.Replace(" ", String.Empty)
-                sTitulo = "Políticas por Firmar"
+                sTitulo = "por Firmar"
             Case 3
                 sSubSetCode = "SUB_CF_HISTORIAL_FIRMAS_" & CicloInfo.Nombre.Replace(" ", String.Empty)
                 sTitulo = "Trámites de Firma"
@@ -566,6 +566,7 @@ Public Class CLS_CicloDeFirmasBAL
                 oPermBal.CreateSystemPermission(SystemId, 2, "Permite la creación de sub-sets.", True)
                 'Ciclo de Firmas
                 oPermBal.CreateSystemPermission(SystemId, 3, "Envio de correos.", True)
+                Ok = True
             End If
 
         Catch ex As Exception
