@@ -68,7 +68,7 @@ Public Class CLS_ContactDirectoryConfigBAL
                 End If
             End If
         Catch ex As Exception
-            Console.WriteLine(String.Format("Ocurrió un error al intentar guadar la estructura del libro. ", ex.Message))
+            Console.WriteLine(String.Format("Ocurrió un error al intentar guadar la estructura del libro. {0}", ex.Message))
             ' Any error from validation or the data layer reaches the caller as a plain Exception
             ' carrying the same message.
             Throw New Exception(ex.Message)
@@ -130,7 +130,7 @@ Public Class CLS_ContactDirectoryConfigBAL
             LocalDirectoryConfigInfo.Code = m_DefaultDirectory
             LocalDirectoryConfigInfo.Description = "Directorio del sistema Ejemplo"
             LocalDirectoryConfigInfo.Name = "DirSistema"
-            m_ConfigDirectoryDAL.Insert(LocalDirectoryConfigInfo)
+            Return m_ConfigDirectoryDAL.Insert(LocalDirectoryConfigInfo)
         Else
             Throw New Exception("El libro de usuario final que administra la información de contactos no está instalado.")
         End If
