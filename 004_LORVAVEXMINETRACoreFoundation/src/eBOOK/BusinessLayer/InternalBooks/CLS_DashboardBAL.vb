@@ -298,7 +298,7 @@ Public Class CLS_DashboardBAL
 
         Try
             Dim dash As CLS_DashboardInfo = GetEntityObject(dashboardId)
-            Dim xDocdash As XDocument = XDocument.Parse(dash.XMLContent)
+            Dim xDocdash As XDocument = If(dash Is Nothing, Nothing, XDocument.Parse(dash.XMLContent))
 
             ' Buscando los reportes 
             If Not dash Is Nothing Then
