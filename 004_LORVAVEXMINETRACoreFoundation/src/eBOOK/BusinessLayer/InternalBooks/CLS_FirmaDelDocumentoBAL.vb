@@ -114,7 +114,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     With TriggerInfo
                         .Name = If(trigger = 0, ResourceStrings2.Lookup(889419135), ResourceStrings2.Lookup(889419107))
                         .Description = If(trigger = 0, "Trigger de inserción del libro Firmas del documento.", "Trigger de actualización del libro Firmas del documento.")
-                        .Code = String.Format("Trigger de inserción de libro para Firmas del documento [{0}]", .Name)
+                        .Code = String.Format("Trigger de {0} de libro para Firmas del documento [{1}]", If(trigger = 0, "inserción", "actualización"), .Name)
                         ' If the database already has this book trigger, its current script is
                         ' read back and kept. Otherwise the default insert or update script from
                         ' the resources is used.
@@ -145,9 +145,9 @@ Namespace eBook.BusinessLayer.InternalBooks
                 End If
 
             Catch ex As Exception
-                ' Any failure is swallowed and reported as 0, the same result as "already
-                ' configured", so callers cannot tell the two apart.
-                Return 0
+                ' Any failure is passed on to the caller, so it is not confused with the 0
+                ' returned for "already configured".
+                Throw
             End Try
 
             Return 0
@@ -392,7 +392,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 .Length = 50
                 .Read_Only = False
                 .SectionType = "E"
-                .TabIndex = 35
+                .TabIndex = 55
             End With
             m_Template_Field_Collection.Add(FieldInfo)
 
