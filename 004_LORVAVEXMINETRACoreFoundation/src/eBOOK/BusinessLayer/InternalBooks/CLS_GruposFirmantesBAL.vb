@@ -167,7 +167,7 @@ Public Class CLS_GruposFirmantesBAL
             .Coord_Y = 25
             .Description = "Nombre"
             .FieldName = "Nombre"
-            .FieldType = CLS_Template_Fields.Tipo_Fecha
+            .FieldType = CLS_Template_Fields.Tipo_Texto
             .isMandatory = True
             .Letter = String.Empty
             .Length = 50
@@ -190,7 +190,7 @@ Public Class CLS_GruposFirmantesBAL
             .Coord_Y = 45
             .Description = "Descripcion"
             .FieldName = "Descripcion"
-            .FieldType = CLS_Template_Fields.Tipo_Fecha
+            .FieldType = CLS_Template_Fields.Tipo_Texto
             .MultiLine = True
             .isMandatory = False
             .Letter = String.Empty
@@ -429,7 +429,7 @@ Public Class CLS_GruposFirmantesBAL
             .Read_Only = False
             .SectionType = "E"
             .Width = 400
-            .TabIndex = 60
+            .TabIndex = 65
             TemplateFields.Add(TemplateInfo)
         End With
 
