@@ -223,7 +223,8 @@ Namespace eBook.BusinessLayer.InternalBooks
                         ' Id updates the existing record. The result of Insert or Update is
                         ' returned unchanged.
                         If Id = 0 Then
-                            Return .Insert
+                            Id = .Insert
+                            Return Id
                         Else
                             Return .Update
                         End If
