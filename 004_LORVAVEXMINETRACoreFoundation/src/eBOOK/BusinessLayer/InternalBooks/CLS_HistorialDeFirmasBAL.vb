@@ -188,7 +188,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 .Coord_Y = 65
                 .Description = "FirmaEncriptada"
                 .FieldName = "FirmaEncriptada"
-                .FieldType = "DateTime"
+                .FieldType = "Text"
                 .isMandatory = False
                 .Letter = String.Empty
                 .Length = 50
@@ -333,13 +333,13 @@ Namespace eBook.BusinessLayer.InternalBooks
                 .Coord_Y = 250
                 .Description = "WF_DocumentoBookId"
                 .FieldName = "WF_DocumentoBookId"
-                .FieldType = "Smalldatetime"
+                .FieldType = "Integer"
                 .isMandatory = False
                 .Letter = String.Empty
                 .Length = 50
                 .Read_Only = False
                 .SectionType = "E"
-                .TabIndex = 50
+                .TabIndex = 55
 
                 TemplateFieldCollection.Add(TemplateField)
 
