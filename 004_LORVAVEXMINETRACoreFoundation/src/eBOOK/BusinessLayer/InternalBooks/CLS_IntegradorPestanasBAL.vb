@@ -96,7 +96,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             Catch ex As Exception
                 ' Only the message of the inner exception is kept. Its type and stack trace are
                 ' not passed on to the new exception.
-                Dim Msg As String = String.Format("Error al guardar la clasificación:/n {0}", ex.Message)
+                Dim Msg As String = String.Format("Error al guardar la clasificación:{0} {1}", Environment.NewLine, ex.Message)
                 Console.WriteLine(Msg)
                 Throw New Exception(Msg)
             End Try
