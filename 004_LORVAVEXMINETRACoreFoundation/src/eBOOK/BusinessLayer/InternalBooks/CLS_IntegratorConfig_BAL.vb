@@ -396,6 +396,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
 													  True)
 					End With
 				End If
+				Return system.Id > 0
 
 			Catch ex As Exception
 				Dim errmsg As String = String.Format("Error al crear los Permisos del Configurador de eIntegrator. Error: {0}", ex.Message)
