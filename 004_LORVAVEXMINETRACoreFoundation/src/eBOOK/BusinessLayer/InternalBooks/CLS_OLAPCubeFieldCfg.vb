@@ -262,7 +262,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     .Letter = g_StrExp_Source_Book & "_Catalog"
                     .Read_Only = True
                     .SectionType = "E"c
-                    .TabIndex = 24
+                    .TabIndex = 28
 
                     TemplateFieldsCol.Add(TemplateFieldObjGrupo)
                 End With
