@@ -218,8 +218,8 @@ Public Class CLS_PasosFlujoDeTrabajoBAL
     Public Function GetTemplateFieldStruct() As CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
 
         Dim fields As New List(Of String)
-        fields.Add(String.Format("{0},{1},{2},{3},{4},{5}", CLS_PasosFlujoDeTrabajoInfo.Fields.Id, CLS_PasosFlujoDeTrabajoInfo.Fields.Id, "DateTime", "10", "String", Section.Encabezado))
-        fields.Add(String.Format("{0},{1},{2},{3},{4},{5}", CLS_PasosFlujoDeTrabajoInfo.Fields.IdCiclo, CLS_PasosFlujoDeTrabajoInfo.Fields.IdCiclo, "DateTime", "10", "String", Section.Encabezado))
+        fields.Add(String.Format("{0},{1},{2},{3},{4},{5}", CLS_PasosFlujoDeTrabajoInfo.Fields.Id, CLS_PasosFlujoDeTrabajoInfo.Fields.Id, "Int32", "10", "String", Section.Encabezado))
+        fields.Add(String.Format("{0},{1},{2},{3},{4},{5}", CLS_PasosFlujoDeTrabajoInfo.Fields.IdCiclo, CLS_PasosFlujoDeTrabajoInfo.Fields.IdCiclo, "Int32", "10", "String", Section.Encabezado))
         fields.Add(String.Format("{0},{1},{2},{3},{4},{5}", CLS_PasosFlujoDeTrabajoInfo.Fields.OrdenPaso, CLS_PasosFlujoDeTrabajoInfo.Fields.OrdenPaso, "String", "50", "String", Section.Encabezado))
         fields.Add(String.Format("{0},{1},{2},{3},{4},{5}", CLS_PasosFlujoDeTrabajoInfo.Fields.Letra, CLS_PasosFlujoDeTrabajoInfo.Fields.Letra, "String", "50", "String", Section.Encabezado))
         fields.Add(String.Format("{0},{1},{2},{3},{4},{5}", CLS_PasosFlujoDeTrabajoInfo.Fields.IdPasoRemitente, CLS_PasosFlujoDeTrabajoInfo.Fields.IdPasoRemitente, "Char", "String", "String", Section.Encabezado))
@@ -276,7 +276,7 @@ Public Class CLS_PasosFlujoDeTrabajoBAL
                     __CLS_Template_Fields.FieldType = "Int32"
             End Select
 
-            ' In the list above, only the DateTime and String rows carry a numeric length. Every
+            ' In the list above, only the Int32 and String rows carry a numeric length. Every
             ' descriptor has "String" in the base field slot, so BaseField is never set from it.
             If __fields(3) <> "String" Then
                 __CLS_Template_Fields.Length = CInt(__fields(3))
