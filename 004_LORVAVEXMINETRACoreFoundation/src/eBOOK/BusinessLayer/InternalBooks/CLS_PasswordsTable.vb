@@ -385,8 +385,8 @@ Namespace eBook.BusinessLayer.InternalBooks
                 template_field = New CLS_Template_Fields
                 template_field.Coord_X = 5
                 template_field.Coord_Y = 185
-                template_field.Description = "Login"
-                template_field.FieldName = "Login"
+                template_field.Description = "Puesto"
+                template_field.FieldName = "Puesto"
                 template_field.FieldType = "TEXTO"
                 template_field.isMandatory = True
                 template_field.Length = 50
