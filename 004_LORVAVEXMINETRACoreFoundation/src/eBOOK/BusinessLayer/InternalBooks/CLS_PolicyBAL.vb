@@ -492,8 +492,8 @@ Public Class CLS_PolicyBAL
             Template_Field.Letter = "E"
             Template_Field.Read_Only = True
             Template_Field.SectionType = "E"c
-            ' Same TabIndex as the Cargo field above.
-            Template_Field.TabIndex = 20
+            ' Next TabIndex after the Cargo field above.
+            Template_Field.TabIndex = 24
 
             Result.Add(Template_Field)
         Catch ex As Exception
