@@ -111,7 +111,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     ' error.
                     If SqlHelper.StoreProcedureExists(ProcedureInfo.Name) Then
                         SqlHelper.ExecuteStoredProcedure(ProcedureInfo.Name, CType(Nothing, Hashtable), ConnectionString)
-                        Throw New Exception("Procedimiento ejecutado")
+                        Return True
                     End If
                     Throw New Exception("El procedimiento " & ProcedureInfo.Name & " no existe")
                 End If
@@ -238,7 +238,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             o_fields.Coord_Y = 85
             o_fields.Description = "DATE_UPDATE"
             o_fields.FieldName = "DATE_UPDATE"
-            o_fields.FieldType = BusinessLayer.CLS_Template_Fields.Type_eBook_DocumentTitleType
+            o_fields.FieldType = BusinessLayer.CLS_Template_Fields.Type_Ninguno
             o_fields.isMandatory = False
             o_fields.Letter = ""
             o_fields.Length = 20
