@@ -359,7 +359,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             ObjField8.BaseField = 3
             ObjField8.Coord_X = 5
             ObjField8.Coord_Y = 205
-            ObjField8.Description = "Chequear Lista de Valores"
+            ObjField8.Description = "Chequear Valor en Lista"
             ObjField8.FieldName = cte_ProgramParameter_DB.ValueCheckList
             ObjField8.FieldType = cte_Template_Field_Type.HelpTextBox
             ObjField8.isMandatory = False
