@@ -143,7 +143,7 @@ Namespace eBook.BusinessLayer.InternalBooks
 
                                                 .Id = 0
                                                 .CancelationDate = Now
-                                                .Comment = String.Format("{0} Cambio de Agenda del proceso {1} originalmente programada para el día {2}", .Comment, .ActivityTypeName, Mid(ScheduleAppointmentInfo.StartDate.Date, 1, 10))
+                                                .Comment = String.Format("{0} Cambio de Agenda del proceso {1} originalmente programada para el día {2}", .Comment, .ActivityTypeName, Mid(LastStartDate.Date, 1, 10))
                                                 .ModificationDate = Now
                                                 .ReprogDate = Now
                                                 .StatusId = CLS_ScheduleAppointmentInfo.eStatus.CANCELADA
@@ -347,13 +347,14 @@ Namespace eBook.BusinessLayer.InternalBooks
                         With WelraviaCfg
                             If Not String.IsNullOrEmpty(.SmtpServer) AndAlso Not String.IsNullOrEmpty(.SmtpPass) Then
                                 ' SmtpLogin serves as both the login and the sender address, and
-                                ' gUsuario.Nombre as the display name. A Nothing gUsuario
-                                ' therefore fails here, at the point of sending.
+                                ' gUsuario.Nombre as the display name. Without a logged-in
+                                ' gUsuario, the system sender name is used instead.
                                 CLS_Email.SendEmailMessage(.SmtpServer,
                                                           .SmtpPort,
                                                           .SmtpLogin,
                                                           .SmtpPass,
-                                                          .SmtpLogin, gUsuario.Nombre, DestinationMail, "Agenda de Mantenimiento", bodyMessage.ToString, False, True, Nothing, WelraviaCfg.SmtpSSL)
+                                                          .SmtpLogin, If(gUsuario IsNot Nothing, gUsuario.Nombre, "Zalnobexsystem"), DestinationMail, "Agenda de Mantenimiento", bodyMessage.ToString, False, True, Nothing, WelraviaCfg.SmtpSSL)
+                                Return True
                             End If
 
                         End With
