@@ -452,12 +452,12 @@ Public Class CLS_ScheduleUserBookConfigurationBAL
 
         Catch ex As System.Exception
 
-            ' Errors are shown to the user and not rethrown, so callers cannot tell a failed save
-            ' from a successful one. No path assigns a result, so the Integer returned is always
-            ' 0.
+            ' Errors are shown to the user and not rethrown. A failed save returns -1, while the
+            ' other paths return 0.
             System.Windows.Forms.MessageBox.Show("Error. ScheduleUserConfiguration." & vbNewLine & ex.Message,
                                                  String.Empty, System.Windows.Forms.MessageBoxButtons.OK,
                                                  System.Windows.Forms.MessageBoxIcon.Information)
+            Return -1
 
         End Try
 
