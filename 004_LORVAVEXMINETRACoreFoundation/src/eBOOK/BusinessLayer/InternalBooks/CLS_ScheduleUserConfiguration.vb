@@ -159,6 +159,9 @@ Namespace eBook.BusinessLayer.InternalBooks
                             If Not IsDBNull(scheduleUserConfigDataRow("ColorTextoEnProceso")) Then
                                 .TextInProcessColor = Color.FromArgb(CInt(scheduleUserConfigDataRow("ColorTextoEnProceso").ToString().Trim()))
                             End If
+                            If dtsScheduleUserConfig.Tables(0).Columns.Contains("VerActividadesCanceladas") AndAlso Not IsDBNull(scheduleUserConfigDataRow("VerActividadesCanceladas")) Then
+                                .ViewExpiredActivities = CBool(scheduleUserConfigDataRow("VerActividadesCanceladas").ToString().Trim())
+                            End If
                             ' Unlike the columns above, the Finalizado columns are optional, so
                             ' files without them still load.
                             If dtsScheduleUserConfig.Tables(0).Columns.Contains("ColorFondoFinalizado") AndAlso Not IsDBNull(scheduleUserConfigDataRow("ColorFondoFinalizado")) Then
