@@ -69,9 +69,9 @@ Namespace eBook.BusinessLayer.InternalBooks
         Public Function Save(ByVal SubSetInfo As CLS_SubsetInfo) As Integer
 
             ' A Nothing Processes list leaves the stored processes untouched, and only an
-            ' explicitly empty list clears them. This delete runs before validation, so it takes
-            ' effect even when ConfigurationIsValid then throws.
-            If SubSetInfo.Processes IsNot Nothing Then
+            ' explicitly empty list clears them. This delete runs only after ConfigurationIsValid
+            ' has accepted the configuration.
+            If ConfigurationIsValid(SubSetInfo) AndAlso SubSetInfo.Processes IsNot Nothing Then
                 If SubSetInfo.Processes.Count < 1 Then
                     Me.Dal.DeleteProcess(SubSetInfo.Id)
                 End If
