@@ -253,10 +253,11 @@ Namespace eBook.BusinessLayer.InternalBooks
           .ModifiedQuery = Me.ModifiedQuery
           .TemplateId = Me.TemplateId
 
+          'Crear la instancia
+          .FilterCollection = New List(Of DataLayer.CLS_TemplateFilters_Detail)
+
           If (Me.FilterCollection IsNot Nothing) Then
             If (Me.FilterCollection.Count > 0) Then
-              'Crear la instancia
-              .FilterCollection = New List(Of DataLayer.CLS_TemplateFilters_Detail)
 
               For Each detailItem In Me.FilterCollection
                 If (detailItem IsNot Nothing) Then
@@ -465,7 +466,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 If (detailItem.FieldBookType.Trim.ToUpper() = "BOOK_DOCUMENT") OrElse (detailItem.FieldBookType.Trim.ToUpper() = "BOOK_CONTRACT") Then
 
                   If (detailItem.Operator = "IN") Then
-                    strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", "''") & detailItem.Operator & "(" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim) & ")")
+                    strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", " ") & detailItem.Operator & "(" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim) & ")")
                   Else
                     strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", String.Empty) & "='" & IIf(detailItem.Ask = False, detailItem.DefValue.Replace("'", "''"), detailItem.VariableName.Trim) & "'")
                   End If
@@ -473,10 +474,10 @@ Namespace eBook.BusinessLayer.InternalBooks
                 ElseIf (detailItem.FieldBookType = "FIELD_DATE") Then
 
                   If (IsDate(detailItem.DefValue)) Then
-                    strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", "''") & detailItem.Operator & "(" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim) & ")")
+                    strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", " ") & detailItem.Operator & "(" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim) & ")")
                   End If
                 Else
-                  strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", "''") & detailItem.Operator & "''" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim))
+                  strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", " ") & detailItem.Operator & "''" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim))
                 End If
               End If
             End If
