@@ -174,7 +174,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
         Public Overloads Function SaveUserLayout(ByVal UserName As String, EntityObject As CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_eControlLayout_Info) As Integer
             Try
                 With EntityObject
-                    Dim _myObject As eBOOK.EntityObjects.InternalBooks.CLS_eControlLayout_Info = Me.GetUserLayout(UserName, .FormName, .LayoutName, String.Empty)
+                    Dim _myObject As eBOOK.EntityObjects.InternalBooks.CLS_eControlLayout_Info = Me.GetUserLayout(UserName, .FormName, .LayoutName, .ExtraKey)
                     ' When no stored layout is found, the new object has Id 0, so SaveLayout
                     ' inserts it. When one is found, its Id is kept, so the row is updated rather
                     ' than duplicated.
