@@ -60,7 +60,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' </summary>
         Public Function GetEntityObject(ByVal Id As Int32) As CLS_iDigitalizador_DoctosInfo
             Try
-                Return New CLS_iDigitalizador_DoctosDAL().GetEntityObject(Id)
+                Return Me.m_CLS_iDigitalizador_DoctosDAL.GetEntityObject(Id)
             Catch ex As Exception
                 Dim Message As String = String.Format("Can't get generic form entity object: {0}", ex.Message)
                 Console.WriteLine(Message)
@@ -172,7 +172,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 ' is set. Setting NOT NULL while rows still hold NULL would fail.
                 SqlStatement.AppendLine(String.Format("ALTER TABLE {0} ADD {1} VARCHAR(255) NULL", TableName, "iDigitalizador_Doctos_TV"))
                 SqlStatement.AppendLine(" ")
-                SqlStatement.AppendLine(String.Format("UPDATE {0} SET {1} = 'O'", TableName, "iDigitalizador_Doctos_TV"))
+                SqlStatement.AppendLine(String.Format("EXEC('UPDATE {0} SET {1} = ''O''')", TableName, "iDigitalizador_Doctos_TV"))
                 SqlStatement.AppendLine(" ")
                 SqlStatement.AppendLine(" ")
 
@@ -182,7 +182,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 ' This column is filled with 'O' but stays nullable.
                 SqlStatement.AppendLine(String.Format("ALTER TABLE {0} ADD {1} VARCHAR(255) NULL", TableName, "iDigitalizador_Doctos_Bajas_TV"))
                 SqlStatement.AppendLine(" ")
-                SqlStatement.AppendLine(String.Format("UPDATE {0} SET {1} = 'O'", TableName, "iDigitalizador_Doctos_Bajas_TV"))
+                SqlStatement.AppendLine(String.Format("EXEC('UPDATE {0} SET {1} = ''O''')", TableName, "iDigitalizador_Doctos_Bajas_TV"))
                 SqlStatement.AppendLine(" ")
 
                 SQLDisconectedSchema.ExecuteNonQuery(SqlStatement.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
