@@ -37,14 +37,13 @@ Namespace eBook.BusinessLayer.Sinf
 
 #Region "Custom Methods"
         ''' <summary>
-        ''' Any failure returns an empty string, so callers cannot tell a failed read from an empty
-        ''' value.
+        ''' Any failure is passed on to the caller.
         ''' </summary>
         Public Function GetCtaBajaCoparmex() As String
             Try
                 Return Me.m_CLS_GeneralConfigDAL.GetCtaBajaCoparmex()
             Catch
-                Return String.Empty
+                Throw
             End Try
         End Function
 #End Region
