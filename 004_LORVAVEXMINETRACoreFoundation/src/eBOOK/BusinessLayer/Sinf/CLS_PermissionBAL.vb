@@ -48,6 +48,7 @@ Namespace eBook.BusinessLayer.Sinf
                                             "Permiso para acceder a las Opciones de Configuracion del SINF.", _
                                             True)
                     End If
+                    Return True
                 End If
 
             Catch ex As Exception
