@@ -140,12 +140,12 @@ Public Class CLS_RESIZE
 
     Private Sub ResizeMe()
         ' The pointer is converted to parent client coordinates. Example: a pointer at client
-        ' (310,140) gives width 305 and height 135.
+        ' (310,140) on a control at (100,50) gives width 205 and height 85.
         Dim NewClientMousePos As Point = SizeGripControl.Parent.PointToClient(New Point(Cursor.Position.X, _
                                     Cursor.Position.Y))
 
-        SizeGripControl.Height = NewClientMousePos.Y - 5
-        SizeGripControl.Width = NewClientMousePos.X - 5
+        SizeGripControl.Height = NewClientMousePos.Y - SizeGripControl.Top - 5
+        SizeGripControl.Width = NewClientMousePos.X - SizeGripControl.Left - 5
         ' Moves the handles onto the new corners; this needs DrawVertices to have run first.
         ParentSizeChanged()
 
