@@ -161,6 +161,7 @@ Partial Public Class xCRC150011
             If (Me.grvProviders.DataSource IsNot Nothing AndAlso Me.grvProviders.DataRowCount > 0) Then
                 If MessageBox.Show("¿Desea eliminar el registro en edición?", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     Me.grvProviders.DeleteRow(Me.grvProviders.GetFocusedDataSourceRowIndex)
+                    gb = False
                 End If
             End If
         Catch ex As Exception
