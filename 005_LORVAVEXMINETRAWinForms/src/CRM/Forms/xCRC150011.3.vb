@@ -164,8 +164,13 @@ Namespace CRM.Forms
                     prilazaCheck.DataBindings.Add("CheckState", fb.HeaderTable, "esActual")
 
                     ' Switches to consult mode: the header error panel is hidden and the
-                    ' additional-info grid is enabled.
+                    ' additional-info grid is enabled. A new client, not saved yet, gets neither
+                    ' the grid nor the copy button.
                     HabilitarControlesConsulta()
+                    If ClientId <= 0 Then
+                        grxEllaboration1.Enabled = False
+                        tsbtnCopyClient.Enabled = False
+                    End If
 
                 End If
             Catch ex As Exception
