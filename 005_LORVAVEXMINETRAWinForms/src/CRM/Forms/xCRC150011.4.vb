@@ -146,7 +146,7 @@ Namespace CRM.Forms
                             Try
                                 replication_ok = CLS_HotelBAL.ReplicateCompany(htInfoField, cmpyInfo)
                             Catch ex As Exception
-
+                                replication_ok = False
                             End Try
 
                             ' A relation is saved only the first time a copy to this hotel
@@ -323,6 +323,7 @@ Namespace CRM.Forms
                         End If
                     Next
                 End If
+                Return True
             Catch ex As Exception
                 MessageBox.Show(String.Format("UpdateAdditionalBooksEntries {0}", ex.Message))
             End Try
