@@ -163,6 +163,7 @@ Partial Public Class CTRL_ButtonConfig
 
         Catch ex As Exception
             MessageBox.Show($"Error al Cargar Valores Originales: {ex.Message}")
+            Throw
         End Try
     End Sub
 
