@@ -71,7 +71,7 @@ Partial Public Class CTRL_ButtonConfig
             If ddlSelectedHelp.SelectedIndex > 0 Then
                 ' Enum.Parse is case-sensitive, and text that matches no element name throws
                 ' ArgumentException, which is reported below as an entity not found.
-                vText = CType(System.Enum.Parse(GetType(CLS_OptionTypeInfo.eMinetraElement), ddlSelectedHelp.SelectedText), CLS_OptionTypeInfo.eMinetraElement)
+                vText = CType(System.Enum.Parse(GetType(CLS_OptionTypeInfo.eMinetraElement), ddlSelectedHelp.SelectedItem.ToString), CLS_OptionTypeInfo.eMinetraElement)
                 Select Case vText
                     Case CLS_OptionTypeInfo.eMinetraElement.Book
                         CLS_BasicHelps.BookHelp(textBoxBuscaFracciones)
