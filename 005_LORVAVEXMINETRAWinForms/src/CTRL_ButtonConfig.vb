@@ -197,7 +197,7 @@ Partial Public Class CTRL_ButtonConfig
           ArgumentsLayoutControlItem.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
           ExePathTextEdit.Enabled = True
           ArgumentsEdit.Enabled = True
-          If Not String.IsNullOrWhiteSpace(ExePathLayoutControlItem.Text) AndAlso Path.GetExtension(ExePathLayoutControlItem.Text).ToLower() <> Global.y.a(183301802) Then
+          If Not String.IsNullOrWhiteSpace(ExePathTextEdit.Text) AndAlso Path.GetExtension(ExePathTextEdit.Text).ToLower() <> Global.y.a(183301802) Then
             ExePathTextEdit.Text = String.Empty
           End If
         Case 2
@@ -218,7 +218,7 @@ Partial Public Class CTRL_ButtonConfig
           ArgumentsLayoutControlItem.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
           ExePathTextEdit.Enabled = True
           ArgumentsEdit.Enabled = True
-          If Not String.IsNullOrWhiteSpace(ExePathLayoutControlItem.Text) AndAlso Path.GetExtension(ExePathLayoutControlItem.Text).ToLower() <> Global.y.a(183301860) Then
+          If Not String.IsNullOrWhiteSpace(ExePathTextEdit.Text) AndAlso Path.GetExtension(ExePathTextEdit.Text).ToLower() <> Global.y.a(183301860) Then
             ExePathTextEdit.Text = String.Empty
           End If
       End Select
