@@ -27,9 +27,10 @@ Public Class CTRL_COMMONTOOLS
 
     Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         Try
-            Dim teclas As New LORVAVEX.MINETRA.WinForms.xfrm_Teclas
-            teclas.WelraviaMainForm = FindForm()
-            teclas.ShowDialog()
+            Using teclas As New LORVAVEX.MINETRA.WinForms.xfrm_Teclas
+                teclas.WelraviaMainForm = FindForm()
+                teclas.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format(My.Resources.STR_ERROR, ex.Message))
         End Try
