@@ -24,6 +24,7 @@ Public Class CLS_Backup
             If objCLS_Project.BackupCanBeDone(Server, User, Pass, CoreFoundation, Pass_FULL1, DbName) Then
                 If MessageBox.Show("¿ Desea respaldar la base de datos del sistema ?", "BDD System", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     objCLS_Project.BackupProject(Server, User, Pass, CoreFoundation, Pass_FULL1, DbName)
+                    ExecuteBackUp = True
                     ' The client configuration is read only after a successful backup, and only to
                     ' show the backup directory.
                     Dim ClientConfig = New CLS_ClientConfiguration().GetConfig()
@@ -59,12 +60,14 @@ Public Class CLS_Backup
                 If Ask Then
                     If MessageBox.Show("¿ Desea respaldar la base de datos del sistema ?", "BDD System", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                         objCLS_Project.BackupProject(Server, User, Pass, CoreFoundation, Pass_FULL1, DbName)
+                        ExecuteBackUp = True
                         Dim ClientConfig = New CLS_ClientConfiguration().GetConfig()
                         MessageBox.Show(String.Format("Si desea copiar los archivos re, fensan, dts y /o pp1 debe seleccionar ir al directorio de respaldos:{0}Abrir el Directorio de " &
                               "Respaldos del sistema:{0}Pulsar CTRL + C{0}Pegarlo en su destino", ClientConfig.BackupDirectory), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 Else
                     objCLS_Project.BackupProject(Server, User, Pass, CoreFoundation, Pass_FULL1, DbName)
+                    ExecuteBackUp = True
                     ' A silent backup leaves its only trace in the event log. The Information
                     ' entry goes to the same source and log as the errors and names the system
                     ' database and the Welravia database.
