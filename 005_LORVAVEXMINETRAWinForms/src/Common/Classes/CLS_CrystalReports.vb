@@ -39,7 +39,7 @@ Public Class CLS_CrystalReports
     End Function
     ''' <summary>
     ''' Writes the report to Filename as Excel. A null or empty name does nothing, and errors are
-    ''' shown to the user, not thrown, so callers cannot detect a failed export.
+    ''' shown to the user and then rethrown, so callers can detect a failed export.
     ''' </summary>
     Public Shared Sub ExportReportToExcel(ReportDocument As ReportDocument, Filename As String)
 
@@ -73,6 +73,7 @@ Public Class CLS_CrystalReports
 
         Catch ex As Exception
             MessageBox.Show($"There was a problem exporting this report. {ex.Message}")
+            Throw
         End Try
     End Sub
 
@@ -123,6 +124,7 @@ Public Class CLS_CrystalReports
 
         Catch ex As Exception
             MessageBox.Show($"There was a problem exporting this report. {ex.Message}")
+            Throw
         End Try
     End Sub
     Public Shared Function ExportReportToPdfAndOpenIt(ReportDocument As ReportDocument) As String
@@ -148,7 +150,7 @@ Public Class CLS_CrystalReports
         End Try
     End Function
     ''' <summary>
-    ''' Same rules as the Excel export: empty names are ignored and errors become a message.
+    ''' Same rules as the Excel export: empty names are ignored and errors are shown, then rethrown.
     ''' </summary>
     Public Shared Sub ExportReportToPdf(ReportDocument As ReportDocument, FileName As String)
 
@@ -171,6 +173,7 @@ Public Class CLS_CrystalReports
 
         Catch ex As Exception
             MessageBox.Show($"There was a problem exporting this report. {ex.Message}")
+            Throw
 
         End Try
 

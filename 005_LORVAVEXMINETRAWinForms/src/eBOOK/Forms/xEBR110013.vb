@@ -122,8 +122,8 @@ Public Class xEBR110013
                 ' same name.
                 _filename = Path.Combine(Environment.CurrentDirectory, String.Format("{0}.PDF", Format(Now, "yyyyMMdd-HHmmss")))
                 ExportToPDF(CrystalDecisions.Shared.ExportFormatType.WordForWindows, _filename)
-                ' ExportToPDF shows its own error message and does not rethrow, so this line runs
-                ' even after a failed export.
+                ' ExportToPDF shows its own error message and rethrows, so this line runs only
+                ' after a successful export.
                 System.Diagnostics.Process.Start(_filename)
             Catch ex As Exception
                 System.Windows.Forms.MessageBox.Show(String.Format("Error al Exportar .RPT a PDF: {0}", ex.Message))
@@ -267,6 +267,7 @@ Public Class xEBR110013
             _DiskOptions = Nothing
         Catch ex As Exception
             MessageBox.Show(String.Format("Error al Exportar formato .rpt a Pdf: {0}", ex.Message))
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -290,6 +291,7 @@ Public Class xEBR110013
             _DiskOptions = Nothing
         Catch ex As Exception
             MessageBox.Show(String.Format("Error al Exportar reporte a PDF {0}", ex.Message))
+            Throw
         End Try
     End Sub
     ''' <summary>

@@ -373,8 +373,8 @@ Namespace eBook.Forms
          End Try
       End Sub
       ''' <summary>
-      ''' Errors are shown here and not rethrown, so the calling handler carries on to its next step
-      ''' after a failed export.
+      ''' Errors are shown here and then rethrown, so the calling handler stops after a failed
+      ''' export.
       ''' </summary>
       Private Sub ExportReportFileToPDF(ByVal pType As ExportFormatType, ByVal FileName As String)
          Try
@@ -390,6 +390,7 @@ Namespace eBook.Forms
             diskOptions = Nothing
          Catch ex As Exception
             MessageBox.Show(String.Format("Ocurrió un error al exportar a formato de PDF. Detalle: {0}", ex.Message))
+            Throw
          End Try
       End Sub
       Private Sub ExportReportFileToCrystalRPT(ByVal FileName As String)
@@ -409,6 +410,7 @@ Namespace eBook.Forms
             diskOptions = Nothing
          Catch ex As Exception
             MessageBox.Show(String.Format("Ocurrió un error al exportar a formato de Crystal Report. Detalle: {0}", ex.Message))
+            Throw
          End Try
       End Sub
 

@@ -167,6 +167,7 @@ Public Class xEBR170010
             diskoption = Nothing
         Catch ex As Exception
             MessageBox.Show(String.Format(Resources.ExportPDF_Error, ex.Message))
+            Throw
         End Try
 
     End Sub
