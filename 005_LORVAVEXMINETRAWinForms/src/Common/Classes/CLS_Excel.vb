@@ -79,7 +79,7 @@ Namespace Common.Classes
             Dim options As New XlsExportOptions
             options.FitToPrintedPageWidth = True
 
-            Vista.OptionsPrint.UsePrintStyles = True
+            Vista.OptionsPrint.UsePrintStyles = False
 
             Vista.OptionsView.ColumnAutoWidth = False
             For I = 0 To Vista.Columns.Count - 1
@@ -325,7 +325,11 @@ Namespace Common.Classes
                 Throw New Exception("El parámetro <FileName> no puede ser nulo o vacio")
             End If
 
-            TreeList.ExportToXls(FileName)
+            If FileName.Contains(".xlsx") Then
+                TreeList.ExportToXlsx(FileName)
+            Else
+                TreeList.ExportToXls(FileName)
+            End If
 
         End Sub
 
@@ -411,10 +415,10 @@ Namespace Common.Classes
 
                                 For Each c As DataColumn In dtExcel.Columns
                                     Try
-                                        ' Cells are looked up by grid column Name using the
-                                        ' DataPropertyName. When no grid column has that Name, the
+                                        ' Cells are looked up by the visible grid column whose
+                                        ' DataPropertyName matches. When no grid column matches, the
                                         ' Catch leaves the field null and the row is still added.
-                                        _newrow(c.ColumnName) = _row.Cells(c.ColumnName).Value
+                                        _newrow(c.ColumnName) = _row.Cells(dgvData.Columns.Cast(Of DataGridViewColumn)().First(Function(g) g.Visible AndAlso g.DataPropertyName = c.ColumnName).Index).Value
                                     Catch
 
                                     End Try
@@ -660,6 +664,7 @@ Namespace Common.Classes
                         book.Close()
                         Throw New Exception("No se encontró la hoja " & LookForSheetName & " en el Excel.")
                     Else
+                        book.Close()
                         dt = ds.Tables(i - 1)
                     End If
 
@@ -931,7 +936,7 @@ Namespace Common.Classes
                                         Case "FECHA"
                                             If IsDate(value) Then
                                                 fila(dColumn.ColumnName) = CDate(value)
-                                            ElseIf IsDate(DateTime.FromOADate(value)) Then
+                                            ElseIf IsNumeric(value) AndAlso IsDate(DateTime.FromOADate(value)) Then
                                                 fila(dColumn.ColumnName) = Date.FromOADate(value)
                                             Else
                                                 Throw New Exception(String.Format("El campo {0} debe ser de tipo fecha. Fila: {1}.", field.Description, numeroFila))
