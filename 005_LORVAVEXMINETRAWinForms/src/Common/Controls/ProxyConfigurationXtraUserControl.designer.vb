@@ -89,7 +89,7 @@ Partial Class ProxyConfigurationXtraUserControl
         Me.txtProxyPort.Location = New System.Drawing.Point(96, 36)
         Me.txtProxyPort.Name = "txtProxyPort"
         Me.txtProxyPort.Properties.Mask.EditMask = "[0-9]+"
-        Me.txtProxyPort.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.Numeric
+        Me.txtProxyPort.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.txtProxyPort.Size = New System.Drawing.Size(68, 20)
         Me.txtProxyPort.StyleController = Me.LayoutControl1
         Me.txtProxyPort.TabIndex = 5
