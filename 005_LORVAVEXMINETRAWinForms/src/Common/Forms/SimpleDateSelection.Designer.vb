@@ -81,8 +81,7 @@ Partial Class SimpleDateSelection
         '
         'btnOk
         '
-        Me.btnOk.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnOk.ImageIndex = 1
+        Me.btnOk.ImageIndex = 0
         Me.btnOk.ImageList = Me.ImageCollection1
         Me.btnOk.Location = New System.Drawing.Point(205, 89)
         Me.btnOk.Name = "btnOk"
@@ -99,7 +98,8 @@ Partial Class SimpleDateSelection
         '
         'btnCancel
         '
-        Me.btnCancel.ImageIndex = 0
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.ImageIndex = 1
         Me.btnCancel.ImageList = Me.ImageCollection1
         Me.btnCancel.Location = New System.Drawing.Point(133, 89)
         Me.btnCancel.Name = "btnCancel"
@@ -197,7 +197,7 @@ Partial Class SimpleDateSelection
         'SimpleDateSelection
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.CancelButton = Me.btnOk
+        Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(289, 150)
         Me.Controls.Add(Me.LayoutControl)
         Me.Name = "SimpleDateSelection"
