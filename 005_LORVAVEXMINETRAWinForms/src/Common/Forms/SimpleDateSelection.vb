@@ -59,7 +59,7 @@ Public Class SimpleDateSelection
         End If
     End Sub
 
-    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         If bEnableEvents Then
             ' Cleared while handling so repeated clicks are ignored; the Finally block restores it
             ' even after an exception.
