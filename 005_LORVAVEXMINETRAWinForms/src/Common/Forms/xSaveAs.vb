@@ -106,8 +106,8 @@ Public Class xSaveAs
                     ' The comparison ignores case under the current culture, so "Report" and
                     ' "REPORT" count as the same name.
                     If String.Compare(item, Me.TextEdit.Text, True) = 0 Then
-                        MessageBox.Show("Validation7",
-                                        "popUpInformation5",
+                        MessageBox.Show(GET_LANGUAJE_WORD("Validation7"),
+                                        GET_LANGUAJE_WORD("popUpInformation5"),
                                         MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return False
                     End If

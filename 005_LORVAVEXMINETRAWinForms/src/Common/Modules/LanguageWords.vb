@@ -10,7 +10,9 @@ Public Module LanguageWords
         {"ErrorHeader", "Error"},
         {"SaveAsError5", "Debe escribir un nombre."},
         {"SaveAsError6", "El nombre no puede quedar vacío."},
-        {"SaveAsMessage5", "Escriba un nombre y vuelva a intentarlo."}}
+        {"SaveAsMessage5", "Escriba un nombre y vuelva a intentarlo."},
+        {"Validation7", "Ese nombre no está permitido; escriba otro."},
+        {"popUpInformation5", "Información"}}
 
     Public Function GET_LANGUAJE_WORD(ByVal key As String) As String
         Dim word As String = Nothing
