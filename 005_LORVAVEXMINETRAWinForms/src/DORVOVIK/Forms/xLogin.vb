@@ -95,7 +95,7 @@ Public Class xLogin
     Private Sub btn_Aceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Aceptar.Click
         Dim bValidado As Boolean
         If Not String.IsNullOrWhiteSpace(txt_Usr.Text) AndAlso Not String.IsNullOrWhiteSpace(txt_Password.Text) Then
-            If _ChangeProject Then
+            If _ChangeProject AndAlso newConn IsNot Nothing Then
                 newConnTMP = CONFIG
                 If (setConnectString(newConn) = False) Then
                     Exit Sub
@@ -366,7 +366,7 @@ Public Class xLogin
     Private Sub lbl_ForgetPassword_Click(sender As Object, e As EventArgs) Handles lbl_ForgetPassword.Click
         Try
             Using WaitDialogForm As New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(WaitForm1), False, False)
-                Dim f As New xGetEmail
+                Using f As New xGetEmail
                 f.RecuperarPas = True
                 If f.ShowDialog() = DialogResult.OK Then
                     WaitDialogForm.ShowWaitForm()
@@ -384,7 +384,7 @@ Public Class xLogin
 
                     Functions.SendEmailMessage(Nothing, EmailAccounts.MailAutomatico, New String() {f.Email}, "Solicitud de recuperación de contraseña (Books)", message.ToString, False, True, Nothing)
 
-                    Dim fAuth As New xAuthenticationCode
+                    Using fAuth As New xAuthenticationCode
                     fAuth.Email = f.Email
                     fAuth.Code = Code
                     WaitDialogForm.CloseWaitForm()
@@ -394,7 +394,7 @@ Public Class xLogin
                         WaitDialogForm.SetWaitFormCaption("Espere por favor")
                         WaitDialogForm.SetWaitFormDescription("Recuperando contraseña...")
 
-                        Dim frmPass As New xResetPassword
+                        Using frmPass As New xResetPassword
                         frmPass.UserLogin = f.Login
                         WaitDialogForm.CloseWaitForm()
                         Dim DialogR = frmPass.ShowDialog
@@ -403,8 +403,11 @@ Public Class xLogin
 
                             MessageBox.Show(c_MessageBox.msgResetPassword & f.Email, "Control de Acceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
+                        End Using
                     End If
+                    End Using
                 End If
+                End Using
             End Using
         Catch ex As Exception
             MessageBox.Show(c_ErrorMessages.E2024 & ex.Message)
@@ -441,7 +444,9 @@ Public Class xLogin
                         If _projectBuss.VerifyConnectionToProjectDatabases(frmProjectSwitch.SelectedProject) Then
                             Dim _objProductInfo As LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_ProductInfo = (New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_ProductInfo With {.ConnectionString = newConn.WelraviaConnectionString}).GetEntityObject()
                             If _objProductInfo.WelraviaVersion < Me.ProductVersion Then
-                                MessageBox.Show(String.Format(c_MessageBox.MsgVersionWelraviaDifetente, Me.ProductVersion, _objProductInfo.WelraviaVersion, "DORVOVIK"), c_MessageBox.msgWelraviadoParaResponsables, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                                If MessageBox.Show(String.Format(c_MessageBox.MsgVersionWelraviaDifetente, Me.ProductVersion, _objProductInfo.WelraviaVersion, "DORVOVIK"), c_MessageBox.msgWelraviadoParaResponsables, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+                                    newConn = Nothing
+                                End If
                             End If
                         End If
                     End If
@@ -491,7 +496,7 @@ Public Class xLogin
             MessageBox.Show(c_ErrorMessages.E2008, "Control de Acceso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             txt_Password.Focus()
             If String.IsNullOrEmpty(ProjectName) Then
-                Me.lblProjectName.Text = newConn.ProjectName
+                Me.lblProjectName.Text = objConfig.ProjectName
             Else
                 Me.lblProjectName.Text = ProjectName
             End If
