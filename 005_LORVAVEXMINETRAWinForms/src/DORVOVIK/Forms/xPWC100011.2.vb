@@ -188,7 +188,6 @@ Namespace DORVOVIK.Forms
                                 For Each permiso As CLS_PERMISOS In gPermisos
                                     permiso.Save(gUserCopy.ID)
                                 Next
-                            End If
                             Dim clientConfig As New CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration
                             Me.eDatabaseAdmin = clientConfig.GetConfig()
                             MailMessage = String.Empty
@@ -207,6 +206,7 @@ Namespace DORVOVIK.Forms
                                                                 My.Resources.Messages.DefaultCaption, MailMessage, False, False)
                             Catch e1 As Exception
                             End Try
+                            End If
 
                         End If
 
@@ -302,6 +302,7 @@ Namespace DORVOVIK.Forms
                     End If
                     Dim p As New xPWC110011(btnSender.Tag, currentPermiso)
                     p.ShowDialog(Me)
+                    p.Dispose()
                 Else
                     If index >= 0 Then
                         currentPermiso = gPermisos(index)
@@ -310,6 +311,7 @@ Namespace DORVOVIK.Forms
                     End If
                     Dim p As New xPWC110011(btnSender.Tag, currentPermiso)
                     p.ShowDialog(Me)
+                    p.Dispose()
                 End If
                 index = gPermisos.GetIndexByID_(CType(btnSender.Tag, Integer))
 
@@ -473,6 +475,7 @@ Namespace DORVOVIK.Forms
                             Dim frmuser As New Welravia.Forms.xESC120011
                             frmuser.suggestedUser = UsuarioIniciales.Text.Trim
                             frmuser.ShowDialog()
+                            frmuser.Dispose()
                         Else
                             Throw New Exception(String.Format(My.Resources.Messages.MSG_NOUSUARIOSENCONTRADOS))
                         End If
