@@ -322,6 +322,8 @@ Partial Public Class xPWC100011
 
             If ua.UseEmail = 1 Then
                 PrilazaUMail.Checked = True
+            Else
+                PrilazaUMail.Checked = False
             End If
 
             Dim jefeId As CLS_USUARIO = CLS_USUARIO.GetUserById_(ua.IdJefe)
@@ -342,6 +344,7 @@ Partial Public Class xPWC100011
         txtcode.Text = String.Empty
         Txtjefeinic.Text = String.Empty
         chknm.Checked = False
+        PrilazaUMail.Checked = False
         Txtcorreo.Text = String.Empty
         CMBdi.SelectedIndex = 0
         Cmbfdi.SelectedIndex = Cmbfdi.Items.Count - 1
