@@ -64,6 +64,7 @@ Namespace DORVOVIK.Forms
                 End If
 
                 xForm.ShowDialog(Me)
+                xForm.Dispose()
 
                 ' The index is looked up again after the dialog, and the entry is replaced or
                 ' added whatever way the dialog was closed. The collection never gets a second
@@ -215,6 +216,7 @@ Namespace DORVOVIK.Forms
                             LORVAVEX.EVRERA.[GLOBAL].CONFIG = LORVAVEX.EVRERA.[GLOBAL].CONFIG
                             Dim xForm As New xESC120011 With {.suggestedUser = Me.xtxt_login_pwc100012.Text.Trim}
                             xForm.ShowDialog()
+                            xForm.Dispose()
                         Else
                             Throw New Exception(String.Format("El usuario no tiene iniciales registradas."))
                         End If
@@ -316,6 +318,7 @@ Namespace DORVOVIK.Forms
                         xForm.GroupsIds = Aa.GroupsIds
                         xForm.ShowDialog()
                         Aa.GroupsIds = xForm.GroupsIds
+                        xForm.Dispose()
 
                         ' With two or more groups the combo is rebound to a copy of ln and set to
                         ' value 0. With fewer, the kz rows are merged in and the first chosen
@@ -341,6 +344,7 @@ Namespace DORVOVIK.Forms
                         xForm.GroupsIds = Ba.GroupsIds
                         xForm.ShowDialog()
                         Ba.GroupsIds = xForm.GroupsIds
+                        xForm.Dispose()
 
                         If Ba.GroupsIds.Count >= 2 Then
                             lm.Clear()
