@@ -84,7 +84,7 @@ Namespace DORVOVIK.Forms
                 Else
                     nivel += "OPERATIVO"
                 End If
-                Me.jefe_si_radio.Text = String.Format("JEFE DE", nivel)
+                Me.jefe_si_radio.Text = String.Format("JEFE DE {0}", nivel)
                 Me.comboiniciohora.SelectedIndex = _usuario.DiaInicio - 1
                 Me.combofinhora.SelectedIndex = _usuario.DiaFin - 1
                 Me.combohorainicio.SelectedIndex = _usuario.HoraInicial
@@ -100,6 +100,8 @@ Namespace DORVOVIK.Forms
                 Me.check_domingo.Checked = _usuario.Domingo
                 If _usuario.UseEmail = 1 Then
                     Me.usesemail.Checked = True
+                Else
+                    Me.usesemail.Checked = False
                 End If
                 Dim jefe As CLS_USUARIO = CLS_USUARIO.GetUserById_(_usuario.IdJefe)
                 If jefe IsNot Nothing Then
@@ -136,6 +138,7 @@ Namespace DORVOVIK.Forms
                     Me.check_viernes.Checked = True
                     Me.check_sabado.Checked = True
                     Me.check_domingo.Checked = True
+                    Me.usesemail.Checked = False
                     Me.text_login.Enabled = True
                     Me.text_pass.Enabled = True
                 Else
