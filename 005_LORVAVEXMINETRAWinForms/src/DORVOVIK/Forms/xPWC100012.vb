@@ -347,10 +347,12 @@ Namespace DORVOVIK.Forms
                             sMsg = String.Format(Cifrado.EncryptString("SOc97DypGv9sR9PK1dG2MtwYNGz3Wu1+jcaoJdXbJQxdfaSKx7s648wBHaHgMCV+uOyZofA7Q+8pTWBRcgZuaVidIQ/PWo/Cn8huoUAndtQ="), sMsg, Cifrado.EncryptString("ScCncP6OLYU="), Ba.Nombre)
                             sMsg = String.Format(Cifrado.EncryptString("SOc97DypSx7lB9OP6fK7MhvUGQi8Au3+bxgthD4dwZax4MDg8I+2e8t+GKA4+bYRq4qNkb37a1xDb5Cs78S/e7j/41nQDZjgHXL0m0nRUykW78GexPrZCzTRbsSimUmzGniCVDj503ZdVqyqXam5JZscqLuUsEDG3eNMwP39W0P="), sMsg, Cifrado.EncryptString("ScCncP6OLYU="), Ba.Login, Ba.Password)
 
+                            If Ba.ID > 0 Then
                             Try
                                 CLS_Email.SendEmailMessage(Ga.SmtpServer, Ga.SmtpPort, Ga.SmtpLogin, Ga.SmtpPass, Ga.SmtpLogin, Cifrado.EncryptString("bnrg5gx1gQWQxHMfNsWSA3/yyeqJtZ24YhcU5IdAEO8="), Ba.Correo, Cifrado.EncryptString("7kDK/emis6EteNqk8JcwOw=="), sMsg, False, False)
                             Catch
                             End Try
+                            End If
                         End If
 
                         If Ba.ID > 0 Then
