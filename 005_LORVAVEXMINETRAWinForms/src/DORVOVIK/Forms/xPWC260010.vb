@@ -12,12 +12,18 @@ Public Class xPWC260010
             bStart = False
             If bEnableEvents.Equals(True) Then
                 Try
-                    For i As Integer = 0 To ImageCollection.Images.Count - 1
-                        ImageCollection.Images(i).Save(String.Format("\Image\bmp{0}.bmp", i + 140))
-                    Next
-                    For i As Integer = 0 To GeneralSmallImageCollection.Images.Count - 1
-                        GeneralSmallImageCollection.Images(i).Save(String.Format("\Image\bmp{0}.bmp", i + 160))
-                    Next
+                    Try
+                        For i As Integer = 0 To ImageCollection.Images.Count - 1
+                            Dim sPath As String = String.Format("\Image\bmp{0}.bmp", i + 140)
+                            If Not IO.File.Exists(sPath) Then ImageCollection.Images(i).Save(sPath)
+                        Next
+                        For i As Integer = 0 To GeneralSmallImageCollection.Images.Count - 1
+                            Dim sPath As String = String.Format("\Image\bmp{0}.bmp", i + 160)
+                            If Not IO.File.Exists(sPath) Then GeneralSmallImageCollection.Images(i).Save(sPath)
+                        Next
+                    Catch exImg As Exception
+                        ' The image files are optional; the message is shown without them.
+                    End Try
                     bEnableEvents = False
                     Me.Cursor = Cursors.WaitCursor
                     FormNameBarStaticItem.Caption = Me.Name
@@ -38,9 +44,9 @@ Public Class xPWC260010
 
     Private Sub CargaReporte()
         If MessageInfo IsNot Nothing Then
-            LblCreationDate.Text = MessageInfo.SenderName
+            LblCreationDate.Text = MessageInfo.CreationDate
             LblAsunto.Text = MessageInfo.Asunto
-            LblUser.Text = MessageInfo.CreationDate
+            LblUser.Text = MessageInfo.SenderName
             Me.NewMsgWebBrowser.DocumentText = MessageInfo.HTMLField
         Else
             MessageBox.Show("No hay Información que Mostrar")
