@@ -141,6 +141,8 @@ Public Class xPWC270010
 
                 _clsUserInfo = _clsuser.GetEntityObject(userId)
 
+                If _clsUserInfo Is Nothing Then Exit Sub
+
                 ' Initials are read again from the stored record, and the editor opens only if
                 ' they are non-empty.
                 Dim userInitials = _clsUserInfo.Initials
