@@ -47,6 +47,7 @@ Public Class xPWC280010
     Private Sub bntNewPuesto_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnNew.ItemClick
         Dim dlg As New xPWC120011
         dlg.ShowDialog()
+        dlg.Dispose()
         ' The grid reloads once the dialog closes, whether or not anything was saved.
         LoadDataGVPuestos()
     End Sub
@@ -63,7 +64,7 @@ Public Class xPWC280010
             dlg.ShowDialog()
             LoadDataGVPuestos()
         End If
-        dlg = Nothing
+        dlg.Dispose()
     End Sub
 
 
@@ -111,10 +112,10 @@ Public Class xPWC280010
         If GVPuestos.GetFocusedDataRow IsNot Nothing Then
             Dim PositionId As Integer = CInt(GVPuestos.GetFocusedRowCellValue(colPOSITION_CODE))
             dlg.PositionCodeParm = PositionId
-            dlg.Show()
+            dlg.ShowDialog()
             LoadDataGVPuestos()
         End If
-        dlg = Nothing
+        dlg.Dispose()
     End Sub
 
     Private Sub btnSpecification_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnCatalogos.ItemClick
@@ -152,6 +153,7 @@ Public Class xPWC280010
                 .suggestedUser = strSuggestedUser
             }
             dlg.ShowDialog()
+            dlg.Dispose()
         End If
     End Sub
 
