@@ -90,6 +90,7 @@ Public Class xPWC290010
     Dim FormToOpen As New xPWC170011
 
     FormToOpen.ShowDialog()
+    FormToOpen.Dispose()
 
     ' Reloads after the modal dialog closes, whatever its result, so a new group appears without a
     ' manual refresh.
@@ -116,6 +117,7 @@ Public Class xPWC290010
       ' unset.
       FormToOpen.GroupCodeParm = intCurrentId
       FormToOpen.ShowDialog()
+      FormToOpen.Dispose()
 
       LoadGrid()
     End If
@@ -220,6 +222,7 @@ Public Class xPWC290010
 
       FormToOpen.GroupCodeParm = intCurrentId
       FormToOpen.ShowDialog()
+      FormToOpen.Dispose()
 
       LoadGrid()
     End If
