@@ -106,7 +106,7 @@ Public Class xPWC330010
                 Dim permiso As CLS_PERMISOS
                 Dim idPermiso As Integer
 
-                sistema = dataSis.Rows(i - 1).Item("Descripcion")
+                sistema = dataSis.Rows(i - 1).Item("ID")
                 permisos = New List(Of CLS_PERMISOS)()
 
                 ' Builds one permission entry per id, in GroupsIds order.
@@ -128,7 +128,7 @@ Public Class xPWC330010
                         row("Sistema") = dataSis.Rows(i - 1).Item("Sigla")
                     End If
                     row("IdSistema") = dataPermisos.Rows(j - 1).Item("IdPermisoSistema")
-                    idPermiso = CInt(dataPermisos.Rows(j - 1).Item("IdSistema"))
+                    idPermiso = CInt(dataPermisos.Rows(j - 1).Item("IdPermisoSistema"))
 
                     indexPermiso = 0
                     ' indexPermiso walks permisos in Groups order. The two lists line up only
@@ -165,6 +165,7 @@ Public Class xPWC330010
                 Next
                 row("Resolutivo") = If(methodsName2.Contains("Si"), "Si", "No")
             End If
+            dtComplete.Rows.Add(row)
 
             ' Each weekday row puts the day name in IdSistema and leaves Sistema empty, so all of
             ' them fall into one group with an empty caption. Resolutivo follows the same any-"Si"
