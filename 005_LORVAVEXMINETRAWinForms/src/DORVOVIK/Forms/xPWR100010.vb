@@ -58,9 +58,11 @@ Public Class xPWR100010
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            SetProgramMessage(String.Empty)
-            Me.Cursor = Cursors.Default
-            bEnableEvents = True
+            If bEnableEvents Then
+                SetProgramMessage(String.Empty)
+                Me.Cursor = Cursors.Default
+                bEnableEvents = True
+            End If
         End Try
     End Sub
 
