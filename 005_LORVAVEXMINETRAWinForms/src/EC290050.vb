@@ -59,7 +59,7 @@ Public Class EC290050
                     Dim strTipo As String = Me.getDataType(col.DataType)
                     drvCampos.Item("NombreTab") = strTipo
                     ' Text, date and numeric kinds are marked as selected.
-                    Select Case strTipo.Trim.ToUpper
+                    Select Case strTipo.Trim
                         Case "STRING", "FECHA", "DECIMAL", "CADENA"
                             drvCampos.Item("Seleccionado") = True
                         Case Else
