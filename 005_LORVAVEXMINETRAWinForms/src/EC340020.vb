@@ -83,7 +83,7 @@ Public Class EC340020
                     ' run before the Nothing check below.
                     LoadSessionVariables()
 
-                    If DashBoard Is Nothing Then MessageBox.Show("Tablero Principal no encontrado") : Me.Close()
+                    If DashBoard Is Nothing Then MessageBox.Show("Tablero Principal no encontrado") : Me.Close() : Exit Sub
 
                     ModifyUI()
                     ' The status label is handed to the control before populating so the
@@ -133,7 +133,7 @@ Public Class EC340020
                 SetProgramMessage("Navegar hacia atras: ")
                 CTRL_DashBoard1.NavigateBack()
             Catch ex As Exception
-                SetProgramMessage("Error navegando a tablero anterior: " & ex.Message)
+                MessageBox.Show("Error navegando a tablero anterior: " & ex.Message)
             Finally
                 tslProgramMessage.Text = String.Empty
                 Cursor = Cursors.Default
@@ -291,6 +291,7 @@ Public Class EC340020
         Dim dgvTableroMerged As DataGridView
 
 
+        If bContinua Then
         Try
             bContinua = False
             Cursor = Cursors.WaitCursor
@@ -338,6 +339,7 @@ Public Class EC340020
             Cursor = Cursors.Default
             bContinua = True
         End Try
+        End If
 
     End Sub
 
