@@ -14,6 +14,8 @@ Public Class HTMLEditor
 
     Private ValorColor As Long = 0
 
+    Private pendingInnerHTML As String = Nothing
+
     Public Sub New()
         InitializeComponent()
         ' Runs from the constructor, so the font and size lists and the empty editable document
@@ -23,6 +25,7 @@ Public Class HTMLEditor
 
     Public Property BodyBackColor() As Color
         Get
+            If Me.WVTB.Document Is Nothing Then Return Color.Empty
             Return WVTB.Document.BackColor
         End Get
         Set(ByVal value As Color)
@@ -35,6 +38,7 @@ Public Class HTMLEditor
     Public Property BodyInnerHTML() As String
         Get
             Try
+                If Me.pendingInnerHTML IsNot Nothing Then Return Me.pendingInnerHTML
                 Return Me.WVTB.Document.Body.InnerHtml
             Catch
                 ' Returns an empty string while the document or body is unavailable, so bound
@@ -44,12 +48,13 @@ Public Class HTMLEditor
         End Get
         Set(ByVal Value As String)
             Try
-                ' DocumentText loads asynchronously, so Body may not exist yet. Messages are
-                ' pumped until loading completes, and other event handlers can run during this
-                ' wait.
-                While Me.WVTB.ReadyState <> WebBrowserReadyState.Complete
-                    System.Windows.Forms.Application.DoEvents()
-                End While
+                ' DocumentText loads asynchronously, so Body may not exist yet. Until loading
+                ' completes, the value is kept and applied when the document completes.
+                If Me.WVTB.ReadyState <> WebBrowserReadyState.Complete Then
+                    Me.pendingInnerHTML = Value
+                    Exit Property
+                End If
+                Me.pendingInnerHTML = Nothing
                 Me.WVTB.Document.Body.InnerHtml = Value
                 ' The change is only raised after the write succeeds. If the write fails, the
                 ' value is dropped and no notification is sent.
@@ -115,6 +120,7 @@ Public Class HTMLEditor
 
     Private Sub HTMLEditor_Load()
         Me.Timer = New System.Windows.Forms.Timer()
+        AddHandler Me.WVTB.DocumentCompleted, AddressOf Me.WVTB_ApplyPendingInnerHTML
         Me.ConfigureTimer()
         Me.CreateFonts()
         Me.CreateSizes()
@@ -170,18 +176,41 @@ Public Class HTMLEditor
         Me.WVTB.Document.Body.Focus()
     End Sub
 
+    Private Sub WVTB_ApplyPendingInnerHTML(ByVal sender As Object, ByVal e As WebBrowserDocumentCompletedEventArgs)
+        If Me.pendingInnerHTML Is Nothing Then Exit Sub
+        Dim html As String = Me.pendingInnerHTML
+        Me.pendingInnerHTML = Nothing
+        Me.BodyInnerHTML = html
+    End Sub
+
+    Private Sub HTMLEditor_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If Me.Timer IsNot Nothing Then Me.Timer.Dispose()
+    End Sub
+
 
     Public Event PropertyChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs) Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
 
-    Private Sub BtnBoldClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBold.Click, CortarToolStripMenuItem.Click
+    Private Sub CortarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CortarToolStripMenuItem.Click
+        Me.htmlCmd("Cut")
+    End Sub
+
+    Private Sub CopiarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CopiarToolStripMenuItem.Click
+        Me.htmlCmd("Copy")
+    End Sub
+
+    Private Sub PegarToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PegarToolStripMenuItem.Click
+        Me.htmlCmd("Paste")
+    End Sub
+
+    Private Sub BtnBoldClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBold.Click
         Me.htmlCmd("Bold")
     End Sub
 
-    Private Sub BtnItalicClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnItalic.Click, CopiarToolStripMenuItem.Click
+    Private Sub BtnItalicClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnItalic.Click
         Me.htmlCmd("Italic")
     End Sub
 
-    Private Sub BtnUnderlineClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUnderline.Click, PegarToolStripMenuItem.Click
+    Private Sub BtnUnderlineClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUnderline.Click
         Me.htmlCmd("Underline")
     End Sub
 
@@ -192,8 +221,8 @@ Public Class HTMLEditor
     End Sub
 
     Private Sub ToolStripComboBoxSizesKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtFontSize.KeyPress
-        ' Any key that is not a digit is discarded, so only digits can be typed.
-        If Not Char.IsNumber(e.KeyChar) Then e.Handled = True
+        ' Any key that is not a digit or a control key such as backspace is discarded.
+        If Not Char.IsNumber(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
     End Sub
 
     Private Sub ToolStripComboBoxSizesTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtFontSize.TextChanged
@@ -245,7 +274,7 @@ Public Class HTMLEditor
     End Sub
 
     Private Sub BtnImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImage.Click
-        Me.htmlCmd("InsertImage")
+        Me.htmlCmd("InsertImage", True, Nothing)
     End Sub
 
     Private Sub BtnLinkClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLink.Click
