@@ -14,7 +14,7 @@ Public Class CLS_PrilazaNet
         Try
 
             Dim Si3 As ProcessStartInfo = New ProcessStartInfo  'contenedor de info necesiarion para iniciar el proceso
-            Dim ProcessRef As Process = New Process
+            Using ProcessRef As Process = New Process
             Dim WorkingDirectory As String = Application.StartupPath
             Si3 = New ProcessStartInfo(Path.Combine(WorkingDirectory, "Prilaza.Net.exe"))
             Si3.WorkingDirectory = Environment.CurrentDirectory
@@ -26,6 +26,7 @@ Public Class CLS_PrilazaNet
             ' WaitForExit blocks the calling thread, so the caller's UI freezes until the utility
             ' closes.
             ProcessRef.WaitForExit()
+            End Using
         Catch ex As Exception
             ' Start failures are shown to the user and are not rethrown. The caller cannot tell
             ' that the launch failed.
@@ -36,7 +37,7 @@ Public Class CLS_PrilazaNet
     Public Sub ExecuteSatelliteManagmentForm()
         Try
             Dim Si3 As ProcessStartInfo = New ProcessStartInfo  'contenedor de info necesiarion para iniciar el proceso
-            Dim ProcessRef As Process = New Process
+            Using ProcessRef As Process = New Process
             Dim WorkingDirectory As String = Application.StartupPath
             Si3 = New ProcessStartInfo(Path.Combine(WorkingDirectory, "Prilaza.Net.exe"))
             Si3.WorkingDirectory = Environment.CurrentDirectory
@@ -46,7 +47,7 @@ Public Class CLS_PrilazaNet
             ProcessRef.StartInfo = Si3
             ProcessRef.Start()
             ProcessRef.WaitForExit()
-
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format("No se puede ejecutar la aplicación automáticamente: " & vbCrLf & "{0}", ex.Message))
         End Try
@@ -55,7 +56,7 @@ Public Class CLS_PrilazaNet
     Public Sub ExecuteSatelliteManagmentFormWithPermissions(ByVal Administrator As Integer)
         Try
             Dim Si3 As ProcessStartInfo = New ProcessStartInfo  'contenedor de info necesiarion para iniciar el proceso
-            Dim ProcessRef As Process = New Process
+            Using ProcessRef As Process = New Process
             Dim WorkingDirectory As String = Application.StartupPath
             Si3 = New ProcessStartInfo(Path.Combine(WorkingDirectory, "Prilaza.Net.exe"))
             Si3.WorkingDirectory = Environment.CurrentDirectory
@@ -65,6 +66,7 @@ Public Class CLS_PrilazaNet
             ProcessRef.StartInfo = Si3
             ProcessRef.Start()
             ProcessRef.WaitForExit()
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format("Se ocasionó errores al intentar ejecutar la creación de un nuevo proyecto:" & vbNewLine & "{0}", ex.Message))
         End Try
@@ -77,7 +79,7 @@ Public Class CLS_PrilazaNet
     Public Shared Sub PrilazaNetVerifyTables()
         Try
             Dim Si3 As ProcessStartInfo = New ProcessStartInfo  'contenedor de info necesiarion para iniciar el proceso
-            Dim ProcessRef As Process = New Process
+            Using ProcessRef As Process = New Process
             Dim WorkingDirectory As String = Application.StartupPath
             Si3 = New ProcessStartInfo(Path.Combine(WorkingDirectory, "Prilaza.Net.exe"))
             Si3.WorkingDirectory = Environment.CurrentDirectory
@@ -85,6 +87,7 @@ Public Class CLS_PrilazaNet
             ProcessRef.StartInfo = Si3
             ProcessRef.Start()
             ProcessRef.WaitForExit()
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format("Se ocasionó un error al intentar verificar las tablas personalizadas:" & vbNewLine & "{0}", ex.Message))
         End Try
