@@ -251,7 +251,8 @@ Public Class CTRL_ACTIVIDAD
     ''' Handles the control and all its children, so a double-click anywhere on the card counts.
     ''' </summary>
     Private Sub Control_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DoubleClick, Panel1.DoubleClick, lbDescripcion.DoubleClick, lbColorDuracion.DoubleClick
-        ToolTip1.Dispose()
+        ToolTip1.RemoveAll()
+        DobleClicYaEjecutado_ = True
         RaiseEvent ActividadDoubleClick(Me, New EventArgs)
     End Sub
 
@@ -314,9 +315,7 @@ Public Class CTRL_ACTIVIDAD
                     'YaSeHizoDoubleClick indica que ya se promovio el evento DobleClick y este click es el segundo del doble click que 
                     'no debe ser considerado como click simple
                     YaSeHizoDoubleClick = False
-                    ' ActividadDoubleClick is also raised by Control_DoubleClick, so handlers can
-                    ' see it from either path.
-                    RaiseEvent ActividadDoubleClick(Me, New EventArgs)
+                    ' ActividadDoubleClick is raised only by Control_DoubleClick.
 
                     If DobleClicYaEjecutado_ = False Then
                         RaiseEvent MouseUpActividad(Me, e)
@@ -327,6 +326,11 @@ Public Class CTRL_ACTIVIDAD
                 Else
                     'No ha promovido un DobleClick, entonces falta el segundo click
                     YaSeHizoDoubleClick = True
+                    If DobleClicYaEjecutado_ = False Then
+                        RaiseEvent MouseUpActividad(Me, e)
+                    Else
+                        DobleClicYaEjecutado_ = False
+                    End If
                 End If
             Else
                 'El click anterior fue lento. El usuario no intenta un DobleClick, sino que selecciona una actividad
