@@ -178,7 +178,7 @@ Partial Class CTRL_CONTENEDOR_MES
         Me.lbl_diaDeLaSemana_6.Name = "lbl_diaDeLaSemana_6"
         Me.lbl_diaDeLaSemana_6.Size = New System.Drawing.Size(100, 22)
         Me.lbl_diaDeLaSemana_6.TabIndex = 5
-        Me.lbl_diaDeLaSemana_6.Text = "Viernes"
+        Me.lbl_diaDeLaSemana_6.Text = "Sabado"
         Me.lbl_diaDeLaSemana_6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lbl_diaDeLaSemana_5
@@ -191,7 +191,7 @@ Partial Class CTRL_CONTENEDOR_MES
         Me.lbl_diaDeLaSemana_5.Name = "lbl_diaDeLaSemana_5"
         Me.lbl_diaDeLaSemana_5.Size = New System.Drawing.Size(100, 22)
         Me.lbl_diaDeLaSemana_5.TabIndex = 4
-        Me.lbl_diaDeLaSemana_5.Text = "Jueves"
+        Me.lbl_diaDeLaSemana_5.Text = "Viernes"
         Me.lbl_diaDeLaSemana_5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lbl_diaDeLaSemana_4
@@ -204,7 +204,7 @@ Partial Class CTRL_CONTENEDOR_MES
         Me.lbl_diaDeLaSemana_4.Name = "lbl_diaDeLaSemana_4"
         Me.lbl_diaDeLaSemana_4.Size = New System.Drawing.Size(100, 22)
         Me.lbl_diaDeLaSemana_4.TabIndex = 3
-        Me.lbl_diaDeLaSemana_4.Text = "Miercoles"
+        Me.lbl_diaDeLaSemana_4.Text = "Jueves"
         Me.lbl_diaDeLaSemana_4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lbl_diaDeLaSemana_3
@@ -217,7 +217,7 @@ Partial Class CTRL_CONTENEDOR_MES
         Me.lbl_diaDeLaSemana_3.Name = "lbl_diaDeLaSemana_3"
         Me.lbl_diaDeLaSemana_3.Size = New System.Drawing.Size(100, 22)
         Me.lbl_diaDeLaSemana_3.TabIndex = 2
-        Me.lbl_diaDeLaSemana_3.Text = "Martes"
+        Me.lbl_diaDeLaSemana_3.Text = "Miercoles"
         Me.lbl_diaDeLaSemana_3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lbl_diaDeLaSemana_2
@@ -230,7 +230,7 @@ Partial Class CTRL_CONTENEDOR_MES
         Me.lbl_diaDeLaSemana_2.Name = "lbl_diaDeLaSemana_2"
         Me.lbl_diaDeLaSemana_2.Size = New System.Drawing.Size(100, 22)
         Me.lbl_diaDeLaSemana_2.TabIndex = 1
-        Me.lbl_diaDeLaSemana_2.Text = "Lunes"
+        Me.lbl_diaDeLaSemana_2.Text = "Martes"
         Me.lbl_diaDeLaSemana_2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lbl_diaDeLaSemana_1
@@ -243,7 +243,7 @@ Partial Class CTRL_CONTENEDOR_MES
         Me.lbl_diaDeLaSemana_1.Name = "lbl_diaDeLaSemana_1"
         Me.lbl_diaDeLaSemana_1.Size = New System.Drawing.Size(100, 22)
         Me.lbl_diaDeLaSemana_1.TabIndex = 0
-        Me.lbl_diaDeLaSemana_1.Text = "Saturday"
+        Me.lbl_diaDeLaSemana_1.Text = "Lunes"
         Me.lbl_diaDeLaSemana_1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'CTRL_CONTENEDOR_MES
