@@ -180,10 +180,10 @@ Public Class CTRL_CONTENEDOR_MES
                 item.Tag = String.Format("{0}" + Chr(9) + "{1}" + Chr(9) + "{2}" + Chr(9) + "{3}" + Chr(9) + "{4}" + Chr(9) + "{5}", _
          dsv("SCHA0_Id_").ToString.Trim(), fechastring, str_date, dsv("SCHA0_Action_").ToString.Trim(), CadenadeColor, dsv("SCHA0_Priority_"))
 
-                item.Text = String.Format("{0}   {1}    {2}", fechastring, str_date, dsv("SCHA0_Action_").ToString.Trim, CadenadeColor)
+                item.Text = String.Format("{0} {1} {2}", fechastring, str_date, dsv("SCHA0_Action_").ToString.Trim, CadenadeColor)
 
                 ' Keeps the first 12 characters and appends "..." for 15 in all. The time and
-                ' seven spaces already fill 12, so "09:30       Call" becomes "09:30       ...".
+                ' two spaces fill 7, so "09:30  Call with client" becomes "09:30  Call ...".
                 If item.Text.Length > CHARSPERLINE Then
                     item.Text = Microsoft.VisualBasic.Mid(item.Text, 1, CHARSPERLINE - 3) & "..."
                 End If
