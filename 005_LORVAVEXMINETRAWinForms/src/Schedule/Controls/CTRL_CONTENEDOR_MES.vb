@@ -139,10 +139,11 @@ Public Class CTRL_CONTENEDOR_MES
 
             For Each dsv In Me.b.Rows
 
-                ' A null date keeps the previous row's date. On the first row it stays at the Date
-                ' default, which puts the item on day 1.
+                ' A row with a null date has no day or time, so it is not shown.
                 If Not (IsDBNull(dsv("SCHA0_DateCreated_"))) Then
                     fechaCreación = dsv("SCHA0_DateCreated_")
+                Else
+                    Continue For
                 End If
 
                 ' Only the day number is used and the row's month and year are not checked, so

@@ -103,9 +103,11 @@ Public Class CTRL_CONTENEDOR_SEMANA
             ' Rows are placed by weekday alone. A row from any other week lands on the day with
             ' the same weekday.
             For Each dr In TablaActividades.Rows
-                ' A null EventFecha keeps fin from the previous row, already moved 30 minutes on.
+                ' A row with a null EventFecha has no day or time, so it is not shown.
                 If IsDBNull(dr("EventFecha")) = False Then
                     fin = CDate(dr("EventFecha"))
+                Else
+                    Continue For
                 End If
                 semanainicio = CInt(fin.DayOfWeek)
 
@@ -153,13 +155,15 @@ Public Class CTRL_CONTENEDOR_SEMANA
                 ' The end time is always the start plus 30 minutes, for example 09:45 AM to 10:15
                 ' AM.
                 Dim s As String = Format(fin, "hh:mm tt")
+                Dim s24 As String = Format(fin, "HH:mm")
                 fin = fin.AddMinutes(30)
                 Dim c As String = Format(fin, "hh:mm tt")
+                Dim c24 As String = Format(fin, "HH:mm")
                 Dim item As New ListViewItem
                 ' The fields are joined with "{" as separator, so a subject containing "{" adds an
                 ' extra field.
                 item.Tag = dr("EventId").ToString.Trim & Chr(123) & dr("EventId").ToString.Trim & Chr(123) & s & Chr(123) & c & Chr(123) & dr("EventAsunto").ToString.Trim & Chr(123) & txtprioridad & Chr(123) & CStr(NumeroEvento)
-                item.Text = String.Format("{0}-{1} {2} {3}", s, c, dr("EventAsunto").ToString.Trim, txtprioridad)
+                item.Text = String.Format("{0}-{1} {2} {3}", s24, c24, dr("EventAsunto").ToString.Trim, txtprioridad)
                 ' Column 12 is read by position, and "X" makes the item bold.
                 If CStr(dr(12).ToString.Trim & "") = "X" Then
                     item.Font = New Font(item.Font, FontStyle.Bold)
@@ -170,7 +174,7 @@ Public Class CTRL_CONTENEDOR_SEMANA
                 ' 50.
                 If item.Text.Length > contador Then item.Text = Mid(item.Text, 1, contador - 3) & "..."
                 oDia.lvi.Items.Add(item)
-                ' Items sort by their text, which starts with the 12-hour time string.
+                ' Items sort by their text, which starts with the 24-hour time string.
                 oDia.lvi.Sorting = Windows.Forms.SortOrder.Ascending
                 oDia.lvi.Sort()
             Next
