@@ -40,7 +40,7 @@ Public Class SelectFilterBarEditItem
         ' Only for field type "N", compared case-insensitively: any key that is neither a digit
         ' nor a control character is swallowed. Backspace still works, but minus signs and decimal
         ' separators are rejected.
-        If String.Compare(Me.eBookFieldType, "N", True) = 0 Then
+        If String.Compare(Trim(Me.eBookFieldType), "N", True) = 0 Then
             If Not Char.IsNumber(e.KeyChar) Then
                 If Not Char.IsControl(e.KeyChar) Then
                     e.Handled = True
