@@ -23,8 +23,7 @@ Public Class CLS_MenuPermitions
         Try
             ' Only the first root node is read. An empty tree throws here, and the error is shown
             ' below.
-            Me.SetUserPermitions(User.Iniciales, Tree.Nodes(0))
-            Return True
+            Return Me.SetUserPermitions(User.Iniciales, Tree.Nodes(0))
         Catch ex As Exception
             MessageBox.Show(y.a(183352352) & ex.Message)
         End Try
@@ -34,8 +33,7 @@ Public Class CLS_MenuPermitions
     ''' </summary>
     Public Function SetPositionMenuPermitions(ByVal Position As CLS_PUESTO, ByVal Tree As TreeView) As Boolean
         Try
-            Me.SetPositionPermitions(Position.Clave, Tree.Nodes(0))
-            Return True
+            Return Me.SetPositionPermitions(Position.Clave, Tree.Nodes(0))
         Catch ex As Exception
             MessageBox.Show(y.a(183352338) & ex.Message)
         End Try
@@ -45,8 +43,7 @@ Public Class CLS_MenuPermitions
     ''' </summary>
     Public Function SetGroupMenuPermitions(ByVal Group As CLS_GROUP, ByVal Tree As TreeView) As Boolean
         Try
-            Me.SetGroupPermitions(Group.Clave, Tree.Nodes(0))
-            Return True
+            Return Me.SetGroupPermitions(Group.Clave, Tree.Nodes(0))
         Catch ex As Exception
             MessageBox.Show(y.a(183352389) & ex.Message)
         End Try
