@@ -220,7 +220,7 @@ Partial Public Class xESC100013
         '
         Me.biEDIT.Caption = "Editar"
         Me.biEDIT.Id = 9
-        Me.biEDIT.LargeImageIndex = 16
+        Me.biEDIT.LargeImageIndex = 15
         Me.biEDIT.Name = "biEDIT"
         ToolTipTitleItem3.Text = "Editar"
         ToolTipItem2.LeftIndent = 6
@@ -237,7 +237,7 @@ Partial Public Class xESC100013
         '
         Me.biDELETE.Caption = "Eliminar"
         Me.biDELETE.Id = 10
-        Me.biDELETE.LargeImageIndex = 15
+        Me.biDELETE.LargeImageIndex = 16
         Me.biDELETE.Name = "biDELETE"
         ToolTipTitleItem5.Text = "Eliminar"
         ToolTipItem3.LeftIndent = 6
