@@ -179,6 +179,7 @@ Public Class xESC100013
     ''' the tree.
     ''' </summary>
     Private Sub UpdateMenuStructure(ByVal Origen As System.Windows.Forms.TreeNode, ByVal Destino As System.Windows.Forms.TreeNode, ByVal DescendNodes As Boolean)
+        If Destino Is Nothing Then Destino = Me.tvwGENERAL.Nodes(0)
         Dim vORIGEN As String = Origen.Tag
         Dim vDESTINO As String = Destino.Tag
 
@@ -197,13 +198,10 @@ Public Class xESC100013
             'Crea el nuevo código
             Dim sCODE As String = ReCreateCode(Destino)
 
-            SqlHelper.ExecuteNonQuery("INSERT INTO MENU (PARENT, CODE, ORDEN) VALUES ('" & Replace(vDESTINO, "'", "''") & "','" & Replace(sCODE, "'", "''") & "'," & vORIGEN & ")", CONFIG.CONN_STRING_SIST)
+            SqlHelper.ExecuteNonQuery("UPDATE MENU SET PARENT='" & Replace(vDESTINO, "'", "''") & "', CODE='" & Replace(sCODE, "'", "''") & "', ORDEN=" & CInt(If(Destino.Tag, 0)) & " WHERE (TAG=" & vORIGEN & ")", CONFIG.CONN_STRING_SIST)
 
             'Actualiza los hijos del registro que se ha cambiado
-            Dim i As Integer
-            For i = 1 To Origen.GetNodeCount(False)
-                UpdateMenuStructure(Origen.Nodes.Item(i - 1), Origen, False)
-            Next
+            Call UpdateChildMenusByCode(Origen)
 
             'Elimina el registro si se solicitó así y si viene de ser un árbol
             If DescendNodes Then Origen.Remove()
@@ -682,17 +680,15 @@ Public Class xESC100013
     Private Sub AddTreeNodeExisting()
         Dim oGENERAL_OPTIONS As xESC220032
 
-        oGENERAL_OPTIONS = New xESC220032
-
         'Datos nuevos a ingresar.
         If Not tvwGENERAL.SelectedNode Is Nothing Then
-            ' The test is on direct child count, so any node without children is refused, not only
-            ' the root.
-            If tvwGENERAL.SelectedNode.GetNodeCount(False) = 0 Then
+            ' Only the root is refused; its Tag is Nothing and compares equal to 0.
+            If tvwGENERAL.SelectedNode.Tag = 0 Then
                 MessageBox.Show("No se puede agregar registros existentes en el primer nodo (Estructura)", "Configuracion del menú.")
                 Exit Sub
             End If
 
+            oGENERAL_OPTIONS = New xESC220032
             With oGENERAL_OPTIONS
                 .ParentNode = tvwGENERAL.SelectedNode
                 .ShowDialog()
@@ -702,6 +698,7 @@ Public Class xESC100013
                 If .DialogResult = DialogResult.OK Then
                     Call UpdateChildMenusByCode(tvwGENERAL.SelectedNode)
                 End If
+                .Dispose()
             End With
         End If
     End Sub
