@@ -152,6 +152,7 @@ Namespace DevExpress.XtraEditors.Repository
         Private fPasswordChar As Char = ChrW(0)
         Private fUseSystemPasswordChar As Boolean
         Public Property NullText As String = String.Empty
+        Public Property NullValuePrompt As String = String.Empty
         Public Property NullValuePromptShowForEmptyValue As Boolean
         Public Property AllowNullInput As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
         Public Property HideSelection As Boolean = True

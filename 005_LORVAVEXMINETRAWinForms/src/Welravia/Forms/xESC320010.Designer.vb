@@ -653,7 +653,7 @@ Partial Class xESC320010
         '
         'txtCarpetaFTP
         '
-        Me.txtCarpetaFTP.EditValue = "Ingrese la carpeta del servidor FTP donde estarán sus archivos."
+        Me.txtCarpetaFTP.Properties.NullValuePrompt = "Ingrese la carpeta del servidor FTP donde estarán sus archivos."
         Me.txtCarpetaFTP.Location = New System.Drawing.Point(115, 36)
         Me.txtCarpetaFTP.MenuManager = Me.RibbonControl
         Me.txtCarpetaFTP.Name = "txtCarpetaFTP"
@@ -663,7 +663,7 @@ Partial Class xESC320010
         '
         'txtPuertoFTP
         '
-        Me.txtPuertoFTP.EditValue = New Decimal(New Integer() {587, 0, 0, 0})
+        Me.txtPuertoFTP.EditValue = New Decimal(New Integer() {21, 0, 0, 0})
         Me.txtPuertoFTP.Location = New System.Drawing.Point(451, 12)
         Me.txtPuertoFTP.Name = "txtPuertoFTP"
         Me.txtPuertoFTP.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
