@@ -452,7 +452,7 @@ Partial Public NotInheritable Class ImportForm
         files.ProgramSec = StringResources.GetString(-439553306)
         files.AttachDate = Now()
 
-        ReDim fileData(CType(fileInfo.Length, Integer))
+        ReDim fileData(CType(fileInfo.Length, Integer) - 1)
 
         fs.Read(fileData, 0, CType(fs.Length, Integer))
         fs.Close()

@@ -37,11 +37,11 @@ Partial Public Class xESC320010
         ' A bound of -1 declares a zero-length array. That empty array is what gets stored when a
         ' file name is shown but no path is held in Tag.
         Dim strLogoFileToSave(-1) As Byte
-        Dim streamLogoFile As FileStream
+        Dim streamLogoFile As FileStream = Nothing
         Dim liofLogoFileInfo As FileInfo
 
         Dim strReportHeaderImageToSave(-1) As Byte
-        Dim streamReportHeaderImage As FileStream
+        Dim streamReportHeaderImage As FileStream = Nothing
         Dim liofReportHeaderImageInfo As FileInfo
         Dim clsImageInfo As CLS_FileAttachInfo
 
@@ -93,7 +93,7 @@ Partial Public Class xESC320010
                         liofLogoFileInfo = New FileInfo(CType(txtLogoArchivo.Tag, String))
                         If liofLogoFileInfo.Exists Then
                             streamLogoFile = New FileStream(liofLogoFileInfo.FullName, FileMode.Open, FileAccess.Read)
-                            ReDim strLogoFileToSave(CType(streamLogoFile.Length, Integer))
+                            ReDim strLogoFileToSave(CType(streamLogoFile.Length, Integer) - 1)
                             streamLogoFile.Read(strLogoFileToSave, 0, CType(streamLogoFile.Length, Integer))
 
                             ' 10485760 is 10 × 1024 × 1024 bytes, the 10 MB limit for the logo. A
@@ -129,7 +129,7 @@ Partial Public Class xESC320010
                         liofReportHeaderImageInfo = New FileInfo(CType(txtReportHeader.Tag, String))
                         If liofReportHeaderImageInfo.Exists Then
                             streamReportHeaderImage = New FileStream(liofReportHeaderImageInfo.FullName, FileMode.Open, FileAccess.Read)
-                            ReDim strReportHeaderImageToSave(CType(streamReportHeaderImage.Length, Integer))
+                            ReDim strReportHeaderImageToSave(CType(streamReportHeaderImage.Length, Integer) - 1)
                             streamReportHeaderImage.Read(strReportHeaderImageToSave, 0, CType(streamReportHeaderImage.Length, Integer))
 
                             ' The header image has the same 10 MB limit of 10485760 bytes as the
@@ -223,6 +223,8 @@ Partial Public Class xESC320010
                 CLS_EventLog.WriteToEventLog(message, "Welravia", EventLogEntryType.Error, "Application")
                 MessageBox.Show(message)
             Finally
+                If streamLogoFile IsNot Nothing Then streamLogoFile.Close()
+                If streamReportHeaderImage IsNot Nothing Then streamReportHeaderImage.Close()
                 SetProgramMessage(String.Empty)
                 bEnableEvents = True
                 Me.Cursor = Cursors.Default
@@ -322,10 +324,12 @@ Partial Public Class xESC320010
     ''' </summary>
     Private Sub WizardPageConnection_PageValidating_1(ByVal sender As Object, ByVal e As DevExpress.XtraWizard.WizardPageValidatingEventArgs)
         If String.IsNullOrEmpty(txtDirectorioArchivosGenerados.Text) Then
+            e.Valid = False
             e.ErrorText = "Debe indicar el directorio donde se generaran los archivos al publicar los libros"
         End If
 
         If String.IsNullOrEmpty(CStr(prilazaKeepOriginal.EditValue)) Then
+            e.Valid = False
             e.ErrorText = "Debe de indicarse el tipo de configuración de la numeración."
         End If
     End Sub
