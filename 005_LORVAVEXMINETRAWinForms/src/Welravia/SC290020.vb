@@ -190,7 +190,7 @@ Public Class SC290020
 
         ' The text comes from columns 0 and 1 of the current row. Callers check CurrentRowIndex >=
         ' 0 first.
-        Return Grid(Grid.CurrentRowIndex, 0) & " = '" & Grid(Grid.CurrentRowIndex, 1)
+        Return Grid(Grid.CurrentRowIndex, 0) & " = '" & Grid(Grid.CurrentRowIndex, 1) & "'"
 
     End Function
 
