@@ -49,11 +49,12 @@ Public Class XtraMinetraToolBar
                        ByVal e As DevExpress.XtraBars.ItemClickEventArgs) _
                        Handles BarLargeButtonItem1.ItemClick
         Try
-            Dim _ASA As New xfrm_Teclas
-            ' FindForm returns Nothing when this control is not yet placed on a form.
-            _ASA.WelraviaMainForm = Me.FindForm
-            _ASA.WindowState = FormWindowState.Normal
-            _ASA.ShowDialog()
+            Using _ASA As New xfrm_Teclas
+                ' FindForm returns Nothing when this control is not yet placed on a form.
+                _ASA.WelraviaMainForm = Me.FindForm
+                _ASA.WindowState = FormWindowState.Normal
+                _ASA.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format(y.a(183414353), ex.Message))
         End Try
@@ -66,29 +67,33 @@ Public Class XtraMinetraToolBar
                        Handles BarLargeButtonItem2.ItemClick
         ' Starts another process with no arguments; the returned flag is not used and this
         ' instance stays open.
-        Dim result As Boolean = New Process() With {.StartInfo = New ProcessStartInfo With { _
+        Using _proc As New Process() With {.StartInfo = New ProcessStartInfo With { _
                                                                      .FileName = y.a(183414448), _
-                                                                     .Arguments = String.Empty}}.Start()
+                                                                     .Arguments = String.Empty}}
+            Dim result As Boolean = _proc.Start()
+        End Using
     End Sub
 
     Private Sub OpenCalendar_ItemClick( _
                        ByVal sender As System.Object, _
                        ByVal e As DevExpress.XtraBars.ItemClickEventArgs) _
                        Handles BarLargeButtonItem3.ItemClick
-        Dim _ASA As New xCalendario
+        Using _ASA As New xCalendario
 
-        _ASA.WindowState = FormWindowState.Normal
-        Dim _DialogResult As DialogResult = _ASA.ShowDialog()
+            _ASA.WindowState = FormWindowState.Normal
+            Dim _DialogResult As DialogResult = _ASA.ShowDialog()
+        End Using
     End Sub
 
     Private Sub OpenWorkOrder_ItemClick( _
                        ByVal sender As System.Object, _
                        ByVal e As DevExpress.XtraBars.ItemClickEventArgs) _
                        Handles BarLargeButtonItem4.ItemClick
-        Dim _ASA As New LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC230011
+        Using _ASA As New LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC230011
 
-        _ASA.WindowState = FormWindowState.Maximized
-        Dim _DialogResult As DialogResult = _ASA.ShowDialog()
+            _ASA.WindowState = FormWindowState.Maximized
+            Dim _DialogResult As DialogResult = _ASA.ShowDialog()
+        End Using
 
     End Sub
 
@@ -147,10 +152,11 @@ Public Class XtraMinetraToolBar
             _ASA.userInitials = LORVAVEX.EVRERA.gUsuario.Iniciales
             LORVAVEX.EVRERA.Funciones.ChPass_(gUsuario, _ASA)
         Else
-            Dim _cambiarPasswordAccion As New MINETRA.WinForms.DORVOVIK.Forms.xChangePassword
+            Using _cambiarPasswordAccion As New MINETRA.WinForms.DORVOVIK.Forms.xChangePassword
 
-            _cambiarPasswordAccion.UserLogin = gUsuario.Login
-            _cambiarPasswordAccion.ShowDialog()
+                _cambiarPasswordAccion.UserLogin = gUsuario.Login
+                _cambiarPasswordAccion.ShowDialog()
+            End Using
         End If
 
     End Sub

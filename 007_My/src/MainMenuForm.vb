@@ -262,6 +262,7 @@ Partial Public NotInheritable Class MainMenuForm
                     Dim ChPassForm As New LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xChangePassword
                     ChPassForm.UserLogin = LORVAVEX.EVRERA.GLOBAL.gUsuario.Login
                     ChPassForm.ShowDialog()
+                    ChPassForm.Dispose()
                 End If
                 SetProgramMessage(String.Empty)
             Catch ex As Exception
