@@ -321,6 +321,8 @@ Partial Public Class BookHeaderDetail_CapturaControl
         Catch ex As Exception
             MessageBox.Show("Error al realizar una nueva captura: " + ex.Message)
 
+        Finally
+            If frm IsNot Nothing Then frm.Dispose()
         End Try
     End Sub
     Private Sub CalculaDiferencias()
