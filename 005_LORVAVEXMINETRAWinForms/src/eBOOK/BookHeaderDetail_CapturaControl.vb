@@ -103,10 +103,12 @@ Partial Class BookHeaderDetail_CapturaControl
             If strCampoIdCaptura = String.Empty Then
                 MessageBox.Show("", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 MyBase.Dispose()
+                Exit Sub
             End If
             If strCampoGrupo = String.Empty Then
                 MessageBox.Show("", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 MyBase.Dispose()
+                Exit Sub
             End If
             ' Calling txtGrupo_Leave directly runs the same handler as when the user leaves the
             ' box, so a preset group loads as if it had been typed. A zero or negative GrupoValue
@@ -145,6 +147,7 @@ Partial Class BookHeaderDetail_CapturaControl
                 ctrl = Nothing
             Next
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show(ex.Message & "")
         End Try
     End Sub
