@@ -104,6 +104,7 @@ Public Class CLS_DashboardReal
                         Next
                         Dim _Bitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
                         Dim _frmDasboardReal As New Forms.xEBD460010
+                        Try
                         _frmDasboardReal.Text = _oDashboardInfo.Name.Trim.ToUpper
                         _frmDasboardReal.DashboardInfo = _oDashboardInfo
                         Dim _result As Boolean = True
@@ -115,11 +116,13 @@ Public Class CLS_DashboardReal
                             ' The access is logged before the dialog opens.
                             _Bitacora.PushBitacora(gUsuario, CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.DashboardReal, String.Format("", _frmDasboardReal.DashboardInfo.Name), CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.eBook)
                             _frmDasboardReal.ShowDialog()
+                        End If
+                        Finally
                             ' A form shown with ShowDialog is not disposed when it closes, so it
                             ' is disposed here.
                             _frmDasboardReal.Dispose()
                             _frmDasboardReal = Nothing
-                        End If
+                        End Try
                     End If
                 Else
                     MessageBox.Show("" & DashboardId & "", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
