@@ -98,7 +98,10 @@ Public Class CLS_FieldTextBoxColumn
                     End If
                 End If
                 If Me.DataGridView.Columns.Contains(_field.ParentField) Then
-                    sFilter = String.Format("{0} = {1}", _field.FilterField, Me.DataGridView.CurrentRow.Cells(_field.ParentField).Value)
+                    Dim oRowValue As Object = Me.DataGridView.CurrentRow.Cells(_field.ParentField).Value
+                    If Not oRowValue Is Nothing AndAlso Not IsDBNull(oRowValue) AndAlso Not String.IsNullOrEmpty(oRowValue.ToString()) Then
+                        sFilter = String.Format("{0} = {1}", _field.FilterField, oRowValue)
+                    End If
                 End If
             End If
         End If
