@@ -144,7 +144,7 @@ Public Class CLS_GRIDFieldBaseColumn
             Try
                 bContinua = False
                 If m_StaBarPnl Is Nothing = False Then
-                    If Not m_StaBarPnl Is Nothing Then
+                    If Not m_StaBarPnl Is Nothing AndAlso Not m_Field Is Nothing Then
                         With m_Field
                             ' The panel is cleared first, and each hint is then appended with " |
                             ' " between hints. With both a help catalog and a manual special
@@ -289,6 +289,8 @@ Public Class CLS_GRIDFieldBaseColumn
             MessageBox.Show("Error al ejecutar el método : CLS_GridColumn.TextBoxColumn.TextBox_F3_Notas()" & vbLf &
                             "El error es: " & ex.TargetSite.Name & vbLf & ex.Message, "Error", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            oTextAreaNotes.Dispose()
         End Try
     End Sub
 
