@@ -142,7 +142,7 @@ Namespace eBook
                     ' When the separator is missing or is the first character, the extension stays
                     ' the whole file name.
                     If indexPoint > 0 Then
-                        extension = Mid(fileName, indexPoint).ToCharArray
+                        extension = Mid(fileName, indexPoint + 2).ToCharArray
                     End If
                     With dlg
                         .AddExtension = True
