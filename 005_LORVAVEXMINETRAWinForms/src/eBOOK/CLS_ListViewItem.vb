@@ -518,7 +518,7 @@ Namespace eBOOK
             Me.EsCampoBase = Ctrl.esCampoBase
             Me.Formula = Ctrl.Formula
             Me.FuncionAutomatica = Ctrl.FuncionAutomatica
-            Me.FuncionEspecial = Me.FuncionEspecial
+            Me.FuncionEspecial = Ctrl.FuncionEspecial
             Me.ID = Ctrl.ID
             Me.ID_Datos = Ctrl.ID_Datos
             Me.ID_Plantilla = Ctrl.ID_Plantilla
