@@ -162,10 +162,10 @@ Namespace eBook
                             ' asked detail. Every control in ClientPanel is cast to
                             ' FilterSelectionXtraUserControl.
                             For Each ctl In dlg.ClientPanel.Controls
-                                ' A control whose trimmed, upper-cased FieldType equals bookName
+                                ' A control whose trimmed FieldType equals bookName, ignoring case,
                                 ' gives the lookup's selected id. All others give the trimmed
                                 ' text.
-                                If CType(ctl, Controls.FilterSelectionXtraUserControl).FieldType.Trim.ToUpper = bookName Then
+                                If CType(ctl, Controls.FilterSelectionXtraUserControl).FieldType.Trim.ToUpper = bookName.ToUpper Then
                                     arrSelection.Add(CType(ctl, Controls.FilterSelectionXtraUserControl).txtValue.EditValue.Trim)
                                 Else
                                     arrSelection.Add(CType(ctl, Controls.FilterSelectionXtraUserControl).txtValue.Text.Trim)
@@ -183,6 +183,8 @@ Namespace eBook
                 MessageBox.Show("Error al obtener los filtros " & ex.TargetSite.Name & ": " & ex.Message, _
                 MessageHeader, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return Nothing
+            Finally
+                If Not dlg Is Nothing Then dlg.Dispose()
             End Try
         End Function
 
