@@ -407,7 +407,9 @@ Public Class CLS_ProcessButtons
                                         If component Is Nothing Then
                                             component = My.Resources.Resources.procnasa_logo_square_white_background_cropped
                                         End If
-                                        component = New Bitmap(component, New Size(32, 32))
+                                        Dim original As Image = component
+                                        component = New Bitmap(original, New Size(32, 32))
+                                        original.Dispose()
                                         Dim toolboxItem As New ToolboxItem
                                         toolboxItem.Caption = element.Prompt
                                         ' The index refers to the full process list, so skipped
@@ -512,7 +514,9 @@ Public Class CLS_ProcessButtons
                     component = My.Resources.Resources.procnasa_logo_square_white_background_cropped
                 End Try
 
-                component = New Bitmap(component, New Size(32, 32))
+                Dim original As Image = component
+                component = New Bitmap(original, New Size(32, 32))
+                original.Dispose()
                 ' Hashtable.Add throws if two processes share an Id.
                 ListaImagenes.Add(item.Id, component)
             Next
@@ -787,7 +791,9 @@ Public Class CLS_ProcessButtons
                                 If component Is Nothing Then
                                     component = My.Resources.Resources.procnasa_logo_square_white_background_cropped
                                 End If
-                                component = New Bitmap(component, New Size(32, 32))
+                                Dim original As Image = component
+                                component = New Bitmap(original, New Size(32, 32))
+                                original.Dispose()
 
                                 Dim barItem As New ProcessBarButtonItem
                                 With barItem
