@@ -33,6 +33,7 @@ Public Class CLS_Schedule
             MyProcess.Start()
             ' Blocks the calling thread until the external program exits.
             MyProcess.WaitForExit()
+            MyProcess.Dispose()
 
         Else
             MessageBox.Show("No existe el archivoxBook.exe", "Ayuda")
