@@ -181,6 +181,7 @@ Namespace eBOOK
                     .RibbonControl.SelectPage(.RibbonControl.Pages(0))
                 Else
                     .ShowDialog()
+                    .Dispose()
                 End If
             End With
         End Sub
