@@ -987,7 +987,7 @@ Public Class CLS_SistemasContables
             If FilePath IsNot Nothing AndAlso Not FilePath.Trim = String.Empty Then
 
                 'seteamos la conexion
-                Dim Report As New ReportDocument
+                Using Report As New ReportDocument
                 ' The template is loaded through a temporary copy, so the file at FilePath stays
                 ' as it is. The repointed report is only ever written to the new path built below.
                 Report.Load(FilePath, OpenReportMethod.OpenReportByTempCopy)
@@ -1071,6 +1071,7 @@ Public Class CLS_SistemasContables
                 ' also what callers read back as the attachment contents.
                 Report.SaveAs(RptFullPath)
                 NewReportPath = RptFullPath
+                End Using
 
             Else
 
