@@ -146,7 +146,7 @@ Public Class CLS_TextBoxColumn : Inherits CLS_GridColumnBase
   ''' </summary>
   Public Sub MuestraPropiedades(ByVal Location As Point)
     Try
-      Dim frmPropiedades As New FrmPropiedades(Me, pnlEncabezado, dgGrid)
+      Using frmPropiedades As New FrmPropiedades(Me, pnlEncabezado, dgGrid)
       ' The dialog opens 250 pixels above the click point, then the point is converted to screen
       ' coordinates.
       Location.Y = Location.Y - 250
@@ -164,6 +164,7 @@ Public Class CLS_TextBoxColumn : Inherits CLS_GridColumnBase
         dgGrid.TableStyles(0).GridColumnStyles(ID.ToString).Width = Width
         dgGrid.Refresh()
       End With
+      End Using
     Catch ex As Exception
       MessageBox.Show("Error en " & ex.TargetSite.Name & " : " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try

@@ -105,6 +105,7 @@ Namespace eBook.Forms
                 FrmPropiedades.esVirtual = True
             End If
             FrmPropiedades.ShowDialog()
+            FrmPropiedades.Dispose()
             ' The tab-order view is refreshed on the edited control whatever the dialog result
             ' was.
             sender.ModificaViewTabOrder()
