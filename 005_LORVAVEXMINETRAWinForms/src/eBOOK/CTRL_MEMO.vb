@@ -254,7 +254,7 @@ Public Class CTRL_MEMO
             If m_objField Is Nothing Then Exit Sub
 
             With m_objField
-                txtMemo.DataBindings.Add("Edivalue", dtDocument, .FieldName)
+                txtMemo.DataBindings.Add("EditValue", dtDocument, .FieldName)
             End With
 
         Catch ex As Exception
