@@ -179,8 +179,8 @@ Partial Public Class BookHeaderXtraUserControl
             LoadBookData()
             LoadBookTemplateFields()
             LoadTemplatePages()
-            CreateComplementaryControls()
             CreateEbookFields()
+            CreateComplementaryControls()
         Catch ex As Exception
             MessageBox.Show(String.Format("Error al cargar la forma: {0}", ex.Message))
         Finally
@@ -295,7 +295,7 @@ Partial Public Class BookHeaderXtraUserControl
                                         oGridDataComplementary.DocumentUI = objDocumentUI
                                         If xTabSuperior Is Nothing Then
                                             scrollableControlBody.Controls.Add(oGridDataComplementary)
-                                        Else
+                                        ElseIf objControlComplementary.PageIndex < xTabSuperior.TabPages.Count Then
                                             xTabSuperior.TabPages.Item(objControlComplementary.PageIndex).Controls.Add(oGridDataComplementary)
                                         End If
                                     Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.Label
@@ -307,7 +307,7 @@ Partial Public Class BookHeaderXtraUserControl
                                         objXtraUserControlSeparator.Location = New Point(CType(objControlComplementary.CoordX, Integer), CType(objControlComplementary.CoordY, Integer))
                                         If xTabSuperior Is Nothing Then
                                             scrollableControlBody.Controls.Add(objXtraUserControlSeparator)
-                                        Else
+                                        ElseIf objControlComplementary.PageIndex < xTabSuperior.TabPages.Count Then
                                             xTabSuperior.TabPages.Item(objControlComplementary.PageIndex).Controls.Add(objXtraUserControlSeparator)
                                         End If
                                 End Select
@@ -662,7 +662,7 @@ Partial Public Class BookHeaderXtraUserControl
                             processPath = String.Format("{0}{1}{2}", Application.StartupPath, "\"c, Book.MandatoryProcess.Trim)
                         End If
                         If IO.File.Exists(processPath) Then
-                            Dim proceso = New Process
+                            Using proceso = New Process
                             proceso.StartInfo = New ProcessStartInfo(processPath, CommandLineFromString(Book.MandatoryParameters.Trim, intNumDoc))
                             ' The working directory is the process's current directory, not the
                             ' folder of the program being started.
@@ -671,6 +671,7 @@ Partial Public Class BookHeaderXtraUserControl
                             ' Blocks the UI thread until the external program exits. Its exit code
                             ' is not read, so the save continues whatever it returns.
                             proceso.WaitForExit()
+                            End Using
                         Else
                             MessageBox.Show(String.Format("El programa referenciado no existe, favor revisar el proceso asociado a este tipo de documento. Programa: {0}", Book.MandatoryProcess.Trim))
                         End If
@@ -779,9 +780,9 @@ Partial Public Class BookHeaderXtraUserControl
     ''' </summary>
     Private Function QuoteArgument(ByVal value As String) As String
         ' Values with no whitespace and no double quote are returned as they are. An empty or
-        ' Nothing value is also returned unchanged, so it adds no argument at all and the called
-        ' program receives one argument fewer.
-        If String.IsNullOrEmpty(value) OrElse value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Lf, ControlChars.Cr, """"c}) < 0 Then
+        ' Nothing value becomes an empty quoted argument, so the called program still receives it.
+        If String.IsNullOrEmpty(value) Then Return """"""
+        If value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Lf, ControlChars.Cr, """"c}) < 0 Then
             Return value
         End If
         Dim sb As New System.Text.StringBuilder()
