@@ -8,8 +8,8 @@ Partial Public Class BuildFilterXtraUserControl
     Inherits DevExpress.XtraEditors.XtraUserControl
     Sub New()
         InitializeComponent()
-        ' Operator rows are filled once, here in the constructor, before a caller can assign
-        ' FieldType or any other property.
+        ' Operator rows are first filled here in the constructor, before a caller can assign
+        ' FieldType or any other property, and are filled again in AddControl.
         FillOperators()
     End Sub
 
@@ -116,6 +116,8 @@ Partial Public Class BuildFilterXtraUserControl
             FilterContainer.Controls.Add(Me)
             ' The lookup stores the id column and shows dec. Operator therefore gets and sets ids
             ' such as "Igual", not the shown text.
+            dtOperadores.Rows.Clear()
+            FillOperators()
             Me.OperatorLookUpEdit.Properties.DataSource = dtOperadores
             Me.OperatorLookUpEdit.Properties.ValueMember = dtOperadores.Columns(0).ColumnName
             Me.OperatorLookUpEdit.Properties.DisplayMember = dtOperadores.Columns(1).ColumnName
@@ -212,9 +214,10 @@ Partial Public Class BuildFilterXtraUserControl
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        ' Controls.Remove detaches the row but does not dispose it.
+        ' Controls.Remove detaches the row, which is then disposed.
         If Not Me.Parent Is Nothing Then
             Me.Parent.Controls.Remove(Me)
+            Me.Dispose()
         End If
     End Sub
 
@@ -262,9 +265,9 @@ Partial Public Class BuildFilterXtraUserControl
                 Dim RowsFound = Me.dt_Help.Select(String.Format("CAMPO2 ='{0}'", Me.txtHelp.Text.Replace("'", "''")), String.Empty, DataViewRowState.CurrentRows)
                 If RowsFound.Length > 0 Then
                     If Not IsDBNull(RowsFound(0)("id")) Then
-                        ' The Tag takes the "id" column while FieldHelpId takes "campo3".
+                        ' The Tag and FieldHelpId both take the "id" column.
                         Me.txtHelp.Tag = RowsFound(0)("id")
-                        Me.FieldHelpId = RowsFound(0)("campo3")
+                        Me.FieldHelpId = RowsFound(0)("id")
                     End If
                 End If
             End If
@@ -385,10 +388,10 @@ Partial Public Class BuildFilterXtraUserControl
         Try
             Using frmHelp As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC140012
                 With frmHelp
+                    If Not sender.Tag Is Nothing Then
+                        .CurrentHelp = CType(sender.Tag, Integer)
+                    End If
                     If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                        If Not sender.Tag Is Nothing Then
-                            .CurrentHelp = CType(sender.Tag, Integer)
-                        End If
                         If .SelectedHelp Is Nothing = False Then
                             sender.Tag = .SelectedHelp.Id
                             sender.Text = .SelectedHelp.Description
