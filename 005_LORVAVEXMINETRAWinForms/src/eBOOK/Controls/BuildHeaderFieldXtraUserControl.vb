@@ -399,7 +399,7 @@ Public Class BuildHeaderFieldXtraUserControl
         End With
 
         With Me.TabOrderSpinEdit
-            .Location = New Point(X + W1 + W2 + 1, .Location.Y)
+            .Location = New Point(Me.BaseFieldLabelControl.Location.X + Me.BaseFieldLabelControl.Width + 1, .Location.Y)
             .Text = MyBase.TabIndex
         End With
 
@@ -452,9 +452,9 @@ Public Class BuildHeaderFieldXtraUserControl
 #Region " Metodos Privado "
     Private Sub MoveTab()
         Try
-            Dim lTabControl As XtraTabControl = CType(Me.Container, XtraTabPage).TabControl
+            Dim lTabControl As XtraTabControl = CType(Me.Parent, XtraTabPage).TabControl
             If lTabControl.TabPages.Count > 0 Then
-                Dim lFormSelection As New frm_SmaillSimpleSelection
+                Using lFormSelection As New frm_SmaillSimpleSelection
                 With lFormSelection
                     For Each lTab As DevExpress.XtraTab.XtraTabPage In lTabControl.TabPages
                         .lstOptions.Items.Add(lTab.Text)
@@ -473,6 +473,7 @@ Public Class BuildHeaderFieldXtraUserControl
                         Application.DoEvents()
                     End If
                 End With
+                End Using
 
             End If
 
@@ -489,7 +490,7 @@ Public Class BuildHeaderFieldXtraUserControl
     ''' next layout pass.
     ''' </summary>
     Public Sub ViewTabOrder(ByVal ViewTabOrder As Boolean)
-        If Me.Visible Then
+        If Not Me.Hide Then
             Me.TabOrderSpinEdit.Visible = ViewTabOrder
         End If
     End Sub
