@@ -287,7 +287,7 @@ Partial Public Class CTRL_ScheduleViewer
             If _SchConfig IsNot Nothing AndAlso Not String.IsNullOrWhiteSpace(_SchConfig.FlyoutHtmlText) Then
                 Dim _html As New StringBuilder()
                 _html.Append(_SchConfig.FlyoutHtmlText)
-                Dim rgxColumns As Regex = New Regex("\s*\Q{\Ew+\Q}\E\s*")
+                Dim rgxColumns As Regex = New Regex("\{\w+\}")
                 Dim columnsFound As MatchCollection = rgxColumns.Matches(_SchConfig.FlyoutHtmlText)
                 If columnsFound.Count > 0 Then
                     ' If the appointment is not an IPersistentObject, GetRow throws and the outer
@@ -317,7 +317,7 @@ Partial Public Class CTRL_ScheduleViewer
                                 End Select
                                 ' Values are HTML-encoded so row text is shown as text, not read
                                 ' as markup.
-                                _html.Replace(String.Format("{0}", ColumnName), System.Net.WebUtility.HtmlEncode(ColumnValue))
+                                _html.Replace(String.Format("{{{0}}}", ColumnName), System.Net.WebUtility.HtmlEncode(ColumnValue))
                             Catch ex As Exception
                                 ' no hacer nada
                             End Try
