@@ -597,8 +597,9 @@ Public Class CTRL_TabularBookCapture
         Me.Cursor = Cursors.Default
         ' The file is opened only when saveExcelFile returns 0.
         If intCode = 0 Then
-            MessageBox.Show("¿Desea abrir el archivo guardado?")
-            objExportExcel.showExcelFile(strFileName)
+            If MessageBox.Show("¿Desea abrir el archivo guardado?", "Minetra", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                objExportExcel.showExcelFile(strFileName)
+            End If
         End If
     End Sub
 
@@ -663,7 +664,7 @@ Public Class CTRL_TabularBookCapture
                             drAddHeader("minetra_guid") = mstrGuid
                         End If
                     Next
-                    If String.IsNullOrWhiteSpace(drAddHeader("minetra_guid").ToString()) Then
+                    If drAddHeader.RowState = DataRowState.Detached Then
                         BookDataset.HeaderTable.Rows.Add(drAddHeader)
                     End If
 
