@@ -61,9 +61,10 @@ Public Class SelectFilterBarEditItem
                         Me.RepositoryItem = New DevExpress.XtraEditors.Repository.RepositoryItemDateEdit()
                         'Ayuda
                     Case Else
-                        ' Only a positive HelpId gets the button editor. That is the only editor
-                        ' wired to F4, the button and double-click.
-                        If Me.HelpId > 0 Then
+                        ' A positive HelpId or a table lookup (FieldTableName and FieldName) gets
+                        ' the button editor. That is the only editor wired to F4, the button and
+                        ' double-click.
+                        If Me.HelpId > 0 OrElse (Not String.IsNullOrEmpty(Me.FieldTableName) AndAlso Not String.IsNullOrEmpty(Me.FieldName)) Then
                             Dim btn As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit = New DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit()
                             AddHandler btn.ButtonClick, New DevExpress.XtraEditors.Controls.ButtonPressedEventHandler(AddressOf Me.FilterButtonClick)
                             AddHandler btn.DoubleClick, New System.EventHandler(AddressOf Me.FilterButtonClick)

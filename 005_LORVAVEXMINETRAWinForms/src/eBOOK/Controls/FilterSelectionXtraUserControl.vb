@@ -189,10 +189,9 @@ Public Class FilterSelectionXtraUserControl
                 Me.txtValue.Visible = True
             End If
 
-            If Me.HelpId = 0 Then
-                ' Only HelpId is checked here. A table lookup set through FieldTableName and
-                ' FieldName still opens with F4 or a double click even though the button is
-                ' hidden.
+            If Me.HelpId = 0 AndAlso (String.IsNullOrEmpty(Me.FieldTableName) OrElse String.IsNullOrEmpty(Me.FieldName)) Then
+                ' The button is hidden only when neither HelpId nor a table lookup set through
+                ' FieldTableName and FieldName is available.
                 Me.txtValue.Properties.Buttons.Item(0).Visible = False
             End If
             'Put control inside the panel
