@@ -37,6 +37,7 @@ Public Class SelectBookXtraUserControl
 
                         ' The third argument is the index of an image in TypeImageList, such as
                         ' "CONSORCIOS" at 8. The values must match the text in the Type column.
+                        Me.RepositoryItemImageComboBox1.Items.Clear()
                         Me.RepositoryItemImageComboBox1.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("SUPER_CLASE", "SUPER_CLASE", 3))
                         Me.RepositoryItemImageComboBox1.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("FOLDER", "FOLDER", 1))
                         Me.RepositoryItemImageComboBox1.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("PRODUCTO", "PRODUCTO", 2))
@@ -178,6 +179,7 @@ Public Class SelectBookXtraUserControl
 
     Public Function ApplyFilterByType(ByVal BookType As String) As Boolean
         Me.gco_TYPE.FilterInfo = New DevExpress.XtraGrid.Columns.ColumnFilterInfo(String.Format("[{0}] = '{1}'", Me.gco_TYPE.FieldName, BookType))
+        Return True
     End Function
 
     Public Sub ReLoad()
