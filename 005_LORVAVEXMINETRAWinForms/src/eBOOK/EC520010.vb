@@ -23,7 +23,7 @@ Public Class EC520010
     Private _tbBooksCfg As DataTable
     Private _tbWFields As DataTable
     ''' <summary>
-    ''' Filled only by CargarVistas, which runs from the view lookup. Until then it is Nothing.
+    ''' Filled only by CargarVistas, which runs from the view lookup and when a typed view is validated. Until then it is Nothing.
     ''' </summary>
     Private _tbWView As DataTable
     Private _Fields() As LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields
@@ -290,8 +290,9 @@ Public Class EC520010
                     ' the entry is cleared and focus goes to the book box instead of cancelling,
                     ' which lets the user move there.
                     If txtDescripcion.Tag IsNot Nothing AndAlso IsNumeric(txtDescripcion.Tag) AndAlso CInt(txtDescripcion.Tag) > 0 Then
-                        ' _tbWView holds rows only after the view lookup has run for the current
-                        ' book.
+                        ' The views of the current book are loaded here so a typed entry is
+                        ' always checked.
+                        CargarVistas()
                         If _tbWView IsNot Nothing AndAlso _tbWView.Rows.Count > 0 Then
                             drFilas = _tbWView.Select("" & CallByName(CallByName(sender, "", CallType.Get), "", CallType.Get) & "", String.Empty, DataViewRowState.CurrentRows)
                             If drFilas.Length > 0 Then
@@ -303,6 +304,10 @@ Public Class EC520010
                                 CallByName(sender, "", CallType.Set, String.Empty)
                                 e.Cancel = True
                             End If
+                        Else
+                            MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            CallByName(sender, "", CallType.Set, String.Empty)
+                            e.Cancel = True
                         End If
                     Else
                         MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
