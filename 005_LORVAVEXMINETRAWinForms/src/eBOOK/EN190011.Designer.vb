@@ -67,7 +67,7 @@ Partial Class EN190011
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.Color.LightGoldenrodYellow
         Me.CancelButton = Me.btnCancel
-        Me.ClientSize = New System.Drawing.Size(258, 104)
+        Me.ClientSize = New System.Drawing.Size(258, 160)
         Me.Controls.Add(Me.btnContinue)
         Me.Controls.Add(Me.txtMessage)
         Me.Controls.Add(Me.btnCancel)
