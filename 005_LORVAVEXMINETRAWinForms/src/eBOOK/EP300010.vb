@@ -59,8 +59,8 @@ Public Class EP300010
 
                     ' ----------------------------------
                     _Session = New Thread(AddressOf _ThreadRefreshMV)
-                    ' This is a foreground thread with no exit of its own. Its only stop is the
-                    ' Abort in _ThreadLoadBooks after a successful update.
+                    ' This is a foreground thread with no exit of its own. It is stopped by the
+                    ' Abort in _ThreadLoadBooks after a successful update, or when the form closes.
                     _Session.IsBackground = False
                     _Session.Name = "AutoUpdateLoadVirtualBooks"
                     _Session.Start()
@@ -88,6 +88,9 @@ Public Class EP300010
     End Sub
 
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If _Session IsNot Nothing AndAlso _Session.IsAlive Then
+            _Session.Abort()
+        End If
     End Sub
 #End Region
 
@@ -133,7 +136,6 @@ Public Class EP300010
                 End If
             Else
                 MessageBox.Show(My.Resources.pmsg_NoBookIdProvidedPleaseReportSolmelioIT, My.Resources.pmsg_aplicationstatuserror, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Me.Close()
             End If
 
         Catch ex As Exception
@@ -142,11 +144,17 @@ Public Class EP300010
             MessageBox.Show(My.Resources.pmsg_ErrorOnThreadRoutine & ex.TargetSite.Name & "(): " & ex.Message, _
                             "Exception !", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            Me.Cursor = Cursors.Default
             ' This runs on every path, so the form closes after any outcome, including an
             ' exception.
-            Me.Close()
+            If Me.IsHandleCreated AndAlso Not Me.IsDisposed Then
+                Me.Invoke(New MethodInvoker(AddressOf closeForm))
+            End If
         End Try
+    End Sub
+
+    Private Sub closeForm()
+        Me.Cursor = Cursors.Default
+        Me.Close()
     End Sub
 
     ''' <summary>
