@@ -52,10 +52,10 @@ Public Class TriggersBDD
             End If
         End If
     End Sub
-    Private Sub BtnPrintPreview_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnExportToDisk.ItemClick
+    Private Sub BtnPrintPreview_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnPrintPreview.ItemClick
         GridControl1.ShowPrintPreview()
     End Sub
-    Private Sub BtnExportToDisk_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnPrintPreview.ItemClick
+    Private Sub BtnExportToDisk_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnExportToDisk.ItemClick
         Classes.CLS_Excel.ExportAndOpenExcelFile(GridControl1)
     End Sub
     Private Sub bBtn_FindAt_ItemClick(sender As Object, e As ItemClickEventArgs) Handles bBtn_FindAt.ItemClick
