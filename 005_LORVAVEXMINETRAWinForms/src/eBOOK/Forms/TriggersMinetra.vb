@@ -188,16 +188,16 @@ Public Class TriggersMinetra
     End Sub
 
 
-    Private Sub ExportarAExcelBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BuscarBarButtonItem.ItemClick
+    Private Sub ExportarAExcelBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ExportarAExcelBarButtonItem.ItemClick
         Dim fileName As String = CLS_Excel.ExportAndOpenExcelFile(TriggersSQLGridControl)
     End Sub
 
 
-    Private Sub BuscarBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AyudaBarButtonItem.ItemClick
+    Private Sub BuscarBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BuscarBarButtonItem.ItemClick
         TriggersSQLGridView.ShowFindPanel()
     End Sub
 
-    Private Sub AyudaBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ExportarAExcelBarButtonItem.ItemClick
+    Private Sub AyudaBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AyudaBarButtonItem.ItemClick
         Using Help = New TriggersBDD
             Help.ShowDialog()
         End Using
