@@ -324,7 +324,8 @@ Namespace eBook.Forms
                     ContadorIntegradorTEMP = GroupBoxProyectos.SelectedCount
                     ContadorF4TEMP = GroupBox_VISubGrupo_x_Libro.SelectedCount
 
-                Catch
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
                     ' Runs on every path, so the cursor, the event flag and the wait form are
                     ' restored even when the pass stops early.
@@ -386,7 +387,8 @@ Namespace eBook.Forms
                     End If
                 End If
 
-            Catch
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 Me.Cursor = Cursors.Default
                 bEnableEvents = True
@@ -447,7 +449,8 @@ Namespace eBook.Forms
                     End If
                 End If
 
-            Catch
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 Me.Cursor = Cursors.Default
                 bEnableEvents = True
