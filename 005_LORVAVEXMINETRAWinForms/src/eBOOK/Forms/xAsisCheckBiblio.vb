@@ -460,7 +460,7 @@ Namespace eBook.Forms
             Me.TextEdit1.Location = New System.Drawing.Point(70, 12)
             Me.TextEdit1.Name = "TextEdit1"
             Me.TextEdit1.Properties.Mask.EditMask = "\d\d/\d\d/\d\d\d\d"
-            Me.TextEdit1.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
+            Me.TextEdit1.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.None
             Me.TextEdit1.Size = New System.Drawing.Size(347, 20)
             Me.TextEdit1.StyleController = Me.LayoutControl1
             ToolTipTitleItem2.Text = "Nro documento"
