@@ -121,6 +121,7 @@ Partial Public Class xEBA200022
                     ' The quick-search button shows only in blnBusquedaBook mode. In that mode
                     ' Enter runs Buscar and typing does not filter locally.
                     Me.jpSearch.Visible = blnBusquedaBook
+                    If blnBusquedaBook Then Me.AcceptButton = Me.jpSearch
                     If Me.dvView.Columns.Count > 0 Then
                         ' The first grid column becomes the search column. m_iColumn stays -1 when
                         ' there are no columns, which turns off local filtering, letter blocking
