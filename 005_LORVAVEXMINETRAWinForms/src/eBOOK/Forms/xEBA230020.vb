@@ -308,7 +308,7 @@ Public Class xEBA230020
                             dFecha.ToShortDateString()
                             ' Date columns filter only on exact equality, and only when the text
                             ' parses as a date. Otherwise the filter stays empty.
-                            sFiltro = String.Format("{0} = #{1}#", ColumnName, CType(Me.txtTituloBuscar.Text, Date))
+                            sFiltro = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0} = #{1}#", ColumnName, CType(Me.txtTituloBuscar.Text, Date))
                         End If
                     Else
                         ' Other column types compare against the text as a quoted literal, leaving
@@ -497,11 +497,12 @@ Public Class xEBA230020
             parameterFile = [GLOBAL].gUsuario.Login & "&" & [GLOBAL].gUsuario.Password & "&" & CStr(iCodDocumento)
 
             Dim p As New System.Diagnostics.ProcessStartInfo(processAssociate, parameterFile)
-            Dim test As New System.Diagnostics.Process()
-            test.StartInfo = p
-            test.Start()
-            ' Blocks this form's UI thread until the viewer exits.
-            test.WaitForExit()
+            Using test As New System.Diagnostics.Process()
+                test.StartInfo = p
+                test.Start()
+                ' Blocks this form's UI thread until the viewer exits.
+                test.WaitForExit()
+            End Using
 
         Catch er As Exception
             MessageBox.Show("Error al accesar a la informacion del documento " & er.Message)
