@@ -80,7 +80,7 @@ Partial Public Class xEBC100013
                 uc.Controls.Add(lblComp)
             ElseIf (tbc.GetCurrentParent.Items.IndexOf(tbc) = 1) Then
                 ' A grid is added only when the page has no child whose type is exactly
-                ' CLS_Controles.
+                ' CLS_Controles and no CTRL_ComplementaryDataGridView.
                 If (add_grid_drgv_eb(uc) = 0) Then
                     u = New CTRL_ComplementaryDataGridView(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo, True)
                     u.Dock = DockStyle.Fill
@@ -103,8 +103,9 @@ Partial Public Class xEBC100013
             Dim largo As Int16 = 0
 
             For Each c As Control In CType(cd, Object).Controls
-                ' This is an exact type match, so subclasses of CLS_Controles are not counted.
-                If (Equals(GetType(CLS_Controles), c.GetType)) Then
+                ' This is an exact type match, so subclasses of CLS_Controles are not counted;
+                ' a grid already on the page is counted too.
+                If (Equals(GetType(CLS_Controles), c.GetType)) OrElse (TypeOf c Is CTRL_ComplementaryDataGridView) Then
                     largo = (largo + 1)
                 End If
             Next
@@ -149,19 +150,19 @@ Partial Public Class xEBC100013
 
         Dim drs() As DataRow
         If sender.Name = "txtHIJO" OrElse sender.Name = "txtPADRE_1" OrElse sender.Name = "txtPADRE_2" OrElse sender.Name = "txtPADRE_3" Then
-            drs = ds.Tables(edicionidasp).Select("EntONCAMPOXES_RELACION_HIJO_PADRE.CODIGOCAMPO_PADRE='" & sender.CodigoCampo)
+            drs = ds.Tables(edicionidasp).Select("EntONCAMPOXES_RELACION_HIJO_PADRE.CODIGOCAMPO_PADRE='" & sender.CodigoCampo & "'")
             If drs.Length > 0 Then
                 'We've found it
                 drs(0).Delete()
             End If
         ElseIf sender.Name = "txtENTIDAD_HIJO" Then
-            drs = ds.Tables(edicionidasp1).Select("EntONCAMPOXES_CARPETA_ENTIDADES.CODIGOCAMPO='" & sender.CodigoCampo)
+            drs = ds.Tables(edicionidasp1).Select("EntONCAMPOXES_CARPETA_ENTIDADES.CODIGOCAMPO='" & sender.CodigoCampo & "'")
             If drs.Length > 0 Then
                 'We've found it
                 drs(0).Delete()
             End If
         ElseIf sender.Name = "txtFUENTE" Then
-            drs = ds.Tables(edicionidasp2).Select("EntONCAMPOXES_CARPETA_FUENTES.CODIGOCAMPO='" & sender.CodigoCampo)
+            drs = ds.Tables(edicionidasp2).Select("EntONCAMPOXES_CARPETA_FUENTES.CODIGOCAMPO='" & sender.CodigoCampo & "'")
             If drs.Length > 0 Then
                 'We've found it
                 drs(0).Delete()
@@ -209,19 +210,19 @@ Partial Public Class xEBC100013
     Private Sub TabWork_ControlRemoved(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim drs() As DataRow
         If sender.Name = "txtHIJO" OrElse sender.Name = "txtPADRE_1" OrElse sender.Name = "txtPADRE_2" OrElse sender.Name = "txtPADRE_3" Then
-            drs = ds.Tables(edicionidasp).Select("EntONCAMPOXES_RELACION_HIJO_PADRE.CODIGOCAMPO_PADRE='" & sender.CodigoCampo)
+            drs = ds.Tables(edicionidasp).Select("EntONCAMPOXES_RELACION_HIJO_PADRE.CODIGOCAMPO_PADRE='" & sender.CodigoCampo & "'")
             If drs.Length > 0 Then
                 'We've found it
                 drs(0).Delete()
             End If
         ElseIf sender.Name = "txtENTIDAD_HIJO" Then
-            drs = ds.Tables(edicionidasp1).Select("EntONCAMPOXES_CARPETA_ENTIDADES.CODIGOCAMPO='" & sender.CodigoCampo)
+            drs = ds.Tables(edicionidasp1).Select("EntONCAMPOXES_CARPETA_ENTIDADES.CODIGOCAMPO='" & sender.CodigoCampo & "'")
             If drs.Length > 0 Then
                 'We've found it
                 drs(0).Delete()
             End If
         ElseIf sender.Name = "txtFUENTE" Then
-            drs = ds.Tables(edicionidasp2).Select("EntONCAMPOXES_CARPETA_FUENTES.CODIGOCAMPO='" & sender.CodigoCampo)
+            drs = ds.Tables(edicionidasp2).Select("EntONCAMPOXES_CARPETA_FUENTES.CODIGOCAMPO='" & sender.CodigoCampo & "'")
             If drs.Length > 0 Then
                 'We've found it
                 drs(0).Delete()
