@@ -99,6 +99,7 @@ Namespace eBook.Forms
         End Sub
 
         Private Sub ApplyTemplateChange(ByVal a As Object, ByVal b As System.EventArgs)
+            If Fa = False Then Exit Sub
             Try
                 ' Fa works as a guard: it is cleared while a load runs so a second change event
                 ' does nothing. The Finally block always sets it back to True, even after an
@@ -111,6 +112,7 @@ Namespace eBook.Forms
                     LoadTemplate()
                 End If
             Catch ex As Exception
+                LoadingLabel.Visible = False
                 MessageBox.Show(String.Format(Global.y.a(183051974), ex.TargetSite.Name, ex.Message), Global.y.a(183282555), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 Me.Cursor = Cursors.Default
@@ -235,6 +237,7 @@ Namespace eBook.Forms
                 LoadingLabel.Visible = False
                 Application.DoEvents()
             Catch ex As Exception
+                LoadingLabel.Visible = False
                 MessageBox.Show(String.Format(Global.y.a(183282503), ex.TargetSite.Name, ex.Message), Global.y.a(183282555), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End Sub
@@ -369,8 +372,9 @@ Namespace eBook.Forms
                 Try
                     ' ShowDialog blocks until the dialog closes, so bEnableEvents stays False and
                     ' other commands are ignored while it is open.
-                    Dim ft As New xEBC120013
-                    ft.ShowDialog()
+                    Using ft As New xEBC120013
+                        ft.ShowDialog()
+                    End Using
                 Catch ex As Exception
                     MessageBox.Show(String.Format(Global.y.a(183051568), ex.Message))
                 Finally
