@@ -176,7 +176,7 @@ Partial Public Class xEBC100013
                     ' CAMPO1 goes into the filter unquoted, so it must be numeric text matching a
                     ' CAMPO value. Only the first matching row in table order, CampoOrden(0), is
                     ' used.
-                    CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO1 & " ", String.Empty, DataViewRowState.CurrentRows)
+                    CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO1 & " AND TIPO IS NOT NULL", String.Empty, DataViewRowState.CurrentRows)
 
                     If CampoOrden.Length > 0 Then
 
@@ -199,10 +199,10 @@ Partial Public Class xEBC100013
                             ' Every column row is tied to the template just inserted, not to the
                             ' source book's template.
                             .ID_Plantilla = ID_IDS
-                            .Descripcion = CampoOrden(0).Item("DESCRIP").ToString.Trim
+                            .Descripcion = dtCampos.Select("CAMPO=" & _Tab.CAMPO1 & " AND ID_IDS IS NOT NULL")(0).Item("DESCRIP").ToString.Trim
                             .TabIndex = TabIndex
                             .Nombre = CampoOrden(0).Item("NOMBRE").ToString.Trim
-                            If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "Hora" Then
+                            If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "HORA" Then
                                 .Letra = Chr(65 + (TabIndex / 4))
                             End If
                             .NombreColumna = CampoOrden(0).Item("NOMBRE").ToString.Trim
@@ -220,7 +220,7 @@ sgte:
                     If Not _Tab.CAMPO2 = String.Empty Then
 
 
-                        CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO2 & " ", String.Empty, DataViewRowState.CurrentRows)
+                        CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO2 & " AND TIPO IS NOT NULL", String.Empty, DataViewRowState.CurrentRows)
 
                         If CampoOrden.Length > 0 Then
 
@@ -239,10 +239,10 @@ sgte:
                             With New CLS_GridColumnBase
                                 .TipoCampo = CampoOrden(0).Item("TIPO").ToString.Trim
                                 .ID_Plantilla = ID_IDS
-                                .Descripcion = CampoOrden(0).Item("DESCRIP").ToString.Trim
+                                .Descripcion = dtCampos.Select("CAMPO=" & _Tab.CAMPO2 & " AND ID_IDS IS NOT NULL")(0).Item("DESCRIP").ToString.Trim
                                 .TabIndex = TabIndex
                                 .Nombre = CampoOrden(0).Item("NOMBRE").ToString.Trim
-                                If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "Hora" Then
+                                If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "HORA" Then
                                     .Letra = Chr(65 + (TabIndex / 4))
                                 End If
                                 .NombreColumna = CampoOrden(0).Item("NOMBRE").ToString.Trim
@@ -257,7 +257,7 @@ sgte:
 
                     If Not _Tab.CAMPO3 = String.Empty Then
 
-                        CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO3 & " ", String.Empty, DataViewRowState.CurrentRows)
+                        CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO3 & " AND TIPO IS NOT NULL", String.Empty, DataViewRowState.CurrentRows)
 
                         If CampoOrden.Length > 0 Then
 
@@ -277,10 +277,10 @@ sgte:
                             With New CLS_GridColumnBase
                                 .TipoCampo = CampoOrden(0).Item("TIPO").ToString.Trim
                                 .ID_Plantilla = ID_IDS
-                                .Descripcion = CampoOrden(0).Item("DESCRIP").ToString.Trim
+                                .Descripcion = dtCampos.Select("CAMPO=" & _Tab.CAMPO3 & " AND ID_IDS IS NOT NULL")(0).Item("DESCRIP").ToString.Trim
                                 .TabIndex = TabIndex
                                 .Nombre = CampoOrden(0).Item("NOMBRE").ToString.Trim
-                                If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "Hora" Then
+                                If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "HORA" Then
                                     .Letra = Chr(65 + (TabIndex / 4))
                                 End If
                                 .NombreColumna = CampoOrden(0).Item("NOMBRE").ToString.Trim
@@ -297,7 +297,7 @@ sgte:
                     If Not _Tab.CAMPO4 = String.Empty Then
 
 
-                        CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO4 & " ", String.Empty, DataViewRowState.CurrentRows)
+                        CampoOrden = dtCampos.Select("CAMPO=" & _Tab.CAMPO4 & " AND TIPO IS NOT NULL", String.Empty, DataViewRowState.CurrentRows)
 
                         If CampoOrden.Length > 0 Then
 
@@ -317,10 +317,10 @@ sgte:
                             With New CLS_GridColumnBase
                                 .TipoCampo = CampoOrden(0).Item("TIPO").ToString.Trim
                                 .ID_Plantilla = ID_IDS
-                                .Descripcion = CampoOrden(0).Item("DESCRIP").ToString.Trim
+                                .Descripcion = dtCampos.Select("CAMPO=" & _Tab.CAMPO4 & " AND ID_IDS IS NOT NULL")(0).Item("DESCRIP").ToString.Trim
                                 .TabIndex = TabIndex
                                 .Nombre = CampoOrden(0).Item("NOMBRE").ToString.Trim
-                                If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "Hora" Then
+                                If CampoOrden(0).Item("TIPO").ToString.Trim.ToUpper = "HORA" Then
                                     .Letra = Chr(65 + (TabIndex / 4))
                                 End If
                                 .NombreColumna = CampoOrden(0).Item("NOMBRE").ToString.Trim
