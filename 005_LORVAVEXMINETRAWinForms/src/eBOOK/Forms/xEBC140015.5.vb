@@ -336,7 +336,7 @@ Namespace eBOOK.Forms
                         dt.Rows.Add(dr)
                     End If
 
-                    If dt IsNot Nothing AndAlso dt.Columns.Count > 0 Then
+                    If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                         Me.CmbBooks.DataSource = dt
                         Me.CmbBooks.DisplayMember = CommonConstants.TemplateFieldComboName
                         Me.CmbBooks.ValueMember = CommonConstants.PrimaryKeyFieldName
