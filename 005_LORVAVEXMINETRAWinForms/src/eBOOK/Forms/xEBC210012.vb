@@ -17,7 +17,8 @@ Public Class xEBC210012
 
         If cmbOperadores.SelectedIndex = 2 Then
             ' The range needs a strictly below b; equal values are rejected too.
-            If Double.Parse(TextEdit1.Text) >= Double.Parse(TextEdit2.Text) Then
+            Dim a, b As Double
+            If Not Double.TryParse(TextEdit1.Text, a) OrElse Not Double.TryParse(TextEdit2.Text, b) OrElse a >= b Then
                 MessageBox.Show("a >= b Hay Inconsistencia ", "Mensaje de Advertencia", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -48,7 +49,7 @@ Public Class xEBC210012
                     Exit For
                 End If
             Next
-            Validacion = New String(c) & SC
+            Validacion = New String(c).TrimEnd(Chr(0)) & SC
         End If
         Me.Dispose()
     End Sub
