@@ -59,10 +59,10 @@ Public Class xEBC220012
                         If GetType(System.Windows.Forms.Panel).Equals(Panel.GetType) Then
                             For Each _panel In Panel.Controls
                                 If Not _panel.Tag Is Nothing Then
-                                    ' A control is listed only when its Tag is a CLS_Controles
-                                    ' that compares equal to "Consulta" and its TipoCampo is
+                                    ' A control is listed only when it is a CLS_Controles whose
+                                    ' Tag compares equal to "Consulta" and whose TipoCampo is
                                     ' "Imagen".
-                                    If _panel.Tag.GetType().Equals(GetType(CLS_Controles)) Then
+                                    If _panel.GetType().Equals(GetType(CLS_Controles)) Then
                                         If _panel.Tag = "Consulta" Then
                                             If (DirectCast(_panel, CLS_Controles).TipoCampo = "Imagen") = True Then
 
@@ -92,7 +92,7 @@ Public Class xEBC220012
                                 With _PestañaPages
                                     For Each _panel In .Controls
                                         If Not _panel.Tag Is Nothing Then
-                                            If _panel.Tag.GetType().Equals(GetType(CLS_Controles)) Then
+                                            If _panel.GetType().Equals(GetType(CLS_Controles)) Then
                                                 If _panel.Tag = "Consulta" Then
                                                     If (DirectCast(_panel, CLS_Controles).TipoCampo = "Imagen") = True Then
 
@@ -115,7 +115,7 @@ Public Class xEBC220012
                         If GetType(System.Windows.Forms.Panel).Equals(Panel.GetType) Then
                             For Each _panel In Panel.Controls
                                 If Not _panel.Tag Is Nothing Then
-                                    If _panel.Tag.GetType().Equals(GetType(CLS_Controles)) Then
+                                    If _panel.GetType().Equals(GetType(CLS_Controles)) Then
                                         If _panel.Tag = "Consulta" Then
                                             If (DirectCast(_panel, CLS_Controles).TipoCampo = "Imagen") = True Then
 
@@ -144,7 +144,7 @@ Public Class xEBC220012
                                 With _PestañaPages
                                     For Each _panel In .Controls
                                         If Not _panel.Tag Is Nothing Then
-                                            If _panel.Tag.GetType().Equals(GetType(CLS_Controles)) Then
+                                            If _panel.GetType().Equals(GetType(CLS_Controles)) Then
                                                 If _panel.Tag = "Consulta" Then
                                                     If (DirectCast(_panel, CLS_Controles).TipoCampo = "Imagen") = True Then
 
