@@ -263,7 +263,7 @@ Public Class xEBC260010
         oView.BookId = Me.BookId
         oView.ConnectionString = CONFIG.SystemConnectionString
 
-        Me.GridControl1.DataSource = CLS_View.FindBy(New CLS_View())
+        Me.GridControl1.DataSource = CLS_View.FindBy(oView)
         Me.SetProgramMessage(y.a(183068668))
 
         If mTDSSimpleTable Is Nothing Then
