@@ -69,7 +69,7 @@ Namespace eBook.Forms
 
                     If dtEBC31001.Rows.Count > 0 Then
 
-                        Dim rows As DataRow() = dtEBC31001.Select(g.CAMPOS.COMPONENTE & nIdComponente & " AND " & g.CAMPOS.CODIGO_VARIABLE & dtgVariables9.Item(dtgVariables9.CurrentRowIndex, 1))
+                        Dim rows As DataRow() = dtEBC31001.Select(g.CAMPOS.COMPONENTE & nIdComponente & " AND " & g.CAMPOS.CODIGO_VARIABLE & " = '" & dtgVariables9.Item(dtgVariables9.CurrentRowIndex, 1).ToString().Replace("'", "''") & "'")
 
                         If rows.Length > 0 Then
                             Dim row As DataRow = rows(0)
