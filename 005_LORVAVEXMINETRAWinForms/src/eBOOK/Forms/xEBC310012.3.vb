@@ -65,11 +65,14 @@ Namespace eBook.Forms
                 dtNORMAS = New DataTable("dtNORMAS")
                 Data.DataAdapter.Fill(dtNORMAS)
 
-                ' The delete button and IsValidInstrumento are only ever set here, never cleared.
-                ' An empty result leaves them as an earlier call left them.
+                ' The delete button and IsValidInstrumento follow this load's result.
+                ' An empty result hides the button and clears the flag.
                 If dtNORMAS.Rows.Count > 0 Then
                     btnEliminar.Visible = True
                     IsValidInstrumento = True
+                Else
+                    btnEliminar.Visible = False
+                    IsValidInstrumento = False
                 End If
 
                 'Creo Columna que muestra el Numero de la Norma
@@ -80,6 +83,7 @@ Namespace eBook.Forms
                 ' This leaves 40% of the width inside the row header, minus 5. For a 500-wide grid
                 ' with a 40 header: 500 - (460*0.6 + 5) - 40 = 179.
                 tsGrid(0).Width = dgvDatosAuditoria.Width - ((dgvDatosAuditoria.Width - dgvDatosAuditoria.RowHeaderWidth) * 0.6 + 5) - dgvDatosAuditoria.RowHeaderWidth
+                TsDatosAuditoria.GridColumnStyles.Clear()
                 TsDatosAuditoria.GridColumnStyles.Add(tsGrid(0))
 
 
@@ -174,7 +178,7 @@ Namespace eBook.Forms
                     End If
                 End If
 
-                If dtNORMAS.Rows.Count > 0 Then
+                If dtNORMAS.Rows.Count > 0 AndAlso dtNORMAS.Columns.Contains("ID_INSTRUMENTO") Then
                     rows = dtNORMAS.Select(String.Empty, "ID_INSTRUMENTO DESC", DataViewRowState.CurrentRows)
                     If rows.Length > 0 Then
                         If rows(0).Item("ID_INSTRUMENTO") > intID_INSTRUMENTO Then
