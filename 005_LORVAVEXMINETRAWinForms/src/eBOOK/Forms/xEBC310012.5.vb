@@ -384,7 +384,7 @@ Partial Public Class xEBC310012
 
             ' Only the first matching entry is removed for each used name. A name that appears
             ' twice in the tree stays available once.
-            For Each rowvariable In aa.Rows
+            For Each rowvariable In aa.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
                 If Not IsDBNull(rowvariable(xColumna_FORMULA)) AndAlso Not rowvariable(xColumna_FORMULA).ToString.Trim = String.Empty Then
                     Dim variables() As DataRow = variablestemp.Select(Sn & rowvariable(xColumna_FORMULA).ToString.Trim & Nyc)
                     If variables.Length > 0 Then
