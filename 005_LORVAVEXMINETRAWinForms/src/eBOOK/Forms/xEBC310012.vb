@@ -151,7 +151,7 @@ Partial Public Class xEBC310012
         Dim fila As DataRow
         Try
             If m_dtConfTablero.Rows.Count > 0 Then
-                filas = m_dtConfTablero.Select("cod_tablero =" & mv_iTablero & " AND nombre_objeto = '" & DataGrid1.Item(DataGrid1.CurrentRowIndex, 1))
+                filas = m_dtConfTablero.Select("cod_tablero =" & mv_iTablero & " AND nombre_objeto = '" & DataGrid1.Item(DataGrid1.CurrentRowIndex, 1).ToString & "'")
                 If filas.Length > 0 Then
                     fila = filas(0)
                     newnode.Text = Trim(fila.Item("nombre_objeto"))
@@ -198,7 +198,7 @@ Partial Public Class xEBC310012
                 TreeView3.Nodes.Remove(TreeView3.SelectedNode)
                 TreeView1.Nodes.Add(newnode)
                 If m_dtEstadoTitulos.Rows.Count > 0 Then
-                    filas = m_dtEstadoTitulos.Select("cod_tablero =" & mv_iTablero & " AND nombre_objeto= '" & newnode.Text.Trim & "'")
+                    filas = m_dtEstadoTitulos.Select("cod_tablero =" & mv_iTablero & " AND nombre_objeto= '" & newnode.Text.Trim.Replace("'", "''") & "'")
                     ' Only the first matching state row is removed.
                     If filas.Length > 0 Then
                         filas(0).Delete()
@@ -263,7 +263,7 @@ Partial Public Class xEBC310012
             If DataGrid2.CurrentRowIndex >= 0 Then
                 If DataGrid2.Item(DataGrid2.CurrentRowIndex, 1).ToString.Trim <> String.Empty Then
                     If m_dtTitulos.Rows.Count > 0 Then
-                        filas = m_dtTitulos.Select("cod_tablero =" & mv_iTablero & " AND nombre_objeto = '" & DataGrid2.Item(DataGrid2.CurrentRowIndex, 1).ToString & "'")
+                        filas = m_dtTitulos.Select("cod_tablero =" & mv_iTablero & " AND nombre_objeto = '" & DataGrid2.Item(DataGrid2.CurrentRowIndex, 1).ToString.Replace("'", "''") & "'")
                         If filas.Length > 0 Then
                             fila = filas(0)
                             titulo = fila.Item("nombre_objeto").ToString.Trim()
@@ -281,7 +281,7 @@ Partial Public Class xEBC310012
                         If titulo.Trim <> String.Empty Then
                             ' Every indicator filed under the removed title is deleted, not just
                             ' the first one.
-                            filas = m_dtIndiDefinidos.Select("cod_tablero =" & mv_iTablero & " AND tit_conf = '" & titulo & "'", String.Empty, DataViewRowState.CurrentRows)
+                            filas = m_dtIndiDefinidos.Select("cod_tablero =" & mv_iTablero & " AND tit_conf = '" & titulo.Replace("'", "''") & "'", String.Empty, DataViewRowState.CurrentRows)
                             For Each fila In filas
                                 fila.Delete()
                             Next
