@@ -140,6 +140,7 @@ Namespace eBook.Forms
 				' adapter. This runs after the renumbering above, so the new LastCol values are
 				' saved too.
 				con_DataTable.DataAdapter.Update(dtConfigData)
+				OpcionSobreescribir = False
 
 				oConfigTablero.update_AllowZeros(bbiFormatoCeldasHabilitarValoresCeros.Checked)
 
@@ -296,11 +297,12 @@ Namespace eBook.Forms
 					CLS_Excel.Save2ExcelFile(dtExport, sFullPath)
 					sExcelPath = String.Format("{0}{1}", Funciones.mod_path_(sDirectory), sFileName)
 					oStartInfo = New ProcessStartInfo
-					Dim oProcess As New Process
-					oStartInfo.FileName = sExcelPath
-					oStartInfo.WorkingDirectory = sDirectory
-					oProcess.StartInfo = oStartInfo
-					oProcess.Start()
+					Using oProcess As New Process
+						oStartInfo.FileName = sExcelPath
+						oStartInfo.WorkingDirectory = sDirectory
+						oProcess.StartInfo = oStartInfo
+						oProcess.Start()
+					End Using
 					' The path is kept for the import step. Import is enabled only after an export
 					' has succeeded.
 					sExcelFilePath = sExcelPath
@@ -353,7 +355,7 @@ Namespace eBook.Forms
 									If GetType(DateTime).Equals(dtGrid.Columns(oColumn.ColumnName).DataType) Then
 										If IsDate(oDataRow(oColumn)) Then
 											oNewRow(oColumn.ColumnName) = oDataRow(oColumn)
-										Else
+										ElseIf Not oDataRow(oColumn).ToString.Trim = String.Empty Then
 											Dim dateFormats As String() = {"M/dd/yyyy", "dd/MM/yyyy", "dd-MM-yy", "dd-MM-yyyy", "dd/MM/yy H:mm"}
 											Dim sValor As String = CStr(oDataRow(oColumn))
 											' Text that is not a valid date is tried against these
