@@ -43,7 +43,7 @@ Namespace eBook.Forms
             Dim Total As Integer = 0
             ' The total is rounded to a whole number. An empty or null sum leaves it at 0, so the
             ' first code filled in is 100. A sum of 350.40 gives code 450.
-            Dim oRes As Object = CType(GC_DETALLES_1.DataSource, DataView).Table.Compute("SUM(DETALLEEBC.VALORPRODUCTO)", String.Empty)
+            Dim oRes As Object = CType(GC_DETALLES_1.DataSource, DataView).Table.Compute("SUM(VALORPRODUCTO)", String.Empty)
             If Not oRes Is Nothing Then
                 If Not IsDBNull(oRes) Then
                     If IsNumeric(oRes) Then
@@ -97,10 +97,10 @@ Namespace eBook.Forms
                 If _RegistroUpdate < GridView3.DataSource.Count Then
                     Try
                         Dim CodCaracteristica As Integer = CInt(CType(GridView3.DataSource.Item(_RegistroUpdate).Row, DataRow).Item("COD_CARACTERISTICA"))
-                        ' Every row whose code is above the clicked row's code moves up by 100
+                        ' Every row whose code is at or above the clicked row's code moves up by 100
                         ' before the new row is added. For example, with a clicked code of 200,
-                        ' rows 300 and 400 become 400 and 500, and the new row takes code 200.
-                        Dim arrAux As DataRow() = _Tabla.Select("COD_CARACTERISTICA>" & CStr(CodCaracteristica))
+                        ' rows 200, 300 and 400 become 300, 400 and 500, and the new row takes code 200.
+                        Dim arrAux As DataRow() = _Tabla.Select("COD_CARACTERISTICA>=" & CStr(CodCaracteristica))
                         If arrAux Is Nothing = False Then
                             If arrAux.Length > 0 Then
                                 For i As Integer = 0 To arrAux.Length - 1
