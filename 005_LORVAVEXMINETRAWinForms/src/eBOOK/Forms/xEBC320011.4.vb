@@ -64,13 +64,12 @@ Namespace eBook.Forms
                             ' date.
                             If DrHijo("Tipo_ejecucion").ToString.Trim = "Fecha" AndAlso IsDate(DrHijo("Ejecucion").ToString.Trim) Then
 
-                                ' Entries are appended back to back with no separator between
-                                ' them.
-                                txtLiteralInfo.Text = txtLiteralInfo.Text & IIf(txtLiteralInfo.Text = String.Empty, "Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & Format(CDate(DrHijo("Ejecucion").ToString.Trim), "HH:mm:ss"), "Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & Format(CDate(DrHijo("Ejecucion").ToString.Trim), "HH:mm:ss"))
+                                ' Entries after the first are preceded by a " - " separator.
+                                txtLiteralInfo.Text = txtLiteralInfo.Text & IIf(txtLiteralInfo.Text = String.Empty, "Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & Format(CDate(DrHijo("Ejecucion").ToString.Trim), "HH:mm:ss"), " - Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & Format(CDate(DrHijo("Ejecucion").ToString.Trim), "HH:mm:ss"))
 
                             Else
 
-                                txtLiteralInfo.Text = txtLiteralInfo.Text & IIf(txtLiteralInfo.Text = String.Empty, "Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim, "Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim)
+                                txtLiteralInfo.Text = txtLiteralInfo.Text & IIf(txtLiteralInfo.Text = String.Empty, "Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim, " - Última " & DrHijo("Descripcion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim & " " & DrHijo("Ejecucion").ToString.Trim)
 
                             End If
 
@@ -197,7 +196,7 @@ Namespace eBook.Forms
                         ' compared unquoted, so text that is not a number on a numeric column
                         ' throws and ends in the error box.
                         If TIPO_COLUMNA_BUSQUEDA = "System.String" Or TIPO_COLUMNA_BUSQUEDA = "System.DateTime" Then
-                            resultado = NO_CONFORMIDADES.Select(COLUMNA_BUSQUEDA & " = '" & sender.Text.ToString & "'")
+                            resultado = NO_CONFORMIDADES.Select(COLUMNA_BUSQUEDA & " = '" & Replace(sender.Text.ToString, "'", "''") & "'")
                         Else
                             resultado = NO_CONFORMIDADES.Select(COLUMNA_BUSQUEDA & " = " & sender.Text.ToString)
                         End If
