@@ -32,11 +32,12 @@ Partial Public Class xEBC320011
     ''' <param name="tablaDatos">Tabla de datos que se lee</param>
     ''' <param name="campoConteo">Campo usado para contar los registros</param>
     Private Sub CargarDatosTabla(campos As String, tablaDatos As String, campoConteo As String)
+        Dim l_connection As SqlConnection = Nothing
+        Dim l_datareader As SqlDataReader = Nothing
         Try
             [Cursor] = Cursors.WaitCursor
-            Dim l_connection As New SqlConnection(CONFIG.SystemConnectionString)
+            l_connection = New SqlConnection(CONFIG.SystemConnectionString)
             Dim l_command As New SqlCommand(Global.y.a(183081823) + campoConteo + Global.y.a(183081907) + tablaDatos, l_connection)
-            Dim l_datareader As SqlDataReader
             l_connection.Open()
             BarraSt.Visible = True
             BarraP.Visible = True
@@ -84,6 +85,8 @@ Partial Public Class xEBC320011
         Finally
             ' The progress controls are hidden and the cursor restored whether the load succeeded
             ' or failed.
+            If l_datareader IsNot Nothing Then l_datareader.Close()
+            If l_connection IsNot Nothing Then l_connection.Dispose()
             BarraP.Visible = False
             BarraSt.Visible = False
             [Cursor] = Cursors.Default
@@ -93,9 +96,9 @@ Partial Public Class xEBC320011
     Private Sub IniciarSelectorCuentas()
         Dim h As MethodInvoker = New MethodInvoker(AddressOf CargarNodosPadre)
         Me.aa = New xEBC330011
-        ' Invoke runs the delegate synchronously on the thread that owns aa, so the next line runs
-        ' only after getNodosPadre has returned.
-        Me.aa.Invoke(h)
+        ' The delegate runs synchronously on this thread, which also created aa, so the next line
+        ' runs only after getNodosPadre has returned.
+        h.Invoke()
         Console.WriteLine(Global.y.a(183081931))
     End Sub
 
