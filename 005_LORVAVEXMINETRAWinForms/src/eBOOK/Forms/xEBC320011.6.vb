@@ -40,10 +40,9 @@ Partial Public Class xEBC320011
             ' column order above.
             Dim oListDireccion As String() = texto.Split("|"c)
 
-            ' The Empresa value also sets how many leading key parts are kept: Empresa "4" gives
-            ' Hasta 3 and keeps parts 0 to 3. A non-numeric value, or a count above eight, ends in
-            ' the error message below. A value of zero or less leaves the buffer empty.
-            Dim Hasta As Integer = CInt(CDbl(Retorna) - 1)
+            ' Every key part is kept, so the key always holds the eight columns above in the
+            ' same order.
+            Dim Hasta As Integer = oListDireccion.Length - 1
 
             Dim i As Integer = 0
             Dim buffer As String = String.Empty
