@@ -222,11 +222,11 @@ Partial Public Class xEBC340010
                 DtRow.ItemArray = dvalues
                 DtdatosDestinoArchivosFormato.Rows.Add(DtRow)
             End While
-			sdrBook.Close()
-			cnnBook.Dispose()
         Catch ex As Exception
             MessageBox.Show("Error al ejecutar el método " + ex.TargetSite.Name.Trim + " - " + ex.Message, "Mensaje del Sistema", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If sdrBook IsNot Nothing Then sdrBook.Close()
+            If cnnBook IsNot Nothing Then cnnBook.Dispose()
             prgProgreso.Visible = False
             lblProgreso.Visible = False
             Cursor = Cursors.Default
@@ -238,8 +238,9 @@ Partial Public Class xEBC340010
 
 		Me.CatalogosCuentas = New xEBC330011
 
-		'Con el objeto Invoke, se le establece al formulario que atrape el error de que el objeto UserControl este siendo usando por un hilo diferente
-		CatalogosCuentas.Invoke(delegadoInstanciarSplashScreen)
+		' The form has no window handle, so its Invoke would throw; the delegate runs here, on the
+		' thread that created the form, and ShowDialog later makes the handle on the UI thread.
+		delegadoInstanciarSplashScreen.Invoke()
 		Console.WriteLine("Constructor del SplashScreen")
 	End Sub
 
@@ -250,9 +251,9 @@ Partial Public Class xEBC340010
 	End Sub
 
 	Private Sub txtNumeric_Leave_(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-		' Every non-control key is swallowed, so only control keys such as Backspace reach the
-		' editor.
-		If (Not Char.IsControl(e.KeyChar)) Then
+		' Every non-control key other than a digit is swallowed, so only digits and control keys
+		' such as Backspace reach the editor.
+		If (Not Char.IsControl(e.KeyChar)) AndAlso (Not Char.IsDigit(e.KeyChar)) Then
 			e.Handled = True
 		End If
     End Sub
