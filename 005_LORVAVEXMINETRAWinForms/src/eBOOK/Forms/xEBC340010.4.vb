@@ -73,7 +73,7 @@ Partial Public Class xEBC340010
             Dim r1 As DataRow
             'B - Se agrega la validación de existencia de filas en la tabla
             If Ayudatable IsNot Nothing AndAlso Ayudatable.Rows.Count > 0 Then
-                r1 = Funciones.ayudaF4x_(Ayudatable, editor.RepositoryItemButtonEdit.EditValue, "Listado de Halles", "ID_CONTROL", "ID_CONTROL", _
+                r1 = Funciones.ayudaF4x_(Ayudatable, editor.EditValue, "Listado de Halles", "ID_CONTROL", "ID_CONTROL", _
                                String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
                 If r1 IsNot Nothing Then
                     editor.EditValue = r1("ID_CONTROL").ToString.Trim
