@@ -409,7 +409,7 @@ Namespace eBook.Forms
                         End If
 
                     Catch
-
+                        Throw
                     End Try
 
                 End If
@@ -457,7 +457,7 @@ Namespace eBook.Forms
                         GridView2.DataSource.Table.Rows.InsertAt(copyRow, intCurrentRecodID)
 
                     Catch
-
+                        Throw
                     End Try
 
                 End If
