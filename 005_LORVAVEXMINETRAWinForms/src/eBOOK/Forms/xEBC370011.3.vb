@@ -116,7 +116,7 @@ Partial Public Class xEBC370011
                                 End If
                             Case KeyDictionary.ToKey
                                 Dim data As New CLS_DATA(SystemConnectionString)
-                                data.SetDataAdapter_([GLOBAL].StoreProcedure.SP_DICTIONARY_PROGRAM_INSERT)
+                                data.SetDataAdapter_("select * from plct_logic_validator")
                                 dt_ = New DataTable(CoreFoundation.eBook.BusinessEntities.[GLOBAL].TABLES.eBOOK_PROGRAM_DESIGN)
                                 data.DataAdapter.Fill(dt_)
                                 Dim tablero_resultado_ As DataRow() = dt_.Select("TableroId = " & txCodigoTablero.Text.Trim & "")
@@ -175,6 +175,7 @@ Partial Public Class xEBC370011
                                             Else
                                                 dr_data = Nothing
                                             End If
+                                            xform.Dispose()
                                             Me.Dispose()
                                         Else
                                             MessageBox.Show([GLOBAL].MESSAGE.INSERT_DUPLICATED_ERROR, [GLOBAL].MESSAGE.DATABASE_ERROR_CAPTION, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
