@@ -161,6 +161,8 @@ Public Class xEBC420011
             ' This must run before the node is added below. It removes the node from its old
             ' parent, and a TreeNode cannot be added while it still belongs to a tree.
             UpdateTreePosition(sourceNode, oSelectedNode, True)
+            ' The node is still attached only when the update did not complete.
+            If sourceNode.TreeView IsNot Nothing Then Exit Sub
             If oSelectedNode Is Nothing Then
                 oTree.Nodes.Add(sourceNode)
             Else
@@ -215,6 +217,8 @@ Public Class xEBC420011
             End If
 
         Catch ex As Exception
+            ' Recursive calls pass the error up so the outer call leaves the node in place.
+            If Not blnDeleteSource Then Throw
             MessageBox.Show("Generando error: " & ex.Message)
         Finally
             Me.Cursor = Cursors.Default
