@@ -357,8 +357,11 @@ Namespace eBook.Forms
                                     If _TemplateFilterCopy.Save() >= 0 Then
                                         Me.CargarPlantillas()
                                         Windows.Forms.MessageBox.Show("La condición se eliminó correctamente.", "Configurar Plantilla", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
+                                    Else
+                                        .FilterId = .FilterId * -1
                                     End If
                                 Catch ex As Exception
+                                    .FilterId = .FilterId * -1
                                     Windows.Forms.MessageBox.Show(ex.Message)
                                 End Try
                             End With
