@@ -58,7 +58,7 @@ Public Class xEBC450012
                     End If
                 Else
                     MessageBox.Show("El nuevo nombre del clasificador no puede permanecer vacio!")
-                    txtNewName.Focus()
+                    txtOldName.Focus()
                 End If
             Catch ex As Exception
                 MessageBox.Show("Error: " & ex.Message)
