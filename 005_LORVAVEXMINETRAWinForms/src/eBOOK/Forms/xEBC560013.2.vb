@@ -76,9 +76,12 @@ Partial Public Class xEBC560013
                                     oRepositoryItemCheckEdit_Verde.Appearance.BorderColor = ColorsUtilities.COLOR_EDITOR_TEXTO
                                     oRepositoryItemCheckEdit_Verde.Name = "RepositoryItemCheckEdit_Verde"
                                     GridControl1.RepositoryItems.Add(oRepositoryItemCheckEdit_Verde)
-                                    ' This path expects the column to be named "Firmado" and has
-                                    ' no "FirmadoCtrl" alternative.
-                                    Me.ViewMain.Columns("Firmado").ColumnEdit = oRepositoryItemCheckEdit_Verde
+                                    ' The column may be named "Firmado" or "FirmadoCtrl".
+                                    If Not Me.ViewMain.Columns.ColumnByFieldName("Firmado") Is Nothing Then
+                                        Me.ViewMain.Columns("Firmado").ColumnEdit = oRepositoryItemCheckEdit_Verde
+                                    Else
+                                        Me.ViewMain.Columns("FirmadoCtrl").ColumnEdit = oRepositoryItemCheckEdit_Verde
+                                    End If
                                 End If
                             End If
                         End If
@@ -129,14 +132,16 @@ Partial Public Class xEBC560013
     End Sub
     'Para la validación de la columna en la grilla
     Private Sub GridView_MainLayoutChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs)
+        Dim bClearedHere As Boolean = False
         Try
             If ka.AllowEditOnGrid Then
                 ' The flag is cleared before any cell is written, so the values set below do not
-                ' start another fill pass through this handler. Finally sets it back even when an
-                ' error was swallowed.
+                ' start another fill pass through this handler. Finally sets it back, if this call
+                ' cleared it, even when an error occurred.
                 If bEnableEvents Then
                     With Me
                         .bEnableEvents = False
+                        bClearedHere = True
                         Me.Cursor = Cursors.WaitCursor
                         Dim oBook = (New CLS_Book).GetBook(Me.ka.SourceId)
                         Dim oTemplate = New CLS_Template(oBook.TemplateId)
@@ -196,11 +201,14 @@ Partial Public Class xEBC560013
                     End With
                 End If
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(String.Format("Error al completar los datos de la fila: {0}", ex.Message))
         Finally
             SetProgramMessage(String.Empty)
             Me.Cursor = Cursors.Default
-            bEnableEvents = True
+            If bClearedHere Then
+                bEnableEvents = True
+            End If
         End Try
     End Sub
 
