@@ -117,11 +117,31 @@ Partial Public Class xEBC560013
 
 #Region "Fomulario"
     ''' <summary>
-    ''' Runs in this order: stop the background task, drop the "Foco" column, save the layout, then
-    ''' warn about unsaved edits. The layout is saved before that warning, so it is kept even when
-    ''' closing is then cancelled.
+    ''' Runs in this order: warn about unsaved edits, stop the background task, drop the "Foco"
+    ''' column, then save the layout. When closing is cancelled at that warning, nothing else is
+    ''' done.
     ''' </summary>
     Private Sub xEBC560013_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs)
+        Dim dtbObjetos As DataTable = Me.GridControl1.DataSource
+        If dtbObjetos IsNot Nothing Then
+            If dtbObjetos.Rows.Count > 0 Then
+                ' The prompt is shown only when the subset allows grid editing and the table has
+                ' rows with pending changes. Answering No keeps the window open. Answering Yes
+                ' closes it without saving those changes.
+                If Me.m_SubSet.AllowEditOnGrid Then
+                    Dim dtbCambios = dtbObjetos.GetChanges
+                    If dtbCambios IsNot Nothing Then
+                        If dtbCambios.Rows.Count > 0 Then
+                            Dim dr As DialogResult = MessageBox.Show(lc(m_Literal, 14577), "Cambios Realizados", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                            If dr = Windows.Forms.DialogResult.No Then
+                                e.Cancel = True
+                                Exit Sub
+                            End If
+                        End If
+                    End If
+                End If
+            End If
+        End If
         If Me.m_AllowEditLayout Then
             Me.SetProgramMessage(lc(m_Literal, 14538))
 
@@ -165,25 +185,6 @@ Partial Public Class xEBC560013
             End If
         End If
         Me.SetProgramMessage(lc(m_Literal, 14540))
-        Dim dtbObjetos As DataTable = Me.GridControl1.DataSource
-        If dtbObjetos IsNot Nothing Then
-            If dtbObjetos.Rows.Count > 0 Then
-                ' The prompt is shown only when the subset allows grid editing and the table has
-                ' rows with pending changes. Answering No keeps the window open. Answering Yes
-                ' closes it without saving those changes.
-                If Me.m_SubSet.AllowEditOnGrid Then
-                    Dim dtbCambios = dtbObjetos.GetChanges
-                    If dtbCambios IsNot Nothing Then
-                        If dtbCambios.Rows.Count > 0 Then
-                            Dim dr As DialogResult = MessageBox.Show(lc(m_Literal, 14577), "Cambios Realizados", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-                            If dr = Windows.Forms.DialogResult.No Then
-                                e.Cancel = True
-                            End If
-                        End If
-                    End If
-                End If
-            End If
-        End If
         Me.SetProgramMessage(String.Empty)
     End Sub
 
