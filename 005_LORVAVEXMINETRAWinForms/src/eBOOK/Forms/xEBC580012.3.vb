@@ -52,14 +52,14 @@ Partial Public Class xEBC580012
 
     Private Function Validate_Subset() As Boolean
         Try
-            ' This checks the untrimmed text, so a value made only of spaces passes here, while
-            ' Fill_Subset stores it trimmed.
-            If String.IsNullOrEmpty(sbeSubsetCode.Text) Then
+            ' A value made only of spaces is rejected here, matching the trimmed value that
+            ' Fill_Subset stores.
+            If String.IsNullOrWhiteSpace(sbeSubsetCode.Text) Then
                 MessageBox.Show("Debe ingresar un código válido para el Subconjunto")
                 sbeSubsetCode.Focus()
                 Return False : Exit Function
             End If
-            If String.IsNullOrEmpty(sbeSubsetTitle.Text) Then
+            If String.IsNullOrWhiteSpace(sbeSubsetTitle.Text) Then
                 MessageBox.Show("Debe ingresar un valor válido para el título del Subconjunto")
                 sbeSubsetTitle.Focus()
                 Return False : Exit Function
