@@ -24,7 +24,7 @@ Namespace eBook.Forms
             ' their old values. The caller is not told this happened.
             Try
                 With Me.mSubset
-                    ' Code and title are trimmed here, but IsValid tests the untrimmed text.
+                    ' Code and title are trimmed here; IsValid rejects text that is only white space.
                     .Code = txtCode.Text.Trim
                     .Title = Me.txtTitle.Text.Trim
                     .AllowNew = Me.prilazaAllowNew.Checked
@@ -76,12 +76,12 @@ Namespace eBook.Forms
         ''' </summary>
         Private Function IsValid() As Boolean
             Try
-                If String.IsNullOrEmpty(Me.txtCode.Text) Then
+                If String.IsNullOrWhiteSpace(Me.txtCode.Text) Then
                     MessageBox.Show("eBOOK.InternalBooks.xEBC580013.msg.NotCode")
                     Me.txtCode.Focus()
                     Return False
                 End If
-                If String.IsNullOrEmpty(Me.txtTitle.Text) Then
+                If String.IsNullOrWhiteSpace(Me.txtTitle.Text) Then
                     MessageBox.Show("eBOOK.InternalBooks.xEBC580013.msg.NotTitle")
                     Me.txtTitle.Focus()
                     Return False
