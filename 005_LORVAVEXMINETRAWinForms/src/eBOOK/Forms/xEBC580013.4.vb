@@ -60,7 +60,7 @@ Namespace eBook.Forms
                     End If
                 Else
                     MessageBox.Show("Debe seleccionar primero el libro al que desea seleccionar el registro relacionado.")
-                    Me.cbxReferenceDet.Focus()
+                    Me.txtChildId.Focus()
                 End If
             Catch ex As Exception
                 MessageBox.Show(String.Format("Error al desplegar la búsqueda. Debido al siguiente error del sistema: {0}", ex.Message))
