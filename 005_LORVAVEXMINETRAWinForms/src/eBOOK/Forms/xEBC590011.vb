@@ -195,7 +195,8 @@ Public Class xEBC590011
                     End If
                 End If
 
-            Catch
+            Catch ex As Exception
+                MessageBox.Show(String.Format("Error al intentar eliminar un subconjunto. Detalle: {0}", ex.Message))
             Finally
                 'Returns the mouse cursor to the normal status
                 Me.Cursor = Cursors.Default
