@@ -128,7 +128,12 @@ Public Class xCRC130010
                         ' Annulment is saved as a negated Id, so Id 12 is saved as -12. With no
                         ' focused row, this line throws and the Catch reports it.
                         .Id = -.Id
-                        CLS_CampainBAL.Save(_TmpInfo)
+                        Try
+                            CLS_CampainBAL.Save(_TmpInfo)
+                        Catch
+                            .Id = -.Id
+                            Throw
+                        End Try
                         GridControl1.DataSource = CLS_CampainBAL.FindBy(New CLS_CampainInfo)
                     End If
                 End With

@@ -254,6 +254,7 @@ Public Class xEBC570011
                                     Me.ListTemplate()
                                 End If
                             Catch ex As Exception
+                                TheSelectedEmailTemplate.Id = TheSelectedEmailTemplate.Id * -1
                                 MessageBox.Show(ex.Message)
                             End Try
                         End If

@@ -128,10 +128,15 @@ Namespace eBook.Forms
 
                         If connectionInfo IsNot Nothing Then
                             ' Deactivation saves the entry with its Id negated, e.g. Id 42 is
-                            ' saved as -42. The focused row object keeps the negated Id until the
-                            ' grid is refilled, and an Id of 0 stays 0.
+                            ' saved as -42. After a successful save the focused row object keeps the
+                            ' negated Id until the grid is refilled, and an Id of 0 stays 0.
                             connectionInfo.Id = connectionInfo.Id * -1
-                            Me.BusinessLayer.Save(connectionInfo)
+                            Try
+                                Me.BusinessLayer.Save(connectionInfo)
+                            Catch
+                                connectionInfo.Id = connectionInfo.Id * -1
+                                Throw
+                            End Try
                             MessageBox.Show(CStr(xEBC730030), CStr(xEBC730013), MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                             Call Me.FillDataInGrid()

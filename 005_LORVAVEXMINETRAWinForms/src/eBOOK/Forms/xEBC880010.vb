@@ -139,7 +139,12 @@ Public Class xEBC880010
                                     ' of 0 stays 0, and a negative Id turns positive again.
                                     .Id *= -1
                                 End With
-                                BalObj.Save(infoc)
+                                Try
+                                    BalObj.Save(infoc)
+                                Catch
+                                    infoc.Id *= -1
+                                    Throw
+                                End Try
                                 MessageBox.Show(yFunctions.MensajeGrabarNuevoRegistro, yFunctions.Guardar, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 llenarGrid()
                             End If
