@@ -136,7 +136,12 @@ Namespace eBook.Forms
                                 ' as -42. The bound row object itself is changed before LoadData
                                 ' rebinds the grid.
                                 deleteProcessInfo.Id = deleteProcessInfo.Id * -1
-                                deleteProcess.Save(deleteProcessInfo)
+                                Try
+                                    deleteProcess.Save(deleteProcessInfo)
+                                Catch
+                                    deleteProcessInfo.Id = deleteProcessInfo.Id * -1
+                                    Throw
+                                End Try
                                 LoadData()
                                 MessageBox.Show(Helper.MSG0027, Helper.MSG0028, MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
