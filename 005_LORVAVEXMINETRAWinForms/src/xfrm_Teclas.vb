@@ -100,6 +100,7 @@ Partial Public Class xfrm_Teclas
                     objForm.Show()
                 Else
                     objForm.ShowDialog()
+                    objForm.Dispose()
                 End If
             Catch objException As Exception
                 Call MessageBox.Show(String.Format(ErrorControl.UnexpectedError, objException.Message))
@@ -122,6 +123,7 @@ Partial Public Class xfrm_Teclas
                     objForm.Show()
                 Else
                     objForm.ShowDialog()
+                    objForm.Dispose()
                 End If
             Catch objException As Exception
                 Call MessageBox.Show(String.Format(ErrorControl.UnexpectedError, objException.Message))

@@ -241,20 +241,20 @@ Partial Public Class xEBC820010
                 Dim winf As New xEBC860010
                 With winf
                     .CtrL_SeguimientoEmpresas1.idConfigIntegrador = idIntegrador
+                    .CtrL_SeguimientoEmpresas1.ClientGridView.OptionsView.ColumnAutoWidth = False
+                    .CtrL_SeguimientoEmpresas1.ClientGridView.BestFitColumns()
+                    .CtrL_SeguimientoEmpresas1.XtraSchedulerView.OptionsView.ColumnAutoWidth = False
+                    .CtrL_SeguimientoEmpresas1.XtraSchedulerView.BestFitColumns()
                     If Not ParentForm Is Nothing Then
                         winf.MdiParent = Me.ParentForm
                         winf.Show()
                     Else
                         winf.ShowDialog()
+                        winf.Dispose()
                     End If
-                    ' The With block keeps its own reference to the form, so clearing winf does
-                    ' not affect the best-fit calls below. In the modal branch those calls run
-                    ' only after the dialog has closed.
+                    ' The With block keeps its own reference to the form, so clearing winf only
+                    ' drops the local variable.
                     winf = Nothing
-                    .CtrL_SeguimientoEmpresas1.ClientGridView.OptionsView.ColumnAutoWidth = False
-                    .CtrL_SeguimientoEmpresas1.ClientGridView.BestFitColumns()
-                    .CtrL_SeguimientoEmpresas1.XtraSchedulerView.OptionsView.ColumnAutoWidth = False
-                    .CtrL_SeguimientoEmpresas1.XtraSchedulerView.BestFitColumns()
                 End With
             Else
                 MessageBox.Show("No has seleccionado ningún registro", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -318,6 +318,7 @@ Partial Public Class xEBC820010
                     winf.Show()
                 Else
                     winf.ShowDialog()
+                    winf.Dispose()
                 End If
                 ' Clearing the local variable does not close the window. In the MDI branch the
                 ' form stays open as a child of the parent form.
