@@ -212,6 +212,8 @@ Public Class xEBC820020
                 Dim Visor As New xEBC860020
                 With Visor
                     .CTRL_Integrator1.idConfigIntegrador = oId
+                    .CTRL_Integrator1.DataGridView.OptionsView.ColumnAutoWidth = False
+                    .CTRL_Integrator1.ViewLista.OptionsView.ColumnAutoWidth = False
                     'se incluyo una verificacion por que si siempre te lo estaba creando
                     'cada vez que mandabas a llamar la pantalla
                     If Not Me.ParentForm Is Nothing Then
@@ -219,14 +221,11 @@ Public Class xEBC820020
                         Visor.Show()
                     Else
                         Visor.ShowDialog()
+                        Visor.Dispose()
                     End If
-                    ' The With block holds its own reference to the form, so clearing Visor does
-                    ' not stop the two lines below. They run right after Show returns in the MDI
-                    ' case, or only after the modal dialog has closed otherwise.
+                    ' The With block holds its own reference to the form, so clearing Visor only
+                    ' drops the local variable.
                     Visor = Nothing
-
-                    .CTRL_Integrator1.DataGridView.OptionsView.ColumnAutoWidth = False
-                    .CTRL_Integrator1.ViewLista.OptionsView.ColumnAutoWidth = False
                 End With
             Else
                 MessageBox.Show("Seleccione un registro.", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
