@@ -347,7 +347,7 @@ Partial Public Class xCRC150410
             ' editors are only unbound, and the row stays as it is.
             If mIsNewLocation Then
                 If Not GridControlClientConsignee.DataSource Is Nothing AndAlso GridViewClientConsignee.DataRowCount > 0 Then
-                    GridViewClientConsignee.DeleteRow(GridViewClientConsignee.GetFocusedDataSourceRowIndex)
+                    GridViewClientConsignee.DeleteRow(GridViewClientConsignee.FocusedRowHandle)
                 End If
             End If
             mIsNewLocation = False
@@ -400,7 +400,7 @@ Partial Public Class xCRC150410
                 ' The row is deleted only after the user confirms, and it is the focused one.
                 If MessageBox.Show(CF.LC.GetLiteral(96), CF.LC.GetLiteral(94), _
                                    MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    GridViewClientConsignee.DeleteRow(Me.GridViewClientConsignee.GetFocusedDataSourceRowIndex)
+                    GridViewClientConsignee.DeleteRow(Me.GridViewClientConsignee.FocusedRowHandle)
                 End If
             End If
         Catch ex As Exception

@@ -268,7 +268,7 @@ Partial Public Class xCRC150510
                 ' The row is removed only while it is still being added. In every case Dc is
                 ' cleared afterwards, so a second cancel never deletes an existing row.
                 If RelationshipsGridView.DataSource IsNot Nothing AndAlso RelationshipsGridView.DataRowCount > 0 Then
-                    RelationshipsGridView.DeleteRow(RelationshipsGridView.GetFocusedDataSourceRowIndex)
+                    RelationshipsGridView.DeleteRow(RelationshipsGridView.FocusedRowHandle)
                 End If
             End If
             Dc = False
@@ -337,7 +337,7 @@ Partial Public Class xCRC150510
 
                 If MessageBox.Show("Do you really want to delete the selected item?", "Are you sure?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     ' The focused row is removed only after the user confirms with Yes.
-                    RelationshipsGridView.DeleteRow(RelationshipsGridView.GetFocusedDataSourceRowIndex)
+                    RelationshipsGridView.DeleteRow(RelationshipsGridView.FocusedRowHandle)
                 End If
 
             End If

@@ -115,7 +115,7 @@ Partial Public Class xCRC150011
             ' Rows that already existed are only reset, never deleted, when editing is cancelled.
             If gb Then
                 If Me.grvProviders.DataSource IsNot Nothing AndAlso Me.grvProviders.DataRowCount > 0 Then
-                    Me.grvProviders.DeleteRow(Me.grvProviders.GetFocusedDataSourceRowIndex)
+                    Me.grvProviders.DeleteRow(Me.grvProviders.FocusedRowHandle)
                 End If
             End If
             gb = False
@@ -160,7 +160,7 @@ Partial Public Class xCRC150011
         Try
             If (Me.grvProviders.DataSource IsNot Nothing AndAlso Me.grvProviders.DataRowCount > 0) Then
                 If MessageBox.Show("¿Desea eliminar el registro en edición?", Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                    Me.grvProviders.DeleteRow(Me.grvProviders.GetFocusedDataSourceRowIndex)
+                    Me.grvProviders.DeleteRow(Me.grvProviders.FocusedRowHandle)
                     gb = False
                 End If
             End If

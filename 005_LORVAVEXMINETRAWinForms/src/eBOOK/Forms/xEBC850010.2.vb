@@ -118,7 +118,7 @@ Partial Public Class xEBC850010
             If ia Then
                 If Me.DetailsGridView.DataSource IsNot Nothing Then
                     If Me.DetailsGridView.DataRowCount > 0 Then
-                        Me.DetailsGridView.DeleteRow(Me.DetailsGridView.GetFocusedDataSourceRowIndex)
+                        Me.DetailsGridView.DeleteRow(Me.DetailsGridView.FocusedRowHandle)
                     End If
                 End If
             End If
@@ -168,7 +168,7 @@ Partial Public Class xEBC850010
             If Me.DetailsGridView.DataSource IsNot Nothing Then
                 If Me.DetailsGridView.DataRowCount > 0 Then
                     If MessageBox.Show(My.Resources.gUI_DeleteConfirmation, My.Resources.gUI_ConfirmationOptionCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        Me.DetailsGridView.DeleteRow(Me.DetailsGridView.GetFocusedDataSourceRowIndex)
+                        Me.DetailsGridView.DeleteRow(Me.DetailsGridView.FocusedRowHandle)
                     End If
                 End If
             End If
@@ -366,6 +366,7 @@ Partial Public Class xEBC850010
                 ' An existing notes form is reused unless its last result was Cancel. ShowDialog
                 ' does not dispose it on close, so it can be shown again and passed to Save.
                 If frmNotes Is Nothing OrElse frmNotes.DialogResult = Windows.Forms.DialogResult.Cancel Then
+                    If frmNotes IsNot Nothing Then frmNotes.Dispose()
                     If ClientId > 0 Then
                         Me.frmNotes = New xEBN180021(Me.BookHeaderXtraUserControlPrincipal.Book.HeaderTableName, ClientId)
                     Else
