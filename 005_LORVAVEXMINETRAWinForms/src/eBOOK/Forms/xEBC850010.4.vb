@@ -294,7 +294,8 @@ Namespace eBook.Forms
                                 If (Not config Is Nothing) Then
                                     'se agrega la columna derelacion con el padre para la guradar en cada item 
 
-                                    xBHUC.objDocumentUI.WriteinHeaderField(config.RelationFieldName, ClientId)
+                                    Dim headerRelationNumber As String = GetRelationDocumentNumber(config)
+                                    xBHUC.objDocumentUI.WriteinHeaderField(config.RelationFieldName, If(headerRelationNumber <> String.Empty, headerRelationNumber, ClientId))
                                     'procedemos a grabar el libro
                                     xBHUC.Save()
                                 End If
@@ -314,11 +315,12 @@ Namespace eBook.Forms
                                     'ahora procedemos a grabar el info de cabecera del detalle tabular
                                     Dim rows As DataRow() = DirectCast(xTBUC.BookGridControl.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
 
-                                    ' Every current row gets ClientId in the relation field before
-                                    ' Update, including rows added in the grid. Deleted rows are
-                                    ' left out by CurrentRows.
+                                    ' Every current row gets the parent relation value in the relation
+                                    ' field before Update, including rows added in the grid. Deleted
+                                    ' rows are left out by CurrentRows.
+                                    Dim detailRelationNumber As String = GetRelationDocumentNumber(config)
                                     For rIndex As Integer = 0 To rows.Length - 1 Step 1
-                                        rows(rIndex)(config.RelationFieldName) = ClientId
+                                        rows(rIndex)(config.RelationFieldName) = If(detailRelationNumber <> String.Empty, detailRelationNumber, ClientId)
                                     Next
 
                                     ' Attachments are uploaded only after the update.
@@ -338,7 +340,7 @@ Namespace eBook.Forms
 
                 End If
 
-
+                savingStatus = True
 
             Catch ex As Exception
 
@@ -347,6 +349,14 @@ Namespace eBook.Forms
             End Try
 
             Return savingStatus
+        End Function
+
+        Private Function GetRelationDocumentNumber(config As CLS_IntegradorPestanasInfo) As String
+            If (Not config.CampoPadreRelacional Is Nothing AndAlso config.CampoPadreRelacional <> "OC" AndAlso
+                Not RowSelected Is Nothing AndAlso Not IsDBNull(RowSelected(config.CampoPadreRelacional))) Then
+                Return RowSelected(config.CampoPadreRelacional).ToString()
+            End If
+            Return String.Empty
         End Function
 
 
@@ -503,6 +513,8 @@ Namespace eBook.Forms
                             butIndx = butIndx + 1
 
                         Loop
+
+                        additionalButtonsLoadingStatus = True
 
                     Else
                         ' The group is hidden when the configuration returns no buttons.
