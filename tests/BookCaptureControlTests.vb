@@ -61,4 +61,24 @@ Public Class BookCaptureControlTests
     Private Sub Execute(ByVal sql As String)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(sql, _cs)
     End Sub
+
+    ' A memo field of the capture (CTRL_MEMO, as CTRL_BookCapture builds it) shows its column of the document.
+    <Fact>
+    Public Sub MemoField_ShowsTheDocumentsText()
+        Dim dt As New DataTable()
+        dt.Columns.Add("Notas")
+        dt.Rows.Add("Primera nota")
+        Dim shown As Object = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New Form(), memo As New LORVAVEX.MINETRA.WinForms.eBOOK.CTRL_MEMO(New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = "Notas"}, Nothing)
+                    f.Controls.Add(memo)
+                    f.Show()
+                    memo.BindTable(dt)
+                    shown = memo.EditValue
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.Equal("Primera nota", CStr(shown))
+    End Sub
 End Class

@@ -189,4 +189,17 @@ Public Class CoreFoundationMoreTests
         Assert.Single(fields, Function(f) f.FieldName = "DocumentPathChecklist")
     End Sub
 
+    ' A guest-book configuration (CLS_AppExtAssemblyBookConfig, the book Configuracione_Libros_Invitado) saved new and
+    ' then saved again after an edit stays one configuration, with the edit.
+    <Fact>
+    Public Sub GuestBookConfigurationSavedTwiceStaysOne()
+        Dim name = "Ext" & Guid.NewGuid().ToString("N")
+        Dim cfg As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_AppExtAssemblyBookConfig With {.AssemblyName = name, .AssemblyBookName = "Libro", .AssemblyBookDescription = "Nuevo"}
+        cfg.Save()
+        cfg.AssemblyBookDescription = "Editado"
+        cfg.Save()
+        Dim found = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_AppExtAssemblyBookConfig.FindBy(New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_AppExtAssemblyBookConfig With {.AssemblyName = name})
+        Assert.Equal("Editado", Assert.Single(found).AssemblyBookDescription)
+    End Sub
+
 End Class

@@ -27,4 +27,26 @@ Public Class PropertySheetTests
         Assert.Equal("Apellido", campo.Descripcion)
         Assert.Equal(80, campo.Longitud)
     End Sub
+
+    ' The validation-rule dialog (eBook/Forms/xEBC210012) that the sheet opens for a field.
+    ' A range whose a is a lone period (its key filter lets one through) gets the dialog's warning and no rule, where
+    ' it crashed; a pattern's trailing asterisks are dropped, where they stayed as NUL characters.
+    <Theory>
+    <InlineData(2, ".", "5", Nothing, 1)>
+    <InlineData(3, "", "12**", "12", 0)>
+    Public Sub ValidationDialog_WarnsOnALonePeriod_DropsTrailingAsterisks(operador As Integer, a As String, b As String, regla As String, avisos As Integer)
+        Dim dialogo As eBook.Forms.xEBC210012 = Nothing
+        Dim mensajes As List(Of String) = ProgramRunner.Run(
+            Sub()
+                dialogo = New eBook.Forms.xEBC210012()
+                dialogo.Show()
+                SubsetScreensTests.Member(Of DevExpress.XtraEditors.ComboBoxEdit)(dialogo, "cmbOperadores").SelectedIndex = operador
+                SubsetScreensTests.Member(Of Control)(dialogo, "TextEdit1").Text = a
+                SubsetScreensTests.Member(Of Control)(dialogo, "TextEdit2").Text = b
+                SubsetScreensTests.Member(Of Button)(dialogo, "SimpleButton1").PerformClick()
+                If Not dialogo.IsDisposed Then dialogo.Dispose()
+            End Sub)
+        Assert.Equal(avisos, mensajes.Count)
+        Assert.Equal(regla, dialogo.Validacion)
+    End Sub
 End Class

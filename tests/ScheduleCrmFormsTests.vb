@@ -128,4 +128,35 @@ Public Class ScheduleCrmFormsTests
         Assert.Equal({"ana"}, listed.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("AGE_USR_ASIGNADO"))).ToArray())
     End Sub
 
+    ' The schedule's business class (CLS_ScheduleAppointment.Save): an appointment moved to another day leaves a cancelled
+    ' copy whose note cites the day it was first set for, not the new one.
+    <Fact>
+    Public Sub AppointmentMovedToAnotherDay_CancelledCopyCitesTheOldDay()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Dim code = "M" & New Random().Next(100000, 999999)
+        Dim schedule As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ScheduleAppointment With {
+            .ScheduleConfigInfo = New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.BookId = SqlServerFixture.Book(cs, "Agenda_Sistema"), .Code = code}}
+        Dim first As New Date(2030, 3, 10, 9, 0, 0), moved As New Date(2030, 3, 12, 9, 0, 0)
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "ana"}
+        Dim id As Integer
+        Try
+            id = schedule.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo With {
+                .ActivityTypeName = "Visita", .Comment = "Revisar", .StartDate = first,
+                .StatusId = LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo.eStatus.PROGRAMADA})
+            ' The data layer reads an appointment by AGE_PK_CODIGO, which database/'s Agenda_Sistema leaves empty on insert:
+            ' the row's CVE_ENC goes there.
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("UPDATE Agenda_Sistema SET AGE_PK_CODIGO = CVE_ENC WHERE AGC_PK_Clave = '{0}'", code), cs)
+            Dim appointment = schedule.GetEntityObject(id)
+            appointment.StartDate = moved
+            schedule.Save(appointment)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+        Dim notes = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT AGE_COMENTARIO FROM Agenda_Sistema WHERE AGC_PK_Clave = '{0}' AND CVE_ENC <> {1}", code, id), cs)
+        Dim note = CStr(notes.Rows.Cast(Of DataRow).Single()(0))
+        Assert.Contains(first.ToShortDateString(), note)
+        Assert.DoesNotContain(moved.ToShortDateString(), note)
+    End Sub
+
 End Class

@@ -58,4 +58,23 @@ Public Class SubsetScreensTests
         Assert.Equal({"Cierre"}, listed.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ProcessName"))).ToArray())
     End Sub
 
+    ' The subset editor (xEBC580013, the list's New and edit) lays its controls out once: activated again, as when the
+    ' user comes back to it, it keeps them and what was typed in them.
+    <Fact>
+    Public Sub SubsetEditor_ActivatedAgain_KeepsWhatWasTyped()
+        Dim text As String = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBC580013
+                    f.Show()
+                    Application.DoEvents()
+                    Member(Of DevExpress.XtraEditors.TextEdit)(f, "TextEdit1").Text = "Ventas"
+                    GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                    text = Member(Of DevExpress.XtraEditors.TextEdit)(f, "TextEdit1").Text
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.Equal("Ventas", text)
+    End Sub
+
 End Class

@@ -70,4 +70,21 @@ Public Class TemplateFormsTests
         Assert.Equal("ventas.repx", panel.FileName)
     End Sub
 
+    ' The document list (xEBC140015) builds its controls once, in its constructor: showing it and activating it again
+    ' adds none of them a second time.
+    <Fact>
+    Public Sub DocumentList_ShowAndActivate_BuildNoControlTwice()
+        Dim before, after As Integer
+        ProgramRunner.Run(
+            Sub()
+                Using f As New eBOOK.Forms.xEBC140015() With {.Book = BookId, .PredefinedFilter = String.Empty}
+                    before = f.ClientPanel.Controls.Count
+                    f.Show()
+                    GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {EventArgs.Empty})
+                    after = f.ClientPanel.Controls.Count
+                End Using
+            End Sub)
+        Assert.Equal(before, after)
+    End Sub
+
 End Class

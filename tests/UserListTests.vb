@@ -127,4 +127,51 @@ Public Class UserListTests
         Assert.True(deleted)
     End Sub
 
+    ' The users' list (xPWC270010): a double-click on a user deleted since the list loaded opens nothing and fails in nothing.
+    <Fact>
+    Public Sub UserList_DoubleClickOnAUserDeletedMeanwhile_OpensNothing()
+        Dim gone = Insert("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass) VALUES (@a, @b, @a, '')", "D" & New Random().Next(1000, 9999).ToString(), "Dora Gil")
+        Dim listSeen As Boolean, failure As Exception = Nothing
+        Dim drive = Sub(list As Form)
+                        Dim view = SubsetScreensTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(list, "GridView")
+                        view.FocusedRowHandle = Enumerable.Range(0, view.RowCount).First(Function(h) CInt(view.GetRowCellValue(h, "UserId")) = gone)
+                        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("DELETE FROM XP_USUARIOS WHERE ID = " & gone, _pass)
+                        Try
+                            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(SubsetScreensTests.Member(Of DevExpress.XtraGrid.GridControl)(list, "pwcGrid"), {EventArgs.Empty})
+                        Catch ex As TargetInvocationException
+                            failure = ex.InnerException
+                        End Try
+                    End Sub
+        Dim router = DirectCast(Activator.CreateInstance(GetType(DatabaseHelper).Assembly.GetType("MenuCommandRouter", True), "PWC270010"), LORVAVEX.MINETRA.WinForms.Common.BaseMenuOptions)
+        Dim seen = ProgramRunner.Run(Sub() router.PerformOption(),
+            onWindow:=Sub(f)
+                          If TypeOf f Is LORVAVEX.MINETRA.WinForms.DORVOVIK.Forms.xPWC270010 AndAlso Not listSeen Then listSeen = True : ButtonGroupFormsTests.OnFirstClose(f, Sub() drive(f))
+                      End Sub)
+        Assert.Equal({"xPWC270010"}, seen)
+        Assert.Null(failure)
+    End Sub
+
+    ' The user editor (xPWC100011): a user without e-mail, or new initials, typed after a user with e-mail shows e-mail off.
+    <Fact>
+    Public Sub UserEditor_AfterAUserWithEmail_NextUserShowsEmailOff()
+        Dim tag = New Random().Next(1000, 9999).ToString()
+        Insert("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass, UseEmail) VALUES (@a, @b, @a, '', 1)", "M" & tag, "Mia Sol")
+        Insert("INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass, UseEmail) VALUES (@a, @b, @a, '', 0)", "N" & tag, "Noe Paz")
+        Dim shown As New List(Of Boolean), editorSeen As Boolean
+        Dim drive = Sub(f As Form)
+                        Dim open = Sub(initials As String)
+                                       f.Controls.Find("UsuarioIniciales", True).Single().Text = initials
+                                       f.ValidateChildren()
+                                       shown.Add(CType(f.Controls.Find("UsuarioUsarEmail", True).Single(), CheckBox).Checked)
+                                   End Sub
+                        open("M" & tag) : open("N" & tag)
+                        open("M" & tag) : open("X" & tag)
+                    End Sub
+        ProgramRunner.Run(Sub() Call New LORVAVEX.DORVOVIK_NET.MenuOptionRouter("PWC100011").PerformOption(),
+            onWindow:=Sub(f)
+                          If Not editorSeen Then editorSeen = True : ButtonGroupFormsTests.OnFirstClose(f, Sub() drive(f))
+                      End Sub)
+        Assert.Equal({True, False, True, False}, shown)
+    End Sub
+
 End Class

@@ -285,6 +285,79 @@ Public Class WinFormsTests
         Assert.Equal({"Precio", "Precio - Compras"}, fields.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("AliasFullFieldName"))))
         Assert.Equal({"VENTAS_H", "COMPRAS_H"}, fields.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SQLTableName"))))
     End Sub
+
+    ' Schedule (month view): a day sits under its weekday's header and lists each activity as its time and the start
+    ' of its action, cut to fit with "...".
+    <Fact>
+    Public Sub MonthView_EntryShowsTimeAndAction()
+        Dim rows As New DataTable()
+        rows.Columns.Add("SCHA0_Id_", GetType(Integer))
+        rows.Columns.Add("SCHA0_DateCreated_", GetType(Date))
+        rows.Columns.Add("SCHA0_Action_", GetType(String))
+        rows.Columns.Add("SCHA0_Priority_", GetType(Integer))
+        rows.Columns.Add("SCHA0_IsVisited_", GetType(Boolean))
+        rows.Rows.Add(1, New Date(2024, 3, 12, 9, 30, 0), "Llamar al cliente", 1, False)
+        Using c As New Schedule.Controls.CTRL_CONTENEDOR_MES() With {.Fecha = New Date(2024, 3, 1), .TablaActividades = rows}
+            c.CargaMes_()
+            Dim list = c.Controls.Find("lstv_fecha_", True).Cast(Of ListView)().Single(Function(l) l.Items.Count > 0)
+            Assert.Equal("09:30  Llama...", list.Items(0).Text)
+            Dim column As Control = list
+            Do Until column.Parent.Name = "Panel_diam"
+                column = column.Parent
+            Loop
+            Assert.Equal("Martes", Find(Of Panel)(c, "Panel_diasSemana").Controls.Cast(Of Control)().Single(Function(l) l.Left = column.Left).Text)
+        End Using
+    End Sub
+
+    ' eBOOK (filters, CLS_TemplateFilters.GenerateFilterString, as xEBC440013 calls it by default): without brackets the
+    ' field name and the operator are parted by a space, not by two quotes.
+    <Fact>
+    Public Sub FilterString_WithoutBrackets_PartsFieldAndOperator()
+        Dim details As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail) From {
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail With {.FieldBookType = "BOOK_DOCUMENT", .FieldName = "Cliente", .Operator = "IN", .DefValue = "1,2"}}
+        Assert.Equal("(Cliente IN(1,2))", LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TemplateFilters.GenerateFilterString(details, False))
+    End Sub
+
+    ' Common (export of a grid to Excel): a grid not bound to a DataTable, whose columns are named apart from their data
+    ' property names, writes its cells' values.
+    <Fact>
+    Public Sub GridExport_UnboundGridWritesItsCellValues()
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
+        Using f As New Form(), grid As New DataGridView() With {.AllowUserToAddRows = False}
+            f.Controls.Add(grid)
+            grid.Columns.Add(New DataGridViewTextBoxColumn() With {.Name = "colCode", .DataPropertyName = "Code"})
+            grid.Rows.Add("A1")
+            f.Show()
+            Try
+                LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.Export2ExcelFile(grid, file)
+                Assert.Equal("A1", CStr(LORVAVEX.EVRERA.BusinessLayer.CLS_Excel.GetExcelData(file).Tables(0).Rows(0)("Code")))
+            Finally
+                IO.File.Delete(file)
+            End Try
+        End Using
+    End Sub
+
+    ' eBOOK (document search, job 51): on a day-first culture (es-MX) a date typed into the search box filters the date
+    ' column to that day's rows.
+    <Fact>
+    Public Sub DocumentSearch_DateFiltersOnADayFirstCulture()
+        Dim table As New DataTable()
+        table.Columns.Add("Fecha", GetType(Date))
+        table.Rows.Add(New Date(2024, 3, 13)) : table.Rows.Add(New Date(2024, 1, 2))
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+                Using f As New eBook.Forms.xEBA230020() With {.DataSource = table, .Titulo1 = "Fecha"}
+                    f.Show()
+                    Dim search As Control = Find(Of Control)(f, "txtTituloBuscar")
+                    search.Text = "13/03/2024"
+                    GetType(eBook.Forms.xEBA230020).GetMethod("txtTituloBuscar_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {search, EventArgs.Empty})
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.Equal(1, table.DefaultView.Count)
+    End Sub
+
 End Class
 
 ''' <summary>
