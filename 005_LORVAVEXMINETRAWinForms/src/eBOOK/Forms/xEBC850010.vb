@@ -87,7 +87,9 @@ Partial Public Class xEBC850010
                     SetProgramMessage("Cargando la configuración del integrador")
                     Dim cls_Integrador_BAL As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_IntegradorConfigBAL
                     corEntityIntegradorConfig = cls_Integrador_BAL.GetEntityObject(idConfigIntegrador)
-                    LoadIntegradorScreenConfig(corEntityIntegradorConfig.BookId)
+                    If Not corEntityIntegradorConfig Is Nothing Then
+                        LoadIntegradorScreenConfig(corEntityIntegradorConfig.BookId)
+                    End If
                     SetProgramMessage("Cargando contenido en pantalla")
 
                     Me.Show()
