@@ -66,8 +66,8 @@ Partial Public Class xEBC870011
     Dim _tb As DataTable
     Try
       ' With no selected row, GetSelectedDataRow yields Nothing and indexing it throws. The
-      ' exception is caught, so the permission list keeps its previous data source. Column 0 of
-      ' the system row is passed as the system key.
+      ' exception is caught and, with no selected row, the permission list keeps its previous
+      ' data source. Column 0 of the system row is passed as the system key.
       _tb = CLS_PERMISOS.GetAllPermisosBySystem_(System1LookUpEdit.GetSelectedDataRow()(0))
       With Permission1LookUpEdit.Properties
         .DataSource = _tb
@@ -77,6 +77,10 @@ Partial Public Class xEBC870011
         .ValueMember = _tb.Columns(1).ColumnName
       End With
     Catch ex As Exception
+      If System1LookUpEdit.GetSelectedDataRow() IsNot Nothing Then
+        Permission1LookUpEdit.Properties.DataSource = Nothing
+        MessageBox.Show(String.Format(My.Resources.ErrorShowDbProperties, ex.Message))
+      End If
     End Try
   End Sub
 
@@ -91,6 +95,10 @@ Partial Public Class xEBC870011
         .ValueMember = _tb.Columns(1).ColumnName
       End With
     Catch ex As Exception
+      If System2LookUpEdit.GetSelectedDataRow() IsNot Nothing Then
+        Permission2LookUpEdit.Properties.DataSource = Nothing
+        MessageBox.Show(String.Format(My.Resources.ErrorShowDbProperties, ex.Message))
+      End If
     End Try
 
   End Sub
@@ -106,6 +114,10 @@ Partial Public Class xEBC870011
         .ValueMember = _tb.Columns(1).ColumnName
       End With
     Catch ex As Exception
+      If System3LookUpEdit.GetSelectedDataRow() IsNot Nothing Then
+        Permission3LookUpEdit.Properties.DataSource = Nothing
+        MessageBox.Show(String.Format(My.Resources.ErrorShowDbProperties, ex.Message))
+      End If
     End Try
 
   End Sub
@@ -121,6 +133,10 @@ Partial Public Class xEBC870011
         .ValueMember = _tb.Columns(1).ColumnName
       End With
     Catch ex As Exception
+      If System4LookUpEdit.GetSelectedDataRow() IsNot Nothing Then
+        Permission4LookUpEdit.Properties.DataSource = Nothing
+        MessageBox.Show(String.Format(My.Resources.ErrorShowDbProperties, ex.Message))
+      End If
     End Try
 
   End Sub
@@ -136,6 +152,10 @@ Partial Public Class xEBC870011
         .ValueMember = _tb.Columns(1).ColumnName
       End With
     Catch ex As Exception
+      If System5LookUpEdit.GetSelectedDataRow() IsNot Nothing Then
+        Permission5LookUpEdit.Properties.DataSource = Nothing
+        MessageBox.Show(String.Format(My.Resources.ErrorShowDbProperties, ex.Message))
+      End If
     End Try
 
   End Sub
