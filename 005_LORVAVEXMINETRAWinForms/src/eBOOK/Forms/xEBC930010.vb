@@ -208,8 +208,9 @@ Public Class xEBC930010
                         If .ShowDialog = System.Windows.Forms.DialogResult.OK AndAlso Not String.IsNullOrEmpty(.FileName) Then
                             Try
                                 Me.GridView1.ExportToXls(.FileName)
-                            Catch
+                            Catch ex As Exception
                                 'Ocurrió un error en el archivo
+                                MessageBox.Show(String.Format(GetResourceString(95534), ex.Message))
                             End Try
                         End If
                     End With
