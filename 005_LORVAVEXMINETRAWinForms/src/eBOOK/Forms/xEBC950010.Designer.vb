@@ -123,7 +123,7 @@ Partial Class xEBC950010
         '
         Me.sendmailItem.Caption = "Enviar EMail"
         Me.sendmailItem.Id = 21
-        Me.sendmailItem.LargeImageIndex = 1
+        Me.sendmailItem.LargeImageIndex = 8
         Me.sendmailItem.Name = "sendmailItem"
         '
         'EditBarButtonItem
@@ -137,7 +137,7 @@ Partial Class xEBC950010
         '
         Me.NewBarButtonItem.Caption = "&Nuevo"
         Me.NewBarButtonItem.Id = 10
-        Me.NewBarButtonItem.LargeImageIndex = 3
+        Me.NewBarButtonItem.LargeImageIndex = 1
         Me.NewBarButtonItem.Name = "NewBarButtonItem"
         '
         'RibbonPageGroup1
