@@ -74,10 +74,10 @@ Namespace eBook.Forms
         End Sub
 
         ''' <summary>
-        ''' Raised by ConsultancyBarButtonItem. Any pending edit is cancelled before a new contact
-        ''' row is started.
+        ''' Raised by ConsultancyBarButtonItem and NewBarButtonItem. Any pending edit is cancelled
+        ''' before a new contact row is started.
         ''' </summary>
-        Private Sub CancelBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ConsultancyBarButtonItem.ItemClick
+        Private Sub CancelBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ConsultancyBarButtonItem.ItemClick, NewBarButtonItem.ItemClick
             ' bEnableEvents is cleared during the action so a second click cannot start another
             ' one, and it is set again in Finally.
             If Me.bEnableEvents Then
@@ -100,10 +100,9 @@ Namespace eBook.Forms
         End Sub
 
         ''' <summary>
-        ''' Raised by sendmailItem. The pending edit is cancelled before the focused contact is
-        ''' opened for editing.
+        ''' The pending edit is cancelled before the focused contact is opened for editing.
         ''' </summary>
-        Private Sub EditBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles sendmailItem.ItemClick
+        Private Sub EditBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles EditBarButtonItem.ItemClick
             If Me.bEnableEvents Then
 
                 Me.bEnableEvents = False
@@ -123,10 +122,7 @@ Namespace eBook.Forms
             End If
         End Sub
 
-        ''' <summary>
-        ''' Raised by EditBarButtonItem.
-        ''' </summary>
-        Private Sub DeleteBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles EditBarButtonItem.ItemClick
+        Private Sub DeleteBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles DeleteBarButtonItem.ItemClick
             If Me.bEnableEvents Then
 
                 Me.bEnableEvents = False
@@ -150,9 +146,9 @@ Namespace eBook.Forms
         End Sub
 
         ''' <summary>
-        ''' Raised by NewBarButtonItem. It only opens the grid's find panel.
+        ''' It only opens the grid's find panel.
         ''' </summary>
-        Private Sub FindInformationBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles NewBarButtonItem.ItemClick
+        Private Sub FindInformationBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles FindInformationBarButtonItem.ItemClick
             If Me.bEnableEvents Then
 
                 Me.bEnableEvents = False
@@ -236,9 +232,9 @@ Namespace eBook.Forms
         End Sub
 
         ''' <summary>
-        ''' Raised by FindInformationBarButtonItem. Nothing happens when no row is focused.
+        ''' Nothing happens when no row is focused.
         ''' </summary>
-        Private Sub sendmailItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles FindInformationBarButtonItem.ItemClick
+        Private Sub sendmailItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles sendmailItem.ItemClick
             If Me.bEnableEvents Then
                 Me.bEnableEvents = False
                 Me.Cursor = Cursors.WaitCursor
@@ -283,8 +279,12 @@ Namespace eBook.Forms
             Try
                 ' Each call builds a fresh user control and replaces whatever ClientPanel held, so
                 ' handlers always reach the grid of the last loaded directory.
+                Dim objOldUserControl As DirectoryXtraUser = Me._objUserControl
                 Me._objUserControl = New DirectoryXtraUser
                 Me.ClientPanel.Controls.Clear()
+                If objOldUserControl IsNot Nothing Then
+                    objOldUserControl.Dispose()
+                End If
                 Me.ClientPanel.Controls.Add(Me._objUserControl)
                 Me.Cursor = Cursors.WaitCursor
 
