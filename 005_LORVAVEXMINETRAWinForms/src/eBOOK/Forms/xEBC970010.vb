@@ -209,13 +209,13 @@ Public Class xEBC970010
 
     End Sub
 
-    Private Sub mi_PrintPreview_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mi_Buscar.ItemClick
+    Private Sub mi_PrintPreview_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mi_PrintPreview.ItemClick
 
         gvMainView.ShowPrintPreview()
 
     End Sub
 
-    Private Sub mi_ExportToExcel_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mi_PrintPreview.ItemClick
+    Private Sub mi_ExportToExcel_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mi_ExportToExcel.ItemClick
 
         CLS_Excel.ExportAndOpenExcelFile(gcGrid)
 
@@ -223,7 +223,7 @@ Public Class xEBC970010
 
 #Region "GridProcedures"
 
-    Private Sub mi_Buscar_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles mi_ExportToExcel.ItemClick
+    Private Sub mi_Buscar_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles mi_Buscar.ItemClick
 
         gvMainView.ShowFindPanel()
 
