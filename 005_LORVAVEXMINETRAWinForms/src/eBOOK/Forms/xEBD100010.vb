@@ -304,6 +304,8 @@ Partial Public Class xEBD100010
             End If
         Catch ex As Exception
             MessageBox.Show("Error al abrir el libro:" & ex.Message)
+        Finally
+            SetProgramMessage(String.Empty)
         End Try
 
     End Sub
