@@ -22,6 +22,7 @@ Public Class xEBD220010
     Property AccountingSystemInfo As CLS_AccountingSystemInfo
 
     Property prop_silencioso As Boolean = False
+    Private lUsuariosActivos As Boolean = False
 
 
     Sub New()
@@ -90,6 +91,7 @@ Public Class xEBD220010
 
             'Si hay usuarios que utilizan contabilidad se cierra
             Validacion_de_Usuarios_Contabilidad()
+            If lUsuariosActivos Then Return
 
             If prop_silencioso Then
                 'Validaciones
@@ -121,6 +123,7 @@ Public Class xEBD220010
 
             If MessageBox.Show(Message_Pregunta_Proceso_Cierre(), String.Empty, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 Me.Cierre_Apertura()
+                If Not lContinuarCierreEFcompleto Then Return
 
                 'Valida el parametro sobre contabilidad consolidada
                 If Me.GeneralConfigInfo.lValidaConsolidado_CierreApertura = eGlobal.SI Then
@@ -165,6 +168,7 @@ Public Class xEBD220010
         Dim CierreApertura As xEBD340010
         Dim cuentaContable As String = String.Empty
         Try
+            lContinuarCierreEFcompleto = True
 
             Select Case Me.TipoDeProceso
                 Case TipoENTIDAD.ejercicio
@@ -200,6 +204,7 @@ Public Class xEBD220010
                                 Next
                                 Dim frmResultadoValidacion As New frmCierreValidacResult With {.msjeValidacion = lineasDeValidacion}
                                 frmResultadoValidacion.ShowDialog()
+                                lContinuarCierreEFcompleto = False
                                 Exit Sub
                             End If
                         End If
@@ -220,7 +225,7 @@ Public Class xEBD220010
 
                     If MesCalculo = 12 Then 'Para el Cierre de Ejercicio
                         CierreApertura = New xEBD340010
-                        If CierreApertura.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                        If CierreApertura.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then lContinuarCierreEFcompleto = False : Exit Sub
                         cuentaContable = CierreApertura.SelectedAccount
                     End If
 
@@ -252,6 +257,7 @@ Public Class xEBD220010
 
         Catch ex As Exception
             MessageBox.Show("Error al realizar el cierre de ejercicio." + ex.Message)
+            lContinuarCierreEFcompleto = False
 
         Finally
             Me.Cursor = Cursors.Default
@@ -284,6 +290,7 @@ Public Class xEBD220010
                         End With
 
                         MessageBox.Show(sb.ToString())
+                        lUsuariosActivos = True
                         Me.Close()
 
                     End If
@@ -378,7 +385,7 @@ Public Class xEBD220010
                     Dim LresultadosDeExclusion As DataRow()
                     Dim tblFacturasExcluidas As DataTable
                     Dim lDateFechaInicial As Date = New Date(AnioCalculo, MesCalculo, 1).AddDays(-1) 'Fecha de inicio de periodo, ejemplo 31/12/2010, 30/01/2010
-                    Dim lDateFechaFinal As Date = lDateFechaInicial.AddMonths(1).AddDays(1)
+                    Dim lDateFechaFinal As Date = New Date(AnioCalculo, MesCalculo, 1).AddMonths(1)
                     tblFacturasExcluidas = tblFacturas.Clone()
 
                     LresultadosDeExclusion = tblFacturas.Select(String.Format("FECHA_CONTABLE > '{0}' AND  FECHA_CONTABLE < '{1}'", lDateFechaInicial, lDateFechaFinal), [String].Empty, DataViewRowState.CurrentRows)
@@ -404,6 +411,7 @@ Public Class xEBD220010
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "mensaje", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
 
         tblFacturasNoContabilizadas = Nothing
@@ -445,6 +453,7 @@ Public Class xEBD220010
 
         Catch ex As Exception
             MessageBox.Show("Error al Generar Saldos." & ex.Message)
+            Throw
         Finally
             If SplashScreenManager1.IsSplashFormVisible Then
                 SplashScreenManager1.CloseWaitForm()
@@ -603,6 +612,9 @@ Public Class xEBD220010
         lstrMensajeEmpresas &= "Empresas consolidadas con periodo no posterior al de la Consolidadora:" & vbNewLine
         Dim lbUltimoMesCorrectoParaConsolidacion As Boolean = True
         Dim Resultado As Boolean
+        Dim SeccionOriginal As String = SectionName
+        Dim MesOriginal As Integer = Me.MesCalculo
+        Dim AnioOriginal As Integer = Me.AnioCalculo
 
         Try
             Dim ClaveConsolidadora As String = Me.AccountingSystemInfo.Clave
@@ -627,10 +639,11 @@ Public Class xEBD220010
                 For Each lrowEmpresa As DataRow In tblEmpresasConsolidadas.Rows
                     ClaveEmpresa = lrowEmpresa("CLAVE").ToString.Trim
                     SectionName = ClaveEmpresa
+                    Me.MesCalculo = 0 : Me.AnioCalculo = 0
                     CargarPeriodoDeProceso()
                     AnioEmpresa = Me.AnioCalculo
                     MesEmpresa = Me.MesCalculo
-                    If Date.Compare(New Date(AnioEmpresa, MesEmpresa, 1), FechaConsolidadora) <= 0 Then
+                    If AnioEmpresa = 0 OrElse MesEmpresa = 0 OrElse Date.Compare(New Date(AnioEmpresa, MesEmpresa, 1), FechaConsolidadora) <= 0 Then
                         lbUltimoMesCorrectoParaConsolidacion = False
                     End If
                     lstrMensajeEmpresas = lstrMensajeEmpresas & vbTab & "Empresa: " & ClaveEmpresa & "   Mes: " & MesEmpresa & "   Año: " & AnioEmpresa & vbNewLine
@@ -644,12 +657,15 @@ Public Class xEBD220010
                 MessageBox.Show("No existe información en la tabla " & NombreDeBook & ".")
             End If
 
-            SectionName = ClaveConsolidadora
+            SectionName = SeccionOriginal
+            Me.MesCalculo = MesOriginal : Me.AnioCalculo = AnioOriginal
             CargarPeriodoDeProceso()
             Resultado = lbUltimoMesCorrectoParaConsolidacion
 
         Catch ex As Exception
             MessageBox.Show("Error al validar las pólizas consolidadas." & ex.Message)
+            SectionName = SeccionOriginal
+            Me.MesCalculo = MesOriginal : Me.AnioCalculo = AnioOriginal
         End Try
 
         Return Resultado
