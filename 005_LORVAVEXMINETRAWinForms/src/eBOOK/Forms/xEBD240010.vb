@@ -131,10 +131,10 @@ Namespace eBook.Forms
                                 ' A repeated area code makes Columns.Add throw a
                                 ' DuplicateNameException, which aborts loading.
                                 Me.cieEntitySource.Columns.Add(String.Format("R{0}", drRowCol("CODCUENTACONTABLE").ToString().Trim()), GetType(Boolean))
-                                Me.cieEntitySource.Columns(drRowCol("CODCUENTACONTABLE").ToString().Trim()).DefaultValue = False
+                                Me.cieEntitySource.Columns(String.Format("R{0}", drRowCol("CODCUENTACONTABLE").ToString().Trim())).DefaultValue = False
                                 With Me.GridView1.Columns.Add
                                     .Caption = drRowCol("CODCUENTACONTABLE").ToString().Trim()
-                                    .FieldName = drRowCol("CODCUENTACONTABLE").ToString().Trim()
+                                    .FieldName = String.Format("R{0}", drRowCol("CODCUENTACONTABLE").ToString().Trim())
                                     .VisibleIndex = iPos
                                 End With
                                 iPos += 1
@@ -171,7 +171,7 @@ Namespace eBook.Forms
                 If pdtRelation IsNot Nothing Then
                     If pdtRelation.Rows.Count > 0 Then
                         For Each drRow As DataRow In pdtRelation.Rows
-                            Dim pdrSource As DataRow() = Me.cieEntitySource.Select(String.Format("Trim(CODCUENTACONTABLE)='{0}'", drRow("CODCUENTACONTABLE").ToString().Trim()), String.Empty, DataViewRowState.CurrentRows)
+                            Dim pdrSource As DataRow() = Me.cieEntitySource.Select(String.Format("IDCUENTA='R{0}'", drRow("CODCUENTACONTABLE").ToString().Trim()), String.Empty, DataViewRowState.CurrentRows)
                             If pdrSource IsNot Nothing AndAlso pdrSource.Length > 0 Then
                                 For i As Integer = 0 To pdrSource.Length - 1
                                     ' Sets the area column named by IDCUENTADEPTO on every
