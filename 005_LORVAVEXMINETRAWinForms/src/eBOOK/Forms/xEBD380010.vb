@@ -164,7 +164,7 @@ Public Class xEBD380010 : Inherits eBookGeneralRibbonForm
     ''' leaves the control unchanged.
     ''' </summary>
     Private Sub ShowUserControlMenuVisualBtn(pControl As Object)
-        Dim cCLS_MenuVisualBotonInfo As CLS_MenuVisualBotonInfo = pControl.cCLS_MenuVisualBotonInfo
+        Dim cCLS_MenuVisualBotonInfo As CLS_MenuVisualBotonInfo = CType(CType(pControl, Control).Tag, CLS_MenuVisualBotonInfo)
         Using userCtrl As New xEBD390010
             userCtrl.MenuVisualBotonInfo = cCLS_MenuVisualBotonInfo
             If userCtrl.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -178,8 +178,8 @@ Public Class xEBD380010 : Inherits eBookGeneralRibbonForm
     ''' </summary>
     Private Sub ChangeName(pControl As Object)
         If Not pControl Is Nothing Then
-            If Not pControl.cCLS_MenuVisualBotonInfo Is Nothing Then
-                Dim cCLS_MenuVisualBotonInfo As CLS_MenuVisualBotonInfo = pControl.cCLS_MenuVisualBotonInfo
+            If Not CType(pControl, Control).Tag Is Nothing Then
+                Dim cCLS_MenuVisualBotonInfo As CLS_MenuVisualBotonInfo = CType(CType(pControl, Control).Tag, CLS_MenuVisualBotonInfo)
                 If cCLS_MenuVisualBotonInfo.TipoBoton = CLS_MenuVisualBotonInfo.eTipoBoton.Imagen Then
                     pControl.Image = GetImage(cCLS_MenuVisualBotonInfo.ColorFoco)
                 End If
