@@ -340,14 +340,14 @@ Partial Class xEBD460010
                                                 End If
                                             End If
                                         Else
-                                            isFieldParameter = InStr(parameter, "@") > 0
-                                            parameter = parameter.Replace("@", String.Empty)
-                                            dataValue = UnderlyingData?.GetValue(0, parameter)
+                                            isFieldParameter = InStr(part, "@") > 0
+                                            part = part.Replace("@", String.Empty)
+                                            dataValue = UnderlyingData?.GetValue(0, part)
                                             ' A part without "=" is added only when it carries "@"
                                             ' and its field has a non-empty value. It is stored
                                             ' under "@" plus the field name.
                                             If Not String.IsNullOrEmpty(CStr(dataValue)) And isFieldParameter Then
-                                                parameters.Add(IIf(isFieldParameter, String.Format("@{0}", parameter), parameter), dataValue)
+                                                parameters.Add(IIf(isFieldParameter, String.Format("@{0}", part), part), dataValue)
                                             End If
                                         End If
                                     Next
