@@ -174,7 +174,7 @@ Namespace eBOOK.Forms
                     Catch ex As Exception
                         MessageBox.Show(ex.Message, [GLOBAL].CONFIG.SystemTitle, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     Finally
-                        bStart = True
+                        bStart = False
                         bEnableEvents = True
                         SetProgramMessage(String.Empty)
 
@@ -376,6 +376,8 @@ Namespace eBOOK.Forms
                 SetInvalidResultToEdit(QuestionDateDefaultDateTextEdit, "[]")
                 SetInvalidResultToEdit(QuestionTypeBarCbo, "[]")
                 SetInvalidResultToEdit(QuestionDateShowDateTextEdit, "EditFormat flag or property should be dimentioned 'yyyymmdd'[]")
+                SetInvalidResultToEdit(QuestionSqlForDisplayValueTextEdit, "EditFormat flag or property should be dimentioned 'yyyymmdd'[]")
+                SetInvalidResultToEdit(QuestionParamNameTextEdit, "EditFormat flag or property should be dimentioned 'yyyymmdd'[]")
                 SetInvalidResultToEdit(QuestionTenorShowDateTextEdit, "EditFormat flag or property should be dimentioned 'yyyymm'[]")
                 SetInvalidResultToEdit(QuestionDefaultValueTextEdit, "EditFormat flag or property should be dimentioned 'yyyymmdd'[]")
 
