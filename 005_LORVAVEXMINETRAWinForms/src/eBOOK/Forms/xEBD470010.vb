@@ -128,11 +128,12 @@ Namespace eBOOK.Forms
         Private Sub ControlRowVisibility()
 
             If Not Me.DashboardQuestionInfo Is Nothing Then
+                Me.cmbTitlePage.Properties.Items.Clear()
                 For Each oInfo As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo In Me.DashboardQuestionInfo
                     ' Skips the filter being edited, compared case-insensitively, so it is never
                     ' offered as its own title page.
                     If String.Compare(oInfo.FilterName, Me.txtCode.Text, True) = 0 Then Continue For
-                    ' Items are only added, never cleared, so names from earlier calls remain.
+                    ' Items are cleared on each call, so names from earlier calls do not remain.
                     ' Empty names and exact duplicates are skipped.
                     If Not cmbTitlePage.Properties.Items.Contains(oInfo.FilterName) AndAlso Not String.IsNullOrEmpty(oInfo.FilterName) Then Me.cmbTitlePage.Properties.Items.Add(oInfo.FilterName)
                 Next
@@ -175,13 +176,13 @@ Namespace eBOOK.Forms
 
             Try
                 Using frm As New xEBC140012
-                    If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    ' ob is late-bound, so these members are resolved at run time. A missing
+                    ' member throws and lands in the Catch.
+                    If ob.Help1Id IsNot Nothing Then
+                        frm.CurrentHelp = ob.Help1Id
+                    End If
 
-                        ' ob is late-bound, so these members are resolved at run time. A missing
-                        ' member throws and lands in the Catch.
-                        If ob.Help1Id IsNot Nothing Then
-                            frm.CurrentHelp = ob.Help1Id
-                        End If
+                    If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
                         If Not frm.SelectedHelp Is Nothing Then
                             ob.Help1Id = frm.SelectedHelp.Id
@@ -226,7 +227,9 @@ Namespace eBOOK.Forms
                     Me.txtData.Tag = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.AES256_Decrypt(sCadena)
                 Else
                     Dim doc As New System.Xml.XmlDocument
-                    doc.Load(XmlReader.Create(odlg.FileName, New XmlReaderSettings With {.ValidationType = System.Xml.ValidationType.Schema}))
+                    Using oReader As XmlReader = XmlReader.Create(odlg.FileName, New XmlReaderSettings With {.ValidationType = System.Xml.ValidationType.Schema})
+                        doc.Load(oReader)
+                    End Using
                     Me.txtData.Tag = doc.OuterXml.ToString
                 End If
 
