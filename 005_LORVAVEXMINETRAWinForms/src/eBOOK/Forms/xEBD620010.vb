@@ -179,7 +179,7 @@ Partial Public Class xEBD620010
                         Me.lciSectionFilter3.AppearanceItemCaption.FontStyleDelta = If(bValidRows, FontStyle.Regular, FontStyle.Bold)
                         oFormatRule = Me.gvSectionFilter3.FormatRules.Find(AddressOf IsSectionFilter3Rule)
                         If oFormatRule IsNot Nothing Then
-                            oFormatRule.Enabled = Not (bValidRows AndAlso String.IsNullOrWhiteSpace(CStr(Me.teFilterTemplateId1.EditValue)))
+                            oFormatRule.Enabled = Not (bValidRows AndAlso String.IsNullOrWhiteSpace(CStr(Me.teSectionFilter3.EditValue)))
                         End If
                     End If
                 ElseIf sViewName = Me.gvSectionFilter1.Name Then
