@@ -39,6 +39,9 @@ Partial Public Class xEBR120011 : Inherits eBookGeneralRibbonForm
             Me.SetProgramMessage("Loading book fields...")
             Application.DoEvents()
 
+            For i As Integer = Me.Xtp2.Panel1.Controls.Count - 1 To 0 Step -1
+                If TypeOf Me.Xtp2.Panel1.Controls(i) Is BookFieldsXtraUserControl Then Me.Xtp2.Panel1.Controls(i).Dispose()
+            Next
             Me.Xtp2.Panel1.Controls.Clear()
 
             Dim checkedTreeNodes As New List(Of Integer)
@@ -139,7 +142,7 @@ Partial Public Class xEBR120011 : Inherits eBookGeneralRibbonForm
                     End If
 
                     Dim dt As DataTable = CType(Me.GridControl1.DataSource, DataTable)
-                    Dim oriRows() As DataRow = dt.Select("BookId = " & oXtraUserControl.BookId & " AND SQLFieldName = '" + lstLvItem.SubItems(3).Text.Trim _
+                    Dim oriRows() As DataRow = dt.Select("BookId = " & oXtraUserControl.BookId & " AND SQLFieldName = '" + lstLvItem.SubItems(3).Text.Trim.Replace("'", "''") _
                                                          & "'", String.Empty, DataViewRowState.CurrentRows)
                     ' Each book's SQL field is added only once. A second check leaves the table
                     ' unchanged.
@@ -147,7 +150,7 @@ Partial Public Class xEBR120011 : Inherits eBookGeneralRibbonForm
 
                     ' When another book already has a field with this display name, the alias gets
                     ' " - " plus this book's caption so the two columns stay distinct.
-                    Dim rows() As DataRow = dt.Select("FullFieldName = '" & lstLvItem.Text.Trim & "'", String.Empty, DataViewRowState.CurrentRows)
+                    Dim rows() As DataRow = dt.Select("FullFieldName = '" & lstLvItem.Text.Trim.Replace("'", "''") & "'", String.Empty, DataViewRowState.CurrentRows)
                     Dim dr As DataRow = dt.NewRow
                     dr("BookId") = oXtraUserControl.BookId
                     dr("BookAlias") = oXtraUserControl.GroupControl1.Text.Trim
@@ -172,7 +175,7 @@ Partial Public Class xEBR120011 : Inherits eBookGeneralRibbonForm
                     End Try
                     ' IsChild is stored as text, and the filters elsewhere compare it with the
                     ' string 'True'.
-                    dr("IsChild") = "False"
+                    dr("IsChild") = "True"
                     dt.Rows.Add(dr)
                 End If
             End If
@@ -195,7 +198,7 @@ Partial Public Class xEBR120011 : Inherits eBookGeneralRibbonForm
                     ' Only rows for this book and field that are flagged IsChild = 'True' are
                     ' deleted. Delete removes a row added since the last AcceptChanges outright.
                     ' Other rows stay as Deleted and drop out of CurrentRows selections.
-                    Dim rows() As DataRow = CType(Me.GridControl1.DataSource, DataTable).Select("BookId = " & oXtraUserControl.BookId & " AND SQLFieldName = '" + lstLvItem.SubItems(3).Text.Trim _
+                    Dim rows() As DataRow = CType(Me.GridControl1.DataSource, DataTable).Select("BookId = " & oXtraUserControl.BookId & " AND SQLFieldName = '" + lstLvItem.SubItems(3).Text.Trim.Replace("'", "''") _
                                                          & "' AND IsChild = 'True'", String.Empty, DataViewRowState.CurrentRows)
                     If rows.Length > 0 Then
                         Dim sd As DataRow() = rows
@@ -377,6 +380,9 @@ Partial Public Class xEBR120011 : Inherits eBookGeneralRibbonForm
             bEnableEvents = False
             Try
                 Me.SetProgramMessage("Loading Book variables...")
+                For i As Integer = Me.Xtp3.Controls.Count - 1 To 0 Step -1
+                    If TypeOf Me.Xtp3.Controls(i) Is BookFieldsXtraUserControl Then Me.Xtp3.Controls(i).Dispose()
+                Next
                 Me.Xtp3.Controls.Clear()
                 'Copy user controls Xtp2
                 For Each ctl As Object In Me.Xtp2.Panel1.Controls
@@ -410,7 +416,7 @@ Partial Public Class xEBR120011 : Inherits eBookGeneralRibbonForm
                 ' run.
                 Me.GridControl2.DataSource = Nothing
                 Me.Da = Me.TextEdit1.Text.Trim.ToUpper
-                Me.Da = Replace(Me.Da, "eBOOK_REPORT_", "eBOOK_REPORT_USER_")
+                Me.Da = Replace(Me.Da, "EBOOK_REPORT_", "EBOOK_REPORT_USER_")
 
                 ReportQuestions = Me.ReportGetList2XtraUserControl.GetReportQuestions
 
