@@ -201,8 +201,8 @@ Namespace eBook.Forms
                     sectionIndex += 1
 
                     ' Sources are numbered from 1 in the order of the distinct table, so the first
-                    ' non-empty one maps to "<section-1>". GetFields looks these up by trimmed
-                    ' Source text.
+                    ' non-empty one maps to "<section-1>". GetFields looks these up by the
+                    ' Source text as stored.
                     sourceHash.Add(currentRow("Source"), String.Format("<section-{0}>", sectionIndex))
                 End If
             Next
@@ -235,12 +235,12 @@ Namespace eBook.Forms
                                 ' With Source mapped to "<section-2>", Tag "ID", Kind "PK" and
                                 ' Caption "Code", the line is "@<section-2>.ID;[K]=Code;". Key
                                 ' fields that are not PK get "[k]".
-                                tt = ("@" & sourceHash(rows(rowIndex)("Source").ToString().Trim()) & "." & rows(rowIndex)("Tag").ToString().Trim() & ";" & "[K]")
+                                tt = ("@" & sourceHash(rows(rowIndex)("Source").ToString()) & "." & rows(rowIndex)("Tag").ToString().Trim() & ";" & "[K]")
                             Else
-                                tt = ("@" & sourceHash(rows(rowIndex)("Source").ToString().Trim()) & "." & rows(rowIndex)("Tag").ToString().Trim() & ";" & "[k]")
+                                tt = ("@" & sourceHash(rows(rowIndex)("Source").ToString()) & "." & rows(rowIndex)("Tag").ToString().Trim() & ";" & "[k]")
                             End If
                         Else
-                            tt = (sourceHash(rows(rowIndex)("Source").ToString().Trim()) & "." & rows(rowIndex)("Tag").ToString().Trim() & ";")
+                            tt = (sourceHash(rows(rowIndex)("Source").ToString()) & "." & rows(rowIndex)("Tag").ToString().Trim() & ";")
                         End If
 
                         tt &= IIf(rows(rowIndex)("Caption").ToString().Trim() <> String.Empty, "=" & rows(rowIndex)("Caption").ToString().Trim() & ";", String.Empty)
@@ -257,7 +257,7 @@ Namespace eBook.Forms
 
                     _matches = expresion.Matches(tt)
 
-                    For pmIndex = 0 To _matches.Count - 1 Step 2
+                    For pmIndex = 0 To _matches.Count - 1
                         _pm = String.Empty
 
                         For Each de As DictionaryEntry In sourceHash

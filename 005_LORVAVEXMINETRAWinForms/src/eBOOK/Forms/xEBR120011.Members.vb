@@ -190,7 +190,7 @@ Namespace eBook.Forms
         Private Function GetSubSections(ByVal sourceHash As Hashtable) As String
             Dim lines As New List(Of String)
             For Each row As DataRow In DirectCast(dgvFields.DataSource, DataTable).DefaultView.ToTable(True, "Source", "Subsection").Rows
-                Dim section As Object = sourceHash(row("Source").ToString().Trim())
+                Dim section As Object = sourceHash(row("Source").ToString())
                 If section IsNot Nothing AndAlso row("Subsection").ToString().Trim() <> String.Empty Then
                     lines.Add(String.Format("{0}.{1};", section, row("Subsection").ToString().Trim()))
                 End If
