@@ -340,7 +340,7 @@ Namespace eBook.Forms
             'PrintPreviewBarItem4
             '
             Me.PrintPreviewBarItem4.Caption = "First Page"
-            Me.PrintPreviewBarItem4.Command = DevExpress.XtraPrinting.PrintingSystemCommand.Customize
+            Me.PrintPreviewBarItem4.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ShowFirstPage
             Me.PrintPreviewBarItem4.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem4.Enabled = False
             Me.PrintPreviewBarItem4.Glyph = My.Resources.xEBR130010.icon_options_16x16
@@ -378,7 +378,7 @@ Namespace eBook.Forms
             'PrintPreviewBarItem6
             '
             Me.PrintPreviewBarItem6.Caption = "Next Page"
-            Me.PrintPreviewBarItem6.Command = DevExpress.XtraPrinting.PrintingSystemCommand.PrintDirect
+            Me.PrintPreviewBarItem6.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ShowNextPage
             Me.PrintPreviewBarItem6.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem6.Enabled = False
             Me.PrintPreviewBarItem6.Glyph = My.Resources.xEBR130010.icon_quickprint_16x16
@@ -414,7 +414,7 @@ Namespace eBook.Forms
             'PrintPreviewBarItem8
             '
             Me.PrintPreviewBarItem8.Caption = "Open the Printed Ebook"
-            Me.PrintPreviewBarItem8.Command = DevExpress.XtraPrinting.PrintingSystemCommand.EditPageHF
+            Me.PrintPreviewBarItem8.Command = DevExpress.XtraPrinting.PrintingSystemCommand.Open
             Me.PrintPreviewBarItem8.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem8.Enabled = False
             Me.PrintPreviewBarItem8.Glyph = My.Resources.xEBR130010.icon_headerfooter_16x16
@@ -434,7 +434,7 @@ Namespace eBook.Forms
             '
             Me.PrintPreviewBarItem9.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown
             Me.PrintPreviewBarItem9.Caption = "Save"
-            Me.PrintPreviewBarItem9.Command = DevExpress.XtraPrinting.PrintingSystemCommand.Scale
+            Me.PrintPreviewBarItem9.Command = DevExpress.XtraPrinting.PrintingSystemCommand.Save
             Me.PrintPreviewBarItem9.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem9.Enabled = False
             Me.PrintPreviewBarItem9.Glyph = My.Resources.xEBR130010.icon_scale_16x16
@@ -517,7 +517,7 @@ Namespace eBook.Forms
             'PrintPreviewBarItem13
             '
             Me.PrintPreviewBarItem13.Caption = "Zoom In"
-            Me.PrintPreviewBarItem13.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ZoomOut
+            Me.PrintPreviewBarItem13.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ZoomIn
             Me.PrintPreviewBarItem13.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem13.Enabled = False
             Me.PrintPreviewBarItem13.Glyph = My.Resources.xEBR130010.icon_zoomout_16x16
@@ -536,7 +536,7 @@ Namespace eBook.Forms
             'PrintPreviewBarItem14
             '
             Me.PrintPreviewBarItem14.Caption = "Zoom Out"
-            Me.PrintPreviewBarItem14.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ZoomIn
+            Me.PrintPreviewBarItem14.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ZoomOut
             Me.PrintPreviewBarItem14.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem14.Enabled = False
             Me.PrintPreviewBarItem14.Glyph = My.Resources.xEBR130010.icon_zoomin_16x16
@@ -691,7 +691,7 @@ Namespace eBook.Forms
             'PrintPreviewBarItem22
             '
             Me.PrintPreviewBarItem22.Caption = "Close Print Preview"
-            Me.PrintPreviewBarItem22.Command = DevExpress.XtraPrinting.PrintingSystemCommand.Watermark
+            Me.PrintPreviewBarItem22.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ClosePreview
             Me.PrintPreviewBarItem22.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem22.Enabled = False
             Me.PrintPreviewBarItem22.Glyph = My.Resources.xEBR130010.icon_watermark_16x16
@@ -731,7 +731,7 @@ Namespace eBook.Forms
             '
             Me.PrintPreviewBarItem24.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown
             Me.PrintPreviewBarItem24.Caption = "Document Map"
-            Me.PrintPreviewBarItem24.Command = DevExpress.XtraPrinting.PrintingSystemCommand.SendFile
+            Me.PrintPreviewBarItem24.Command = DevExpress.XtraPrinting.PrintingSystemCommand.DocumentMap
             Me.PrintPreviewBarItem24.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem24.Enabled = False
             Me.PrintPreviewBarItem24.Glyph = CType(resources.GetObject("PrintPreviewBarItem24.Glyph"), System.Drawing.Image)
@@ -750,7 +750,7 @@ Namespace eBook.Forms
             'PrintPreviewBarItem25
             '
             Me.PrintPreviewBarItem25.Caption = "Find Text"
-            Me.PrintPreviewBarItem25.Command = DevExpress.XtraPrinting.PrintingSystemCommand.ClosePreview
+            Me.PrintPreviewBarItem25.Command = DevExpress.XtraPrinting.PrintingSystemCommand.Find
             Me.PrintPreviewBarItem25.ContextSpecifier = Me.PrintRibbonController1
             Me.PrintPreviewBarItem25.Glyph = My.Resources.xEBR130010.icon_close_16x16
             Me.PrintPreviewBarItem25.Id = 32
