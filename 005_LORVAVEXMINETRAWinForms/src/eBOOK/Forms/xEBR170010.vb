@@ -220,11 +220,11 @@ Public Class xEBR170010
                     crLogoninfo.ConnectionInfo = Info
                     _table.ApplyLogOnInfo(crLogoninfo)
 
-                    ' For a Location of "OldDb.dbo.Orders" this gives "Orders", and the table is
-                    ' moved to "NewDb.Orders" when the configured database is NewDb. A Location
+                    ' For a Location of "OldDb.dbo.Orders" this gives "dbo.Orders", and the table is
+                    ' moved to "NewDb.dbo.Orders" when the configured database is NewDb. A Location
                     ' without a dot is kept as it is.
                     Dim dataTableName As String = IIf(_table.Location.Contains("."),
-                            _table.Location.Substring(_table.Location.LastIndexOf(".") + 1),
+                            _table.Location.Substring(_table.Location.IndexOf(".") + 1),
                             _table.Location)
 
                     If _table.Location.Contains(".") Then
