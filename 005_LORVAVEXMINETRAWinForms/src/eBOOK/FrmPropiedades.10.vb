@@ -35,7 +35,7 @@ Namespace eBook
 
                             If Not DS2.Tables("Frm_CMP").Rows(0)("Tipo_Dato").Equals(System.DBNull.Value) AndAlso DS2.Tables("Frm_CMP").Rows(0)("Tipo_Dato").Trim <> String.Empty Then
 
-                                s = DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.ToCharArray(11, DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.Length - 11)
+                                s = DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.ToCharArray(9, DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.Length - 9)
                                 Me.lblTabla.Text = New String(s)
                                 Me.lblCampo.Tag = DS2.Tables("Frm_CMP").Rows(0)("Nom_Cmp").Trim
                                 Me.lblCampo.Text = DS2.Tables("Frm_CMP").Rows(0)("Descripcion").Trim
@@ -47,7 +47,7 @@ Namespace eBook
 
                             Else
 
-                                s = DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.ToCharArray(8, DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.Length - 8)
+                                s = DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.ToCharArray(7, DS2.Tables("Frm_CMP").Rows(0)("Fk_Frm").Trim.Length - 7)
                                 Me.lblTabla.Text = New String(s)
                                 Me.lblTabla.Tag = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBookId(DS2.Tables("Frm_CMP").Rows(0)("Nombre_BNG").ToString.Trim)
                                 Me.lblCampo.Tag = DS2.Tables("Frm_CMP").Rows(0)("Nom_Cmp").Trim
@@ -136,13 +136,9 @@ Namespace eBook
 
                             End If
 
-                            DA.SetDataAdapter_("UPDATE Frm_CMP SET " & Chr(39) & _
+                            DA.SetDataAdapter_("SELECT * FROM Frm_CMP WHERE Pk_Cmp = " & Chr(39) & _
                                       Me.lblTabla.Tag & ";;" & _
-                                      Me.lblCampo.Tag & "','" & "Tabla: " & _
-                                      Me.lblTabla.Text & "','" & _
-                                      NombreTablaPadre & "','" & _
-                                      Me.lblCampo.Tag & "','" & _
-                                      Me.lblCampo.Text & "')")
+                                      Me.lblCampo.Tag & Chr(39))
 
                         Else
 
