@@ -50,12 +50,12 @@ Partial Public Class FrmPropiedades
                         If Not ds.Tables("FormInfo").Rows(0)("oType").Equals(DBNull.Value) AndAlso _
                             ds.Tables("FormInfo").Rows(0)("oType").ToCharArray <> String.Empty Then
                             Dim name As Char() = ds.Tables("FormInfo").Rows(0)("Nombre_Campo_BNG").ToCharArray
-                            ' The first 11 characters of Nombre_Campo_BNG are dropped. A shorter
+                            ' The first 3 characters of Nombre_Campo_BNG are dropped. A shorter
                             ' value makes New String throw, and the outer Catch reports it.
                             Dim FormName As String = New String( _
                                 name, _
-                                11, _
-                                (ds.Tables("FormInfo").Rows(0)("Nombre_Campo_BNG").ToCharArray.Length - 11))
+                                3, _
+                                (ds.Tables("FormInfo").Rows(0)("Nombre_Campo_BNG").ToCharArray.Length - 3))
                             Me.txtTablaBNG.Text = FormName
                             Me.txtCampoBNG.Tag = ds.Tables("FormInfo").Rows(0)("Nombre_Campo").ToCharArray
                             Me.txtCampoBNG.Text = _
@@ -67,12 +67,12 @@ Partial Public Class FrmPropiedades
                             Me.m_EsNullableBD = CStr(ds.Tables("FormInfo").Rows(0)("EsNullableBD").ToCharArray)
                         Else
                             Dim name2 As Char() = ds.Tables("FormInfo").Rows(0)("Nombre_Campo_BNG").ToCharArray
-                            ' The first 8 characters are dropped here; a shorter value throws the
+                            ' The first 4 characters are dropped here; a shorter value throws the
                             ' same way.
                             Dim FormName2 As String = New String( _
                                 name2, _
-                                8, _
-                                (ds.Tables("FormInfo").Rows(0)("Nombre_Campo_BNG").ToCharArray.Length - 8))
+                                4, _
+                                (ds.Tables("FormInfo").Rows(0)("Nombre_Campo_BNG").ToCharArray.Length - 4))
                             Me.txtTablaBNG.Text = FormName2
                             ' The save path reads this Tag as the book id to choose between the
                             ' header and detail table.
@@ -263,9 +263,8 @@ Partial Public Class FrmPropiedades
                             "' and Descripcion = '" & TextoSql(Me.txtCampoBNG.Text) & "'")
                     End If
                     Try
-                        ' The lookup and any insert run only when the field was found in the
-                        ' header table and a link table was resolved.
-                        If BookHeaderField AndAlso LinkTable.Trim <> String.Empty Then
+                        ' The lookup and any insert run only when a link table was resolved.
+                        If LinkTable.Trim <> String.Empty Then
                             Sqlhlp.DataAdapter.Fill(FormInfo, "FormInfo")
                             '----------------------------------------
                             'Adicionar la informacion del campo
