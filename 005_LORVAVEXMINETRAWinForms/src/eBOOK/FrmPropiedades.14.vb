@@ -45,7 +45,7 @@ Partial Public Class FrmPropiedades
                             If oDS_GrupContTable.Tables("TableInfo").Rows(0)("Caracter_Identificador").Equals(DBNull.Value) = False AndAlso _
                                oDS_GrupContTable.Tables("TableInfo").Rows(0)("Caracter_Identificador").Trim <> String.Empty Then
 
-                                Dim Data_array As Char() = oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.ToCharArray(11, oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.Length - 11)
+                                Dim Data_array As Char() = oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.ToCharArray(9, oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.Length - 9)
 
                                 Me.cb_CampoBNG.Text = New String(Data_array)
                                 Me.tb_CampoBNG.Tag = oDS_GrupContTable.Tables("TableInfo").Rows(0)("ID_Grupo_Contenido").Trim
@@ -59,7 +59,7 @@ Partial Public Class FrmPropiedades
 
                             Else
 
-                                Dim Data_array As Char() = oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.ToCharArray(8, oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.Length - 8)
+                                Dim Data_array As Char() = oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.ToCharArray(5, oDS_GrupContTable.Tables("TableInfo").Rows(0)("Nombre_Campo").Trim.Length - 5)
 
                                 Me.cb_CampoBNG.Text = New String(Data_array)
                                 Me.cb_CampoBNG.Tag = (New CLS_Book).GetBookId(oDS_GrupContTable.Tables("TableInfo").Rows(0)("ID_Libro").ToString.Trim)
@@ -171,7 +171,7 @@ Partial Public Class FrmPropiedades
 
                     Try
 
-                        If existeEnTablaPadre AndAlso TablaActual.Trim <> String.Empty Then
+                        If TablaActual.Trim <> String.Empty Then
 
                             oCon.DataAdapter.Fill(oDS, "TableInfo")
 
@@ -246,7 +246,7 @@ Partial Public Class FrmPropiedades
 
                 End If
 
-                If Not String.IsNullOrEmpty(Me.te_BaseField.SelectedText) AndAlso Trim(Me.csv.esCampoBase) <> Me.te_BaseField.SelectedText Then
+                If Not String.IsNullOrEmpty(Me.te_BaseField.Text) AndAlso Trim(Me.csv.esCampoBase) <> Me.te_BaseField.Text Then
 
                     ' si cambio el campo base 
 
@@ -257,17 +257,17 @@ Partial Public Class FrmPropiedades
                 Me.csv.Descripcion = Me.tb_Descripcion.Text
                 Me.csv.TabIndex = CInt(Me.txt_OrdenTab.Text)
 
-                Me.csv.Es_Campo_Llave_BNG = Me.te_PrimaryKey.SelectedText
-                Me.csv.Oculto = Me.te_Oculto.SelectedText
-                Me.csv.ActualizaChecka = Me.te_Checked.SelectedText
-                Me.csv.SoloLectura = Me.te_OnlyRead.SelectedText
+                Me.csv.Es_Campo_Llave_BNG = Me.te_PrimaryKey.Text
+                Me.csv.Oculto = Me.te_Oculto.Text
+                Me.csv.ActualizaChecka = Me.te_Checked.Text
+                Me.csv.SoloLectura = Me.te_OnlyRead.Text
 
 
                 Me.csv.Nombre = Me.cb_NameControl.Text
                 Me.csv.Documentacion = Me.tb_Documentation.Text.Trim
                 Me.csv.ValidacionEspecial = Me.tb_SpecialValidation.Text.Trim
                 Me.csv.FuncionEspecial = Me.tb_SpecialFunction.Text.Trim
-                Me.csv.FuncionAutomatica = Me.te_AutomaticFunction.SelectedText
+                Me.csv.FuncionAutomatica = Me.te_AutomaticFunction.Text
 
                 Me.csv.DefValue = Me.cb_DefaultValue.Checked.ToString
 
