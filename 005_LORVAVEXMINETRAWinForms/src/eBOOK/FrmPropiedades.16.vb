@@ -184,8 +184,8 @@ Namespace eBook
                 Case 13 'Enter
                     SoloNumeros = Keyascii
                 Case 46 'Punto
-                    If InStr(texto, ".") = 0 Then
-                        SoloNumeros = Keyascii
+                    If InStr(texto, ".") <> 0 Then
+                        SoloNumeros = 0
                     End If
             End Select
         End Function
