@@ -140,7 +140,7 @@ Partial Public Class FrmPropiedades
             End If
         Catch swqE As Exception
 
-            MessageBox.Show("error", "Atención", MessageBoxButtons.OK)
+            MessageBox.Show("error" & swqE.Message, "Atención", MessageBoxButtons.OK)
         End Try
     End Sub  'ayuda capa F4
     Private Sub ayudaF6(ByVal a As Object)
