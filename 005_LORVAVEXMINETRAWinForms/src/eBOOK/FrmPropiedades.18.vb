@@ -86,7 +86,7 @@ Namespace eBook
                     obj.Text = dr("Columna")
                 End If
             Catch ex As Exception
-                MessageBox.Show("No se encontró la tabla de origen para el formato.", "Minetra", MessageBoxButtons.OK)
+                MessageBox.Show("No se encontró la tabla de origen para el formato." & ex.Message, "Minetra", MessageBoxButtons.OK)
             End Try
         End Sub
 
