@@ -165,10 +165,10 @@ Partial Public Class FrmPropiedades
                     End If
 
                     Try
-                        ' Only a field found among the header table's columns gets a mapping
-                        ' looked up or registered. Otherwise csv.Tabla_BNG and
-                        ' csv.Nombre_Campo_BNG keep their previous values.
-                        If HeaderTable AndAlso _sTable.Trim <> String.Empty Then
+                        ' Only a field whose table was resolved gets a mapping looked up or
+                        ' registered. Otherwise csv.Tabla_BNG and csv.Nombre_Campo_BNG keep their
+                        ' previous values.
+                        If _sTable.Trim <> String.Empty Then
                             dbBoleta.DataAdapter.Fill(dsTabla, "Tabla")
                             If dsTabla.Tables("Tabla").Rows.Count = 0 Then
                                 If strTableStart = String.Empty Then
@@ -248,7 +248,7 @@ Partial Public Class FrmPropiedades
                 DirectCast(csv, Control).Width = tbxWidth.Text
                 csv.DefValue = tbxDefValue.Text
                 csv.Es_Campo_Llave_BNG = cbxKeyField.GetItemText(cbxKeyField.SelectedItem)
-                csv.Oculto = DirectCast(cbxHidden, DevExpress.XtraEditors.TextEdit).SelectedText
+                csv.Oculto = IIf(cbxHidden.SelectedIndex = 1, "TRUE", "FALSE")
                 csv.ActualizaChecka = IIf(ckbDinamico.SelectedIndex = 0, "TRUE", "FALSE")
                 csv.SoloLectura = DirectCast(cbxSoloLectura, DevExpress.XtraEditors.TextEdit).Text
                 csv.Campo_Padre = cbxPadre.SelectedValue
