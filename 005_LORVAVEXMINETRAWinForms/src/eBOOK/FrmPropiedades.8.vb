@@ -147,9 +147,9 @@ Namespace eBook
                         End If
 
                         Try
-                            ' Only a column found in the header table gets a link. Otherwise
+                            ' Only a field whose table was resolved gets a link. Otherwise
                             ' csv.Tabla_BNG and Nombre_Campo_BNG keep their earlier values.
-                            If esTablaHeader = True AndAlso sTablaBNG.Trim <> String.Empty Then 'Si el Campo es Header
+                            If sTablaBNG.Trim <> String.Empty Then
                                 insDataOwner.DataAdapter.Fill(dsCamposBNG, TABLA_DATASET)
                                 If dsCamposBNG.Tables(TABLA_DATASET).Rows.Count = 0 Then
                                     If NCampoAnteriorBNG = String.Empty Then
