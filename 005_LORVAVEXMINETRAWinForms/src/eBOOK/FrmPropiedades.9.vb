@@ -162,7 +162,7 @@ Partial Public Class FrmPropiedades
                         cCampos.SetDataAdapter_("SELECT * FROM Tbl_requiConfig WHERE (ID_TABLA = 'ID_" & TextoSql(cmb_Campo.Text) & "') AND (Tabla_BNG = 'Relacion - " & TextoSql(txt_TablaBNG.Text) & "') AND (TablaDescrip = '" & TextoSql(TablaBase) & "') AND (Campo_BNG = '" & TextoSql(cmb_Campo.Text) & "') AND (DescripCampo_BNG = '" & TextoSql(cmb_Campo.Text) & "')")
                     End If
                     Try
-                        If Es_Header AndAlso TablaBase.Trim <> String.Empty Then
+                        If TablaBase.Trim <> String.Empty Then
                             cCampos.DataAdapter.Fill(ds, "Table")
 
                             If ds.Tables("Table").Rows.Count = 0 Then
