@@ -383,7 +383,7 @@ Partial Public Class FrmPropiedades
                 CbxVariables.Items.Clear()
                 .Items.Add("Seleccionar ...")
                 .DropDownStyle = ComboBoxStyle.DropDown
-                cbxEstilos.Items.Add("Seleccionar ...")
+                If Not cbxEstilos.Items.Contains("Seleccionar ...") Then cbxEstilos.Items.Add("Seleccionar ...")
                 For Each dr As Data.DataRow In CType(Fig.GetListVariableTamanoFuente, Data.DataSet).Tables(Cadenas.Xml.Tablas.Tamano).Rows
                     .Items.Add(dr(Cadenas.Xml.Campos.NombreVar))
                 Next
