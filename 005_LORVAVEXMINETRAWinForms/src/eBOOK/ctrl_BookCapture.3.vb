@@ -35,7 +35,7 @@ Partial Public Class CTRL_BookCapture
                         End If
                     End With
                 End Using
-            ElseIf dtCiclos.Rows.Count = 1 Then
+            ElseIf dtCiclos IsNot Nothing AndAlso dtCiclos.Rows.Count = 1 Then
                 objCicloDeFirmas = m_objCicloDeFirmasBAL.GetEntityObject(dtCiclos.Rows(0))
             Else
                 Throw New Exception("El libro no posee ningun ciclo de firmas asociado.")
@@ -52,8 +52,9 @@ Partial Public Class CTRL_BookCapture
 
                     ' Acts are signed in order: groups are walked from the highest sOrden down,
                     ' and the first group that still has room is the one the current user must
-                    ' belong to. A group has room when its signers outnumber its saved signatures,
-                    ' or when either list is empty. For example, 3 signers and 2 signatures means
+                    ' belong to. A group has room when its signers outnumber its saved signatures
+                    ' for this document number, or when either list is empty. For example, 3 signers
+                    ' and 2 signatures on this document means
                     ' the group is chosen. If every group is full, iIdGrupo stays 0.
                     tbGrupos.DefaultView.Sort = String.Format("{0} DESC", CLS_GruposFirmantesInfo.sNombresDeColumnas.sOrden)
 
@@ -63,7 +64,7 @@ Partial Public Class CTRL_BookCapture
 
                         Dim tbFirmas As DataTable = m_objFirmaDelDocumentoBAL.GetEntityObjectByGroup(_Rowview(CLS_GruposFirmantesInfo.sNombresDeColumnas.sIdGrupo))
                         If tbFirmantes IsNot Nothing AndAlso tbFirmantes.Rows.Count > 0 AndAlso tbFirmas IsNot Nothing AndAlso tbFirmas.Rows.Count > 0 Then
-                            If tbFirmantes.Rows.Count > tbFirmas.Rows.Count Then
+                            If tbFirmantes.Rows.Count > tbFirmas.Select(String.Format("{0}='{1}'", CLS_FirmaDelDocumentoInfo.sNombresDeColumnas.sDocId, m_DocumentNumber)).Length Then
                                 iIdGrupo = _Rowview(CLS_GruposFirmantesInfo.sNombresDeColumnas.sId)
                                 Exit For
                             Else
@@ -77,7 +78,7 @@ Partial Public Class CTRL_BookCapture
                     Next
 
                     Dim tbUsaurios As DataTable = m_objUsuariosFirmantesBAL.GetEntityObjects(iIdGrupo)
-                    If tbUsaurios IsNot Nothing And tbUsaurios.Rows.Count > 0 Then
+                    If tbUsaurios IsNot Nothing AndAlso tbUsaurios.Rows.Count > 0 Then
                         ' Membership is matched on the user's initials against the sUsuario column
                         ' of the chosen group.
                         If tbUsaurios.Select(String.Format("{0}='{1}'", CLS_UsuariosFirmantesInfo.sNombresDeColumnas.sUsuario, gUsuario.Iniciales)).Length > 0 Then ' Si existe el usuario actual en el grupo de firmantes que se va a llenar
