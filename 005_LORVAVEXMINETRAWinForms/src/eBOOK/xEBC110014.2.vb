@@ -362,7 +362,7 @@ Namespace eBook
 
                     ' A non-blank predefined filter is wrapped in parentheses. IIf evaluates both
                     ' branches, so PredefinedFilter is read either way.
-                    strFilter = CStr(IIf(PredefinedFilter.Trim <> "", "(" & Me.PredefinedFilter & ")", ""))
+                    strFilter = CStr(IIf(PredefinedFilter.Trim <> "", "(" & Me.PredefinedFilter & ") AND", ""))
                     ' A user without the all-cost-centres permission but with the
                     ' filter-by-cost-centre permission only sees documents whose pre_centro is one
                     ' of their assigned cost centres. Every other user gets a condition that only
