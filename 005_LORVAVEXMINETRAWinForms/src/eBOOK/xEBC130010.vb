@@ -72,11 +72,15 @@ Public Class xEBC130010
                 If verificar_proyecto Then
                     _proyecto.Id = _BusinessBook.GetId(_proyecto.Name)
                 End If
+                If bookInfo IsNot Nothing Then
+                    verificar_proyecto = verificar_proyecto AndAlso _proyecto.Id <> bookInfo.Id
+                    _proyecto.Id = bookInfo.Id
+                End If
 
                 ' When creating, an existing name stops the save with mensaje3. When editing
-                ' (bookInfo set), an existing name is allowed, and the Id read just above goes
-                ' into Save with the book.
-                If Not verificar_proyecto Or bookInfo IsNot Nothing Then
+                ' (bookInfo set), only a name held by another book stops it, and the edited
+                ' book's Id goes into Save with the book.
+                If Not verificar_proyecto Then
                     ' The current folio is set to 1 on every save, edits included.
                     _proyecto.ActualFolio = 1
 
@@ -115,20 +119,23 @@ Public Class xEBC130010
                 Return False
             End If
             If _projects Is Nothing Then _projects = CLS_Projects_BAL.GetProjects
-            ' The typed project text is trimmed and compared exactly with ConfigurationName. If
-            ' several projects share that name, the first one is taken.
-            _project = _projects.Where(Function(itm) itm.ConfigurationName = BE_proyecto.Text.Trim).ElementAtOrDefault(0)
+            ' The typed project text is trimmed and compared exactly with ConfigurationName. A
+            ' project already chosen with that name is kept; otherwise the first match is taken.
+            If _project Is Nothing OrElse _project.ConfigurationName <> BE_proyecto.Text.Trim Then
+                _project = _projects.Where(Function(itm) itm.ConfigurationName = BE_proyecto.Text.Trim).ElementAtOrDefault(0)
+            End If
             If _project Is Nothing Then
                 MessageBox.Show(My.Resources.mensaje11, "Crear eBook", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             End If
+            Dim CLS_Maestras = New LORVAVEX.MINETRA.CoreFoundation.Prilaza_Net.BusinessLayer.CLS_Project
+            db = CLS_Maestras.GetConnectionStringsObject(_project)
             If String.IsNullOrWhiteSpace(BE_libro.Text) Then
                 MessageBox.Show(My.Resources.mensaje13, "Crear eBook", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             End If
-            ' db is assigned only in LlenarDatosEditar and after a pick in
-            ' BE_proyecto_ButtonClick. If neither has run, this line throws, and the error is
-            ' rethrown with mensaje15.
+            ' db is loaded above from the validated project. Any error here is rethrown with
+            ' mensaje15.
             Dim ObjBook = New CLS_Book With {.ConnectionString = db.SystemConnectionString}
             _BookId = ObjBook.GetId(BE_libro.Text.Trim)
             ' A book Id of zero or less means the book name was not found.
