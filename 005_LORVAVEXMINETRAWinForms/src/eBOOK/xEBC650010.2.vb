@@ -216,6 +216,14 @@ Namespace eBook
             Try
                 If Not Me.CboConvenios.EditValue Is Nothing Then
                     Me.SetProgramMessage("Cargando campos del libro")
+                    If Not Me.NewBookFieldsXtraUC Is Nothing Then
+                        Me.pnlCamposLibro.Controls.Remove(Me.NewBookFieldsXtraUC)
+                        Me.NewBookFieldsXtraUC.Dispose()
+                    End If
+                    If Not Me.ma Is Nothing Then
+                        Me.pnlCamposConvenio.Controls.Remove(Me.ma)
+                        Me.ma.Dispose()
+                    End If
                     Me.NewBookFieldsXtraUC = New BookFieldsXtraUserControl(Me.CboConvenios.EditValue)
                     NewBookFieldsXtraUC.EnableCheck = False
                     NewBookFieldsXtraUC.Dock = DockStyle.Fill
