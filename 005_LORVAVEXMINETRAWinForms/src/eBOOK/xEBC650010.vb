@@ -110,8 +110,8 @@ Partial Public Class xEBC650010
                         If lkeCopyDataFromBook.Text <> "Selecione" Then
                             _NewBookNameToEdit = String.Format("{0}", lkeCopyDataFromBook.Text)
                             If String.IsNullOrEmpty(_NewBookNameToEdit) = False Then
-                                ' A name that already exists as a work is rejected.
-                                If BLL_Book.ChkifBookExists(_NewBookNameToEdit) = True Then
+                                ' A name that does not exist as a work is rejected.
+                                If BLL_Book.ChkifBookExists(_NewBookNameToEdit) = False Then
                                     Throw New Exception(String.Format("[{0}] não é um nome válido de trabalho. Por favor, tente outro.", _NewBookNameToEdit))
                                 End If
 
