@@ -110,6 +110,7 @@ Public Class xEBC790010
                         ProgramMessageBarStaticItem.Caption = My_Instructions
 
                         ActiveUser()
+                        GetPermissionUser()
 
                         Dim objCA As CLS_AccountingSystemBAL = New CLS_AccountingSystemBAL()
                         Dim objCAInfo As CLS_AccountingSystemInfo = New CLS_AccountingSystemInfo()
