@@ -11,6 +11,7 @@ Public Class eBookGeneralRibbonForm
 #Region "Variables"
     Protected bStart As Boolean = True
     Protected bEnableEvents As Boolean = True
+    Private bLayoutLoaded As Boolean = False
 #End Region
 #Region "Interface Properties"
     ''' <summary>Dirección Web que contiene los dats de Ayuda conforme a las Normas de Form del Sistema es v5.</summary>
@@ -69,10 +70,12 @@ Public Class eBookGeneralRibbonForm
     End Sub
 #Region "Form Behavior Starts Here"
     ''' <summary>
-    ''' This runs on every activation, not only the first one, so the grid is reloaded from the
-    ''' layout file each time the form regains focus.
+    ''' This loads the grid layout only on the first activation, so later activations keep the
+    ''' grid as the user left it.
     ''' </summary>
     Private Sub eBookGeneralRibbonForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        If bLayoutLoaded Then Exit Sub
+        bLayoutLoaded = True
         SaveGridLayoutOriginal()
     End Sub
     ''' <summary>
@@ -238,11 +241,9 @@ Public Class eBookGeneralRibbonForm
         Try
             If Not Me.GridView Is Nothing Then
                 Dim gridPath As String = IO.Path.Combine(Me.tmpMinetraPath, "Layout")
-                ' The file name ends with the number of files directly in tmpMinetraPath at this
-                ' moment; the Layout subfolder is not counted. For example, caption "FormName" and
-                ' 3 files give "BarraGrid_FormName3.xml". Save and restore only meet the same file
-                ' while that count stays the same.
-                Dim currentFile As String = IO.Path.Combine(gridPath, String.Format("BarraGrid_{0}{1}.xml", Me.FormNameBarStaticItem.Caption, IO.Directory.GetFiles(Me.tmpMinetraPath).Count()))
+                ' The file name is built from the caption. For example, caption "FormName" gives
+                ' "BarraGrid_FormName.xml". Save and restore use the same file.
+                Dim currentFile As String = IO.Path.Combine(gridPath, String.Format("BarraGrid_{0}.xml", Me.FormNameBarStaticItem.Caption))
                 If IO.Directory.Exists(gridPath) = False Then IO.Directory.CreateDirectory(gridPath)
                 ' The current grid state is written only when no file exists under this name yet,
                 ' and the grid is then restored from that file.
@@ -262,7 +263,7 @@ Public Class eBookGeneralRibbonForm
             If Not Me.GridView Is Nothing Then
                 ' The Layout folder is not created here. Any failure, such as a missing folder, is
                 ' swallowed, and closing goes on without a saved layout.
-                Dim gridPath As String = IO.Path.Combine(IO.Path.Combine(Me.tmpMinetraPath, "Layout"), String.Format("BarraGrid_{0}{1}.xml", Me.FormNameBarStaticItem.Caption, IO.Directory.GetFiles(Me.tmpMinetraPath).Count()))
+                Dim gridPath As String = IO.Path.Combine(IO.Path.Combine(Me.tmpMinetraPath, "Layout"), String.Format("BarraGrid_{0}.xml", Me.FormNameBarStaticItem.Caption))
                 Me.GridView.SaveLayoutToXml(gridPath)
             End If
         Catch ex As System.Exception
@@ -274,7 +275,7 @@ Public Class eBookGeneralRibbonForm
     Private Sub RestoreGridLayout()
         Try
             If Not Me.GridView Is Nothing Then
-                Dim gridPath As String = IO.Path.Combine(IO.Path.Combine(Me.tmpMinetraPath, "Layout"), String.Format("BarraGrid_{0}{1}.xml", Me.FormNameBarStaticItem.Caption, IO.Directory.GetFiles(Me.tmpMinetraPath).Count()))
+                Dim gridPath As String = IO.Path.Combine(IO.Path.Combine(Me.tmpMinetraPath, "Layout"), String.Format("BarraGrid_{0}.xml", Me.FormNameBarStaticItem.Caption))
                 Me.GridView.RestoreLayoutFromXml(gridPath)
             End If
         Catch ex As System.Exception
@@ -287,7 +288,7 @@ Public Class eBookGeneralRibbonForm
         Try
             If Not Me.GridView Is Nothing Then
                 ' This builds the same path as RestoreGridLayout, so it reads the same file.
-                Dim gridPath As String = IO.Path.Combine(IO.Path.Combine(Me.tmpMinetraPath, "Layout"), String.Format("BarraGrid_{0}{1}.xml", Me.FormNameBarStaticItem.Caption, IO.Directory.GetFiles(Me.tmpMinetraPath).Count()))
+                Dim gridPath As String = IO.Path.Combine(IO.Path.Combine(Me.tmpMinetraPath, "Layout"), String.Format("BarraGrid_{0}.xml", Me.FormNameBarStaticItem.Caption))
                 Me.GridView.RestoreLayoutFromXml(gridPath)
             End If
         Catch ex As System.Exception
