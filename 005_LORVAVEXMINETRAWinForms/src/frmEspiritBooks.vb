@@ -204,6 +204,7 @@ Public Class frmEspiritBooks
                                                           .Alto_Pnlenc = 256, .Tipo_Doc = CLS_TemplateInfo.eType.DeModulo}
 
                     intIndex = oCnfDoc1.Insert()
+                    oTemplate = New CoreFoundation.eBook.BusinessLayer.CLS_Template(intIndex)
 
                 Else
                     intIndex = oTemplate.Id
@@ -247,7 +248,7 @@ Public Class frmEspiritBooks
 
                 If objTabHeader IsNot Nothing AndAlso objTabHeader.Rows.Count > 0 Then
 
-                    Dim drResult As DataRow() = objTabHeader.Select("Order BY TableName ASC")
+                    Dim drResult As DataRow() = objTabHeader.Select(String.Empty, "TableName ASC")
 
                     If Not drResult Is Nothing AndAlso drResult.Length > 0 Then
 
@@ -284,8 +285,11 @@ Public Class frmEspiritBooks
                 If objTabFecha IsNot Nothing AndAlso objTabFecha.Rows.Count > 0 Then
 
                     ' The existing date table is dropped first so that CreateFieldsFecha can
-                    ' recreate it. This happens only when the table already exists.
-                    LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("DROP TABLE [" & SqlName(bookName) & "_fecha]; -- " & tableLog, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                    ' recreate it. This happens only when the table already exists and the book
+                    ' is not one that CreateFieldsFecha skips.
+                    If Array.IndexOf(New String() {"Agenda", "doc_kardex", "Tareas", "FechasVisibles", "Prestamo", "doc_minuta"}, oCnfDoc.Name.ToString.Trim) < 0 Then
+                        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("DROP TABLE [" & SqlName(bookName) & "_fecha]; -- " & tableLog, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
+                    End If
 
                     Me.CreateFieldsFecha(oCnfDoc)
 
@@ -369,7 +373,7 @@ Public Class frmEspiritBooks
 
                 ' For Length, -1 (a MAX type) becomes 99999, and nvarchar/nchar byte lengths are
                 ' halved. For example, nvarchar(50) has max_length 100, which gives 50.
-                objTemplFields = SqlHelper.ExecuteDatatable("SELECT sc.[name] AS [TableName], sic.[name] AS [Field], st.[name] AS [NewType], CAST(CASE WHEN sic.max_length = -1 THEN 99999 ELSE CASE WHEN st.[name] IN (N'nvarchar', N'nchar') AND sic.max_length > 0 THEN (sic.max_length / 2) ELSE sic.max_length END END AS int) AS [Length]" &
+                objTemplFields = SqlHelper.ExecuteDatatable("SELECT so.[name] AS [TableName], sic.[name] AS [Field], st.[name] AS [NewType], CAST(CASE WHEN sic.max_length = -1 THEN 99999 ELSE CASE WHEN st.[name] IN (N'nvarchar', N'nchar') AND sic.max_length > 0 THEN (sic.max_length / 2) ELSE sic.max_length END END AS int) AS [Length]" &
                                                             " FROM sys.[objects] AS [so]" &
                                                             " INNER JOIN sys.[schemas] AS [ss] ON [ss].[schema_id] = [so].[schema_id]" &
                                                             " INNER JOIN sys.[columns] AS [sic] ON [sic].[object_id] = [so].[object_id]" &
@@ -378,7 +382,7 @@ Public Class frmEspiritBooks
                                                       " Order by [Field]", LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
 
 
-                objTemplCoreS = SqlHelper.ExecuteDatatable("SELECT sc.[name] AS [TableName], sic.[name] AS [Field], st.[name] AS [NewType], CAST(CASE WHEN sic.max_length = -1 THEN 99999 ELSE CASE WHEN st.[name] IN (N'nvarchar', N'nchar') AND sic.max_length > 0 THEN (sic.max_length / 2) ELSE sic.max_length END END AS int) AS [Length]" &
+                objTemplCoreS = SqlHelper.ExecuteDatatable("SELECT so.[name] AS [TableName], sic.[name] AS [Field], st.[name] AS [NewType], CAST(CASE WHEN sic.max_length = -1 THEN 99999 ELSE CASE WHEN st.[name] IN (N'nvarchar', N'nchar') AND sic.max_length > 0 THEN (sic.max_length / 2) ELSE sic.max_length END END AS int) AS [Length]" &
                                                  " FROM sys.[objects] AS [so]" &
                                                  " INNER JOIN sys.[schemas] AS [ss] ON [ss].[schema_id] = [so].[schema_id]" &
                                                  " INNER JOIN sys.[columns] AS [sic] ON [sic].[object_id] = [so].[object_id]" &
@@ -602,7 +606,7 @@ Public Class frmEspiritBooks
                     Dim strInsert As String = "INSERT INTO Config_bloq (Cve_Col, Name) VALUES ('"
                     intId = book.Id
 
-                    strSql = strSql & strInsert & intId.ToString.Trim & "', '" & SqlText(book.HeaderTableName.ToString.Trim) & "', '" & ");"
+                    strSql = strSql & strInsert & intId.ToString.Trim & "', '" & SqlText(book.HeaderTableName.ToString.Trim) & "');"
 
                     LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(strSql &
                                                                    " UPDATE Config_bloq SET IsForModule = 1 WHERE Cve_Col = " & book.Id & ";" &
