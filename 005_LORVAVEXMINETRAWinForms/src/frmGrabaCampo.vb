@@ -140,9 +140,10 @@ Public Class frmGrabaCampo
         Try
 
             If txtCampo.Text.Trim <> String.Empty Then
-                ' Without a fixed book, both lists need the same count. For example, "A;B" with
-                ' "10;11;12" gives 2 against 3, so nothing is written and no message is shown.
-                If _Serie.Count = _IdFactura.Count Or IDFacturaFija <> 0 Then
+                ' Without a fixed book or an empty series, both lists need the same count. For
+                ' example, "A;B" with "10;11;12" gives 2 against 3, so nothing is written and no
+                ' message is shown.
+                If _Serie.Count = _IdFactura.Count Or IDFacturaFija <> 0 Or Serie = String.Empty Then
                     For i = 0 To _IdFactura.Count - 1
 
                         ' With a fixed book, IdBook keeps the value set in Load. Otherwise the
@@ -262,7 +263,7 @@ Public Class frmGrabaCampo
                 Dim help As New eBook.CLS_PERFORMHELP(txtCampo, DataHelp, False, String.Empty, 0)
                 help.PerformHelp()
 
-                Me.Cursor = Cursors.WaitCursor
+                Me.Cursor = Cursors.Default
                 Application.DoEvents()
             Else
                 MessageBox.Show("No hay Ayuda Válida Para Este Campo.", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
