@@ -78,9 +78,8 @@ Public Class frmHelpGdta
             ' FolioFactura must not be Nothing here. If it is, ToString throws, and the module
             ' lookup below never runs.
             TextBox1.Text = FolioFactura.ToString
-            ' If Validaciones throws (for example, while the RFC box is still empty),
-            ' DeterminarModulo shows the message and returns "". That empty value replaces the
-            ' default above.
+            ' If the lookup fails, DeterminarModulo shows the message and returns "". That empty
+            ' value replaces the default above.
             txtSearchText.Text = DeterminarModulo()
         Catch ex As Exception
             MessageBox.Show("Ocurrio un error cargando el formulario." & ex.Message)
@@ -281,7 +280,6 @@ Public Class frmHelpGdta
         Dim modulo As String = String.Empty
         Dim descripcion As String = String.Empty
         Try
-            If Validaciones() = False Then Exit Try
             Dim objBook As New CLS_Book With {.ConnectionString = GuardataStringConexion}
             Dim book As CLS_BookInfo = objBook.GetBook("PLANTILLA")
 
@@ -385,11 +383,11 @@ Public Class frmHelpGdta
 #End Region
 
     ''' <summary>
-    ''' Only digits and control keys such as Backspace get through. Pasted text does not raise
+    ''' Only letters, digits and control keys such as Backspace get through. Pasted text does not raise
     ''' KeyPress, so it is not filtered here.
     ''' </summary>
     Private Sub txtRFCEmisor_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtRFCEmisor.KeyPress
-        If Char.IsControl(e.KeyChar) OrElse Char.IsNumber(e.KeyChar) Then
+        If Char.IsControl(e.KeyChar) OrElse Char.IsLetterOrDigit(e.KeyChar) Then
         Else : e.Handled = True
         End If
     End Sub
@@ -434,7 +432,7 @@ Public Class frmHelpGdta
     End Sub
 
     ''' <summary>
-    ''' Same digit-only rule as the RFC box.
+    ''' Only digits and control keys such as Backspace get through.
     ''' </summary>
     Private Sub txtCveCtaContable_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtCveCtaContable.KeyPress
         If Char.IsControl(e.KeyChar) OrElse Char.IsNumber(e.KeyChar) Then
@@ -480,12 +478,11 @@ Public Class frmHelpGdta
             Dim appPath As String = Application.StartupPath
 
             Dim strDistEXE As String = appPath
-            ' The arguments are login, password and connection string, separated by single spaces.
-            ' The tool receives them by position, so a space inside a value shifts the ones after
-            ' it.
-            Dim strDistFiles As String = gUsuario.Login & " " & gUsuario.Password & " " + GuardataStringConexion
+            ' The arguments are login, password and connection string, each in double quotes and
+            ' separated by single spaces. The tool receives them by position.
+            Dim strDistFiles As String = """" & gUsuario.Login & """ """ & gUsuario.Password & """ """ & GuardataStringConexion & """"
 
-            Dim p As New Process
+            Using p As New Process
             ' The tool is expected at StartupPath\ManagerCFDI\ManagerCFDI.exe. If it is missing,
             ' Start throws into the Catch below.
             p.StartInfo = New ProcessStartInfo(strDistEXE + "\ManagerCFDI\ManagerCFDI.exe", strDistFiles)
@@ -497,6 +494,7 @@ Public Class frmHelpGdta
             ' Blocks the UI thread until the tool exits, so this form does not respond in the
             ' meantime.
             p.WaitForExit()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Ocurrió un error al tratar de llamar la utilería para el manager de baseCFD-I: " & ex.Message, String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
