@@ -161,7 +161,7 @@ Public Class frmSelecPeriod
                     Dim rowsAnio As DataRow() = dtTablaCabeceras.Select("" + Me.m_campo_id_libro + " =" + Me.m_valor_id_libro + " AND estado='E'")
                     If Not rowsAnio Is Nothing Then
                         If rowsAnio.Length > 0 Then
-                            Me.AnioElejido = CInt((IIf((IsDBNull((rowsAnio(0)("mes")))), Me.AnioElejido, (rowsAnio(0)("mes")))))
+                            Me.AnioElejido = CInt((IIf((IsDBNull((rowsAnio(0)("anio")))), Me.AnioElejido, (rowsAnio(0)("anio")))))
                         End If
                     End If
                 End If
