@@ -292,6 +292,7 @@ Partial Public Class xCRC150410
                             ' judged only by isReplicated.
                             isReplicated = CLS_HotelBAL.ReplicateCompany(Hotel, otherCompany)
                         Catch
+                            isReplicated = False
                         End Try
 
                         If isReplicated Then
