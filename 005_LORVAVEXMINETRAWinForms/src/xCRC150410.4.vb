@@ -64,8 +64,9 @@ Partial Public Class xCRC150410
 						If (GetType(BookHeaderXtraUserControl).Equals(ctrlXtraUserControl.GetType)) Then
 							headerControl = CType(ctrlXtraUserControl, BookHeaderXtraUserControl)
 							x = Nothing
-							For Each x In AdditionalBooks
-								If (x.BookId = headerControl.Book.Id) Then
+							For Each bookInfo As CLS_CustomerAdditionalInfo In AdditionalBooks
+								If (bookInfo.BookId = headerControl.Book.Id) Then
+									x = bookInfo
 									Exit For
 								End If
 							Next
@@ -80,8 +81,9 @@ Partial Public Class xCRC150410
 							tabularControl = CType(ctrlXtraUserControl, TabularBookXtraUserControl)
 
 							x = Nothing
-							For Each x In AdditionalBooks
-								If (x.BookId = tabularControl.Book.Id) Then
+							For Each bookInfo As CLS_CustomerAdditionalInfo In AdditionalBooks
+								If (bookInfo.BookId = tabularControl.Book.Id) Then
+									x = bookInfo
 									Exit For
 								End If
 							Next
@@ -154,6 +156,7 @@ Partial Public Class xCRC150410
 						For Each r In dtEmail.Rows
 							objEmailSender = r("EmailSender").ToString.Trim
 							strIndex = r("CustomerName").ToString.Trim
+							iEmailId = 0
 							If Not IsDBNull(r("Index")) Then
 								If IsNumeric(r("Index")) AndAlso CInt(r("Index")) > 0 Then
 									iEmailId = CInt(r("Index"))
@@ -178,8 +181,8 @@ Partial Public Class xCRC150410
 										strSubject = Replace(strSubject, "[AGENT_FIRST_NAME]", gUsuario.Nombre)
 
 										Dim objPasswordDataset As New CLS_BookDataset(New CLS_PasswordsTable().BookName, String.Format("SELECT [{0}] FROM [{1}]", Replace(gUsuario.Iniciales, "]", "]]"), New CLS_PasswordsTable().BookName))
-										If objPasswordDataset.HeaderTable IsNot Nothing AndAlso objPasswordDataset.HeaderTable.Rows.Count > 0 AndAlso objPasswordDataset.HeaderTable.Columns.Contains("Password") Then
-											strSubject = Replace(strSubject, "[AGENT_PASSWORD]", objPasswordDataset.HeaderTable.Rows(0)("Password").ToString.Trim)
+										If objPasswordDataset.HeaderTable IsNot Nothing AndAlso objPasswordDataset.HeaderTable.Rows.Count > 0 AndAlso objPasswordDataset.HeaderTable.Columns.Contains(gUsuario.Iniciales) Then
+											strSubject = Replace(strSubject, "[AGENT_PASSWORD]", objPasswordDataset.HeaderTable.Rows(0)(gUsuario.Iniciales).ToString.Trim)
 										End If
 
 										CLS_Email.SendEmailMessage(dck.SmtpServer, dck.SmtpPort, _
@@ -225,6 +228,7 @@ Partial Public Class xCRC150410
 
 				Dim dtEmails As DataTable
 				dtEmails = dt.Clone
+				Dim listedRows As New List(Of DataRow)
 
 				If (dt.Rows.Count) > 1 Then
 
@@ -237,6 +241,7 @@ Partial Public Class xCRC150410
 								If Not IsDBNull(r("Index")) Then
 									If IsNumeric(r("Index")) AndAlso CInt(r("Index")) > 0 Then
 										.clbOptions.Items.Add(String.Format("{0} - {1}", r("CustomerName").ToString.Trim, r("EmailSender").ToString.Trim))
+										listedRows.Add(r)
 									End If
 								End If
 							Next
@@ -246,7 +251,7 @@ Partial Public Class xCRC150410
 
 							Dim iIndex As Integer
 							For Each iIndex In frm.clbOptions.CheckedIndices
-								dtEmails.ImportRow(dt.Rows(iIndex))
+								dtEmails.ImportRow(listedRows(iIndex))
 							Next
 
 						End If
@@ -306,6 +311,8 @@ Partial Public Class xCRC150410
 						objClaimtRPT.ExportOptions.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.PortableDocFormat
 						objClaimtRPT.ExportOptions.DestinationOptions = claimPDFDestination
 						objClaimtRPT.Export()
+						objClaimtRPT.Close()
+						objClaimtRPT.Dispose()
 						claimPDFDestination = Nothing
 						CreatePDFReport = strPDFPath
 					Else

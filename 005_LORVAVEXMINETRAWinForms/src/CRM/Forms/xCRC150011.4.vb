@@ -294,8 +294,9 @@ Namespace CRM.Forms
                             If GetType(BookHeaderXtraUserControl).Equals(control.GetType) Then
                                 Dim bookHeadCtrl As BookHeaderXtraUserControl = CType(control, BookHeaderXtraUserControl)
                                 Dim bookIdent As CLS_CustomerAdditionalInfo = Nothing
-                                For Each bookIdent In AdditionalBooks
-                                    If bookIdent.BookId = bookHeadCtrl.Book.Id Then
+                                For Each bookInfo As CLS_CustomerAdditionalInfo In AdditionalBooks
+                                    If bookInfo.BookId = bookHeadCtrl.Book.Id Then
+                                        bookIdent = bookInfo
                                         Exit For
                                     End If
                                 Next
@@ -306,8 +307,9 @@ Namespace CRM.Forms
                             ElseIf GetType(TabularBookXtraUserControl).Equals(control.GetType) Then
                                 Dim bookTabCtrl As TabularBookXtraUserControl = CType(control, TabularBookXtraUserControl)
                                 Dim bookIdent As CLS_CustomerAdditionalInfo = Nothing
-                                For Each bookIdent In AdditionalBooks
-                                    If bookIdent.BookId = bookTabCtrl.Book.Id Then
+                                For Each bookInfo As CLS_CustomerAdditionalInfo In AdditionalBooks
+                                    If bookInfo.BookId = bookTabCtrl.Book.Id Then
+                                        bookIdent = bookInfo
                                         Exit For
                                     End If
                                 Next

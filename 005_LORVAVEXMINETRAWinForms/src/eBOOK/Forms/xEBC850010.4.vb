@@ -284,8 +284,9 @@ Namespace eBook.Forms
                                 config = Nothing
 
                                 'se encuentra la info de configuración
-                                For Each config In AdditionalBooks
-                                    If (config.BookId = xBHUC.Book.Id) Then
+                                For Each pestana As CLS_IntegradorPestanasInfo In AdditionalBooks
+                                    If (pestana.BookId = xBHUC.Book.Id) Then
+                                        config = pestana
                                         Exit For
                                     End If
                                 Next
@@ -304,8 +305,9 @@ Namespace eBook.Forms
                                 xTBUC = DirectCast(XTCcture, TabularBookXtraUserControl)
                                 config = Nothing
 
-                                For Each config In AdditionalBooks
-                                    If (config.BookId = xTBUC.Book.Id) Then
+                                For Each pestana As CLS_IntegradorPestanasInfo In AdditionalBooks
+                                    If (pestana.BookId = xTBUC.Book.Id) Then
+                                        config = pestana
                                         Exit For
                                     End If
                                 Next
