@@ -220,6 +220,7 @@ Partial Public Class xCRC150510
                         Try
                             resultSave = CoreFoundation.CRM.BusinessLayer.CLS_HotelBAL.ReplicateCompany(itemHotel, itemHotelCompany)
                         Catch ex As Exception
+                            resultSave = False
 
                         End Try
 
@@ -319,7 +320,7 @@ Partial Public Class xCRC150510
 
                     Dim bookReport As New WinForms.eBook.CLS_Report()
 
-                    WinForms.eBook.CLS_Report.LoadRPT(rptFilePath, htReportVariables)
+                    WinForms.eBook.CLS_Report.LoadRPT(rptFilePath, htReportVariables).Dispose()
 
                     Dim fileExportName As String = String.Format("{0}-{1}-{2}", fileName, hotelId, Format(Date.Now, "ddMMyyyy"))
 
@@ -420,7 +421,7 @@ Partial Public Class xCRC150510
                                             SetProgramMessage("Exportando PDF a partir de la aprobacion del documento: ")
 
 
-                                            reportFileName = Me.ExportPDFReport(reportId, hotelId, categorySearch)
+                                            reportFileName = Me.ExportPDFReport(hotelId, reportId, categorySearch)
 
                                             If String.IsNullOrEmpty(reportFileName) = False Then
                                                 SetProgramMessage(String.Format("Procesando el envío del correo electrónico a {0}", fileSubject))
