@@ -92,6 +92,7 @@ Partial Public Class xCRC150510
                     End If
                 End If
             Next
+            If mLst.Count = 0 Then Exit Sub
             Try
                 SendMasiveEmail(et, mLst)
                 btneBookControlMailInfo(et.Body)
