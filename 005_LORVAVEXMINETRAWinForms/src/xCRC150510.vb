@@ -112,9 +112,10 @@ Partial Public Class xCRC150510
                 ' Only level 1 users keep the client field editable.
                 If gUsuario.Nivel <> 1 Then
                     gcliente.Properties.ReadOnly = True
-                    For Each _Item As DevExpress.XtraLayout.LayoutControlItem In LayoutControl1.Items
+                    For Each _Item As DevExpress.XtraLayout.BaseLayoutItem In LayoutControl1.Items
 
-                        Dim litem As DevExpress.XtraLayout.LayoutControlItem = _Item
+                        Dim litem As DevExpress.XtraLayout.LayoutControlItem = TryCast(_Item, DevExpress.XtraLayout.LayoutControlItem)
+                        If litem Is Nothing Then Continue For
                         ' The exact type is compared, so editors of types derived from these three
                         ' are not matched.
                         If litem.Control.GetType.Equals(GetType(DevExpress.XtraEditors.LookUpEdit)) OrElse litem.Control.GetType.Equals(GetType(DevExpress.XtraEditors.TextEdit)) OrElse litem.Control.GetType.Equals(GetType(DevExpress.XtraEditors.ComboBoxEdit)) Then
