@@ -155,7 +155,7 @@ Public Class xCRC220010
                         FormExportarExcel.ViewConfig = BusinessLayer.CLS_ClientSubsetBAL.GetEntityObject(oId)
 
                         If FormExportarExcel.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                            FormExportarExcel.Show()
+                            FormExportarExcel.ShowDialog()
                         End If
                     End Using
                 End If
