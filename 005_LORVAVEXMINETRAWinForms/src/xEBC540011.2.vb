@@ -128,7 +128,7 @@ Partial Public Class xEBC540011
 
                 ' Single quotes are doubled so the field name cannot break the DataTable filter
                 ' expression.
-                Dim row As System.Data.DataRow() = Me.dtCamposComunes1.Select("CAMPO1='" & Me.txtCampo1B.Text.Replace("'", "''") & "'", Nothing, DataViewRowState.CurrentRows)
+                Dim row As System.Data.DataRow() = Me.dtCamposComunes1.Select("CAMPO2='" & Me.txtCampo1B.Text.Replace("'", "''") & "'", Nothing, DataViewRowState.CurrentRows)
 
                 ' No matching row adds a new pair. Otherwise the user is asked whether to
                 ' overwrite, and every matching row is replaced.
@@ -272,7 +272,7 @@ Partial Public Class xEBC540011
                 Me.txtCampo2A.Tag = Me.txtCampo2B.Tag Then
 
                 ' Single quotes are doubled for the filter expression, as in the header grid.
-                Dim row As System.Data.DataRow() = Me.dtCamposComunes2.Select("CAMPO3='" & Me.txtCampo2B.Text.Replace("'", "''") & "'", Nothing, DataViewRowState.CurrentRows)
+                Dim row As System.Data.DataRow() = Me.dtCamposComunes2.Select("CAMPO4='" & Me.txtCampo2B.Text.Replace("'", "''") & "'", Nothing, DataViewRowState.CurrentRows)
 
                 ' The same add-or-replace rule as the header grid applies, using the CAMPO3/CAMPO4
                 ' columns.
