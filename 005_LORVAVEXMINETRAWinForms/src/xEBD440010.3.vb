@@ -73,7 +73,7 @@ Partial Public Class xEBD440010
         ' that, any positive id is valid. Zero or a negative id falls through and returns the
         ' default, False.
         If Me.MensajesDataTable.Rows.Count > 0 Then
-            If (Me.MensajesDataTable.Select("Documento = " & IdDocument).Length) = 0 Then
+            If (Me.MensajesDataTable.Select("DocumentId = " & IdDocument).Length) = 0 Then
                 VerifyRow = True
             Else
                 VerifyRow = False
@@ -199,7 +199,7 @@ Partial Public Class xEBD440010
         Catch ex As Exception
 
             MessageBox.Show(ex.Message)
-            Me.m_Guardado = True
+            Me.m_Guardado = False
             Return False
 
         End Try
@@ -240,6 +240,8 @@ Partial Public Class xEBD440010
         End If
 
         For Each i_iDocId In docId
+
+            f_iGroupInfo = Nothing
 
             ' *****************************************************
             ' Registro en Bitácora
