@@ -102,8 +102,12 @@ Partial Public Class xEBD440010
                     vzhywlmveqnqgzyrn924crfx4q4y5wajPiDk.AddNewRow()
                     lngNewRowHandle = vzhywlmveqnqgzyrn924crfx4q4y5wajPiDk.FocusedRowHandle
                     ' The book and template are reloaded for every id. If CargaCampos returns
-                    ' Nothing, no values are copied into the new row.
+                    ' Nothing, the new row is cancelled and the source row is kept.
                     Dim FieldsColl As CLS_Template_Field_Collection = CargaCampos()
+                    If FieldsColl Is Nothing Then
+                        vzhywlmveqnqgzyrn924crfx4q4y5wajPiDk.CancelUpdateCurrentRow()
+                        Continue For
+                    End If
 
 
                     ' The column is looked up by the key field, then C_PASO_FIELD, then
@@ -231,7 +235,7 @@ Partial Public Class xEBD440010
                                 FieldDescription = Field.Description
                                 Try
                                     If String.IsNullOrEmpty(CStr(CType(vzhywlmveqnqgzyrn924crfx4q4y5wajPiDl.GetFocusedRowCellValue(FieldDescription), String))) Then
-                                        Validate = False
+                                        Validate = True
                                     Else
                                         Validate = True
                                     End If
@@ -370,7 +374,7 @@ Partial Public Class xEBD440010
                         ' ColumnType.Name is the CLR type name, so a Nullable DateTime column
                         ' reports "Nullable`1" and is not matched here.
                         If col.ColumnType.Name = "DateTime" Then
-                            col.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+                            col.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
                             col.DisplayFormat.FormatString = "MM/dd/yyyy"
                         End If
                     End If
