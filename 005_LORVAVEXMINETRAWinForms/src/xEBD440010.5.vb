@@ -38,7 +38,7 @@ Partial Public Class xEBD440010
 
             If Grv_Contenido.RowCount > 0 Then
 
-                lRowCount = Grv_Contenido.RowCount - 1
+                lRowCount = Grv_Contenido.RowCount
 
                 ' Events stay off during the bulk move so handlers checking bEnableEvents
                 ' ignore the row changes. Both the normal path and the Catch turn them back
@@ -79,10 +79,10 @@ Partial Public Class xEBD440010
                         gcFolio = Grv_Contenido.Columns.ColumnByFieldName(y.a(183288637))
                     End If
 
-                    ' Any of the three folio columns enables the copy, but the folio value is
-                    ' always read from the first field name.
+                    ' Any of the three folio columns enables the copy, and the folio value is
+                    ' read from whichever of them was found.
                     If Not IsNothing(gcFolio) AndAlso Not IsNothing(gclFields) Then
-                        Grv_Contenido_Master.SetRowCellValue(lFocusedIndexRow, y.a(183251657), row(y.a(183251657)))
+                        Grv_Contenido_Master.SetRowCellValue(lFocusedIndexRow, y.a(183251657), row(gcFolio.FieldName))
                         For Each gField As CLS_Template_Fields In gclFields
                             ' Only fields of this section type are copied. A source column
                             ' missing from the row makes row() throw, which ends the move in
@@ -223,7 +223,7 @@ Partial Public Class xEBD440010
                 End If
 
             Else
-                MessageBox.Show(String.Format(y.a(183441579), oCicloDeFirmas.Id), y.a(183250218), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(String.Format(y.a(183441579), If(oCicloDeFirmas IsNot Nothing, oCicloDeFirmas.Id.ToString(), String.Empty)), y.a(183250218), MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
         Catch ex As Exception
