@@ -115,6 +115,10 @@ Partial Public Class xEBD440010
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+
+            If Me.WaitFormInstance.IsSplashFormVisible Then
+                Me.WaitFormInstance.CloseWaitForm()
+            End If
         End Try
     End Sub
 
@@ -135,12 +139,11 @@ Partial Public Class xEBD440010
 
                 Dim Column As DevExpress.XtraGrid.Columns.GridColumn
                 Column = Me.GridView1.Columns.ColumnByFieldName("Id_CtrlDocto")
-                ' The column found here only serves as a presence test. The value copied always
-                ' comes from the "Id_CtrlDocto" field.
+                ' The value copied comes from whichever of these columns was found.
                 If Column Is Nothing Then Column = Me.GridView1.Columns.ColumnByFieldName("DocumentoPadre")
                 If Column Is Nothing Then Column = Me.GridView1.Columns.ColumnByFieldName("")
                 If (Not Column Is Nothing) AndAlso (Not oFields Is Nothing) Then
-                    Me.GridView2.SetRowCellValue(iRowHandle, "Id_CtrlDocto", dr.Item("Id_CtrlDocto"))
+                    Me.GridView2.SetRowCellValue(iRowHandle, "Id_CtrlDocto", dr.Item(Column.FieldName))
                     For Each oField As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields In oFields
                         ' Only template fields in the "Designed_Fields" section are copied. Any
                         ' other column in the target row stays empty.
@@ -172,7 +175,7 @@ Partial Public Class xEBD440010
                 Me.FillView(1)
                 Me.FillSortIdView(1)
 
-                Dim I As Integer = Me.GridView1.RowCount - 1
+                Dim I As Integer = Me.GridView1.RowCount
                 ' bEnableEvents is cleared for the bulk move and set back to True on both the
                 ' success path and the failure path.
                 If Me.bEnableEvents Then Me.bEnableEvents = False
@@ -205,7 +208,7 @@ Partial Public Class xEBD440010
                     If Column Is Nothing Then Column = Me.GridView1.Columns.ColumnByFieldName("DocumentoPadre")
                     If Column Is Nothing Then Column = Me.GridView1.Columns.ColumnByFieldName("")
                     If (Not Column Is Nothing) AndAlso (Not oFields Is Nothing) Then
-                        Me.GridView2.SetRowCellValue(iRowHandle, "Id_CtrlDocto", dr.Item("Id_CtrlDocto"))
+                        Me.GridView2.SetRowCellValue(iRowHandle, "Id_CtrlDocto", dr.Item(Column.FieldName))
                         For Each oField As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields In oFields
                             If oField.SectionType = "Designed_Fields" Then
                                 Me.GridView2.SetRowCellValue(iRowHandle, oField.Description, dr.Item(oField.Description))
@@ -262,7 +265,7 @@ Partial Public Class xEBD440010
                 If Column Is Nothing Then Column = Me.GridView2.Columns.ColumnByFieldName("")
 
                 If (Not Column Is Nothing) AndAlso (Not oFields Is Nothing) Then
-                    Me.GridView1.SetRowCellValue(iRowHandle, "Id_CtrlDocto", dr.Item("Id_CtrlDocto"))
+                    Me.GridView1.SetRowCellValue(iRowHandle, "Id_CtrlDocto", dr.Item(Column.FieldName))
                     For Each oField As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields In oFields
                         If oField.SectionType = "Designed_Fields" Then
                             Me.GridView1.SetRowCellValue(iRowHandle, oField.Description, dr.Item(oField.Description))
