@@ -62,7 +62,18 @@ Partial Public Class xEBD540010
 
                         ' Each configured name must be a column in both the focused grid row and
                         ' the document row.
-                        If Not (griddoc.GetFocusedRowCellValue(campo) = Me.currentRow(campo)) Then
+                        Dim valorGrid As Object = griddoc.GetFocusedRowCellValue(campo)
+                        If valorGrid Is Nothing Then valorGrid = DBNull.Value
+                        If Me.currentRow Is Nothing Then
+                            Throw New Exception(String.Format(L_MSG_CamposValidacion, campo))
+                        End If
+                        Dim valorDoc As Object = Me.currentRow(campo)
+                        If valorDoc Is Nothing Then valorDoc = DBNull.Value
+                        If IsDBNull(valorGrid) OrElse IsDBNull(valorDoc) Then
+                            If Not (IsDBNull(valorGrid) AndAlso IsDBNull(valorDoc)) Then
+                                Throw New Exception(String.Format(L_MSG_CamposValidacion, campo))
+                            End If
+                        ElseIf Not (valorGrid = valorDoc) Then
                             Throw New Exception(String.Format(L_MSG_CamposValidacion, campo))
                         End If
 
@@ -110,9 +121,10 @@ Partial Public Class xEBD540010
                             ' cancelled, the index from the previous selection is reloaded.
                             IndiceRegActual = -1
                             For i As Integer = 0 To mTable.Rows.Count - 1
-                                ' The first row with the same idempresa wins. Without a match the
+                                ' The row with the same flow values wins. Without a match the
                                 ' index stays -1 and nothing is loaded.
-                                If mTable.Rows(i).Item("idempresa") = objCurrentRow.Item("idempresa") Then
+                                If mTable.Rows(i).Item(mTable.Columns(0).ColumnName).ToString = objCurrentRow.Item(mTable.Columns(0).ColumnName).ToString AndAlso
+                                   mTable.Rows(i).Item(mTable.Columns(5).ColumnName).ToString = objCurrentRow.Item(mTable.Columns(5).ColumnName).ToString Then
                                     IndiceRegActual = i
                                     Exit For
                                 End If
@@ -319,13 +331,13 @@ Partial Public Class xEBD540010
                                 For Each item As LayoutControlItem In LayoutControlGroupCampos.Items
                                     ' Controls are matched by the Name set in
                                     ' CreateControlsConfig.
-                                    If item.Control.Name = obField.FieldName Then
+                                    If item.Control IsNot Nothing AndAlso item.Control.Name = obField.FieldName Then
                                         Select Case obField.FieldType
                                             Case L_ControlMemoEdit
-                                                item.Control.Text = currentRow(obField.FieldName)
+                                                item.Control.Text = currentRow(obField.FieldName).ToString()
 
                                             Case L_ControlSpinEdit
-                                                item.Control.Text = currentRow(obField.FieldName)
+                                                item.Control.Text = currentRow(obField.FieldName).ToString()
 
                                             Case L_ControlCheckEdit
 
@@ -337,7 +349,7 @@ Partial Public Class xEBD540010
                                                 item.Control = prilazaEdit
 
                                             Case L_ControlDateEdit
-                                                item.Control.Text = currentRow(obField.FieldName)
+                                                item.Control.Text = currentRow(obField.FieldName).ToString()
                                         End Select
                                     End If
 
@@ -350,7 +362,8 @@ Partial Public Class xEBD540010
                 End If
             End If
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
