@@ -199,13 +199,16 @@ Partial Public Class xEBD540010
 
             ' Only one replacement per document is allowed. In later steps the pending row's
             ' PrevSustituido flag enforces it. In the first step blFirmaSustituida does, and it is
-            ' set after a successful replacement in this session. Both guards throw, so the catch
+            ' set after a successful replacement in this session; with a pending list it applies
+            ' only to rows already marked PrevSustituido. Both guards throw, so the catch
             ' shows the message.
             If Not EsPasoUno AndAlso CBool(drvCurrent(EBD540010_PaneControlDocumentSustituto.PrevSustituido)) Then
                 Throw New Exception(String.Format(My.Resources.msgUnSoloDocumentoSustituto, drvCurrent(EBD540010_PaneControlDocumentSustituto.DocumentoId)))
             End If
 
-            If EsPasoUno AndAlso blFirmaSustituida Then
+            If EsPasoUno AndAlso blFirmaSustituida AndAlso (dtPendientes Is Nothing OrElse dtPendientes.Rows.Count = 0 OrElse _
+                (Not IsDBNull(dtPendientes.Rows(Index)(EBD540010_PaneControlDocumentSustituto.PrevSustituido)) AndAlso _
+                 CBool(dtPendientes.Rows(Index)(EBD540010_PaneControlDocumentSustituto.PrevSustituido)))) Then
                 Throw New Exception(String.Format(My.Resources.msgUnSoloDocumentoSustituto, If(IdSustitucion > 0, IdSustitucion, drvCurrent(EBD540010_PaneControlDocumentSustituto.DocumentoId))))
             End If
 
@@ -449,12 +452,20 @@ Partial Public Class xEBD540010
                 ' be focused and picked as its own replacement. Negative handles are group or
                 ' new-item rows and are skipped.
                 If GridView1.GetRowCellValue(e.RowHandle, EBD540010_PaneControlDocumentSustituto.IdDocument) = IdSustitucion Then
-                    GridView1.DeleteRow(e.RowHandle)
+                    Me.BeginInvoke(New MethodInvoker(AddressOf QuitaDocumentoSustituido))
                 End If
             End If
 
         End With
 
+    End Sub
+
+    Private Sub QuitaDocumentoSustituido()
+        For i As Integer = GridView1.DataRowCount - 1 To 0 Step -1
+            If GridView1.GetRowCellValue(i, EBD540010_PaneControlDocumentSustituto.IdDocument) = IdSustitucion Then
+                GridView1.DeleteRow(i)
+            End If
+        Next
     End Sub
 
 #End Region
