@@ -177,8 +177,7 @@ Partial Public Class xEBD540010
     Public Sub CargaDocPorSustituir(Indice As Integer)
         Try
             ' Table_DocPorSustituir being Nothing yields a Nothing row and takes the first branch.
-            ' An index outside the table raises an error that the empty Catch absorbs, so the
-            ' controls keep their previous values.
+            ' An index outside the table raises an error that is passed on to the caller.
             row_docPorSustituir = Table_DocPorSustituir?.Rows(Indice)
             ' With no queued row, the form is filled either from the stored pending substitution
             ' for _iDocID or as a new request by the current user.
@@ -217,7 +216,7 @@ Partial Public Class xEBD540010
                     End If
                 End If
                 ' Takes the first signer-group row whose Orden matches. If none match, drl(0)
-                ' raises an error that ends up in the Catch, leaving the user name empty.
+                ' raises an error that is passed on to the caller.
                 Dim drl As DataRow() = Table_GF.Select(String.Format("Orden = '{0}'", GF.OrdenJerarquico))
                 Me.txtUserName.Text = drl(0)("Nombre")
                 Me.txtUserName.Tag = drl(0)("IdUsuario")
@@ -246,6 +245,7 @@ Partial Public Class xEBD540010
                 MvosDocDestino(0) = row_docPorSustituir("IdDoctoSustituido")
             End If
         Catch ex As Exception
+            Throw New Exception(ex.Message)
         End Try
 
     End Sub
