@@ -194,7 +194,7 @@ Partial Public Class xEBW100010
             End With
             ' If a project cannot be resolved, GetConnection returns Nothing, reading
             ' ProjectName throws, and the grid is left unbound with an error message.
-            For Each _projectId As Integer In m_ProjectsIds
+            For Each _projectId As Integer In If(m_ProjectsIds, New List(Of Integer) From {m_ProjectID_To})
                 Dim _config As CLS_Config99 = GetConnection(_projectId)
                 ' Row IDs 1, 2 and 3 are the StrValue values DoWork_Sabe sends for the menu,
                 ' ribbon and cleanup steps of the same project. Values fill columns in order,
@@ -217,7 +217,7 @@ Partial Public Class xEBW100010
 
             Dim _configFrom As CLS_Config99 = GetConnection(m_ProjectID_From)
 
-            For Each _projectId As Integer In m_ProjectsIds
+            For Each _projectId As Integer In If(m_ProjectsIds, New List(Of Integer) From {m_ProjectID_To})
                 ' A failure outside the per-node handlers drops the rest of this target
                 ' without any event and moves on to the next project.
                 Try
