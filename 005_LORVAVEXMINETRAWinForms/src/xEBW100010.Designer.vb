@@ -270,7 +270,7 @@ Partial Class xEBW100010
         'IntroProgressTextBox
         '
         Me.IntroProgressTextBox.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.IntroProgressTextBox.EditValue = "IntroProgressTextBox.EditValue"
+        Me.IntroProgressTextBox.EditValue = resources.GetString("IntroProgressTextBox.EditValue")
         Me.IntroProgressTextBox.Location = New System.Drawing.Point(0, 0)
         Me.IntroProgressTextBox.MenuManager = Me.RibbonControl
         Me.IntroProgressTextBox.Name = "IntroProgressTextBox"
