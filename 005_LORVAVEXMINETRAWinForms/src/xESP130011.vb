@@ -126,6 +126,7 @@ Public Class xESP130011
                 If MdiParent Is Nothing Then
 
                     frmChild.ShowDialog()
+                    frmChild.Dispose()
 
                 Else
 
