@@ -273,12 +273,11 @@ Public NotInheritable Class BookHeaderForm
 
                     If encontrados.Length > 0 Then
                         ' NIVEL must be a whole number from 0 to 7 to index niveles. Otherwise the
-                        ' error is caught below and the remaining rows keep their level columns
-                        ' unfilled.
+                        ' error is caught below, reported and passed on, so nothing is written.
                         numNivel = CInt(encontrados(encontrados.Length - 1)("NIVEL").ToString.Trim)
                         niveles(numNivel) = encontrados(encontrados.Length - 1)("DESCRIPCION").ToString.Trim
 
-                        If numNivel = 1 Then Exit Do
+                        If numNivel <= 1 Then Exit Do
 
                         nivel = numNivel - 1
                         clave = encontrados(encontrados.Length - 1)("ID_SISTEMA_IW").ToString.Trim
@@ -302,6 +301,7 @@ Public NotInheritable Class BookHeaderForm
 
         Catch ex As Exception
             MessageBox.Show("Error al obtener los niveles de los registros." & vbNewLine & ex.Message)
+            Throw
         End Try
 
     End Sub
@@ -401,9 +401,9 @@ Public NotInheritable Class BookHeaderForm
         sql &= " END;"
 
         Try
-            ' The success message shows only when the call returns 0; any other result is reported
-            ' as a failure.
-            If SqlHelper.ExecuteNonQuery(sql, CONFIG.SystemConnectionString) = 0 Then
+            ' The success message shows only when the call reports rows written; any other result
+            ' is reported as a failure.
+            If SqlHelper.ExecuteNonQuery(sql, CONFIG.SystemConnectionString) > 0 Then
                 If Not Me.modoAutomatico Then
                     MessageBox.Show("Se ha realizado satisfactoriamente la acción. Favor de continuar.", "Súper", MessageBoxButtons.OK, MessageBoxIcon.None)
                 End If
@@ -504,7 +504,7 @@ Public NotInheritable Class BookHeaderForm
         ' lookup fails.
         Dim result As String = Me.f4x_bteOrigen(valor)
 
-        If valor.Length > 0 Then
+        If result.Length > 0 Then
 
             coso.Text = valor
             coso.Tag = result
