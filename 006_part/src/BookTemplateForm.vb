@@ -165,7 +165,7 @@ Public NotInheritable Class BookTemplateForm
         Dim strDescripcion As String
         Dim strCodigo As String = CStr(sender.Tag)
         strDescripcion = BuscarBloque(strCodigo)
-        If strCodigo.Length > 0 Then
+        If Not String.IsNullOrEmpty(strCodigo) Then
             sender.Tag = strCodigo
             sender.Text = strDescripcion
         End If
@@ -182,6 +182,8 @@ Public NotInheritable Class BookTemplateForm
             End If
             Return strDescripcion
         Catch ex As Exception
+            MessageBox.Show("ERROR: " & ex.Message)
+            strCodigo = String.Empty
             Return String.Empty
         Finally
             Me.Cursor = Cursors.Default
@@ -304,7 +306,9 @@ Public NotInheritable Class BookTemplateForm
                         intPos = 1
                         Do While True
                             j = InStr(intPos, strFtId, aVars(i - 1))
-                            If j >= intPos Then
+                            If j >= intPos AndAlso Not IsWholeName(strFtId, j, aVars(i - 1).Length) Then
+                                intPos = j + 1
+                            ElseIf j >= intPos Then
                                 oRow = aFact.NewRow
                                 oRow("") = aVars(i - 1)
                                 oRow("") = j
@@ -350,7 +354,7 @@ Public NotInheritable Class BookTemplateForm
                     If ExecuteUpdate Then
                         Return
                     End If
-                    If intAfect = 0 Then
+                    If intAfect > 0 Then
                         MessageBox.Show("Los calculos se actualizaron satisfactoriamente!", "Confirmación", MessageBoxButtons.OK, MessageBoxIcon.None)
                     Else
                         MessageBox.Show("Los calculos no se actualizaron !", "Confirmación", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -472,6 +476,14 @@ Public NotInheritable Class BookTemplateForm
             strFilter &= ""
             Return strFilter
         End If
+    End Function
+
+    Private Function IsWholeName(ByVal strText As String, ByVal intStart As Integer, ByVal intLength As Integer) As Boolean
+        Dim intBefore As Integer = intStart - 2
+        Dim intAfter As Integer = intStart + intLength - 1
+        If intBefore >= 0 AndAlso (Char.IsLetterOrDigit(strText(intBefore)) OrElse strText(intBefore) = "_"c) Then Return False
+        If intAfter < strText.Length AndAlso (Char.IsLetterOrDigit(strText(intAfter)) OrElse strText(intAfter) = "_"c) Then Return False
+        Return True
     End Function
 #End Region
 
