@@ -81,8 +81,8 @@ Public NotInheritable Class BookTemplateForm2
         Dim dtblContenidoCodigo As New DataTable
         Dim drFila As DataRow
 
-        ' Exceptions from the lookup or the book load are dropped; the Finally still restores the
-        ' cursor.
+        ' Exceptions from the lookup or the book load are reported and the block is cleared; the
+        ' Finally still restores the cursor.
         Try
             drFila = Funciones.ayudaF4x_(CLS_BLOQUE.GetAllDescBloques(), txtCod2.Text, _
                 "BQ_DESCRIPCION", "COD_BLOQUE", "NOMBRE_CORTO", _
@@ -109,7 +109,10 @@ Public NotInheritable Class BookTemplateForm2
 
             End If
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Error al cargar el bloque: " & ex.Message, "MINETRA")
+            txtCod2.Text = String.Empty
+            txtCod2.Tag = String.Empty
         Finally
 
             Me.Cursor = Cursors.Default
@@ -141,8 +144,8 @@ Public NotInheritable Class BookTemplateForm2
         'UNIR LOS CAMPOS PARA HACER UNA SOLA QUERY
         For tmpI As Integer = 1 To tablaCampos.Rows.Count
             ' In T-SQL "a=b" in a select list names the output column a with the value of b. For
-            ' example, rows (A1,X) and (A2,Y) build "SELECT A1=X ,A2=Y  FROM T ".
-            TMP_QueryPart &= tablaCampos.Rows(tmpI - 1)("COD_ATRIB") & "=" & tablaCampos.Rows(tmpI - 1)("NOMBRE_CORTO") & " "
+            ' example, rows (A1,X) and (A2,Y) build "SELECT X=A1 ,Y=A2  FROM T ".
+            TMP_QueryPart &= tablaCampos.Rows(tmpI - 1)("NOMBRE_CORTO") & "=" & tablaCampos.Rows(tmpI - 1)("COD_ATRIB") & " "
             'Para separar los campos se usa una coma.
             If tmpI <> tablaCampos.Rows.Count Then TMP_QueryPart &= ","
         Next
@@ -379,7 +382,10 @@ Public NotInheritable Class BookTemplateForm2
 
             End If
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Error al cargar el bloque: " & ex.Message, "MINETRA")
+            txtCod3.Text = String.Empty
+            txtCod3.Tag = String.Empty
         Finally
 
             Me.Cursor = Cursors.Default
@@ -619,7 +625,7 @@ Public NotInheritable Class BookTemplateForm2
 
             If SqlHelper.ExecuteNonQuery( _
                                          sqlQuery, _
-                                         CONFIG.SystemConnectionString) = 0 Then
+                                         CONFIG.SystemConnectionString) > 0 Then
 
                 Return True
 
