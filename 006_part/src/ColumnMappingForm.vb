@@ -131,6 +131,7 @@ Public NotInheritable Class ColumnMappingForm
             Dim iCont As Integer = 0
             Dim dr As DataRow
 			Dim blnErr As Boolean = False
+			Dim lstSost As New System.Collections.Generic.List(Of String())
 			' m_Formula and TabellaRiferimento must be set first. With the parameterless
 			' constructor they are Nothing, and loading ends in the error message.
 			Dim sEspressione As String = m_Formula.Trim.ToUpper
@@ -152,12 +153,18 @@ Public NotInheritable Class ColumnMappingForm
                         If Me.TabellaRiferimento.Select(Me.GetKeyColumn() + "='" + dr(Me.GetKeyColumn()).ToString.Trim.Replace("'", "''") + "'", String.Empty, DataViewRowState.CurrentRows).Length = 1 Then
                             ' Codes become letters in ascending key order, as the rows come from
                             ' the sorted Select.
-                            sEspressione = Replace(sEspressione, dr(Me.GetKeyColumn()).ToString.Trim().ToUpper(), Chr(65 + iCont).ToString().Trim, 1, -1, CompareMethod.Binary)
+                            lstSost.Add(New String() {dr(Me.GetKeyColumn()).ToString.Trim().ToUpper(), Chr(65 + iCont).ToString().Trim})
                         Else : blnErr = True
                         End If
                     End If
                     iCont = iCont + 1
                 End If
+            Next
+
+            ' Longer codes are replaced first, so a shorter code never matches inside a longer one.
+            lstSost.Sort(AddressOf ConfrontaLunghezza)
+            For Each sSost As String() In lstSost
+                sEspressione = Replace(sEspressione, sSost(0), sSost(1), 1, -1, CompareMethod.Binary)
             Next
 
             ' If any key is duplicated, the box stays empty and the formula must be typed again.
@@ -167,6 +174,10 @@ Public NotInheritable Class ColumnMappingForm
             MessageBox.Show("Error " & ex.TargetSite.Name & "." & vbCrLf & ex.Message, PRO_KEY, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+
+    Private Shared Function ConfrontaLunghezza(ByVal x As String(), ByVal y As String()) As Integer
+        Return y(0).Length.CompareTo(x(0).Length)
+    End Function
 
     Private Sub btnAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnulla.Click
 
