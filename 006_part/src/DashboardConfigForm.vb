@@ -906,7 +906,7 @@ Public NotInheritable Class DashboardConfigForm
     Private Sub FormulaOrder_Leave(ByVal sender As Object, ByVal e As EventArgs)
         Try
             If DirectCast(sender, TextBox).Text.Trim() <> String.Empty Then
-                If myVariableTable.Select(StringResources.a(-439534282) & DirectCast(sender, TextBox).Text.Trim() & StringResources.a(-439534329) & RightGrid(RightGrid.CurrentRowIndex, 0).ToString().Trim() & StringResources.a(-439606835), String.Empty, DataViewRowState.CurrentRows).Length > 0 Then
+                If myVariableTable.Select(StringResources.a(-439534282) & DirectCast(sender, TextBox).Text.Trim() & StringResources.a(-439534329) & RightGrid(RightGrid.CurrentRowIndex, 0).ToString().Trim() & StringResources.a(-439606835), String.Empty, DataViewRowState.CurrentRows).Length > 0 OrElse myFormulaTable.Select(StringResources.a(-439534282) & DirectCast(sender, TextBox).Text.Trim() & StringResources.a(-439534329) & RightGrid(RightGrid.CurrentRowIndex, 0).ToString().Trim() & StringResources.a(-439606835), String.Empty, DataViewRowState.CurrentRows).Length > 0 Then
                     MessageBox.Show(StringResources.a(-439534225), StringResources.a(-439595798), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     RightGrid.NavigateBack()
                     If RightGrid.CurrentCell.ColumnNumber - 1 >= 0 Then
