@@ -38,6 +38,12 @@ Public NotInheritable Class DataImportForm
         Return "[" & value.Replace("]", "]]") & "]"
     End Function
 
+    Private Shared Function CheckedItemField(ByVal item As Object, ByVal field As String, ByVal fallback As String) As String
+        Dim rowView As DataRowView = TryCast(item, DataRowView)
+        If rowView Is Nothing Then Return fallback
+        Return rowView(field).ToString
+    End Function
+
     Private Sub CancelOperation(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConnectionCancelButton.Click, TableCancelButton.Click, ColumnCancelButton.Click, BlockNameCancelButton.Click
         MyBase.Dispose()
     End Sub
@@ -85,6 +91,8 @@ Public NotInheritable Class DataImportForm
                     da.DataAdapter.Fill(dt)
                     If dt.Rows.Count = 0 Then
                         TableNextButton.Enabled = False
+                    Else
+                        TableNextButton.Enabled = True
                     End If
                     TableListBox.DataSource = dt
                     TableListBox.DisplayMember = "name"
@@ -248,7 +256,7 @@ Public NotInheritable Class DataImportForm
                 Exit Sub
             End If
             block = New CLS_BLOQUE
-            If block.GetBloquebyNombre(BlockNameTextBox.Text.Trim) > 0 AndAlso block.GetPlantillabyNombre(BlockNameTextBox.Text.Trim) > 0 Then
+            If block.GetBloquebyNombre(BlockNameTextBox.Text.Trim) > 0 OrElse block.GetPlantillabyNombre(BlockNameTextBox.Text.Trim) > 0 Then
                 MessageBox.Show("El bloque ya existe.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Cursor = System.Windows.Forms.Cursors.Default
                 keepOpen = True
@@ -303,7 +311,7 @@ Public NotInheritable Class DataImportForm
                     MessageBox.Show("Error durante el proceso " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
-            sql = "INSERT INTO eBook_BLOQUE_TABLA VALUES (" & CStr(blockId) & ", '" & SqlLiteral(ServerTextBox.Text.Trim) & "." & SqlLiteral(UserTextBox.Text.Trim) & "." & SqlLiteral(Trim(CStr(ColumnCheckedListBox.CheckedItems(0)("TABLE_SCHEMA")))) & "." & SqlLiteral(TableListBox.SelectedValue.ToString.Trim) & "')"
+            sql = "INSERT INTO eBook_BLOQUE_TABLA VALUES (" & CStr(blockId) & ", '" & SqlLiteral(ServerTextBox.Text.Trim) & "." & SqlLiteral(UserTextBox.Text.Trim) & "." & SqlLiteral(Trim(CheckedItemField(ColumnCheckedListBox.CheckedItems(0), "TABLE_SCHEMA", String.Empty))) & "." & SqlLiteral(TableListBox.SelectedValue.ToString.Trim) & "')"
             Try
                 If SqlHelper.ExecuteNonQuery(sql, CONFIG.SystemConnectionString) < 0 Then
                     MessageBox.Show("Error al registrar la tabla origen.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -357,7 +365,7 @@ Public NotInheritable Class DataImportForm
                 End If
             End Try
             For Each item As Object In ColumnCheckedListBox.CheckedItems
-                sql = "INSERT INTO eBook_BLOQUE_ORIGEN VALUES (" & CStr(blockId) & ", '" & SqlLiteral(ServerTextBox.Text.Trim) & "', '" & SqlLiteral(DatabaseTextBox.Text.Trim) & "', '" & SqlLiteral(PasswordTextBox.Text.Trim) & "', '" & SqlLiteral(UserTextBox.Text.Trim) & "', '" & SqlLiteral(item("TABLE_SCHEMA").ToString.Trim) & "', '" & SqlLiteral(TableListBox.SelectedValue.ToString.Trim) & "', '" & SqlLiteral(item("COLUMN_NAME").ToString.Trim) & "', " & CStr(blockId) & ")"
+                sql = "INSERT INTO eBook_BLOQUE_ORIGEN VALUES (" & CStr(blockId) & ", '" & SqlLiteral(ServerTextBox.Text.Trim) & "', '" & SqlLiteral(DatabaseTextBox.Text.Trim) & "', '" & SqlLiteral(PasswordTextBox.Text.Trim) & "', '" & SqlLiteral(UserTextBox.Text.Trim) & "', '" & SqlLiteral(CheckedItemField(item, "TABLE_SCHEMA", String.Empty).Trim) & "', '" & SqlLiteral(TableListBox.SelectedValue.ToString.Trim) & "', '" & SqlLiteral(CheckedItemField(item, "COLUMN_NAME", item.ToString).Trim) & "', " & CStr(blockId) & ")"
                 Try
                     If SqlHelper.ExecuteNonQuery(sql, CONFIG.SystemConnectionString) < 0 Then
                         MessageBox.Show("Error al registrar la columna.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -725,6 +733,7 @@ Public NotInheritable Class DataImportForm
             If indIni > 0 Then Me.TableListBox.SelectedIndex = 0
             Cursor = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
+            ds = Nothing
             MessageBox.Show("Error." & ex.Message)
         Finally
             Cursor = System.Windows.Forms.Cursors.Default
@@ -754,6 +763,7 @@ Public NotInheritable Class DataImportForm
         dtDocs = SheetUtilities.LoadSheet(oFile, strFolder)
         Dim column As DataColumn
 
+        Me.ColumnCheckedListBox.Items.Clear()
         For i = 1 To dtDocs.Columns.Count
             Me.ColumnCheckedListBox.Items.Add(dtDocs.Columns(i - 1).ColumnName, False)
         Next i
@@ -776,6 +786,7 @@ Public NotInheritable Class DataImportForm
     Private Sub LoadSchemaSource_()
         Dim dtVta As DataTable = ds1.Tables(TableListBox.SelectedIndex)
         Dim i As Integer
+        ColumnCheckedListBox.Items.Clear()
         For i = 1 To dtVta.Columns.Count
             ColumnCheckedListBox.Items.Add(dtVta.Columns(i - 1).ColumnName, False)
         Next i
@@ -787,6 +798,7 @@ Public NotInheritable Class DataImportForm
         Try
             If UCase(Path.GetExtension(fileName)) = ".XLS" Then
                 Me.LoadSchema(ds1, fileName)
+                If ds1 Is Nothing Then Exit Sub
                 TableBackButton.Enabled = True
                 TablePage.Enabled = True
                 TablePage.BringToFront()
