@@ -44,13 +44,18 @@ Partial Public NotInheritable Class DataLoadingForm
         Try
             Me.Cursor = Cursors.WaitCursor
             c = New SqlClient.SqlConnection(LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
-            ' The count reuses the query text from the first FROM onward, uppercased: "select a
-            ' from t where x = 1" becomes "SELECT COUNT(*) FROM T WHERE X = 1 ".
-            cmd = New SqlClient.SqlCommand("SELECT COUNT(*) " & Mid(_sql_cmd.Trim.ToUpper, InStr(_sql_cmd.Trim.ToUpper, "FROM")) & " ", c)
+            ' The count reuses the query text from the first FROM onward: "select a
+            ' from t where x = 1" becomes "SELECT COUNT(*) from t where x = 1 ".
+            cmd = New SqlClient.SqlCommand("SELECT COUNT(*) " & Mid(_sql_cmd.Trim, Math.Max(1, InStr(1, _sql_cmd.Trim, "FROM", CompareMethod.Text))) & " ", c)
             c.Open()
             Me.ProgressBar1.Visible = True
             ' The maximum is the row count, so each row read below advances the bar by one step.
-            Me.ProgressBar1.Maximum = cmd.ExecuteScalar
+            ' When the count cannot be derived from the query the bar is hidden instead.
+            Try
+                Me.ProgressBar1.Maximum = cmd.ExecuteScalar
+            Catch ex As SqlClient.SqlException
+                Me.ProgressBar1.Visible = False
+            End Try
             Me.ProgressBar1.Step = 1
             Me.ProgressBar1.Minimum = 0
             Application.DoEvents()
@@ -66,9 +71,11 @@ Partial Public NotInheritable Class DataLoadingForm
             If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                 Me._table = New DataTable
                 For Each row As DataRow In dt.Rows
-                    ' A repeated column name keeps only its first occurrence.
+                    ' A repeated column name gets a generated name so the values stay in order.
                     If Not Me._table.Columns.Contains(row("ColumnName").ToString) Then
-                        Me._table.Columns.Add(row("ColumnName").ToString, Type.GetType(row("DataTypeName").ToString))
+                        Me._table.Columns.Add(row("ColumnName").ToString, CType(row("DataType"), Type))
+                    Else
+                        Me._table.Columns.Add(String.Empty, CType(row("DataType"), Type))
                     End If
                 Next
             Else
@@ -88,12 +95,12 @@ Partial Public NotInheritable Class DataLoadingForm
             End While
             If Me._table Is Nothing Then Me._table = New DataTable("Empty Table")
 
-            dr.Close()
-            c.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("Ocurrió el siguiente error al ejecutar " & ex.TargetSite.Name.Trim() & vbCrLf & ex.Message, "Atención : Verifique", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
         Finally
+            If dr IsNot Nothing Then dr.Close()
+            If c IsNot Nothing Then c.Dispose()
             Me.ProgressBar1.Visible = False
             Me.Cursor = Cursors.Default
         End Try
