@@ -90,6 +90,7 @@ Module DataUtilities
             MessageBox.Show(My.Resources.Resource_AppMessages.MESSAGE_ERROR_METODO & _
                 ex.TargetSite.Name & _
                 My.Resources.Resource_AppMessages.MESSAGE_DETAIL & ex.Message, My.Resources.Resource_AppMessages.MESSAGE_TITLE_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Function
 
@@ -108,8 +109,10 @@ Module DataUtilities
             startInfo.Arguments = String.Format("{0} {1} {2}", AppGlobals.CurrentUser.Iniciales, AppGlobals.CurrentUser.Password, cREF_REPO_ID).Trim()
             proc.StartInfo = startInfo
             proc.Start()
-        Catch ex As Exception
+        Catch ex As System.ComponentModel.Win32Exception When ex.NativeErrorCode = 2 OrElse ex.NativeErrorCode = 3
             MessageBox.Show("El Documento : " + filename, "Documento Inexistente", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MessageBox.Show("Error: " + ex.Message)
         End Try
     End Sub
 
@@ -268,7 +271,7 @@ Module DataUtilities
                 IsExistsTemplate = False
             End If
             wb.WorkSheets(1).Select()
-            wb.WorkSheets(1).NumberFormat = FILENAME
+            wb.WorkSheets(1).Name = FILENAME
             'Nombre de las columnas
             For Col = 0 To i - 1
                 wb.Cells(fila, Col + 1).Value = fldNames(Col)
@@ -290,6 +293,7 @@ Module DataUtilities
                 wb.Workbooks(1).SaveAs(Funciones.mod_path_(path) + FILENAME + ".xlt")
             End If
             wb.Workbooks(1).Close()
+            excel.Quit()
             wb = Nothing
             Return
         Catch ex As Exception
