@@ -89,6 +89,17 @@ EXEC('CREATE VIEW [dbo].[A902BLQ] AS SELECT [ID] AS [CVE_BLOQ], [NAME] AS [DES_B
     CASE WHEN ISNULL([ELIMINADO], 0) = 0 THEN ''A'' ELSE ''B'' END AS [STATUS]
     FROM [dbo].[eBOOK_CONF_BLOQ]')
 GO
+-- A944TBS: the templates' fields as CoreFoundation's CLS_BLOQUE reads them (GetPlantillabyNombre, the new-book name check of
+-- 006's DatabaseSetupWizard, OPCION_01: a template of that name, CVE_DOC, by NOMCMP). No part writes it: it ships empty.
+IF OBJECT_ID('A944TBS') IS NULL
+CREATE TABLE [dbo].[A944TBS] (
+    [CVE_DOC] INT NULL,
+    [CVE_TAB] INT NULL,
+    [NUMCMP] INT NULL,
+    [NOMCMP] NVARCHAR(100) NULL,
+    [TIPFUE] INT NULL
+)
+GO
 IF OBJECT_ID('PassBook_Tab') IS NULL
 CREATE TABLE [dbo].[PassBook_Tab] (
     [typTabPassBook] NVARCHAR(50) NULL,

@@ -238,7 +238,7 @@ Public NotInheritable Class DatabaseSetupWizard
                     Exit Sub
                 End If
                 CLS_BLQ = New CLS_BLOQUE()
-                If CLS_BLQ.GetBloquebyNombre(BlockNameBox.Text.Trim) > 0 AndAlso CLS_BLQ.GetPlantillabyNombre(BlockNameBox.Text.Trim) > 0 Then
+                If CLS_BLQ.GetBloquebyNombre(BlockNameBox.Text.Trim) > 0 OrElse CLS_BLQ.GetPlantillabyNombre(BlockNameBox.Text.Trim) > 0 Then
                     MessageBox.Show(MSG_BLOQ_FOUND, "Validación", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Cursor = Cursors.Default
                     e.Valid = False
@@ -330,6 +330,7 @@ Public NotInheritable Class DatabaseSetupWizard
                 End If
                 If Not CompletarCamposBloque(cBloque) Then
                     Cursor = Cursors.Default
+                    e.Valid = False
                     Exit Sub
                 End If
                 pbSql = "" & cBloque & "" & CLS_BLQ.sqlCamposDET & ""
@@ -353,6 +354,7 @@ Public NotInheritable Class DatabaseSetupWizard
                 Catch ex As Exception
                     If MessageBox.Show("" & ex.Message, ERR_TITLE, MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.No Then
                         Cursor = Cursors.Default
+                        e.Valid = False
                         Exit Sub
                     End If
                 End Try
@@ -512,7 +514,10 @@ Public NotInheritable Class DatabaseSetupWizard
                 DtSel = New DataTable("CPOS")
                 PRC_DATA_SQL.DataAdapter.Fill(DtSel)
                 For Each Dr_ In DtSel.Rows
-                    FieldsCheckedList.SetItemChecked(FieldsCheckedList.FindStringExact(Trim(Dr_("NOM_CAMP"))), True)
+                    Dim iPos As Integer = FieldsCheckedList.FindStringExact(Trim(Dr_("NOM_CAMP")))
+                    If iPos >= 0 Then
+                        FieldsCheckedList.SetItemChecked(iPos, True)
+                    End If
                 Next
                 Try
                     AppGlobals.PrimaryData.SetDataAdapter_("" & UserNameBox.Text.Trim & "" & DatabaseComboBox.Text.Trim & "" & cEtiqueta & "" & TemplateList.SelectedValue.ToString.Trim & "")
