@@ -181,7 +181,9 @@ Partial Public NotInheritable Class DocumentTreeForm
     End Sub
 
     Private Sub Filtrar_Tabla(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterTextBox.TextChanged
-        Me.DT_DocsEncontrados.DefaultView.RowFilter = "MACHINE_ID = " & sender.Text.Trim & "'"
+        If Me.DT_DocsEncontrados IsNot Nothing Then
+            Me.DT_DocsEncontrados.DefaultView.RowFilter = "NOMBRE LIKE '%" & Me.LikeLiteral(CStr(sender.Text).Trim) & "%'"
+        End If
     End Sub
 
     Private Sub Sincronizar_Grilla(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecordGrid.CurrentCellChanged
@@ -469,12 +471,12 @@ Partial Public NotInheritable Class DocumentTreeForm
                 For i = 0 To fields.Length - 1
                     dataType = DT_Detalle.Columns(fields(i).Trim).DataType.ToString.Trim
                     ' String and Char values are quoted with single quotes doubled. Other types go
-                    ' in as written, so for fields "A,B" with values "10|X" the filter is A = 10
-                    ' AND B = 'X'.
+                    ' in invariant form, dates between #, so for fields "A,B" with values "10|X" the
+                    ' filter is A = 10 AND B = 'X'.
                     If dataType = "System.String" Or dataType = "System.Char" Then
                         filter = filter & fields(i) & " = '" & values(i).Replace("'", "''") & "' AND "
                     Else
-                        filter = filter & fields(i) & " = " & values(i) & " AND "
+                        filter = filter & fields(i) & " = " & Me.FilterLiteral(values(i), DT_Detalle.Columns(fields(i).Trim).DataType) & " AND "
                     End If
                 Next
                 ' Cuts the trailing " AND " (5 characters). Split always returns at least one
@@ -604,6 +606,29 @@ Partial Public NotInheritable Class DocumentTreeForm
         Catch ex As Exception
             MessageBox.Show("Problemas al calcular el Ancho en el " & ex.TargetSite.Name.Trim & ": " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+    End Function
+
+    Private Function FilterLiteral(ByVal value As String, ByVal columnType As Type) As String
+        Dim parsed As Object = Convert.ChangeType(value, columnType, System.Globalization.CultureInfo.CurrentCulture)
+        If TypeOf parsed Is DateTime Then
+            Return "#" & CDate(parsed).ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
+        End If
+        Return Convert.ToString(parsed, System.Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    Private Function LikeLiteral(ByVal value As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In value
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
     End Function
 
     Private Sub AddChildNodes(ByVal key As String, ByVal parentNode As TreeNode)
