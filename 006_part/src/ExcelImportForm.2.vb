@@ -23,16 +23,19 @@ Partial Public NotInheritable Class ExcelImportForm
             MessageBox.Show("No se especificó el archivo")
             Exit Sub
         End If
-        ' Only when the length lookup succeeds is the file type checked and the status panel
-        ' shown. Otherwise nothing happens here.
+        ' Only when the length lookup succeeds is the file type checked and the workbook
+        ' loaded. Otherwise nothing happens here.
         If SheetUtilities.TryGetFileLength(Me.GetTextBox8(), fileLength) Then
             If SheetUtilities.IsExcelFile(GetTextBox8().Text.Trim) = False Then
                 MessageBox.Show("El archivo no existe en la ruta especificada")
             Else
-                Me.GetStatusPanel().BringToFront()
-                Me.GetFooterPanel().Enabled = False
+                Me.LoadWorkbook(Me._dataSet, GetTextBox8().Text.Trim)
+                Me.GetFooterPanel().Enabled = True
+                Me.GetFooterPanel().BringToFront()
                 Me.GetActionPanel().Enabled = False
                 Me.GetPanel14().Enabled = False
+                Me.GetStatusPanel().Enabled = False
+                Me.GetTargetList().Focus()
             End If
         End If
     End Sub
@@ -527,6 +530,7 @@ Partial Public NotInheritable Class ExcelImportForm
     Private Function ValidateRows() As Boolean
         Dim i As Integer
         Dim nuevo As String = String.Empty
+        Dim filasNuevo As String = String.Empty
         Dim varTag As String = String.Empty
         Dim encontrado As Integer = 0
         Try
@@ -556,6 +560,7 @@ Partial Public NotInheritable Class ExcelImportForm
                         End If
                     End If
                     nuevo = nuevo + varTag.Trim + ","
+                    filasNuevo = filasNuevo + CStr(i - 1) + ","
                 End If
 
             Next
@@ -573,7 +578,7 @@ Partial Public NotInheritable Class ExcelImportForm
                 For x = 1 To arreglo.Length - 1
                     For j = x + 1 To arreglo.Length - 1
                         If arreglo(x - 1).ToUpper = arreglo(j - 1).ToUpper Then
-                            GetResultGrid().CurrentRowIndex = x - 1
+                            GetResultGrid().CurrentRowIndex = CInt(filasNuevo.Split(","c)(x - 1))
                             MessageBox.Show("El nombre '" & arreglo(x - 1) & "' esta duplicado, cambielo e intente de nuevo", _
                         "Advertencia")
                             Return False
