@@ -228,6 +228,7 @@ Partial Public NotInheritable Class ExcelImportForm
             _importConfig.saveConf()
         Catch ex As Exception
             MessageBox.Show(StringResources.GetValue(-439582571) & ex.Message & StringResources.GetValue(-439605311) & ex.StackTrace)
+            Throw
         End Try
     End Sub
 
@@ -312,6 +313,7 @@ Partial Public NotInheritable Class ExcelImportForm
 
         Catch ex As Exception
             MessageBox.Show(StringResources.GetValue(-439582366) & ex.Message)
+            Throw
         End Try
 
     End Sub
