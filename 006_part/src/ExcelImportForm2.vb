@@ -388,7 +388,7 @@ Partial Public NotInheritable Class ExcelImportForm2
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
-            MessageBox.Show(StringResources.a(-439575491) & ex.Message)
+            Throw New Exception(StringResources.a(-439575491) & ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -628,6 +628,7 @@ Partial Public NotInheritable Class ExcelImportForm2
         Dim j As Integer
         Dim incluidas As Integer = 0
         Dim strCadena As String = String.Empty
+        Dim strFilas As String = String.Empty
         Dim isSelected, resultado As Boolean
 
         Try
@@ -652,6 +653,7 @@ Partial Public NotInheritable Class ExcelImportForm2
                     End If
 
                     strCadena = strCadena & nombre.Trim & StringResources.a(-439605348)
+                    strFilas = strFilas & CStr(i - 1) & ","
                 End If
             Next
 
@@ -663,7 +665,7 @@ Partial Public NotInheritable Class ExcelImportForm2
             For i = 1 To nombres.Length - 1
                 For j = i + 1 To nombres.Length - 1
                     If nombres(i - 1).ToUpper = nombres(j - 1).ToUpper Then
-                        ColumnMappingGrid.CurrentRowIndex = i - 1
+                        ColumnMappingGrid.CurrentRowIndex = CInt(strFilas.Split(","c)(i - 1))
                         Throw New Exception(StringResources.a(-439575177) & nombres(i - 1) & StringResources.a(-439575070))
                     End If
                 Next
@@ -851,7 +853,7 @@ Partial Public NotInheritable Class ExcelImportForm2
                             numTexto = SheetUtilities.EscapeQuotes(DataPreviewGrid.Item(i - 1, columnas(j - 1)).ToString.Trim)
                             If IsNumeric(numTexto) Then
                                 numero = CDbl(numTexto)
-                                valores &= StringResources.a(-439605348) & CStr(numero)
+                                valores &= StringResources.a(-439605348) & numero.ToString(System.Globalization.CultureInfo.InvariantCulture)
                             Else
                                 valores &= StringResources.a(-439578671)
                             End If
@@ -976,7 +978,7 @@ Partial Public NotInheritable Class ExcelImportForm2
             End If
 
         Catch ex As Exception
-            MessageBox.Show(StringResources.a(-439553878) & ex.Message)
+            Throw New Exception(StringResources.a(-439553878) & ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -1054,7 +1056,7 @@ Partial Public NotInheritable Class ExcelImportForm2
             End If
 
             If Not SheetUtilities.TryGetFileLength(FilePathTextBox, val) Then
-                Exit Sub
+                Throw New Exception(StringResources.a(-439574699))
             End If
 
             If Not SheetUtilities.IsExcelFile(FilePathTextBox.Text.Trim) Then
@@ -1250,6 +1252,7 @@ Partial Public NotInheritable Class ExcelImportForm2
                 bookC = CInt(row(StringResources.a(-439609209)).ToString.Trim)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
