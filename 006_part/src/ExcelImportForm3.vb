@@ -159,8 +159,8 @@ Public NotInheritable Class ExcelImportForm3
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-            ' Errors are shown here and not passed to the caller.
-            MessageBox.Show("Error::xEBC14001201pobtenadatosdeexcel " & ex.Message)
+            ' Errors are passed to the caller with the error text.
+            Throw New Exception("Error::xEBC14001201pobtenadatosdeexcel " & ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -439,6 +439,7 @@ Public NotInheritable Class ExcelImportForm3
                 iRespIni = .insert()
                 If iRespIni <= 0 Then
                     MessageBox.Show(CST_MSG_TEMPLATE_INSERT_ERROR, CST_MSG_TEMPLATE_INSERT_TITLE_ERROR)
+                    guardaDatosExcelEnTablas = -1
                     GoTo salir
                 End If
 
@@ -454,6 +455,7 @@ Public NotInheritable Class ExcelImportForm3
 
                 If iRespInid <= 0 Then
                     MessageBox.Show(CST_MSG_DETAIL_INSER_ERROR, CST_MSG_DETAIL_INSER_TITLE_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    guardaDatosExcelEnTablas = -1
                     GoTo salir
                 End If
                 IDBloq = iRespInid
@@ -523,6 +525,7 @@ salir:
         Dim l_Total As Integer = 0
         Dim pcColumnasExcel As String = String.Empty
         Dim pcHidden As String = String.Empty
+        Dim pcFilas As String = String.Empty
         Dim lnNumColumnas As Integer = 0
 
 
@@ -559,6 +562,7 @@ salir:
                     End If
 
                     pcColumnasExcel &= cmpdestino.Trim & ","
+                    pcFilas &= CStr(lnReg - 1) & ","
                     ' Key columns are counted only among included rows, and at least one is
                     ' required below.
                     If Me.MappingGrid.Item(lnReg - 1, 4).ToString.Trim = CST_TRUE Then
@@ -587,7 +591,7 @@ salir:
             For lnReg = 1 To pcArrColumnas.Length - 1
                 For ctrl As Integer = lnReg + 1 To pcArrColumnas.Length - 1
                     If pcArrColumnas(lnReg - 1).ToUpper = pcArrColumnas(ctrl - 1).ToUpper Then
-                        Me.MappingGrid.CurrentRowIndex = lnReg - 1
+                        Me.MappingGrid.CurrentRowIndex = CInt(pcFilas.Split(","c)(lnReg - 1))
                         MessageBox.Show("El nombre de columna " & pcArrColumnas(lnReg - 1) & " está duplicado, favor de capturar otro nombre", CST_MSG_TEMPLATE_INSERT_TITLE_ERROR)
                         Return False
                     End If
@@ -736,11 +740,10 @@ salir:
             If Me.NameEdit.Text.Trim.Length = 0 Then
                 Throw New Exception("Se necesita proporcionar el archivo fuente")
             End If
-            ' When TryGetFileLength fails, the method moves focus to the file box and returns
-            ' without throwing.
+            ' When TryGetFileLength fails, the method moves focus to the file box and throws.
             If Not SheetUtilities.TryGetFileLength(Me.NameEdit, l_CHAR) Then
                 Me.NameEdit.Focus()
-                Exit Sub
+                Throw New Exception("El archivo seleccionado no existe o no es un archivo válido")
             End If
             If Not SheetUtilities.IsExcelFile(Me.NameEdit.Text.Trim) Then
                 Throw New Exception("El archivo seleccionado no existe o no es un archivo válido")
@@ -951,23 +954,23 @@ salir:
     Private Sub DataGrid4_Keydown_DataType(ByVal sender As Object, ByVal e As KeyEventArgs)
 
         If e.KeyCode = Keys.C Then
-            sender.textedit = CST_FIELD_TYPE_C
+            sender.Text = CST_FIELD_TYPE_C
         End If
 
         If e.KeyCode = Keys.F Then
-            sender.textedit = CST_FIELD_TYPE_D
+            sender.Text = CST_FIELD_TYPE_D
         End If
 
         If e.KeyCode = Keys.N Then
-            sender.textedit = CST_FIELD_TYPE_N
+            sender.Text = CST_FIELD_TYPE_N
         End If
 
         If e.KeyCode = Keys.T Then
-            sender.textedit = CST_FIELD_TYPE_U
+            sender.Text = CST_FIELD_TYPE_U
         End If
 
         If e.KeyCode = Keys.Space Then
-            sender.textedit = MyClass.getTypeOfDataGridRow(Me.MappingGrid.CurrentCell)
+            sender.Text = MyClass.getTypeOfDataGridRow(Me.MappingGrid.CurrentCell)
         End If
 
         Dim miDataGrid As DataGrid
@@ -984,15 +987,15 @@ salir:
     Private Sub DataGrid4_Keydown_Incluir(ByVal sender As Object, ByVal e As KeyEventArgs)
 
         If e.KeyCode = Keys.I Then
-            sender.textedit = CST_RECORD_INCLUDE
+            sender.Text = CST_RECORD_INCLUDE
         End If
 
         If e.KeyCode = Keys.N Then
-            sender.textedit = CST_RECORD_SKIP
+            sender.Text = CST_RECORD_SKIP
         End If
 
         If e.KeyCode = Keys.Space Then
-            sender.textedit = MyClass.isInc(Me.MappingGrid.CurrentCell)
+            sender.Text = MyClass.isInc(Me.MappingGrid.CurrentCell)
         End If
 
 
@@ -1010,15 +1013,15 @@ salir:
     Private Sub DataGrid4_Keydown_Llave(ByVal sender As Object, ByVal e As KeyEventArgs)
 
         If e.KeyCode = Keys.S Then
-            sender.textedit = CST_TRUE
+            sender.Text = CST_TRUE
         End If
 
         If e.KeyCode = Keys.N Then
-            sender.textedit = CST_FALSE
+            sender.Text = CST_FALSE
         End If
 
         If e.KeyCode = Keys.Space Then
-            sender.textedit = MyClass.isKey(Me.MappingGrid.CurrentCell)
+            sender.Text = MyClass.isKey(Me.MappingGrid.CurrentCell)
         End If
 
         Dim miDataGrid As DataGrid
