@@ -86,8 +86,8 @@ Public NotInheritable Class BookSection
                     ._CodigoProceso = dtsActas.Tables(TABLE_ACTAS_REVISION_EXCEL).Rows(0).Item("codigo_proceso").ToString.Trim
                     ._CarpetaRaiz = carpeta_revision
                     ._A_CarpetaRevision = A_carpeta_revision
-                    ' CDate and CStr throw on a database null. The Catch below then leaves the
-                    ' fields already set and the one-element arrays in place.
+                    ' CDate and CStr throw on a database null. The Catch below then sets both
+                    ' folders back to -1, so no loaded key is kept.
                     ._Fecha = CDate(dtsActas.Tables(TABLE_ACTAS_REVISION_EXCEL).Rows(0).Item("fecha"))
                     ._Observaciones = CStr(dtsActas.Tables(TABLE_ACTAS_REVISION_EXCEL).Rows(0).Item("observaciones"))
                     ' The arrays are sized to the row count: 3 rows give indexes 0 to 2.
@@ -115,6 +115,8 @@ Public NotInheritable Class BookSection
         Catch ex As Exception
             ' The error is only shown. The caller still gets an instance and cannot tell that
             ' loading failed.
+            Me._CarpetaRaiz = -1
+            Me._A_CarpetaRevision = -1
             MessageBox.Show("No se puede cargar la información de las actas de revisión de la carpeta: " + ex.Message)
         End Try
     End Sub
@@ -321,16 +323,17 @@ Public NotInheritable Class BookSection
                 columnas = ._Version.Length
                 contador = 1
                 Do While contador <= columnas
-                    ' The date column gets GETDATE(), so the value from SetDate is not stored. Two
+                    ' The date column gets the value from SetDate, or GETDATE() when no date was set. Two
                     ' entries produce one DELETE followed by two INSERT statements.
-                    Consulta += ConsultaPredefinida + CStr(._CarpetaRaiz) + ", " + CStr(._A_CarpetaRevision) + ", '" + EscaparTexto(._NombreProceso) + "', '" + EscaparTexto(._CodigoProceso) + "', GETDATE(), '" + EscaparTexto(._Observaciones) + "', '" + EscaparTexto(._Version(contador - 1)) + "', '" + EscaparTexto(._Version_Autorizador(contador - 1)) + "', '" + EscaparTexto(._Archivos(contador - 1)) + "');"
+                    Consulta += ConsultaPredefinida + CStr(._CarpetaRaiz) + ", " + CStr(._A_CarpetaRevision) + ", '" + EscaparTexto(._NombreProceso) + "', '" + EscaparTexto(._CodigoProceso) + "', " + If(._Fecha = DateTime.MinValue, "GETDATE()", "'" + ._Fecha.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) + "'") + ", '" + EscaparTexto(._Observaciones) + "', '" + EscaparTexto(._Version(contador - 1)) + "', '" + EscaparTexto(._Version_Autorizador(contador - 1)) + "', '" + EscaparTexto(._Archivos(contador - 1)) + "');"
                     contador += 1
                 Loop
                 Call SqlHelper.ExecuteNonQuery(Consulta, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             End With
         Catch ex As Exception
-            ' A failed save is only shown, never rethrown.
+            ' A failed save is shown and then rethrown.
             MessageBox.Show("No se puede cargar la información de las actas de revisión de la carpeta: " + ex.Message)
+            Throw
         End Try
     End Sub
 
