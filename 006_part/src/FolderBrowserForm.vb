@@ -98,6 +98,8 @@ Public NotInheritable Class FolderBrowserForm
             Dim dropNode As TreeNode = tv.SelectedNode
             ' switch FK on update.
             UpdateNodeValues(dragNode, dropNode, True)
+            ' The node is still in the tree when the save failed, so it stays where it was.
+            If dragNode.TreeView IsNot Nothing Then Exit Sub
             ' Move the node to be a child of the parent node
             ' and select the target node.
             If (dropNode Is Nothing = True) Then

@@ -156,6 +156,8 @@ Public Class xESC100013
             Dim destination As System.Windows.Forms.TreeNode = treeview.SelectedNode
 
             Call Me.UpdateMenuStructure(dragged, destination, True)
+            ' The node is still in the tree when the save failed, so it stays where it was.
+            If dragged.TreeView IsNot Nothing Then Exit Sub
 
             If destination Is Nothing Then
                 treeview.Nodes.Add(dragged)
