@@ -80,8 +80,8 @@ Partial Public NotInheritable Class ImportForm
                 Me.GetInputGroup().Text = "Importar Todos los Títulos Disponibles"
                 Me.GetInputGroup().Enabled = True
                 Me.GetTextBoxSlot13().Text = String.Empty
-                GetTextBoxSlot13().Enabled = False
-                GetNameLabel().Enabled = False
+                GetTextBoxSlot13().Enabled = True
+                GetNameLabel().Enabled = True
             End If
 
             GetPreviewPanel().Enabled = True
@@ -254,35 +254,35 @@ Partial Public NotInheritable Class ImportForm
 
             ColumnHDR = New DataColumn("Selector")
             With ColumnHDR
-                .DataType = Type.GetType("System.Boolean")
+                .DataType = Type.GetType("System.String")
                 .ReadOnly = True
             End With
             DtView.Columns.Add(ColumnHDR)
 
             ColumnHDR = New DataColumn("Import")
             With ColumnHDR
-                .DataType = Type.GetType("System.Boolean")
+                .DataType = Type.GetType("System.String")
                 .ReadOnly = False
             End With
             DtView.Columns.Add(ColumnHDR)
 
             ColumnHDR = New DataColumn("Atributo")
             With ColumnHDR
-                .DataType = Type.GetType("System.Boolean")
+                .DataType = Type.GetType("System.String")
                 .ReadOnly = False
             End With
             DtView.Columns.Add(ColumnHDR)
 
             ColumnHDR = New DataColumn("Columna")
             With ColumnHDR
-                .DataType = Type.GetType("System.Boolean")
+                .DataType = Type.GetType("System.String")
                 .ReadOnly = False
             End With
             DtView.Columns.Add(ColumnHDR)
 
             ColumnHDR = New DataColumn("Nombre")
             With ColumnHDR
-                .DataType = Type.GetType("System.Boolean")
+                .DataType = Type.GetType("System.String")
                 .ReadOnly = False
             End With
             DtView.Columns.Add(ColumnHDR)
