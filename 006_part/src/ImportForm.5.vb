@@ -133,7 +133,7 @@ Partial Public NotInheritable Class ImportForm
 
 
             If GetValueBox().Enabled Then
-                If GetValueBox().Tag.Tabla.Count = 0 Then
+                If Convert.ToString(GetValueBox().Tag).Trim.Length = 0 Then
                     GetValueBox().Text = String.Empty
                     MessageBox.Show("Seleccione la Plantilla del Libro")
                     GetValueBox().Focus()
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class ImportForm
             End If
 
             If GetNameBox().Enabled Then
-                If GetNameBox().Tag.Tabla.Count = 0 Then
+                If Convert.ToString(GetNameBox().Tag).Trim.Length = 0 Then
                     GetNameBox().Text = String.Empty
                     MessageBox.Show("Seleccione la plantilla del documento")
                     GetNameBox().Focus()
@@ -461,17 +461,18 @@ Partial Public NotInheritable Class ImportForm
 
             If drtH Is Nothing Then Return
 
+            blBloque = New CLS_BLOQUE(CInt(drtH(2).ToString.Trim))
             GetNameBox().Text = drtH(1).ToString.Trim
             GetNameBox().Tag = drtH(2).ToString.Trim
             GetValueBox().Tag = drtH(3).ToString().Trim()
 
-            blBloque = New CLS_BLOQUE(CInt(GetNameBox().Tag))
             _firstPartialName = blBloque.partialName1.Trim
             _savedValue2 = blBloque.partialName2.Trim
             _savedValue3 = blBloque.partialName3.Trim
             _connectionString = blBloque.partialName4.Trim
             _delimiter = blBloque.partialName5.Trim
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Error al cargar la plantilla: " & ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -494,7 +495,8 @@ Partial Public NotInheritable Class ImportForm
 
             LoadBlockFields(_bookId, CInt(GetValueBox().Tag))
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Error al cargar los campos de la plantilla: " & ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
