@@ -60,27 +60,15 @@ Partial Public NotInheritable Class ImportForm
                     End If
                 Next
                 ' A field with no description is hidden. ValidateInputs checks only visible boxes,
-                ' so hiding a field also skips it there. This method never sets Visible back to
-                ' True.
-                If GetTitleLabel().Text.Length = 0 Then
-                    GetTextBoxSlot39().Visible = False
-                End If
-                If GetLabelSlot43().Text.Length = 0 Then
-                    GetTextBoxSlot38().Visible = False
-                End If
-                If GetLabelSlot42().Text.Length = 0 Then
-                    GetTextBoxSlot37().Visible = False
-                End If
-                If GetLabelSlot41().Text.Length = 0 Then
-                    GetTextBoxSlot36().Visible = False
-                End If
-                If GetLabelSlot40().Text.Length = 0 Then
-                    GetTextBoxSlot35().Visible = False
-                End If
+                ' so hiding a field also skips it there. A field with a description is shown
+                ' again.
+                GetTextBoxSlot39().Visible = GetTitleLabel().Text.Length > 0
+                GetTextBoxSlot38().Visible = GetLabelSlot43().Text.Length > 0
+                GetTextBoxSlot37().Visible = GetLabelSlot42().Text.Length > 0
+                GetTextBoxSlot36().Visible = GetLabelSlot41().Text.Length > 0
+                GetTextBoxSlot35().Visible = GetLabelSlot40().Text.Length > 0
                 ' The whole group is hidden only when none of the five fields got a description.
-                If GetTitleLabel().Text.Length = 0 And GetLabelSlot43().Text.Length = 0 And GetLabelSlot42().Text.Length = 0 And GetLabelSlot41().Text.Length = 0 And GetLabelSlot40().Text.Length = 0 Then
-                    GetInputGroup().Visible = False
-                End If
+                GetInputGroup().Visible = Not (GetTitleLabel().Text.Length = 0 And GetLabelSlot43().Text.Length = 0 And GetLabelSlot42().Text.Length = 0 And GetLabelSlot41().Text.Length = 0 And GetLabelSlot40().Text.Length = 0)
             Catch ex As Exception
                 ' The error is shown and the method returns normally, so some labels may already
                 ' be filled and others still blank.
@@ -343,7 +331,7 @@ Partial Public NotInheritable Class ImportForm
                 MessageBox.Show("Sigla não encontrada.")
                 Return
             End If
-            MessageBox.Show("Sigla não encontrada.", MsgBoxCaption)
+            MessageBox.Show("Sigla encontrada.", MsgBoxCaption)
             SheetUtilities.LaunchFile(GetTextBoxSlot30().Text.Trim)
         End If
     End Sub
