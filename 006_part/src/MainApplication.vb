@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class MyApplication
 				CType(AppGlobals.PrimaryData, EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("eBook")
 				' Command-line sign-in is tried only when no user is signed in yet.
 				If EVRERA.GLOBAL.gUsuario Is Nothing OrElse EVRERA.GLOBAL.gUsuario.Login.Trim = String.Empty Then
-					If args.CommandLine.Count > 0 Then
+					If args.CommandLine.Count > 1 Then
 						' The first two arguments are the login and its credential.
 						If EVRERA.Classes.CLS_USUARIO.ExistUsuario_(args.CommandLine(0), args.CommandLine(1)) Then
 							EVRERA.GLOBAL.gUsuario = EVRERA.Classes.CLS_USUARIO.GetUsuaurioByLogin_(args.CommandLine(0))
@@ -126,8 +126,9 @@ Partial Friend NotInheritable Class MyApplication
 #End Region
 
 		Catch ex As Exception
-			' Other startup errors are only shown, and startup then goes on to the main form.
+			' Other startup errors are shown, and the process then ends before the main form opens.
 			MessageBox.Show(String.Format("Ocurrió un error en {0}: {1}", ex.TargetSite.Name, ex.Message))
+			End
 		End Try
 	End Sub
 
