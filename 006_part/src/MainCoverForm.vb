@@ -310,9 +310,10 @@ Partial Class MainCoverForm
             ' Null and empty both count as "not configured". A name made only of spaces passes and
             ' skips the setup dialog.
             If String.IsNullOrEmpty(objCfg.GetConfig().ClientName) Then
-                Dim frmClientSetup As New LORVAVEX.MINETRA.WinForms.Welravia.Forms.xESC320010
-                ' Modal, so Load waits here until the user closes the setup dialog.
-                frmClientSetup.ShowDialog()
+                Using frmClientSetup As New LORVAVEX.MINETRA.WinForms.Welravia.Forms.xESC320010
+                    ' Modal, so Load waits here until the user closes the setup dialog.
+                    frmClientSetup.ShowDialog()
+                End Using
             End If
 
         Catch ex As Exception
