@@ -89,7 +89,6 @@ Public NotInheritable Class MenuCommandRouter
 
             Case "SCC130011" 'Agenda
                 ABRIR_OPCION_AGENDA()
-                End
 
             Case "OPCION_03"
                 ABRIR_OPCION_AGENDASCHEDULE()
@@ -303,7 +302,9 @@ Public NotInheritable Class MenuCommandRouter
                 If Me.ParameterList.Count = 2 Then
                     valor = Me.ParameterList(1).ToString().Trim()
                 End If
-                ActualizarRegistro(Me.ParameterList(0).ToString().Trim(), valor)
+                If Me.ParameterList.Count > 0 Then
+                    ActualizarRegistro(Me.ParameterList(0).ToString().Trim(), valor)
+                End If
 
             Case "OPCION_38"
                 AbrirOpcionEBD450010()
@@ -329,12 +330,15 @@ Public NotInheritable Class MenuCommandRouter
 
     Private Sub ActualizarRegistro(ByVal clave As String, ByVal valor As String)
         Try
-            Dim cn As New SqlConnection([GLOBAL].CONFIG.SystemConnectionString)
-            Dim cmd As New SqlCommand("TEXTO_05" & clave & "TEXTO_06" & valor, cn)
-            cn.Open()
-            cmd.ExecuteNonQuery()
-            cn.Close()
+            Using cn As New SqlConnection([GLOBAL].CONFIG.SystemConnectionString)
+                Using cmd As New SqlCommand("TEXTO_05" & clave & "TEXTO_06" & valor, cn)
+                    cn.Open()
+                    cmd.ExecuteNonQuery()
+                    cn.Close()
+                End Using
+            End Using
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End Try
     End Sub
 
@@ -489,7 +493,7 @@ Public NotInheritable Class MenuCommandRouter
                 idLibro = CInt(dtLibro.Rows(0)("TEXTO_21"))
                 Dim libroNota As CLS_BookInfo = libroBal.GetBook(idLibro)
                 frmNota = New xEBN180021(libroNota.HeaderTableName, numDoc)
-                Me.MostrarForma(frmNota)
+                frmNota.ShowDialog()
                 If frmNota IsNot Nothing AndAlso frmNota.DialogResult = DialogResult.OK Then
                     frmNota.Num_Doc = numDoc
                     frmNota.SaveNote()
@@ -892,7 +896,7 @@ Public NotInheritable Class MenuCommandRouter
     Private Sub AbrirOpcionProcesoSistemaContable()
         Dim idSistema As Integer
         If m_ParameterList.Count > 0 Then
-            Using frm As New xEBD220010
+            Dim frm As New xEBD220010
                 idSistema = CInt(m_ParameterList(0))
                 Dim sistemaBal As New CLS_AccountingSystemBAL
                 Dim sistema As New CLS_AccountingSystemInfo
@@ -903,14 +907,13 @@ Public NotInheritable Class MenuCommandRouter
                 frm.TipoDeProceso = "TEXTO_47"
                 frm.Text = String.Format("TEXTO_49 {0}", sistema.Nombre)
                 Me.MostrarForma(frm)
-            End Using
         End If
     End Sub
 
     Private Sub AbrirOpcionProcesoSistemaContable2()
         Dim idSistema As Integer
         If m_ParameterList.Count > 0 AndAlso m_ParameterList.Count > 0 Then
-            Using frm As New xEBD220010
+            Dim frm As New xEBD220010
                 idSistema = CInt(m_ParameterList(0))
                 Dim sistemaBal As New CLS_AccountingSystemBAL
                 Dim sistema As New CLS_AccountingSystemInfo
@@ -921,7 +924,6 @@ Public NotInheritable Class MenuCommandRouter
                 frm.TipoDeProceso = "TEXTO_48"
                 frm.Text = String.Format("TEXTO_49 {0}", sistema.Nombre)
                 Me.MostrarForma(frm)
-            End Using
         End If
     End Sub
 
