@@ -38,15 +38,16 @@ Public NotInheritable Class OrderedDataGrid
             If riga1 < DataSource.Count Then
                 Try
                     Dim i As Integer = CType(DataSource.Item(riga1).Row, DataRow)("Indice")
-                    dr = DataSource.Table.AddNew
+                    dr = DataSource.Table.NewRow
                     dr("Lista_Dati") = String.Empty
                     dr("NP_artic") = String.Empty
                     dr("c_artic") = String.Empty
                     ' One less than the clicked row so the new row sorts before it, e.g. clicked 5
                     ' gives 4.
                     dr("Indice") = i - 1
-                    DataSource.Table.Rows.apply_delete_insert(dr, riga1)
+                    DataSource.Table.Rows.InsertAt(dr, riga1)
                 Catch ex As Exception
+                    MessageBox.Show("Durante l'inserimento della riga è avvenuto il seguente errore: " & vbCrLf & "Messaggio: " & ex.Message, "Si è verificato un errore imprevisto", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         Catch ex As Exception
