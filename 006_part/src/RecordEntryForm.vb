@@ -63,6 +63,7 @@ Public Class RecordEntryForm
         If (AmountTextBox.Text = String.Empty) Or (ContactTextBox.Text = String.Empty) Then
             MessageBox.Show(StringResources.a(-439593824), StringResources.a(-439599417), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
+            Me.DialogResult = DialogResult.OK
             Me.Close()
         End If
     End Sub
