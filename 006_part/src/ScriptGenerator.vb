@@ -100,9 +100,9 @@ Public NotInheritable Class ScriptGenerator
             dtb_Columnas = New DataTable(StringResources.a(-439606843))
             AppGlobals.PrimaryData.DataAdapter.Fill(dtb_Columnas)
 
-            ' Either path replaces OraTable. If the lookup fails before the assignment, OraTable
-            ' keeps its previous contents, which is Nothing on the first call. ValidaExiste then
-            ' returns False for every column.
+            ' Either path replaces OraTable. If the Oracle lookup fails, OraTable is set to Nothing.
+            ' If FillTabla fails before the assignment, OraTable keeps its previous contents, which
+            ' is Nothing on the first call. ValidaExiste then returns False for every column.
             If pTipo = 1 Then
                 Call Oraconsulta(v_Esquema, v_Tabla_Origen)
             Else
@@ -390,7 +390,7 @@ Public NotInheritable Class ScriptGenerator
     ''' {1}.
     ''' </summary>
     Private Sub Oraconsulta(ByVal pEsquema As String, ByVal pTabla As String)
-        Dim COn As Oracle.ManagedDataAccess.Client.OracleConnection
+        Dim COn As Oracle.ManagedDataAccess.Client.OracleConnection = Nothing
         Dim DA As Oracle.ManagedDataAccess.Client.OracleDataAdapter
 
         Try
@@ -405,12 +405,15 @@ Public NotInheritable Class ScriptGenerator
 
             OraTable = DS.Tables(0)
 
-            ' Close is reached only when Fill succeeds.
             COn.Close()
         Catch ex As Exception
+            OraTable = Nothing
             MessageBox.Show("Sub: " & ex.TargetSite.Name.Trim() & vbCrLf & ex.Message, "ModImportadorOracle", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
+            If COn IsNot Nothing Then
+                COn.Close()
+            End If
         End Try
     End Sub
 
