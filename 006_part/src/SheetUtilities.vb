@@ -159,13 +159,13 @@ Public NotInheritable Class SheetUtilities
                 If pGridResultado.Item(nRow - 1, 3).ToString = "SUMATORIA" And pGridResultado.Item(nRow - 1, 1).ToString = "S" Then
                     lsResultado = SumValCol(nRow - 1, pGridDatos)
                     pGridResultado.Item(nRow - 1, 4) = lsResultado
-                    If lsResultado.Length >= 5 AndAlso UCase(lsResultado.Substring(0, 5)) = UCase(".:: BASE DE CONCIMIENTO::.") Then
+                    If lsResultado.StartsWith("#") Then
                         lbValido = False
                     End If
                 ElseIf pGridResultado.Item(nRow - 1, 3).ToString = "FECHA" And pGridResultado.Item(nRow - 1, 1).ToString = "S" Then
                     lsResultado = DifValDate(nRow - 1, pGridDatos)
                     pGridResultado.Item(nRow - 1, 4) = lsResultado
-                    If lsResultado.Length >= 5 AndAlso UCase(lsResultado.Substring(0, 5)) = UCase(".:: BASE DE CONCIMIENTO::.") Then
+                    If lsResultado.StartsWith("#") Then
                         lbValido = False
                     End If
                 Else
@@ -340,7 +340,7 @@ Public NotInheritable Class SheetUtilities
     End Function
 
     Public Shared Function ShowOpenFileDialog(ByVal lsRutaDefecto As String, ByVal ls_Archivo As String) As String
-        Dim BuscarRuta As New OpenFileDialog
+        Using BuscarRuta As New OpenFileDialog
 
         BuscarRuta.Multiselect = False
         BuscarRuta.Title = "Abrir archivo para importar datos"
@@ -353,5 +353,6 @@ Public NotInheritable Class SheetUtilities
         Application.DoEvents()
         BuscarRuta.RestoreDirectory = True
         Return BuscarRuta.FileName
+        End Using
     End Function
 End Class
