@@ -239,7 +239,7 @@ Public NotInheritable Class TemplateEditorForm
             For i = 2 To dvDatos.Count
                 drvAnterior = dvDatos(i - 2)
                 drvActual = dvDatos(i - 1)
-                If Not (drvAnterior(ConfirmFirstTextBox.Text.Trim()) Is Nothing Or drvActual(ConfirmFirstTextBox.Text.Trim()) Is Nothing) AndAlso drvAnterior(ConfirmFirstTextBox.Text.Trim()).ToString().Trim() = drvActual(ConfirmFirstTextBox.Text.Trim()).ToString().Trim() Then
+                If Not (IsDBNull(drvAnterior(ConfirmFirstTextBox.Text.Trim())) Or IsDBNull(drvActual(ConfirmFirstTextBox.Text.Trim()))) AndAlso drvAnterior(ConfirmFirstTextBox.Text.Trim()).ToString().Trim() = drvActual(ConfirmFirstTextBox.Text.Trim()).ToString().Trim() Then
                     MessageBox.Show(StringResources.GetString(-439543884), StringResources.GetString(-439599417))
                     FieldsGrid.Select(i - 1)
                     Return False
@@ -342,6 +342,7 @@ Public NotInheritable Class TemplateEditorForm
     End Function
 
     Private Sub SheetContextMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles SheetContextMenu.Popup
+        If mHit Is Nothing Then Exit Sub
         Dim celda As New DataGridCell(0, mHit.Column)
         FieldsGrid.CurrentCell = celda
         Application.DoEvents()
@@ -373,6 +374,7 @@ Public NotInheritable Class TemplateEditorForm
                 ConfirmFourthTextBox.Focus()
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, StringResources.GetString(-439599417))
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -469,12 +471,13 @@ Public NotInheritable Class TemplateEditorForm
                     bResultado = True
                 End If
             Catch ex As Exception
-                bResultado = True
+                bResultado = False
                 MessageBox.Show(StringResources.GetString(-439544679) & ex.Message, StringResources.GetString(-439599417))
             End Try
             Return bResultado
         Catch ex As Exception
-            Return True
+            MessageBox.Show(ex.Message, StringResources.GetString(-439599417))
+            Return False
         Finally
             Me.Cursor = Cursors.Default
         End Try
