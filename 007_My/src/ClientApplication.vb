@@ -33,9 +33,10 @@ Partial Friend Class MyApplication
         Dim bd_server As String = String.Empty
         Dim bd_catalog As String = String.Empty
         Dim bd_pwd_user As Integer
+        Dim fr As Minetra.WinForms.SP100011 = Nothing
 
         Try
-            Dim fr As New Minetra.WinForms.SP100011
+            fr = New Minetra.WinForms.SP100011
             fr.Show()
             My.Application.DoEvents()
 
@@ -158,7 +159,7 @@ Partial Friend Class MyApplication
                     If e.CommandLine.Contains("/AD") Then
                         If (fr IsNot Nothing) Then fr.lblInfo.Text = "(Auto Inicio Microsoft Windows) Leyendo Información del Usuario con el que se seleccionó para iniciar la consola..."
                         'Log
-                        If Not File.Exists("ADReadLog.txt") Then File.AppendText("ADReadLog.txt")
+                        If Not File.Exists("ADReadLog.txt") Then File.AppendText("ADReadLog.txt").Dispose()
                         'Leemos Credenciales
                         Dim ADUser As CLS_ADUser_Info = CLS_ActiveDirectory.GetCurrentUser
                         If ADUser Is Nothing Then Throw New Exception("(Auto Inicio con Credenciales de Directorio Activo) No Existe información en el servidor del Usuario Dueño de la Consola, Si necesita más información consulte con el administrador del servidor.")
@@ -180,7 +181,9 @@ Partial Friend Class MyApplication
 
             fr.Dispose()
         Catch ex As Exception
+            If (fr IsNot Nothing) Then fr.Dispose()
             MessageBox.Show(String.Format("(PersistDbException) Ha ocurrido un alerta al cargar la configuración de la consola, Si necesita más información consulte con el administrador del sistema: {0}", ex.Message))
+            e.Cancel = True
         End Try
 
     End Sub
