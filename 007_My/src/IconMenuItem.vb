@@ -77,7 +77,7 @@ Public NotInheritable Class IconMenuItem
         ' them.
         If InStr(e.State.ToString(), DrawItemState.Selected.ToString()) > 0 Then
             brush = New SolidBrush(SystemColors.HighlightText)
-            e.Graphics.FillRectangle(New SolidBrush(SystemColors.ActiveCaption), e.Bounds)
+            e.Graphics.FillRectangle(SystemBrushes.ActiveCaption, e.Bounds)
         Else
             brush = New SolidBrush(SystemColors.MenuText)
         End If
