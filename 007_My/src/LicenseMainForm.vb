@@ -159,6 +159,8 @@ Public NotInheritable Class LicenseMainForm
 #End Region
 
     Private Sub rpEditar_Click()
+        If Not Me.bEnableEvents Then Exit Sub
+        Me.bEnableEvents = False
 
         Try
             ' The cell value is an Object compared late-bound with the version constant; a greater
@@ -199,6 +201,11 @@ Public NotInheritable Class LicenseMainForm
                     ' active before the switch.
                     Dim iDefaultProject As Integer = CInt(LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode)
 
+                    If Not objProject.VerifyConnectionToProjectDatabases(oProjectInfo) Then
+                        MessageBox.Show("No es posible conectarse a las bases de datos del proyecto.", "Accesos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        Return
+                    End If
+
                     ' Uses the old PassConnectionString, so the session must be closed before
                     ' CONFIG is reassigned.
                     SessionLog.CloseSession(LORVAVEX.EVRERA.GLOBAL.gUsuario, LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
@@ -206,13 +213,8 @@ Public NotInheritable Class LicenseMainForm
                     Dim projectBitacoraBAL As New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
                     projectBitacoraBAL.PushBitacora(LORVAVEX.EVRERA.GLOBAL.gUsuario.ID, LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.Abrir, "Minetra Prilaza Welritec")
 
-                    ' From here on CONFIG points to the training project even if the check below
-                    ' returns early.
+                    ' From here on CONFIG points to the training project.
                     LORVAVEX.EVRERA.GLOBAL.CONFIG = objProject.GetConnectionStringsObject(oProjectInfo)
-
-                    If Not objProject.VerifyConnectionToProjectDatabases(oProjectInfo) Then
-                        Return
-                    End If
 
 
                     ' The current user is recreated as an administrator in the training database
@@ -237,13 +239,13 @@ Public NotInheritable Class LicenseMainForm
 
                         If MessageBox.Show(String.Format("Se actualizarán las estructuras de datos para trabajar" & vbCrLf & _
                                                              "con la versión 1.0.0.8. Actualmente se encuentra trabajandoo" & vbCrLf & _
-                                                             "con la versión {0}, Welravia 1.0.0.8 es compatible versiones {0} a la versión {1}.", _
-                                                             LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Versions.V_5_1_9_62, ProductInfoBase.WelraviaVersion, LORVAVEX.MINETRA.CoreFoundation.Welravia.Common.Classes.CLS_Versions.V_4_0_0_11), "Ajustando versiones de Welravia", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                                             "con la versión {0}, Welravia 1.0.0.8 es compatible versiones {2} a la versión {1}.", _
+                                                             ProductInfoBase.WelraviaVersion, LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Versions.V_5_1_9_62, LORVAVEX.MINETRA.CoreFoundation.Welravia.Common.Classes.CLS_Versions.V_4_0_0_11), "Ajustando versiones de Welravia", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
                             Dim objProjectBal As New LORVAVEX.MINETRA.Prilaza_Net.BusinessLayer.CLS_Project
                             Dim progressform As New xFrmProgress(objProjectBal.ProgressTable)
                             Using progressform
-                                progressform.ProgressBarControl1.Properties.Maximum = 11
+                                progressform.ProgressBarControl1.Properties.Maximum = 140
                                 progressform.Show()
                                 Application.DoEvents()
 
@@ -294,6 +296,7 @@ Public NotInheritable Class LicenseMainForm
         Finally
             ' Runs on every path, including the early return when the database check fails.
             Me.ProgressPanel1.Visible = False
+            Me.bEnableEvents = True
         End Try
     End Sub
     Private Sub OpenUrlPreview_Click()
