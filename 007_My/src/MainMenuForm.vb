@@ -301,8 +301,8 @@ Partial Public NotInheritable Class MainMenuForm
                             MenuOptionId = CInt(OptionId)
                             FileBal = New CLS_MENU_FILE
                             Option_ = FileBal.GetMenuOption(MenuOptionId)
-                            SetProgramMessage(String.Format(ResourceStrings.GetString(-389324214), Option_.ShortDescription))
                             If Not Option_ Is Nothing Then
+                                SetProgramMessage(String.Format(ResourceStrings.GetString(-389324214), Option_.ShortDescription))
                                 If Option_.Id > 0 Then
                                     MenuControler.ExecuteOptionMenu(Option_, 1, 0)
                                     Dim BitacoraBAL As CLS_Bitacora = New CLS_Bitacora()
@@ -453,7 +453,7 @@ Partial Public NotInheritable Class MainMenuForm
             Try
                 SetProgramMessage(ResourceStrings.GetString(-389317238))
                 If Not ActiveMenuLink Is Nothing AndAlso Not ActiveMenuLink.Item.Tag Is Nothing AndAlso TypeOf ActiveMenuLink.Item.Tag Is ThumbnailControl Then
-                    CType(ActiveMenuLink.Item.Tag, ThumbnailControl).DeleteRecord()
+                    If CType(ActiveMenuLink.Item.Tag, ThumbnailControl).DeleteRecord() < 0 Then Exit Try
                     MessageBox.Show(ResourceStrings.GetString(-389317545), ResourceStrings.GetString(-389334181), MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ActiveMenuLink = Nothing
                     ' The group is rebuilt from storage after the deletion.
@@ -520,8 +520,8 @@ Partial Public NotInheritable Class MainMenuForm
             If OptionTypeId > 0 Then
 
                 OptionType = (New CLS_MENU_FILE).GetMenuOption(OptionTypeId)
-                SetProgramMessage(String.Format(ResourceStrings.GetString(-389324214), OptionType.ShortDescription))
                 If Not OptionType Is Nothing Then
+                    SetProgramMessage(String.Format(ResourceStrings.GetString(-389324214), OptionType.ShortDescription))
                     If OptionType.Id > 0 Then
                         MenuControler.ExecuteOptionMenu(OptionType, 1, 0)
                     End If
@@ -571,7 +571,8 @@ Partial Public NotInheritable Class MainMenuForm
             Dim Intent As Integer = 2
             ' This allows two tries. Each failed check opens the project switch form and then
             ' re-checks against CONFIG.ProjectCode, which a successful switch replaces. Intent
-            ' goes 2, then 1, then 0, and the application exits.
+            ' goes 2, then 1, then 0, and the application exits unless the last switch gave a
+            ' permitted project.
             While Intent > 0
                 If Not ProjectBAL.UserHasPermitionToProject(LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, CInt(LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode)) Then
                     ExecuteProjectSwitchForm()
@@ -580,7 +581,7 @@ Partial Public NotInheritable Class MainMenuForm
                 End If
                 Intent -= 1
             End While
-            If Intent <= 0 Then
+            If Intent <= 0 AndAlso Not ProjectBAL.UserHasPermitionToProject(LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, CInt(LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode)) Then
                 MessageBox.Show("No se tiene permisos en este proyecto se cerrara automáticamente.")
                 ' Application.Exit does not stop this method, so False is returned and Load skips
                 ' all initialisation.
@@ -655,47 +656,47 @@ Partial Public NotInheritable Class MainMenuForm
                 RibbonControl.Items.Add(blblForma)
             End If
             RibbonControl.StatusBar.ItemLinks.Add(blblVersion)
-            If RibbonControl.Items.Contains(blblVersion) Then
+            If Not RibbonControl.Items.Contains(blblVersion) Then
                 RibbonControl.Items.Add(blblVersion)
             End If
             RibbonControl.StatusBar.ItemLinks.Add(blblUsuario)
-            If RibbonControl.Items.Contains(blblUsuario) Then
+            If Not RibbonControl.Items.Contains(blblUsuario) Then
                 RibbonControl.Items.Add(blblUsuario)
             End If
 
             RibbonControl.StatusBar.ItemLinks.Add(blblProyecto)
-            If RibbonControl.Items.Contains(blblProyecto) Then
+            If Not RibbonControl.Items.Contains(blblProyecto) Then
                 RibbonControl.Items.Add(blblProyecto)
             End If
 
             RibbonControl.StatusBar.ItemLinks.Add(ProgramMessageBarStaticItem)
-            If RibbonControl.Items.Contains(ProgramMessageBarStaticItem) Then
+            If Not RibbonControl.Items.Contains(ProgramMessageBarStaticItem) Then
                 RibbonControl.Items.Add(ProgramMessageBarStaticItem)
             End If
 
             RibbonControl.StatusBar.ItemLinks.Add(MailboxBarStaticItem)
-            If RibbonControl.Items.Contains(MailboxBarStaticItem) Then
+            If Not RibbonControl.Items.Contains(MailboxBarStaticItem) Then
                 RibbonControl.Items.Add(MailboxBarStaticItem)
             End If
 
             RibbonControl.StatusBar.ItemLinks.Add(FlagsBarStaticItem)
-            If RibbonControl.Items.Contains(FlagsBarStaticItem) Then
+            If Not RibbonControl.Items.Contains(FlagsBarStaticItem) Then
                 RibbonControl.Items.Add(FlagsBarStaticItem)
             End If
 
             RibbonControl.StatusBar.ItemLinks.Add(ProgressBarEditItem)
-            If RibbonControl.Items.Contains(ProgressBarEditItem) Then
+            If Not RibbonControl.Items.Contains(ProgressBarEditItem) Then
                 RibbonControl.Items.Add(ProgressBarEditItem)
             End If
 
             RibbonControl.StatusBar.ItemLinks.Add(AlertBarStaticItem)
-            If RibbonControl.Items.Contains(AlertBarStaticItem) Then
+            If Not RibbonControl.Items.Contains(AlertBarStaticItem) Then
                 RibbonControl.Items.Add(AlertBarStaticItem)
             End If
 
 
             RibbonControl.StatusBar.ItemLinks.Add(ActualTimeBarStaticItem)
-            If RibbonControl.Items.Contains(ActualTimeBarStaticItem) Then
+            If Not RibbonControl.Items.Contains(ActualTimeBarStaticItem) Then
                 RibbonControl.Items.Add(ActualTimeBarStaticItem)
             End If
 
@@ -1123,8 +1124,6 @@ Partial Public NotInheritable Class MainMenuForm
             Dim ProjectBal As New CLS_Project
             Dim NewConfigInfo As CLS_Config99
 
-            SessionLog.CloseSession(LORVAVEX.EVRERA.GLOBAL.gUsuario, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
-
             ' The new configuration is read first but applied only after the permission and login
             ' checks pass.
             NewConfigInfo = ProjectBal.GetConnectionStringsObject(Project)
@@ -1139,6 +1138,7 @@ Partial Public NotInheritable Class MainMenuForm
 
             ' If the project databases cannot be reached, the switch is dropped without a message.
             If ProjectBal.VerifyConnectionToProjectDatabases(Project) Then
+                SessionLog.CloseSession(LORVAVEX.EVRERA.GLOBAL.gUsuario, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
                 If CLS_USUARIO.ExistUsuario_(LORVAVEX.EVRERA.GLOBAL.gUsuario.Login, LORVAVEX.EVRERA.GLOBAL.gUsuario.Password, NewConfigInfo.PassConnectionString) Then
                     'obtiene la version del componente instalado
@@ -1149,7 +1149,7 @@ Partial Public NotInheritable Class MainMenuForm
                         If MessageBox.Show(String.Format(ResourceStrings.GetString(-389344037), ResourceStrings.GetString(-389343765), WelraviaInfo.WelraviaVersion, ResourceStrings.GetString(-389336866)), ResourceStrings.GetString(-389339094), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             Dim bal As New LORVAVEX.MINETRA.Prilaza_Net.BusinessLayer.CLS_Project
                             Using Progress As New xFrmProgress(bal.ProgressTable)
-                                Progress.ProgressBarControl1.Properties.Maximum = 11
+                                Progress.ProgressBarControl1.Properties.Maximum = 140
                                 Progress.Show()
                                 ' DoEvents lets the progress form paint before the blocking
                                 ' database check.
@@ -1242,7 +1242,9 @@ Partial Public NotInheritable Class MainMenuForm
             ClientConfigurationBAL = New CLS_ClientConfiguration
             ConfigurationClass = Me.ClientConfigurationBAL.GetConfig
             If String.IsNullOrEmpty(Me.ConfigurationClass.ClientName) Then
-                Dim Client As New xESC320010
+                Using Client As New xESC320010
+                    Client.ShowDialog()
+                End Using
             End If
         Catch ex As Exception
             Throw ex
@@ -1354,15 +1356,16 @@ Partial Public NotInheritable Class MainMenuForm
 
     Private Function UserShortcutConfiguration(ByVal p_DirectAccess As ThumbnailControl) As Boolean
         Try
-            Dim NewShorcut As New MenuPermissionForm
-            NewShorcut.SetContextLocation(PointToClient(MousePosition))
-            ' Passing Nothing creates a new shortcut, and passing an existing one edits it.
-            NewShorcut.SetCurrentItem(p_DirectAccess)
-            NewShorcut.ShowDialog()
-            ' The list is reloaded only when the dialog leaves an item set.
-            If Not NewShorcut.GetCurrentItem() Is Nothing Then
-                Me.GetShortcutConfiguration()
-            End If
+            Using NewShorcut As New MenuPermissionForm
+                NewShorcut.SetContextLocation(PointToClient(MousePosition))
+                ' Passing Nothing creates a new shortcut, and passing an existing one edits it.
+                NewShorcut.SetCurrentItem(p_DirectAccess)
+                NewShorcut.ShowDialog()
+                ' The list is reloaded only when the dialog leaves an item set.
+                If Not NewShorcut.GetCurrentItem() Is Nothing Then
+                    Me.GetShortcutConfiguration()
+                End If
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format("Se produjo el siguiente error al tratar de cargar la configuración de la información de los accesos directos. Error:{0}", ex.Message))
         End Try
@@ -1408,6 +1411,7 @@ Partial Public NotInheritable Class MainMenuForm
                 ' expired 11 days ago gives 11, which disables the module.
                 Dias = CInt(DateDiff(DateInterval.Day, SatEntity.ExpirationDate, Now))
 
+                RemoveHandler MainAlertControl.AlertClick, AddressOf AlertButton_Click
                 AddHandler MainAlertControl.AlertClick, AddressOf AlertButton_Click
 
                 ' A blank serial key skips the license-enabled test, so only the date checks apply
@@ -1708,7 +1712,8 @@ Partial Public NotInheritable Class MainMenuForm
                     Dim alertMessage As String
 
                     localManifestVersion = GetAssemblyVersion(SatEntity.ProgramCode & ".manifest")
-                    localVersionText = localVersions.Find(Function(p) p.Name = SatEntity.ProgramCode).Version
+                    Dim localProduct As CLS_ProductoSatelliteInfo = localVersions.Find(Function(p) p.Name = SatEntity.ProgramCode)
+                    localVersionText = If(localProduct Is Nothing, String.Empty, localProduct.Version)
 
                     ' All three versions must be present. A value that New Version cannot parse
                     ' throws, and the outer Catch then silently ends the check for every remaining
@@ -1730,10 +1735,10 @@ Partial Public NotInheritable Class MainMenuForm
                                 PrilazaNETIntertnetProductUpdate = True
 
                                 productsString += String.Format("\{0} {1}.0", SatEntity.ProgramCode, localVersion, ResourceStrings.GetString(-389336866))
-                                alertMessage = String.Format("Existe una nueva versión {0}.0.0.0 para {1}, se inicio la actualización de {0} a la versión {2}", SatEntity.ProgramCode, localVersion, satelliteVersion)
+                                alertMessage = String.Format("Existe una nueva versión {1}.0.0.0 para {0}, se inicio la actualización de {0} a la versión {2}", SatEntity.ProgramCode, localVersion, satelliteVersion)
                             ElseIf satelliteVersion = localVersion Then
                                 PrilazaNETIntertnetProductUpdate = True
-                                alertMessage = String.Format("Existe una nueva versión {0}.0.0.0 para {1}, se inicio la actualización de {0} a la versión {2}", SatEntity.ProgramCode, localVersion, satelliteVersion)
+                                alertMessage = String.Format("Existe una nueva versión {1}.0.0.0 para {0}, se inicio la actualización de {0} a la versión {2}", SatEntity.ProgramCode, localVersion, satelliteVersion)
                             End If
 
                             If Not String.IsNullOrWhiteSpace(alertMessage) Then
