@@ -24,6 +24,7 @@ Public NotInheritable Class MenuPermissionForm
     Private m_blnCargando As Boolean = True 'Si se esta cargando el form Entonces TRUE
     Private m_dtMenu As DataTable 'Opciones del menu 
     Private m_intOpcionPadre As Integer
+    Private m_blnItemNuevo As Boolean 'TRUE si el item fue creado en este formulario
 
 #Region "Miembros de tipo publico"
 
@@ -181,7 +182,7 @@ Public NotInheritable Class MenuPermissionForm
 
         Try
 
-            Dim dlgControlArchivos As New OpenFileDialog
+            Using dlgControlArchivos As New OpenFileDialog
 
             With dlgControlArchivos
                 .Title = "Seleccionar imagen"
@@ -194,6 +195,7 @@ Public NotInheritable Class MenuPermissionForm
                     SystemHelper.AssignProcessIcon(Me.ImagePathTextBox.Text, Me.PreviewPictureBox)
                 End If
             End With
+            End Using
 
         Catch exp As Exception
             MessageBox.Show(String.Format("Error: {0}", exp.Message))
@@ -213,10 +215,11 @@ Public NotInheritable Class MenuPermissionForm
 
             If m_itemMenu Is Nothing Then
                 Me.m_itemMenu = New ThumbnailControl
-                blnExistente = False
+                Me.m_blnItemNuevo = True
             End If
+            blnExistente = Not Me.m_blnItemNuevo
 
-            If Me.ValidarCamposDeEntrada() Then
+            If Me.ValidarCamposDeEntrada() AndAlso If(TreeViewRadio.Checked, Me.ValidarTipoFormulario(), Me.ValidarNodoSeleccionado()) Then
 
                 'Parámetros
                 With Me.m_itemMenu
