@@ -85,7 +85,7 @@ Public NotInheritable Class SessionLog
         Dim cmd As SqlCommand
         Dim iRet As Integer
         Dim dt As DataTable
-        Dim cn As SqlConnection
+        Dim cn As SqlConnection = Nothing
         Dim sQuery As String
         Dim sIniciales As String = lasIniciales
         Dim sFecha As String = laFecha
@@ -112,6 +112,8 @@ Public NotInheritable Class SessionLog
             MessageBox.Show(ResourceStrings.GetString(-389337619) & ex.Message, ResourceStrings.GetString(-389337692), MessageBoxButtons.OK, MessageBoxIcon.Hand)
             ' After an error the count is 0, so LogAccess still inserts.
             iRet = 0
+        Finally
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
 
         Return iRet
