@@ -15,6 +15,9 @@ Module SystemHelper
     Public Function ExtractAssociatedIcon(ByVal hInst As IntPtr, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpIconPath As String, ByRef lpiIcon As Int32) As IntPtr
 
     End Function
+    <DllImport("user32.dll", SetLastError:=True)> _
+    Private Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+    End Function
     Public Sub SyncUsers(ByVal menuKey As Integer)
         Dim parentId As Integer
         Dim users As DataTable
@@ -98,7 +101,11 @@ Module SystemHelper
             'esta la manera de asignar el icon de la ass verdadera
             appIcon = System.Drawing.SystemIcons.WinLogo
             appIcon = System.Drawing.Icon.FromHandle(appExtractIcon)
-            CallByName(target, ResourceStrings.GetString(-389346836), CallType.Let, New System.Drawing.Bitmap(appIcon.ToBitmap))
+            Dim iconSource As Bitmap = appIcon.ToBitmap
+            CallByName(target, ResourceStrings.GetString(-389346836), CallType.Let, New System.Drawing.Bitmap(iconSource))
+            iconSource.Dispose()
+            appIcon.Dispose()
+            DestroyIcon(appExtractIcon)
         Catch ex As Exception
             MessageBox.Show(System.String.Format(ResourceStrings.GetString(-389346927), ex.Message))
         End Try
@@ -118,8 +125,12 @@ Module SystemHelper
             'esta la manera de asignar el icon de la ass verdadera
             appIcon = System.Drawing.SystemIcons.WinLogo
             appIcon = System.Drawing.Icon.FromHandle(appExtractIcon)
-            iconBitmap = New System.Drawing.Bitmap(appIcon.ToBitmap)
+            Dim rawBitmap As Bitmap = appIcon.ToBitmap
+            iconBitmap = New System.Drawing.Bitmap(rawBitmap)
             iconImage = iconBitmap
+            rawBitmap.Dispose()
+            appIcon.Dispose()
+            DestroyIcon(appExtractIcon)
         Catch ex As Exception
             MessageBox.Show(System.String.Format(ResourceStrings.GetString(-389346927), ex.Message))
         End Try
