@@ -314,6 +314,10 @@ Public NotInheritable Class TextBoxLookup
                 End If
             End If
         Catch ex As Exception
+            If Not ck Is Nothing Then
+                a.Text = ""
+                a.Tag = ""
+            End If
             Return
         Finally
             sqlConn.Dispose()
