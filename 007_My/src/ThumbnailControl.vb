@@ -195,6 +195,7 @@ Public NotInheritable Class ThumbnailControl : Inherits System.Windows.Forms.Con
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format(ResourceStrings.GetString(-389338666), ex.Message), ResourceStrings.GetString(-389337692), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
         End Try
     End Function
     Public Function HashCalculator() As Integer
@@ -260,11 +261,15 @@ Public NotInheritable Class ThumbnailControl : Inherits System.Windows.Forms.Con
         Try
             If recordId > 0 Then
                 If MessageBox.Show(ResourceStrings.GetString(-389339117), ResourceStrings.GetString(-389339094), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    DeleteRecord()
-                    ownerPanel.Controls.Remove(Me.titleLabel)
-                    ownerPanel.Controls.Remove(Me.imageBox)
-                    ownerPanel.Controls.Remove(Me)
-                    Me.Dispose()
+                    If DeleteRecord() >= 0 Then
+                        ownerPanel.Controls.Remove(Me.titleLabel)
+                        ownerPanel.Controls.Remove(Me.imageBox)
+                        ownerPanel.Controls.Remove(Me)
+                        Me.hintToolTip.Dispose()
+                        Me.titleLabel.Dispose()
+                        Me.imageBox.Dispose()
+                        Me.Dispose()
+                    End If
                 End If
 
             End If
@@ -277,6 +282,8 @@ Public NotInheritable Class ThumbnailControl : Inherits System.Windows.Forms.Con
         Try
             Me.imageBox.Select()
             Me.titleLabel.Select()
+            Dim handler As SelectedEventHandler = selectedHandler
+            If handler IsNot Nothing Then handler.Invoke(Me, e)
         Catch ex As Exception
             MessageBox.Show(ResourceStrings.GetString(-389338909) & ex.TargetSite.Name & ResourceStrings.GetString(-389338718) & ex.Message, ResourceStrings.GetString(-389337692), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -294,9 +301,10 @@ Public NotInheritable Class ThumbnailControl : Inherits System.Windows.Forms.Con
 
     Private Sub PermissionsMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim frm As New MenuPermissionForm()
-            frm.SetCurrentItem(Me)
-            frm.ShowDialog()
+            Using frm As New MenuPermissionForm()
+                frm.SetCurrentItem(Me)
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ResourceStrings.GetString(-389338286) & ex.TargetSite.Name & ResourceStrings.GetString(-389338718) & ex.Message, ResourceStrings.GetString(-389337692), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
