@@ -60,15 +60,18 @@ Public NotInheritable Class UserPermissions
         Catch ex As Exception
             MessageBox.Show("Error al obtener los datos: " + ex.Message)
         Finally
-            ConexionClonacion.Close()
-            sqlComandoClonacion.Dispose()
-            ConexionClonacion.Dispose()
+            If sqlComandoClonacion IsNot Nothing Then sqlComandoClonacion.Dispose()
+            If ConexionClonacion IsNot Nothing Then
+                ConexionClonacion.Close()
+                ConexionClonacion.Dispose()
+            End If
         End Try
     End Sub
 
     Public Shared Function QueryTable(ByVal sInicUsuario As String) As DataTable
         Dim Consulta As String
         Dim sqlPermionComando As SqlCommand = Nothing
+        Dim Conexion As SqlConnection = Nothing
         Dim dtbDatos As New DataTable
         Dim dtaUserData As SqlDataAdapter
 
@@ -78,7 +81,7 @@ Public NotInheritable Class UserPermissions
                 "FROM SGI_UNIDAD_ACCION LEFT JOIN SGI_PERMISO " +
                 "ON UAC_ID = PER_UACID AND PER_USU_INI = @Ini"
 
-            Dim Conexion As New SqlConnection(CONFIG.WelraviaConnectionString)
+            Conexion = New SqlConnection(CONFIG.WelraviaConnectionString)
             Conexion.Open()
             sqlPermionComando = New SqlCommand()
             sqlPermionComando.Connection = Conexion
@@ -93,6 +96,12 @@ Public NotInheritable Class UserPermissions
 
         Catch ex As Exception
             MessageBox.Show("Error al obtener datos de permiso: " + ex.Message)
+        Finally
+            If sqlPermionComando IsNot Nothing Then sqlPermionComando.Dispose()
+            If Conexion IsNot Nothing Then
+                Conexion.Close()
+                Conexion.Dispose()
+            End If
         End Try
         ' Returned only after an error has been shown, so callers must handle Nothing.
         Return Nothing
