@@ -40,7 +40,7 @@ Public Class CLS_AppExtAssemblyInfo
                   dr("ResourceName") = t.FullName
                   dr("Selected") = False
                   dr("AssemblyIcon") = _Assembly.GetAssemblyIcon()
-                  dr("AssemblyClassFullName") = _Assembly.GetAssemblyUrl()
+                  dr("AssemblyClassUrl") = _Assembly.GetAssemblyUrl()
                   dt.Rows.Add(dr)
                 End If
               End If
