@@ -102,6 +102,7 @@ Public Class CLS_Project
         ' This must equal the number of step blocks below (14). It is shown in every message
         ' and is the threshold for starting over.
         Dim MaximumSteps As Integer = 14
+        Me.ProgressRow.Maximum = MaximumSteps * 10
         ' Step makes this method resumable. Each block below runs only while Step is at most
         ' its own number, and UpdateProgressBar advances Step after a block succeeds. A block
         ' that throws leaves Step as it was, so calling again skips the blocks already
@@ -348,7 +349,7 @@ Public Class CLS_Project
                            ByVal WindowsAuth As Boolean) As Boolean
 
         Try
-            Me.ProgressRow.Maximum = 15
+            Me.ProgressRow.Maximum = 17
             Me.ProgressRow.Message = "Consultando informacion de proyecto..."
             Application.DoEvents()
 
