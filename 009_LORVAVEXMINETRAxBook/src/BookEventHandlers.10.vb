@@ -38,7 +38,7 @@ Partial Public Class BookEventHandlers
                     If idianta <> String.Empty Then
                         Dim modeloanterior As String = eBookForm.MainEntityUserControl.GetItemProperty("C_MODELO_ANTERIOR").ToString().Trim()
                         Dim modelo As String = eBookForm.MainEntityUserControl.GetItemProperty("C_MODELO").ToString().Trim()
-                        Dim topmodeloant As String = eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString()
+                        Dim topmodeloant As String = If(CBool(eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows.Count > 0), eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString(), String.Empty)
                         itoparmodeloanterior = SqlHelper.ExecuteScalar((String.Format("SELECT MAX(c_numero_modelo) FROM b_individuos where c_modelo='{0}'", modeloanterior.Replace("'", "''"))), ConnectionString)
                         itoparmodelo = SqlHelper.ExecuteScalar((String.Format("SELECT MAX(c_numero_modelo) FROM b_individuos where c_modelo='{0}'", modelo.Replace("'", "''"))), ConnectionString)
                         num_rangosanterior = (SqlHelper.ExecuteScalar(String.Format("select  b_individuos.r_concatenador_ordenes FROM b_individuos where b_individuos.c_modelo='{0}' AND b_individuos.c_numero_modelo={1}", modeloanterior.Replace("'", "''"), itoparmodeloanterior), ConnectionString)).ToString
@@ -47,7 +47,7 @@ Partial Public Class BookEventHandlers
                         eBookForm.MainEntityUserControl.SetItemProperty("C_ORDENSTXT82", valorsuma)
                     Else
                         Dim topmodelo As String = eBookForm.MainEntityUserControl.GetItemProperty("C_MODELO_ANTERIOR").ToString().Trim()
-                        Dim topmodeloant As String = eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString()
+                        Dim topmodeloant As String = If(CBool(eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows.Count > 0), eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString(), String.Empty)
                         itoparmodelo = SqlHelper.ExecuteScalar((String.Format("SELECT MAX(c_numero_modelo) FROM b_individuos where c_modelo='{0}'", topmodelo.Replace("'", "''"))), ConnectionString)
                         Dim rangos As String = (SqlHelper.ExecuteScalar(String.Format("select  b_individuos.r_concatenador_ordenes FROM b_individuos where b_individuos.c_modelo='{0}' AND b_individuos.c_numero_modelo={1}", topmodelo.Replace("'", "''"), itoparmodelo), ConnectionString)).ToString
                         eBookForm.MainEntityUserControl.SetItemProperty("C_ORDENSTXT82", rangos)
@@ -94,6 +94,7 @@ Partial Public Class BookEventHandlers
                     sb.Append("(c_codigo, c_numero_modelo, c_usuario, c_modelo, c_inventario, c_empresa, c_observaciones, nombreprogramsci, c_modalidad) ")
                     sb.AppendFormat("VALUES ({0}, {1}, '{2}', '{3}', '{4}', '{5}', '{6}', '{7}', '{8}')", row, Convert.ToInt32(var_numero_modelos), usuario.Replace("'", "''"), var_modelo.Replace("'", "''"), var_inventario.Replace("'", "''"), var_empresa.Replace("'", "''"), var_observaciones.Replace("'", "''"), valores_form.Replace("'", "''"), valores_form2.Replace("'", "''"))
                     SqlHelper.ExecuteScalar(sb.ToString(), ConnectionString)
+                    Return True
                 End If
             End If
 
@@ -153,20 +154,20 @@ Partial Public Class BookEventHandlers
                     vlRte = strCondicional.Length
                     strCondicional = strCondicional.Substring(0, vlRte - 1)
 
-                    htCampos.Add("INTERNO", String.Format("{0}", strCondicional))
+                    htCampos("INTERNO") = String.Format("{0}", strCondicional)
                 End If
             Next
 
             For Each itm As String In arrExternos
                 If Not itm.Contains(ControlChars.Quote) AndAlso Not itm.Contains("@") AndAlso Not String.IsNullOrWhiteSpace(itm) Then
-                    htCampos.Add("COMPLEMENTO", String.Format("{0}", itm))
+                    htCampos("COMPLEMENTO") = String.Format("{0}", itm)
                 End If
             Next
 
             For Each itm As String In arrCampos
                 If (itm.Contains("@")) Then
                     strCondicional = itm.Substring(1)
-                    htCampos.Add("CAMPO", String.Format("{0}", strCondicional))
+                    htCampos("CAMPO") = String.Format("{0}", strCondicional)
                 End If
             Next
 
