@@ -121,7 +121,7 @@ Partial Public Class BookEventHandlers
             S_JSON = S_JSON.Trim
             Dim L_Separadores As String() = S_JSON.Split(" "c)
             For Each S_Separador As String In L_Separadores
-                If Not S_Separador.Contains(StringTable.TokenInicioEtiqueta) AndAlso Not S_Separador.Contains(StringTable.TokenInicioValor) AndAlso Not S_Separador.Contains(StringTable.TokenFinValor) Then L_Etiquetas.Add(S_Separador.Trim)
+                If Not String.IsNullOrEmpty(S_Separador.Trim) AndAlso Not S_Separador.Contains(StringTable.TokenInicioEtiqueta) AndAlso Not S_Separador.Contains(StringTable.TokenInicioValor) AndAlso Not S_Separador.Contains(StringTable.TokenFinValor) Then L_Etiquetas.Add(S_Separador.Trim)
             Next
 
             For I_Loop1 = 0 To L_Etiquetas.Count - 1
