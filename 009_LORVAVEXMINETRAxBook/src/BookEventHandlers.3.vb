@@ -83,7 +83,7 @@ Partial Public Class BookEventHandlers
                      DataView = Nothing
 
                   Else
-                     eBookForm.tabBook.TabPages(1).Controls(1).Columns("Detalle").Visible = True
+                     dv.Columns("Detalle").Visible = True
                   End If
                   Dim rowsCompraCabe As DataRow()
                   Dim rowCompraCabe As DataRow
@@ -94,11 +94,11 @@ Partial Public Class BookEventHandlers
                   If rowsCompraCabe IsNot Nothing AndAlso rowsCompraCabe.Length > 0 Then
                      Dim y As Integer = 0
                      For Each rowCompraCabe In rowsCompraCabe
-                        ' A DBNull Fecha leaves the three cells editable. Otherwise the Fecha
-                        ' value, converted to Boolean, decides whether they are locked.
-                        dv.Rows(y).Cells("Detalle-Debe").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, rowCompraCabe("Fecha")), Boolean)
-                        dv.Rows(y).Cells("Detalle-Haber").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, rowCompraCabe("Fecha")), Boolean)
-                        dv.Rows(y).Cells("Cuotas").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, rowCompraCabe("Fecha")), Boolean)
+                        ' A DBNull Fecha leaves the three cells editable. A date, as a value or as
+                        ' text, locks them; a Boolean Fecha decides whether they are locked.
+                        dv.Rows(y).Cells("Detalle-Debe").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, IIf(TypeOf rowCompraCabe("Fecha") Is Boolean, rowCompraCabe("Fecha"), True)), Boolean)
+                        dv.Rows(y).Cells("Detalle-Haber").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, IIf(TypeOf rowCompraCabe("Fecha") Is Boolean, rowCompraCabe("Fecha"), True)), Boolean)
+                        dv.Rows(y).Cells("Cuotas").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, IIf(TypeOf rowCompraCabe("Fecha") Is Boolean, rowCompraCabe("Fecha"), True)), Boolean)
                         y = y + 1
                         If rowCompraCabe("Detalle-Haber").ToString() = "<Selecciona>" Then
                            rowCompraCabe("Detalle-Haber") = DBNull.Value
