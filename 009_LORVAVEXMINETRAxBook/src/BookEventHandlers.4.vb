@@ -20,11 +20,11 @@ Partial Public Class BookEventHandlers
 				MessageBox.Show("No existe detalle agregado al documento.") : Return False
 			End If
 			'obtiene los valores del documento. 
-			Dim xIntegrationOT As String = eBookForm.txtOrdenTrabajo.ToString().Trim()
+			Dim xIntegrationOT As String = eBookForm.txtOrdenTrabajo.Text.Trim()
 			Dim Documento As CLS_Book_Document
 			Documento = New CLS_Book_Document((New CLS_Book()).GetBook("Documentos_Inventario_Encabezado"))
-			Documento.SetNumDocto(1)
-			Dim Numdocto As Integer = eBookForm.txtDocumento.ToString().Trim()
+			Dim Numdocto As Integer = eBookForm.txtDocumento.Text.Trim()
+			Documento.SetNumDocto(Numdocto)
 			'Si el número de documento corresponde al encabezado
 			If Documento.dtEnc IsNot Nothing AndAlso Documento.dtEnc.Rows.Count > 0 AndAlso (Numdocto.ToString() = Documento.dtEnc.Rows(0)("Numdocto") OrElse Numdocto.ToString() = Documento.dtEnc.Rows(0)("Numdocto")) Then
 				Dim IntegrationOT As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.GetHeaderTableName("Documentos_Inventario_Encabezado")
@@ -111,13 +111,14 @@ Partial Public Class BookEventHandlers
 
 														' Cantidad never stays negative, so over-requesting
 														' a line leaves it at zero rather than owing stock.
+														Dim faltante As Double = Math.Max(0, -CDbl(drDetOT("Cantidad")))
 														If drDetOT("Cantidad") < 0 Then
 															drDetOT("Cantidad") = 0
 														End If
-														' What remains requested is the request minus the
-														' linked quantity left after clamping. With 6
-														' requested and 8 left, this gives -2.
-														drDetalles("Solicitada") = CDbl(drDetalles("Solicitada").ToString()) - drDetOT("Cantidad")
+														' What remains requested is the part of the request
+														' the linked quantity could not cover. With 6
+														' requested and 8 left, this gives 0.
+														drDetalles("Solicitada") = faltante
 													Else
 														' A linked line with no positive Cantidad is rebuilt
 														' from its own Solicitada. For example, Solicitada 5
@@ -163,13 +164,19 @@ Partial Public Class BookEventHandlers
 										' Select returns an array, so deleting inside the loop
 										' does not break the enumeration.
 										drdg = xdt.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+										Dim cubiertas As New System.Collections.Generic.List(Of DataRow)
+										For i As Integer = 0 To dtDetalles.Rows.Count - 1
+											Dim drv As DataRowView = TryCast(dgvDetails.Rows(i).DataBoundItem, DataRowView)
+											If drv IsNot Nothing AndAlso CDbl(dtDetalles.Rows(i)("Solicitada").ToString()) <= 0 Then cubiertas.Add(drv.Row)
+										Next
 										If Not drdg Is Nothing Then
 											If drdg.Length > 0 Then
 												For Each row As DataRow In drdg
 													' Delete only marks the row, and it is dropped when
-													' the table's changes are accepted or saved. Rows at
-													' zero or below are treated as fully covered.
-													If row("Solicitada") <= 0 Then row.Delete()
+													' the table's changes are accepted or saved. Rows whose
+													' adjusted request is at zero or below are treated as
+													' fully covered.
+													If row("Solicitada") <= 0 OrElse cubiertas.Contains(row) Then row.Delete()
 												Next
 											End If
 										End If
@@ -204,10 +211,11 @@ Partial Public Class BookEventHandlers
 												If drDetOT("Interno") = drDetalles("Clave").ToString() Then
 													If drDetOT("Cantidad") > 0 Then
 														drDetOT("Cantidad") = drDetOT("Cantidad") - CDbl(drDetalles("Solicitada").ToString())
+														Dim faltante As Double = Math.Max(0, -CDbl(drDetOT("Cantidad")))
 														If drDetOT("Cantidad") < 0 Then
 															drDetOT("Cantidad") = 0
 														End If
-														drDetalles("Solicitada") = CDbl(drDetalles("Solicitada").ToString()) - drDetOT("Cantidad")
+														drDetalles("Solicitada") = faltante
 													Else
 														drDetOT("Cantidad") = drDetOT("Solicitada") - CDbl(drDetalles("Solicitada").ToString())
 														If drDetOT("Cantidad") < 0 Then
@@ -239,10 +247,15 @@ Partial Public Class BookEventHandlers
 										Dim drdg As DataRow()
 
 										drdg = xdt.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
+										Dim cubiertas As New System.Collections.Generic.List(Of DataRow)
+										For i As Integer = 0 To dtDetalles.Rows.Count - 1
+											Dim drv As DataRowView = TryCast(dgvDetails.Rows(i).DataBoundItem, DataRowView)
+											If drv IsNot Nothing AndAlso CDbl(dtDetalles.Rows(i)("Solicitada").ToString()) <= 0 Then cubiertas.Add(drv.Row)
+										Next
 										If Not drdg Is Nothing Then
 											If drdg.Length > 0 Then
 												For Each row As DataRow In drdg
-													If row("Solicitada") <= 0 Then row.Delete()
+													If row("Solicitada") <= 0 OrElse cubiertas.Contains(row) Then row.Delete()
 												Next
 											End If
 										End If
