@@ -118,7 +118,7 @@ Partial Public Class BookEventHandlers
                         If grdProductos.Columns("Salidas").Visible Then
                             dru = CType(grdProductos.DataSource, DataTable).Select(String.Empty, String.Empty, DataViewRowState.CurrentRows)
                             ' These totals are declared outside the loop. A row with DBNull in
-                            ' Salidas or cant_enc keeps the previous row's value.
+                            ' Salidas keeps the previous row's value.
                             Dim SalidaTotales As Integer = 0
                             Dim IntImp As Double = 0.0#
                             If dru IsNot Nothing AndAlso dru.Length > 0 Then
@@ -132,7 +132,7 @@ Partial Public Class BookEventHandlers
                                     Dim strArticulo As String = Dr1("Descrip").ToString
                                     If Not IsDBNull(Dr1("Salidas")) Then SalidaTotales = CInt(Dr1("Salidas").ToString)
                                     If Not IsDBNull(Dr1("Salidas")) Then IntImporte = CDbl(Dr1("Salidas"))
-                                    If Not IsDBNull(Dr1("cant_enc")) Then IntImp = CDbl(Dr1("Cant_Enc").ToString)
+                                    If Not IsDBNull(Dr1("cant_enc")) Then IntImp = CDbl(Dr1("Cant_Enc").ToString) Else IntImp = 0.0#
 
                                     ' A row fails only when cant_enc is zero while Salidas is
                                     ' positive.
@@ -279,9 +279,9 @@ Partial Public Class BookEventHandlers
                 For Each Drw In r
                     ' The descrip value is what gets looked up as Barcode in ViewCode.
                     Dim CodeUM As String = Drw("descrip").ToString
-                    ' PrecioUnitario and Diferencia are declared outside the loop, so a DBNull
-                    ' cell reuses the value from the previous row.
-                    If Not IsDBNull(Drw("preciou")) Then PrecioUnitario = CDbl(Drw("preciou"))
+                    ' Diferencia is declared outside the loop, so a DBNull Diferencia cell
+                    ' reuses the value from the previous row. A DBNull price counts as 0.
+                    If Not IsDBNull(Drw("preciou")) Then PrecioUnitario = CDbl(Drw("preciou")) Else PrecioUnitario = 0D
                     If Not IsDBNull(Drw("Diferencia")) Then Diferencia = CDbl(Drw("Diferencia"))
                     Dim iError As Integer = PintaCamposErroneos(CodeUM, grdProductos, contPrecioU, nombreTabla, PrecioUnitario, Diferencia)
 
@@ -307,9 +307,9 @@ Partial Public Class BookEventHandlers
             End If
             If warnings > 0 Then
                 If MsgBox(String.Format("Algunos campos mostrados en {0} se modificaron con el valor de ViewCode , verifique que los datos sean correctos. Desea continuar?", "blanco"), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Return False
-                Else
                     Return True
+                Else
+                    Return False
                 End If
             End If
             Return True
@@ -373,7 +373,7 @@ Partial Public Class BookEventHandlers
                 Ignore_Controls.Add("FACTURAS")
                 Ignore_Controls.Add("CL_FACTS")
                 Ignore_Controls.Add("CL_FACTURAS")
-                Ignore_Controls.Add("VisibleEncabezado_CL_FACTS")
+                Ignore_Controls.Add("VISIBLEENCABEZADO_CL_FACTS")
                 Ignore_Controls.Add("BCL_FACTS")
                 Ignore_Controls.Add("BCL_FACTURAS")
                 Ignore_Controls.Add("LB_COM_NUM_FACTURA")
@@ -382,20 +382,20 @@ Partial Public Class BookEventHandlers
 
                 ' Only direct children are visited, not controls nested inside them.
                 For Each c As Object In ViewEbookControls.Controls
-                    ' Only controls named in the list are changed and all others are skipped.
+                    ' Controls named in the list are skipped and all others are changed.
                     ' Names are trimmed and upper-cased before the lookup, so a list entry only
                     ' matches if it is written in upper case.
-                    If Not Ignore_Controls.Contains(c.name.ToString.Trim.ToUpper) Then
+                    If Ignore_Controls.Contains(c.name.ToString.Trim.ToUpper) Then
                         Continue For
                     End If
 
                     ' For panels the flag is inverted, so passing True disables a panel while
-                    ' marking the other listed controls read-only.
+                    ' marking the other controls read-only.
                     If c.GetType.Name.Trim.ToUpper = "PANEL" Then
                         c.Properties.Enabled = Not (Enabled)
                     End If
 
-                    ' Every listed control must expose Properties.ReadOnly. The first control
+                    ' Every unlisted control must expose Properties.ReadOnly. The first control
                     ' without it raises an error, and the controls after it in the loop are left
                     ' unchanged.
                     c.Properties.ReadOnly = Enabled
