@@ -94,7 +94,7 @@ Public NotInheritable Class ReportViewerForm
                             .DiskFileName = NombreArchivo
                         End With
                         .ExportOptions.ExportDestinationType = CrystalDecisions.Shared.ExportDestinationType.DiskFile
-                        .ExportOptions.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.WordForWindows
+                        .ExportOptions.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.PortableDocFormat
                         .ExportOptions.DestinationOptions = destopts
                         .Export()
                         destopts = Nothing

@@ -79,8 +79,10 @@ Public Class xEBR110013
                     If Not _result Then Exit Sub
                     ' Every export handler reads ReportDoc, not the viewer, so exports only
                     ' reflect the current answers once this assignment has run.
+                    Dim _previousDoc As ReportDocument = ReportDoc
                     ReportDoc = CLS_Report.LoadRPT(RPTFilePath, myHT)
                     ReportViewer.ReportSource = ReportDoc
+                    If _previousDoc IsNot Nothing AndAlso _previousDoc IsNot ReportDoc Then _previousDoc.Dispose()
                     ReportViewer.Refresh()
                 End If
             Catch ex As Exception
@@ -120,8 +122,8 @@ Public Class xEBR110013
                 If Not Directory.Exists(_path) Then Directory.CreateDirectory(_path)
                 ' The name has second resolution, so two exports within the same second get the
                 ' same name.
-                _filename = Path.Combine(Environment.CurrentDirectory, String.Format("{0}.PDF", Format(Now, "yyyyMMdd-HHmmss")))
-                ExportToPDF(CrystalDecisions.Shared.ExportFormatType.WordForWindows, _filename)
+                _filename = Path.Combine(_path, String.Format("{0}.PDF", Format(Now, "yyyyMMdd-HHmmss")))
+                ExportToPDF(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, _filename)
                 ' ExportToPDF shows its own error message and rethrows, so this line runs only
                 ' after a successful export.
                 System.Diagnostics.Process.Start(_filename)
@@ -144,7 +146,7 @@ Public Class xEBR110013
             Try
                 _path = Path.Combine(Environment.CurrentDirectory, "Files")
                 If Not Directory.Exists(_path) Then Directory.CreateDirectory(_path)
-                _filename = Path.Combine(Environment.CurrentDirectory, String.Format("{0}.XLS", Format(Now, "yyyyMMdd-HHmmss")))
+                _filename = Path.Combine(_path, String.Format("{0}.XLS", Format(Now, "yyyyMMdd-HHmmss")))
                 ExportToExcel(CrystalDecisions.Shared.ExportFormatType.Excel, _filename)
             Catch ex As Exception
                 System.Windows.Forms.MessageBox.Show(String.Format("Error al Exportar .RPT a Excel: {0}", ex.Message))
@@ -165,7 +167,7 @@ Public Class xEBR110013
             Try
                 _path = Path.Combine(Environment.CurrentDirectory, "Files")
                 If Not Directory.Exists(_path) Then Directory.CreateDirectory(_path)
-                _filename = Path.Combine(Environment.CurrentDirectory, String.Format("{0}.XLS", Format(Now, "yyyyMMdd-HHmmss")))
+                _filename = Path.Combine(_path, String.Format("{0}.PDF", Format(Now, "yyyyMMdd-HHmmss")))
                 ExportToPDF(_filename)
                 System.Diagnostics.Process.Start(_filename)
             Catch ex As Exception
@@ -191,7 +193,7 @@ Public Class xEBR110013
 
                 If Not Directory.Exists(_path) Then Directory.CreateDirectory(_path)
 
-                Dim _filename As String = System.IO.Path.Combine(Environment.CurrentDirectory, String.Format("{0}.XLS", Format(Now, "yyyyMMdd-HHmmss")))
+                Dim _filename As String = System.IO.Path.Combine(_path, String.Format("{0}.PDF", Format(Now, "yyyyMMdd-HHmmss")))
 
                 'Generar el archivo como en la impresion
                 ExportToPDF(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, _filename)
