@@ -223,7 +223,7 @@ Namespace eBook.Forms
             ' the DefaultValues file name format.
             Dim ExportDirectory As String = Path.Combine(Environment.CurrentDirectory, DefaultValues.ExportDirectoryName)
             If Directory.Exists(ExportDirectory) = False Then Directory.CreateDirectory(ExportDirectory)
-            Dim ExportFile As String = Path.Combine(Environment.CurrentDirectory, String.Format("ExportReportExcel_{0}.rtf", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
+            Dim ExportFile As String = Path.Combine(ExportDirectory, String.Format("ExportReportExcel_{0}.rtf", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
             ExportReportToRTF(ExportFormatType.Excel, ExportFile)
          Catch ex As Exception
             MessageBox.Show(String.Format("Ocurrió un error al intentar exportar la consulta a RTF (Edit Word). Detalle: {0}", ex.Message))
@@ -244,8 +244,8 @@ Namespace eBook.Forms
             Dim ExportDirectory As String = Path.Combine(Environment.CurrentDirectory, DefaultValues.ExportDirectoryName)
             If Directory.Exists(ExportDirectory) = False Then Directory.CreateDirectory(ExportDirectory)
 
-            Dim ExportFile As String = Path.Combine(Environment.CurrentDirectory, String.Format("ExportReportPDF_{0}.pdf", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
-            ExportReportFileToPDF(ExportFormatType.WordForWindows, ExportFile)
+            Dim ExportFile As String = Path.Combine(ExportDirectory, String.Format("ExportReportPDF_{0}.pdf", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
+            ExportReportFileToPDF(ExportFormatType.PortableDocFormat, ExportFile)
             Process.Start(ExportFile)
          Catch Ex As Exception
             MessageBox.Show(String.Format("Ocurrió un error al intentar Exportar la consulta a formato PDF. Detalle: {0}", Ex.Message))
@@ -267,7 +267,7 @@ Namespace eBook.Forms
             Dim ExportDirectory As String = Path.Combine(Environment.CurrentDirectory, DefaultValues.ExportDirectoryName)
             If Directory.Exists(ExportDirectory) = False Then Directory.CreateDirectory(ExportDirectory)
 
-            Dim ExportFile As String = Path.Combine(Environment.CurrentDirectory, String.Format("ExportRptSource_{0}.rpt", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
+            Dim ExportFile As String = Path.Combine(ExportDirectory, String.Format("ExportRptSource_{0}.rpt", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
             ExportReportFileToCrystalRPT(ExportFile)
             Process.Start(ExportFile)
          Catch Ex As Exception
@@ -296,7 +296,7 @@ Namespace eBook.Forms
 
             Dim ExportDirectory As String = Path.Combine(Environment.CurrentDirectory, DefaultValues.ExportDirectoryName)
             If Directory.Exists(ExportDirectory) = False Then Directory.CreateDirectory(ExportDirectory)
-            Dim ExportFile As String = Path.Combine(Environment.CurrentDirectory, String.Format("ExportRptSource_{0}.rpt", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
+            Dim ExportFile As String = Path.Combine(ExportDirectory, String.Format("ExportRptSource_{0}.pdf", Format(Now, DefaultValues.Default_Date_Format_For_FileNames)))
             ExportReportFileToPDF(ExportFormatType.PortableDocFormat, ExportFile)
 
             ' The dialog gets the exported file name and the session, and Using disposes it once
@@ -435,8 +435,10 @@ Namespace eBook.Forms
                ' Each call replaces ReportDoc, so the export and print handlers always work on the
                ' report most recently shown. Until then they work on the empty document created in
                ' InitializeComponent.
+               Dim PreviousReportDoc As ReportDocument = ReportDoc
                ReportDoc = CLS_Report.LoadRPT(RPTFilePath, ReportAnswer)
                RptViewer.ReportSource = ReportDoc
+               If PreviousReportDoc IsNot Nothing AndAlso PreviousReportDoc IsNot ReportDoc Then PreviousReportDoc.Dispose()
                RptViewer.Refresh()
             End If
          Catch ex As Exception
