@@ -45,7 +45,9 @@ Partial Public Class xCRC150410
                         ' every field editable.
                         If CType([GLOBAL].gUsuario, CLS_ELEMENTO).Nivel <> 1 Then
                             'bloqueamos la edición de los campos
-                            For Each item As DevExpress.XtraLayout.LayoutControlItem In Me.LC0013.Items
+                            For Each layoutItem As DevExpress.XtraLayout.BaseLayoutItem In Me.LC0013.Items
+                                Dim item As DevExpress.XtraLayout.LayoutControlItem = TryCast(layoutItem, DevExpress.XtraLayout.LayoutControlItem)
+                                If item Is Nothing Then Continue For
                                 ' The comparison is on the exact type. Controls of classes derived
                                 ' from LookUpEdit or TextEdit are not matched and stay editable.
                                 If GetType(DevExpress.XtraEditors.LookUpEdit).Equals(item.Control.GetType) OrElse _
@@ -119,10 +121,10 @@ Partial Public Class xCRC150410
                     End If
                 End If
 
-                ' A code already held by another client is replaced by GetNextCode36 of itself,
-                ' and the lookup repeats until FindBy returns no match. The code in the text box
-                ' is therefore the one saved.
-                While True
+                ' For a new client, a code already held by another client is replaced by GetNextCode36
+                ' of itself, and the lookup repeats until FindBy returns no match; an existing client
+                ' keeps its own code. The code in the text box is therefore the one saved.
+                While blnIsNew
                     Dim objClientDal As New CLS_ClientDAL
                     Dim objClienteFilter As CF.eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo = New CF.eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo
                     objClienteFilter.Clave = Me.DetailsTextEditClientCode.Text

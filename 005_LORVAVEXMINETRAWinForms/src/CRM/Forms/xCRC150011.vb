@@ -187,7 +187,9 @@ Partial Public Class xCRC150011
                 ' set to read-only. The type check is exact, so editors derived from these types
                 ' stay editable.
                 If CType([GLOBAL].gUsuario, CLS_ELEMENTO).Nivel <> 1 Then
-                    For Each item As DevExpress.XtraLayout.LayoutControlItem In lciClient.Items
+                    For Each layoutItem As DevExpress.XtraLayout.BaseLayoutItem In lciClient.Items
+                        Dim item As DevExpress.XtraLayout.LayoutControlItem = TryCast(layoutItem, DevExpress.XtraLayout.LayoutControlItem)
+                        If item Is Nothing Then Continue For
                         If GetType(DevExpress.XtraEditors.LookUpEdit).Equals(item.Control.GetType()) OrElse _
                             GetType(DevExpress.XtraEditors.TextEdit).Equals(item.Control.GetType()) Then
                             ' Late-bound call; both editor types expose Properties.ReadOnly.
