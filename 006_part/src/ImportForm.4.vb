@@ -17,6 +17,7 @@ Partial Public NotInheritable Class ImportForm
     Dim i As Integer
     Dim columnCount As Integer = 0
     Dim columnNames As String = String.Empty
+    Dim columnRows As String = String.Empty
     Dim rowCount As Integer
     Dim fieldName As String
     Dim names() As String
@@ -49,6 +50,7 @@ Partial Public NotInheritable Class ImportForm
           End If
 
           columnNames += fieldName.Trim() & ","
+          columnRows += CStr(i - 1) & ","
         End If
       Next
 
@@ -61,7 +63,7 @@ Partial Public NotInheritable Class ImportForm
       For i = 1 To names.Length - 1
         For j = i + 1 To names.Length - 1
           If names(i - 1).ToUpper() = names(j - 1).ToUpper() Then
-            GetDataGridSlot4().CurrentRowIndex = i - 1
+            GetDataGridSlot4().CurrentRowIndex = CInt(columnRows.Split(","c)(i - 1))
             MessageBox.Show("El nombre de columna '" & names(i - 1) & "' está duplicado", "Crear Libro")
             Return False
           End If
@@ -300,7 +302,7 @@ Partial Public NotInheritable Class ImportForm
               numberText = SheetUtilities.EscapeQuotes(GetDataGridSlot3().Item(row - 1, columnCodes(columnIndex - 1)).ToString().Trim())
               If IsNumeric(numberText) Then
                 numberValue = CDbl(numberText)
-                rowValues = rowValues & "," & numberValue
+                rowValues = rowValues & "," & numberValue.ToString(System.Globalization.CultureInfo.InvariantCulture)
               Else
                 rowValues = rowValues & ", NULL "
               End If
@@ -368,7 +370,7 @@ Partial Public NotInheritable Class ImportForm
 
             Try
 
-              SqlHelper.ExecuteNonQuery(sqlBatch, CONFIG.SystemConnectionString)
+              result = SqlHelper.ExecuteNonQuery(sqlBatch, CONFIG.SystemConnectionString)
 
             Catch ex As Exception
               result = -1
@@ -404,7 +406,7 @@ Partial Public NotInheritable Class ImportForm
         toRow = GetDataGridSlot3().DataSource.Count
         result = SqlHelper.ExecuteNonQuery(sqlBatch, CONFIG.SystemConnectionString)
         processed = 1
-        If skipPrompt = 0 AndAlso MessageBox.Show("Error al Insertar los Registros desde [" & fromRow & "] al [" & CType(toRow, String) & "], desea Continuar?", "Crear Libro", MessageBoxButtons.OKCancel) = DialogResult.Cancel Then
+        If result < 0 AndAlso skipPrompt = 0 AndAlso MessageBox.Show("Error al Insertar los Registros desde [" & fromRow & "] al [" & CType(toRow, String) & "], desea Continuar?", "Crear Libro", MessageBoxButtons.OKCancel) = DialogResult.Cancel Then
           SheetUtilities.UpdateRowStatus(bookCode, templateCode, False)
           MyBase.Dispose()
           Exit Sub
