@@ -6,14 +6,21 @@ Partial Public Class BookEventHandlers
 
     ''' <summary>
     ''' Returns True when there is no form, so only a loaded form can block. Both texts are
-    ''' converted to Double implicitly, so non-numeric text throws InvalidCastException here, and
-    ''' this function has no Catch.
+    ''' converted to Double implicitly, and text that cannot be converted shows the mismatch
+    ''' message and returns False.
     ''' </summary>
     Public Shared Function ValidarImporteContraPagos(ByVal eBookForm As Object) As Boolean
         If (eBookForm IsNot Nothing) Then
             With eBookForm
-                Dim parcial As Double = .eBookTabControl.GetControlText("txtUIgrid_Contrapagos")
-                Dim nImporte As Double = .eBookTabControl.GetControlText("txtUINImporte")
+                Dim parcial As Double
+                Dim nImporte As Double
+                Try
+                    parcial = .eBookTabControl.GetControlText("txtUIgrid_Contrapagos")
+                    nImporte = .eBookTabControl.GetControlText("txtUINImporte")
+                Catch ex As InvalidCastException
+                    MessageBox.Show("El importe total de liquidos no coincide con la suma de los pagos")
+                    Return False
+                End Try
                 ' Values are compared at two decimals, so 150.004 and 150.001 both become 150.00
                 ' and count as equal.
                 If (Math.Round(parcial, 2) <> Math.Round(nImporte, 2)) Then
@@ -51,7 +58,7 @@ Partial Public Class BookEventHandlers
                             If (idBook > 0) Then
                                 ' FolioForaneo is the column UpdateMatriculaFol writes, so mail
                                 ' goes out only for books that already went through that update.
-                                Dim folio As String = CStr(SqlHelper.ExecuteScalar(String.Format("SELECT FolioForaneo FROM BK15_Books WHERE FolioBook = {0}", idBook), CONFIG.SystemConnectionString))
+                                Dim folio As String = Convert.ToString(SqlHelper.ExecuteScalar(String.Format("SELECT FolioForaneo FROM BK15_Books WHERE FolioBook = {0}", idBook), CONFIG.SystemConnectionString))
                                 If (String.Compare(folio, String.Empty, True) <> 0 AndAlso String.Compare(subject, "gen-005", True) = 0) Then
                                     dt = SqlHelper.ExecuteDatatable("sel_SolicitudEmail", CONFIG.WelraviaConnectionString)
                                     If (dt IsNot Nothing) Then
@@ -62,7 +69,7 @@ Partial Public Class BookEventHandlers
 
                                             Dim msg As String = String.Format("<p style='white-space: pre-line;font-size: 12pt;font-family: Calibri, sans-serif; color: #262626' align='justify'> Se ha autorizado la publicación del proyecto del Alumno <font face=Georgia color=#ff5a59 size=3><strong> {0} - {1} </strong></font> en el área de <font face=Georgia color=#ff5a59 size=3><strong> {2} </strong></font></p>", carrera, idBook, area)
                                             Dim postMsg As String = String.Format("Notas:Levantado por Proyecto Terminal con el rol de Aprobar Proyecto Terminal[ Manager:Pérez Lara Ana Sofía ] Tipo Solicitud:[ {0} ]", idBook)
-                                            CLS_Email.SendEmailMessage(dr("DNS_Address"), dr("AD_Port"), dr("DNS_User"), dr("DNS_Pass"), dr("DNS_User"), "DNS_Alias", New String() {"avisos1@escuela.example", "avisos2@escuela.example"}, postMsg, msg)
+                                            CLS_Email.SendEmailMessage(dr("DNS_Address"), dr("AD_Port"), dr("DNS_User"), dr("DNS_Pass"), dr("DNS_User"), dr("DNS_Alias"), New String() {"avisos1@escuela.example", "avisos2@escuela.example"}, postMsg, msg)
                                         End If
                                     End If
                                 End If
@@ -101,7 +108,7 @@ Partial Public Class BookEventHandlers
                             idBook = Val(.AdditionalEntities.BookItemsDetail.Detail)
 
                             If (idBook > 0) Then
-                                Dim folio As String = CStr(SqlHelper.ExecuteScalar(String.Format("SELECT FolioForaneo FROM BK15_Books WHERE FolioBook = {0}", idBook), CONFIG.SystemConnectionString))
+                                Dim folio As String = Convert.ToString(SqlHelper.ExecuteScalar(String.Format("SELECT FolioForaneo FROM BK15_Books WHERE FolioBook = {0}", idBook), CONFIG.SystemConnectionString))
                                 If (String.Compare(folio, String.Empty, True) <> 0) Then
                                     dt = SqlHelper.ExecuteDatatable("sel_SolicitudEmail", CONFIG.WelraviaConnectionString)
                                     If (dt IsNot Nothing) Then
@@ -118,7 +125,7 @@ Partial Public Class BookEventHandlers
                                             ' and a Nothing value throws inside the Try.
                                             Dim toMail = correo.Split(";"c)
 
-                                            CLS_Email.SendEmailMessage(dr("DNS_Address"), dr("AD_Port"), dr("DNS_User"), dr("DNS_Pass"), dr("DNS_User"), "DNS_Alias", toMail, postMsg, msg)
+                                            CLS_Email.SendEmailMessage(dr("DNS_Address"), dr("AD_Port"), dr("DNS_User"), dr("DNS_Pass"), dr("DNS_User"), dr("DNS_Alias"), toMail, postMsg, msg)
                                         End If
                                     End If
                                 End If
@@ -193,6 +200,7 @@ Partial Public Class BookEventHandlers
                     End If
                 End If
             End With
+            Return True
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
