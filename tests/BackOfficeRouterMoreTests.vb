@@ -201,4 +201,102 @@ Public Class BackOfficeRouterMoreTests
         Assert.Contains(RunKey(key), Function(seen) seen.StartsWith(message))
     End Sub
 
+    ''' <summary>OPCION_02's import wizard (ExcelImportForm3), moved on by its Next button once the question book 'Consulta'
+    ''' is there: a source file that isn't there keeps the file page; on the mapping page of a sheet that loads, C in the type
+    ''' column's edit box sets the type, and a name repeated after a skipped column points at the first row that holds it.</summary>
+    <Fact>
+    Public Sub ImportWizard_FilePageAndMappingPage()
+        Dim book = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+        Dim wb = SpreadsheetGear.Factory.GetWorkbook()
+        For c = 0 To 2
+            wb.Worksheets(0).Cells(0, c).Value = "COL" & c
+        Next
+        wb.SaveAs(book, SpreadsheetGear.FileFormat.Excel8)
+        Dim pages As New List(Of Integer), typed As Object = Nothing, row As Integer = -1
+        Dim system = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO PRB_BLOQUE (codigo, Desc_Bloque) VALUES (902, 'Consulta')", system)
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.ID = 1, .Login = "adm"}
+        Try
+            ProgramRunner.Run(
+                Sub()
+                    Using f As New ExcelImportForm3
+                        f.Show()
+                        Dim wizard = SubsetScreensTests.Member(Of DevExpress.XtraWizard.WizardControl)(f, "Wizard")
+                        Dim nextPage = Sub()
+                                           wizard.PerformNext()
+                                           pages.Add(wizard.SelectedPageIndex)
+                                       End Sub
+                        Dim grid = SubsetScreensTests.Member(Of DataGrid)(f, "MappingGrid")
+                        nextPage()
+                        SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "FilePathEdit").Text = "Plantilla g5"
+                        SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "NameEdit").Text = book & ".falta.xls"
+                        nextPage()
+                        SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, "NameEdit").Text = book
+                        nextPage()
+                        nextPage()
+                        grid.CurrentCell = New DataGridCell(0, 3)
+                        Dim typeBox = CType(GetType(ExcelImportForm3).GetField("rpCol", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DataGridTextBoxColumn())(3).TextBox
+                        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(typeBox, {New KeyEventArgs(Keys.C)})
+                        typed = grid(0, 3)
+                        grid(0, 1) = "Omitir"
+                        grid(1, 2) = "NOMBRE"
+                        grid(2, 2) = "NOMBRE"
+                        grid(1, 4) = "Sí"
+                        wizard.PerformNext()
+                        row = grid.CurrentRowIndex
+                    End Using
+                End Sub)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("DELETE FROM PRB_BLOQUE WHERE Desc_Bloque = 'Consulta'", system)
+            File.Delete(book)
+        End Try
+        Assert.Equal({1, 1, 2, 3}, pages)
+        Assert.Equal("Carácter", typed)
+        Assert.Equal(1, row)
+    End Sub
+
+    ''' <summary>OPCION_09's ImportForm binds the chosen sheet of a workbook: its mapping grid lists each column by its letter.</summary>
+    <Fact>
+    Public Sub ImportForm_BindsTheChosenSheet_ListsItsColumnsByLetter()
+        Dim sheet As New DataTable("Hoja1")
+        sheet.Columns.Add("Nombre") : sheet.Columns.Add("Precio")
+        sheet.Rows.Add("Lápiz", "2.5")
+        Dim data As New DataSet : data.Tables.Add(sheet)
+        Dim formType = BackOffice.GetType("ImportForm", True)
+        Dim bound As Object = Nothing, mapping As Object = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f = DirectCast(Activator.CreateInstance(formType), Form)
+                    formType.GetField("_isConfigLoaded", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, False)
+                    Dim sheets = CType(formType.GetMethod("GetOptionsListBox", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing), ListBox)
+                    sheets.Items.Add("Hoja1") : sheets.SelectedIndex = 0
+                    bound = formType.GetMethod("BindGridTable", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {data})
+                    mapping = CType(formType.GetMethod("GetDataGridSlot4", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing), DataGrid).DataSource
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.True(CBool(bound))
+        Assert.Equal({"A", "B"}, CType(mapping, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("Selector"))).ToArray())
+    End Sub
+
+    ''' <summary>ImportForm: opening a workbook before a book template is picked (the template box's Tag is the empty text
+    ''' that Load sets) asks for the template.</summary>
+    <Fact>
+    Public Sub ImportForm_OpenWithoutTemplate_AsksForIt()
+        Dim file = Path.Combine(Path.GetTempPath(), "import-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        IO.File.WriteAllText(file, "x")
+        Dim formType = BackOffice.GetType("ImportForm", True)
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f = DirectCast(Activator.CreateInstance(formType), Form)
+                    CType(formType.GetMethod("GetTextBoxSlot30", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing), TextBox).Text = file
+                    CType(formType.GetMethod("GetValueBox", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing), Control).Tag = String.Empty
+                    formType.GetMethod("ValidateAndOpenFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+                End Using
+            End Sub)
+        Assert.Equal({"Seleccione la Plantilla del Libro"}, seen)
+    End Sub
+
 End Class

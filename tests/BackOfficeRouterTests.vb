@@ -138,4 +138,75 @@ Public Class BackOfficeRouterTests
         Assert.Equal({"Es un Libro nuevo"}, RunKey("NO_SUCH_KEY").ToArray())
     End Sub
 
+    <Fact>
+    Public Sub Router_OPCION_37_WithoutParameters_UpdatesNothing()
+        Assert.Empty(RunKey("OPCION_37"))
+    End Sub
+
+    ''' <summary>The import's column check (SheetUtilities.ValidateGridRows, as ExcelImportForm2 runs it): a summed column
+    ''' holding a non-numeric cell gets its error code ("#C" and the row) and the sheet is refused.</summary>
+    <Fact>
+    Public Sub ValidateGridRows_SummedColumnWithText_IsRefused()
+        Dim data As New DataTable
+        data.Columns.Add("Importe")
+        data.Rows.Add("10")
+        data.Rows.Add("diez")
+        Dim checks As New DataTable
+        For Each c In {"Columna", "Valida", "Nombre", "Tipo", "Resultado"}
+            checks.Columns.Add(c)
+        Next
+        checks.Rows.Add("A", "S", "Importe", "SUMATORIA", "")
+        Dim valid As Boolean = True
+        ProgramRunner.Run(Sub()
+                              Dim dataGrid As New DataGrid With {.BindingContext = New BindingContext(), .DataSource = data.DefaultView}
+                              Dim checkGrid As New DataGrid With {.BindingContext = New BindingContext(), .DataSource = checks.DefaultView}
+                              valid = SheetUtilities.ValidateGridRows(dataGrid, checkGrid)
+                          End Sub)
+        Assert.False(valid)
+        Assert.Equal("#C2", CStr(checks.Rows(0)("Resultado")))
+    End Sub
+
+    ''' <summary>The ordered grid's "INSERIMENTO RIGA" (OrderedDataGrid.Insert) puts a new row before the clicked one,
+    ''' numbered one less, with no message.</summary>
+    <Fact>
+    Public Sub OrderedDataGrid_Insert_AddsARowBeforeTheClickedOne()
+        Dim table As New DataTable
+        For Each c In {"Lista_Dati", "NP_artic", "c_artic"}
+            table.Columns.Add(c)
+        Next
+        table.Columns.Add("Indice", GetType(Integer))
+        table.Rows.Add("a", "1", "x", 100)
+        table.Rows.Add("b", "2", "y", 200)
+        Dim seen = ProgramRunner.Run(Sub()
+                                         Dim grid As New OrderedDataGrid With {.BindingContext = New BindingContext(), .DataSource = table.DefaultView}
+                                         GetType(OrderedDataGrid).GetField("riga1", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(grid, 1)
+                                         GetType(OrderedDataGrid).GetMethod("Insert", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {Nothing, EventArgs.Empty})
+                                     End Sub)
+        Assert.Empty(seen)
+        Assert.Equal({100, 199, 200}, table.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("Indice"))).ToArray())
+    End Sub
+
+    ''' <summary>The template editor's key check (TemplateEditorForm.ValidateKeyColumns): blank key cells, such as
+    ''' trailing empty rows, are no duplicate keys.</summary>
+    <Fact>
+    Public Sub TemplateEditor_KeyCheck_BlankKeyRowsAreNoDuplicates()
+        Dim sheet As New DataTable
+        sheet.Columns.Add("A")
+        sheet.Columns.Add("B")
+        sheet.Rows.Add("1", "Caja")
+        sheet.Rows.Add(DBNull.Value, DBNull.Value)
+        sheet.Rows.Add(DBNull.Value, DBNull.Value)
+        Dim valid As Boolean = False
+        Dim seen = ProgramRunner.Run(Sub()
+                                         Using f As New TemplateEditorForm
+                                             SubsetScreensTests.Member(Of DataGrid)(f, "FieldsGrid").DataSource = sheet.DefaultView
+                                             SubsetScreensTests.Member(Of TextBox)(f, "ConfirmFirstTextBox").Text = "A"
+                                             SubsetScreensTests.Member(Of TextBox)(f, "ConfirmSecondTextBox").Text = "B"
+                                             valid = CBool(GetType(TemplateEditorForm).GetMethod("ValidateKeyColumns", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing))
+                                         End Using
+                                     End Sub)
+        Assert.Empty(seen)
+        Assert.True(valid)
+    End Sub
+
 End Class

@@ -91,4 +91,11 @@ Public Class BackOfficeTests
         Assert.Equal(0, CType(app.GetType().GetMethod("GetHashtable", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, New Object() {"OTHER=ABC"}), Hashtable).Count)
     End Sub
 
+    ''' <summary>A command line of one argument, with no credential, signs no one in: the start goes on to the main window.</summary>
+    <Fact>
+    Public Sub Start_OneArgument_GoesOnToTheMainWindow()
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = Nothing
+        Assert.StartsWith("Se produjo un error no controlado en MainCoverForm", StartWindows("adm").FirstOrDefault())
+    End Sub
+
 End Class

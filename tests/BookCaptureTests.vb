@@ -87,6 +87,27 @@ Public Class BookCaptureTests
         Assert.Contains(seen, Function(m) m.StartsWith("Lista de usuario(s) usando Sistema Integrado.") AndAlso m.Contains("ANA : Acceso Iniciado a las "))
     End Sub
 
+    ' The same close run silently (prop_silencioso, as an unattended close runs it): the users' list is the last it shows,
+    ' the close itself does not start.
+    <Fact>
+    Public Sub PeriodClose_SilentStopsWhileUsersAreInTheAccountingSystem()
+        Book("eConfigGral", "num_doc INT")
+        Book("ActiveUsers", ActiveUsersColumns)
+        Dim captura As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO ActiveUsers (UsuarioActivo, FechaDeInicio, Seccion, IdCaptura) VALUES ('ANA', '2024-03-01T08:00:00', 'Polizas', {0})", captura), _cs)
+        Dim sistema As New CLS_AccountingSystemInfo() With {.Clave = "EMP1", .IdCapturaContable = captura}
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBD220010() With {.prop_silencioso = True}
+                    f.AccountingSystemInfo = sistema
+                    f.SectionName = sistema.Clave
+                    f.TipoDeProceso = LORVAVEX.MINETRA.WinForms.eBook.Forms.TipoENTIDAD.periodo
+                    f.Show()
+                End Using
+            End Sub)
+        Assert.StartsWith("Lista de usuario(s) usando Sistema Integrado.", seen.Last())
+    End Sub
+
     ' Back office, policy editor (xEBC790010): while a policy capture is open its user stands in the active-users
     ' book under the capture (what the period close checks); closing the editor takes the user out.
     <Fact>
@@ -112,5 +133,31 @@ Public Class BookCaptureTests
         End Try
         Assert.Equal({"LUIS" & id}, whileOpen)
         Assert.Empty(activos())
+    End Sub
+    ' Back office, policy editor (xEBC790010): a user who holds none of the SINF system's permissions (the first is the
+    ' approval) opens a policy capture of an accounting system that does not block editing: saving stays off.
+    <Fact>
+    Public Sub PolicyEditor_UserWithoutApprovalCannotSave()
+        Book("ActiveUsers", ActiveUsersColumns)
+        Dim id As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT 1 FROM SYSTEM WHERE Code = 'SINF_SYSTEM_PERMISSIONS') INSERT INTO SYSTEM (Code, Description, WorkingPath) VALUES ('SINF_SYSTEM_PERMISSIONS', 'SINF', '')", LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString)
+        Dim sistema As Integer = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("INSERT INTO eAccountingSystem (Clave, lBloquearEditarPolizas) VALUES ('EMP{0}', 'No'); SELECT SCOPE_IDENTITY()", id), _cs))
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO dbCONF_CAPTURAS (CodSeq_t0, tabref, f5_010_text, f5_020, icref, f5_190) VALUES ({0}, 7, 'POL{0}', 'Ventas', 'PUBLICADO', {1})", id, sistema), _cs)
+        Dim previous = LORVAVEX.EVRERA.GLOBAL.gUsuario
+        LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.ID = id, .Login = "LUIS" & id}
+        Dim saving As Boolean = True
+        Try
+            ProgramRunner.Run(
+                Sub()
+                    Using f As New LORVAVEX.MINETRA.WinForms.eBook.xEBC790010() With {.ConfigurationId = id}
+                        f.Show()
+                        saving = CType(GetType(LORVAVEX.MINETRA.WinForms.eBook.xEBC790010).GetProperty("NewPolicyBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DevExpress.XtraBars.BarButtonItem).Enabled
+                        f.Close()
+                    End Using
+                End Sub)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.gUsuario = previous
+        End Try
+        Assert.False(saving)
     End Sub
 End Class

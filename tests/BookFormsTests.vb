@@ -51,6 +51,45 @@ Public Class BookFormsTests
         Assert.Equal(True, advanced)
     End Sub
 
+    ' Visual menu designer (xEBD380010): a double click on one of its buttons opens the button editor (xEBD390010) on it.
+    <Fact>
+    Public Sub VisualMenu_DoubleClickEditsTheButton()
+        Dim info As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_MenuVisualBotonInfo With {.Nombre = "Ventas"}
+        Dim edited As Object = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As Form = NewForm("xEBD380010")
+                    Dim button = f.GetType().GetMethod("CreateButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {info})
+                    GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(button, {EventArgs.Empty})
+                End Using
+            End Sub,
+            onWindow:=Sub(w) edited = CObj(w).MenuVisualBotonInfo)
+        Assert.Equal({"xEBD390010"}, seen)
+        Assert.Same(info, edited)
+    End Sub
+
+    ' Report review screen (xEBR110013): its PDF button writes the loaded report as a PDF into the Files folder.
+    <Fact>
+    Public Sub ReportReview_PdfButtonWritesAPdfIntoFiles()
+        Dim rpt As String = Path.GetTempFileName()
+        Dim folder As String = Path.Combine(Environment.CurrentDirectory, "Files")
+        Dim before As String() = If(Directory.Exists(folder), Directory.GetFiles(folder), New String() {})
+        ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.Forms.xEBR110013
+                    f.ReportDoc.Load(rpt)
+                    CType(f.GetType().GetProperty("BtnExpPDF", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DevExpress.XtraBars.BarItem).PerformClick()
+                End Using
+            End Sub)
+        Dim written As String = Directory.GetFiles(folder).Except(before).Single()
+        Try
+            Assert.StartsWith("%PDF", File.ReadAllText(written))
+        Finally
+            File.Delete(written)
+            File.Delete(rpt)
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>

@@ -56,4 +56,30 @@ Public Class ClientFormsTests
         Assert.Contains("Debe Seleccionar el (los) Proyecto(s) a Validar y Consolidar", seen)
     End Sub
 
+    ' Invoice document lookup (frmHelpGdta): opening it for an account fills the module box with the account's module
+    ' (ModulosCuentaContable, once the PLANTILLA book is set), before any RFC is typed; an RFC's letters can be typed.
+    <Fact>
+    Public Sub InvoiceLookup_OpensOnTheAccountsModuleAndTakesAnRfc()
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = New SqlServerFixture().ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        Dim cs As String = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        SqlServerFixture.Book(cs, "PLANTILLA")
+        Dim cuenta As String = CStr(New Random().Next(100000, 999999))
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('ModulosCuentaContable') IS NULL CREATE TABLE ModulosCuentaContable (CveCtaContable VARCHAR(20), CveCtaContablePadre VARCHAR(20), Modulo VARCHAR(50))", cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO ModulosCuentaContable (CveCtaContable, CveCtaContablePadre, Modulo) VALUES ('{0}', '2000', 'Proveedor_Acreedor')", cuenta), cs)
+        Dim modulo As String = Nothing
+        Dim letter As New KeyPressEventArgs("X"c)
+        Dim seen As List(Of String) = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.frmHelpGdta() With {.GuardataStringConexion = cs, .CuentaContable = cuenta, .FolioFactura = "1"}
+                    f.Show()
+                    modulo = CType(Member(f, "txtSearchText"), TextBox).Text
+                    f.GetType().GetMethod("txtRFCEmisor_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Member(f, "txtRFCEmisor"), letter})
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.Equal("Proveedor_Acreedor", modulo)
+        Assert.False(letter.Handled)
+    End Sub
+
 End Class

@@ -205,6 +205,82 @@ Public Class DeletesAndBooksTests
         Assert.Equal({"BookHeaderForm", "ayudaF4x", "ayudaF4x", "El LIBRO DESTINO contiene todos los registros del LIBRO ORIGEN."}, seen)
     End Sub
 
+    ' OPCION_14: a book picked with F4, then F4 again and the help closed with nothing chosen: the box keeps the book's
+    ' name and its id.
+    <Fact>
+    Public Sub Router_OPCION_14_CancelledHelpKeepsTheBook()
+        Dim key = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE CruceCancela{0} (ID_SISTEMA_IW VARCHAR(20))", key), _cs)
+        Dim id = SqlServerFixture.Book(_cs, "CruceCancela" & key)
+        Dim helps = 0
+        Dim fields As New List(Of String)
+        ProgramRunner.Run(Sub() Router("OPCION_14").PerformOption(),
+            onWindow:=Sub(w)
+                          If TypeOf w Is LORVAVEX.EVRERA.Forms.ayudaF4x Then
+                              helps += 1
+                              ' The first help is accepted on the book; the second is closed, nothing chosen.
+                              If helps = 1 Then SubsetScreensTests.Member(Of Button)(w, "Button3").PerformClick()
+                          ElseIf TypeOf w Is BookHeaderForm Then
+                              ButtonGroupFormsTests.OnFirstClose(w, Sub()
+                                                                        Dim box = SubsetScreensTests.Member(Of TextBox)(w, "txtbteMAP")
+                                                                        box.Text = "CruceCancela" & key
+                                                                        For n = 1 To 2
+                                                                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.F4)})
+                                                                            fields.Add(box.Text & "=" & CStr(box.Tag))
+                                                                        Next
+                                                                    End Sub)
+                          End If
+                      End Sub)
+        Assert.Equal({"CruceCancela" & key & "=" & id, "CruceCancela" & key & "=" & id}, fields)
+    End Sub
+
+    ' OPCION_14: Pegar Estatus on a destination record at level 0 (the lowest) fills its levels and writes its rows
+    ' into the source book, reporting success.
+    <Fact>
+    Public Sub Router_OPCION_14_LevelZeroRecordIsWritten()
+        Dim key = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE NivelOrigen{0} (ID_LIBRO INT, USUARIO VARCHAR(20), ID_SISTEMA_IW VARCHAR(20), CVE_CONCEPTO VARCHAR(5), CONCEPTO VARCHAR(50), ID_CONCEPTO VARCHAR(30), DESCRIPCION VARCHAR(50), ETAPA VARCHAR(5), NIVEL VARCHAR(5), NIVEL_1 VARCHAR(50), NIVEL_2 VARCHAR(50), NIVEL_3 VARCHAR(50), NIVEL_4 VARCHAR(50), NIVEL_5 VARCHAR(50), NIVEL_6 VARCHAR(50), NIVEL_7 VARCHAR(50), NIVEL_8 VARCHAR(80), PROCESADO INT)", key), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE NivelDestino{0} (ID_SISTEMA_IW VARCHAR(20), PROCESADO INT, ETAPA INT, DESCRIPCION VARCHAR(50), NIVEL INT)", key), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eBOOK_TICKETS') IS NULL CREATE TABLE eBOOK_TICKETS (STACK VARCHAR(50), LONG_DESCRIPTION VARCHAR(200), TICKET_NUMBER INT)", _cs)
+        SqlServerFixture.Book(_cs, "NivelOrigen" & key)
+        SqlServerFixture.Book(_cs, "NivelDestino" & key)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO NivelOrigen{0} (ID_SISTEMA_IW) VALUES ('A1')", key), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO NivelDestino{0} (ID_SISTEMA_IW, ETAPA, DESCRIPCION, NIVEL) VALUES ('A1', 1, 'Caja', 0)", key), _cs)
+        Dim seen = ProgramRunner.Run(Sub() Router("OPCION_14").PerformOption(),
+            onWindow:=Sub(w)
+                          If TypeOf w Is LORVAVEX.EVRERA.Forms.ayudaF4x Then
+                              SubsetScreensTests.Member(Of Button)(w, "Button3").PerformClick()
+                          ElseIf TypeOf w Is BookHeaderForm Then
+                              ButtonGroupFormsTests.OnFirstClose(w, Sub()
+                                                                        For Each pair In {Tuple.Create("txtbteMAP", "NivelOrigen"), Tuple.Create("txtbteEXCL", "NivelDestino")}
+                                                                            Dim box = SubsetScreensTests.Member(Of TextBox)(w, pair.Item1)
+                                                                            box.Text = pair.Item2 & key
+                                                                            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.F4)})
+                                                                        Next
+                                                                        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(SubsetScreensTests.Member(Of Button)(w, "btnBT1"), {EventArgs.Empty})
+                                                                    End Sub)
+                          End If
+                      End Sub)
+        Assert.Equal({"BookHeaderForm", "ayudaF4x", "ayudaF4x", "Se ha realizado satisfactoriamente la acción. Favor de continuar."}, seen)
+        Assert.Equal(1, CInt(Scalar(String.Format("SELECT COUNT(*) FROM NivelOrigen{0} WHERE ID_CONCEPTO = 'A100'", key))))
+    End Sub
+    ' OPCION_11: F4 on the empty template field, the help closed with nothing chosen: the field stays empty.
+    <Fact>
+    Public Sub Router_OPCION_11_CancelledHelpLeavesTheEmptyTemplate()
+        Dim after As String = Nothing
+        ProgramRunner.Run(Sub() Router("OPCION_11").PerformOption(),
+            onWindow:=Sub(w)
+                          If TypeOf w Is BookTemplateForm Then
+                              ButtonGroupFormsTests.OnFirstClose(w, Sub()
+                                                                        Dim box = SubsetScreensTests.Member(Of TextBox)(w, "txfTemplate")
+                                                                        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.F4)})
+                                                                        after = box.Text & "=" & CStr(box.Tag)
+                                                                    End Sub)
+                          End If
+                      End Sub)
+        Assert.Equal("=", after)
+    End Sub
+
     ' Types each (column, text) into the grid's new row as a user does: the cell made current, edited, the edit ended.
     Friend Shared Sub TypeRow(ByVal grid As DataGridView, ByVal ParamArray cells As Tuple(Of String, String)())
         Dim row = grid.NewRowIndex

@@ -44,6 +44,21 @@ Public Class ListColumnsTests
         Assert.Equal("05/2024", values(titles.IndexOf(title)))
     End Sub
 
+    ''' <summary>EBC970010: once its find panel is closed, its Buscar button opens it again.</summary>
+    <Fact>
+    Public Sub Router_EBC970010_SearchOpensTheFindPanel()
+        Dim shown As Boolean = False
+        Dim seen = ProgramRunner.Run(Sub() Router("EBC970010").PerformOption(),
+            onWindow:=Sub(w)
+                          Dim view = SubsetScreensTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(w, "gvMainView")
+                          view.HideFindPanel()
+                          SubsetScreensTests.Member(Of DevExpress.XtraBars.BarButtonItem)(w, "mi_Buscar").PerformClick()
+                          shown = view.IsFindPanelVisible
+                      End Sub)
+        Assert.Equal({"xEBC970010"}, seen)
+        Assert.True(shown)
+    End Sub
+
     ''' <summary>EBD030010, Plantillas de Libros: the templates are listed by key and description, and the buttons act on
     ''' the focused one: Modificar and Copiar open the template designer, Creación de Libro goes to the capture of the book
     ''' made from it (a template no book uses opens nothing), Eliminar (answered Yes) refuses it while that book uses it,

@@ -5,6 +5,42 @@
 ''' String.Empty), so a field of an empty type takes the sheet's text-field piece.
 ''' </summary>
 Public Class PropertySheetTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly _cs As String
+
+    Public Sub New(ByVal fixture As SqlServerFixture)
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.ConfigFileName = fixture.ConfigFile
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
+        _cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+    End Sub
+
+    ' A text field linked to a column of its book's detail table gets its link record (TCB) when the sheet closes.
+    <Fact>
+    Public Sub FieldSheet_DetailColumnGetsItsLink()
+        Dim run As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE PropEnc{0} (CVE_ENC INT, Cliente VARCHAR(50))", run), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE PropDet{0} (CVE_ENC INT, Importe FLOAT)", run), _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('TCB') IS NULL CREATE TABLE TCB (CCONFIGURACION INT IDENTITY PRIMARY KEY, CODIGO VARCHAR(100), COLUMNAS VARCHAR(100), TABLABASE VARCHAR(100), CTABLABASE VARCHAR(100), CACTUAL VARCHAR(100), CANTERIOR VARCHAR(100), [MAX] VARCHAR(50), [MIN] VARCHAR(50), [DEFAULT] VARCHAR(50), CONFIGURACION VARCHAR(50), TOTALBNG VARCHAR(50))", _cs)
+        Dim bookId = SqlServerFixture.Book(_cs, "PropEnc" & run, "PropDet" & run)
+        Dim campo As New eBook.CLS_Controles(False) With {.Nombre = "Campo_1", .Descripcion = "Importe", .ActualizaChecka = "Falso"}
+        Dim mensajes As List(Of String) = ProgramRunner.Run(
+            Sub()
+                Dim panel As New Panel()
+                panel.Controls.Add(campo)
+                Using hoja As New eBook.FrmPropiedades(campo, panel, New DataGrid())
+                    hoja.Show()
+                    Dim libro As Control = hoja.Controls.Find("txtEtaBNG", True).Single()
+                    libro.Text = "Ventas" : libro.Tag = bookId
+                    Dim columna As Control = hoja.Controls.Find("txtEta", True).Single()
+                    columna.Text = "Importe" : columna.Tag = "Importe"
+                    hoja.Close()
+                End Using
+            End Sub)
+        Dim enlace As Object = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT CCONFIGURACION FROM TCB WHERE TABLABASE = 'PropDet{0}'", run), _cs)
+        Assert.Empty(mensajes)
+        Assert.Equal({CStr(enlace), "Importe"}, {CStr(campo.Tabla_BNG), campo.Nombre_Campo_BNG})
+    End Sub
 
     ' The sheet shows the field's description; closing it writes the edited description and length back to the field.
     <Fact>

@@ -55,6 +55,16 @@ Friend Module ProgramRunner
                     Thread.ResetAbort()
                 Catch ex As Exception
                     failure = ex
+                Finally
+                    ' The windows that the run closed and the code left undisposed go here, on their own thread: left to the
+                    ' finalizer, one owned by a window already gone lays that window out again and stalls the run's end.
+                    ' A window that shows a message while it goes adds to handled, hence the copy.
+                    For Each f In handled.ToList()
+                        Try
+                            If Not f.IsDisposed Then f.Dispose()
+                        Catch ex As Exception
+                        End Try
+                    Next
                 End Try
             End Sub)
         worker.SetApartmentState(ApartmentState.STA)

@@ -286,6 +286,24 @@ Public Class WinFormsTests
         Assert.Equal({"VENTAS_H", "COMPRAS_H"}, fields.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SQLTableName"))))
     End Sub
 
+    ' eBook report wizard (xEBR120011): unticking a ticked field takes it out of the selected fields.
+    <Fact>
+    Public Sub ReportWizard_UntickedFieldLeavesTheSelectedFields()
+        Dim fields As DataTable = Nothing
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.Forms.xEBR120011()
+                    Dim panel As New eBook.Controls.BookFieldsXtraUserControl() With {.Book = New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Id = 1, .Name = "Ventas", .HeaderTableName = "VENTAS_H", .DetailTableName = "VENTAS_D"}}
+                    panel.lsvCampos.Items.Add(New ListViewItem({"Precio", "H", "7", "PRECIO", "10", "N2"}))
+                    GetType(eBook.Forms.xEBR120011).GetMethod("CheckBookFieldsListView", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {panel, New ItemCheckEventArgs(0, CheckState.Checked, CheckState.Unchecked)})
+                    GetType(eBook.Forms.xEBR120011).GetMethod("CheckBookFieldsListViewRemove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {panel, New ItemCheckEventArgs(0, CheckState.Unchecked, CheckState.Checked)})
+                    fields = CType(Find(Of DevExpress.XtraGrid.GridControl)(f, "GridControl1").DataSource, DataTable)
+                End Using
+            End Sub)
+        Assert.Equal(New String() {}, seen)
+        Assert.Empty(fields.Select(String.Empty, String.Empty, DataViewRowState.CurrentRows))
+    End Sub
+
     ' Schedule (month view): a day sits under its weekday's header and lists each activity as its time and the start
     ' of its action, cut to fit with "...".
     <Fact>

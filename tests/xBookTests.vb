@@ -91,4 +91,75 @@ Public Class xBookTests
         End Using
     End Sub
 
+    Public Class ControlTextStandIn
+        Public Texts As New Dictionary(Of String, String)
+        Public Function GetControlText(ByVal name As String) As String
+            Return Texts(name)
+        End Function
+    End Class
+
+    Public Class BookItemsDetailStandIn
+        Public Property Detail As String = String.Empty
+    End Class
+
+    Public Class AdditionalEntitiesStandIn
+        Public Property BookItemsDetail As New BookItemsDetailStandIn
+    End Class
+
+    Public Class EditBookStandIn
+        Public Property eBookTabControl As New ControlTextStandIn
+        Public Property AdditionalEntities As New AdditionalEntitiesStandIn
+    End Class
+
+    <Fact>
+    Public Sub ValidarImporteContraPagos_EmptyAmount_ShowsTheMismatch()
+        Dim book As New EditBookStandIn
+        book.eBookTabControl.Texts("txtUIgrid_Contrapagos") = "150.00"
+        book.eBookTabControl.Texts("txtUINImporte") = String.Empty
+        Dim verdict As Boolean = True
+        Dim seen = ProgramRunner.Run(Sub() verdict = BookEventHandlers.ValidarImporteContraPagos(book))
+        Assert.False(verdict)
+        Assert.Equal({"El importe total de liquidos no coincide con la suma de los pagos"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateMatriculaFol_BookWithDetail_Passes()
+        Dim book As New EditBookStandIn
+        book.AdditionalEntities.BookItemsDetail.Detail = "42"
+        Assert.True(BookEventHandlers.UpdateMatriculaFol(book, String.Empty, String.Empty))
+    End Sub
+
+    Public Class EditorPropertiesStandIn
+        Public Property [ReadOnly] As Boolean
+    End Class
+
+    Public Class EditorStandIn
+        Inherits Control
+        Public Property Properties As New EditorPropertiesStandIn
+    End Class
+
+    Public Class ServiceBookStandIn
+        Public Property grdProductos As New DataGridView
+        Public Property tpa As New ServicePageStandIn
+    End Class
+
+    Public Class ServicePageStandIn
+        Public Property Controls As New Panel
+    End Class
+
+    <Fact>
+    Public Sub AldeviaDisableServiceControls_LocksAllButTheListedControls()
+        Dim book As New ServiceBookStandIn
+        Dim products As New DataTable
+        products.Columns.Add("Name")
+        products.Rows.Add("5")
+        book.grdProductos.DataSource = products
+        Dim precio As New EditorStandIn With {.Name = "Precio"}
+        Dim comentarios As New EditorStandIn With {.Name = "Comentarios"}
+        book.tpa.Controls.Controls.AddRange({precio, comentarios})
+        BookEventHandlers.AldeviaDisableServiceControls(book)
+        Assert.True(precio.Properties.ReadOnly)
+        Assert.False(comentarios.Properties.ReadOnly)
+    End Sub
+
 End Class
