@@ -38,7 +38,7 @@ Partial Public Class BookEventHandlers
                     If idianta <> String.Empty Then
                         Dim modeloanterior As String = eBookForm.MainEntityUserControl.GetItemProperty("C_MODELO_ANTERIOR").ToString().Trim()
                         Dim modelo As String = eBookForm.MainEntityUserControl.GetItemProperty("C_MODELO").ToString().Trim()
-                        Dim topmodeloant As String = If(CBool(eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows.Count > 0), eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString(), String.Empty)
+                        Dim topmodeloant As String = If(eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows.Count > 0, eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString(), String.Empty)
                         itoparmodeloanterior = SqlHelper.ExecuteScalar((String.Format("SELECT MAX(c_numero_modelo) FROM b_individuos where c_modelo='{0}'", modeloanterior.Replace("'", "''"))), ConnectionString)
                         itoparmodelo = SqlHelper.ExecuteScalar((String.Format("SELECT MAX(c_numero_modelo) FROM b_individuos where c_modelo='{0}'", modelo.Replace("'", "''"))), ConnectionString)
                         num_rangosanterior = (SqlHelper.ExecuteScalar(String.Format("select  b_individuos.r_concatenador_ordenes FROM b_individuos where b_individuos.c_modelo='{0}' AND b_individuos.c_numero_modelo={1}", modeloanterior.Replace("'", "''"), itoparmodeloanterior), ConnectionString)).ToString
@@ -47,7 +47,7 @@ Partial Public Class BookEventHandlers
                         eBookForm.MainEntityUserControl.SetItemProperty("C_ORDENSTXT82", valorsuma)
                     Else
                         Dim topmodelo As String = eBookForm.MainEntityUserControl.GetItemProperty("C_MODELO_ANTERIOR").ToString().Trim()
-                        Dim topmodeloant As String = If(CBool(eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows.Count > 0), eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString(), String.Empty)
+                        Dim topmodeloant As String = If(eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows.Count > 0, eBookForm.T_DATAGRID_INDIVIDUOS.T_DATAGRID.Rows(0).Cells(2).ToString(), String.Empty)
                         itoparmodelo = SqlHelper.ExecuteScalar((String.Format("SELECT MAX(c_numero_modelo) FROM b_individuos where c_modelo='{0}'", topmodelo.Replace("'", "''"))), ConnectionString)
                         Dim rangos As String = (SqlHelper.ExecuteScalar(String.Format("select  b_individuos.r_concatenador_ordenes FROM b_individuos where b_individuos.c_modelo='{0}' AND b_individuos.c_numero_modelo={1}", topmodelo.Replace("'", "''"), itoparmodelo), ConnectionString)).ToString
                         eBookForm.MainEntityUserControl.SetItemProperty("C_ORDENSTXT82", rangos)

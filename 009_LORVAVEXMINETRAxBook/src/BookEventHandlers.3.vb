@@ -96,9 +96,10 @@ Partial Public Class BookEventHandlers
                      For Each rowCompraCabe In rowsCompraCabe
                         ' A DBNull Fecha leaves the three cells editable. A date, as a value or as
                         ' text, locks them; a Boolean Fecha decides whether they are locked.
-                        dv.Rows(y).Cells("Detalle-Debe").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, IIf(TypeOf rowCompraCabe("Fecha") Is Boolean, rowCompraCabe("Fecha"), True)), Boolean)
-                        dv.Rows(y).Cells("Detalle-Haber").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, IIf(TypeOf rowCompraCabe("Fecha") Is Boolean, rowCompraCabe("Fecha"), True)), Boolean)
-                        dv.Rows(y).Cells("Cuotas").ReadOnly = CType(IIf(IsDBNull(rowCompraCabe("Fecha")), False, IIf(TypeOf rowCompraCabe("Fecha") Is Boolean, rowCompraCabe("Fecha"), True)), Boolean)
+                        Dim bloqueada As Boolean = Not IsDBNull(rowCompraCabe("Fecha")) AndAlso (Not TypeOf rowCompraCabe("Fecha") Is Boolean OrElse CBool(rowCompraCabe("Fecha")))
+                        dv.Rows(y).Cells("Detalle-Debe").ReadOnly = bloqueada
+                        dv.Rows(y).Cells("Detalle-Haber").ReadOnly = bloqueada
+                        dv.Rows(y).Cells("Cuotas").ReadOnly = bloqueada
                         y = y + 1
                         If rowCompraCabe("Detalle-Haber").ToString() = "<Selecciona>" Then
                            rowCompraCabe("Detalle-Haber") = DBNull.Value
