@@ -147,7 +147,7 @@ Partial Public Class BookEventHandlers
             End If
             If dtESval = True Then
                 If estatus <> "Pendiente" Then
-                    SqlHelper.ExecuteNonQuery("update documentos set docota=1 where prefijodoc='PE' and numdocto=''", CONFIG.SystemConnectionString)
+                    SqlHelper.ExecuteNonQuery(String.Format("update documentos set docota=1 where prefijodoc='PE' and numdocto='{0}'", eBookForm.Editor.TextboxValue("txtOc").ToString.Trim.Replace("'", "''")), CONFIG.SystemConnectionString)
                 End If
             End If
 
@@ -197,7 +197,7 @@ Partial Public Class BookEventHandlers
                             If dtValidation.Rows(0)("systemvalue").ToString.Trim = String.Empty Then
                             Else
                                 intCount = SqlHelper.ExecuteScalar(String.Format("select sum(cantidad) from SPartidasRecepcion where NumDocto='{0}'", docrec.Replace("'", "''")), CONFIG.SystemConnectionString)
-                                SqlHelper.ExecuteNonQuery(String.Format("Update documentos set observacion1='{0}', docota=100, facturado='{0}' where prefijodoc='PE' and numdocto='{0}'", intCount), CONFIG.SystemConnectionString)
+                                SqlHelper.ExecuteNonQuery(String.Format("Update documentos set observacion1='{0}', docota=100, facturado='{0}' where prefijodoc='PE' and numdocto='{1}'", intCount, docrec.Replace("'", "''")), CONFIG.SystemConnectionString)
                             End If
                         End If
                     End If
@@ -226,7 +226,7 @@ Partial Public Class BookEventHandlers
             End If
             If IsNumeric(ItemNoFactura) And TextNotaCredito <> String.Empty Then
                 dtArtNotasCred = SqlHelper.ExecuteDatatable("select * from administracion_vars_sistema where nombre='Productos Nota'", CONFIG.SystemConnectionString)
-                dtArtReferenciado = SqlHelper.ExecuteDatatable(String.Format("select * from notas_credito where folio='{0}'", dtArtNotasCred.Rows(0)("systemvalue").ToString(), TextNotaCredito.Replace("'", "''")), CONFIG.SystemConnectionString)
+                dtArtReferenciado = SqlHelper.ExecuteDatatable(String.Format("select * from notas_credito where folio='{1}'", dtArtNotasCred.Rows(0)("systemvalue").ToString(), TextNotaCredito.Replace("'", "''")), CONFIG.SystemConnectionString)
                 dtNumFactura = SqlHelper.ExecuteDatatable(String.Format("select * from notas_credito_lista where NoFactura='{0}' and folio='{1}' and articulo='{2}'", dtArtReferenciado.Rows(0)("systemvalue").ToString(), TextNotaCredito.Replace("'", "''"), ItemNoFactura.Replace("'", "''")), CONFIG.SystemConnectionString)
                 If MontoNotaCredito > dtNumFactura.Rows(0)("Monto") Then
                     GarberexValidaNotaCredito = False
@@ -235,7 +235,7 @@ Partial Public Class BookEventHandlers
             End If
             Return GarberexValidaNotaCredito
         Catch ex As Exception
-
+            MessageBox.Show(String.Format("Error al validar la nota de credito:{0}", ex.Message))
         End Try
     End Function
     Public Shared Function GarberexValidaFolioFactura(ByVal eBookForm) As Boolean
