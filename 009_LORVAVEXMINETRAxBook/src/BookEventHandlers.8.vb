@@ -147,15 +147,15 @@ Partial Public Class BookEventHandlers
                                         Case "noigual"
                                             b = (curVal <> ValorACondicionar)
                                         Case "mayor"
-                                            ' These comparisons are between strings, not numbers,
-                                            ' so with binary ordering "10" sorts before "9".
-                                            b = curVal > ValorACondicionar
+                                            ' Numeric values are compared as numbers; other values
+                                            ' fall back to string ordering.
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) > 0
                                         Case "menor"
-                                            b = curVal < ValorACondicionar
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) < 0
                                         Case "mayorigual"
-                                            b = curVal >= ValorACondicionar
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) >= 0
                                         Case "menorigual"
-                                            b = curVal <= ValorACondicionar
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) <= 0
                                         Case Else
                                             ' An unknown operator leaves b False, so Save is not
                                             ' touched.
@@ -212,15 +212,15 @@ Partial Public Class BookEventHandlers
                                         Case "noigual"
                                             b = (curVal <> ValorACondicionar)
                                         Case "mayor"
-                                            ' These are string comparisons, as in the
-                                            ' save-blocking handler.
-                                            b = curVal > ValorACondicionar
+                                            ' These comparisons work as in the save-blocking
+                                            ' handler.
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) > 0
                                         Case "menor"
-                                            b = curVal < ValorACondicionar
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) < 0
                                         Case "mayorigual"
-                                            b = curVal >= ValorACondicionar
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) >= 0
                                         Case "menorigual"
-                                            b = curVal <= ValorACondicionar
+                                            b = CompararValoresCondicion(curVal, ValorACondicionar) <= 0
                                         Case Else
                                             MessageBox.Show("No se condiciono el Campo: ", "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                                     End Select
@@ -264,5 +264,16 @@ Partial Public Class BookEventHandlers
             MessageBox.Show(String.Format("Error al ocultar campos con condiciones ExchangeRate. {0}", ex.Message), "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End Try
     End Sub
+
+    Private Shared Function CompararValoresCondicion(ByVal a As String, ByVal b As String) As Integer
+        Dim na As Decimal
+        Dim nb As Decimal
+        If Decimal.TryParse(a, na) AndAlso Decimal.TryParse(b, nb) Then
+            Return Decimal.Compare(na, nb)
+        End If
+        If a < b Then Return -1
+        If a > b Then Return 1
+        Return 0
+    End Function
 
 End Class
