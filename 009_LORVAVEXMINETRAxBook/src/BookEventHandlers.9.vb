@@ -74,6 +74,7 @@ Partial Public Class BookEventHandlers
                 End If
             End If
         Catch ex As Exception
+            result = False
             MessageBox.Show(String.Format("[EVENTOS .NET].CANCELAR EVENTO.{0}", ex.Message), "AVISO", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
         Return result
@@ -319,21 +320,20 @@ Partial Public Class BookEventHandlers
 
                     '2.5 Traer Beneficiario Principal y Datos del Evento
                     hTableName = bcClass.GetHeaderTableName("EVENTS_BENEFICIARY")
-                    ' Both [TABLA] tokens become the same table, so A and B are rows of
-                    ' EVENTS_BENEFICIARY. The "?" becomes the event id, and TOP 1 keeps a single
-                    ' principal beneficiary.
+                    ' A is the EVENTS_DETAIL row and B the rows of EVENTS_BENEFICIARY. The "?"
+                    ' becomes the event id, and TOP 1 keeps a single principal beneficiary.
                     dt = SqlHelper.ExecuteDatatable((String.Format("SELECT TOP 1 B.NAME AS NAME, A.TIPO_EVENTO AS TIPO_EVENTO, A.NOMBRE_EVENTO AS NOMBRE_EVENTO{0}", " ") &
-                                                     String.Format("FROM [TABLA] A{0}", " ") &
+                                                     String.Format("FROM [DETALLE] A{0}", " ") &
                                                      String.Format("LEFT JOIN [TABLA] B ON A.RECNUM = B.EVENTS_DETAIL_REFER_RECNUM{0}", " ") &
                                                      String.Format("AND ISNULL(A.STATUS,'') <> 'INACTIVO'{0}", " ") &
                                                      String.Format("AND B.PERMITEE_TYPE = 'BENEFICIARIO PRINCIPAL'{0}", " ") &
                                                      String.Format("AND ISNULL(LTRIM(RTRIM(B.STATUS)),'ACTIVO') = 'ACTIVO'{0}", " ") &
                                                      String.Format("AND ISNULL(A.STATUS,'') <> 'INACTIVO'{0}", " ") &
-                                                     String.Format("WHERE A.EVENTS_DETAIL_REFER_RECNUM = ?{0}", " ") &
-                                                     String.Format("AND ISNULL(LTRIM(RTRIM(B.STATUS)),'ACTIVO') = 'ACTIVO'{0}", " ")).Replace("[TABLA]", hTableName).Replace("?", CType(IdEvento, String)), connectionString)
+                                                     String.Format("WHERE A.RECNUM = ?{0}", " ") &
+                                                     String.Format("AND ISNULL(LTRIM(RTRIM(B.STATUS)),'ACTIVO') = 'ACTIVO'{0}", " ")).Replace("[TABLA]", hTableName).Replace("[DETALLE]", bcClass.GetHeaderTableName("EVENTS_DETAIL")).Replace("?", CType(IdEvento, String)), connectionString)
 
                     If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
-                        nombreBeneficiarioPrincipal = CType(dt.Rows(0)("NAME"), String)
+                        nombreBeneficiarioPrincipal = dt.Rows(0)("NAME").ToString().Trim()
                         tipoEvento = dt.Rows(0)("TIPO_EVENTO").ToString().Trim()
                         nombreEvento = dt.Rows(0)("NOMBRE_EVENTO").ToString().Trim()
                     End If
@@ -371,7 +371,7 @@ Partial Public Class BookEventHandlers
                     strBody &= String.Format(formatRow, "FECHA DE CANCELACION: ", fechaCancelacion.ToUpper())
                     ' "N2" gives two decimals with culture-specific grouping, for example 1234.5
                     ' becomes "1,234.50" under en-US.
-                    strBody &= String.Format(formatRow, "TOTAL EVENTO: ", CDbl(valorEvento).ToString("N2"))
+                    strBody &= String.Format(formatRow, "TOTAL EVENTO: ", If(String.IsNullOrEmpty(valorEvento), String.Empty, CDbl(valorEvento).ToString("N2")))
 
                     ' The configured account is used both to log in and as the sender address. The
                     ' port and SSL flag come from the same EMAIL_CONFIG row.
