@@ -14,9 +14,12 @@ Partial Public Class xBook
             Dim flete As Double = 0
             Dim tipo As String = a.Form.GetTextBoxValue("Disc").ToString().Trim
             Dim impuesto As Double = 0
-            ' This parse has no inner fallback, so a blank or non-numeric discount value falls to
-            ' the outer handler and aborts the whole recalculation.
-            impuesto = CDbl(a.Form.GetTextBoxValue("ImptPOnly").ToString.Trim)
+            ' A blank or non-numeric discount value counts as zero.
+            Try
+                impuesto = CDbl(a.Form.GetTextBoxValue("ImptPOnly").ToString.Trim)
+            Catch ex As Exception
+                impuesto = 0
+            End Try
             Dim importante As String = a.Form.GetTextBoxValue("Tax").ToString().Trim
             Try
                 preciobase = CDbl(a.Form.GetTextBoxValue("TPRC").ToString().Trim)
