@@ -89,7 +89,7 @@ Partial Public Class xBook
 
                                 ' Picks an inspection that shares the RevisaoItemInspecionadoID of
                                 ' the order. Its ID drives the header and item queries below.
-                                lInspecaoID = CInt(SqlHelper.ExecuteScalar(String.Format("SELECT TOP 1 InspecaoID FROM Inspecao WHERE RevisaoItemInspecionadoID = (SELECT RevisaoItemInspecionadoID FROM Inspecao WHERE InspecaoID = {0})", Convert.ToInt64(sOFCarga)), CONFIG.SystemConnectionString))
+                                lInspecaoID = CInt(SqlHelper.ExecuteScalar(String.Format("SELECT TOP 1 InspecaoID FROM Inspecao WHERE RevisaoItemInspecionadoID = (SELECT RevisaoItemInspecionadoID FROM Inspecao WHERE InspecaoID = {0}) ORDER BY CASE WHEN InspecaoID = {0} THEN 0 ELSE 1 END, InspecaoID", Convert.ToInt64(sOFCarga)), CONFIG.SystemConnectionString))
                                 dtAnaliseprodutoId = SqlHelper.ExecuteDatatable(String.Format("SELECT *  FROM Inspecao I WHERE I.InspecaoID = {0}", lInspecaoID), CONFIG.SystemConnectionString)
                                 If Not dtAnaliseprodutoId Is Nothing AndAlso dtAnaliseprodutoId.Rows.Count > 0 Then
                                     ' The first column of that inspection decides, at the product
