@@ -42,22 +42,22 @@ salto:
 						End If
 					End If
 
-					' Third digits 0 and 1 are also below 6. Those numbers must pass both the
-					' provincial check above and the weighted modulo-11 check below.
-					If TipoRuc = "0" Then
+					' Third digit 6 marks a public entity and 9 a private company. Those numbers
+					' must pass the weighted modulo-11 check below.
+					If TipoRuc = "6" Then
 						If Not IsValidNineDigitCode(Numero) Then
 							MessageBox.Show("El número de RUC ingresado no es válido ", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
 							Return False
 						End If
-					ElseIf TipoRuc = "1" Then
+					ElseIf TipoRuc = "9" Then
 						If Not IsValidTenDigitCode(Numero) Then
 							MessageBox.Show("El número de RUC ingresado no es válido ", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
 							Return False
 						End If
 					End If
 
-					' Third digits 7 and 8 are rejected. Digits 6 and 9 get through this
-					' method with only the numeric and length checks.
+					' Third digits 7 and 8 are rejected. Digits 6 and 9 were checked by the
+					' modulo-11 rules above.
 					If Not (TipoRuc < 6 Or TipoRuc = 6 Or TipoRuc = 9) Then
 						MessageBox.Show("El digito del RUC no es Valido", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
 						Return False
@@ -101,10 +101,11 @@ salto:
 			DigitoVerificador = Mid(RUC, 9, 1)
 			TotalSuma = Coeficiente01 + Coeficiente02 + Coeficiente03 + Coeficiente04 + Coeficiente05 + Coeficiente06 + Coeficiente07 + Coeficiente08
 			Residuo = TotalSuma Mod 11
-			' A remainder of 0 or 1 gives 11 or 10, which no single digit equals, so such
-			' numbers always fail. For example, a weighted sum of 53 leaves 9, so the ninth
-			' digit must be 2.
+			' A remainder of 0 gives 11, which becomes 0. A remainder of 1 gives 10, which no
+			' single digit equals, so such numbers always fail. For example, a weighted sum of
+			' 53 leaves 9, so the ninth digit must be 2.
 			DigitoCol = 11 - Residuo
+			If DigitoCol = 11 Then DigitoCol = 0
 			If Not DigitoCol = DigitoVerificador Then GoTo ErrorVal
 
 			Resultado = True
@@ -149,6 +150,7 @@ Salto:
 			' This uses the same modulo-11 rule, with weights 4,3,2,7,6,5,4,3,2 over the first
 			' nine digits and the tenth digit as the check digit.
 			DigitoCol = 11 - Residuo
+			If DigitoCol = 11 Then DigitoCol = 0
 			If Not DigitoCol = DigitoVerificador Then GoTo ErrorVal
 			Resultado = True
 			GoTo Salto
@@ -213,9 +215,9 @@ Salto:
 			CodigoProvincia = Val(Mid(Buscar, 1, 2))
 			ComparDec = 0
 			VerificadorInterno = 0
-			' The first two digits must be 01 to 22. Val yields 0 for non-digits, so such
+			' The first two digits must be 01 to 24. Val yields 0 for non-digits, so such
 			' input fails here.
-			If Not (CodigoProvincia > 0 And CodigoProvincia < 23) Then GoTo ErrorVal
+			If Not (CodigoProvincia > 0 And CodigoProvincia < 25) Then GoTo ErrorVal
 			' Digits in positions 1, 3, 5, 7 and 9 are doubled, and 9 is subtracted when the
 			' result is over 9, so 7 gives 14 and then 5. Digits in positions 2, 4, 6 and 8
 			' are added unchanged.
