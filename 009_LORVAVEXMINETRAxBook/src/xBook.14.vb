@@ -32,10 +32,10 @@ Partial Public Class xBook
         Dim quantityU As String = CallByName(CallByName(objetoUsuario, StringTable.a(-351866351), CallType.Get), StringTable.a(-351863007), CallType.Get, StringTable.a(-351862975)).ToString().Trim
         If quantityU = String.Empty Or quantityU = StringTable.a(-351862900) Then
             MessageBox.Show(StringTable.a(-351903995), String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Return True
+            Return False
         End If
         Try
-            If Not (String.IsNullOrEmpty(dgv.CurrentRow.Cells(StringTable.a(-351862819)).Value)) Then
+            If Not IsDBNull(dgv.CurrentRow.Cells(StringTable.a(-351862819)).Value) AndAlso Not (String.IsNullOrEmpty(dgv.CurrentRow.Cells(StringTable.a(-351862819)).Value)) Then
                 If Not (dgv.CurrentRow.Cells(StringTable.a(-351862819)).Value.ToString().Trim() = String.Empty) Then
                     Dim idact As String = dgv.CurrentRow.Cells(StringTable.a(-351862819)).Value
                     Dim cantmto As Double
@@ -196,8 +196,13 @@ Partial Public Class xBook
                                     End If
                                     saldoA = cantDocA - cantUsadaA
                                     If cantmto > saldoA Then
-                                        MsgBox(String.Format(StringTable.a(-351915728), saldoA.ToString()), MsgBoxStyle.OkOnly)
-                                        dgv.CurrentRow.Cells(StringTable.a(-351862812)).Value = saldoA
+                                        If saldoA > 0 Then
+                                            MsgBox(String.Format(StringTable.a(-351915728), saldoA.ToString()), MsgBoxStyle.OkOnly)
+                                            dgv.CurrentRow.Cells(StringTable.a(-351862812)).Value = saldoA
+                                        Else
+                                            MsgBox(StringTable.a(-351915748), MsgBoxStyle.OkOnly)
+                                            Return False
+                                        End If
                                     End If
                                     dgv.CurrentRow.Cells(StringTable.a(-351863465)).Value = Math.Round(row(StringTable.a(-351863465)), 5)
                                 Else
@@ -231,7 +236,7 @@ Partial Public Class xBook
                                     row = dt.Rows(0)
                                     cantDocT = CDbl(row(StringTable.a(-351862812)))
                                     typ = CallByName(CallByName(objetoUsuario, StringTable.a(-351866351), CallType.Get), StringTable.a(-351863007), CallType.Get, StringTable.a(-351915822)).ToString().Trim
-                                    strSql = String.Format(StringTable.a(-351912158), numDocT.ToString(), idact.ToString(), tipoAux1, typ.ToString())
+                                    strSql = String.Format(StringTable.a(-351912158), numDocT.ToString(), idact.ToString(), CInt(CDbl(idun)), typ.ToString())
                                     dtUsado = SqlHelper.ExecuteDatatable(strSql, CONFIG.SystemConnectionString)
                                     If dtUsado IsNot Nothing AndAlso dtUsado.Rows.Count > 0 Then
                                         rowUsado = dtUsado.Rows(0)
@@ -243,8 +248,13 @@ Partial Public Class xBook
                                     End If
                                     saldoT = cantDocT - cantUsadaT
                                     If cantmto > saldoT Then
-                                        MsgBox(String.Format(StringTable.a(-351915728), saldoT.ToString()), MsgBoxStyle.OkOnly)
-                                        dgv.CurrentRow.Cells(StringTable.a(-351862812)).Value = saldoT
+                                        If saldoT > 0 Then
+                                            MsgBox(String.Format(StringTable.a(-351915728), saldoT.ToString()), MsgBoxStyle.OkOnly)
+                                            dgv.CurrentRow.Cells(StringTable.a(-351862812)).Value = saldoT
+                                        Else
+                                            MsgBox(StringTable.a(-351915748), MsgBoxStyle.OkOnly)
+                                            Return False
+                                        End If
                                     End If
                                     dgv.CurrentRow.Cells(StringTable.a(-351863465)).Value = Math.Round(row(StringTable.a(-351863465)), 5)
                                 Else
