@@ -42,7 +42,7 @@ Partial Public Class xBook
 
         Try
 
-            If Not String.IsNullOrEmpty(dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value) Then
+            If Not IsDBNull(dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value) AndAlso Not String.IsNullOrEmpty(dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value) Then
 
                 If dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value.ToString.Trim <> String.Empty Then
 
@@ -222,7 +222,7 @@ Partial Public Class xBook
 
         Try
 
-            If Not String.IsNullOrEmpty(dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value) Then
+            If Not IsDBNull(dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value) AndAlso Not String.IsNullOrEmpty(dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value) Then
 
                 If dtg.CurrentRow.Cells("EXPORTREFDOCTO").Value.ToString.Trim <> String.Empty Then
 
@@ -351,17 +351,17 @@ Partial Public Class xBook
         ' exception reaches the caller.
         Dim strHeaderValue As String = CallByName(CallByName(sender, StringTable.a(-351866351), CallType.Get), StringTable.a(-351863007), CallType.Get, StringTable.a(-351862975)).ToString.Trim
 
-        ' With no usable header value the row is accepted without any lookup.
+        ' With no usable header value the row is rejected without any lookup.
         If strHeaderValue = String.Empty Or strHeaderValue = StringTable.a(-351862900) Then
 
             MessageBox.Show(StringTable.a(-351903995), String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-            Return True
+            Return False
 
         Else
 
             Try
 
-                If Not String.IsNullOrEmpty(dtg.CurrentRow.Cells(StringTable.a(-351862819)).Value) AndAlso dtg.CurrentRow.Cells(StringTable.a(-351862819)).Value.ToString.Trim <> String.Empty Then
+                If Not IsDBNull(dtg.CurrentRow.Cells(StringTable.a(-351862819)).Value) AndAlso Not String.IsNullOrEmpty(dtg.CurrentRow.Cells(StringTable.a(-351862819)).Value) AndAlso dtg.CurrentRow.Cells(StringTable.a(-351862819)).Value.ToString.Trim <> String.Empty Then
 
                     StrReferenceDoctoProveedor = CType(dtg.CurrentRow.Cells(StringTable.a(-351862819)).Value, String)
 
