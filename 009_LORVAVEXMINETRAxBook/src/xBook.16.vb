@@ -25,15 +25,18 @@ Partial Public Class xBook
             Return True
         End Try
 
-        If Not String.IsNullOrEmpty(clase.CurrentRow.Cells("uni_peso").Value) AndAlso
+        If Not IsDBNull(clase.CurrentRow.Cells("uni_peso").Value) AndAlso Not String.IsNullOrEmpty(clase.CurrentRow.Cells("uni_peso").Value) AndAlso
            clase.CurrentRow.Cells("uni_peso").Value.ToString().Trim <> String.Empty Then
 
-            If Not String.IsNullOrEmpty(clase.CurrentRow.Cells("clave").Value) AndAlso
+            If Not IsDBNull(clase.CurrentRow.Cells("clave").Value) AndAlso Not String.IsNullOrEmpty(clase.CurrentRow.Cells("clave").Value) AndAlso
                clase.CurrentRow.Cells("clave").Value.ToString().Trim <> String.Empty Then
                 Dim tabla_movimiento As String
                 Dim obj_doctos As New CLS_Book_Document(New CLS_Book().GetBook("1"))
                 obj_doctos.SetNumDocto(1)
 
+                If ClientForm.spConsult Is Nothing Then
+                    Return True
+                End If
                 Dim unidad_consulta As String = ClientForm.spConsult.GetValue("uni_peso").ToString().Trim()
                 ' A unit of "0" is treated as empty. The message only informs, and the line is
                 ' still accepted.
@@ -134,7 +137,7 @@ Partial Public Class xBook
         End Try
 
         Try
-            If Not String.IsNullOrEmpty(gri2.CurrentRow.Cells("exist1").Value) AndAlso gri2.CurrentRow.Cells("exist1").Value.ToString().Trim <> String.Empty Then
+            If Not IsDBNull(gri2.CurrentRow.Cells("exist1").Value) AndAlso Not String.IsNullOrEmpty(gri2.CurrentRow.Cells("exist1").Value) AndAlso gri2.CurrentRow.Cells("exist1").Value.ToString().Trim <> String.Empty Then
                 Dim columnaVal As Double = gri2.CurrentRow.Cells("exist1").Value
                 Dim columnaValAct As Double = gri2.CurrentRow.Cells("existmin").Value
                 If Math.Round(columnaVal, 4) > Math.Round(columnaValAct, 4) Then
