@@ -18,8 +18,8 @@ Partial Public Class xBook
                 Exit Function
             End Try
 
-            If grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.Cantidad).ToString.Trim <> String.Empty AndAlso Not IsDBNull(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.Cantidad).Value) _
-               AndAlso grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.IdItem).ToString.Trim <> String.Empty AndAlso Not IsDBNull(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.IdItem).Value) Then
+            If Convert.ToString(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.Cantidad).Value).Trim <> String.Empty AndAlso Not IsDBNull(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.Cantidad).Value) _
+               AndAlso Convert.ToString(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.IdItem).Value).Trim <> String.Empty AndAlso Not IsDBNull(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.IdItem).Value) Then
                 If Not Inventarios_ValidaUnidadSalida(formulario, grid) Then
                     ProcessOutflowRow = False
                     Exit Function
@@ -55,11 +55,11 @@ Partial Public Class xBook
                 Dim MontoTotalItem As Double = 0.0
                 Dim PorcIVA As Double = 0.0
 
-                If grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.Cantidad).ToString.Trim <> String.Empty AndAlso _
-                   grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.PrecioUnidad).ToString.Trim <> String.Empty AndAlso _
+                If Convert.ToString(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.Cantidad).Value).Trim <> String.Empty AndAlso _
+                   Convert.ToString(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.PrecioUnidad).Value).Trim <> String.Empty AndAlso _
                    Not IsDBNull(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.Cantidad).Value) AndAlso _
                    Not IsDBNull(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.PrecioUnidad).Value) AndAlso _
-                   grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.IdItem).ToString.Trim <> String.Empty AndAlso _
+                   Convert.ToString(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.IdItem).Value).Trim <> String.Empty AndAlso _
                    Not IsDBNull(grdDetalle.CurrentRow.Cells(Inventarios_GridDetalle.IdItem).Value) Then
 
                     If Not ValidateRowQuantity(formulario, grid) Then
