@@ -158,6 +158,7 @@ Partial Public Class xBook
             End If
         Catch ex As Exception
             MsgBox(String.Format(StringTable.a(-351919545), ex.Message))
+            resultado_datoOF = False
         End Try
 
 
@@ -201,6 +202,7 @@ Partial Public Class xBook
             End If
         Catch ex As Exception
             MsgBox(String.Format(StringTable.a(-351919705), ex.Message))
+            resultado_datoOF = False
         End Try
 
         Return resultado_datoOF
