@@ -27,13 +27,13 @@ Partial Public Class xBook
 
             strSerie = ClientForm.CUFormularioPadre1.GetObjetoControl("").ToString.Trim
 
-            intConsecutivo = SqlHelper.ExecuteScalar(String.Format("", strSerieDefault, strSerie),
+            intConsecutivo = SqlHelper.ExecuteScalar(String.Format("", strSerieDefault, strSerie.Replace("'", "''")),
                          CONFIG.SystemConnectionString)
 
             If intConsecutivo = 0 Then
                 bolRet = True
             Else
-                intConsecutivo = SqlHelper.ExecuteScalar(String.Format("", strSerieDefault, strSerie),
+                intConsecutivo = SqlHelper.ExecuteScalar(String.Format("", strSerieDefault, strSerie.Replace("'", "''")),
                              CONFIG.SystemConnectionString)
                 If ClientForm.TNTIngreso.TextBox.Text <> String.Empty Then
                     intConsecutivoForm = Convert.ToInt32(ClientForm.TNTIngreso.TextBox.Text)
@@ -49,6 +49,7 @@ Partial Public Class xBook
             End If
         Catch ex As Exception
             MsgBox(String.Format("", ex.Message))
+            bolRet = False
         End Try
 
         Return bolRet
@@ -118,10 +119,10 @@ Partial Public Class xBook
                 If strNumero = String.Empty Or strNumero.Trim = "" Then
                     Return True
                 End If
-                If strNumero.Substring(0, 2).ToUpper = "" Then
+                If strNumero.Length >= 2 AndAlso strNumero.Substring(0, 2).ToUpper = "" Then
                     Return True
                 End If
-                If strNumero.Substring(0, 5).ToUpper = "" Then
+                If strNumero.Length >= 5 AndAlso strNumero.Substring(0, 5).ToUpper = "" Then
                     Return True
                 End If
             Catch ex As Exception
@@ -131,9 +132,9 @@ Partial Public Class xBook
             objBookInfo = New CLS_Book().GetBook(ClientForm.BookID)
 
             If IsNumeric(strNumero.Substring(0, 1)) Then
-                strSQL = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero, strNumero.ToString)
+                strSQL = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero.Replace("'", "''"), strNumero.ToString.Replace("'", "''"))
             Else
-                strSQL = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero, strNumero.Substring(1), strNumero.Substring(0, 1))
+                strSQL = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero.Replace("'", "''"), strNumero.Substring(1).Replace("'", "''"), strNumero.Substring(0, 1).Replace("'", "''"))
             End If
 
             dtDocumento = New DataTable
@@ -144,7 +145,7 @@ Partial Public Class xBook
                 Return False
             End If
 
-            Dim strSQLIngreso As String = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero, strNumero.Substring(1), strNumero.Substring(0, 1))
+            Dim strSQLIngreso As String = String.Format("", objBookInfo.HeaderTableName, objBookInfo.DetailTableName, strNumero.Replace("'", "''"), strNumero.Substring(1).Replace("'", "''"), strNumero.Substring(0, 1).Replace("'", "''"))
             dtIngreso = New DataTable
             dtIngreso = SqlHelper.ExecuteDatatable(strSQLIngreso, CONFIG.SystemConnectionString)
 
@@ -175,6 +176,10 @@ Partial Public Class xBook
             End Try
 
             strValor = IIf(IsDBNull(dgvDetalle.CurrentRow.Cells("").Value), String.Empty, dgvDetalle.CurrentRow.Cells("").Value)
+
+            If String.IsNullOrEmpty(strValor) Then
+                Return True
+            End If
 
             dgvDetalle.CurrentRow.Cells("").Value = String.Empty
             dgvDetalle.CurrentRow.Cells("").Value = 0
