@@ -27,12 +27,14 @@ Partial Public Class xBook
                                     FechaOcurrenciaEvento = CType(item, DateTimePicker).Value
                                 Catch ex As Exception
                                     MessageBox.Show("Desde Evento: " + ex.Message)
+                                    Return False
                                 End Try
                             ElseIf (styleName = "FECHA_FINAL") Then
                                 Try
                                     FechaEvento = CType(item, DateTimePicker).Value
                                 Catch ex As Exception
                                     MessageBox.Show("Desde Evento: " + ex.Message)
+                                    Return False
                                 End Try
                             ElseIf (styleName = "DNUXD") Then
                                 Try
@@ -113,7 +115,7 @@ Partial Public Class xBook
                 Next
             End If
             ' Doubling single quotes keeps the hall name inside the SQL literal.
-            sqlString = "Select * RentaSalon From TAR_00700 Where DescripcionSalon = '" + Replace(tag_salon, "'", "''") + "'"
+            sqlString = "Select * From TAR_00700 Where DescripcionSalon = '" + Replace(tag_salon, "'", "''") + "'"
             DoNothing("la consulta a la base de datos consultaSQL: " + sqlString + " | Prop: " + CType(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString, String))
             res = SqlHelper.ExecuteDatatable(sqlString, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)
             DoNothing("se realizo la consulta a la base de datos #rows: " + sqlString)
@@ -126,15 +128,15 @@ Partial Public Class xBook
                     If nro_horas >= 1 And nro_horas <= 4 Then
                         unidades_adicionales = CType(res.Rows(0)("RentaSalon"), Integer)
                     End If
-                    If nro_horas >= 5 And nro_horas <= 8 Then
+                    If nro_horas >= 5 Then
                         unidades_adicionales = CType(res.Rows(0)("Renta_PorHoraAdicional"), Integer)
                     End If
                     DoNothing("el valor de res: " + CType(nro_horas, String) + " : " + CType(unidades_adicionales, String))
                     'Alcanzo el valor de horas mayor a 8 horas a partir de ese valor se adiciona
                     Select Case nro_horas - 8
                         ' At exactly 8 hours this adds 0, which keeps the 5–8 value. At 10 hours
-                        ' neither band above matches, so the charge is 2 ×
-                        ' RentaAdicional_PorHoras.
+                        ' the 5–8 value is kept and 2 ×
+                        ' RentaAdicional_PorHoras is added.
                         Case Is >= 0
                             unidades_adicionales = CType(unidades_adicionales + res.Rows(0)("RentaAdicional_PorHoras") * (nro_horas - 8), Integer)
 
@@ -145,8 +147,10 @@ Partial Public Class xBook
                     valor_dia_salon.Text() = CType(unidades_adicionales, Integer)
                 End If
             End If
+            Return True
         Catch ex As Exception
             MessageBox.Show("Error 5234: No se puede realizar la gestion de rentas para el salón con el error: " + vbCr + ex.Message + vbCr + ex.StackTrace)
+            Return False
         End Try
     End Function
 End Class
