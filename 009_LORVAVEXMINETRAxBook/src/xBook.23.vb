@@ -99,9 +99,10 @@ Partial Public Class xBook
             Valores = Sender.BI_xCurrentRow.Cells.Values("Cantidad")
             If Valores IsNot Nothing AndAlso (Valores.Count > 0 AndAlso Not String.IsNullOrEmpty(Valores(0))) Then
                 Resultado = Valores(0)
-                ' Only the "$" and "MXN" marks are removed. The cleaned text is written back to
+                ' The "$" and "MXN" marks are removed. The amount's whole part in words is written back to
                 ' the same row.
                 Resultado = Resultado.Replace("$", String.Empty).Replace("MXN", String.Empty)
+                Resultado = CLS_Numeric.Num2Text(Fix(CDbl(Resultado.Trim)))
                 If Book.BI_xCurrentSheet IsNot Nothing Then
                     Book.BI_xCurrentSheet.SetValue(Sender.BI_xCurrentRow.Name, Resultado)
                     Return True
