@@ -142,9 +142,8 @@ Partial Public Class xBook
                         v1Noches = RentaAnterior - Depto1
                         cSQL = "select count(*) as MovCantidad "
                         cSQL = cSQL & " from tblMenuItems"
-                        cSQL = cSQL & " where (Menuname= '" & Replace(Description, "'", "''") & "'  And  VariableName ='" & Replace(RoomCode, "'", "''") & "'))"
+                        cSQL = cSQL & " where (Menuname= '" & Replace(Description, "'", "''") & "'  And  VariableName ='" & Replace(RoomCode, "'", "''") & "')"
 
-                        cSQL = cSQL & " and case "
                         oDataTable = SqlHelper.ExecuteDatatable(cSQL, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                         If oDataTable IsNot Nothing Then
                             If oDataTable.Rows.Count > 0 Then
@@ -161,12 +160,12 @@ Partial Public Class xBook
                     DoNothing("Renta Actual" & Str(TotalNoches))
                     cSQL = "select count(*) as MovCantidad "
                     cSQL = cSQL & " from tblMenuItems"
-                    cSQL = cSQL & " where (Menuname= '" & Replace(Description, "'", "''") & "'  And  VariableName ='" & Replace(RoomCode, "'", "''") & "'))"
+                    cSQL = cSQL & " where (Menuname= '" & Replace(Description, "'", "''") & "'  And  VariableName ='" & Replace(RoomCode, "'", "''") & "')"
 
 
                     ' Str gives a leading space to non-negative numbers, so Str(3) is " 3" and the
                     ' literal compared is ' 3'.
-                    cSQL = cSQL & " and value ='" & Str(TotalNoches) & "' and  (" & Str(TotalNoches) & ")"
+                    cSQL = cSQL & " and value ='" & Str(TotalNoches) & "'"
 
                     DoNothing("Consultando  General " & cSQL & " | " & LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                     oDataTable = SqlHelper.ExecuteDatatable(cSQL, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
@@ -185,8 +184,10 @@ Partial Public Class xBook
 
                 End If
             End If
+            Return True
         Catch ex As Exception
             MessageBox.Show("La fecha de inicio de eventos" + ex.Message() & " - " & ex.StackTrace())
+            Return False
         End Try
     End Function
 
