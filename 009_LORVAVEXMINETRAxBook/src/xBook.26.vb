@@ -223,7 +223,7 @@ Partial Public Class xBook
             If _formulario.Datos.Encabezado IsNot Nothing Then
 
                 _nombreCliente = _formulario.Datos.Encabezado.ObtenerValor("NombreCliente").ToString().Trim()
-                _idCliente = _formulario.Datos.Detalle.ObtenerValor("IdCliente").ToString().Trim()
+                _idCliente = _formulario.Datos.Encabezado.ObtenerValor("IdCliente").ToString().Trim()
 
                 ' The name is filled only when it is empty and an id is present, so a name the
                 ' user typed is never overwritten. If the id is not found, the name stays empty.
