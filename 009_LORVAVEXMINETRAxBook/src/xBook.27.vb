@@ -21,7 +21,7 @@ Partial Public Class xBook
         Try
             If CallByName(CallByName(contexto, StringTable.a(-351874200), CallType.Get), StringTable.a(-351866351), CallType.Get) IsNot Nothing Then
                 dtFecha = CDate(CallByName(CallByName(CallByName(contexto, StringTable.a(-351874200), CallType.Get), StringTable.a(-351866351), CallType.Get), StringTable.a(-351863007), CallType.Get, StringTable.a(-351800784)))
-                aux = CInt(Fix(DateDiff(StringTable.a(-351800828), dtFecha, Date.Now) / 12))
+                aux = CInt(Fix((DateDiff(StringTable.a(-351800828), dtFecha, Date.Now) - If(Date.Now.Day < dtFecha.Day, 1, 0)) / 12))
                 CallByName(CallByName(CallByName(contexto, StringTable.a(-351874200), CallType.Get), StringTable.a(-351866351), CallType.Get), StringTable.a(-351871187), CallType.Method, StringTable.a(-351800820), aux)
             End If
         Catch ex As Exception
