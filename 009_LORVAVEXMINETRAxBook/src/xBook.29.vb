@@ -64,7 +64,7 @@ Partial Public Class xBook
                 (tabla.Grid IsNot Nothing) AndAlso
                 (Not String.IsNullOrWhiteSpace(tabla.Grid.Tag)) Then
 
-                Dim patron As String = tabla.Grid.Tag.Text
+                Dim patron As String = CStr(tabla.Grid.Tag)
                 Dim valor As String = tabla.Columna_Datos_Validar.Celda.Text
 
                 If Not String.IsNullOrWhiteSpace(valor) Then
