@@ -102,15 +102,6 @@ Partial Public Class xBook
             End With
             .Rows.Add(NewRowFuncionesTable)
 
-            NewRowFuncionesTable = .NewRow
-            With NewRowFuncionesTable
-                .Item(StringTable.a(-351880659)) = 6
-                .Item(StringTable.a(-351880652)) = StringTable.a(-351895100)
-                .Item(StringTable.a(-351880701)) = StringTable.a(-351892932)
-                .Item(StringTable.a(-351880683)) = String.Empty
-            End With
-            .Rows.Add(NewRowFuncionesTable)
-
             ' The constructor text becomes the first line, and the bare AppendLine() ends it. For
             ' a start text S and lines L1, L2 the result is S, newline, L1, newline, L2, newline,
             ' so the block always ends with a newline.
