@@ -39,8 +39,11 @@ Partial Public Class xBook
 
             MsgBox("Para utilizar este comando se solicita la clave de autorización. Escriba la clave en el siguiente cuadro de diálogo", MsgBoxStyle.OkOnly)
 
-            ivSenLarg = CInt(SqlHelper.ExecuteScalar(String.Format("Select Coalesce(long, 0) as iLong from administracion.tcAutorizaLlave where  empnas = '{0}' and sCodPrivClave like '%{1}%'", strEmpnasa.Replace("'", "''"), If(strPass, String.Empty).Replace("'", "''")), gConfig.SystemConnectionString))
-            If ivSenLarg = 0 Then
+            Dim oLlave As Object = SqlHelper.ExecuteScalar(String.Format("Select Coalesce(long, 0) as iLong from administracion.tcAutorizaLlave where  empnas = '{0}' and sCodPrivClave like '%{1}%'", strEmpnasa.Replace("'", "''"), If(strPass, String.Empty).Replace("'", "''")), gConfig.SystemConnectionString)
+            ivSenLarg = CInt(oLlave)
+            If oLlave Is Nothing Then
+                blnValida = False
+            ElseIf ivSenLarg = 0 Then
                 blnValida = True
             Else
                 ivSenLarg = CInt(SqlHelper.ExecuteScalar(String.Format("Select COALESCE(long, 1) as iLong from administracion.tcAutorizaLlave where  empnas = '{0}' and sCodPrivClave like '%{1}%'", strEmpnasa.Replace("'", "''"), If(strPass, String.Empty).Replace("'", "''")), gConfig.SystemConnectionString))
@@ -57,7 +60,7 @@ Partial Public Class xBook
 
             If Not blnValida Then
                 If MsgBox(String.Format("La clave de seguridad {0} que ingreso esta incorrecta. Presione Si para inteno nuevamente, No para salir y abortar la actualización", strPass), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    CheckDuplicateAndConfirm = True
+                    CheckDuplicateAndConfirm = False
                 Else
                     CheckDuplicateAndConfirm = False
                 End If
@@ -217,7 +220,7 @@ Partial Public Class xBook
             Return True
         Catch oEx As System.Exception
             MessageBox.Show("Se produjo un error</br>" & oEx.TargetSite.Name & "</br>Descripción del error " & oEx.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Return True
+            Return False
         End Try
     End Function
 
