@@ -18,7 +18,7 @@ Partial Public Class xBook
                     xtable = objGrid.CurrentCell.Value
                     ' Any "]" is doubled so the cell text stays inside the bracketed table
                     ' identifier.
-                    tableDatasource = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM [{0}] (NOLOCK) WHERE 1=2", xtable.Replace("]", "]]")), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
+                    tableDatasource = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT TOP 1 * FROM [{0}] (NOLOCK)", xtable.Replace("]", "]]")), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
                     If tableDatasource IsNot Nothing Then
                         If tableDatasource.Rows.Count > 0 Then
@@ -95,9 +95,9 @@ Partial Public Class xBook
                         ' A department with no detail rows accepts any subcuenta.
                         If tableDatasource2.Rows.Count = 0 Then Return True
 
-                        ' fldValue goes into the filter unquoted, so it is parsed as part of the
-                        ' expression rather than as text.
-                        Dim existe As DataRow() = tableDatasource2.Select("codigo = " & fldValue)
+                        ' fldValue goes into the filter quoted, so it is compared as text rather
+                        ' than parsed as part of the expression.
+                        Dim existe As DataRow() = tableDatasource2.Select("codigo = '" & fldValue.Replace("'", "''") & "'")
                         If existe IsNot Nothing AndAlso existe.Length <= 0 Then
                             MessageBox.Show("El codigo que intenta dar de alta no ha sido asociado a un departamento.", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
                             ' Clears the edited cell so the rejected code is not kept in the grid.
@@ -111,7 +111,7 @@ Partial Public Class xBook
             Return True
 
         Catch ex As Exception
-            MessageBox.Show(String.Format("Error In MinetraLogic.fnDatasourceUniqueText (" & ex.Message))
+            MessageBox.Show(String.Format("Error In MinetraLogic.fnDatasourceUniqueText ({0})", ex.Message))
         End Try
 
         Return result
@@ -174,7 +174,7 @@ Partial Public Class xBook
                                         If tableDatasource2.Rows.Count = 0 Then Return True
 
                                         Dim existe As DataRow()
-                                        existe = tableDatasource2.Select("codigo = " & fldValue)
+                                        existe = tableDatasource2.Select("codigo = '" & fldValue.Replace("'", "''") & "'")
                                         If existe IsNot Nothing Then
                                             If existe.Length <= 0 Then
                                                 MessageBox.Show("El codigo que intenta dar de alta no ha sido asociado a un departamento.", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -298,7 +298,7 @@ Namespace Welravia.Forms
                 Return False
 
             Catch ex As Exception
-                MessageBox.Show(String.Format("No se puede establecer una Imagen" & vbCrLf & "Error " & ex.Message), "Welravia Server", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(String.Format("No se puede establecer una Imagen" & vbCrLf & "Error {0}", ex.Message), "Welravia Server", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             End Try
 
@@ -347,7 +347,7 @@ Namespace Welravia.Forms
                         CboRadioButtonBackUps.Text = "Automático (Programado)"
                 End Select
             Catch ex As Exception
-                MessageBox.Show(String.Format("Hubo errores al Intentar Actualizar la Configuración" & ex.Message), "Welravia Server", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(String.Format("Hubo errores al Intentar Actualizar la Configuración{0}", ex.Message), "Welravia Server", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Try
 
         End Sub
