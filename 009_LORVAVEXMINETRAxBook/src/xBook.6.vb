@@ -34,7 +34,7 @@ Partial Public Class xBook
         With New CLS_Book_Document(New CLS_Book().GetBook("DLOC"))
             .SetNumDocto(1)
 
-            Dim lcVal As String = sender.CurrentRow.Cells("NU_ENCA").ToString.Trim
+            Dim lcVal As String = Convert.ToString(sender.CurrentRow.Cells("NU_ENCA").Value).Trim
 
             If lcVal = String.Empty Or lcVal = "0" Then
                 MessageBox.Show("No se puede dejar vacio el Código del Libro.", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
@@ -44,14 +44,14 @@ Partial Public Class xBook
 
             Try
 
-                If Not String.IsNullOrEmpty(CStr(dgv.CurrentRow.Cells("NU_DOCU").Value)) AndAlso dgv.CurrentRow.Cells("NU_DOCU").Value.ToString.Trim <> String.Empty Then
+                If Not String.IsNullOrEmpty(Convert.ToString(dgv.CurrentRow.Cells("NU_DOCU").Value)) AndAlso dgv.CurrentRow.Cells("NU_DOCU").Value.ToString.Trim <> String.Empty Then
 
                     lcValue = dgv.CurrentRow.Cells("NU_DOCU").Value
                     Dim lcValueSql As String = lcValue.Replace("'", "''")
 
                     If sender.CurrentRow IsNot Nothing Then
 
-                        Dim _Sql As String = sender.CurrentRow.Cells("NU_ENCA").ToString.Trim
+                        Dim _Sql As String = Convert.ToString(sender.CurrentRow.Cells("NU_ENCA").Value).Trim
                         Dim _SqlHeader As String = String.Format(QUERY_SELECT_Cls_Book_Header_SP, "NU_ENCA", _Sql.Replace("'", "''"))
 
                         Dim enca_cb As New CLS_BookDataset("BOOK_HEADER_DETAIL", _SqlHeader)
@@ -111,7 +111,7 @@ Partial Public Class xBook
 
                         If String.Compare(enca_cb.HeaderTable.Rows(0).Item("NU_ENCA"), .dtEnc.Rows(0).Item(StringTable.a(-351863927)), True) = 0 Then
 
-                            Dim lcCuenta As String = sender.CurrentRow.Cells(BOOK_FIELDS.NU_CUEN).ToString.Trim
+                            Dim lcCuenta As String = Convert.ToString(sender.CurrentRow.Cells(BOOK_FIELDS.NU_CUEN).Value).Trim
                             If lcCuenta = String.Empty Or lcCuenta = String.Empty Then
                                 MsgBox("No se puede dejar vacio el Código del Libro.", MsgBoxStyle.OkOnly, Nothing)
                                 SaveDocumentRow = False
@@ -182,7 +182,7 @@ Partial Public Class xBook
 
                         End If
 
-                        Dim _CO_ARTI As String = sender.CurrentRow.Cells("CO_ARTI").ToString.Trim
+                        Dim _CO_ARTI As String = Convert.ToString(sender.CurrentRow.Cells("CO_ARTI").Value).Trim
 
                         'no permitir duplicar linea en el documento presupuestario
                         Try
@@ -247,13 +247,13 @@ Partial Public Class xBook
         End Try
 
         Try
-            sLibro = sender.CurrentRow.Cells(StringTable.a(-351862975)).ToString.Trim
-            sArticulo = sender.CurrentRow.Cells("CO_ARTI").ToString.Trim
+            sLibro = Convert.ToString(sender.CurrentRow.Cells(StringTable.a(-351862975)).Value).Trim
+            sArticulo = Convert.ToString(sender.CurrentRow.Cells("CO_ARTI").Value).Trim
 
             Dim bookDoc As New CLS_Book_Document(New CLS_Book().GetBook("DLOC"))
             bookDoc.SetNumDocto(1)
 
-            If bookDoc.dtEnc IsNot Nothing AndAlso bookDoc.dtEnc.Rows.Count > 0 AndAlso bookDoc.dtEnc.Rows(0).Item(StringTable.a(-351862866)) = sLibro AndAlso Not String.IsNullOrEmpty(CStr(dgv.CurrentRow.Cells(StringTable.a(-351863444)).Value)) AndAlso dgv.CurrentRow.Cells(StringTable.a(-351863444)).Value.ToString.Trim <> String.Empty Then
+            If bookDoc.dtEnc IsNot Nothing AndAlso bookDoc.dtEnc.Rows.Count > 0 AndAlso bookDoc.dtEnc.Rows(0).Item(StringTable.a(-351862866)) = sLibro AndAlso Not String.IsNullOrEmpty(Convert.ToString(dgv.CurrentRow.Cells(StringTable.a(-351863444)).Value)) AndAlso dgv.CurrentRow.Cells(StringTable.a(-351863444)).Value.ToString.Trim <> String.Empty Then
 
                 Dim dValor As Double = 0
                 Dim dMinimo As Double = CDbl(dgv.CurrentRow.Cells(StringTable.a(-351863976)).Value)
@@ -294,13 +294,13 @@ Partial Public Class xBook
         End Try
 
         Try
-            sLibro = sender.CurrentRow.Cells(StringTable.a(-351862975)).ToString.Trim
+            sLibro = Convert.ToString(sender.CurrentRow.Cells(StringTable.a(-351862975)).Value).Trim
 
             Dim bookDoc As New CLS_Book_Document(New CLS_Book().GetBook("DLOC"))
             bookDoc.SetNumDocto(1)
 
             If bookDoc.dtEnc IsNot Nothing Then
-                If bookDoc.dtEnc.Rows.Count > 0 AndAlso bookDoc.dtEnc.Rows(0).Item(DB_BKD_FIELD_NU_BOOK) = sLibro AndAlso dgv.Columns(StringTable.a(-351864055)).Visible AndAlso Not String.IsNullOrEmpty(CStr(dgv.CurrentRow.Cells(StringTable.a(-351869328)).Value)) AndAlso dgv.CurrentRow.Cells(StringTable.a(-351869328)).Value.ToString.Trim <> String.Empty AndAlso Not String.IsNullOrEmpty(CStr(dgv.CurrentRow.Cells("VA_FACT").Value)) AndAlso dgv.CurrentRow.Cells("VA_FACT").Value.ToString.Trim <> String.Empty Then
+                If bookDoc.dtEnc.Rows.Count > 0 AndAlso bookDoc.dtEnc.Rows(0).Item(DB_BKD_FIELD_NU_BOOK) = sLibro AndAlso dgv.Columns(StringTable.a(-351864055)).Visible AndAlso Not String.IsNullOrEmpty(Convert.ToString(dgv.CurrentRow.Cells(StringTable.a(-351869328)).Value)) AndAlso dgv.CurrentRow.Cells(StringTable.a(-351869328)).Value.ToString.Trim <> String.Empty AndAlso Not String.IsNullOrEmpty(Convert.ToString(dgv.CurrentRow.Cells("VA_FACT").Value)) AndAlso dgv.CurrentRow.Cells("VA_FACT").Value.ToString.Trim <> String.Empty Then
 
                     Dim dValor As Double = 0
                     Dim dAnterior As Double = 0
