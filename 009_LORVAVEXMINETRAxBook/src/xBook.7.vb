@@ -49,7 +49,7 @@ Partial Public Class xBook
             Dim _dtBook As New DataTable
             ' sender is late-bound and must expose CurrentRow, or the outer handler rejects
             ' the row.
-            Dim _Obra As String = sender.CurrentRow.Cells(_COLUMN_OBR_ID).ToString().Trim
+            Dim _Obra As String = Convert.ToString(sender.CurrentRow.Cells(_COLUMN_OBR_ID).Value).Trim
             Dim _dc As New CLS_Book_Document(New CLS_Book().GetBook(_Obra))
 
             _dc.SetNumDocto(1)
@@ -64,11 +64,11 @@ Partial Public Class xBook
 
                         If _dgDocto.Columns(_COLUMN_VOL_PERCCOMP).Visible = True Then
 
-                            If Not String.IsNullOrEmpty(_dgDocto.CurrentRow.Cells(_COLUMN_VOL_PERCCOMP).Value) Then
+                            If Not String.IsNullOrEmpty(Convert.ToString(_dgDocto.CurrentRow.Cells(_COLUMN_VOL_PERCCOMP).Value)) Then
 
                                 If _dgDocto.CurrentRow.Cells(_COLUMN_VOL_PERCCOMP).Value.ToString().Trim <> String.Empty Then
 
-                                    If Not String.IsNullOrEmpty(_dgDocto.CurrentRow.Cells(_COLUMN_PARC_QTD).Value) Then
+                                    If Not String.IsNullOrEmpty(Convert.ToString(_dgDocto.CurrentRow.Cells(_COLUMN_PARC_QTD).Value)) Then
 
                                         If _dgDocto.CurrentRow.Cells(_COLUMN_PARC_QTD).Value.ToString().Trim <> String.Empty Then
 
@@ -158,7 +158,7 @@ Partial Public Class xBook
 
         Try
 
-            If Not String.IsNullOrEmpty(_dgDocto.CurrentRow.Cells(_COLUMN_PARC_QTD).Value) Then
+            If Not String.IsNullOrEmpty(Convert.ToString(_dgDocto.CurrentRow.Cells(_COLUMN_PARC_QTD).Value)) Then
 
                 ' Zero is rejected as well as negatives, and the cell is reset to 0.
                 ' Non-numeric text makes CDbl throw, which lands in the catch and rejects the
