@@ -82,8 +82,8 @@ Partial Public Class xBook
             PRECIO_BRUTO = 0.0
 
             'SOLO SI LA FILA ACTUAL TIENE DATOS
-            If grdDet.CurrentRow.Cells(StringTable.GetString(-351862812)).ToString.Trim <> String.Empty _
-                AndAlso grdDet.CurrentRow.Cells(StringTable.GetString(-351863465)).ToString.Trim <> String.Empty _
+            If Convert.ToString(grdDet.CurrentRow.Cells(StringTable.GetString(-351862812)).Value).Trim <> String.Empty _
+                AndAlso Convert.ToString(grdDet.CurrentRow.Cells(StringTable.GetString(-351863465)).Value).Trim <> String.Empty _
                 AndAlso Not IsDBNull(grdDet.CurrentRow.Cells(StringTable.GetString(-351862812)).Value) _
                 AndAlso Not IsDBNull(grdDet.CurrentRow.Cells(StringTable.GetString(-351863465)).Value) Then
 
