@@ -91,13 +91,13 @@ Partial Public Class xBook
             Return True
         End Try
         Try
-            ' The value is discarded. A missing Registro or Resource_ field throws and ends in
-            ' the error message below.
-            owner.Registro.Item("Resource_").ToString.Trim()
+            ' The value is compared with document 1 below. A missing Registro or Resource_ field
+            ' throws and ends in the error message below.
+            Dim Resource_ As String = owner.Registro.Item("Resource_").ToString.Trim()
             Dim objCLS_Book_Document As New CLS_Book_Document(New CLS_Book().GetBook("id_Book_active"))
             objCLS_Book_Document.SetNumDocto(1)
-            If objCLS_Book_Document.dtEnc IsNot Nothing AndAlso objCLS_Book_Document.dtEnc.Rows.Count > 0 AndAlso objCLS_Book_Document.dtEnc.Rows(0).Item("Resource") Then
-                If Not String.IsNullOrEmpty(dgv.CurrentRow.Cells("Fecha_Elaboracion").Value) AndAlso dgv.CurrentRow.Cells("Fecha_Elaboracion").Value.ToString.Trim <> String.Empty AndAlso Not String.IsNullOrEmpty(dgv.CurrentRow.Cells("NumPag").Value) AndAlso dgv.CurrentRow.Cells("NumPag").Value.ToString.Trim <> String.Empty Then
+            If objCLS_Book_Document.dtEnc IsNot Nothing AndAlso objCLS_Book_Document.dtEnc.Rows.Count > 0 AndAlso objCLS_Book_Document.dtEnc.Rows(0).Item("Resource") = Resource_ Then
+                If Not String.IsNullOrEmpty(Convert.ToString(dgv.CurrentRow.Cells("Fecha_Elaboracion").Value)) AndAlso dgv.CurrentRow.Cells("Fecha_Elaboracion").Value.ToString.Trim <> String.Empty AndAlso Not String.IsNullOrEmpty(Convert.ToString(dgv.CurrentRow.Cells("NumPag").Value)) AndAlso dgv.CurrentRow.Cells("NumPag").Value.ToString.Trim <> String.Empty Then
                     Dim TipoDocto__ID As String = String.Empty
                     Dim Id_doc = String.Empty
                     TipoDocto__ID = SqlHelper.ExecuteScalar(String.Format("Select {0} from SYS__DOCUMENTOS where nombre = '{1}'", "T_DOC__ID", "TipoDoc_Ficha__"), CONFIG.SystemConnectionString)
@@ -162,7 +162,7 @@ Partial Public Class xBook
                             Folio_ficha = New CLS_BookDataset("Ctl__Documento", Strsql).HeaderTable.Rows(0).Item("Resource_") ' nos trae el folio del documneto ficha
 
                         Catch ex As Exception
-                            MsgBox(String.Format("Error no existe documento ficha tecnica: {0} para el resource: {1}", ex.Message, strsql_))
+                            MsgBox(String.Format("Error no existe documento ficha tecnica: {0} para el resource: {1}", ex.Message, Resource_))
                             Return False
                         End Try
                         Dim doc_act As New CLS_Book_Document(New CLS_Book().GetBook("id_Book_active"))
@@ -183,8 +183,7 @@ Partial Public Class xBook
                                     Dim valormaximo_area As Double = 0.0
                                     Dim dr As DataRow = dtdoc.Rows(0)
                                     ' A DBNull or non-numeric count throws into the inner
-                                    ' catch below. That shows a message, then falls through to
-                                    ' the area check instead of rejecting.
+                                    ' catch below. That shows a message and rejects the row.
                                     Dim numerofoja As Double = DGV.CurrentRow.Cells("Numero_Fojas").Value
                                     ' A DBNull minimum or maximum stays at 0. With a missing
                                     ' maximum, any count above 0 fails the upper bound. For
@@ -228,6 +227,7 @@ Partial Public Class xBook
                                     End If
                                 Catch ex As Exception
                                     MsgBox(String.Concat("Error al validar numero de fojas", ex.Message))
+                                    Return False
                                 End Try
                             End If
                         End If
