@@ -131,12 +131,12 @@ Partial Public Class xBook
                                     ' The cell text is converted to Integer here; text that is not
                                     ' a number throws and goes to the handler below.
                                     dNoDias = d.Cell.Value.Text
-                                ElseIf dNombre = "PESOS: " Then
-                                    DoNothing(d.Parent.Name.ToString.Trim & ": " & x.Value)
+                                ElseIf dNombre = "PESOS:" Then
                                     dRenta = d
-                                ElseIf dNombre = "DOLARES: " Then
                                     DoNothing(d.Parent.Name.ToString.Trim & ": " & x.Value)
+                                ElseIf dNombre = "DOLARES:" Then
                                     dRentaDolares = d
+                                    DoNothing(d.Parent.Name.ToString.Trim & ": " & x.Value)
                                 End If
                             End If
                         Catch ex As Exception
@@ -157,13 +157,13 @@ Partial Public Class xBook
                 If dNoDias >= 1 And dNoDias <= 4 Then
                     dRenSal = dDT.Rows(0).Item("SUMA_DIARIA_RENTASALON")
                 End If
-                If dNoDias >= 5 And dNoDias <= 8 Then
+                If dNoDias >= 5 Then
                     dRenSal = dDT.Rows(0).Item("SUMA_POR_DIA_RENTASALON")
                 End If
 
                 DoNothing("Dias: " & dNoDias & "dia - renta salon:" & dRenSal)
                 ' For 10 days with an additional-day sum of 500, dTotDias is 2 and 1000 is added.
-                ' Above 8 days no tier sets a base, so the total starts at 0. For exactly 8 days
+                ' Above 8 days the per-day sum is the base. For exactly 8 days
                 ' nothing is added.
                 Dim dTotDias As Integer = dNoDias - 8
                 If dTotDias >= 0 Then
@@ -174,8 +174,10 @@ Partial Public Class xBook
                 ' The dollar cell receives the same figure as the peso cell, with no conversion.
                 dRentaDolares.Cell.Value = dRenSal
             End If
+            Return True
         Catch ex As Exception
             MessageBox.Show("El sistema devolvio el siguiente error al buscar participantes: " & ex.Message & vbCrLf & ex.StackTrace)
+            Return False
         End Try
     End Function
 #End Region
