@@ -10,6 +10,7 @@ Namespace System.DirectoryServices.AccountManagement
 
     Public Enum IdentityType
         SamAccountName = 0
+        Sid = 4
         Guid = 5
     End Enum
 
@@ -93,11 +94,36 @@ Namespace System.DirectoryServices.AccountManagement
         End Sub
 
         ''' <summary>The principals matching the filter: none.</summary>
-        Public Function FindAll() As IEnumerable(Of Principal)
-            Return New List(Of Principal)
+        Public Function FindAll() As PrincipalSearchResult(Of Principal)
+            Return New PrincipalSearchResult(Of Principal)(New List(Of Principal))
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    ''' <summary>The principals a search found, released together.</summary>
+    Public Class PrincipalSearchResult(Of T As Principal)
+        Implements IEnumerable(Of T), IDisposable
+
+        Private ReadOnly _found As List(Of T)
+
+        Friend Sub New(found As List(Of T))
+            _found = found
+        End Sub
+
+        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
+            Return _found.GetEnumerator()
+        End Function
+
+        Private Function GetEnumeratorUntyped() As Collections.IEnumerator Implements Collections.IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            For Each found As T In _found
+                found.Dispose()
+            Next
         End Sub
     End Class
 

@@ -69,9 +69,13 @@ Namespace BusinessLayer
         Public Shared Function GetCurrentUser() As CLS_ADUser_Info
 
             Using user As New PrincipalContext(ContextType.Domain)
+                Using wi As WindowsIdentity = WindowsIdentity.GetCurrent()
+                    Using cur As UserPrincipal = UserPrincipal.FindByIdentity(user, IdentityType.Sid, wi.User.Value)
 
-                Return ConverToADUserInfo(UserPrincipal.Current)
+                        Return ConverToADUserInfo(cur)
 
+                    End Using
+                End Using
             End Using
 
         End Function
@@ -163,18 +167,24 @@ Namespace BusinessLayer
         Private Shared Function GetUserList(ByVal ctx As PrincipalContext) As List(Of CLS_ADUser_Info)
 
             ' A blank UserPrincipal used as the query example matches every user in the context.
-            Using srch As New PrincipalSearcher(New UserPrincipal(ctx))
+            Using qbe As New UserPrincipal(ctx)
+            Using srch As New PrincipalSearcher(qbe)
                 Dim adUsersList As New List(Of CLS_ADUser_Info)
 
                 ' Each principal is converted while the searcher and context are still open,
                 ' because the conversion reads its underlying directory entry.
-                For Each up As UserPrincipal In srch.FindAll
-                    ' Entries rejected by the conversion are added as Nothing, so the list can
-                    ' contain Nothing items.
-                    adUsersList.Add(ConverToADUserInfo(up))
-                Next
+                Using results As PrincipalSearchResult(Of Principal) = srch.FindAll
+                    For Each up As UserPrincipal In results
+                        Using up
+                            ' Entries rejected by the conversion are added as Nothing, so the list can
+                            ' contain Nothing items.
+                            adUsersList.Add(ConverToADUserInfo(up))
+                        End Using
+                    Next
+                End Using
 
                 Return adUsersList
+            End Using
             End Using
 
         End Function
