@@ -59,6 +59,7 @@ Public Class CLS_AssemblyManager
             ' apply inside the new domain.
             setup.ConfigurationFile = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile
 
+            Me.UnloadAssembly()
             Dim evidence As New Evidence(AppDomain.CurrentDomain.Evidence)
             Me._AppDomain = AppDomain.CreateDomain(NewDomainName, evidence, setup)
             ' Assm is a MarshalByRefObject, so this returns a proxy and every later call on it
@@ -347,8 +348,12 @@ Public Class CLS_AssemblyManager
         Public Sub New(MainInstance As Assm)
             MyBase.New()
             Me.Main_Instance = MainInstance
-            AddHandler Me.Main_Instance.OnReceiveFeedBack, AddressOf Me.On_Assm_OnReceiveFeedBack
+            AddHandler Me.Main_Instance.OnReceiveFeedBack, AddressOf Me.Relay_OnReceiveFeedBack
 
+        End Sub
+
+        Public Sub Relay_OnReceiveFeedBack(sender As Object, FeedBackInfo As FeedBackInfo)
+            Me.On_Assm_OnReceiveFeedBack(sender, FeedBackInfo)
         End Sub
 
 
