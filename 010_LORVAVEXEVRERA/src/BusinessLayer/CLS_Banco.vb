@@ -16,7 +16,7 @@ Public Class CLS_Banco
             Throw New ArgumentException(String.Format("Parámetro incorrecto 'Cuenta Clabe'={0}", If(CuentaClabe Is Nothing, "", New String(CuentaClabe))))
         End If
         Dim ponderador() As Char
-        ponderador = "1379137913791379137".ToCharArray()
+        ponderador = "37137137137137137".ToCharArray()
         Dim Multiplicacion() As Char
         Multiplicacion = New Char(17) {}
         Dim x, j, aux As Integer
@@ -38,7 +38,7 @@ Public Class CLS_Banco
             x = x + 1
         End While
 
-        Return (aux Mod 10)
+        Return ((10 - (aux Mod 10)) Mod 10)
     End Function
     Public Function HideCreditCardDigits(ByVal CreditCardNumber As String) As String
         Dim Resultado As String = CreditCardNumber
