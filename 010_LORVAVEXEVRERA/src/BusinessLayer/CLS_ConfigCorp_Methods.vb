@@ -166,10 +166,10 @@ Partial Public Class CLS_ConfigCorp
     End Sub
 
     Private Function GetFromDoc(ByVal path As String, ByVal key As String, ByVal defaultValue As String) As String
-        ' Looks under path for a Config child whose Subsidiaria attribute equals key. For example,
-        ' path P and key "Server" select P/Config[@Subsidiaria='Server']. A missing node yields
+        ' Looks under path for the child element named key. For example,
+        ' path P and key "Server" select P/Server. A missing node yields
         ' defaultValue, and a node that is found must carry a Value attribute.
-        Dim xNode = doc.SelectSingleNode(path & "/Config[@Subsidiaria='" & key & "']")
+        Dim xNode = doc.SelectSingleNode(path & "/" & key)
         If xNode IsNot Nothing Then
             Return xNode.Attributes("Value").InnerText
         End If
@@ -179,7 +179,7 @@ Partial Public Class CLS_ConfigCorp
     Private Sub SetOnDoc(ByVal path As String, ByVal key As String, ByVal value As String)
         ' Only updates a node that already exists. A missing one is skipped without error and
         ' never created.
-        Dim xNode = doc.SelectSingleNode(path & "/Config[@Subsidiaria='" & key & "']")
+        Dim xNode = doc.SelectSingleNode(path & "/" & key)
         If xNode IsNot Nothing Then
             xNode.Attributes("Value").InnerText = value
         End If
@@ -225,11 +225,11 @@ Partial Public Class CLS_ConfigCorp
         SetOnDoc("/configuration/Config[@Sistema='System']", "LicenseObjectId", GetValue(Me.LicenseObjectId))
         SetOnDoc("/configuration/Config[@Sistema='System']", "LicenseSerial", GetValue(Me.LicenseSerial))
 
-        ' License settings go to the Config1 element, not to the System one.
-        SetOnDoc("/configuration/Config[@Subsidiaria='Config1']", "Server", GetValue(Me.LicenseServer))
-        SetOnDoc("/configuration/Config[@Subsidiaria='Config1']", "Username", GetValue(Me.LicenseUsername))
-        SetOnDoc("/configuration/Config[@Subsidiaria='Config1']", "Password", GetValue(Me.LicensePassword))
-        SetOnDoc("/configuration/Config[@Subsidiaria='Config1']", "Licencia", GetValue(Me.DbLicense))
+        ' License settings go to the Config1 element without Sistema; the System one is also Config1.
+        SetOnDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Server", GetValue(Me.LicenseServer))
+        SetOnDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Username", GetValue(Me.LicenseUsername))
+        SetOnDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Password", GetValue(Me.LicensePassword))
+        SetOnDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Licencia", GetValue(Me.DbLicense))
     End Sub
 
     Private Sub UpdateFromFile()
@@ -319,19 +319,19 @@ Partial Public Class CLS_ConfigCorp
         str = DecryptValue(str)
         Me.DbRalriRaBase = str
 
-        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1']", "Server", String.Empty)
+        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Server", String.Empty)
         str = DecryptValue(str)
         Me.LicenseServer = str
 
-        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1']", "Username", String.Empty)
+        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Username", String.Empty)
         str = DecryptValue(str)
         Me.LicenseUsername = str
 
-        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1']", "Password", String.Empty)
+        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Password", String.Empty)
         str = DecryptValue(str)
         Me.LicensePassword = str
 
-        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1']", "Licencia", String.Empty)
+        str = GetFromDoc("/configuration/Config[@Subsidiaria='Config1'][not(@Sistema)]", "Licencia", String.Empty)
         str = DecryptValue(str)
         Me.DbLicense = str
 
