@@ -26,7 +26,7 @@ Namespace BusinessLayer
             '---- medain
 
             '---
-            Dim _smtp As New SmtpClient(SMTPServer)
+            Using _smtp As New SmtpClient(SMTPServer)
             ' With SSL on and port 465, Port is left unset, so the client keeps its own default
             ' port instead of 465. Any other combination uses the given port as is.
             If Not (EnableSSL AndAlso SMTPort = 465) Then
@@ -54,19 +54,19 @@ Namespace BusinessLayer
             sb.AppendLine("VERSION:2.0")
             sb.AppendLine("METHOD:REQUEST")
             sb.AppendLine("BEGIN:VEVENT")
-            sb.AppendLine(String.Format("DTSTAMP;VALUE=DATE-TIME:{0}Z", StartDate.ToUniversalTime))
-            sb.AppendLine(String.Format("DTSTART;VALUE=DATE-TIME:{0}Z", Date.SpecifyKind(Now, DateTimeKind.Utc)))
-            sb.AppendLine(String.Format("DTEND;VALUE=DATE-TIME:{0}Z", EndDate.ToUniversalTime))
-            sb.AppendLine(String.Format("LOCATION:{0}", Location))
+            sb.AppendLine(String.Format(System.Globalization.CultureInfo.InvariantCulture, "DTSTAMP;VALUE=DATE-TIME:{0:yyyyMMdd\THHmmss}Z", Date.UtcNow))
+            sb.AppendLine(String.Format(System.Globalization.CultureInfo.InvariantCulture, "DTSTART;VALUE=DATE-TIME:{0:yyyyMMdd\THHmmss}Z", StartDate.ToUniversalTime))
+            sb.AppendLine(String.Format(System.Globalization.CultureInfo.InvariantCulture, "DTEND;VALUE=DATE-TIME:{0:yyyyMMdd\THHmmss}Z", EndDate.ToUniversalTime))
+            sb.AppendLine(String.Format("LOCATION:{0}", EscapeCalendarText(Location)))
             ' A fresh UID is created on every call, so sending the same meeting twice gives
             ' calendar clients two separate events rather than an update.
             sb.AppendLine(String.Format("UID:{0}", Guid.NewGuid))
-            sb.AppendLine(String.Format("DESCRIPTION:{0}", srtMessage))
-            sb.AppendLine(String.Format("X-ALT-DESC;FMTTYPE=text/html:<HTML><Body><h4>{0}</h4></Body></HTML>", srtMessage))
-            sb.AppendLine(String.Format("SUMMARY;LANGUAGE=en-us:{0}", Message.Subject))
+            sb.AppendLine(String.Format("DESCRIPTION:{0}", EscapeCalendarText(srtMessage)))
+            sb.AppendLine(String.Format("X-ALT-DESC;FMTTYPE=text/html:<HTML><Body><h4>{0}</h4></Body></HTML>", EscapeCalendarText(srtMessage)))
+            sb.AppendLine(String.Format("SUMMARY;LANGUAGE=en-us:{0}", EscapeCalendarText(Message.Subject)))
             sb.AppendLine(String.Format("ORGANIZER:MAILTO:{0}", SrtFrom))
             sb.AppendLine(String.Format("X-PLACEHOLDER:"))
-            sb.AppendLine(String.Format("ATTENDEE;CN="";RSVP=TRUE:MAILTO:{0} <{1}>", Message.To(0).DisplayName, Message.To(0).Address))
+            sb.AppendLine(String.Format("ATTENDEE;CN=""{0}"";RSVP=TRUE:MAILTO:{1}", Message.To(0).DisplayName, Message.To(0).Address))
             sb.AppendLine("BEGIN:VALARM")
             ' The reminder fires 15 minutes before the event start.
             sb.AppendLine("TRIGGER:-PT15M")
@@ -88,10 +88,18 @@ Namespace BusinessLayer
 
             '-
             _smtp.Send(Message)
+            End Using
             ' Always returns 0. Any failure reaches the caller as an exception from Send or
             ' MailAddress.
             Return 0
 
+        End Function
+
+        Private Shared Function EscapeCalendarText(value As String) As String
+            If value Is Nothing Then
+                Return String.Empty
+            End If
+            Return value.Replace("\", "\\").Replace(";", "\;").Replace(",", "\,").Replace(vbCrLf, "\n").Replace(vbCr, "\n").Replace(vbLf, "\n")
         End Function
 
         ' ===========================================
@@ -367,13 +375,14 @@ Namespace BusinessLayer
                         ' Each recipient gets a separate message over a separate SmtpClient, so
                         ' recipients never see each other's addresses. An empty array sends
                         ' nothing and still returns 0.
+                        Dim firstError As Exception = Nothing
                         For Each strToOne In strTo
-                            ' Any failure for one recipient is dropped here and the loop goes on:
-                            ' a bad address, a missing attachment, or a refused send. The caller
-                            ' gets 0 either way and cannot tell which messages went out.
+                            ' Any failure for one recipient is kept here and the loop goes on:
+                            ' a bad address, a missing attachment, or a refused send. The first
+                            ' failure is thrown after the loop, so the caller learns not all went out.
                             Try
                                 If Not String.IsNullOrEmpty(strToOne) Then
-                                    Dim _email As New MailMessage(New MailAddress(strFrom.Trim(), displayNameFrom.Trim), New MailAddress(strToOne.Trim))
+                                    Using _email As New MailMessage(New MailAddress(strFrom.Trim(), displayNameFrom.Trim), New MailAddress(strToOne.Trim))
                                     _email.BodyEncoding = System.Text.Encoding.UTF8
                                     _email.Subject = strSubject.Trim()
                                     ' The body is trimmed and then gets two CRLFs appended.
@@ -397,7 +406,7 @@ Namespace BusinessLayer
                                     ' overload sets it, so the other send paths use whatever value
                                     ' is in effect at that moment.
                                     System.Net.ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
-                                    Dim _smtp As New SmtpClient()
+                                    Using _smtp As New SmtpClient()
                                     _smtp.Host = SmtpServer
 
                                     ' Same port rule as the invitation method. SSL on 465 leaves
@@ -420,10 +429,18 @@ Namespace BusinessLayer
                                     ' after the send.
                                     _email.Attachments.Dispose()
                                     _email.Dispose()
+                                    End Using
+                                    End Using
                                 End If
-                            Catch
+                            Catch sendEx As Exception
+                                If firstError Is Nothing Then
+                                    firstError = sendEx
+                                End If
                             End Try
                         Next
+                        If firstError IsNot Nothing Then
+                            Throw firstError
+                        End If
                     Else
                         Throw New Exception(String.Format("Incorrect SMTPPort value: {0}", SmtpPort.ToString))
                     End If
@@ -440,8 +457,8 @@ Namespace BusinessLayer
 
 
         ''' <summary>
-        ''' The only path that sends real CC copies. All valid To addresses are passed on, but the
-        ''' worker uses only the first one.
+        ''' The only path that sends real CC copies. All valid To addresses are passed on, and the
+        ''' worker sends one message to all of them.
         ''' </summary>
         Public Shared Function SendEmailMessage(SMTPServer As String, SMTPPort As Integer, SMTP_Login As String, SMTP_Pass As String,
                               strFrom As String, displayNameFrom As String, ToList As List(Of String), strSubject As String,
@@ -510,11 +527,16 @@ Namespace BusinessLayer
                 If Not String.IsNullOrEmpty(SmtpServer) Then
                     If SmtpPort > 0 Then
 
-                        ' Only the first entry of strTo becomes the recipient, and all CC
+                        ' Every non-empty entry of strTo becomes a recipient, and all CC
                         ' addresses go on that one message. An empty strTo array throws
                         ' IndexOutOfRangeException, which is rethrown, and nothing is sent.
                         If Not String.IsNullOrEmpty(strTo(0)) Then
-                            Dim _email As New MailMessage(New MailAddress(strFrom.Trim(), displayNameFrom.Trim), New MailAddress(strTo(0).Trim))
+                            Using _email As New MailMessage(New MailAddress(strFrom.Trim(), displayNameFrom.Trim), New MailAddress(strTo(0).Trim))
+                            For i As Integer = 1 To strTo.Length - 1
+                                If Not String.IsNullOrEmpty(strTo(i)) Then
+                                    _email.To.Add(New MailAddress(strTo(i).Trim))
+                                End If
+                            Next
                             ' strToCC must not be Nothing, but it may be empty. A malformed entry
                             ' makes MailAddress throw before anything is sent.
                             For Each strToOne As String In strToCC
@@ -541,7 +563,7 @@ Namespace BusinessLayer
                                     End If
                                 Next
                             End If
-                            Dim _smtp As New SmtpClient()
+                            Using _smtp As New SmtpClient()
                             _smtp.Host = SmtpServer
                             ' Same port rule. SSL on 465 keeps the client's default port.
                             If Not (EnableSSL AndAlso SmtpPort = 465) Then
@@ -556,8 +578,10 @@ Namespace BusinessLayer
                                 _smtp.Credentials = netCred
                             End If
                             _smtp.Send(_email)
+                            End Using
                             _email.Attachments.Dispose()
                             _email.Dispose()
+                            End Using
 
                         End If
 
@@ -609,7 +633,7 @@ Namespace BusinessLayer
                                     Next
                                 End If
 
-                                Dim _smtp As New SmtpClient()
+                                Using _smtp As New SmtpClient()
                                 _smtp.Host = .SmtpServer
 
                                 ' Same port rule, using the values from the settings object.
@@ -625,6 +649,7 @@ Namespace BusinessLayer
                                 End If
 
                                 _smtp.Send(_email)
+                                End Using
                                 _email.Attachments.Dispose()
                             End Using
                         Next
@@ -808,13 +833,13 @@ Namespace BusinessLayer
                     _mailTo = String.Format("mailto:{0}", _mailTo)
                 End If
                 If Subject <> String.Empty Then
-                    _mailTo = _mailTo + "?subject=" + Subject
+                    _mailTo = _mailTo + "?subject=" + Uri.EscapeDataString(Subject)
                 End If
                 ''
                 If Body <> String.Empty Then
                     ' With no subject, the body starts the query string with "?" instead of "&".
                     _mailTo = _mailTo & IIf(Subject = String.Empty, "?body=", "&body=")
-                    _mailTo = String.Format("{0}{1}", _mailTo, Body)
+                    _mailTo = String.Format("{0}{1}", _mailTo, Uri.EscapeDataString(Body))
                 End If
 
                 ' Process.Start hands the URI to the shell, which opens whatever program is
