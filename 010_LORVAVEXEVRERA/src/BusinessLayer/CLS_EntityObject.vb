@@ -51,12 +51,14 @@ Public Class CLS_EntityObject
                     Dim dValue = Row.Item(FieldName)
 
                     ' A null cell becomes an empty string only for text targets. Null cells of any
-                    ' other type reach CTypeDynamic as DBNull.
+                    ' other type reach CTypeDynamic as Nothing and take the type's default value.
                     If IsDBNull(dValue) AndAlso oType = GetType(String) Then
                         dValue = String.Empty
+                    ElseIf IsDBNull(dValue) Then
+                        dValue = Nothing
                     End If
 
-                    Dim Value = CTypeDynamic(dValue, oType)
+                    Dim Value = CTypeDynamic(dValue, If(dValue Is Nothing, oType, If(Nullable.GetUnderlyingType(oType), oType)))
 
                     Select Case p.PropertyType
 
@@ -77,9 +79,8 @@ Public Class CLS_EntityObject
 
                     End Select
 
-                    ' If a matching column exists for a property with no setter, SetValue throws
-                    ' and the whole fill stops there.
-                    p.SetValue(EntityObject, Value, Nothing)
+                    ' A property with no setter is skipped even when a matching column exists.
+                    If p.CanWrite Then p.SetValue(EntityObject, Value, Nothing)
                 End If
             Next
         Catch ex As Exception
@@ -123,7 +124,7 @@ Public Class CLS_EntityObject
                 ' later property's value replaces the earlier one.
                 If Not Row.Table.Columns.Contains(FieldName) Then
                     ' The column takes the stored type, so a Color column holds an Integer.
-                    Row.Table.Columns.Add(FieldName, oType)
+                    Row.Table.Columns.Add(FieldName, If(Nullable.GetUnderlyingType(oType), oType))
                 End If
 
                 Dim Value = p.GetValue(EntityObject, Nothing)
@@ -142,7 +143,7 @@ Public Class CLS_EntityObject
 
                 End Select
 
-                Row.Item(FieldName) = Value
+                Row.Item(FieldName) = If(Value, DBNull.Value)
             Next
 
 
@@ -287,7 +288,7 @@ Public Class CLS_EntityObject
 
                             'Se vacian los datos al objeto
 
-                            Me.mEntityObject.FillEntityObject(EntityObject, oDataSet.Tables(0).Rows(0))
+                            Me.mEntityObject.FillEntityObject(EntityObject, oDataSet.Tables(Me.mTableName).Rows(0))
 
 
                         Else
