@@ -63,7 +63,7 @@ Public Class CLS_EventLog
         End If
 
         ' The date in the name gives one file per day.
-        Dim oFileName As String = System.IO.Path.Combine(oPath, String.Format("{0}_{1}.log", oPath, Date.Now.ToString("yyyyMMdd")))
+        Dim oFileName As String = System.IO.Path.Combine(oPath, String.Format("{0}_{1}.log", System.IO.Path.GetFileName(oPath), Date.Now.ToString("yyyyMMdd")))
 
         Dim oFileLog As IO.StreamWriter
 
@@ -90,7 +90,7 @@ Public Class CLS_EventLog
             System.IO.Directory.CreateDirectory(oPath)
         End If
 
-        Dim oFileName As String = System.IO.Path.Combine(oPath, String.Format("{0}_{1}.log", oPath, Date.Now.ToString("yyyyMMdd")))
+        Dim oFileName As String = System.IO.Path.Combine(oPath, String.Format("{0}_{1}.log", System.IO.Path.GetFileName(oPath), Date.Now.ToString("yyyyMMdd")))
 
         Dim oFileLog As IO.StreamWriter
 
