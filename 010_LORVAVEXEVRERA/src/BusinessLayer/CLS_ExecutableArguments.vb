@@ -35,18 +35,18 @@ Public Class CLS_ExecutableArguments
       If CommandLine.Count > 0 Then 'Algun parametro recibido ?...
         For Each ArgLine In CommandLine 'Leer la linea de comandos... 
           ' Only arguments whose first character after trimming is "?" are parsed. An empty or
-          ' all-space argument makes the indexing throw.
+          ' all-space argument is skipped.
           LineParameter = ArgLine
           'Es un parametro pasado por linea de comandos ? 
-          If LineParameter.Trim()(0) = "?" Then 'Es parametro 
-            ' The text after "?" is split on "&". Pieces match by substring, not exact name: "USR"
-            ' also matches "XUSR=1" or "A=USR". The first piece holding the name and "=" wins.
+          If LineParameter.Trim().StartsWith("?") Then 'Es parametro 
+            ' The text after "?" is split on "&". A piece matches when it starts with the name and
+            ' its "=" comes after the name. The first matching piece wins.
             ArrCurrentArg = LineParameter.Substring(1).Split("&"c)
             If Not ArrCurrentArg Is Nothing AndAlso ArrCurrentArg.Count > 0 Then
               'obtener los argumentos
               For Each LineParameter In ArrCurrentArg
                 'Existe el argumento??  
-                If InStr(LineParameter, DesiredArgument) > 0 AndAlso InStr(LineParameter, ("=")) > 0 Then
+                If InStr(LineParameter, DesiredArgument) = 1 AndAlso InStr(LineParameter, ("=")) > Len(DesiredArgument) Then
                   ' InStr is 1-based, so it equals the 0-based index just after "=". "USR=abc"
                   ' gives 4, and Substring(4) returns "abc".
                   indice = InStr(LineParameter, ("="))
