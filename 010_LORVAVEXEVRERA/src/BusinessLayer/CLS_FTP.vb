@@ -44,6 +44,7 @@ Public Class CLS_FTP
       reqFTP.Method = WebRequestMethods.Ftp.GetFileSize
       reqFTP.UsePassive = False
       Dim response As FtpWebResponse = DirectCast(reqFTP.GetResponse, FtpWebResponse)
+      response.Close()
       Return True
     Catch ex As Exception
       ' Any failure, including wrong credentials, a bad URI or an unreachable server, is reported
@@ -64,9 +65,9 @@ Public Class CLS_FTP
       Dim reqFTP As FtpWebRequest = CType(FtpWebRequest.Create(New Uri(dir)), FtpWebRequest)
       With reqFTP
         .Credentials = New NetworkCredential(UName, PWD)
-        ' Existence is probed with SIZE on the folder URI; only a successful reply counts as
+        ' Existence is probed by listing the folder URI; only a successful reply counts as
         ' existing.
-        .Method = WebRequestMethods.Ftp.GetFileSize
+        .Method = WebRequestMethods.Ftp.ListDirectory
         .UseBinary = True
         .UsePassive = False
       End With
@@ -161,10 +162,12 @@ Public Class CLS_FTP
     Try
       Dim finfo As FileInfo = New FileInfo(CompleteLocalPath)
       Dim sExtension As String
-      ' Splits at the first dot, so "a.b.pdf" gives name "a" and extension ".b.pdf". A name
-      ' without a dot makes IndexOf return -1 and Substring throw.
-      sExtension = FileName.Substring(FileName.IndexOf("."))
-      FileName = FileName.Remove(FileName.IndexOf("."))
+      ' Splits at the last dot, so "a.b.pdf" gives name "a.b" and extension ".pdf". A name
+      ' without a dot gets an empty extension.
+      Dim iDot As Integer = FileName.LastIndexOf(".")
+      If iDot < 0 Then iDot = FileName.Length
+      sExtension = FileName.Substring(iDot)
+      FileName = FileName.Remove(iDot)
 
       ' FTPPath is concatenated directly with the file name, so it must end with "/".
       If FileExist(FTPPath & FileName & sExtension, UName, PWD) Then
@@ -201,9 +204,9 @@ Public Class CLS_FTP
       ' The bound is an upper index, so the array holds 2049 bytes; each read fills at most 2048.
       Dim buff(buffLength) As Byte
 
-      Dim fs As FileStream = finfo.OpenRead()
+      Using fs As FileStream = finfo.OpenRead()
 
-      Dim stream As Stream = reqFTP.GetRequestStream()
+      Using stream As Stream = reqFTP.GetRequestStream()
 
       Dim contentLen As Integer = fs.Read(buff, 0, buffLength)
 
@@ -215,6 +218,8 @@ Public Class CLS_FTP
 
       fs.Close()
       stream.Close()
+      End Using
+      End Using
       ' The remote name actually used, which can differ from the FileName passed in.
       UploadedFilePath = FileName & sExtension
 
@@ -260,9 +265,9 @@ Public Class CLS_FTP
       Dim buffLength As Integer = 2048
       Dim buff(buffLength) As Byte
 
-      Dim fs As FileStream = finfo.OpenRead()
+      Using fs As FileStream = finfo.OpenRead()
 
-      Dim stream As Stream = reqFTP.GetRequestStream()
+      Using stream As Stream = reqFTP.GetRequestStream()
 
       Dim contentLen As Integer = fs.Read(buff, 0, buffLength)
 
@@ -274,6 +279,8 @@ Public Class CLS_FTP
 
       fs.Close()
       stream.Close()
+      End Using
+      End Using
       ' Returns the local file name, not TargetFile.
       UploadedFilePath = finfo.Name
 
@@ -315,9 +322,9 @@ Public Class CLS_FTP
       Dim buffLength As Integer = 2048
       Dim buff(buffLength) As Byte
 
-      Dim fs As FileStream = finfo.OpenRead()
+      Using fs As FileStream = finfo.OpenRead()
 
-      Dim stream As Stream = reqFTP.GetRequestStream()
+      Using stream As Stream = reqFTP.GetRequestStream()
 
       Dim contentLen As Integer = fs.Read(buff, 0, buffLength)
 
@@ -329,6 +336,8 @@ Public Class CLS_FTP
 
       fs.Close()
       stream.Close()
+      End Using
+      End Using
 
 
     Catch ex As Exception
@@ -356,14 +365,14 @@ Public Class CLS_FTP
       reqFTP.KeepAlive = False
       reqFTP.UseBinary = True
 
-      Dim response As FtpWebResponse = DirectCast(reqFTP.GetResponse, FtpWebResponse)
+      Using response As FtpWebResponse = DirectCast(reqFTP.GetResponse, FtpWebResponse)
 
 
-      Dim ftpStream As Stream = response.GetResponseStream()
+      Using ftpStream As Stream = response.GetResponseStream()
 
 
       ' FileMode.Create truncates an existing local file.
-      Dim fs As FileStream = New FileStream(CompleteLocalPath, FileMode.Create)
+      Using fs As FileStream = New FileStream(CompleteLocalPath, FileMode.Create)
 
 
       Dim buffer(2047) As Byte
@@ -381,6 +390,9 @@ Public Class CLS_FTP
 
       ftpStream.Close()
       response.Close()
+      End Using
+      End Using
+      End Using
 
 
     Catch ex As Exception
