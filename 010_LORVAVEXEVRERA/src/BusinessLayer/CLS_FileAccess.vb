@@ -29,9 +29,10 @@ Public Class CLS_FileAccess
           If Not FileFullName Is Nothing AndAlso FileFullName.Trim <> String.Empty AndAlso
             Not Data Is Nothing AndAlso Data.Length > 0 Then
             'Write the byte array to the stream
-            Dim FS As New FileStream(FileFullName, FileMode.Create, FileAccess.Write)
-            FS.Write(Data, CInt(0), Data.Length)
-            FS.Close()
+            Using FS As New FileStream(FileFullName, FileMode.Create, FileAccess.Write)
+              FS.Write(Data, CInt(0), Data.Length)
+              FS.Close()
+            End Using
             Return True
           Else
             Throw New Exception("Parámetros insuficientes o incorrectos")
@@ -63,7 +64,14 @@ Public Class CLS_FileAccess
     Dim fileData As Byte() = New Byte(streamLength - 1) {}
 
     ' Read the file into a byte array
-    stream.Read(fileData, 0, streamLength)
+    stream.Position = 0
+    Dim totalRead As Int32 = 0
+    While totalRead < streamLength
+      Dim bytesRead As Int32 = stream.Read(fileData, totalRead, streamLength - totalRead)
+      If bytesRead = 0 Then Exit While
+      totalRead += bytesRead
+    End While
+    If totalRead < streamLength Then Array.Resize(fileData, totalRead)
     ' Closes the caller's stream.
     stream.Close()
 
