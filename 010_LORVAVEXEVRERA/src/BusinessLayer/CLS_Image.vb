@@ -53,13 +53,13 @@ Public Class CLS_Image
             Dim ScaleByAncho As Boolean = False
             Dim ScaleByAlto As Boolean = False
 
-            ' Only height ever drives scaling here. Portrait images always scale to DesiredHeight,
+            ' Only height ever drives scaling here. Portrait images taller than DesiredHeight scale to it,
             ' and so do images narrower than DesiredWidth but taller than DesiredHeight. Any other
             ' image keeps nPercent at 1. For example, 600x800 with DesiredHeight 400 gives 0.5 and
             ' 300x400, while 800x600 stays 800x600.
             If ImageShrinked.Height > ImageShrinked.Width Then
                 ScaleByAncho = False
-                ScaleByAlto = True
+                ScaleByAlto = ImageShrinked.Height > DesiredHeight
             End If
 
             If ImageShrinked.Width < DesiredWidth Then
@@ -87,6 +87,7 @@ Public Class CLS_Image
             GraphicInstance = System.Drawing.Graphics.FromImage(NewImage)
 
             GraphicInstance.DrawImage(ImageShrinked, 0, 0, NewImage.Width, NewImage.Height)
+            ImageShrinked.Dispose()
 
             Dim EncoderQuality As System.Drawing.Imaging.EncoderParameters = New System.Drawing.Imaging.EncoderParameters(1)
             ' JPEG quality on the encoder's 0 to 100 scale.
@@ -114,6 +115,8 @@ Public Class CLS_Image
 
             ImageCompress.Dispose()
             GraphicInstance.Dispose()
+            NewImage.Dispose()
+            ImageForDisplay.Dispose()
 
             ' Failure never returns False; every error is rethrown as a new exception carrying
             ' only the original message text.
