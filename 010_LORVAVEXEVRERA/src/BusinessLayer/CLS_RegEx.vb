@@ -95,7 +95,7 @@ Public Class CLS_RegEx
         End Try
     End Function
 
-    Public Shared Function CleanDiacritics(Value As String, Optional Regex As String = "[&^_@|a-zA-Z0-9 ,./-]") As String
+    Public Shared Function CleanDiacritics(Value As String, Optional Regex As String = "[^&^_@|a-zA-Z0-9 ,./-]") As String
         Try
             If Not String.IsNullOrEmpty(Value) Then
                 ' FormD splits accented letters into a base letter followed by a combining mark;
