@@ -204,8 +204,8 @@ Public Class CLS_ServerZeroClient
 
     ''' <summary>
     ''' Field initializers run once, so this holds the value Client.Connecting had when this object
-    ''' was built. Nothing in this class assigns it afterwards, and the Connecting property returns
-    ''' it as stored.
+    ''' was built. Nothing in this class assigns it afterwards, and the Connecting property reads
+    ''' Client.Connecting directly instead.
     ''' </summary>
     Private _Connecting As Boolean = Client.Connecting
 #End Region
@@ -219,7 +219,7 @@ Public Class CLS_ServerZeroClient
 
     Public ReadOnly Property Connecting As Boolean
         Get
-            Return _Connecting
+            Return Client.Connecting
         End Get
     End Property
 #End Region
