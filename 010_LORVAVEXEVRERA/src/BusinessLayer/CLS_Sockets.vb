@@ -104,7 +104,7 @@ Public Class CLS_Sockets
 
 
     ''' <summary>
-    ''' Keeps reading until a chunk's last character equals Chr(128). A marker that arrives inside a
+    ''' Keeps reading until a chunk's last byte equals 128. A marker that arrives inside a
     ''' chunk does not end the loop.
     ''' </summary>
     Public Shared Function MultipleMessage(ByVal server As String, ByVal Port As Integer, ByVal TimeOut As Integer, ByVal [Message] As String) As String
@@ -132,14 +132,16 @@ Public Class CLS_Sockets
 
                 ' Read the TcpServer response bytes.
                 Do
-                    ' A read of 0 bytes gives an empty chunk, and the Substring in the loop test
-                    ' then throws ArgumentOutOfRangeException.
+                    ' A read of 0 bytes means the server closed the connection, so the chunks
+                    ' already received are kept.
                     Dim bytes As Int32 = stream.Read(data, 0, data.Length)
+                    If bytes = 0 Then Exit Do
                     responseData = System.Text.Encoding.ASCII.GetString(data, 0, bytes)
                     ' Chunks are concatenated because one reply can span several reads. The
                     ' returned text includes the marker.
                     addResponse = addResponse & responseData
-                Loop While (responseData.Substring(responseData.Length - 1, 1) <> Chr(128))
+                    If data(bytes - 1) = 128 Then Exit Do
+                Loop
 
                 Console.WriteLine("Received: {0}", addResponse)
                 ' Close everything.
