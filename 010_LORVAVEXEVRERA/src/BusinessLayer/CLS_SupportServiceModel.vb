@@ -63,6 +63,8 @@ Public Class CLS_SupportServiceModel
                                 EndpointAddress_ = ConstructUriEndpointAddress(GetAttrValue(e, "address"))
                                 Exit Sub
                             End If
+                        Catch ex As UriFormatException
+                            Throw
                         Catch
                         End Try
                     Next
