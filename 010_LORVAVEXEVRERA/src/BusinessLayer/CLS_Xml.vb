@@ -68,6 +68,7 @@ Public Class CLS_Xml
             ' declaration. A Nothing XMLString fails here and is rethrown as the message below.
             document.LoadXml(XMLString.Trim)
             document.Save(FullFileName)
+            Return True
         Catch ex As Exception
             Dim errMsg As String = String.Format("Ocurrió un error al guardar el documento XML. Err: {0}", ex.Message)
             Console.WriteLine(errMsg)
