@@ -79,11 +79,12 @@ Public Class CLS_Zip
         'Se asegura de liberar el acceso al archivo que fue utilizado 'Como { ... }'
         Using zip As ZipFile = ZipFile.Read(SourceZipFile)
             Dim XMLfile As ZipEntry
-            ' Extract treats TargetXMLFile as the base directory. The entry is written there under
-            ' its own name, overwriting any existing file, and only the first entry is extracted
-            ' before returning.
+            ' The entry's content is written to TargetXMLFile itself, overwriting any existing
+            ' file, and only the first entry is extracted before returning.
             For Each XMLfile In zip
-                XMLfile.Extract(TargetXMLFile, ExtractExistingFileAction.OverwriteSilently)
+                Using output As FileStream = File.Create(TargetXMLFile)
+                    XMLfile.Extract(output)
+                End Using
                 Return TargetXMLFile
             Next
         End Using
