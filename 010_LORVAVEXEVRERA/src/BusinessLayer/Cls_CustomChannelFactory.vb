@@ -65,9 +65,9 @@ Public Class CLS_CustomChannelFactory(Of T)
         If endpointElement IsNot Nothing Then
             If baseDescription.Binding Is Nothing Then
                 ' The endpoint's binding type name (for example "netTcpBinding") selects the
-                ' section. Only the first named configuration of that type is applied; the
-                ' endpoint's bindingConfiguration attribute is not consulted.
-                baseDescription.Binding = GetBinding(endpointElement.Binding, group)
+                ' section. The endpoint's bindingConfiguration attribute picks the named
+                ' configuration; without a match the first configuration of that type is applied.
+                baseDescription.Binding = GetBinding(endpointElement.Binding, endpointElement.BindingConfiguration, group)
             End If
 
             If baseDescription.Address Is Nothing Then
@@ -92,13 +92,26 @@ Public Class CLS_CustomChannelFactory(Of T)
         If bindingsSection.ConfiguredBindings.Count > 0 Then
             Dim bindingConfiguration As IBindingConfigurationElement = bindingsSection.ConfiguredBindings(0)
             Dim returnBinding As Binding = GetBindingForBindingElementType(bindingConfiguration)
+            If returnBinding Is Nothing Then returnBinding = CType(Activator.CreateInstance(bindingsSection.BindingType), Binding)
             If bindingConfiguration IsNot Nothing Then
                 bindingConfiguration.ApplyConfiguration(returnBinding)
             End If
             Return returnBinding
         End If
 
-        Return Nothing
+        Return CType(Activator.CreateInstance(bindingsSection.BindingType), Binding)
+    End Function
+
+    Private Function GetBinding(bindingName As String, configurationName As String, group As ServiceModelSectionGroup) As Binding
+        Dim bindingsSection = group.Bindings(bindingName)
+        For Each bindingConfiguration As IBindingConfigurationElement In bindingsSection.ConfiguredBindings
+            If bindingConfiguration.Name = configurationName Then
+                Dim returnBinding As Binding = CType(Activator.CreateInstance(bindingsSection.BindingType), Binding)
+                bindingConfiguration.ApplyConfiguration(returnBinding)
+                Return returnBinding
+            End If
+        Next
+        Return GetBinding(bindingName, group)
     End Function
 
     Private Sub AddBehaviors(behaviorConfiguration As String, endpoint As ServiceEndpoint, group As ServiceModelSectionGroup)
