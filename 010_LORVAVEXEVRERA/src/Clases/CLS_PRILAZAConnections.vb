@@ -33,6 +33,10 @@ Public Class CLS_PRILAZAConnections
             Me.TransactionWelravia = Me.ConnectionWelravia.BeginTransaction(System.Data.IsolationLevel.ReadCommitted)
             Me.TransactionPassword = Me.ConnectionPassword.BeginTransaction(System.Data.IsolationLevel.ReadCommitted)
         Catch Ex As Exception
+            If Me.ConnectionEbook IsNot Nothing Then Me.ConnectionEbook.Dispose()
+            If Me.ConnectionWelravia IsNot Nothing Then Me.ConnectionWelravia.Dispose()
+            If Me.ConnectionPassword IsNot Nothing Then Me.ConnectionPassword.Dispose()
+            DataAccess.SqlHelper.PRILAZAConnections = Nothing
             ' Only the inner message is kept; the original exception type and stack trace do not
             ' reach callers.
             Throw New Exception(String.Format("Error al abrir y comenzar transacciones de que se tienen actibas en SQL Server. Err: {0}", Ex.Message))
@@ -47,8 +51,8 @@ Public Class CLS_PRILAZAConnections
             Me.TransactionWelravia.Commit()
             Me.TransactionPassword.Commit()
 
-            ' Connections close only after every commit succeeds. The shared SqlHelper reference
-            ' is cleared last, so it stays set if any earlier step throws.
+            ' Connections close here after every commit succeeds. If any step throws, the catch
+            ' below disposes them and clears the shared SqlHelper reference.
             Me.ConnectionEbook.Close()
             Me.ConnectionEbook.Dispose()
 
@@ -61,6 +65,10 @@ Public Class CLS_PRILAZAConnections
             'Dispose
             DataAccess.SqlHelper.PRILAZAConnections = Nothing
         Catch ex As Exception
+            If Me.ConnectionEbook IsNot Nothing Then Me.ConnectionEbook.Dispose()
+            If Me.ConnectionWelravia IsNot Nothing Then Me.ConnectionWelravia.Dispose()
+            If Me.ConnectionPassword IsNot Nothing Then Me.ConnectionPassword.Dispose()
+            DataAccess.SqlHelper.PRILAZAConnections = Nothing
             Throw New Exception(String.Format("Error al realizar commit de transacciones de que se tienen actibas en SQL Server. Err: {0}", ex.Message))
         End Try
     End Sub
@@ -84,6 +92,10 @@ Public Class CLS_PRILAZAConnections
             'Dispose
             DataAccess.SqlHelper.PRILAZAConnections = Nothing
         Catch ex As Exception
+            If Me.ConnectionEbook IsNot Nothing Then Me.ConnectionEbook.Dispose()
+            If Me.ConnectionWelravia IsNot Nothing Then Me.ConnectionWelravia.Dispose()
+            If Me.ConnectionPassword IsNot Nothing Then Me.ConnectionPassword.Dispose()
+            DataAccess.SqlHelper.PRILAZAConnections = Nothing
             Throw New Exception(String.Format("Error al realizar commit de transacciones de que se tienen actibas en SQL Server. Err: {0}", ex.Message))
         End Try
     End Sub

@@ -109,7 +109,7 @@ Partial Public Class xEBD620010
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
             ' This catch also handles failures from GetData, so nothing partial is committed.
-            SqlHelper.PRILAZAConnections.CloseWithRollBack()
+            SqlHelper.PRILAZAConnections?.CloseWithRollBack()
             MessageBox.Show($"Se produjo el siguiente error al grabar los cambios: {ex.Message}", "Schedules Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
