@@ -148,10 +148,9 @@ Public Class CLS_ELEMENTO
             Return Me.m_LUNES
         End Get
         Set(ByVal Value As Boolean)
-            ' Each weekday setter rewrites one position of m_DIAS with Mid. Positions only line up
-            ' if the flags are set in order from Lunes to Domingo, or if m_DIAS already has seven
-            ' characters. For example, setting only Miercoles = True on an empty m_DIAS gives "1",
-            ' not "001".
+            ' Each weekday setter rewrites one position of m_DIAS with Mid. Missing earlier
+            ' positions are filled with "0", so setting only Miercoles = True on an empty m_DIAS
+            ' gives "001".
             Me.m_DIAS = IIf(Value, "1", "0") + Mid(Me.m_DIAS, 2)
             Me.m_LUNES = Value
         End Set
@@ -161,7 +160,7 @@ Public Class CLS_ELEMENTO
             Return Me.m_MARTES
         End Get
         Set(ByVal Value As Boolean)
-            Me.m_DIAS = Mid(Me.m_DIAS, 1, 1) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 3)
+            Me.m_DIAS = Mid(Me.m_DIAS & "0000000", 1, 1) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 3)
             Me.m_MARTES = Value
         End Set
     End Property
@@ -170,7 +169,7 @@ Public Class CLS_ELEMENTO
             Return Me.m_MIERCOLES
         End Get
         Set(ByVal Value As Boolean)
-            Me.m_DIAS = Mid(Me.m_DIAS, 1, 2) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 4)
+            Me.m_DIAS = Mid(Me.m_DIAS & "0000000", 1, 2) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 4)
             Me.m_MIERCOLES = Value
         End Set
     End Property
@@ -179,7 +178,7 @@ Public Class CLS_ELEMENTO
             Return Me.m_JUEVES
         End Get
         Set(ByVal Value As Boolean)
-            Me.m_DIAS = Mid(Me.m_DIAS, 1, 3) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 5)
+            Me.m_DIAS = Mid(Me.m_DIAS & "0000000", 1, 3) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 5)
             Me.m_JUEVES = Value
         End Set
     End Property
@@ -188,7 +187,7 @@ Public Class CLS_ELEMENTO
             Return Me.m_VIERNES
         End Get
         Set(ByVal Value As Boolean)
-            Me.m_DIAS = Mid(Me.m_DIAS, 1, 4) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 6)
+            Me.m_DIAS = Mid(Me.m_DIAS & "0000000", 1, 4) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 6)
             Me.m_VIERNES = Value
         End Set
     End Property
@@ -197,7 +196,7 @@ Public Class CLS_ELEMENTO
             Return Me.m_SABADO
         End Get
         Set(ByVal Value As Boolean)
-            Me.m_DIAS = Mid(Me.m_DIAS, 1, 5) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 7)
+            Me.m_DIAS = Mid(Me.m_DIAS & "0000000", 1, 5) + IIf(Value, "1", "0") + Mid(Me.m_DIAS, 7)
             Me.m_SABADO = Value
         End Set
     End Property
@@ -207,7 +206,7 @@ Public Class CLS_ELEMENTO
         End Get
         Set(ByVal Value As Boolean)
             ' Anything past position 7 is dropped.
-            Me.m_DIAS = Mid(Me.m_DIAS, 1, 6) + IIf(Value, "1", "0")
+            Me.m_DIAS = Mid(Me.m_DIAS & "0000000", 1, 6) + IIf(Value, "1", "0")
             Me.m_DOMINGO = Value
         End Set
     End Property
