@@ -78,9 +78,10 @@ Namespace Classes
                 End If
 
                 dtFiles.Rows.Add(oneFile)
-                dlgr.DataAdapter.Update(dtFiles)
+                Return dlgr.DataAdapter.Update(dtFiles)
             Catch ex As Exception
                 MessageBox.Show("Error Insert data: " & ex.Message)
+                Return 0
             End Try
 
         End Function
@@ -94,6 +95,7 @@ Namespace Classes
                 SQLHelper.ExecuteNonQuery("delete from SIT_ITEMS_FILES where IDPADRE00=" & IDPADRE00.ToString() & " ", [GLOBAL].CONFIG.CONN_STRING_SIST)
             Catch ex As Exception
                 MessageBox.Show("Error Insert data: " & ex.Message)
+                Throw
             End Try
         End Sub
 
