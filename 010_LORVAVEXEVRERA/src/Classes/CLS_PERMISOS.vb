@@ -213,10 +213,10 @@ Namespace Classes
                     Return 0
                 End If
                 Dim sql As New StringBuilder()
-                ' Clears the permission rows of this option and group before the new ones are
-                ' inserted.
-                sql.AppendFormat("delete from USUARIO_MENU_OPCION_PERMISO where OPCION_KEY = '{0}' and GRUPO = '{1}'{2}", SqlStr(OptionKey), SqlStr(GroupCode), Environment.NewLine)
-                sql.AppendFormat("delete from USUARIO_MENU_OPCION where GRUPO_SISTEMA='{0}' and PERMISO_GRUPO='{1}'{2}", SqlStr(GroupCode), SqlStr(claveSistema), Environment.NewLine)
+                ' Clears the option link and the permission rows of this group before the new ones
+                ' are inserted.
+                sql.AppendFormat("delete from USUARIO_MENU_OPCION where OPCION_KEY = '{0}' and GRUPO = '{1}'{2}", SqlStr(OptionKey), SqlStr(GroupCode), Environment.NewLine)
+                sql.AppendFormat("delete from USUARIO_MENU_OPCION_PERMISO where GRUPO='{0}' and PERMISO_GRUPO='{1}'{2}", SqlStr(GroupCode), SqlStr(claveSistema), Environment.NewLine)
                 ' Links the option to the group; GetMenuOptionGroups reads these links.
                 sql.AppendFormat("insert into USUARIO_MENU_OPCION (OPCION_KEY, GRUPO) values ('{0}', '{1}'){2}", SqlStr(OptionKey), SqlStr(GroupCode), Environment.NewLine)
                 Dim sqlOpcionPermiso As New StringBuilder()
