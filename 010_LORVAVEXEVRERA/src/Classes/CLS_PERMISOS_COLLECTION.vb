@@ -87,6 +87,8 @@ Namespace Classes
             Catch
             End Try
 
+            Return -1
+
         End Function
 
         ''' <summary>
