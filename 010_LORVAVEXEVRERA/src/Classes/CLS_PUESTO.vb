@@ -150,7 +150,7 @@ Namespace Classes
 
                 sQuery.AppendLine(String.Format("DELETE FROM TPUESTOS WHERE ID = {0}", Me.ID))
 
-                Return SqlHelper.ExecuteScalar(sQuery.ToString, [GLOBAL].CONFIG.CONN_STRING_PASS)
+                Return SqlHelper.ExecuteNonQuery(sQuery.ToString, [GLOBAL].CONFIG.CONN_STRING_PASS)
 
 
             Catch ex As Exception
@@ -400,7 +400,7 @@ Namespace Classes
                         ' Otherwise, each value is copied as read.
                         If row.Item("HORAINI").ToString.Contains("Not defined. Value 00:00:00.") And row.Item("HORAFIN").ToString.Contains("Not defined") Then
                             HI = row.Item("HORAINI").ToString.Replace("Not defined. Value 00:00:00.", "00:00:00")
-                            hf = row.Item("HORAFIN").ToString.Replace(" Not defined. Value 00:00:00.", "00:00:00")
+                            hf = row.Item("HORAFIN").ToString.Trim.Replace("Not defined. Value 00:00:00.", "00:00:00")
                             .m_HORAINI = IIf(IsDBNull(row.Item("HORAINI")), "00:00", HI)
                             .m_HORAFIN = IIf(IsDBNull(row.Item("HORAFIN")), "00:00", hf)
 
