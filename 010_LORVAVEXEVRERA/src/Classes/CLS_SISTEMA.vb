@@ -56,14 +56,14 @@ Public Class CLS_SISTEMA
 
             If resTicket IsNot Nothing AndAlso Not IsDBNull(resTicket) AndAlso IsNumeric(resTicket) Then
 
-                ' Negative ids become 0, the same value returned for no match or any error.
+                ' Negative ids become 0, the same value returned for no match.
                 Return Math.Max(0, CInt(resTicket))
             End If
 
 
         Catch ex As Exception
 
-            Return 0
+            Throw New Exception(String.Format("Ocurrió un error obteniendo el sistema: {0}", ex.Message), ex)
         End Try
 
         Return 0
