@@ -38,7 +38,7 @@ Public Class customGrid_ : Inherits DataGrid
                         Dim mTabla As DataTable = DataSource
                         Dim MM = TableStyles(0).GridColumnStyles(0).MappingName
                         ' RowSelected is set before the event, so handlers can read it.
-                        RowSelected = mTabla.Rows(CurrentRowIndex)
+                        RowSelected = mTabla.DefaultView(CurrentRowIndex).Row
                         RaiseEvent GridEnterPressed_(Me, New EventArgs())
                     Catch
                     End Try
