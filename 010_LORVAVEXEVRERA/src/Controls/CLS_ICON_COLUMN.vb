@@ -44,7 +44,7 @@ Public Class CLS_ICON_COLUMN
      ByVal instantText As String, _
      ByVal cellIsVisible As Boolean)
 
-        If (Me.MappingName IsNot "ico") Then
+        If (Not String.Equals(Me.MappingName, "ico")) Then
             MyBase.Edit(source, rowNum, bounds, readOnly1, instantText, cellIsVisible)
         End If
 
