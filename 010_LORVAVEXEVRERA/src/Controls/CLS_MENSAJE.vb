@@ -395,7 +395,7 @@ Public Class CLS_MENSAJE
         Try
 
             Dim sData As DataTable = SqlHelper.ExecuteDatatable("SELECT MSG.Id,TU.Descripcion as TipoUsuario,Msg.Tipomsg, Status, Destino, ClaveDestino, NombreOrigen, Origen, Confirmar, Control, Hora, Linea1, Linea2, Linea3, Linea4, FechaInicio " +
-            "FROM MENSAJE AS MSG,TUSUARIO AS TU  " +
+            "FROM MENSAJE AS MSG LEFT JOIN TUSUARIO AS TU ON MSG.TipoUsr = TU.Id " +
             "WHERE MSG.Destino = " + IdUser.ToString() +
             " AND MSG.TipoMsg = 'B' ", [GLOBAL].CONFIG.CONN_STRING_PASS)
             If Not sData Is Nothing Then
