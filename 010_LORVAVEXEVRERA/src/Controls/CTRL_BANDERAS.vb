@@ -273,19 +273,25 @@ Private Function getDateString(ByVal dateValue As DateTime) As String
                 lapse_ = New TimeSpan(1, 0, 0, 0)
 
             ' Only the "1 dia" choice reaches these lines. It moves both dates to midnight minus
-            ' one day and returns the full date string. Indexes 0–3 skip this block and fall
+            ' one day and returns the time string. Indexes 0–3 skip this block and fall
             ' through to the time-of-day path below.
             bandera.FechaInicio = bandera.FechaInicio.Date.Subtract(lapse_)
             bandera.FechaFin = bandera.FechaFin.Date.Subtract(lapse_)
 
-            Return Format(dateValue, "dd MMMM yyyy HH:mm:ss")
+            Return Format(dateValue, "HH:mm:ss")
         End Select
 
 
         ' This subtracts the lapse from the time of day. For example, 14:20 with "30 minutos"
         ' gives "13:50:00". Index 0 ("No borrar"), the blank item and no selection all leave the
-        ' lapse at zero, so the time is returned unchanged.
+        ' lapse at zero, so the time is returned unchanged. A lapse that goes past midnight, such
+        ' as 00:10 with "30 minutos", gives "23:40:00" and moves both dates back one day.
         lapse_ = dateValue.TimeOfDay.Subtract(lapse_)
+        If lapse_ < TimeSpan.Zero Then
+            lapse_ = lapse_.Add(New TimeSpan(1, 0, 0, 0))
+            bandera.FechaInicio = bandera.FechaInicio.AddDays(-1)
+            bandera.FechaFin = bandera.FechaFin.AddDays(-1)
+        End If
 
         Return Format(lapse_.Hours, "00") & ":" &
               Format(lapse_.Minutes, "00") & ":" &
