@@ -115,7 +115,7 @@ Public Class CTRL_LISTA
 
 		' Accept and double-click read the chosen row from RowSelected, so this handler keeps it
 		' in step with the current row.
-		grdLista.RowSelected = dtRows.Rows(grdLista.CurrentRowIndex)
+		grdLista.RowSelected = dtRows.DefaultView(grdLista.CurrentRowIndex).Row
 		grdLista.Focus()
 	End Sub
 
