@@ -28,6 +28,7 @@ Public Class CTRL_LISTVIEW_DETAILS
             If (Not _DataSource Is Nothing) Then
                 ' Columns must exist before filling, because widths are adjusted by column
                 ' position.
+                ListView1.Clear()
                 CreateColumn()
                 FillData()
             End If
@@ -50,15 +51,16 @@ Public Class CTRL_LISTVIEW_DETAILS
     Private Function GetSize(ByVal str As String) As Integer
         Dim res As Integer = 0
         Try
-            Dim objGraphics As Graphics = Graphics.FromHwnd(ListView1.Handle)
-            Dim objStringformat As New StringFormat(StringFormat.GenericTypographic)
+            Using objGraphics As Graphics = Graphics.FromHwnd(ListView1.Handle)
+            Using objStringformat As New StringFormat(StringFormat.GenericTypographic)
             ' The layout width of 500 caps the measured width, so a column grows to at most about
             ' 520.
             Dim objSizeF As SizeF = objGraphics.MeasureString(str, ListView1.Font, 500, objStringformat)
             ' The 20 pixels are padding beyond the measured text. For example, text measuring 45.3
             ' wide gives 65.
             res = objSizeF.Width + 20
-            objGraphics.Dispose()
+            End Using
+            End Using
             Return res
         Catch ex As Exception
             MessageBox.Show(My.Resources.message_error & ex.TargetSite.Name & My.Resources.message_error_backtrace & ex.Message, MESS_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
