@@ -534,5 +534,13 @@ Public Class CTRL_MENSAJES
         RaiseEvent RegresarClick(sender, New System.EventArgs)
         Me.Dispose(True)
     End Sub
+
+    Private Sub CTRL_MENSAJES_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        If Me.TimerDate IsNot Nothing Then
+            Me.TimerDate.Enabled = False
+            RemoveHandler TimerDate.Tick, AddressOf ShowDates
+            Me.TimerDate.Dispose()
+        End If
+    End Sub
 End Class
 End Namespace
