@@ -102,6 +102,7 @@ Public Class CTRL_TOOLHERRAMIENTAS
                     FormaLlamante.ShowDialog()
                 Case 5 '  preguntas
                     Dim frmPreguntas As New Preguntas
+                    FormaLlamante = frmPreguntas
                     frmPreguntas.userInitials = [GLOBAL].gUsuario.Iniciales
                     frmPreguntas.userName = [GLOBAL].gUsuario.Nombre
                     frmPreguntas.userLevel = CStr([GLOBAL].gUsuario.Nivel)
@@ -138,7 +139,7 @@ Public Class CTRL_TOOLHERRAMIENTAS
         If System.IO.File.Exists(String.Concat(Funciones.mod_path_(strsOutputDirectory),
                            "INASA_AGENDA.exe")) Then
 
-            Dim psiBatFile As New System.Diagnostics.Process
+            Using psiBatFile As New System.Diagnostics.Process
             Call Funciones.push_bitacora_([GLOBAL].gUsuario, "Consulta la Agenda de manera Independiente", 3, String.Empty, 0)
             llamador.FileName = String.Concat(Funciones.mod_path_(strsOutputDirectory),
                                              "INASA_AGENDA.exe")
@@ -150,6 +151,7 @@ Public Class CTRL_TOOLHERRAMIENTAS
             psiBatFile.Start()
             ' This blocks the UI thread until the agenda program exits.
             psiBatFile.WaitForExit()
+            End Using
         Else
             MessageBox.Show("La Aplicación para AGENDA no esta instalado en esta computadora.", "Información")
             Exit Sub
