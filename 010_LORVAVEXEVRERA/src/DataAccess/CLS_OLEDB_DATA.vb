@@ -49,6 +49,7 @@ Namespace DataAccess
 			Try
 				Connection = New OleDbConnection(StringConnection)
 			Catch ex As Exception
+				Throw
 			End Try
 		End Sub
 
