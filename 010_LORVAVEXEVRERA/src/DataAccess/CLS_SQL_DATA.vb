@@ -48,6 +48,7 @@ Namespace DataAccess
 				Connection = New SqlConnection(StringConnection)
 
 			Catch ex As Exception
+				Throw
 			End Try
 
 		End Sub
