@@ -30,6 +30,10 @@ Public Class CLS_SqlCommandWithTransaction
 
         Catch ex As Exception
 
+            If Not Connection Is Nothing Then
+                Connection.Dispose()
+            End If
+
             Dim msgtext = String.Format("Error a :'{0}'", ex.Message)
             Console.WriteLine(msgtext)
             ' Callers receive a plain Exception carrying only the message, so they cannot catch
