@@ -188,6 +188,7 @@ Partial Public Class Agenda
             End If
 
         Catch exp As Exception
+            MessageBox.Show("ERROR : " & exp.Message)
         End Try
 
 
@@ -211,15 +212,15 @@ Partial Public Class Agenda
 
         RowProveedor = Funciones.ayudaF4x_(Me.dtsGeneral.Tables("agenda"), Me.txtCodigo.Text.Trim(), "agenda", "nit_ageenda", "nom_ageenda", String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
         If RowProveedor IsNot Nothing Then
-            ' Name, city and notes use CType, which throws on a database null. The other columns
-            ' use ToString, which turns a null into an empty string.
+            ' The columns after the code use ToString, which turns a database null into an empty
+            ' string.
             Me.txtCodigo.Text = CType(RowProveedor("nit_ageenda"), String)
-            Me.txtNombre.Text = CType(RowProveedor("nom_ageenda"), String)
-            Me.txtCiudad.Text = CType(RowProveedor("ciu_ageenda"), String)
+            Me.txtNombre.Text = RowProveedor.Item("nom_ageenda").ToString
+            Me.txtCiudad.Text = RowProveedor.Item("ciu_ageenda").ToString
             Me.txtDireccion.Text = RowProveedor.Item("dir_ageenda").ToString
             Me.txtTelefono1.Text = RowProveedor.Item("tel1_ageenda").ToString
             Me.txtTelefono2.Text = RowProveedor.Item("tel2_ageenda").ToString
-            Me.txtObservacion.Text = CType(RowProveedor("observaciones_ageenda"), String)
+            Me.txtObservacion.Text = RowProveedor.Item("observaciones_ageenda").ToString
 
             Me.txtMail.Text = RowProveedor.Item("mail_ageenda").ToString.Trim
 
@@ -330,17 +331,16 @@ Partial Public Class Agenda
 
                 dtrDatos = Me.dtsGeneral.Tables("agenda").Rows.Find(Me.txtCodigo.Text.Trim())
                 If dtrDatos IsNot Nothing Then
-                    ' Same column reads as Ayudaf4, with the same null behaviour for name, city
-                    ' and notes.
+                    ' Same column reads as Ayudaf4.
                     Me.txtCodigo.Text = CType(dtrDatos("nit_ageenda"), String)
 
-                    Me.txtNombre.Text = CType(dtrDatos("nom_ageenda"), String)
-                    Me.txtCiudad.Text = CType(dtrDatos("ciu_ageenda"), String)
+                    Me.txtNombre.Text = dtrDatos.Item("nom_ageenda").ToString
+                    Me.txtCiudad.Text = dtrDatos.Item("ciu_ageenda").ToString
                     Me.txtDireccion.Text = dtrDatos.Item("dir_ageenda").ToString
                     Me.txtTelefono1.Text = dtrDatos.Item("tel1_ageenda").ToString
                     Me.txtTelefono2.Text = dtrDatos.Item("tel2_ageenda").ToString
 
-                    Me.txtObservacion.Text = CType(dtrDatos("observaciones_ageenda"), String)
+                    Me.txtObservacion.Text = dtrDatos.Item("observaciones_ageenda").ToString
 
                     Me.txtMail.Text = dtrDatos.Item("mail_ageenda").ToString.Trim
 
