@@ -180,7 +180,11 @@ Public Class AyudaF1
             path.AddLine(pt6, pt7)
             path.AddLine(pt8, pt9)
             gr.DrawPath(pen, path)
+            Dim oldRegion As Region = Region
             Region = New Region(path)
+            If oldRegion IsNot Nothing Then oldRegion.Dispose()
+            path.Dispose()
+            pen.Dispose()
             Me.BackColor = Color.LightGoldenrodYellow
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)
