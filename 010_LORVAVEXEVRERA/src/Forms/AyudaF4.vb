@@ -164,7 +164,7 @@ Public Class AyudaF4
         If tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.String")) Then
             ' Doubling quotes keeps an apostrophe in the input from ending the literal. The
             ' trailing % makes this a prefix match.
-            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & Replace(filtroInicial, "'", "''") & "%'")
+            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & EscaparLike(Replace(filtroInicial, "'", "''")) & "%'")
         ElseIf tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.DateTime")) Then
             Try
                 ' CDate only checks that the text parses. On failure, rows with a null key are
@@ -178,7 +178,11 @@ Public Class AyudaF4
             End Try
         Else
             If filtroInicial <> String.Empty Then
-                listaColumnas = tablaDatos.Select(columnaBusq1 & " = " & filtroInicial)
+                Try
+                    listaColumnas = tablaDatos.Select(columnaBusq1 & " = " & filtroInicial)
+                Catch ex As InvalidExpressionException
+                    listaColumnas = New DataRow() {}
+                End Try
             Else
                 ' Empty input on a non-string key lists every row.
                 listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '%'")
@@ -217,16 +221,16 @@ Public Class AyudaF4
                 'Busca el width mas grande
                 Dim drFila As DataRow
                 For Each drFila In Me.tablaDatos.Rows
-                    ' This writes an empty string into the caller's table wherever the value is
-                    ' null.
-                    If drFila.Item(Columna).Equals(DBNull.Value) Then
-                        drFila.Item(Columna) = String.Empty
+                    ' A null value is measured as an empty string.
+                    Dim textoFila As String = String.Empty
+                    If Not drFila.Item(Columna).Equals(DBNull.Value) Then
+                        textoFila = CStr(drFila.Item(Columna))
                     End If
-                    Dim rowSize As SizeF = g.MeasureString(drFila.Item(Columna), Me.dgResultado.Font, 500, sf)
+                    Dim rowSize As SizeF = g.MeasureString(textoFila, Me.dgResultado.Font, 500, sf)
                     If rowSize.Width > newWidth.Width Then
                         ' The recorded width is taken from the trimmed text, so trailing spaces
                         ' don't widen the column.
-                        newWidth = g.MeasureString(CStr(drFila.Item(Columna)).TrimEnd, _
+                        newWidth = g.MeasureString(textoFila.TrimEnd, _
                             Me.dgResultado.Font, 500, sf)
                     End If
                 Next
@@ -250,6 +254,9 @@ Public Class AyudaF4
             End If
         Next
 
+        sf.Dispose()
+        g.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -264,19 +271,22 @@ Public Class AyudaF4
 
         'Comprueba que tipo de dato es
         If tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.String")) Then
-            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & Replace(txtBuscar.Text, "'", "''") & "%'")
+            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & EscaparLike(Replace(txtBuscar.Text, "'", "''")) & "%'")
         ElseIf tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.DateTime")) Then
             Try
                 Dim fechaFiltro As Date = CDate(txtBuscar.Text)
                 listaColumnas = tablaDatos.Select(columnaBusq1 & " = '" & txtBuscar.Text & "'")
             Catch ex As Exception
                 listaColumnas = tablaDatos.Select(columnaBusq1 & " IS NULL")
-                ' Changing Text raises TextChanged, so Buscar re-enters before this call returns.
-                txtBuscar.Text = String.Empty
+                ' The text is kept so a date can be typed one character at a time.
             End Try
         Else
             If txtBuscar.Text <> String.Empty Then
-                listaColumnas = tablaDatos.Select(columnaBusq1 & " = " & txtBuscar.Text)
+                Try
+                    listaColumnas = tablaDatos.Select(columnaBusq1 & " = " & txtBuscar.Text)
+                Catch ex As InvalidExpressionException
+                    listaColumnas = New DataRow() {}
+                End Try
             Else
                 listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '%'")
             End If
@@ -308,21 +318,21 @@ Public Class AyudaF4
             If Me.columnaBusq2 <> String.Empty Then
                 If Me.tablaDatos.Columns.Item(columnaBusq2).DataType.Equals(Type.GetType("System.String")) _
                     Or Me.tablaDatos.Columns.Item(columnaBusq2).DataType.Equals(Type.GetType("System.DateTime")) Then
-                    listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = '" & dgResultado.Item(dgResultado.CurrentRowIndex, 0) & _
-                                    "' AND " & Me.columnaBusq2 & " = '" & dgResultado.Item(dgResultado.CurrentRowIndex, 1) & "'")
+                    listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = '" & TextoFiltro(dgResultado.Item(dgResultado.CurrentRowIndex, 0)) & _
+                                    "' AND " & Me.columnaBusq2 & " = '" & TextoFiltro(dgResultado.Item(dgResultado.CurrentRowIndex, 1)) & "'")
                 Else
-                    listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = '" & dgResultado.Item(dgResultado.CurrentRowIndex, 0) & _
+                    listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = '" & TextoFiltro(dgResultado.Item(dgResultado.CurrentRowIndex, 0)) & _
                                     "' AND " & Me.columnaBusq2 & " = " & dgResultado.Item(dgResultado.CurrentRowIndex, 1))
                 End If
             Else
-                listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = '" & dgResultado.Item(dgResultado.CurrentRowIndex, 0) & "'")
+                listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = '" & TextoFiltro(dgResultado.Item(dgResultado.CurrentRowIndex, 0)) & "'")
             End If
         Else
             If Me.columnaBusq2 <> String.Empty Then
                 If Me.tablaDatos.Columns.Item(columnaBusq2).DataType.Equals(Type.GetType("System.String")) _
                     Or Me.tablaDatos.Columns.Item(columnaBusq2).DataType.Equals(Type.GetType("System.DateTime")) Then
                     listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = " & dgResultado.Item(dgResultado.CurrentRowIndex, 0) & _
-                                    " AND " & Me.columnaBusq2 & " = '" & dgResultado.Item(dgResultado.CurrentRowIndex, 1) & "'")
+                                    " AND " & Me.columnaBusq2 & " = '" & TextoFiltro(dgResultado.Item(dgResultado.CurrentRowIndex, 1)) & "'")
                 Else
                     listaColumnas = Me.tablaVirtual.Select(Me.columnaBusq1 & " = " & dgResultado.Item(dgResultado.CurrentRowIndex, 0) & _
                                     " AND " & Me.columnaBusq2 & " = " & dgResultado.Item(dgResultado.CurrentRowIndex, 1))
@@ -366,5 +376,21 @@ Public Class AyudaF4
     Private Sub Aceptar()
         Me.Aceptar(MouseButtons, EventArgs.Empty)
     End Sub
+
+    Private Function EscaparLike(ByVal texto As String) As String
+        Dim resultado As New System.Text.StringBuilder
+        For Each c As Char In texto
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                resultado.Append("[").Append(c).Append("]")
+            Else
+                resultado.Append(c)
+            End If
+        Next
+        Return resultado.ToString()
+    End Function
+
+    Private Function TextoFiltro(ByVal valor As Object) As String
+        Return Replace(valor & "", "'", "''")
+    End Function
 End Class
 End Namespace

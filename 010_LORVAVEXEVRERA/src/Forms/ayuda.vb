@@ -238,6 +238,7 @@ Partial Public Class ayuda
             End If
         Next ir
         gr.Dispose()
+        sf.Dispose()
         Me.customGrid_1.TableStyles(0).GridColumnStyles(index).Width = (w)
         Return (w + 10)
     End Function
