@@ -92,6 +92,11 @@ Public Class Calculadora
     End Sub
     Private Sub btnPunto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPunto.Click
 
+        If limpia Then
+            Display.Clear()
+            limpia = False
+        End If
+
         ' Only one point is allowed. On an empty display a "0" is put in front, giving "0.".
         If Me.Display.Text.IndexOf(".") >= 0 Then
             GoTo Salir
@@ -124,6 +129,20 @@ Salir:
         Display.SelectionStart = Len(Display.Text)
 
     End Sub
+    Private Function OperacionPendiente(ByVal a As Double, ByVal b As Double) As Double
+        Select Case char_contOperacion
+            Case "+"c
+                Return a + b
+            Case "-"c
+                Return a - b
+            Case "*"c
+                Return a * b
+            Case "/"c
+                Return a / b
+            Case Else
+                Return b
+        End Select
+    End Function
     Private Sub btnDividido_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDividido.Click
 
         operandofijado = True
@@ -137,10 +156,10 @@ Salir:
             ' or error text, so an error message still on the display counts as zero here.
             operando2 = Val(Display.Text)
 
-            ' A zero divisor, which includes empty or error text, shows a message and drops the
-            ' pending operator. operando1 is kept.
-            If operando2 <> 0 Then
-                operando1 /= operando2
+            ' A pending division by zero, which includes empty or error text, shows a message and
+            ' drops the pending operator. operando1 is kept.
+            If operando2 <> 0 Or char_contOperacion <> "/"c Then
+                operando1 = OperacionPendiente(operando1, operando2)
             Else
                 Display.Text = "Error:División por cero"
                 limpia = True
@@ -150,7 +169,7 @@ Salir:
                 Exit Sub
             End If
 
-            Display.Text = operando1
+            Display.Text = operando1.ToString(System.Globalization.CultureInfo.InvariantCulture)
 
         Else
 
@@ -179,9 +198,9 @@ Salir:
         If Operadorfijado Then
             operando2 = Val(Display.Text)
             ' operando es igual al operando por el operando2 (por es un ejemplo)
-            operando1 *= operando2
+            operando1 = OperacionPendiente(operando1, operando2)
             'asignamos al display
-            Display.Text = operando1
+            Display.Text = operando1.ToString(System.Globalization.CultureInfo.InvariantCulture)
         Else
             'Si no existe el operandofijado
             'lo asignamos a ese operando el valor de display
@@ -206,9 +225,9 @@ Salir:
         If Operadorfijado Then
             operando2 = Val(Display.Text)
             ' operando es igual al operando por el operando2 (por es un ejemplo)
-            operando1 -= operando2
+            operando1 = OperacionPendiente(operando1, operando2)
             'asignamos al display
-            Display.Text = operando1
+            Display.Text = operando1.ToString(System.Globalization.CultureInfo.InvariantCulture)
         Else
             'Si no existe el operandofijado
             'lo asignamos a ese operando el valor de display
@@ -234,9 +253,9 @@ Salir:
         If Operadorfijado Then
             operando2 = Val(Display.Text)
             ' operando es igual al operando por el operando2 (por es un ejemplo)
-            operando1 += operando2
+            operando1 = OperacionPendiente(operando1, operando2)
             'asignamos al display
-            Display.Text = operando1
+            Display.Text = operando1.ToString(System.Globalization.CultureInfo.InvariantCulture)
         Else
             'Si no existe el operandofijado
             'lo asignamos a ese operando el valor de display
@@ -294,7 +313,7 @@ Salir:
         Operadorfijado = False
 
         ' asignamos el resultado al display
-        Display.Text = temp
+        Display.Text = temp.ToString(System.Globalization.CultureInfo.InvariantCulture)
         ' operando1 es el resultado precisamente
         ' por si quieres iniciar una operación nueva, en cualquier momento
         ' sin limpiar resultado
@@ -309,7 +328,7 @@ Salir:
     End Sub
     Private Sub btnInvertir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInvertir.Click
         ' Val turns non-numeric text into 0. limpia makes the next digit start a new number.
-        Display.Text = -Val(Display.Text)
+        Display.Text = (-Val(Display.Text)).ToString(System.Globalization.CultureInfo.InvariantCulture)
         limpia = True
 
         Display.Focus()
@@ -321,12 +340,12 @@ Salir:
 
         Try
 
-            ' CDbl uses the current culture and throws on empty or non-numeric text, which lands
-            ' in the Catch.
-            num = CDbl(Display.Text)
+            ' The display always shows "." as the decimal point. Parse throws on empty or
+            ' non-numeric text, which lands in the Catch.
+            num = Double.Parse(Display.Text, System.Globalization.CultureInfo.InvariantCulture)
 
             If num <> 0 Then
-                Display.Text = 1 / num
+                Display.Text = (1 / num).ToString(System.Globalization.CultureInfo.InvariantCulture)
             Else
                 Display.Text = "Error : división por cero"
             End If
@@ -334,36 +353,39 @@ Salir:
         Catch
             Display.Text = "Error : No es un número"
         End Try
+        limpia = True
 
     End Sub
     Private Sub btnLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLog.Click
 
         Try
-            If CDbl(Display.Text) < 0 Then
+            If Double.Parse(Display.Text, System.Globalization.CultureInfo.InvariantCulture) < 0 Then
                 Display.Text = "Error : No es un número"
             Else
                 ' Math.Log is the natural logarithm: 100 gives about 4.605. Zero raises no
                 ' exception and gives negative infinity, so the Catch does not see it.
-                Display.Text = Math.Log(CDbl(Display.Text))
+                Display.Text = Math.Log(Double.Parse(Display.Text, System.Globalization.CultureInfo.InvariantCulture)).ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
         Catch
             Display.Text = "Error : no se puede calcular"
         End Try
+        limpia = True
 
     End Sub
     Private Sub btnRaiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRaiz.Click
 
         Try
-            ' CDbl throws for empty or non-numeric text, and the Catch turns that into a message.
+            ' Parse throws for empty or non-numeric text, and the Catch turns that into a message.
             ' The root itself is taken with Val.
-            If CDbl(Display.Text) < 0 Then
+            If Double.Parse(Display.Text, System.Globalization.CultureInfo.InvariantCulture) < 0 Then
                 Display.Text = "Error : no se puede calcular la raíz cuadrada de un número negativo"
             Else
-                Display.Text = Math.Sqrt(Val(Display.Text))
+                Display.Text = Math.Sqrt(Val(Display.Text)).ToString(System.Globalization.CultureInfo.InvariantCulture)
             End If
         Catch
             Display.Text = "Error : No es un número"
         End Try
+        limpia = True
 
     End Sub
     Private Sub btnMMas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMMas.Click
@@ -374,7 +396,8 @@ Salir:
         memoria -= Val(Display.Text)
     End Sub
     Private Sub btnMR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMR.Click
-        Display.Text = Me.memoria.ToString
+        Display.Text = Me.memoria.ToString(System.Globalization.CultureInfo.InvariantCulture)
+        limpia = True
     End Sub
     Private Sub btnMC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMC.Click
         memoria = 0
