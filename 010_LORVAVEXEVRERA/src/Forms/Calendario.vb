@@ -24,6 +24,8 @@ Public Class Calendario
    End If
   End If
 
+  Fecha_ = Me.cal_Calendar.SelectionStart
+
   txt.Dispose()
   dTP.Dispose()
 
