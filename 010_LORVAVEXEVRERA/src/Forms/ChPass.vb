@@ -116,7 +116,7 @@ Public Class ChPass
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnContinuar.Click
-        formPermisivos.login()
+        If formPermisivos IsNot Nothing Then formPermisivos.login()
     End Sub
 End Class
 End Namespace
