@@ -13,6 +13,7 @@ Public Class xFrmSimpleLookUpSelector
     Private Sub BtnSing_Click(sender As Object, e As EventArgs) Handles btnSing.Click
         ' OK marks a save; the cancel button already returns Cancel through its designer
         ' DialogResult.
+        If Not ValidInput() Then Return
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
