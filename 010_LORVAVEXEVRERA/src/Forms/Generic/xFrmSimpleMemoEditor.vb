@@ -7,6 +7,7 @@ Public Class xFrmSimpleMemoEditor
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        If Not ValidateData() Then Exit Sub
         ' OK tells the caller to keep the text; closing through btnCancel leaves its designer-set
         ' Cancel result instead.
         Me.DialogResult = Windows.Forms.DialogResult.OK
