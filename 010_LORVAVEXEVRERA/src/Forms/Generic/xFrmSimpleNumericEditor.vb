@@ -15,6 +15,7 @@ Public Class xFrmSimpleNumericEditor
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        If Not Validar() Then Return
         ' btnOK sets no DialogResult itself, so set OK here or ShowDialog reports Cancel.
         Me.DialogResult = DialogResult.OK
         Me.Close()
