@@ -287,6 +287,7 @@ Public Class Mensajes
                 ' namespace stops Escape from closing them. Other child types fall through to
                 ' RegresarOpciones.
                 If TipoControl = "LORVAVEX.EVRERA.Controls.CTRL_MENSAJES" Or
+                    TipoControl = "LORVAVEX.EVRERA.Controls.CTRL_LISTA" Or
                     TipoControl = "LORVAVEX.EVRERA.Controls.CTRL_DETALLE" Or
                     TipoControl = "LORVAVEX.EVRERA.Controls.BuscarForm_New" Then
 
