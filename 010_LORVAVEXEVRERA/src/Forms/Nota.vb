@@ -12,6 +12,10 @@ Partial Public Class Nota
     ''' Empty by default, so the constructors without an index key the note by control name alone.
     ''' </summary>
     Private xIndexCtrl As String = String.Empty
+    ''' <summary>
+    ''' Initial text of the note box. Empty unless the constructor with a message sets it.
+    ''' </summary>
+    Private xMsg As String = String.Empty
 
 #Region "Control de Formulario"
 
@@ -55,6 +59,7 @@ Partial Public Class Nota
 
         Me.xctrl = ctrl
         Me.tNota.Text = msg
+        Me.xMsg = msg
         Me.ShowInTaskbar = False
 
     End Sub
@@ -106,8 +111,8 @@ Partial Public Class Nota
 
         End If
 
-        'Limpio el texto del textbox
-        Me.tNota.Text = String.Empty
+        'Asigno el texto inicial del textbox
+        Me.tNota.Text = Me.xMsg
 
         'Identificadores del formulario y control que accedo
         Me.xFormName = Me.xctrl.FindForm.Name
@@ -333,7 +338,7 @@ Partial Public Class Nota
 
             Me.xsql.DataAdapter.Update(Me.xds.Tables("paramnota"))
 
-            Me.xds.Tables("paramupdate").AcceptChanges()
+            Me.xds.Tables("paramnota").AcceptChanges()
 
         Catch ex As Exception
 
