@@ -70,6 +70,7 @@ Public Class Preguntar
                 Me.DataAdapter.Fill(Me.DataSet)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Me.btn_GUARDAR.Enabled = False
             End Try
             ' The capture group moves up into the space of the hidden folio row, and the buttons
             ' move up past the hidden edit group. With the designer sizes the new height is 232 +
@@ -126,23 +127,25 @@ Public Class Preguntar
         Dim idsucursal As Integer
         Try
             If Not Me.DataSet Is Nothing Then
-                If Me.DataSet.Tables(0).Rows.Count > 0 Then
-                    ' Takes qFolio from the last row in fill order, not a maximum, and the SELECT
-                    ' has no ORDER BY. Rows saved in this session are appended to the same table,
-                    ' so consecutive saves count on from them. Rows inserted elsewhere after Load
-                    ' are not seen. Example: a last row with qFolio 57 gives the new question 58.
-                    Dim idsucursala As Integer = CInt(Me.DataSet.Tables(0).Rows(Me.DataSet.Tables(0).Rows.Count - 1)("qFolio"))
-                    idsucursal = idsucursala
-                End If
+                ' Reads the highest qFolio from the server at save time, so rows saved in this
+                ' session or inserted elsewhere after Load are counted. Example: a highest
+                ' qFolio of 57 gives the new question 58.
+                Using conexion As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_PASS)
+                    Using comando As New SqlCommand("SELECT ISNULL(MAX(qFolio), 0) FROM tPREGUNTAS", conexion)
+                        conexion.Open()
+                        idsucursal = CInt(comando.ExecuteScalar())
+                    End Using
+                End Using
             Else
                 Dim Zero As Integer = 0
                 idsucursal = Zero
             End If
             ' Returns 0 for a missing DataSet or an empty table. After an error the message is
-            ' shown and the function falls through, also returning 0.
+            ' shown and -1 is returned.
             Return idsucursal
         Catch ex As Exception
             MessageBox.Show("Error consultar Sucursal " & ex.Message)
+            Return -1
         End Try
     End Function
 
@@ -367,12 +370,12 @@ Public Class Preguntar
             ' This is the inverse of the mapping in GrabarPregunta, and the two lists must change
             ' together. ND has no radio button, so it leaves the selection as it is.
             Select Case Me.Fila("RolRecibe")
-                Case "Review" : Me.rbtn100Si.Select()
-                Case "Coordinador" : Me.rbtn100No.Select()
+                Case "Review" : Me.rbtn100Si.Checked = True
+                Case "Coordinador" : Me.rbtn100No.Checked = True
                 Case "ND"
-                Case "Abogado" : Me.rbtn70_100.Select()
-                Case "Otro" : Me.rbtn70.Select()
-                Case Else : Me.rbtn100Si.Select()
+                Case "Abogado" : Me.rbtn70_100.Checked = True
+                Case "Otro" : Me.rbtn70.Checked = True
+                Case Else : Me.rbtn100Si.Checked = True
             End Select
 
             Me.txt_folio.Text = Me.Fila("qFolio")
@@ -523,7 +526,9 @@ Public Class Preguntar
         Next i
         Me.Fila("ResponsableReview") = Me.userInitials
         Me.Fila("NOMBRE_REVIEW") = Me.userName
-        Me.Fila("qFolio") = Me.ultimafolio() + 1
+        Dim folio As Integer = Me.ultimafolio()
+        If folio < 0 Then Return
+        Me.Fila("qFolio") = folio + 1
         Me.Fila("TEMA") = Trim(Me.txt_no_tema.Text)
         Me.Fila("RECIBE_NOM") = Trim(Me.lbl_tema_conf.Text)
         Me.Fila("RECIBE_INICIALES") = Trim(Me.txt_tema_conf.Text)
@@ -550,8 +555,7 @@ Public Class Preguntar
         Me.Fila("RolRecibe") = rol
         Me.Fila.EndEdit()
         ' Linking the builder to the adapter lets Update generate the INSERT from the adapter's
-        ' SELECT. The saved row stays in the table, which is what ultimafolio reads on the next
-        ' save.
+        ' SELECT. The saved row stays in the table.
         Me.CmdBuilder.DataAdapter = Me.DataAdapter
         Me.DataSet.Tables(0).Rows.Add(Me.Fila)
         Me.DataAdapter.Update(Me.DataSet)
@@ -602,8 +606,9 @@ Public Class Preguntar
             End If
         Catch ex As Exception
             MessageBox.Show("UNEXPECTED ERROR:" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace)
+            Return False
         End Try
-        ' Only failed validation returns False. A zero-row update or a caught database error still
+        ' Failed validation or a caught database error returns False. A zero-row update still
         ' returns True, and the click handler then disposes the form.
         Return True
     End Function
@@ -656,6 +661,7 @@ Public Class Preguntar
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show("UNEXPECTED ERROR:" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace)
             Exit Sub
         End Try
@@ -688,6 +694,10 @@ Public Class Preguntar
         ' ControlBox is off, so this button and Esc, through CancelButton, are the ways to close
         ' the form.
         Me.Dispose()
+    End Sub
+
+    Private Sub Preguntar_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        If Not Me.oConn2 Is Nothing Then Me.oConn2.Dispose()
     End Sub
 End Class
 End Namespace
