@@ -24,13 +24,16 @@ Public Class Preguntas
         If iniciales IsNot Nothing Then
             daGridEstado.SelectCommand.Parameters.AddWithValue("@iniciales", iniciales)
         End If
+        Dim dsNuevo As DataSet
         Try
-            ds = New DataSet()
+            dsNuevo = New DataSet()
             daGridEstado.MissingSchemaAction = MissingSchemaAction.AddWithKey
-            daGridEstado.Fill(ds)
+            daGridEstado.Fill(dsNuevo)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
+        ds = dsNuevo
         Dim iTotalColums As Integer = encabezados.Length
         Dim grdTextCol(encabezados.Length) As DataGridTextBoxColumn
         Dim dc As DataColumn
@@ -72,6 +75,7 @@ Public Class Preguntas
         Dim grdSqlCon As SqlConnection = New SqlConnection
         grdSqlCon.ConnectionString = [GLOBAL].CONFIG.CONN_STRING_PASS
         grdSqlCon.Open()
+        grdSqlCon.Close()
     End Sub
 
     ''' <summary>
@@ -143,9 +147,9 @@ Public Class Preguntas
     ''' Also handles btnQuit, so that button opens the selected row too.
     ''' </summary>
     Private Sub grdDataGrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDataGrid.DoubleClick, btnQuit.Click
-        If (ds.Tables(0).Rows.Count <> 0) AndAlso (ds.Tables(0).Rows.Count >= grdDataGrid.CurrentRowIndex) Then
+        If ds IsNot Nothing AndAlso (ds.Tables(0).Rows.Count <> 0) AndAlso (ds.Tables(0).Rows.Count > grdDataGrid.CurrentRowIndex) Then
             Dim i As New Preguntar
-            i.Fila = ds.Tables(0).Rows(grdDataGrid.CurrentRowIndex)
+            i.Fila = ds.Tables(0).DefaultView(grdDataGrid.CurrentRowIndex).Row
             i.Columnas = ds.Tables(0).Columns
             i.Editar = False
             i.AllowAnswerEdit = True
