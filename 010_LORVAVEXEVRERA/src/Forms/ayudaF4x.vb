@@ -174,13 +174,15 @@ Partial Public Class ayudaF4x
         ' CD.
         sp = Split(Me.TextBox1.Text, "#")
         Dim V0 As String = EscaparLike(sp(0))
-        If Me.mSeparadores = 1 Then
+        If Me.mSeparadores >= 1 Then
             Dim V1 As String = EscaparLike(sp(1))
             Me.mTexto1 = V1
-        ElseIf Me.mSeparadores = 2 Then
+        End If
+        If Me.mSeparadores >= 2 Then
             Dim V2 As String = EscaparLike(sp(2))
             Me.mTexto2 = V2
-        ElseIf Me.mSeparadores = 3 Then
+        End If
+        If Me.mSeparadores >= 3 Then
             Dim V3 As String = EscaparLike(sp(3))
             Me.mTexto3 = V3
         End If
@@ -324,6 +326,7 @@ Partial Public Class ayudaF4x
         Next
         ' The Graphics comes from the grid handle and is released before the width is written.
         G.Dispose()
+        measureFormat.Dispose()
         Me.DataGrid1.TableStyles.Item(0).GridColumnStyles.Item(nCol).Width = w2
         Return w2 + 10
     End Function
@@ -341,7 +344,7 @@ Partial Public Class ayudaF4x
         ' Does nothing while the filter leaves no rows, so the dialog stays open.
         If mTabla.DefaultView.Count > 0 Then
             Dim c As DataGridCell = New DataGridCell(Me.DataGrid1.CurrentRowIndex, 0)
-            Dim str As String = Me.DataGrid1(c)
+            Dim str As String = Convert.ToString(Me.DataGrid1(c))
             Dim dr() As DataRow
             ' The pattern has no wildcards, so it matches the whole value. Only the first matching
             ' row is kept.
