@@ -260,22 +260,26 @@ Public Class ayudaF4x__CxC
         Dim Cadena As String = ""
         ncolon = Contar_(Me.txtValor.Text, "-")
         Dim vcampof As String
-        Dim arrDato As String() = Split(Me.txtValor.Text, "-")
+        Dim arrDato As String() = Split(Me.txtValor.Text.Replace("'", "''"), "-")
         Dim vsubc1 As String = arrDato(0)
 
-        If ncolon = 1 Then
+        If ncolon >= 1 Then
             Dim vsubc2 As String = arrDato(1)
             valfiltro2 = vsubc2
-        ElseIf ncolon = 2 Then
+        End If
+        If ncolon >= 2 Then
             Dim vsubc2 As String = arrDato(2)
             valfiltro3 = vsubc2
-        ElseIf ncolon = 3 Then
+        End If
+        If ncolon >= 3 Then
             Dim vsubc2 As String = arrDato(3)
             valfiltro4 = vsubc2
-        ElseIf ncolon = 4 Then
+        End If
+        If ncolon >= 4 Then
             Dim vsubc2 As String = arrDato(4)
             valfiltro5 = vsubc2
-        ElseIf ncolon = 5 Then
+        End If
+        If ncolon >= 5 Then
             Dim vsubc2 As String = arrDato(5)
             valfiltro6 = vsubc2
         End If
@@ -310,15 +314,15 @@ Public Class ayudaF4x__CxC
         ElseIf ncolon = 0 Then
             Cadena = "(" & vcampof & "='" & vsubc1 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
         ElseIf ncolon = 1 Then
-            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " AND " & vcampof & "='" & valfiltro2 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
+            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " OR " & vcampof & "='" & valfiltro2 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
         ElseIf ncolon = 2 Then
-            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " AND " & vcampof & "='" & valfiltro2 & "' " & " AND " & vcampof & "='" & valfiltro3 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
+            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " OR " & vcampof & "='" & valfiltro2 & "' " & " OR " & vcampof & "='" & valfiltro3 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
         ElseIf ncolon = 3 Then
-            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " AND " & vcampof & "='" & valfiltro2 & "' " & " AND " & vcampof & "='" & valfiltro3 & "' " & " AND " & vcampof & "='" & valfiltro4 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
+            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " OR " & vcampof & "='" & valfiltro2 & "' " & " OR " & vcampof & "='" & valfiltro3 & "' " & " OR " & vcampof & "='" & valfiltro4 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
         ElseIf ncolon = 4 Then
-            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " AND " & vcampof & "='" & valfiltro2 & "' " & " AND " & vcampof & "='" & valfiltro3 & "' " & " AND " & vcampof & "='" & valfiltro4 & "' " & "AND " & vcampof & "='" & valfiltro5 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
+            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " OR " & vcampof & "='" & valfiltro2 & "' " & " OR " & vcampof & "='" & valfiltro3 & "' " & " OR " & vcampof & "='" & valfiltro4 & "' " & "OR " & vcampof & "='" & valfiltro5 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
         ElseIf ncolon = 5 Then
-            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " AND " & vcampof & "='" & valfiltro2 & "' " & " AND " & vcampof & "='" & valfiltro3 & "' " & " AND " & vcampof & "='" & valfiltro4 & "' " & "AND " & vcampof & "='" & valfiltro5 & "' " & "AND " & vcampof & "='" & valfiltro6 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
+            Cadena = "(" & vcampof & "='" & vsubc1 & "' " & " OR " & vcampof & "='" & valfiltro2 & "' " & " OR " & vcampof & "='" & valfiltro3 & "' " & " OR " & vcampof & "='" & valfiltro4 & "' " & "OR " & vcampof & "='" & valfiltro5 & "' " & "OR " & vcampof & "='" & valfiltro6 & "' " & ")" & IIf(Cadena.Trim() = String.Empty, Cadena, " AND " & Cadena)
         End If
 
         Me.fDataSource.DefaultView.RowFilter = Cadena
@@ -428,7 +432,7 @@ Public Class ayudaF4x__CxC
     Private Sub CrearMaquetacion_()
         Dim i As Integer
         Dim Numeroc As Double = 0
-        Dim nColumnas As Integer = Me.DataGrid.DataSource.DefaultTableName.Count
+        Dim nColumnas As Integer = CType(Me.DataGrid.DataSource, DataTable).Columns.Count
         'Calcular el ancho de cada columna
         For i = 0 To Me.ncamposoc - 1
             Numeroc += During(i)
@@ -443,9 +447,9 @@ Public Class ayudaF4x__CxC
         Dim vcampo As String = DataGrid.TableStyles(0).GridColumnStyles(e).MappingName
 
         ' Crearemos un objeto grafico
-        Dim grafico As Graphics = Graphics.FromHwnd(Me.DataGrid.Handle)
+        Using grafico As Graphics = Graphics.FromHwnd(Me.DataGrid.Handle)
         ' Y un objeto StringFormat
-        Dim formato As New StringFormat(StringFormat.GenericTypographic)
+        Using formato As New StringFormat(StringFormat.GenericTypographic)
 
         ' Y un objeto SizeF para capturar la anchura 
         Dim tamaño As SizeF = grafico.MeasureString(DataGrid.TableStyles(0).GridColumnStyles(e).HeaderText, DataGrid.Font, 500, formato)
@@ -461,7 +465,8 @@ Public Class ayudaF4x__CxC
         Next
 
         ' Por ultimo se liberan los recursos del objeto grafico 
-        grafico.Dispose()
+        End Using
+        End Using
 
         Me.DataGrid.TableStyles(0).GridColumnStyles(e).Width = iNumColumnas
 
@@ -513,7 +518,7 @@ Public Class ayudaF4x__CxC
 
             Dim vvaloredocta As String
             Dim ColActual As New System.Windows.Forms.DataGridCell(Me.DataGrid.CurrentRowIndex, 0)
-            vvaloredocta = Me.DataGrid(ColActual)
+            vvaloredocta = Convert.ToString(Me.DataGrid(ColActual)).Replace("'", "''")
             Dim objArray() As DataRow = Me.fDataSource.Select("" & vcampo1 & "='" & vvaloredocta & "'")
             If objArray.Length > 0 Then
                 Me.fSelectedRow = objArray(0)
@@ -544,7 +549,7 @@ Public Class ayudaF4x__CxC
 
                 Dim vCodigoCartera As String
                 Dim ColActual As New System.Windows.Forms.DataGridCell(Me.DataGrid.CurrentRowIndex, 0)
-                vCodigoCartera = Me.DataGrid(ColActual)
+                vCodigoCartera = Convert.ToString(Me.DataGrid(ColActual)).Replace("'", "''")
                 Dim objArray() As DataRow = Me.fDataSource.Select(Me.vcampo1 & "='" & vCodigoCartera & "'")
                 If objArray.Length > 0 Then
                     vcodigoFactura = CInt(objArray(0).Item("vcodigofact"))
@@ -554,12 +559,13 @@ Public Class ayudaF4x__CxC
 
             Dim Cadena As String = [GLOBAL].gUsuario.Login & "-" & [GLOBAL].gUsuario.Password & "|" & vcodigoFactura
             Dim p1 As New ProcessStartInfo(Path, Cadena)
-            Dim Proceso As New Process With {
+            Using Proceso As New Process With {
                 .StartInfo = p1
             }
             Proceso.Start()
 
             Proceso.WaitForExit()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Ocurrio un error al llamar el formulario de Factura => " & ex.Message)
         End Try
