@@ -91,7 +91,7 @@ Public Class ayudaMultiple
             ' Accepted only when at least one row but not every row is checked; none or all
             ' checked gives CANCEL.
             If itemsChecked.Count < clcRegistros.Items.Count And itemsChecked.Count <> 0 Then
-                ReDim mValores(itemsChecked.Count)
+                ReDim mValores(itemsChecked.Count - 1)
                 If itemsChecked.Count < mDataSource.Rows.Count Then
                     For Each item As Object In itemsChecked
                         ' Checked indices are used as positions in DataSource.Rows, so the list
