@@ -147,12 +147,12 @@ Public Class ayudaMultiplex
     Private Sub btnQuitar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnQuitar.Click
         Try
             Dim a As ListViewItem
-            ' This ticks every entry.
+            ' This unticks every entry.
             For Each a In Me.lstMult.Items
-                a.Checked = True
+                a.Checked = False
             Next
         Catch ex As System.Exception
-            MessageBox.Show("Ocurrió un error al marcar los elementos. Nombre: " & ex.TargetSite.Name & " Mensaje: " & ex.Message, "Fallando", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show("Ocurrió un error al desmarcar los elementos. Nombre: " & ex.TargetSite.Name & " Mensaje: " & ex.Message, "Fallando", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
 
@@ -252,6 +252,7 @@ Public Class ayudaMultiplex
             End If
         Next
         DrawAt.Dispose()
+        sf.Dispose()
         Return CInt(iTextWdth + 20)
     End Function
 
