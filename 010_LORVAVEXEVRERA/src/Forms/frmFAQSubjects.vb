@@ -74,7 +74,11 @@ Public Class frmFAQSubjects
         Fila_ = dt.NewRow
         Fila_("NM_SUBJECT") = txtConceptName.Text.Trim()
         ' Next excludes its upper bound, so new IDs fall between 1000 and 9999.
-        Fila_("ID_SUBJECT") = ObjRandom_.Next(1000, 10000)
+        Dim NewId_ As Integer
+        Do
+            NewId_ = ObjRandom_.Next(1000, 10000)
+        Loop While dt.[Select]("ID_SUBJECT = " & NewId_).Length > 0
+        Fila_("ID_SUBJECT") = NewId_
 
         dt.Rows.Add(Fila_)
         lstSubject.SelectedValue = Fila_("ID_SUBJECT")
