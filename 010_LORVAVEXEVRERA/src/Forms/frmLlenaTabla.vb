@@ -46,6 +46,7 @@ Public Class frmLlenaTabla
     End Sub
 
     Private Sub Llenatablas()
+        Dim cn As SqlClient.SqlConnection = Nothing
         Try
 
             Me.Cursor = Cursors.WaitCursor
@@ -57,16 +58,14 @@ Public Class frmLlenaTabla
             Catch ex As Exception
 
             End Try
-            Dim cn As New SqlClient.SqlConnection(Me.conectionString)
-            ' The count command keeps the text from the first SELECT on, upper-cased, under
-            ' read-uncommitted isolation with a NOLOCK hint. Without any SELECT, Mid gets a start
-            ' of 0 and throws.
-            Dim cm As New SqlClient.SqlCommand(" SET TRANSACTION ISOLATION LEVEL READ UNCOMMITTED " + Mid(Me._query.Trim.ToUpper, InStr(Me._query.Trim.ToUpper, "SELECT")) + " WITH(NOLOCK)", cn)
+            cn = New SqlClient.SqlConnection(Me.conectionString)
+            ' The count command runs the query under read-uncommitted isolation and counts the
+            ' rows it returns.
+            Dim cm As New SqlClient.SqlCommand(" SET TRANSACTION ISOLATION LEVEL READ UNCOMMITTED " + Me._query, cn)
             cn.Open()
             Me.MB01.Visible = True
-            ' The scalar must come back as an Integer. Any other type or DBNull makes DirectCast
-            ' throw.
-            Me.MB01.Maximum = DirectCast(cm.ExecuteScalar, Integer)
+            ' The rows are counted on a reader that is closed before the table is loaded.
+            Me.MB01.Maximum = ContarFilas(cm)
             Dim resp As DialogResult = DialogResult.Yes
             If MB01.Maximum > 2000 Then
                 resp = MessageBox.Show("La Consulta a ejecutar tiene " & MB01.Maximum & " registros." & vbCrLf & "¿Desea Continuar?", "Preguntas", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -104,13 +103,25 @@ Public Class frmLlenaTabla
             End If
 
         Catch ex As Exception
+            Me._table = Nothing
             MessageBox.Show("OCURRIO UN ERROR INESPERADO En la Consulta." & vbCrLf & ex.TargetSite.Name.Trim & vbCrLf & ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If cn IsNot Nothing Then cn.Dispose()
             MB01.Visible = False
             Me.Cursor = Cursors.Default
         End Try
 
     End Sub
+
+    Private Function ContarFilas(ByVal cm As SqlClient.SqlCommand) As Integer
+        Dim cuenta As Integer = 0
+        Using drc As SqlClient.SqlDataReader = cm.ExecuteReader
+            While drc.Read
+                cuenta += 1
+            End While
+        End Using
+        Return cuenta
+    End Function
 
 
 End Class
