@@ -111,8 +111,7 @@ Public Class frmPagosAfactura
             ' rows.
             If lEsconderVentanaVacia Then
                 If (dtResultado.Rows.Count = 0) Then
-                    Me.Close()
-                    Me.Dispose()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 End If
             End If
 
