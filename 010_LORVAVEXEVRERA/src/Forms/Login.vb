@@ -42,6 +42,9 @@ Public Class Login
             ' The profile is copied field by field into the existing mUsuario. An object passed to
             ' the second constructor is therefore filled in place for the caller.
             Dim us As Classes.CLS_USUARIO = Classes.CLS_USUARIO.GetUsuaurioByLogin_(txtLogin.Text)
+            ' The limits are checked before anything is copied: a refused user leaves mUsuario as
+            ' it was, and the form stays open.
+            If Not ValidarLimitaciones(us) Then Exit Sub
             'CLS_USUARIO con los datos completos
             mUsuario.ID = us.ID
             mUsuario.Nombre = us.Nombre
@@ -70,11 +73,7 @@ Public Class Login
             mUsuario.GroupCode = us.GroupCode
             mUsuario.PositionCode = us.PositionCode
 
-            ' The form closes only when every limit passes. Otherwise it stays open, and mUsuario
-            ' already holds the loaded profile.
-            If ValidarLimitaciones(mUsuario) Then
-                Me.Close()
-            End If
+            Me.Close()
 
         Else
             ' A failed login keeps what was typed, with Nivel 99 and Existe False. When the login

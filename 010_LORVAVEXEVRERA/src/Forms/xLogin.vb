@@ -42,6 +42,9 @@ Public Class xLogin
         ' receives that form.
         If CLS_USUARIO.ExistUsuario_(txtUsuario.Text, txtContraseña.Text) Then
             objUsuario = CLS_USUARIO.GetUsuaurioByLogin_(txtUsuario.Text)
+            ' The schedule is checked before anything is copied: a refused user leaves the
+            ' caller's object as it was, and the form stays open.
+            If Not validaHorario_(objUsuario) Then Return
             ' Fields are copied into the existing object rather than replacing the reference, so a
             ' caller that passed its own CLS_USUARIO to the constructor sees the loaded values in
             ' that same object.
@@ -78,11 +81,7 @@ Public Class xLogin
             Me._Usuario.PositionCode = objUsuario.PositionCode
 
 
-            ' The form closes only when the schedule allows entry. Otherwise it stays open, with
-            ' the profile already loaded and Existe set to True.
-            If validaHorario_(Me._Usuario) = True Then
-                Me.Close()
-            End If
+            Me.Close()
 
         Else
             ' A failed login still records the typed login, with Nivel 99 and Existe False. When
