@@ -200,10 +200,10 @@ Public NotInheritable Class Funciones
                 _sql.AppendFormat("'{0}', ", SystemInformation.ComputerName)
                 _sql.AppendFormat("'{0}', ", [GLOBAL].SateliteProductName)
                 _sql.AppendFormat("'{0}', ", sqlEscape(formName))
-                _sql.AppendFormat("'{0}', ", sqlEscape(mUser.Iniciales))
                 _sql.AppendFormat("{0}, ", element)
                 _sql.AppendFormat("'{0}', ", "PROCNASA")
-                _sql.AppendFormat("'{0}', ", sqlEscape(mUser.Nombre))
+                _sql.AppendFormat("'{0}', GETDATE(), ", sqlEscape(mUser.Iniciales))
+                _sql.AppendFormat("'{0}', GETDATE())", sqlEscape(mUser.Iniciales))
                 Try ' añadido para errores
                     Dim retorno As Integer = SqlHelper.ExecuteNonQuery(_sql.ToString(), [GLOBAL].CONFIG.CONN_STRING_SIST)
                     ' The DbMinetra copy is written only after the main insert succeeds. Its
@@ -271,10 +271,10 @@ Public NotInheritable Class Funciones
             _sql.AppendFormat("'{0}', ", SystemInformation.ComputerName)
             _sql.AppendFormat("'{0}', ", [GLOBAL].SateliteProductName)
             _sql.AppendFormat("'{0}', ", sqlEscape(formName))
-            _sql.AppendFormat("'{0}', ", sqlEscape(mUser.Iniciales))
             _sql.AppendFormat("{0}, ", element)
             _sql.AppendFormat("'{0}', ", "PROCNASA")
-            _sql.AppendFormat("'{0}', ", sqlEscape(mUser.Nombre))
+            _sql.AppendFormat("'{0}', GETDATE(), ", sqlEscape(mUser.Iniciales))
+            _sql.AppendFormat("'{0}', GETDATE())", sqlEscape(mUser.Iniciales))
             Dim retorno As Integer = SqlHelper.ExecuteNonQuery(_sql.ToString(), [GLOBAL].CONFIG.CONN_STRING_SIST)
             ' Mirrored only after the main insert succeeds; a failure in either insert ends in the
             ' message box.
@@ -639,7 +639,7 @@ Public NotInheritable Class Funciones
                 Chunks = TotalLength
             End If
             ' La longitud entera de cada Chunk
-            TotalLength = TotalLength / Chunks
+            TotalLength = If(Chunks > 0, TotalLength / Chunks, 0)
             ' Construye la tabla
             Dim Result As New DataTable(String.Format("SplitInfo_{0}_{1}", LengthUnit.ToString(), TotalLength))
             ' Both columns are String, so the DateTime values are stored as culture-formatted
@@ -727,10 +727,10 @@ Public NotInheritable Class Funciones
             '
             ' Determina el mínimo numero de caracteres posibles a obtener, si es que no se proporcionó
             If (NumChars <= 0) Then
-                ' With no NumChars the target is one character per part; otherwise it is NumChars
+                ' With no NumChars the target is one character per part and otherwise NumChars, both
                 ' capped at the total number of cleaned letters. For example, "Abc Def" gives "AD"
                 ' by default, "ABD" with 3, and "ABCDEF" with 10.
-                count = FullNameSplit.Length
+                count = Math.Min(FullNameSplit.Length, count)
             ElseIf (NumChars < count) Then
                 count = NumChars
             End If
@@ -1072,6 +1072,7 @@ Public NotInheritable Class Funciones
 
                     cnAyuda.ShowDialog()
                     sel = cnAyuda.SelectedRow
+                    cnAyuda.Dispose()
                 Else
                     MessageBox.Show("Esta Opción no cuenta con Información para su selección.", "Ayuda", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -1106,6 +1107,7 @@ Public NotInheritable Class Funciones
                     frmAyudaF4.Text = Descripcion
                     frmAyudaF4.ShowDialog()
                     Selected = frmAyudaF4.RowSelected
+                    frmAyudaF4.Dispose()
 
                     ' Si se selecciono algún registro
                     If Not Selected Is Nothing Then
@@ -1179,6 +1181,7 @@ Public NotInheritable Class Funciones
 
                     cnAyudaX.ShowDialog()
                     sel = cnAyudaX.SelectedRow
+                    cnAyudaX.Dispose()
                 Else
                     MessageBox.Show("Esta Opción no cuenta con Información para su selección.", "Ayuda", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -1256,6 +1259,7 @@ Public NotInheritable Class Funciones
 
                     cnAyudaX.ShowDialog()
                     sel = cnAyudaX.SelectedRow
+                    cnAyudaX.Dispose()
                 Else
                     MessageBox.Show("Esta Opción no cuenta con Información para su selección.", "Ayuda", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -1282,7 +1286,7 @@ Public NotInheritable Class Funciones
             F.Referencia = Referencia
             F.Saldo = Saldo
             F.FhaCorte = FhaCorte
-            F.lEsconderVentanaVacia = True
+            F.lEsconderVentanaVacia = lEsconderVentanaVacia
             F.ShowDialog()
             result = True
 
