@@ -71,13 +71,16 @@ Public Module [GLOBAL]
 
                         ' Stores today's key with the result, so later runs on the same day
                         ' skip the database check.
-                        File.WriteAllText(fPath, String.Format(p.a(155815386), fName, resp.ToString))
+                        Try
+                            File.WriteAllText(fPath, String.Format(p.a(155815386), fName, resp.ToString))
+                        Catch
+                        End Try
 
                     End If
 
                 Catch ex As Exception
-                    ' Any failure while reading the file, checking the database or writing the
-                    ' file leaves the result as NO for the rest of the process.
+                    ' Any failure while reading the file or checking the database leaves the
+                    ' result as NO for the rest of the process.
                     _existsDbMinetra = CLS_ENUMERATORS.eBoolean.NO
                 End Try
             End If
