@@ -106,6 +106,9 @@ Public Class CLS_Client
             Dim state As BetterState = DirectCast(callback.AsyncState, BetterState)
             Dim server As Socket = state.Sock
             server.EndConnect(callback)
+            ' A message cut off by a dropped connection is not continued on the new one.
+            state.DataReceived.Clear()
+            state.Decoder.Reset()
 
             server.BeginReceive(state.Buffer, 0, 1024, SocketFlags.None, AddressOf _receiveCallback, state)
 
@@ -150,14 +153,18 @@ Public Class CLS_Client
             Dim sizeAvailable = server.EndReceive(callback)
 
             If sizeAvailable > 0 Then
-                state.DataReceived.Append(Encoding.UTF8.GetString(state.Buffer, 0, sizeAvailable))
+                Dim chars(state.Decoder.GetCharCount(state.Buffer, 0, sizeAvailable)) As Char
+                state.DataReceived.Append(chars, 0, state.Decoder.GetChars(state.Buffer, 0, sizeAvailable, chars, 0))
             End If
 
             ' Buffered text is split into messages only when no more bytes are pending. Empty
-            ' parts are dropped, and each part is posted as its own event.
+            ' parts are dropped, and each part is posted as its own event, except text after the
+            ' last delimiter, which stays buffered.
             If server.Available <= 0 Then
-                Dim parts() As String = state.DataReceived.ToString.Split(New String() {p.a(155815213)}, StringSplitOptions.RemoveEmptyEntries)
-                For i As Integer = 0 To parts.Length - 1
+                Dim received As String = state.DataReceived.ToString
+                Dim parts() As String = received.Split(New String() {p.a(155815213)}, StringSplitOptions.RemoveEmptyEntries)
+                Dim complete As Integer = If(parts.Length = 0 OrElse received.EndsWith(p.a(155815213), StringComparison.Ordinal), parts.Length, parts.Length - 1)
+                For i As Integer = 0 To complete - 1
                     Dim receivedPart As String = parts(i)
                     If Not OnReceiveEvent Is Nothing Then
                         ' receivedPart is declared inside the loop, so each posted call captures
@@ -166,6 +173,7 @@ Public Class CLS_Client
                     End If
                 Next
                 state.DataReceived.Clear()
+                If complete < parts.Length Then state.DataReceived.Append(parts(complete))
             End If
 
             server.BeginReceive(state.Buffer, 0, 1024, SocketFlags.None, AddressOf _receiveCallback, state)
@@ -230,6 +238,7 @@ Public Class CLS_Client
         ''' </summary>
         Public Buffer As Byte() = New Byte(1024) {}
         Public DataReceived As StringBuilder = New StringBuilder()
+        Public Decoder As Decoder = Encoding.UTF8.GetDecoder()
     End Class
 End Class
 End Namespace

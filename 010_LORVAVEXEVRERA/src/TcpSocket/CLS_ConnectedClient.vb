@@ -15,6 +15,8 @@ Public Class CLS_ConnectedClient
         Public buffer(BufferSize) As Byte
         ' Received data string.  
         Public MessageBuilder As New StringBuilder()
+        ' Keeps partial UTF-8 sequences between reads.
+        Public Decoder As Decoder = Encoding.UTF8.GetDecoder()
     End Class
 #End Region
     Public Delegate Sub ClientDisconnectHandler(sender As CLS_ConnectedClient)
@@ -111,24 +113,27 @@ Public Class CLS_ConnectedClient
             Dim read As Integer = handler.EndReceive(ar)
             ' A readable socket with no bytes available means the peer closed; the throw routes to
             ' the disconnect handling below.
-            If IsConnected(handler) Then
-                If read > 0 Then
-                    state.MessageBuilder.Append(System.Text.Encoding.UTF8.GetString(state.buffer, 0, read))
-                End If
-            Else
+            If read > 0 Then
+                Dim chars(state.Decoder.GetCharCount(state.buffer, 0, read)) As Char
+                Dim charCount = state.Decoder.GetChars(state.buffer, 0, read, chars, 0)
+                state.MessageBuilder.Append(chars, 0, charCount)
+            ElseIf Not IsConnected(handler) Then
                 Throw New Exception("Cliente desconectado")
             End If
 
             ' Messages are split only once no more bytes are waiting. Every non-empty piece is
-            ' raised, including text after the last separator, then the builder is emptied.
+            ' raised, except text after the last separator, which stays in the builder.
             If handler.Available <= 0 Then
-                Dim ss = state.MessageBuilder.ToString.Split(New String() {ClientSeparator}, System.StringSplitOptions.RemoveEmptyEntries)
-                For Each item In ss
+                Dim received = state.MessageBuilder.ToString
+                Dim ss = received.Split(New String() {ClientSeparator}, System.StringSplitOptions.RemoveEmptyEntries)
+                Dim complete = If(ss.Length = 0 OrElse received.EndsWith(ClientSeparator, StringComparison.Ordinal), ss.Length, ss.Length - 1)
+                For Each item In ss.Take(complete)
                     ' With no handler attached the message is lost, since the builder is cleared
                     ' anyway.
                     If OnReceiveEvent IsNot Nothing Then syncContext.Post(Sub() RaiseEvent OnReceive(Me, item), Me)
                 Next
                 state.MessageBuilder.Clear()
+                If complete < ss.Length Then state.MessageBuilder.Append(ss(complete))
             End If
             ' Re-armed only after this read is handled, so only one receive uses the shared buffer
             ' at a time.
