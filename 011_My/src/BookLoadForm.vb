@@ -35,7 +35,7 @@ Public NotInheritable Class BookLoadForm
     End Sub
 
     Private Sub getDataSet()
-        Dim oConnection As SqlClient.SqlConnection
+        Dim oConnection As SqlClient.SqlConnection = Nothing
         Dim oCommand As SqlCommand
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -47,7 +47,10 @@ Public NotInheritable Class BookLoadForm
             End Try
 
             oConnection = New SqlClient.SqlConnection(LaunchModule.Config.CONN_STRING_BOOK)
-            oCommand = New SqlClient.SqlCommand("select COUNT(*) from " & Mid(Me.mSQL.Trim.ToUpper, InStr(Me.mSQL.Trim.ToUpper, "FROM")) & " WITH (NOLOCK)", oConnection)
+            Dim sCount As String = Me.mSQL.Trim
+            Dim iOrder As Integer = InStrRev(sCount.ToUpper, "ORDER BY")
+            If iOrder > 0 Then sCount = Strings.Left(sCount, iOrder - 1)
+            oCommand = New SqlClient.SqlCommand("select COUNT(*) from (" & sCount & ") AS T", oConnection)
 
             oConnection.Open()
             Me.LoadProgress.Visible = True
@@ -90,7 +93,7 @@ Public NotInheritable Class BookLoadForm
 
                 oConnection.Dispose()
             Else
-                End
+                Exit Sub
             End If
         Catch ex As Exception
             MessageBox.Show("Error en el método [" & ex.TargetSite.Name.Trim & "]." & vbCrLf & vbCrLf & ex.Message, _
@@ -98,6 +101,7 @@ Public NotInheritable Class BookLoadForm
         Finally
             Me.LoadProgress.Visible = False
             Me.Cursor = Cursors.Default
+            If oConnection IsNot Nothing Then oConnection.Dispose()
         End Try
     End Sub
 End Class
