@@ -63,7 +63,7 @@ Module LaunchModule
                         ag(x - 1) = args(x - 1)
                     Next
                     For x As Integer = i + 1 To args.Length Step 1
-                        ReDim Preserve ag(ag.Length)
+                        ReDim Preserve ag(x - 2)
                         ag(x - 2) = args(x - 1)
                     Next
                 End If
@@ -200,8 +200,8 @@ Module LaunchModule
 
                                 tmp = arg
                                 If InStr(tmp.Trim().ToUpper(), "DOC:") > 0 Then
-                                    If IsNumeric(Mid(tmp.Trim(), 9)) AndAlso CInt(Mid(tmp.Trim(), 9)) > 0 Then
-                                        ReportId = Mid(tmp.Trim(), 9)
+                                    If IsNumeric(Mid(tmp.Trim(), InStr(tmp.Trim().ToUpper(), "DOC:") + 4)) AndAlso CInt(Mid(tmp.Trim(), InStr(tmp.Trim().ToUpper(), "DOC:") + 4)) > 0 Then
+                                        ReportId = Mid(tmp.Trim(), InStr(tmp.Trim().ToUpper(), "DOC:") + 4)
                                     Else
                                         MessageBox.Show(ResourceStrings.a(287862131) & tmp, ResourceStrings.a(287859437), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                         End
