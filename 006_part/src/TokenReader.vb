@@ -10,8 +10,7 @@ Public NotInheritable Class TokenReader
 
 	Public Sub SetText(ByVal value As String)
 		_text = value
-		' Resets the delimiter to a tab, so any other delimiter must be set after SetText.
-		SetDelimiter(vbTab)
+		SetDelimiter(_delimiter)
 	End Sub
 
 	Public Sub SetDelimiter(ByVal value As String)

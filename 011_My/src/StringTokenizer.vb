@@ -14,7 +14,7 @@ Public NotInheritable Class StringTokenizer
 
         cadena = Cadena_
 
-        SetDelimiter(" ")
+        SetDelimiter(separador)
     End Sub
 
     Public Sub SetDelimiter(ByVal Separador_ As String)
