@@ -161,6 +161,8 @@ Public NotInheritable Class ReportViewerForm
             myReport = reporte
         Catch ex As CrystalDecisions.CrystalReports.Engine.DataSourceException
             MessageBox.Show("Hubo un error en la conexión de la base de datos" & ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
         Return myReport
     End Function
