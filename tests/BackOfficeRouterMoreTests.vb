@@ -43,7 +43,7 @@ Public Class BackOfficeRouterMoreTests
     ''' <summary>PWC280010, the positions list: Guardar saves a new position through the editor xPWC120011 (no message), listed
     ''' under its ID and description; Modificar opens the editor on its code, and a changed description saves, the position
     ''' keeping its permission rows; Catálogos opens the specifications on its code; Eliminar, answered Yes, refuses a position
-    ''' that a user holds (the code's own message) and deletes it once unused.</summary>
+    ''' that a user holds (the code's own message) and deletes it once unused, saying so.</summary>
     <Fact>
     Public Sub Router_PWC280010_SavesEditsAndDeletesAPosition()
         Dim code = "P" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
@@ -92,7 +92,7 @@ Public Class BackOfficeRouterMoreTests
                       End Sub,
             accept:=True)
         Dim question = "Realmente desea eliminar el Puesto?"
-        Assert.Equal({"xPWC280010", "xPWC120011", "xPWC120011", "xPWC190011", question, "Error al Eliminar el Puesto. El Elemento no Puede ser Eliminado ya que Tiene Objetos Dependientes", question}, seen)
+        Assert.Equal({"xPWC280010", "xPWC120011", "xPWC120011", "xPWC190011", question, "Error al Eliminar el Puesto. El Elemento no Puede ser Eliminado ya que Tiene Objetos Dependientes", question, "Eliminado con EXITO."}, seen)
         Assert.Equal({"Vendedor", "Vendedor de piso", "Vendedor de piso", ""}, listed)
         Assert.Equal({"", code}, opened)
         Assert.Equal(1, CInt(permissions))

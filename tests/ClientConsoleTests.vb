@@ -165,4 +165,37 @@ Public Class ClientConsoleTests
         timer.Start()
     End Sub
 
+    ''' <summary>
+    ''' Log-in refused by the user's schedule (no working day), then the dialog closed with its close box: the console's
+    ''' user object is not filled with the refused user.
+    ''' </summary>
+    <Fact>
+    Public Sub Login_RefusedBySchedule_ThenClosed_LeavesTheUserUnfilled()
+        Dim config = LORVAVEX.EVRERA.GLOBAL.CONFIG
+        config.ConfigFileName = _fixture.ConfigFile
+        config.Read()
+        config.CONN_STRING_PASS = config.PassConnectionString
+        Dim login = "H" & (Environment.TickCount And &HFFFFFF).ToString("X6")
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format(
+            "INSERT INTO XP_USUARIOS (Inicial, Nombre, Login, Pass, Nivel, DiaLIni, DiaLFin, HoraIni, HoraFin, DiasLaborales) " &
+            "VALUES ('HU', 'Usuario Horario', '{0}', '{1}', 1, 1, 31, '1900-01-01 00:00:00', '1900-01-01 23:59:00', '       ')",
+            login, LORVAVEX.EVRERA.Funciones.Codifica_("CLAVE1")), config.CONN_STRING_PASS)
+
+        Dim user As New LORVAVEX.EVRERA.Classes.CLS_USUARIO
+        RunWithDialog(Sub() Call New LORVAVEX.MINETRA.WinForms.DORVOVIK.Classes.CLS_User().Login(user, Nothing, True, Nothing, String.Empty),
+                      Sub(dialog)
+                          Control(dialog, "txtUsuario").Text = login
+                          Control(dialog, "txtContraseña").Text = "CLAVE1"
+                          ' The schedule's message is closed by a timer of its own, as the user would.
+                          Dim closer As New System.Windows.Forms.Timer With {.Interval = 200}
+                          AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList().ForEach(Sub(f) f.Close())
+                          closer.Start()
+                          CType(Control(dialog, "btnAceptar"), Button).PerformClick()
+                          closer.Stop()
+                          dialog.Close()
+                      End Sub)
+        Assert.False(user.Existe)
+        Assert.Equal(String.Empty, user.Nombre)
+    End Sub
+
 End Class

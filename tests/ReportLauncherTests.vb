@@ -150,4 +150,28 @@ Public Class ReportLauncherTests
         Assert.Equal(sessionId, viewer.SessionId)
     End Sub
 
+    <Fact>
+    Public Sub BookLoadForm_Query_LoadsAllItsRows()
+        ' The wait window counts the query's rows, then reads them into its table.
+        _config.Read()
+        _config.CONN_STRING_BOOK = _config.SystemConnectionString
+        Dim load As BookLoadForm = Nothing
+        Dim seen = ProgramRunner.Run(Sub()
+                                         load = New BookLoadForm("SELECT ID, NAME FROM eBOOK_CONF_BLOQ WHERE ID > 0 ORDER BY NAME")
+                                         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(load, {EventArgs.Empty})
+                                     End Sub)
+        Assert.Empty(seen)
+        Using cmd As New System.Data.SqlClient.SqlCommand("SELECT COUNT(*) FROM eBOOK_CONF_BLOQ")
+            Assert.Equal(CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(cmd, _config.SystemConnectionString)), load.GetResultTable().Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParseArguments_DocToken_TakesItsReportId()
+        Dim reportId = _entry.DeclaringType.GetField("ReportId")
+        reportId.SetValue(Nothing, 0)
+        Dim seen = ProgramRunner.Run(Sub() _entry.DeclaringType.GetMethod("ParseArguments", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {New String() {"DOC:5"}}), stopAtFirstMessage:=True)
+        Assert.Empty(seen)
+        Assert.Equal(5, reportId.GetValue(Nothing))
+    End Sub
 End Class

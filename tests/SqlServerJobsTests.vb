@@ -116,4 +116,17 @@ Public Class SqlServerJobsTests
         Assert.Contains("Invalid object name 'NoSuchTable'", ex.Message)
     End Sub
 
+    ' Query with wait window (llenaTabla_): a query with a filter comes back as the table of its rows, with no message.
+    <Fact>
+    Public Sub LlenaTabla_FilteredQueryReturnsItsRows()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString
+        Dim subject = "Materia " & New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO TB_FAQ_SUBJECTS (ID_SUBJECT, NM_SUBJECT) VALUES ({0}, '{1}')", New Random().Next(100000, 999999), subject), cs)
+        Dim table As DataTable = Nothing
+        Dim seen = ProgramRunner.Run(Sub() table = Funciones.llenaTabla_(String.Format("SELECT NM_SUBJECT FROM TB_FAQ_SUBJECTS WHERE NM_SUBJECT = '{0}'", subject), cs),
+                                     onWindow:=Sub(w) GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, {EventArgs.Empty}))
+        Assert.Equal({"frmLlenaTabla"}, seen)
+        Assert.Equal({subject}, table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+    End Sub
+
 End Class
