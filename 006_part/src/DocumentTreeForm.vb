@@ -182,7 +182,7 @@ Partial Public NotInheritable Class DocumentTreeForm
 
     Private Sub Filtrar_Tabla(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterTextBox.TextChanged
         If Me.DT_DocsEncontrados IsNot Nothing Then
-            Me.DT_DocsEncontrados.DefaultView.RowFilter = "NOMBRE LIKE '%" & Me.LikeLiteral(CStr(sender.Text).Trim) & "%'"
+            Me.DT_DocsEncontrados.DefaultView.RowFilter = "NOMBRE LIKE '%" & LORVAVEX.EVRERA.Funciones.EscaparLike(CStr(sender.Text).Trim) & "%'"
         End If
     End Sub
 
@@ -614,21 +614,6 @@ Partial Public NotInheritable Class DocumentTreeForm
             Return "#" & CDate(parsed).ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
         End If
         Return Convert.ToString(parsed, System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
-    Private Function LikeLiteral(ByVal value As String) As String
-        Dim sb As New System.Text.StringBuilder
-        For Each c As Char In value
-            Select Case c
-                Case "["c, "]"c, "*"c, "%"c
-                    sb.Append("[").Append(c).Append("]")
-                Case "'"c
-                    sb.Append("''")
-                Case Else
-                    sb.Append(c)
-            End Select
-        Next
-        Return sb.ToString
     End Function
 
     Private Sub AddChildNodes(ByVal key As String, ByVal parentNode As TreeNode)

@@ -1871,6 +1871,27 @@ Public NotInheritable Class Funciones
         Return temp
     End Function
 
+    ''' <summary>
+    ''' Makes user text safe inside a DataColumn LIKE literal. '[', ']', '*' and '%' are wrapped in
+    ''' brackets so they match literally, and a quote is doubled so it cannot end the literal. For
+    ''' example, 50%'A becomes 50[%]''A.
+    ''' </summary>
+    Public Shared Function EscaparLike(ByVal valor As String) As String
+        If valor Is Nothing Then Return String.Empty
+        Dim sb As New System.Text.StringBuilder()
+        For Each ch As Char In valor
+            Select Case ch
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(ch).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(ch)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
+
 #End Region
 
 End Class

@@ -164,7 +164,7 @@ Public Class AyudaF4
         If tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.String")) Then
             ' Doubling quotes keeps an apostrophe in the input from ending the literal. The
             ' trailing % makes this a prefix match.
-            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & EscaparLike(Replace(filtroInicial, "'", "''")) & "%'")
+            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & Funciones.EscaparLike(filtroInicial) & "%'")
         ElseIf tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.DateTime")) Then
             Try
                 ' CDate only checks that the text parses. On failure, rows with a null key are
@@ -271,7 +271,7 @@ Public Class AyudaF4
 
         'Comprueba que tipo de dato es
         If tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.String")) Then
-            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & EscaparLike(Replace(txtBuscar.Text, "'", "''")) & "%'")
+            listaColumnas = tablaDatos.Select(columnaBusq1 & " LIKE '" & Funciones.EscaparLike(txtBuscar.Text) & "%'")
         ElseIf tablaDatos.Columns.Item(columnaBusq1).DataType.Equals(Type.GetType("System.DateTime")) Then
             Try
                 Dim fechaFiltro As Date = CDate(txtBuscar.Text)
@@ -376,18 +376,6 @@ Public Class AyudaF4
     Private Sub Aceptar()
         Me.Aceptar(MouseButtons, EventArgs.Empty)
     End Sub
-
-    Private Function EscaparLike(ByVal texto As String) As String
-        Dim resultado As New System.Text.StringBuilder
-        For Each c As Char In texto
-            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
-                resultado.Append("[").Append(c).Append("]")
-            Else
-                resultado.Append(c)
-            End If
-        Next
-        Return resultado.ToString()
-    End Function
 
     Private Function TextoFiltro(ByVal valor As Object) As String
         Return Replace(valor & "", "'", "''")

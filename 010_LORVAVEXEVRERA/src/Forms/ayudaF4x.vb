@@ -173,17 +173,17 @@ Partial Public Class ayudaF4x
         ' Each piece of the split is one search term. For example, AB#CD gives the terms AB and
         ' CD.
         sp = Split(Me.TextBox1.Text, "#")
-        Dim V0 As String = EscaparLike(sp(0))
+        Dim V0 As String = Funciones.EscaparLike(sp(0))
         If Me.mSeparadores >= 1 Then
-            Dim V1 As String = EscaparLike(sp(1))
+            Dim V1 As String = Funciones.EscaparLike(sp(1))
             Me.mTexto1 = V1
         End If
         If Me.mSeparadores >= 2 Then
-            Dim V2 As String = EscaparLike(sp(2))
+            Dim V2 As String = Funciones.EscaparLike(sp(2))
             Me.mTexto2 = V2
         End If
         If Me.mSeparadores >= 3 Then
-            Dim V3 As String = EscaparLike(sp(3))
+            Dim V3 As String = Funciones.EscaparLike(sp(3))
             Me.mTexto3 = V3
         End If
         Dim c As String
@@ -348,7 +348,7 @@ Partial Public Class ayudaF4x
             Dim dr() As DataRow
             ' The pattern has no wildcards, so it matches the whole value. Only the first matching
             ' row is kept.
-            dr = mTabla.Select(Me.mCampo1 & " LIKE '" & EscaparLike(str) & "'")
+            dr = mTabla.Select(Me.mCampo1 & " LIKE '" & Funciones.EscaparLike(str) & "'")
             If dr.Length > 0 Then
                 Me.mFilaSeleccionada = dr(0)
             Else
@@ -393,26 +393,6 @@ Partial Public Class ayudaF4x
             i += 1
         Loop
         Return i
-    End Function
-    ''' <summary>
-    ''' Makes user text safe inside a DataColumn LIKE literal. '[', ']', '*' and '%' are wrapped in
-    ''' brackets so they match literally, and a quote is doubled so it cannot end the literal. For
-    ''' example, 50%'A becomes 50[%]''A.
-    ''' </summary>
-    Private Shared Function EscaparLike(ByVal valor As String) As String
-        If valor Is Nothing Then Return String.Empty
-        Dim sb As New System.Text.StringBuilder()
-        For Each ch As Char In valor
-            Select Case ch
-                Case "["c, "]"c, "*"c, "%"c
-                    sb.Append("[").Append(ch).Append("]")
-                Case "'"c
-                    sb.Append("''")
-                Case Else
-                    sb.Append(ch)
-            End Select
-        Next
-        Return sb.ToString()
     End Function
 End Class
 End Namespace
