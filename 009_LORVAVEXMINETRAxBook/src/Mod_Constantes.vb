@@ -4,7 +4,7 @@
 ' SQL texts are the plainest queries that fit how the callers complete and read them.
 Friend Module Mod_Constantes
 
-    ' xBook.6 (BOOK_DOCUMENT): column names and query texts.
+    ' xBook.DocumentLineBalances (BOOK_DOCUMENT): column names and query texts.
     Public Const DB_BKD_FIELD_NU_BOOK As String = "NU_BOOK"
     Public Const DB_BKD_FIELD_VA_MONT As String = "VA_MONT"
     Public Const DB_BKD_FIELD_VA_CAMB As String = "VA_CAMB"
@@ -32,7 +32,7 @@ Friend Module Mod_Constantes
         Public Const NU_CUEN As String = "NU_CUEN"
     End Class
 
-    ' xBook.7: grid columns of the works (obra) documents.
+    ' xBook.ProgressPercentChecks: grid columns of the works (obra) documents.
     Public Const _COLUMN_OBR_ID As String = "OBR_ID"
     Public Const _COLUMN_ENC_ID As String = "ENC_ID"
     Public Const _COLUMN_VOL_PERCCOMP As String = "VOL_PERCCOMP"
@@ -41,7 +41,7 @@ Friend Module Mod_Constantes
     Public Const _COLUMN_PARC_PERCEXEC As String = "PARC_PERCEXEC"
     Public Const _COLUMN_PARC_PERCEREST As String = "PARC_PERCEREST"
 
-    ' xBook.17: inventory outflow fields and grid columns, sale and discount types, messages.
+    ' xBook.OutflowLineTotals: inventory outflow fields and grid columns, sale and discount types, messages.
     Public NotInheritable Class Inventarios_Campos
         Public Const TipoVenta As String = "TipoVenta"
         Public Const TipoDescuento As String = "TipoDescuento"
@@ -78,7 +78,7 @@ Friend Module Mod_Constantes
     Public Const msg_tipo_venta_no_valido As String = "El tipo de venta no es válido."
     Public Const ex_obtencion_detalle_factura As String = "Error al obtener el detalle de la factura: {0}"
 
-    ' xBook.26 (Herramientas): invoice remarks / price kinds and payment states.
+    ' xBook.InvoiceFormFields (Herramientas): invoice remarks / price kinds and payment states.
     Public Const NroSerieDesconocido As String = "S/N"
     Public Const _preciofactura_ As String = "FACTURA"
     Public Const _rprecio_ As String = "RECOMPRA"
@@ -86,7 +86,7 @@ Friend Module Mod_Constantes
     Public Const PAGOEFECTIVO As String = "EFECTIVO"
     Public Const PAGOCREDITO As String = "CREDITO"
 
-    ' xBook.29 (Standarlib): the grid Tag separator and sheet/field labels.
+    ' xBook.TelerrecaudosChecks (Standarlib): the grid Tag separator and sheet/field labels.
     Public NotInheritable Class WebApiDataManager
         Public Const Const_Separador_Datos As String = ";"
     End Class
@@ -104,7 +104,7 @@ Friend Module Mod_Constantes
         Public Const Titulo_Aviso As String = "Aviso"
     End Class
 
-    ' BookEventHandlers.8: purchase-order book and status, fund grid column.
+    ' BookEventHandlers.IntegratorControls: purchase-order book and status, fund grid column.
     Public NotInheritable Class BookFormControlsByItemType
         Public Const PO_STATUS_PAID As String = "PAID"
         Public Const BOOK_TYPE_PO As String = "PO"
@@ -116,7 +116,7 @@ Friend Module Mod_Constantes
         End Class
     End Class
 
-    ' xBook.9: user level of an administrator (CLS_ELEMENTO.Nivel 1, as xBook.16/.19 and 010's AyudaF1 test it).
+    ' xBook.FolioSheetChecks: user level of an administrator (CLS_ELEMENTO.Nivel 1, as xBook.InventoryValidations and xBook.ContainerFieldChecks and 010's AyudaF1 test it).
     Public Enum TipoNivel
         ADMIN_ = 1
     End Enum
@@ -124,7 +124,7 @@ Friend Module Mod_Constantes
 End Module
 
 Namespace Global.LORVAVEX.MINETRA.data
-    ' LORVAVEX.MINETRA.data.DB_NULL: the text of an empty book column (BookEventHandlers.8).
+    ' LORVAVEX.MINETRA.data.DB_NULL: the text of an empty book column (BookEventHandlers.IntegratorControls).
     Friend Module DataConstants
         Public Const DB_NULL As String = ""
     End Module

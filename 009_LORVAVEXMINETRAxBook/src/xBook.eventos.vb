@@ -1,5 +1,5 @@
 ' Field functions that Funcion_Avanzada_ and the *EventoDuracPrecio chains call and the checkout lacks.
-' Written from their siblings in xBook.22/.23/.24/.25 and xBook_misc: each finds its fields the way its
+' Written from their siblings in xBook.EventDurationRent, .SheetCellFunctions, .VillBanqDurationRent, .CustomerLookups and xBook_misc: each finds its fields the way its
 ' sibling does and writes the sum of the charges into the total.
 Partial Public Class xBook
 
