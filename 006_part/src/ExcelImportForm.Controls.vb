@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The form's controls as its code reads them (GetX returns the control X that InitializeComponent
-''' creates in ExcelImportForm.3.Designer.vb).
+''' creates in ExcelImportForm.FormLayout.Designer.vb).
 ''' </summary>
 Partial Public NotInheritable Class ExcelImportForm
 

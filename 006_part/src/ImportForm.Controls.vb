@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The form's controls as its code reads them (GetX returns the control X that InitializeComponent
-''' creates in ImportForm.2.Designer.vb).
+''' creates in ImportForm.FormLayout.Designer.vb).
 ''' </summary>
 Partial Public NotInheritable Class ImportForm
 
