@@ -1,4 +1,4 @@
-' Written for the build from the capture screen's own parts (xEBC110014.2 to .5): the members they call and no part
+' Written for the build from the capture screen's own parts (xEBC110014.PropertiesAndEvents, .BookConfiguration, .DocumentOperations, .SaveAndDelete): the members they call and no part
 ' held. The constructor runs the designer's InitializeComponent and joins the Load, KeyDown and FormClosing handlers
 ' (written without Handles) to their events. Controls that the code names twice are one control: ToolBarPanel is
 ' the toolbar RichEditKeyboard1, pnlTab and pnlEncabezado are the header panel (Panel1), dgvTotales is the totals grid under the detail (DataGridView2),

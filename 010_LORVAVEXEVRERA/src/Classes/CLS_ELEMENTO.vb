@@ -16,7 +16,7 @@ Public Class CLS_ELEMENTO
     ''' <summary>
     ''' Indexes into Permisos for the document lists. Without the first and with the second, a list
     ''' shows only this login's documents. The values are those of the same test in 005
-    ''' eBOOK/xEBC110014.4.vb (Permisos(0), Permisos(8)), which 005 eBOOK/ModCaptura.vb also names
+    ''' eBOOK/xEBC110014.DocumentOperations.vb (Permisos(0), Permisos(8)), which 005 eBOOK/ModCaptura.vb also names
     ''' eAllCentros = 0 and eWithFilterByCentroGestor = 8. The name hides the class
     ''' Classes.CLS_PERMISOS in this class and those derived from it, so they name that one in full.
     ''' </summary>
@@ -293,7 +293,7 @@ Public Class CLS_ELEMENTO
         End Set
     End Property
     ' Indexes of gUsuario.Permisos that CTRL_BookCapture's document help reads (not administrator but QA: own
-    ' documents only); the numbers are those of the same rule in 005 xEBC110014.4 and ModCaptura.
+    ' documents only); the numbers are those of the same rule in 005 xEBC110014.DocumentOperations and ModCaptura.
     Public Enum PERMISOS_MODULOS
         ADMINISTRADOR = 0
         ADM_QA = 8
