@@ -69,7 +69,7 @@ Partial Class CTRL_ButtonConfig
         Me.tbStartsNewColumn = New DevExpress.XtraLayout.LayoutControlItem()
         Me.Barra = New DevExpress.XtraEditors.TextEdit()
         Me.tbTag = New DevExpress.XtraLayout.LayoutControlItem()
-        ' The names the code gives the designer's editors and items (CTRL_ButtonConfig.vb and .2.vb name them apart).
+        ' The names the code gives the designer's editors and items (CTRL_ButtonConfig.vb and .ButtonData.vb name them apart).
         Me.MainLayoutControl = Me.ConfiguracionGeneralLayoutControl
         Me.LayoutControlItemProgramName = Me.tbObjectValue
         Me.cmbProgramName = Me.cbObjectValue

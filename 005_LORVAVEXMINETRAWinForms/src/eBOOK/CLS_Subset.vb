@@ -2,7 +2,7 @@
 ' xEBC580013 and xEBD420010). It stood in no part of 005; it is the business layer's CLS_SubSet,
 ' joined here by inheritance so that both names reach one class.
 ' It is also the viewer that the subset's window xEBC560013 drives (its W): the window hands it the subset
-' and its grid (the names xEBC580013.4.vb gives them, Subset and SubsetGridView), and calls
+' and its grid (the names xEBC580013.ParentChildRelations.vb gives them, Subset and SubsetGridView), and calls
 ' LoadDataSource, LoadDataSourceDetail, AddBarButton, EditObject, DeleteObject and CallBack; written
 ' from those calls. The rows it shows are the subset's processes, the detail of the subset's book.
 Namespace eBOOK

@@ -1551,7 +1551,7 @@ Partial Public Class xCRC150011
         Me.ToolStrip2.ResumeLayout(False)
         Me.ToolStrip2.PerformLayout()
         CType(Me.GeneralImageCollection, System.ComponentModel.ISupportInitialize).EndInit()
-        ' Written for the build: the controls that the code files (xCRC150011.vb, .2.vb, .3.vb, .4.vb) use, created as
+        ' Written for the build: the controls that the code files (xCRC150011.vb, .ButtonEvents.vb, .BindingAndValidation.vb, .BooksAndReplication.vb) use, created as
         ' they use them. The client's fields stand on the first page of CtrlTabLr, in the layout CtrlLytPanel whose root
         ' group lciClient the checks walk; the additional books' pages follow it (CreateAdditionalBooks).
         Me.txtClave = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtClave"}

@@ -1,4 +1,4 @@
-' Written for the build from the callers in xCRC150011.vb, .2.vb, .3.vb and .4.vb (the CRM client window of
+' Written for the build from the callers in xCRC150011.vb, .ButtonEvents.vb, .BindingAndValidation.vb and .BooksAndReplication.vb (the CRM client window of
 ' information requests and follow-up): its constructor and the events it joins (load, the follow-up buttons, the
 ' configured buttons), and the fields and helpers that the four pieces call and no part holds.
 Namespace CRM.Forms

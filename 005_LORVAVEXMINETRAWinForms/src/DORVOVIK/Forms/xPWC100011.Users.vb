@@ -1,7 +1,7 @@
 Namespace DORVOVIK.Forms
 
     ''' <summary>
-    ''' The user form's fields and the members that its three code files (xPWC100011.vb, .2, .3) call and no
+    ''' The user form's fields and the members that its three code files (xPWC100011.vb, .FormEvents, .UserUpdate) call and no
     ''' file holds, written from those callers. The files name the same fields three ways (UsuarioIniciales,
     ''' txtCodigoWfc, Txtinic, …): each field is one control here, and the other names point at it; the
     ''' systems' permission buttons are the designer's GroupBox1 (Group4). The handlers that the files write
@@ -45,7 +45,7 @@ Namespace DORVOVIK.Forms
         Friend WithEvents UsuarioDomingo As CheckBox
         Friend WithEvents btnNew As DevExpress.XtraBars.BarButtonItem
 
-        ' The same fields under the names of xPWC100011.vb and .3.vb.
+        ' The same fields under the names of xPWC100011.vb and .UserUpdate.vb.
         Friend Txtinic As DevExpress.XtraEditors.TextEdit
         Friend txtnombre, txtlogin, Txtcorreo, txtcode, Txtjefeinic As DevExpress.XtraEditors.TextEdit
         Friend txtclave As TextBox

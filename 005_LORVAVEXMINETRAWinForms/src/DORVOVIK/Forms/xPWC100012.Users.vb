@@ -1,7 +1,7 @@
 Namespace DORVOVIK.Forms
 
     ''' <summary>
-    ''' The user editor's controls and the members that its four code files (xPWC100012.vb, .2, .3, .4) call
+    ''' The user editor's controls and the members that its four code files (xPWC100012.vb, .ControlEvents, .FillAndValidate, .UserLookup) call
     ''' and no file holds, written from those callers. The four files name the same fields four ways
     ''' (InitialsTextEdit, xtxt_login_pwc100012, textEditBoxIniciales, Text_iniciales, …): each field is one
     ''' control here, and the other names point at it. The handlers that the files write are joined to the
@@ -54,7 +54,7 @@ Namespace DORVOVIK.Forms
         Friend WithEvents CancelUserButton As Button
         Friend WithEvents ParentPermissionBarCheckItem As DevExpress.XtraBars.BarCheckItem
 
-        ' The same fields under the names of xPWC100012.2.vb, .3.vb and .4.vb.
+        ' The same fields under the names of xPWC100012.ControlEvents.vb, .FillAndValidate.vb and .UserLookup.vb.
         Friend xtxt_login_pwc100012, textEditBoxIniciales, Text_iniciales As DevExpress.XtraEditors.TextEdit
         Friend xtxt_nombre_pwc100012, textEditBoxName, Text_nombre As DevExpress.XtraEditors.TextEdit
         Friend xtxt_local_pwc100012, text_login As DevExpress.XtraEditors.TextEdit

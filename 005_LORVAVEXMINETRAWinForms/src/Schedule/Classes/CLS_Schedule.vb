@@ -29,7 +29,7 @@ Public Class CLS_Schedule
     End Function
 
     ''' <summary>
-    ''' Written from its caller (the calendar window, xSCC130011.2.vb): fills Combo with the user UserId and, under
+    ''' Written from its caller (the calendar window, xSCC130011.ScheduleSetup.vb): fills Combo with the user UserId and, under
     ''' each user, the users whose chief he is (UserTreeInfo, one level deeper each), and returns them as a table.
     ''' </summary>
     Public Function LoadUserCombo(ByVal UserId As Integer, ByVal Combo As DevExpress.XtraEditors.Repository.RepositoryItemComboBox, ByVal ScheduleConfig As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo) As DataTable

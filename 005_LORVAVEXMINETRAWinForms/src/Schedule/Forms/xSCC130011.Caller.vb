@@ -1,5 +1,5 @@
 ' What eBOOK/CLS_Schedule hands the calendar window when it opens it (ExecuteSchedule): the
-' calendars' configurations and the signed-in user; the rest of the window (xSCC130011.2.vb)
+' calendars' configurations and the signed-in user; the rest of the window (xSCC130011.ScheduleSetup.vb)
 ' reads both.
 Namespace Schedule.Forms
 

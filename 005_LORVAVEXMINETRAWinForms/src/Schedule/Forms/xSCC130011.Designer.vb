@@ -38,7 +38,7 @@ Partial Class xSCC130011
     Friend WithEvents switchShowWorkTimeOnlyItem1 As DevExpress.XtraScheduler.UI.SwitchShowWorkTimeOnlyItem
     Friend WithEvents switchCellsAutoHeightItem1 As DevExpress.XtraScheduler.UI.SwitchCellsAutoHeightItem
     Friend WithEvents changeSnapToCellsUIItem1 As DevExpress.XtraScheduler.UI.ChangeSnapToCellsUIItem
-    ' The code of xSCC130011.2.vb names the designer's scheduler, its storage, the calendars list and
+    ' The code of xSCC130011.ScheduleSetup.vb names the designer's scheduler, its storage, the calendars list and
     ' the calendars' popup editor under these names.
     Private ReadOnly Property ScheduleControl As DevExpress.XtraScheduler.SchedulerControl
         Get

@@ -1,7 +1,7 @@
 ' xEBC560013, the subset's process window: what xEBC560013.vb uses and no piece in the build holds.
 ' xEBC590011's "Procesos" button opens it as New xEBC560013(subset) With {.AllowEditLayout = True}; the constructor is
-' in no piece. m_SubSet (the subset that xEBC560013.vb reads) is declared in xEBC560013.3.vb under another type, and W,
-' the subset viewer, in xEBC560013.2.vb; both pieces stay out of the build (see the README), so they stand here.
+' in no piece. m_SubSet (the subset that xEBC560013.vb reads) is declared in xEBC560013.DocumentListGrid.vb under another type, and W,
+' the subset viewer, in xEBC560013.SigningCycleGrid.vb; both pieces stay out of the build (see the README), so they stand here.
 ' xEBC560013.vb's grid (GridControl1, GridView1), its filter group Rv_Group_page_two and its buttons are joined to
 ' the ones xEBC560013.designer.vb lays out, and its handlers, which no Handles clause names, to those buttons.
 Namespace eBOOK.Forms

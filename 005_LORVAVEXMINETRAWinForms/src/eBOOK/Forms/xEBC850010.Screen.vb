@@ -1,14 +1,14 @@
 ' xEBC850010 (integrator capture screen): the members its own pieces call and no piece holds, written for the build
 ' from their callers and names. The constructor builds the screen and joins Shown, KeyDown and the e-mail button to
 ' the handlers the pieces hold. LoadIntegradorScreenConfig fills the principal header book with the client's row, as
-' the piece that loads the additional books fills each header tab (xEBC850010.4.vb). CreateValidationRules and
+' the piece that loads the additional books fills each header tab (xEBC850010.KardexTabs.vb). CreateValidationRules and
 ' CreateTransitionFormList: nothing in the tree tells what they hold, so they do nothing.
 Namespace eBook.Forms
 Partial Public Class xEBC850010
 
     Private corEntityClientConfiguration As CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo
     Private corEntityIntegradorConfig As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo
-    ' The integrator's schedule; the piece holding the agenda buttons (xEBC850010.2.vb, out of the build) declares it too.
+    ' The integrator's schedule; the piece holding the agenda buttons (xEBC850010.ButtonEvents.vb, out of the build) declares it too.
     Private ka As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo
 
     Public Sub New()

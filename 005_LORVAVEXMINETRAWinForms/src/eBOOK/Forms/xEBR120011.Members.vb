@@ -1,4 +1,4 @@
-' xEBR120011.Members: what the three versions of the report wizard (xEBR120011.vb, .2.vb, .3.vb) call and no part
+' xEBR120011.Members: what the three versions of the report wizard (xEBR120011.vb, .FieldSelection.vb, .UpdateAndTrf.vb) call and no part
 ' holds, written from those callers: the constructor, the field panels, grids and pages that the code uses and
 ' no designer declares, and the helper methods (books, relations, selected fields, questions, sources).
 Namespace eBook.Forms
@@ -18,7 +18,7 @@ Namespace eBook.Forms
         ''' <summary>The report's name.</summary>
         Friend WithEvents TextEdit1 As DevExpress.XtraEditors.TextEdit
         Friend WithEvents ReportGetList2XtraUserControl As LORVAVEX.MINETRA.WinForms.eBook.Controls.ReportGetListXtraUserControl
-        ''' <summary>The fields of an automatic update; bound in New to an empty table of the columns that .3.vb reads and writes.</summary>
+        ''' <summary>The fields of an automatic update; bound in New to an empty table of the columns that .UpdateAndTrf.vb reads and writes.</summary>
         Friend WithEvents dgvFields As DevExpress.XtraGrid.GridControl
 
         Public Sub New()

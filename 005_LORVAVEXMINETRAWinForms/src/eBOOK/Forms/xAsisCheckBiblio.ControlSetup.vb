@@ -74,7 +74,7 @@ Namespace eBook.Forms
         ''' </summary>
         Private WithEvents SplashScreenManager1 As DevExpress.XtraSplashScreen.SplashScreenManager
 
-        ' The controls and column names below are used by the code (.3, .4) and declared by no designer:
+        ' The controls and column names below are used by the code (.ProjectLoading, .SelectionSync) and declared by no designer:
         ' they are declared and created here as the code uses them. Their layout and columns can't be known.
         Friend WithEvents lueCertId As New DevExpress.XtraEditors.TextEdit With {.Name = "lueCertId", .Dock = DockStyle.Top}
         Friend WithEvents lueCertValue As New DevExpress.XtraEditors.LookUpEdit With {.Name = "lueCertValue", .Dock = DockStyle.Top}

@@ -1,4 +1,4 @@
-' Written for the build from the configuration wizard's own parts (xESC320010, .2 and .3): the members they call and
+' Written for the build from the configuration wizard's own parts (xESC320010, .ClientSettings and .ThemeAndCulture): the members they call and
 ' no part held. The constructor runs the designer's InitializeComponent and joins the Load and FormClosed handlers
 ' (written without Handles). The editors the code names and no designer lays out are declared here with the type
 ' their use asks for; the designer's FTP password box and its layout item are declared too. Controls named twice are
@@ -38,7 +38,7 @@ Partial Public Class xESC320010
     Friend WithEvents txtLogoArchivo As New DevExpress.XtraEditors.ButtonEdit
     Friend WithEvents txtReportHeader As New DevExpress.XtraEditors.ButtonEdit
 
-    ' Client settings pages (xESC320010.2.vb)
+    ' Client settings pages (xESC320010.ClientSettings.vb)
     Friend WithEvents CboBackUps As New DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents CboCulture As New DevExpress.XtraEditors.LookUpEdit
     Friend WithEvents SkinComboBox As New DevExpress.XtraEditors.ComboBoxEdit
