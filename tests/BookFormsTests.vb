@@ -14,7 +14,7 @@ Public Class BookFormsTests
         Return CType(owner.Controls.Find(name, True).Single(), T)
     End Function
 
-    ' Job 82 (dashboard viewer): a dashboard with a reload interval loads its data again when the timer runs out.
+    ' Dashboard viewer: a dashboard with a reload interval loads its data again when the timer runs out.
     <Fact>
     Public Sub DashboardViewer_ReloadsItsDataWhenTheTimerRunsOut()
         Using f As Form = NewForm("xEBD460010")
@@ -34,7 +34,7 @@ Public Class BookFormsTests
         End Using
     End Sub
 
-    ' Job 98 (SMTP, LDAP and automatic-action settings): the automatic-actions button opens its dialog in the form's mode.
+    ' SMTP, LDAP and automatic-action settings: the automatic-actions button opens its dialog in the form's mode.
     <Fact>
     Public Sub Settings_AutomaticActionsOpenInTheFormsMode()
         Dim advanced As Object = Nothing
@@ -104,7 +104,7 @@ Public Class BookFormsDatabaseTests
         LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
     End Sub
 
-    ' Job 90 (OLAP cube report): a search fills the pivot grid from the report's stored procedure, one filter field a column.
+    ' OLAP cube report: a search fills the pivot grid from the report's stored procedure, one filter field a column.
     <Fact>
     Public Sub OlapCubeReport_SearchFillsThePivotFromTheReportProcedure()
         Dim proc = "usp_RPT_Cube" & Guid.NewGuid().ToString("N")

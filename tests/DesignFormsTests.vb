@@ -1,6 +1,6 @@
 
 ''' <summary>
-''' Jobs of part 005's root and eBOOK forms brought into the build by the issue "Part 005 whole in the build":
+''' Jobs of part 005's root and eBOOK forms:
 ''' the signature-group chooser, the pagination template editor, the book cover and the process buttons.
 ''' Each test opens the form under Xvfb and runs one of its jobs through the form's own handlers.
 ''' </summary>
@@ -22,7 +22,7 @@ Public Class DesignFormsTests
         Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(owner), T)
     End Function
 
-    ' Print pagination (job 110): the editor opens on the template's HTML, and saving hands the edited text back with OK.
+    ' Print pagination: the editor opens on the template's HTML, and saving hands the edited text back with OK.
     <Fact>
     Public Sub PaginationTemplate_SaveHandsBackTheEditedText()
         Dim seen = WithoutDatabase(Sub()
@@ -40,7 +40,7 @@ Public Class DesignFormsTests
         Assert.Equal(New String() {}, seen.ToArray())
     End Sub
 
-    ' Signature configuration (job 104): choosing a group hands back the focused row's configuration and closes.
+    ' Signature configuration: choosing a group hands back the focused row's configuration and closes.
     <Fact>
     Public Sub SignatureGroupChooser_HandsBackTheFocusedConfiguration()
         Dim groups As New DataTable()
@@ -64,7 +64,7 @@ Public Class DesignFormsTests
         Assert.Equal(22, chosen)
     End Sub
 
-    ' Book cover (job 29): Save hands back the document under the navigator's current row and closes with OK.
+    ' Book cover: Save hands back the document under the navigator's current row and closes with OK.
     <Fact>
     Public Sub BookCover_SaveHandsBackTheCurrentDocument()
         Dim headers As New DataTable()
@@ -83,7 +83,7 @@ Public Class DesignFormsTests
         Assert.Equal(New String() {}, seen.ToArray())
     End Sub
 
-    ' Process buttons (job 100): enabled processes are grouped into one toolbox panel per group key,
+    ' Process buttons: enabled processes are grouped into one toolbox panel per group key,
     ' those with no known group under "Sin-Grupo"; disabled ones are left out.
     <Fact>
     Public Sub ProcessButtons_GroupEnabledProcessesIntoPanels()

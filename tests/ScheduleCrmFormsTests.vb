@@ -72,7 +72,7 @@ Public Class ScheduleCrmFormsTests
         End Try
     End Sub
 
-    ' The CRM client window (xCRC150011, job 114): for a saved client its new-task button opens the new-activity
+    ' The CRM client window (xCRC150011): for a saved client its new-task button opens the new-activity
     ' window on that client, with the project's text; an unsaved client (ClientId 0) is refused first.
     <Fact>
     Public Sub CrmClientWindow_NewTaskOpensTheActivityWindowOnTheClient()

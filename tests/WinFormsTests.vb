@@ -9,7 +9,7 @@ Public Class WinFormsTests
         Return CType(owner.Controls.Find(name, True).Single(), T)
     End Function
 
-    ' Generic dialogs (job 118, multi-select): "Marcar todos" checks every option, "Quitar todos" clears them.
+    ' Generic dialogs (multi-select): "Marcar todos" checks every option, "Quitar todos" clears them.
     <Fact>
     Public Sub SimpleMultipleHelp_MarkAllThenClearAll()
         Using f As New frmSimpleMultipleHelp()
@@ -23,7 +23,7 @@ Public Class WinFormsTests
         End Using
     End Sub
 
-    ' Generic dialogs (job 118, progress): the progress window shows the message and value of its progress table's row.
+    ' Generic dialogs (progress): the progress window shows the message and value of its progress table's row.
     <Fact>
     Public Sub ProgressWindow_ShowsTheRowOfItsProgressTable()
         Dim table As New LORVAVEX.EVRERA.Data.GeneralTables.ProgressTableDataTable()
@@ -153,7 +153,7 @@ Public Class WinFormsTests
         End Using
     End Sub
 
-    ' eBOOK (document search, job 51): nothing is filtered until double-click (or F4) picks the next column to search; then typing filters that column.
+    ' eBOOK (document search): nothing is filtered until double-click (or F4) picks the next column to search; then typing filters that column.
     <Fact>
     Public Sub DocumentSearch_DoubleClickPicksTheColumnThatTypingFilters()
         Dim table As New DataTable()
@@ -171,7 +171,7 @@ Public Class WinFormsTests
         End Using
     End Sub
 
-    ' eBOOK (run stored procedures, job 109): the list's editor shows the procedure it is handed, with its parameters.
+    ' eBOOK (run stored procedures): the list's editor shows the procedure it is handed, with its parameters.
     <Fact>
     Public Sub ProcedureEditor_ShowsTheProcedureAndItsParameters()
         Dim procedure As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo With {
@@ -355,7 +355,7 @@ Public Class WinFormsTests
         End Using
     End Sub
 
-    ' eBOOK (document search, job 51): on a day-first culture (es-MX) a date typed into the search box filters the date
+    ' eBOOK (document search): on a day-first culture (es-MX) a date typed into the search box filters the date
     ' column to that day's rows.
     <Fact>
     Public Sub DocumentSearch_DateFiltersOnADayFirstCulture()
@@ -389,7 +389,7 @@ Public Class WinFormsDatabaseTests
         LORVAVEX.EVRERA.GLOBAL.CONFIG.Read()
     End Sub
 
-    ' Welravia (scheduled-task log viewer SC280020, job 20): the task's own log entries are listed newest first,
+    ' Welravia (scheduled-task log viewer SC280020): the task's own log entries are listed newest first,
     ' each as its date, text and user.
     <Fact>
     Public Sub TaskLogViewer_ListsTheTaskEntriesNewestFirst()

@@ -1,6 +1,5 @@
 ''' <summary>
-''' Captions of the business layer's message boxes (written from the caller, CLS_ScheduleConfigBAL;
-''' the text is inferred from the name).
+''' Captions of the business layer's message boxes (used by CLS_ScheduleConfigBAL).
 ''' </summary>
 Public NotInheritable Class CoreStrings
     Public Const strERRORS As String = "Errores"

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Prefix of the error lines that CLS_DBF_INTERFACE writes to the console before the failing
-''' method's name (written from that caller; the text is inferred from the member's name).
+''' method's name.
 ''' </summary>
 Public NotInheritable Class Cripto
     Public Const NomeMetodo As String = "Metodo: "

@@ -1,5 +1,5 @@
 ' The wait form that the long runs show through SplashScreenManager (the forms library's long-running forms and
-' CLS_CuentaContableBAL's account verification), written from its callers: a caption, a description and a running progress bar.
+' CLS_CuentaContableBAL's account verification): a caption, a description and a running progress bar.
 Public Class WaitForm1
     Inherits DevExpress.XtraWaitForm.WaitForm
 

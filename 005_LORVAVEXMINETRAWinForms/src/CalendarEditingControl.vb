@@ -1,5 +1,5 @@
-' Written for the build from its caller (CalendarCell, whose EditType it is): the date picker that edits a
-' CalendarCell in a DataGridView. It hands the grid the picked date and tells it when the value changes.
+' The date picker that edits a CalendarCell in a DataGridView (CalendarCell's EditType).
+' It hands the grid the picked date and tells it when the value changes.
 Public Class CalendarEditingControl
     Inherits DateTimePicker
     Implements IDataGridViewEditingControl

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Form of router key ECC050010.
-''' Written from its caller, the back office's menu router (006 MenuCommandRouter), which creates
+''' The back office's menu router (006 MenuCommandRouter) creates
 ''' it with no arguments and shows it; no file of the suite holds its data or its layout, so it
 ''' opens empty under its caption.
 ''' </summary>

@@ -1,4 +1,4 @@
-' The suite's plain base window (written from its callers): the forms that inherit it place their
+' The suite's plain base window: the forms that inherit it place their
 ' controls on it, guard their handlers with bStart and bEnableEvents, and report through its status
 ' bar StatusMinetraXtraStatusBar (form name, version, user, program message).
 

@@ -1,5 +1,5 @@
 ' The suite's main MDI ribbon window, the base of the programs' main windows (001 MainMenuForm,
-' 006 MainCoverForm, 007 MainMenuForm). Written from its callers: they fill the ribbon, the
+' 006 MainCoverForm, 007 MainMenuForm). They fill the ribbon, the
 ' application menu and the image lists that this base creates, and report through its status bar.
 
 Public Class MinetraMainMenuRibbonMDIForm

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Projects report, written from its caller (the sustainability query xESP130011, button "btnInfProyectos"): lists
+''' Projects report (opened by the sustainability query xESP130011, button "btnInfProyectos"): lists
 ''' the projects registered on this machine (CLS_Project.DeserializeProjects), one row each with its code, name,
 ''' creation date and comment.
 ''' </summary>

@@ -1,4 +1,4 @@
-' Written for the build from its caller (the capture screen xEBC110014, whose Alt shortcuts click them): the
+' Used by the capture screen xEBC110014, whose Alt shortcuts click them: the
 ' toolbar's document buttons New, Save, Delete, Cancel, Preview and Process. A button's ItemClick is handled by the
 ' screen that holds the toolbar.
 Partial Public Class XtraMinetraToolBar

@@ -1,4 +1,4 @@
-' Written for the build from its caller (CTRL_BookCapture.HotKey, whose Alt shortcuts click them): the toolbar's
+' Used by CTRL_BookCapture.HotKey, whose Alt shortcuts click them: the toolbar's
 ' attachments, signals, details, query, schedule and audit buttons. A button's ItemClick is handled by whoever holds the toolbar.
 Partial Public Class XtraMinetraToolBar
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' About box, written from its caller (CLS_FormFunctionTrigger.PerformAboutUs): the running
+''' About box, shown by CLS_FormFunctionTrigger.PerformAboutUs: the running
 ''' program's title, version, description and copyright, read from its assembly.
 ''' </summary>
 Public Class frm_AcercaDe

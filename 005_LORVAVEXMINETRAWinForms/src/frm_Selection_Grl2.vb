@@ -1,4 +1,4 @@
-' Written for the build from its caller (EC550010, the import tables list, which inherits it and lays out its
+' The base of EC550010 (the import tables list, which inherits it and lays out its
 ' parts): the general form frm_eBook_Grl2 whose screen panel holds a header strip (pnlHeader, where the derived form
 ' puts its tool bar) over a tool-strip container whose content is a selection grid of objects (dgvObjects). The
 ' grid is read-only and selects whole rows; the derived form fills it and acts on its current row.

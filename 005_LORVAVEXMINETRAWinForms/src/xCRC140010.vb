@@ -4,7 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 ''' <summary>
 ''' The editor of one campaign, opened by the campaign list xCRC130010 with BaseObject set: a new
 ''' CLS_CampainInfo to add one, the focused row to change it. OK saves it through CLS_CampainBAL.
-''' Written from its caller, which reads BaseObject and ShowDialog's result.
+''' Its caller reads BaseObject and ShowDialog's result.
 ''' </summary>
 Public Class xCRC140010
     Inherits System.Windows.Forms.Form

@@ -4,7 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 ''' <summary>
 ''' The editor of one client subset (a named view of clients), opened by the subset list xCRC220010:
 ''' empty to add one, or with ViewConfig set to change one. OK saves the subset and creates or
-''' alters the view that bears its name from its statement. Written from its caller, which reads
+''' alters the view that bears its name from its statement. Its caller reads
 ''' ViewConfig and ButtonOK.
 ''' </summary>
 Public Class xCRC220011

@@ -1,4 +1,4 @@
-' Written for the build from the callers in xEBW100010.vb, .MenuRibbonCopy.vb and .BackgroundResponse.vb (the wizard that copies the menu and the
+' What the pieces xEBW100010.vb, .MenuRibbonCopy.vb and .BackgroundResponse.vb call (the wizard that copies the menu and the
 ' ribbon of this project into the projects chosen): its constructor, the events it joins, and the step names, texts
 ' and column names that its three pieces share. The step names are those that Response (xEBW100010.BackgroundResponse.vb) answers.
 Partial Public Class xEBW100010

@@ -1,8 +1,7 @@
 ''' <summary>
 ''' Message, caption and SQL-fragment constants that the program's forms name unqualified
 ''' (DatabaseSetupWizard, ExcelImportForm3, ImportForm, BookConfigGridControl, ColumnMappingForm,
-''' FRM_ActasRevision, ModeSelectionDialog). No file of the first commit held them; each value is
-''' written from what its callers do with it.
+''' FRM_ActasRevision, ModeSelectionDialog).
 ''' </summary>
 Friend Module AppConstants
 

@@ -1,6 +1,6 @@
 ''' <summary>
-''' The block wizard (router key OPCION_41), written from its caller, MenuCommandRouter, which
-''' creates it with no arguments and shows it as a dialog. It stands for a form in no part: no
+''' The block wizard (router key OPCION_41). Its caller, MenuCommandRouter,
+''' creates it with no arguments and shows it as a dialog. No
 ''' file of the suite holds its data, layout or code, so it opens empty under its caption.
 ''' </summary>
 Public NotInheritable Class BlockWizardForm

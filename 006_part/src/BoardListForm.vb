@@ -1,5 +1,5 @@
 ''' <summary>
-''' The board (dashboard) list of the secondary menu, written from its callers: MainRibbonForm
+''' The board (dashboard) list of the secondary menu: MainRibbonForm
 ''' opens it in mode 1 (load the logs) and in mode 0 (assign for import) with the advanced mode
 ''' held by its busy flag, and DataUtilities.OpenDashboard opens it in mode 1 for one dashboard.
 ''' No file of the suite holds its layout or its data, so it opens empty under its caption.

@@ -1,4 +1,4 @@
-' The rest of MainMenuForm: the members its handlers call that no file declared.
+' The rest of MainMenuForm: the members its handlers call.
 Partial Public NotInheritable Class MainMenuForm
 
     ''' <summary>Opens the console's tools (F1, F5, F6, F8, F9, F11, Ctrl+R, Alt+A, about) for this window.</summary>

@@ -1,4 +1,4 @@
-' Texts CLS_AppExtAssemblyInfo reads unqualified and the checkout lacks. Written from their callers:
+' Texts CLS_AppExtAssemblyInfo reads unqualified:
 ' cmMinetraUS is the system user the project verification loads ("conkal", as CLS_Project does);
 ' the two messages tell what their checks reject; cmLog.Comma separates message and stack in the log line.
 Friend Module Mod_Constantes

@@ -2,7 +2,6 @@
 ' named StringTable tokens (Campo_*, Token*), called by the xBook class and BookEventHandlers, and ResourceStrings.GetString2() (the handler list
 ' that BookEventHandlers.GetAvailableHandlers reads). The strings behind these keys are hidden from the
 ' reader and not in the checkout: this class decodes nothing and returns String.Empty for every key.
-' See CONVENTIONS.md.
 Namespace Global
 
     Friend NotInheritable Class StringTable

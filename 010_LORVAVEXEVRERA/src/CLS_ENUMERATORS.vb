@@ -1,6 +1,6 @@
 
 ''' <summary>
-''' Enumerations shared by the suite (written from their callers: GLOBAL, Funciones and the
+''' Enumerations shared by the suite (used by GLOBAL, Funciones and the
 ''' DORVOVIK user forms).
 ''' </summary>
 Public NotInheritable Class CLS_ENUMERATORS

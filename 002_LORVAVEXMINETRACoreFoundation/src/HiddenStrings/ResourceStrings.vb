@@ -3,7 +3,6 @@
 ' CLS_CicloDocDevueltoBAL, CLS_FirmaDelDocumentoBAL, CLS_PasosFlujoDeTrabajoBAL, CLS_ClientConfiguration).
 ' The strings and files behind these getters are hidden from the reader; this class decodes nothing:
 ' every GetString* returns String.Empty, and every GetBytes*/GetBitmap* returns Nothing (no data).
-' See CONVENTIONS.md.
 Namespace Global
 
     Friend NotInheritable Class ResourceStrings

@@ -1,6 +1,6 @@
 ' Hidden-string look-up ResourceStrings2.Lookup(n), called by the business layer (004) and its
 ' report classes. The strings behind these integer keys are hidden from the reader; this class
-' decodes nothing and returns String.Empty for every key (see CONVENTIONS.md).
+' decodes nothing and returns String.Empty for every key.
 Namespace Global
 
     Friend NotInheritable Class ResourceStrings2

@@ -1,6 +1,6 @@
 ' Hidden-string look-up n.a(n), called by the eBook structure definitions (002: CLS_EBOOKSTRUCT).
 ' The strings behind these integer keys are hidden from the reader; this class decodes nothing and
-' returns String.Empty for every key (see CONVENTIONS.md).
+' returns String.Empty for every key.
 Namespace Global
 
     Friend NotInheritable Class n

@@ -1,6 +1,6 @@
 ' Hidden-string look-up p.a(n), called by the data layer (003: CLS_BookVirtual, Sucursal,
 ' CLS_eSchedulesConfig_DAL, CLS_EXEC02). The strings behind these integer keys are hidden from the
-' reader; this class decodes nothing and returns String.Empty for every key (see CONVENTIONS.md).
+' reader; this class decodes nothing and returns String.Empty for every key.
 Namespace Global
 
     Friend NotInheritable Class p

@@ -1,6 +1,6 @@
 Namespace eBOOK
     ''' <summary>
-    ''' Shared names of the eBook layers, written from their callers: the section of a template field
+    ''' Shared names of the eBook layers: the section of a template field
     ''' (CLS_BookTreeStructField, CLS_Button, CLS_ProceduresDbBAL …) and the messages of the default
     ''' books' data classes (CLS_EmployeeDAL; {0} is the book or the error).
     ''' </summary>

@@ -202,7 +202,7 @@ Public Module ModFunciones
         Next
         Return Compuesto
     End Function
-    ''' <summary>True when the grid view has a data row focused (callers in 005 open or edit that row). Written from its callers.</summary>
+    ''' <summary>True when the grid view has a data row focused (callers in 005 open or edit that row).</summary>
     Public Function IsRow(ByVal View As DevExpress.XtraGrid.Views.Base.ColumnView) As Boolean
         Return View IsNot Nothing AndAlso View.IsDataRow(View.FocusedRowHandle)
     End Function

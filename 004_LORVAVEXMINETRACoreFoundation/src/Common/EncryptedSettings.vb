@@ -1,6 +1,6 @@
 ' Hidden-string look-up: stands for the credentials the product keeps hidden from a reader (the
 ' statistics service's user and password, the DbMinetra web service's user and password).
-' It decodes nothing and returns String.Empty for every value (CONVENTIONS.md, hidden strings).
+' It decodes nothing and returns String.Empty for every value.
 Namespace EncryptedSettings
 
     Public Class ChunkBase

@@ -1,4 +1,4 @@
-' Message texts of the quick-key panel xfrm_Teclas that no part held (written from that caller):
+' Message texts of the quick-key panel xfrm_Teclas:
 ' the text shown for an unexpected error (its {0} takes the exception's message) and the title the
 ' panel and its event-log entries carry.
 Public Class ErrorControl

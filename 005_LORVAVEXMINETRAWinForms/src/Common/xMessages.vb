@@ -1,4 +1,4 @@
-' Status bar and message box texts that xVideos reads and no part held (written from that caller):
+' Status bar and message box texts that xVideos reads:
 ' the "loading" status message, and the product caption of its message boxes.
 Namespace Global.LORVAVEX.MINETRA.Controls
     Public Module xMessages

@@ -1,7 +1,7 @@
 
 Namespace DORVOVIK.Classes
 ''' <summary>
-''' The re-login prompt of the main windows, written from its callers (007's main window on close
+''' The re-login prompt of the main windows (007's main window on close
 ''' and after a refused project switch): shows the base library's login (xLogin) for the given user,
 ''' which loads the signed-in user into that same object. Mandatory keeps the prompt open on wrong
 ''' credentials; the project name, when given, titles the prompt. Returns False when the user leaves

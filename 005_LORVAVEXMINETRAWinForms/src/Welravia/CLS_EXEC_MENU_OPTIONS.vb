@@ -1,7 +1,7 @@
 
 Namespace Welravia
 ''' <summary>
-''' Runs a menu option, written from its callers (007's main window menu, ribbon and shortcuts with
+''' Runs a menu option (called from 007's main window menu, ribbon and shortcuts with
 ''' Origin 1; the dashboard buttons of xEBD370010 with 0). An option's type (CLS_OptionType) names
 ''' the program that runs options of that type: it is started in the working folder with the user's
 ''' login and password and the option's parameters, as the suite's launchers read their command line.

@@ -1,7 +1,7 @@
 
 Namespace Welravia
 ''' <summary>
-''' Runner for one task list (CLS_TaskList), written from its caller (xEBC110014 opens it with the
+''' Runner for one task list (CLS_TaskList), which xEBC110014 opens (with the
 ''' book's task list and the document's global variables). It lists the list's steps with their
 ''' run status; Ejecutar runs the steps in order from the list's current step, each through the
 ''' menu option it names (or, for a dynamic step, its type and parameter) as CLS_EXEC_MENU_OPTIONS

@@ -1,5 +1,5 @@
-' Written for the build from its callers (the book creation form xEBC130010, the button and catalog configuration
-' screens, the template and field forms): the suite's basic look-ups. Each lists the rows of one catalog (books,
+' The suite's basic look-ups, used by the book creation form xEBC130010, the button and catalog configuration
+' screens and the template and field forms. Each lists the rows of one catalog (books,
 ' views, reports, templates, subsets, task lists, dashboards, signature cycles, a template's fields) in the help
 ' list and writes the chosen row into the target control: its id in Tag and its name in Text (EditValue for an
 ' editor). The first column of a catalog's help table is its id, the next ones its name and description.

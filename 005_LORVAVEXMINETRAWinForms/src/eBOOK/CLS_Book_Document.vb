@@ -1,5 +1,5 @@
-' Written for the build from its callers (xEBC110014, CTRL_BookCapture, BookHeaderXtraUserControl, CTRL_TabularBookCapture,
-' xEBC850010, the CRM forms and the header field controls): the capture screen's document class. It ties the document-number
+' The capture screen's document class, used by xEBC110014, CTRL_BookCapture, BookHeaderXtraUserControl, CTRL_TabularBookCapture,
+' xEBC850010, the CRM forms and the header field controls. It ties the document-number
 ' box, the header panel, the detail grid and the totals grid of one book document. The data itself stays in CoreFoundation's
 ' CLS_Book_Document (header/detail tables); this class moves values between the bound header row and the header controls.
 ' A header field control is any control under HeaderPanel whose Name is the field name; when its Tag holds the field's

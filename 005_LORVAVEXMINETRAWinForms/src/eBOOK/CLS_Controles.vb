@@ -1,5 +1,5 @@
-' CLS_Controles: one field of a template as the designer xEBC100013 lays it on a tab page (in no part).
-' Written from its callers (xEBC100013, FrmPropiedades, xEBC220012, xEBC270011, CLS_ListViewItem) on
+' CLS_Controles: one field of a template as the designer xEBC100013 lays it on a tab page.
+' Used by xEBC100013, FrmPropiedades, xEBC220012, xEBC270011 and CLS_ListViewItem; it inherits
 ' CoreFoundation's CLS_ControlBase, which holds the field's definition and saves it. Like its grid
 ' sibling CLS_TextBoxColumn it is built with the view flag, keeps idMaximo and CambiaLongitud, and
 ' raises BorrarClick from its menu. The field-type codes of eTipoCampo are hidden strings in this code

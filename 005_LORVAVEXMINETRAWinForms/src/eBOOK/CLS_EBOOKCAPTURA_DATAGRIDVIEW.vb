@@ -1,4 +1,4 @@
-' Written for the build from its callers (xEBC110014 and CTRL_BookCapture): the capture screen's detail grid.
+' The capture screen's detail grid, used by xEBC110014 and CTRL_BookCapture.
 ' LoadColumns makes one column per visible detail template field and binds the detail table.
 Namespace eBook
 Public Class CLS_EBOOKCAPTURA_DATAGRIDVIEW

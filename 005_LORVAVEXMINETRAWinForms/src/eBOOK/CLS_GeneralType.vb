@@ -1,5 +1,5 @@
-' CLS_GeneralType: written for the build from its one caller, 005 xEBC850010 (BindControls filters the header
-' table on the client-id field and defaults it to the client's id); in no part of the first commit. The client-id
+' CLS_GeneralType: the client-id field's name, used by 005 xEBC850010 (BindControls filters the header
+' table on the client-id field and defaults it to the client's id). The client-id
 ' field is the one the same screen reads back after a save (My.Resources.db_CCId).
 Public Class CLS_GeneralType
     Public Const FIELDS_ClienteId As String = "CCId"

@@ -1,5 +1,5 @@
 ' The flag and type values that the template designer's items (CLS_ListViewItem, CLS_Controles, xEBC270011)
-' compare with, in no part; written from their callers. The yes/no flags are kept as "SI"/"NO", as
+' compare with. The yes/no flags are kept as "SI"/"NO", as
 ' CLS_TextBoxColumn writes Oculto and xEBC270011 reads it against SI_NO.SI. An item copied from a control
 ' is marked "CTL", the value xEBC270011 reads; a grid column gets another mark. The field-type codes are
 ' hidden strings in this code (xEBC100013 sets TipoCampo only through look-ups), so FIELD_TYPE stays

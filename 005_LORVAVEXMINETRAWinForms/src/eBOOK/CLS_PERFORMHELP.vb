@@ -3,7 +3,7 @@ Namespace eBook
     ''' <summary>
     ''' Runs a help (look-up table, CLS_TabEstInfo): shows the help table's rows, filtered, in a list and writes
     ''' the chosen row's first field into the target control; with Multiple, the chosen values joined by commas.
-    ''' Written from its callers (field columns, filter bars, capture forms).
+    ''' Used by field columns, filter bars and capture forms.
     ''' </summary>
     Public Class CLS_PERFORMHELP
 

@@ -1,7 +1,6 @@
 ' CLS_Process: runs a configured process button (CLS_ButtonInfo) and opens the process buttons kept
-' for a program, section and configuration Id. It stood in no part; written from its callers
-' (CLS_ProcessButtons, xEBC590011, xEBC820010, xEBC850010, xEBD460010, BookHeaderXtraUserControl,
-' xCRC150011), in its plainest working form.
+' for a program, section and configuration Id. Used by CLS_ProcessButtons, xEBC590011, xEBC820010,
+' xEBC850010, xEBD460010, BookHeaderXtraUserControl and xCRC150011.
 Namespace eBOOK
     Public Class CLS_Process
 

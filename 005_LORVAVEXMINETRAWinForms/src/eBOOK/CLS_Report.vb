@@ -1,7 +1,7 @@
 
 Namespace eBook
 ''' <summary>
-''' Runs a stored report (written from its callers: 011's launcher, the capture control, the batch
+''' Runs a stored report (used by 011's launcher, the capture control, the batch
 ''' and customer forms, the report viewers xEBR110013 and xEBR110014). PerformReport opens the report
 ''' in the review screen xEBR110013 with the given answers; LoadReportAnswers pairs answers with the report's questions by position,
 ''' keyed as the viewer's filter bar keys them (trimmed, upper-case name); LoadRPT loads a .rpt file

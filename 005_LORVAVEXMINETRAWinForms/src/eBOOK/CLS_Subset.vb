@@ -1,10 +1,10 @@
 ' CLS_Subset: the subset business object as the WinForms part names it (eBOOK.CLS_Subset, held by
-' xEBC580013 and xEBD420010). It stood in no part of 005; it is the business layer's CLS_SubSet,
+' xEBC580013 and xEBD420010). It is the business layer's CLS_SubSet,
 ' joined here by inheritance so that both names reach one class.
 ' It is also the viewer that the subset's window xEBC560013 drives (its W): the window hands it the subset
 ' and its grid (the names xEBC580013.ParentChildRelations.vb gives them, Subset and SubsetGridView), and calls
-' LoadDataSource, LoadDataSourceDetail, AddBarButton, EditObject, DeleteObject and CallBack; written
-' from those calls. The rows it shows are the subset's processes, the detail of the subset's book.
+' LoadDataSource, LoadDataSourceDetail, AddBarButton, EditObject, DeleteObject and CallBack.
+' The rows it shows are the subset's processes, the detail of the subset's book.
 Namespace eBOOK
     Public Class CLS_Subset
         Inherits Global.LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet

@@ -1,5 +1,5 @@
-' Written for the build from its callers (the header field controls CTRL_CLAVE, CTRL_MEMO, CTRL_CheckBox, the capture
-' screens xEBC110014 and CTRL_BookCapture): the base of one header field of a book document. It shows the field's
+' The base of one header field of a book document, used by the header field controls CTRL_CLAVE, CTRL_MEMO,
+' CTRL_CheckBox and the capture screens xEBC110014 and CTRL_BookCapture. It shows the field's
 ' description (lblTexto), an editor (txtField) and a help picture (cmdHelp); the derived controls may swap in their own
 ' editor through Editor. The control carries its field's name as Name and its CLS_Template_Fields as Tag, which is how
 ' eBook.CLS_Book_Document finds it.

@@ -1,5 +1,5 @@
-' Written for the build from the callers in CTRL_BookCapture's own files (LoadData, HotKey, ShowCapture, PrepareFormLayout,
-' ClearCapture, createTableStyle) and its host xEBC110020: the capture steps the control names but no part held. They follow
+' The capture steps of CTRL_BookCapture, called from its own files (LoadData, HotKey, ShowCapture, PrepareFormLayout,
+' ClearCapture, createTableStyle) and from its host xEBC110020. They follow
 ' the capture screen xEBC110014, which does the same job (RetrieveDocument, ExecuteCreateNewDoc, SaveDocument,
 ' HasPendingChanges); the document's data stays in CoreFoundation's CLS_Book_Document (m_BookDoc).
 Namespace eBOOK

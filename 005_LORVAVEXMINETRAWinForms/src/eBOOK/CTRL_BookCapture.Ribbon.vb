@@ -1,5 +1,5 @@
-' Written for the build from its caller (the ribbon host xEBC110020, one button a member): the capture's ribbon actions
-' that no part held. Delete, notes, task list, reports and the optional process follow the capture screen xEBC110014;
+' The capture's ribbon actions, one member per button of the ribbon host xEBC110020.
+' Delete, notes, task list, reports and the optional process follow the capture screen xEBC110014;
 ' signing is the control's own signing (XtraButton2_Click); the Excel exchanges use EVRERA's CLS_Excel. What each
 ' export and import holds is inferred from its name.
 Namespace eBOOK

@@ -1,5 +1,5 @@
-' Written for the build from its callers (the capture screen xEBC110014, BookHeaderXtraUserControl and the template
-' designer xEBC100013): a template's complementary grid. It carries its configuration (ControlConfig: caption, size,
+' A template's complementary grid, used by the capture screen xEBC110014, BookHeaderXtraUserControl and the template
+' designer xEBC100013. It carries its configuration (ControlConfig: caption, size,
 ' page, source) and the capture document it belongs to (DocumentUI); in the designer (edit mode) it only stands as a
 ' placeholder that can be moved and saved.
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks

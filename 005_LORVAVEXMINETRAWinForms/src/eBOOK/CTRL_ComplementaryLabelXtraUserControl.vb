@@ -1,5 +1,5 @@
-' Written for the build from its callers (the capture screen xEBC110014, BookHeaderXtraUserControl and the template
-' designer xEBC100013): a template's complementary label, a caption placed on a header page (ControlConfig gives its
+' A template's complementary label, used by the capture screen xEBC110014, BookHeaderXtraUserControl and the template
+' designer xEBC100013: a caption placed on a header page (ControlConfig gives its
 ' caption, position and size). In the designer (IsInEditMode) it shows its tab order next to the caption on request.
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Namespace eBook

@@ -1,6 +1,6 @@
-' CTRL_FECHA: a date field of a book document's header (field type DAT). It stood in no part; written from its callers
-' (BookHeaderXtraUserControl, BookHeaderDetail_CapturaControl, CTRL_BookCapture) on CTRL_BASE, as CTRL_MEMO swaps in its
-' memo: a date editor takes the place of the base text editor.
+' CTRL_FECHA: a date field of a book document's header (field type DAT), used by BookHeaderXtraUserControl,
+' BookHeaderDetail_CapturaControl and CTRL_BookCapture. It inherits CTRL_BASE and, as CTRL_MEMO swaps in its
+' memo, a date editor takes the place of the base text editor.
 Namespace eBook
 Public Class CTRL_FECHA
     Inherits CTRL_BASE

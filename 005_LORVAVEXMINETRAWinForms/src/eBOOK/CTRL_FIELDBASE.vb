@@ -1,5 +1,5 @@
-' Written for the build from its caller (CTRL_BookCapture.PrepareFormLayout): the frame of one header field control in
-' the capture's layout. It holds the field control and gives the layout item that shows it, captioned with the field.
+' The frame of one header field control in the capture's layout, used by CTRL_BookCapture.PrepareFormLayout.
+' It holds the field control and gives the layout item that shows it, captioned with the field.
 Namespace eBOOK
 Public Class CTRL_FIELDBASE
     Inherits System.Windows.Forms.UserControl

@@ -1,6 +1,6 @@
 ' CTRL_FILE: a file field of a book document's header (field type FIL): the value is a file's path, picked with the
-' editor's button. It stood in no part; written from its callers (BookHeaderXtraUserControl, CTRL_BookCapture) on
-' CTRL_BASE, as CTRL_MEMO swaps in its memo: a button editor takes the place of the base text editor.
+' editor's button. Used by BookHeaderXtraUserControl and CTRL_BookCapture. It inherits CTRL_BASE and,
+' as CTRL_MEMO swaps in its memo, a button editor takes the place of the base text editor.
 Namespace eBook
 Public Class CTRL_FILE
     Inherits CTRL_BASE

@@ -1,5 +1,5 @@
-' CTRL_NUMERO: a number field of a book document's header (field type NUM). It stood in no part; written from its
-' callers (BookHeaderXtraUserControl, BookHeaderDetail_CapturaControl, CTRL_BookCapture) on CTRL_BASE: its text editor
+' CTRL_NUMERO: a number field of a book document's header (field type NUM), used by BookHeaderXtraUserControl,
+' BookHeaderDetail_CapturaControl and CTRL_BookCapture. It inherits CTRL_BASE; its text editor
 ' takes a numeric mask, so only numbers are typed.
 Namespace eBook
 Public Class CTRL_NUMERO

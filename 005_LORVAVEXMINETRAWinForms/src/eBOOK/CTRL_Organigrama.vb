@@ -1,7 +1,7 @@
 ' CTRL_Organigrama: the tree (organisation chart) of a book whose records point to a parent record,
 ' hosted by xEBC670010, which hands it the tree configuration (CLS_BookTreeStructCfgInfo) and its
-' ribbon buttons and forwards each button to it. No file of the first commit holds it; written from
-' that host and from CLS_BookTreeStructCfg, which reads the tree (GetSimpleTreeView: ID, ParentId and
+' ribbon buttons and forwards each button to it. It works through
+' CLS_BookTreeStructCfg, which reads the tree (GetSimpleTreeView: ID, ParentId and
 ' the configured fields) and writes moved nodes back (UpdateTreeHierarchy: ID_LINK, ID_PADRE).
 Namespace eBook
 Public Class CTRL_Organigrama

@@ -1,5 +1,5 @@
-' CTRL_TEXTO: a one-line text field of a book document's header (field type CFG when not MultiLine). It stood in no
-' part; written from its callers (BookHeaderXtraUserControl, BookHeaderDetail_CapturaControl, CTRL_BookCapture) on
+' CTRL_TEXTO: a one-line text field of a book document's header (field type CFG when not MultiLine), used by
+' BookHeaderXtraUserControl, BookHeaderDetail_CapturaControl and CTRL_BookCapture. It inherits
 ' CTRL_BASE, whose text editor it keeps, limited to the field's length and read-only flag.
 Namespace eBook
 Public Class CTRL_TEXTO

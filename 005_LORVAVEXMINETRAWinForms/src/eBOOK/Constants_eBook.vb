@@ -1,6 +1,6 @@
 Namespace AppConstants
 ''' <summary>
-''' Names the eBook report forms share (written from its caller, xEBR150010's data load). The values
+''' Names the eBook report forms share (used by xEBR150010's data load). The values
 ''' are those that the report viewer xEBR130010 writes out in the same load: the DataSet is named
 ''' "Reporte", and a question's FilterName less "@Param" is the report parameter's name.
 ''' </summary>

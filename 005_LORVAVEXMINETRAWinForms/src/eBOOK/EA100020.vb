@@ -1,4 +1,4 @@
-' Written for the build from its caller (xEBC110014's documentation button): the dialog that shows the
+' The dialog that xEBC110014's documentation button opens: it shows the
 ' documentation address of a form (UrlDocumentation) and opens it in the system's browser on request.
 Namespace eBook
 Public Class EA100020

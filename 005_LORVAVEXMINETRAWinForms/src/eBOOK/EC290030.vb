@@ -1,5 +1,5 @@
-' EC290030: the dialog that CLS_VirtualBook.CreateVirtualBook opens for an MS Access source. No file
-' of the first commit holds it; written from that caller: it asks for the Access database file that
+' EC290030: the dialog that CLS_VirtualBook.CreateVirtualBook opens for an MS Access source:
+' it asks for the Access database file that
 ' the virtual book reads, and hands the chosen path back in DatabasePath.
 Namespace eBook
 Public Class EC290030

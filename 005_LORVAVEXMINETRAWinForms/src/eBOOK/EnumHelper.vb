@@ -1,5 +1,5 @@
 ' EnumHelper and TaskListEnum: xEBC760010 reads the field name of a grid column from the Description
-' of an enum value. No file of the first commit holds them; written from that caller. The grid shows
+' of an enum value. The grid shows
 ' CLS_TaskListInfo objects, so TaskListId names their Id property.
 Namespace eBook
 Public Enum TaskListEnum

@@ -1,5 +1,5 @@
-' GeneralBookFields: written for the build from its one caller, 005 xEBC850010 (BindControls binds the cycle and
-' campus editors to these header-table columns); in no part of the first commit. Each constant is the column its
+' GeneralBookFields: the header-table columns its one caller, 005 xEBC850010, uses (BindControls binds the cycle and
+' campus editors to them). Each constant is the column its
 ' name gives.
 Public Class GeneralBookFields
     Public Const FIELDS_CicloId As String = "CicloId"

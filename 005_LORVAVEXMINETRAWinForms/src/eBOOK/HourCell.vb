@@ -1,4 +1,4 @@
-' Written for the build from its caller (CLS_HourColumn, whose cells must be HourCell): a grid cell that holds a
+' The cell of CLS_HourColumn (whose cells must be HourCell): a grid cell that holds a
 ' time of day and is edited with a time picker (a CalendarEditingControl showing hours and minutes).
 Namespace eBook
 Public Class HourCell

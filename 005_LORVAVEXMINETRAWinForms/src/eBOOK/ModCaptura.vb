@@ -1,4 +1,4 @@
-' Written for the build from its caller (the capture screen xEBC110014): the captions of its message boxes and the
+' Used by the capture screen xEBC110014: the captions of its message boxes and the
 ' indexes of the user permissions (CLS_ELEMENTO.Permisos) that limit which documents its search lists: index 0 lets
 ' the user see every document, index 8 limits the list, as the screen's own document search reads them.
 Namespace eBook

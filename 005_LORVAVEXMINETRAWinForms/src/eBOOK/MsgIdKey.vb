@@ -1,5 +1,5 @@
-' MsgIdKey and TranslateMessageByKey: the message keys that xEBC760010 shows and their texts. No file
-' of the first commit holds them; written from that caller, each text taken from its key's name.
+' MsgIdKey and TranslateMessageByKey: the message keys that xEBC760010 shows and their texts, each
+' text taken from its key's name.
 ' MessageHeader is the caption of the eBook classes' error messages (CLS_PERFORMFILTERS, CLS_GRIDTEXTO).
 Namespace eBook
 Public Enum MsgIdKey

@@ -1,5 +1,5 @@
-' eRibbonIconGroups: written for the build from its one caller, 005 xEBC850010 (the e-mail template buttons take
-' the e-mail icon of the ribbon's large images); in no part of the first commit. Only the member it names.
+' eRibbonIconGroups: the ribbon icon groups that 005 xEBC850010 uses (the e-mail template buttons take
+' the e-mail icon of the ribbon's large images); only the member that caller names.
 Public Enum eRibbonIconGroups
     email
 End Enum

@@ -1,4 +1,4 @@
-' Written for the build from its caller (CTRL_BookCapture's signing): the choice of one of a book's signature cycles.
+' The choice of one of a book's signature cycles, for CTRL_BookCapture's signing.
 ' The cycles (CicloDAtaTable, rows of CLS_CicloDeFirmasBAL.GetCiclosByBookId) are listed; OK gives the chosen CicloId.
 Namespace eBOOK
 Public Class frm_SelectCiclo

@@ -1,5 +1,5 @@
-' Written for the build from the capture screen's own parts (xEBC110014.PropertiesAndEvents, .BookConfiguration, .DocumentOperations, .SaveAndDelete): the members they call and no part
-' held. The constructor runs the designer's InitializeComponent and joins the Load, KeyDown and FormClosing handlers
+' The members that the capture screen's own parts (xEBC110014.PropertiesAndEvents, .BookConfiguration, .DocumentOperations, .SaveAndDelete) call and no other part
+' holds. The constructor runs the designer's InitializeComponent and joins the Load, KeyDown and FormClosing handlers
 ' (written without Handles) to their events. Controls that the code names twice are one control: ToolBarPanel is
 ' the toolbar RichEditKeyboard1, pnlTab and pnlEncabezado are the header panel (Panel1), dgvTotales is the totals grid under the detail (DataGridView2),
 ' bDeleteDocBarButtonItem is DeleteDocumentBarButtonItem's ribbon link and NewBarButtonItem1 is CrearBarButtonItem. Texts come from

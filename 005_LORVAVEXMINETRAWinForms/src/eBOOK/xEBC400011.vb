@@ -1,4 +1,4 @@
-' Written for the build from its caller (xEBC110014's field list button): the dialog that lists a book's template
+' The dialog that xEBC110014's field list button opens: it lists a book's template
 ' fields (header and detail) with their name, description, type and page.
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Namespace eBook

@@ -1,6 +1,6 @@
 ' xEBC770010: adds or modifies one cataloguing list (a task list: code, name, description, silent
-' mode and its items), opened by xEBC760010's Adicionar and Modificar buttons. No file of the first
-' commit holds it; written from that caller and from CLS_TaskList, which loads and saves the list.
+' mode and its items), opened by xEBC760010's Adicionar and Modificar buttons. CLS_TaskList
+' loads and saves the list.
 
 Namespace eBook
 Public Class xEBC770010

@@ -1,5 +1,5 @@
 ' The policy editor's (xEBC790010) message look-ups, My_Instructions and the numbered My_Mssgs, My_Messages,
-' My_Errors and My_label, which stood in no part: the code's own texts, hidden from a reader like its other
+' My_Errors and My_label: the code's own texts, hidden from a reader like its other
 ' look-ups; they return String.Empty for every key.
 Namespace eBook
     Friend Module PolicyEditorTexts

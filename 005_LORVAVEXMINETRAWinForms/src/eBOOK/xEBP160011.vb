@@ -1,9 +1,9 @@
 Namespace eBook
 ''' <summary>
 ''' Bonuses (router key EBP160011).
-''' Written from its caller, the back office's menu router (006 MenuCommandRouter), which creates
-''' it with no arguments and shows it. It stands for a form in no part: no file of the suite holds
-''' its data, layout or code, so it opens empty under its caption.
+''' Opened by the back office's menu router (006 MenuCommandRouter), which creates
+''' it with no arguments and shows it; its data and layout are in no part of the suite, so it
+''' opens empty under its caption.
 ''' </summary>
 Public Class xEBP160011
     Inherits DevExpress.XtraEditors.XtraForm

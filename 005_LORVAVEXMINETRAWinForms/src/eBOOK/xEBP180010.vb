@@ -1,6 +1,5 @@
 ' xEBP180010: lists the items of one cataloguing list, opened by xEBC760010's "Listar contratos por
-' catalogación" button with the list's TaskList_Id. No file of the first commit holds it; written
-' from that caller and from CLS_TaskList, which loads the list and its items.
+' catalogación" button with the list's TaskList_Id. CLS_TaskList loads the list and its items.
 
 Namespace eBook
 Public Class xEBP180010

@@ -1,4 +1,4 @@
-' Written for the build from its caller (xEBC110014's document button): the dialog that copies or moves the open
+' The dialog that xEBC110014's document button opens: it copies or moves the open
 ' document of a book (SourceBookId, DocumentId, BookDocument) to another book through CoreFoundation's
 ' CLS_Book_Document.CopyDocumentTo / MoveDocumentTo. After a move the document has left the source book, so
 ' ClearScreen tells the capture screen to clear itself.

@@ -1,5 +1,5 @@
 ' xEBR230013: the dialog in which CLS_PERFORMFILTERS.PerformFilterInputs asks the values of a
-' filter's questions. No file of the first commit holds it; written from that caller, which puts one
+' filter's questions. That caller puts one
 ' FilterSelectionXtraUserControl a question into ClientPanel, sets the height and reads the answers
 ' back when the dialog ends with OK.
 Namespace eBook

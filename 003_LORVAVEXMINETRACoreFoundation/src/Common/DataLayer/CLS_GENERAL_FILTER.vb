@@ -1,7 +1,7 @@
 Namespace Common.DataLayer
     ''' <summary>
     ''' One condition of a simple book query: how it joins the conditions before it, the column, the
-    ''' comparison and the value (written from its caller, CLS_Book_Document.Binding, and read by
+    ''' comparison and the value (used by CLS_Book_Document.Binding, and read by
     ''' Functions.GetSimpleQueryTable, which sends the value as a parameter).
     ''' </summary>
     Public Class CLS_GENERAL_FILTER

@@ -1,5 +1,5 @@
-' Written for the build from its one caller, CLS_PrilazaLibrary_BAL (the copy of books, menus and reports between
-' projects), which holds it as its data layer; it is in no part. It answers the four things the BAL asks of it:
+' The data layer of CLS_PrilazaLibrary_BAL (the copy of books, menus and reports between projects), its one
+' caller. It answers the four things the BAL asks of it:
 ' its connection, whether a table or view exists, and the header and detail table of a book named in a query
 ' file's header. A blank NewConnectionString means this layer's own connection.
 Namespace eBOOK.DataLayer

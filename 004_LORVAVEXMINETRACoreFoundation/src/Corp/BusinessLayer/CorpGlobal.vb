@@ -1,7 +1,7 @@
 Namespace Global.LORVAVEX.Corp
 
     ''' <summary>
-    ''' Session values of the corporate log (written from its caller, Welravia CLS_Bitacora).
+    ''' Session values of the corporate log (used by Welravia CLS_Bitacora).
     ''' </summary>
     Public NotInheritable Class [GLOBAL]
         ''' <summary>Id of the product the log entries belong to; 0 until the program sets it.</summary>

@@ -1,6 +1,6 @@
 
-' Client of the statistics web service that CLS_BitacoraEstadisticas_BAL sends its log batches to
-' (written from that caller). The server itself is not to be had: the client connects to whatever
+' Client of the statistics web service that CLS_BitacoraEstadisticas_BAL sends its log batches to.
+' The server itself is not to be had: the client connects to whatever
 ' binding and address the caller's configuration names, and fails as an unreachable service does.
 Namespace StatisticalService
 

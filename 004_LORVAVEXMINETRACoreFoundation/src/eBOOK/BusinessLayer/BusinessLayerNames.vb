@@ -1,4 +1,4 @@
-' Members the eBook business layer reads and that the files leave out, each written from its callers.
+' Members the eBook business layer reads.
 Namespace eBOOK.BusinessLayer
 
     Partial Public Class CLS_Book

@@ -2,7 +2,6 @@
 ' beside eOLAPCubeField_Sist, which holds their fields). It stands here so that CoreFoundation's own
 ' callers (CLS_PrilazaLibrary_BAL copies cubes between databases) reach it without a reference to
 ' the WinForms part; 005's eBook.CLS_OLAPCube inherits it and adds the pivot-grid and window work.
-' No file of the first commit holds these members; written from those callers.
 
 Namespace eBook.BusinessLayer
     Public Class CLS_OLAPCube

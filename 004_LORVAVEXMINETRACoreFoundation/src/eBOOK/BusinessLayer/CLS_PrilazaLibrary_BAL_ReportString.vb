@@ -1,5 +1,5 @@
-' Written for the build: GetReportString, which GetOrCreateReport calls to rewrite a report's SQL for the target
-' project before saving it there, is in no part. A report's SQL names its books in a /*@Header ... */ block that
+' GetReportString, which GetOrCreateReport calls to rewrite a report's SQL for the target
+' project before saving it there. A report's SQL names its books in a /*@Header ... */ block that
 ' ReplaceSQLBooks resolves to table names through this BAL's connection; here that connection is pointed at the
 ' target for the call, so the tables are the target's. With ResolveBooks False the SQL is kept as it is.
 Namespace eBook.BusinessLayer

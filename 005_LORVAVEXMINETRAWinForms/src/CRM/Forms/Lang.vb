@@ -1,4 +1,4 @@
-' Written for the build from its caller (the CRM client window xCRC150011): the texts that window reads from a
+' The texts that the CRM client window xCRC150011 reads from a
 ' resource Lang. No part holds that resource, so each message is worded from its name (inferred); the default
 ' initial code of a new client is in no part and stays String.Empty.
 Namespace CRM.Forms

@@ -1551,7 +1551,7 @@ Partial Public Class xCRC150011
         Me.ToolStrip2.ResumeLayout(False)
         Me.ToolStrip2.PerformLayout()
         CType(Me.GeneralImageCollection, System.ComponentModel.ISupportInitialize).EndInit()
-        ' Written for the build: the controls that the code files (xCRC150011.vb, .ButtonEvents.vb, .BindingAndValidation.vb, .BooksAndReplication.vb) use, created as
+        ' The controls that the code files (xCRC150011.vb, .ButtonEvents.vb, .BindingAndValidation.vb, .BooksAndReplication.vb) use, created as
         ' they use them. The client's fields stand on the first page of CtrlTabLr, in the layout CtrlLytPanel whose root
         ' group lciClient the checks walk; the additional books' pages follow it (CreateAdditionalBooks).
         Me.txtClave = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtClave"}
@@ -1712,7 +1712,7 @@ Partial Public Class xCRC150011
     Friend WithEvents BotonImportExcelShipment As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ButtonDeleteImportation As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents BotonStopImportShipment As DevExpress.XtraBars.BarButtonItem
-    ' Written for the build (see InitializeComponent): the controls the code files use.
+    ' The controls the code files use (see InitializeComponent).
     Friend WithEvents txtClave As DevExpress.XtraEditors.TextEdit
     Friend WithEvents txtName As DevExpress.XtraEditors.TextEdit
     Friend WithEvents txtAddress As DevExpress.XtraEditors.TextEdit

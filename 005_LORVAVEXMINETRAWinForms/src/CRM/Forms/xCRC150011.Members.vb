@@ -1,6 +1,6 @@
-' Written for the build from the callers in xCRC150011.vb, .ButtonEvents.vb, .BindingAndValidation.vb and .BooksAndReplication.vb (the CRM client window of
-' information requests and follow-up): its constructor and the events it joins (load, the follow-up buttons, the
-' configured buttons), and the fields and helpers that the four pieces call and no part holds.
+' The CRM client window (xCRC150011.vb, .ButtonEvents.vb, .BindingAndValidation.vb and .BooksAndReplication.vb) of
+' information requests and follow-up: its constructor and the events it joins (load, the follow-up buttons, the
+' configured buttons), and the fields and helpers that the four pieces call.
 Namespace CRM.Forms
 Partial Public Class xCRC150011
 

@@ -1,4 +1,4 @@
-' Written for the build from its caller (the CRM client window xCRC150011, txtRFC_Validating): the clients already
+' Opened by the CRM client window xCRC150011 (txtRFC_Validating): the clients already
 ' held under the RFC being typed, listed in DuplicateClientsGridControl (the caller sets its DataSource to a
 ' List(Of CLS_ClientInfo)). OK takes the focused client: its Id comes back as ClientId with DialogResult OK.
 Namespace CRM.Forms

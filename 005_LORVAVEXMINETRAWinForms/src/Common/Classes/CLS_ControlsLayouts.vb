@@ -1,6 +1,6 @@
 ' CLS_ControlsLayouts: reads the saved layout of a form's control (the eControlLayout book, through
-' CoreFoundation's CLS_eControlLayout_BAL) and lays it back on the control. It stood in no part;
-' written from its callers (CLS_ProcessButtons; SaveLayout from xEBC560013's closing), with only the members they call.
+' CoreFoundation's CLS_eControlLayout_BAL) and lays it back on the control.
+' Used by CLS_ProcessButtons and, for SaveLayout, xEBC560013's closing.
 Namespace Common.Classes
     Public Class CLS_ControlsLayouts
 

@@ -1,5 +1,5 @@
-' CLS_Email (Common.Classes): written for the build from its callers, 005 xEBC850010 (the integrator capture
-' screen's e-mail button), xEBD460010 and xEBC720012 (reports sent by mail), in no part of the first commit. GetSelectedEmailFields names the header fields marked as
+' CLS_Email (Common.Classes): e-mail helpers used by 005 xEBC850010 (the integrator capture
+' screen's e-mail button), xEBD460010 and xEBC720012 (reports sent by mail). GetSelectedEmailFields names the header fields marked as
 ' e-mail fields; ShowAndEditEmailTemplateConfig shows a template in the e-mail template editor (xFrmMailTemplate)
 ' and gives it back as edited, or Nothing when the user cancels.
 Namespace Common.Classes

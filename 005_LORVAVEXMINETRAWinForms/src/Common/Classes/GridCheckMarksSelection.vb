@@ -1,5 +1,5 @@
 ' Check-mark selection for a grid view: adds an unbound Boolean column whose check box ticks a row in or out
-' of the selection; SelectRow does the same from code. Written from its callers (eBOOK/Forms/xAsisCheckBiblio).
+' of the selection; SelectRow does the same from code. Used by eBOOK/Forms/xAsisCheckBiblio.
 Public Class GridCheckMarksSelection
 
     Private ReadOnly m_View As DevExpress.XtraGrid.Views.Grid.GridView

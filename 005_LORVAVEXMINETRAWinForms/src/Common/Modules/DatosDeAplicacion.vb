@@ -1,7 +1,7 @@
 Namespace Common.Forms
 ''' <summary>
-''' Data of the running application that the generic dialogs show (written from its caller,
-''' xProxyConfig, which titles itself with the application's code).
+''' Data of the running application that the generic dialogs show (used by xProxyConfig,
+''' which titles itself with the application's code).
 ''' </summary>
 Public Module DatosDeAplicacion
 

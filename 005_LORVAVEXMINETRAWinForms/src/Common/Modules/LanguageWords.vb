@@ -1,6 +1,6 @@
 Namespace Common.Modules
 ''' <summary>
-''' Words of the generic dialogs by key (written from the callers of GET_LANGUAJE_WORD in
+''' Words of the generic dialogs by key (asked for by the calls of GET_LANGUAJE_WORD in
 ''' Common/Forms/xSaveAs). An unknown key comes back as itself.
 ''' </summary>
 Public Module LanguageWords

@@ -1,7 +1,6 @@
 Namespace Common
 ''' <summary>
-''' Shows a log (frmProgress's action and error logs) read-only in the suite's memo dialog
-''' (written from its caller, frmProgress).
+''' Shows a log (frmProgress's action and error logs) read-only in the suite's memo dialog.
 ''' </summary>
 Public Module LogViewer
 

@@ -2,7 +2,7 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
 ''' Password change of the user named by UserLogin (the console's "Cambiar contraseña" when the old
-''' encryption is not forced). Written from its callers: the current password must match the stored
+''' encryption is not forced). The current password must match the stored
 ''' one, and the new one, typed twice, is stored with CLS_USUARIO.SetPassword.
 ''' </summary>
 Public Class xChangePassword

@@ -1,8 +1,8 @@
 Namespace DORVOVIK.Forms
 
     ''' <summary>
-    ''' The user form's fields and the members that its three code files (xPWC100011.vb, .FormEvents, .UserUpdate) call and no
-    ''' file holds, written from those callers. The files name the same fields three ways (UsuarioIniciales,
+    ''' The user form's fields and the members that its three code files (xPWC100011.vb, .FormEvents, .UserUpdate)
+    ''' call. The files name the same fields three ways (UsuarioIniciales,
     ''' txtCodigoWfc, Txtinic, …): each field is one control here, and the other names point at it; the
     ''' systems' permission buttons are the designer's GroupBox1 (Group4). The handlers that the files write
     ''' are joined to the events their names call for.

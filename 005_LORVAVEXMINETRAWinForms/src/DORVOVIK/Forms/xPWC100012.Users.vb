@@ -1,8 +1,8 @@
 Namespace DORVOVIK.Forms
 
     ''' <summary>
-    ''' The user editor's controls and the members that its four code files (xPWC100012.vb, .ControlEvents, .FillAndValidate, .UserLookup) call
-    ''' and no file holds, written from those callers. The four files name the same fields four ways
+    ''' The user editor's controls and the members that its four code files (xPWC100012.vb, .ControlEvents, .FillAndValidate, .UserLookup) call.
+    ''' The four files name the same fields four ways
     ''' (InitialsTextEdit, xtxt_login_pwc100012, textEditBoxIniciales, Text_iniciales, …): each field is one
     ''' control here, and the other names point at it. The handlers that the files write are joined to the
     ''' events their names call for.

@@ -3,7 +3,7 @@ Namespace DORVOVIK.Forms
     ''' <summary>
     ''' The permissions dialog as the user forms open it (xPWC100011, xPWC100012: New xPWC110011(system ID,
     ''' permissions)): it shows that system's permissions ticked as the given object holds them, and each
-    ''' tick changes that object. Written from those callers; the load handler is joined to Load.
+    ''' tick changes that object. The load handler is joined to Load.
     ''' </summary>
     Partial Public Class xPWC110011
 

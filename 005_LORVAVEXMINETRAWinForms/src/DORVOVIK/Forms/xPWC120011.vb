@@ -1,6 +1,6 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
-''' Position (puesto) editor, written from its callers (the console's menu router, the position list xPWC280010, the user form xPWC100011):
+''' Position (puesto) editor (opened by the console's menu router, the position list xPWC280010, the user form xPWC100011):
 ''' PositionCodeParm names the position to edit, unset for a new one. Saving inserts or updates it through CLS_PUESTO, whose
 ''' permissions are those of the program's system (CONFIG.CLAVE_SISTEMA): an edited position keeps its own rows.
 ''' </summary>

@@ -1,6 +1,6 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
-''' Group editor, written from its callers (the console's menu router, the group list xPWC290010, the user forms xPWC100011 and xPWC100012):
+''' Group editor (opened by the console's menu router, the group list xPWC290010, the user forms xPWC100011 and xPWC100012):
 ''' GroupCodeParm names the group to edit, unset for a new one. Saving inserts or updates it through CLS_GROUP, whose
 ''' permissions are those of the program's system (CONFIG.CLAVE_SISTEMA): an edited group keeps its own rows.
 ''' </summary>

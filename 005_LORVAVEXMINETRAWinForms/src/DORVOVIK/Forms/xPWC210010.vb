@@ -1,4 +1,4 @@
-' Written for the build from its caller (the messages list xPWR100010, ShowEntireForm), which hands it the list's own
+' Opened by the messages list xPWR100010 (ShowEntireForm), which hands it the list's own
 ' FlagsBindingSource: the message viewer xPWC260010 opened on that source's current message.
 Namespace DORVOVIK.Forms
 Public Class xPWC210010

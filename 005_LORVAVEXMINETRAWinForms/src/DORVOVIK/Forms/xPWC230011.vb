@@ -1,6 +1,6 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
-''' Project backup, written from its callers: the quick-key panel's "respaldar proyecto" button
+''' Project backup, used by the quick-key panel's "respaldar proyecto" button
 ''' (xfrm_Teclas.btn_RespaldarPY) and the main windows' toolbar. Backs up the project's databases
 ''' through CLS_Backup, which asks for confirmation and reports where the backup went.
 ''' </summary>

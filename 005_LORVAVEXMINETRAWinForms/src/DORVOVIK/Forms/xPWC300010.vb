@@ -1,7 +1,7 @@
 
 Namespace DORVOVIK.Forms
 ''' <summary>
-''' Projects a user may enter, written from its caller (the user list xPWC270010, which fills
+''' Projects a user may enter (opened by the user list xPWC270010, which fills
 ''' Projects from CLS_Project.DeserializeProjects and Iniciales from the focused user): one check per
 ''' project, ticked where CLS_ProjectPermit grants it (a user with no stored permissions may enter
 ''' every project, as UserHasPermitionToProject reads them); saving stores the checks by project id.

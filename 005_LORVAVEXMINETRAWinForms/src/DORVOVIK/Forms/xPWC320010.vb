@@ -1,7 +1,7 @@
 Namespace DORVOVIK.Forms
 
     ''' <summary>
-    ''' Groups of one user, written from its caller (the user form xPWC100012 opens it when "Múltiple" is
+    ''' Groups of one user (the user form xPWC100012 opens it when "Múltiple" is
     ''' chosen as the group): GroupsIds goes in with the user's groups and comes out with the groups ticked
     ''' when the dialog is accepted. The list shows every group of the Pass database (CLS_GROUP).
     ''' </summary>

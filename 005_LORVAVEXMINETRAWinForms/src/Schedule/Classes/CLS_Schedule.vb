@@ -1,5 +1,5 @@
-' Written for the build from its caller (the toolbar's new-agenda button, XtraMinetraToolBar.StartNewAgenda): the
-' schedule launcher of Schedule.Classes, with the member that caller uses. With no configuration given it opens the
+' The schedule launcher of Schedule.Classes, used by the toolbar's new-agenda button (XtraMinetraToolBar.StartNewAgenda).
+' With no configuration given it opens the
 ' system's default agenda (installed on first use), through the calendar window that eBook.CLS_Schedule opens.
 Namespace Schedule.Classes
 Public Class CLS_Schedule
@@ -12,7 +12,7 @@ Public Class CLS_Schedule
         Call New eBook.CLS_Schedule().ExecuteSchedule(ScheduleConfig)
     End Sub
     ''' <summary>
-    ''' Written for the build from its caller (the messages window, DORVOVIK xPWR100010): opens the activity list
+    ''' Used by the messages window (DORVOVIK xPWR100010): opens the activity list
     ''' (xSCC100011) of the schedule ScheduleConfig on the activity ActivityId, as of ReferenceDate (the moment the
     ''' message is opened). Returns False, opening nothing, when the schedule holds no such activity.
     ''' </summary>
@@ -29,7 +29,7 @@ Public Class CLS_Schedule
     End Function
 
     ''' <summary>
-    ''' Written from its caller (the calendar window, xSCC130011.ScheduleSetup.vb): fills Combo with the user UserId and, under
+    ''' Used by the calendar window (xSCC130011.ScheduleSetup.vb): fills Combo with the user UserId and, under
     ''' each user, the users whose chief he is (UserTreeInfo, one level deeper each), and returns them as a table.
     ''' </summary>
     Public Function LoadUserCombo(ByVal UserId As Integer, ByVal Combo As DevExpress.XtraEditors.Repository.RepositoryItemComboBox, ByVal ScheduleConfig As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo) As DataTable

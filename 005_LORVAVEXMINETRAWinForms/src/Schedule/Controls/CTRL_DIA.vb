@@ -2,7 +2,7 @@
 Namespace Schedule.Controls
 ''' <summary>
 ''' One day of the month and week views (CTRL_CONTENEDOR_MES, CTRL_CONTENEDOR_SEMANA): the day's
-''' label and the list of its activities, which the containers fill. Written from its callers: a
+''' label and the list of its activities, which the containers fill. A
 ''' double-click on an activity reports its Id (the start of the item's Tag, up to the first tab or
 ''' "{"); a double-click on the day asks the view to move to that date.
 ''' </summary>

@@ -1,4 +1,4 @@
-' Written for the build from its callers: the activity list that the client forms open (eBOOK xEBC850010, CRM
+' The activity list that the client forms open (eBOOK xEBC850010, CRM
 ' xCRC150011, xCRC150410, xCRC150510) and that CLS_Schedule.OpenActivity opens on one activity. It lists the
 ' activities of the schedule InitialScheduleConfiguration (the system agenda book when none is given), each read
 ' through the schedule's data class (CLS_ScheduleAppointment.GetEntityObject), under the title GridTitle and limited

@@ -1,7 +1,7 @@
 Namespace Schedule.Forms
 ''' <summary>
-''' Calendar (router key SCC120010). Written from its caller, the back office's menu router
-''' (006 MenuCommandRouter), which creates it with no arguments and shows it; no file of the suite
+''' Calendar (router key SCC120010). The back office's menu router
+''' (006 MenuCommandRouter) creates it with no arguments and shows it; no file of the suite
 ''' holds its layout, so it shows a month calendar of the current date.
 ''' </summary>
 Public Class xSCC120010

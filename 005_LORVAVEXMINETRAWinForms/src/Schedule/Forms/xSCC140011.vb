@@ -1,4 +1,4 @@
-' Written for the build from its callers: the activity window of a configured schedule, opened by the client forms
+' The activity window of a configured schedule, opened by the client forms
 ' (eBOOK xEBC850010, CRM xCRC150011, xCRC150410, xCRC150510) with the schedule (InitialScheduleConfiguration), the
 ' signed-in user (UserId) and the client's Id as Help1Answer ("the current ClientId goes to Help1Answer here and to
 ' HelpId1 in the control calendar", xEBC850010). It is the new-activity window xSCC150011 with the client's Id

@@ -1,4 +1,4 @@
-' Written for the build from its callers: the new-activity window that the client forms open (eBOOK xEBC850010,
+' The new-activity window that the client forms open (eBOOK xEBC850010,
 ' CRM xCRC150011, xCRC150410, xCRC150510) for the signed-in user UserId and the client HelpId1 / Help1Answer.
 ' It takes the activity's type, start and comment and saves it as a new scheduled activity through the schedule's
 ' business class (CoreFoundation CLS_ScheduleAppointment.Save), in the schedule InitialScheduleConfiguration when

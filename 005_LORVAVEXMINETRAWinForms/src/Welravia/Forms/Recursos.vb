@@ -2,7 +2,7 @@ Namespace Welravia.Forms
 
     ''' <summary>
     ''' Texts of the shell's administration forms (the resource class that the user form xPWC100012 reads
-    ''' as Welravia.Forms.Recursos), written from its callers: status-bar messages, error texts, and the
+    ''' as Welravia.Forms.Recursos): status-bar messages, error texts, and the
     ''' columns of the directory-user look-up.
     ''' </summary>
     Friend NotInheritable Class Recursos

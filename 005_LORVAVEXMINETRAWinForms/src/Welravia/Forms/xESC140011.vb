@@ -1,7 +1,7 @@
 Namespace Welravia.Forms
 ''' <summary>
 ''' Menu permissions per group: the group twin of xESC150011 (per position) and xESC120011 (per user),
-''' which the console's menu router and the group list xPWC290010 open (written from those callers;
+''' which the console's menu router and the group list xPWC290010 open (where
 ''' suggestedUser preselects a group by its code). The tree shows every menu, checked where the group
 ''' holds a permission; saving stores the checked nodes for that group through SetGroupMenuPermitions.
 ''' </summary>

@@ -1,6 +1,6 @@
 Namespace Welravia.Forms
 ''' <summary>
-''' Menu element dialog, written from its caller (the menu builder xESC100013): with EditElement off it adds a
+''' Menu element dialog of the menu builder xESC100013: with EditElement off it adds a
 ''' menu item under SelectedNode (the root, whose Tag is empty, adds at the top); with EditElement on it edits
 ''' the caption and description of the item SelectedNode stands for. OK stores the change through CLS_MENU.
 ''' </summary>

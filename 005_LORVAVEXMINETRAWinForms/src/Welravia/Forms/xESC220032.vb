@@ -1,6 +1,6 @@
 Namespace Welravia.Forms
 ''' <summary>
-''' Existing menu items dialog, written from its caller (the menu builder xESC100013, "organize"): lists the
+''' Existing menu items dialog of the menu builder xESC100013 ("organize"): lists the
 ''' menu items that already exist; OK moves the checked ones under ParentNode (their parent becomes the item
 ''' ParentNode stands for) through CLS_MENU, and returns DialogResult.OK so the caller renumbers the children.
 ''' </summary>

@@ -1,6 +1,6 @@
 Namespace Welravia.Forms
 ''' <summary>
-''' Ribbon configuration, written from its caller (CLS_FormFunctionTrigger.PerformRibbonConfigurationForm):
+''' Ribbon configuration, opened by CLS_FormFunctionTrigger.PerformRibbonConfigurationForm:
 ''' lists the ribbon's pages, groups and items as CLS_RibbonConfiguration stores them, and the menu
 ''' options no ribbon holds yet.
 ''' </summary>

@@ -1,5 +1,5 @@
-' Written for the build from the configuration wizard's own parts (xESC320010, .ClientSettings and .ThemeAndCulture): the members they call and
-' no part held. The constructor runs the designer's InitializeComponent and joins the Load and FormClosed handlers
+' The members that the configuration wizard's other parts (xESC320010, .ClientSettings and .ThemeAndCulture) call.
+' The constructor runs the designer's InitializeComponent and joins the Load and FormClosed handlers
 ' (written without Handles). The editors the code names and no designer lays out are declared here with the type
 ' their use asks for; the designer's FTP password box and its layout item are declared too. Controls named twice are
 ' one control: ProxyConfigControl and ProxySetting are the proxy page's ctlProxyConfiguration, butSkin is SkinComboBox.

@@ -1,6 +1,6 @@
 Namespace Welravia.Forms
 ''' <summary>
-''' Project switch dialog, written from its callers (007's main window and the login's project
+''' Project switch dialog (opened by 007's main window and the login's project
 ''' switch): the caller fills Projects (CLS_Project.DeserializeProjects); OK returns the chosen
 ''' project in SelectedProject.
 ''' </summary>

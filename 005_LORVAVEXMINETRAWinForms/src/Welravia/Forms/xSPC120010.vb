@@ -1,6 +1,6 @@
 Namespace Welravia.Forms
 ''' <summary>
-''' Start choice for level-1 users, written from its caller (CLS_FormFunctionTrigger.PerformProjectOrLicenseSelection):
+''' Start choice for level-1 users, opened by CLS_FormFunctionTrigger.PerformProjectOrLicenseSelection:
 ''' switch project, the training area, the last production project, or run Prilaza_Net on this PC.
 ''' OK returns the choice in SelectedOption.
 ''' </summary>

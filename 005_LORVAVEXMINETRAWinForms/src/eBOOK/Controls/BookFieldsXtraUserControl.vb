@@ -1,5 +1,5 @@
-' Written for the build from its callers (the field mapping screens xEBC540011, EC540011 and xEBC650010 and the report
-' wizard xEBR120011): a book's template fields in a list, under a group box that carries the book's name. Each item
+' A book's template fields in a list, under a group box that carries the book's name; used by the field mapping screens
+' xEBC540011, EC540011 and xEBC650010 and the report wizard xEBR120011. Each item
 ' shows the field's description; its sub-items are the section (H for header, D for detail), the field id, the SQL
 ' field name, the length and the display format. Setting BookId loads the book and its header and detail fields;
 ' Fields can also be set directly. With EnableCheck the items have check boxes, and FieldChecked tells each check.

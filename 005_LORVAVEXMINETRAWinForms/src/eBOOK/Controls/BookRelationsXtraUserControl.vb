@@ -1,5 +1,5 @@
-' BookRelationsXtraUserControl: the relations page of the report wizard xEBR120011 (written from its callers,
-' in no part): a scrollable panel that holds one row per relation between the master book and a related book;
+' BookRelationsXtraUserControl: the relations page of the report wizard xEBR120011,
+' a scrollable panel that holds one row per relation between the master book and a related book;
 ' the configuration is valid when every choice box of every row holds a value.
 Namespace eBook.Controls
     Public Class BookRelationsXtraUserControl

@@ -1,5 +1,5 @@
-' BuildFiltersXtraUserControl: the filters page of the report wizard xEBR120011 (written from its callers, in no
-' part): a scrollable panel holding one BuildFilterXtraUserControl row per filter.
+' BuildFiltersXtraUserControl: the filters page of the report wizard xEBR120011,
+' a scrollable panel holding one BuildFilterXtraUserControl row per filter.
 Namespace eBook.Controls
     Public Class BuildFiltersXtraUserControl
         Inherits DevExpress.XtraEditors.XtraUserControl

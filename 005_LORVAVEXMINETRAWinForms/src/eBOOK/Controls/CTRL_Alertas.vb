@@ -1,4 +1,4 @@
-' The alerts panel of the console's main window (007 MainMenuForm), written from its callers: the
+' The alerts panel of the console's main window (007 MainMenuForm). The
 ' window hands it the active alerts of the "eAviso" book (Alertas), shows it when the status bar's
 ' alert item is clicked (controlIsVisible, Visible), asks it to reload them (GetActiveAlerts) and
 ' sets its alert item again when the panel is closed (ActionComplited).

@@ -1,4 +1,4 @@
-' CTRL_Integrator: the view of one integrator configuration, shown by xEBC860020. It stood in no part, and what it lists
+' CTRL_Integrator: the view of one integrator configuration, shown by xEBC860020. What it lists
 ' can't be known (its callers only set idConfigIntegrador and size the columns of its two views), so it is the plainest
 ' control the callers can use: a list view and a data view, one above the other.
 Namespace eBook.Controls

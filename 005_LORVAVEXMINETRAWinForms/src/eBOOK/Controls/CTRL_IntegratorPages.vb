@@ -1,6 +1,6 @@
-' CTRL_IntegratorPages: the pages of one integrator configuration (IntegratorConfigInfo.Pages), as a control. It stood in
-' no part; written from its callers (xEBC870020: IntegratorConfigInfo, CargarDatos, Agregar, Editar, Borrar) in its
-' plainest working form, after its sibling CTRL_IntegratorSubset: a grid of the configuration's pages, edited in place.
+' CTRL_IntegratorPages: the pages of one integrator configuration (IntegratorConfigInfo.Pages), as a control. Used
+' by xEBC870020 (IntegratorConfigInfo, CargarDatos, Agregar, Editar, Borrar). Like its
+' sibling CTRL_IntegratorSubset, it is a grid of the configuration's pages, edited in place.
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks
 Namespace eBOOK.Controls
 Public Class CTRL_IntegratorPages

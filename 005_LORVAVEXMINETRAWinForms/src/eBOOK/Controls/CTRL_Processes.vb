@@ -1,6 +1,6 @@
-' CTRL_Processes: the process buttons of one program, section and configuration (ProcessInfo), as a control. It stood in
-' no part; written from its callers (xEBC870020: ProcessInfo, ShowGeneralInfoGroup, bStart, LoadData, Add, Edit,
-' Delete) in its plainest working form, after the window that does the same (xEBC750010): a grid of
+' CTRL_Processes: the process buttons of one program, section and configuration (ProcessInfo), as a control. Used
+' by xEBC870020 (ProcessInfo, ShowGeneralInfoGroup, bStart, LoadData, Add, Edit,
+' Delete). Like the window that does the same (xEBC750010), it is a grid of
 ' CLS_Button.FindBy(ProcessInfo), whose buttons xEBC750011 adds and edits.
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks
 Namespace eBOOK.Controls

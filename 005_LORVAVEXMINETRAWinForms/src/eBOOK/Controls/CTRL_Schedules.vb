@@ -1,7 +1,7 @@
 Namespace eBOOK.Controls
     ''' <summary>
-    ''' The scheduled tasks (task lists) of xEBD600010. In no part of the first commit; written from that
-    ''' form, which loads it and forwards its ribbon's Agregar, Editar, Borrar and Ejecutar to it. It lists
+    ''' The scheduled tasks (task lists) of xEBD600010. That
+    ''' form loads it and forwards its ribbon's Agregar, Editar, Borrar and Ejecutar to it. It lists
     ''' the task lists (CLS_TaskList.FindBy) and joins the forms that already serve them: xEBC770010 adds
     ''' or edits a list, SC240020 runs one.
     ''' </summary>

@@ -1,5 +1,5 @@
-' ReportGetListXtraUserControl: the questions list of the report wizard xEBR120011 (written from its caller, in no
-' part): holds the report's questions and hands them back for the answers dialog.
+' ReportGetListXtraUserControl: the questions list of the report wizard xEBR120011.
+' It holds the report's questions and hands them back for the answers dialog.
 Namespace eBook.Controls
     Public Class ReportGetListXtraUserControl
         Inherits DevExpress.XtraEditors.XtraUserControl

@@ -1,5 +1,5 @@
 ' SubsetConfigXtraUserControl: the subset configuration panel that xEBC580013's designers place in
-' its split container. It stood in no part; written from its callers, which set only its layout.
+' its split container. Its callers set only its layout.
 Namespace eBook.UserControls
     Public Class SubsetConfigXtraUserControl
         Inherits DevExpress.XtraEditors.XtraUserControl

@@ -1,6 +1,6 @@
 ' TabularBookXtraUserControl: a book's documents as one grid (xEBC850010's detail tabs), its rows the book data set's
-' header rows, edited in place and saved by the caller through BookDataset.Update. It stood in no part; written from
-' its caller, which sets TemplateId, BookDataset and BookId and reads Book, BookGridControl and HeaderFields.
+' header rows, edited in place and saved by the caller through BookDataset.Update.
+' Its caller sets TemplateId, BookDataset and BookId and reads Book, BookGridControl and HeaderFields.
 Namespace eBook.Controls
 Public Class TabularBookXtraUserControl
     Inherits DevExpress.XtraEditors.XtraUserControl

@@ -1,5 +1,5 @@
-' TemplateType: the kinds of template that SelectTemplateXtraUserControl lists and filters by (in no part).
-' Written from its caller, which shows each kind's value as its caption, so each value is its name.
+' TemplateType: the kinds of template that SelectTemplateXtraUserControl lists and filters by.
+' Its caller shows each kind's value as its caption, so each value is its name.
 Namespace eBook.Controls
     Public NotInheritable Class TemplateType
         Public Const Table As String = "Table"

@@ -1,5 +1,5 @@
-' XtraProgressControl: the progress indicator that xEBC140015's designer places on its panels (in no part).
-' Written from its callers: MinValue, MaxValue, Step, Value and ShowPorcentage, shown as a progress bar
+' XtraProgressControl: the progress indicator that xEBC140015's designer places on its panels.
+' Its callers set MinValue, MaxValue, Step, Value and ShowPorcentage, shown as a progress bar
 ' with an optional percentage label.
 Namespace eBOOK
     Public Class XtraProgressControl

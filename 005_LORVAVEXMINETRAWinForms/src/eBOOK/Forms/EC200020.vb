@@ -1,4 +1,4 @@
-' EC200020: the query settings of a new book, written for the build from its caller (xEBC100013's guardarPlantilla,
+' EC200020: the query settings of a new book, shown by its caller (xEBC100013's guardarPlantilla,
 ' which offers it after a new template is saved): it is handed the book's description (Book_Description, shown in
 ' txt_Descripcion) and the new template's id (TemplateId), and shows them until it is closed.
 Namespace eBook.Forms

@@ -1,4 +1,4 @@
-' EntityGridRows: the grid of the editors written for the build (xEBD130010's and xEBT130010's parameters,
+' EntityGridRows: the grid of the item editors (xEBD130010's and xEBT130010's parameters,
 ' xEBC770010's items). Mono's DataGridView loses a row typed into the new row of a grid bound to a list, so these
 ' grids are unbound: one column per property of the item, a row per item, the rows read back into the items on save.
 Namespace eBook

@@ -1,5 +1,5 @@
 ' The texts of the integrator configuration editor xEBC870011 (its load, save and checks) and of the integrator list
-' xEBC820010 (its caption and print message), in no part: written from their callers, each worded after its name.
+' xEBC820010 (its caption and print message), each worded after its name.
 Namespace eBook.Forms
 
     Friend NotInheritable Class Mensajes

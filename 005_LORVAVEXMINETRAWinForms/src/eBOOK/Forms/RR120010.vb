@@ -1,7 +1,7 @@
 
 Namespace eBook.Forms
 ''' <summary>
-''' Sends an exported report by mail, written from its callers (the report viewers xEBR110013 and
+''' Sends an exported report by mail (used by the report viewers xEBR110013 and
 ''' xEBR110014): FileName is the exported file, attached to a message to the address typed here.
 ''' IdHelpMail and SessionId are the report's mail help and session, as the viewers hand them on.
 ''' </summary>

@@ -1,5 +1,5 @@
 ' The window that lists what stops a period close (xEBD220010: receipts not posted, consolidated
-' companies behind), which stood in no part; written from that caller: msjeValidacion is shown read-only.
+' companies behind); msjeValidacion is shown read-only.
 Namespace eBook.Forms
     Public Class frmCierreValidacResult
         Inherits System.Windows.Forms.Form

@@ -385,11 +385,11 @@ Namespace eBook.Forms
 #End Region
 #End Region
 
-#Region "Written for the build from its callers"
+#Region "State shared by the pieces and their callers"
         ' The state and members below are used by the pieces of this form and by the callers that open it
         ' (xEBD100010, xEBC260010, 006's MenuCommandRouter, DataImportForm, DatabaseSetupWizard,
-        ' ExcelImportForm3); no file held them. Where a piece names a thing another piece holds, the name
-        ' returns that thing; the rest is written from its use.
+        ' ExcelImportForm3). Where a piece names a thing another piece holds, the name
+        ' returns that thing.
 
         Private _esVista As Boolean
         Private _VistaNueva As Boolean
@@ -419,45 +419,45 @@ Namespace eBook.Forms
         Private oAdapterCyBook As New CLS_SQL_DATA
         Private oAdapterBook As New CLS_SQL_DATA
 
-        ' Names of the tables of ds that the field-removal handlers (piece .2) search, as their filters name them
+        ' Names of the tables of ds that the field-removal handlers (piece .FieldDragDrop) search, as their filters name them
         ' (inferred from those filters).
         Private Const edicionidasp As String = "EntONCAMPOXES_RELACION_HIJO_PADRE"
         Private Const edicionidasp1 As String = "EntONCAMPOXES_CARPETA_ENTIDADES"
         Private Const edicionidasp2 As String = "EntONCAMPOXES_CARPETA_FUENTES"
-        ' Action ids written to dtCambios (piece .2); values inferred from their names.
+        ' Action ids written to dtCambios (piece .FieldDragDrop); values inferred from their names.
         Private Const eaNO_CAMBIO As Integer = 0
         Private Const eaREMOVER_CAMPO_COLECCION As Integer = 3
 
-        ''' <summary>The template's fields (CAMPO, ID_CAMPO), which BuscarCampoNomCampo (piece .8) searches for a free name.</summary>
+        ''' <summary>The template's fields (CAMPO, ID_CAMPO), which BuscarCampoNomCampo (piece .ColumnsAndValidations) searches for a free name.</summary>
         Private bni As New DataTable
-        ''' <summary>The adapter CargarCampos (piece .9) reads the template's field definitions through.</summary>
+        ''' <summary>The adapter CargarCampos (piece .FieldLoading) reads the template's field definitions through.</summary>
         Private SqlData As New CLS_SQL_DATA
-        ''' <summary>The form's current id and highest id, which CargarCampos gives each field item (piece .9).</summary>
+        ''' <summary>The form's current id and highest id, which CargarCampos gives each field item (piece .FieldLoading).</summary>
         Private ID As Integer
         Private idMaximo As Integer
-        ''' <summary>Whether the field items CargarCampos builds from the second and third tables count as inserted (piece .9).</summary>
+        ''' <summary>Whether the field items CargarCampos builds from the second and third tables count as inserted (piece .FieldLoading).</summary>
         Private Inserted As Boolean
 
-        ''' <summary>The tab control whose pages hold the template's fields (pieces .2 and .8 walk its pages).</summary>
+        ''' <summary>The tab control whose pages hold the template's fields (pieces .FieldDragDrop and .ColumnsAndValidations walk its pages).</summary>
         Private Function x9s4aykghff4a2pmd94hgd3mqlzvctfpPiDK() As TabControl
             Return tabCONTROLES
         End Function
 
-        ''' <summary>The template pages under the name pieces .6 and .7 use (the same tab control as tabCONTROLES).</summary>
+        ''' <summary>The template pages under the name pieces .ControlCreation and .GridTemplates use (the same tab control as tabCONTROLES).</summary>
         Private ReadOnly Property TabControl1 As TabControl
             Get
                 Return tabCONTROLES
             End Get
         End Property
 
-        ''' <summary>The template id box under the name piece .7 uses (the same box as txtSearch, which Load fills with the id).</summary>
+        ''' <summary>The template id box under the name piece .GridTemplates uses (the same box as txtSearch, which Load fills with the id).</summary>
         Private ReadOnly Property eTextBoxIntControl1 As TextBox
             Get
                 Return txtSearch
             End Get
         End Property
 
-        ''' <summary>After a template is deleted (piece .7): the pages, grid columns and data it showed are cleared.</summary>
+        ''' <summary>After a template is deleted (piece .GridTemplates): the pages, grid columns and data it showed are cleared.</summary>
         Private Sub ClearControlValues()
             tabCONTROLES.TabPages.Clear()
             TableStyle1.GridColumnStyles.Clear()
@@ -465,7 +465,7 @@ Namespace eBook.Forms
             lvCampos.Items.Clear()
         End Sub
 
-        ''' <summary>After a template is deleted (piece .7): the template list Load read into dsData is read again.</summary>
+        ''' <summary>After a template is deleted (piece .GridTemplates): the template list Load read into dsData is read again.</summary>
         Private Sub RefreshTemplateList()
             If dsData Is Nothing OrElse oAdapterBook.DataAdapter Is Nothing Then Return
             For Each t As DataTable In dsData.Tables
@@ -474,7 +474,7 @@ Namespace eBook.Forms
             Next
         End Sub
 
-        ' Caption and messages of the designer's error boxes (piece .3); texts inferred from their names, each
+        ' Caption and messages of the designer's error boxes (piece .ToolboxGridEvents); texts inferred from their names, each
         ' format taking the failing method's name and the error text.
         Private Const TITLE_MODULE As String = "Diseñador de plantillas"
         Private Const MESSAGE_ERROR_MOUSEDOWN_TOOLBOX As String = "Error en {0} al tomar un campo de la caja de herramientas: {1}"
@@ -490,7 +490,7 @@ Namespace eBook.Forms
         ''' strings in this code (see eBook.FIELD_TYPE), so it stays String.Empty.</summary>
         Private Shared ReadOnly TIPO_BIBTEXT As String = String.Empty
 
-        ''' <summary>The template pages under the name piece .3 uses (the same tab control as tabCONTROLES).</summary>
+        ''' <summary>The template pages under the name piece .ToolboxGridEvents uses (the same tab control as tabCONTROLES).</summary>
         Private ReadOnly Property PageControlX As TabControl
             Get
                 Return tabCONTROLES
@@ -515,21 +515,21 @@ Namespace eBook.Forms
             Next
         End Sub
 
-        ''' <summary>The grid of the template's data under the name Load uses (the designer's DataGrid1, which pieces .3 and .6 use).</summary>
+        ''' <summary>The grid of the template's data under the name Load uses (the designer's DataGrid1, which pieces .ToolboxGridEvents and .ControlCreation use).</summary>
         Private ReadOnly Property dgData As ECsoft.Windows.Forms.DataGridEx
             Get
                 Return DataGrid1
             End Get
         End Property
 
-        ''' <summary>The grid's data table under the name piece .6 uses (dtData, which Load binds to the grid).</summary>
+        ''' <summary>The grid's data table under the name piece .ControlCreation uses (dtData, which Load binds to the grid).</summary>
         Private ReadOnly Property TablaDatos As DataTable
             Get
                 Return dtData
             End Get
         End Property
 
-        ''' <summary>The template's definition tables under the name piece .6 uses (dsDump: Load adds the same three
+        ''' <summary>The template's definition tables under the name piece .ControlCreation uses (dsDump: Load adds the same three
         ''' tables, by the same names, and reads their schema).</summary>
         Private ReadOnly Property DsFormulario As DataSet
             Get
@@ -537,16 +537,16 @@ Namespace eBook.Forms
             End Get
         End Property
 
-        ''' <summary>The view flag the fields and columns are built with (piece .6): what the callers set as esVista.</summary>
+        ''' <summary>The view flag the fields and columns are built with (piece .ControlCreation): what the callers set as esVista.</summary>
         Private ReadOnly Property ContextoSesion As Boolean
             Get
                 Return _esVista
             End Get
         End Property
 
-        ''' <summary>The names of the fields placed, one row each (piece .6); its column is named by the code's look-up.</summary>
+        ''' <summary>The names of the fields placed, one row each (piece .ControlCreation); its column is named by the code's look-up.</summary>
         Private TablaNombresCampos As New DataTable
-        ''' <summary>Numbering of the fields, grid columns, combos and ids as CrearControlesGenerales places them (piece .6).</summary>
+        ''' <summary>Numbering of the fields, grid columns, combos and ids as CrearControlesGenerales places them (piece .ControlCreation).</summary>
         Private ContadorControles, ContadorColumnas, ContadorCombos, ContadorIds As Integer
 
         ''' <summary>A field deleted from its page (it has removed itself) gives its name up for reuse.</summary>
@@ -557,7 +557,7 @@ Namespace eBook.Forms
             Next
         End Sub
 
-        ' Piece .5 (saving the template) names things other pieces hold: the template's name box (eTextBoxX1), its key
+        ' Piece .TemplateSaving (saving the template) names things other pieces hold: the template's name box (eTextBoxX1), its key
         ' box (txtSearch), its pages (tabCONTROLES) and their panel (Panel3), the loaded template (SelectedTemplate),
         ' the definition tables (dsDump) with their three adapters, in the pairs Load fills them (oAdapterPropBook,
         ' oAdapterHistory, oAdapterCyBook), and the data connection (cnxExterna).
@@ -626,12 +626,12 @@ Namespace eBook.Forms
             End Get
         End Property
 
-        ''' <summary>Whether the template is new, the Excel book is new, or an import is running (piece .5 reads them).</summary>
+        ''' <summary>Whether the template is new, the Excel book is new, or an import is running (piece .TemplateSaving reads them).</summary>
         Private bNuevaPlantilla, bNuevoExcel, bImportInProgress As Boolean
-        ''' <summary>The Excel import settings of the book and of its sheets that piece .5 saves with the template.</summary>
+        ''' <summary>The Excel import settings of the book and of its sheets that piece .TemplateSaving saves with the template.</summary>
         Private dataSonfig As New DataTable
         Private dts_sheetSonfig As New DataTable
-        ''' <summary>The columns of the template's data tables, which actualizarBD (piece .5) reads before it alters them.</summary>
+        ''' <summary>The columns of the template's data tables, which actualizarBD (piece .TemplateSaving) reads before it alters them.</summary>
         Private Objdt_ModeloTablas As DataTable
         ''' <summary>How many field changes actualizarBD has applied to the data tables.</summary>
         Private CamposModificados As Integer

@@ -1,10 +1,9 @@
 Namespace eBook.Forms
 ''' <summary>
 ''' Chart of accounts (router key EBC120010).
-''' Written from its caller, the back office's menu router (006 MenuCommandRouter), which creates
-''' it with no arguments and shows it; no file of the suite holds its layout. Its plainest working
-''' form on CoreFoundation's CLS_CuentaContableBAL: a grid over the accounts that EstructuraCatalago
-''' gives, and Guardar, which hands the edited set to SaveCatalogo.
+''' Opened by the back office's menu router (006 MenuCommandRouter), which creates
+''' it with no arguments and shows it. Built on CoreFoundation's CLS_CuentaContableBAL: a grid over
+''' the accounts that EstructuraCatalago gives, and Guardar, which hands the edited set to SaveCatalogo.
 ''' </summary>
 Public Class xEBC120013
     Inherits DevExpress.XtraEditors.XtraForm

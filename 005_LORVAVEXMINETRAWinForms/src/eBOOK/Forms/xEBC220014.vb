@@ -1,5 +1,5 @@
-' xEBC220014: the free-function dialog of the report wizard xEBR120011, in no part; written from its one caller as the
-' plainest form that serves it. It lists the variables (the rows of the table that pass the filter), lets the user
+' xEBC220014: the free-function dialog of the report wizard xEBR120011 (its one caller).
+' It lists the variables (the rows of the table that pass the filter), lets the user
 ' write a formula over them, naming a variable as [alias], and an alias for the result. On OK, MASKEDFORMULA is the
 ' text as written and FORMULA the same text with each [alias] replaced by table.field.
 Namespace eBook.Forms

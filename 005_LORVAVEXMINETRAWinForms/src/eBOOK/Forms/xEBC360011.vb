@@ -1,5 +1,5 @@
-' The automatic-actions settings dialog that xEBC350011 opens (AutomaticActionsButton). No file of the
-' suite holds it; written from that one caller: made on the tab to show first, given the caller's
+' The automatic-actions settings dialog that xEBC350011 opens (AutomaticActionsButton), its one
+' caller: made on the tab to show first, given the caller's
 ' AdvancedMode, shown as a dialog.
 Namespace eBook.Forms
 Public Class xEBC360011

@@ -1,4 +1,4 @@
-' xEBC400012: the order of the template's calculated fields, written for the build from its caller (xEBC100013's
+' xEBC400012: the order of the template's calculated fields, opened by its caller (xEBC100013's
 ' NumerosdeRow): it is handed the fields (Fields), lets the user set each field's letter, calculation order and
 ' formula, and returns OK to have them written back, or Cancel to leave them as they were.
 Namespace eBook.Forms

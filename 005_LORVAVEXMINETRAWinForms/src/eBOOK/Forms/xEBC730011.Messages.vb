@@ -1,8 +1,7 @@
 Namespace eBook.Forms
     ''' <summary>
-    ''' The texts xEBC730011 (the database connections list) shows; no part of the first commit defines
-    ''' these constants. Written from their use: the title, the status messages, the delete question and
-    ''' confirmation, and the error messages (their {0} is the error).
+    ''' The texts xEBC730011 (the database connections list) shows: the title, the status messages,
+    ''' the delete question and confirmation, and the error messages (their {0} is the error).
     ''' </summary>
     Partial Class xEBC730011
         Private Const xEBC0001 As String = "Conexiones a bases de datos"

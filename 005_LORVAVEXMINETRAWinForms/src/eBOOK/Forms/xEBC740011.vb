@@ -1,8 +1,8 @@
 Namespace eBook.Forms
     ''' <summary>
-    ''' Creates or edits one database connection. In no part of the first commit; written from its caller
+    ''' Creates or edits one database connection for its caller
     ''' (xEBC730011: "create" hands it a new CLS_DatabaseConnectionInfo, "edit" the focused one, and the
-    ''' list reloads on OK) and from CLS_DatabaseConnectionInfo's fields; OK saves through CLS_DatabaseConnection.
+    ''' list reloads on OK), over CLS_DatabaseConnectionInfo's fields; OK saves through CLS_DatabaseConnection.
     ''' </summary>
     Public Class xEBC740011
         Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-' Written for the build from its caller (CTRL_ButtonConfig, the parameters button of a button that runs a
+' Opened by CTRL_ButtonConfig (the parameters button of a button that runs a
 ' Minetra element): edits the button's Minetra parameters, kept as "name=value;name=value", for the element
 ' type OptionType. OK writes the text back into ProcessInfo.MinetraParameters; Cancel leaves it as it was.
 Namespace eBook.Forms

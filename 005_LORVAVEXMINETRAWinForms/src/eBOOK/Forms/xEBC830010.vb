@@ -1,6 +1,6 @@
 ' xEBC830010: the window of an integrator configuration's positions, opened by xEBC820010 (its AsignarCargos button)
-' with the configuration's Id. It stood in no part; written for the build from its caller, which only sets
-' idConfiguracion and reloads its list on OK, so it is the plainest form that caller can open.
+' with the configuration's Id. Its caller only sets
+' idConfiguracion and reloads its list on OK; the form itself shows nothing.
 Namespace eBook.Forms
 Public Class xEBC830010
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,5 @@
-' xEBC850010 (integrator capture screen): the members its own pieces call and no piece holds, written for the build
-' from their callers and names. The constructor builds the screen and joins Shown, KeyDown and the e-mail button to
+' xEBC850010 (integrator capture screen): the members its own pieces call and no other piece holds.
+' The constructor builds the screen and joins Shown, KeyDown and the e-mail button to
 ' the handlers the pieces hold. LoadIntegradorScreenConfig fills the principal header book with the client's row, as
 ' the piece that loads the additional books fills each header tab (xEBC850010.KardexTabs.vb). CreateValidationRules and
 ' CreateTransitionFormList: nothing in the tree tells what they hold, so they do nothing.

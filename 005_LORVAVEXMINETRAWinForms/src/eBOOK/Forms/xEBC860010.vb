@@ -1,6 +1,5 @@
 ' xEBC860010: the window of an integrator configuration's company follow-up, opened by xEBC820010 and kept by
-' xEBC850010 as its ManagementForm. It stood in no part, and its content can't be known beyond what its callers use, so
-' it is the plainest form they can open: CTRL_SeguimientoEmpresas filling it.
+' xEBC850010 as its ManagementForm; a CTRL_SeguimientoEmpresas fills it.
 Namespace eBook.Forms
 Public Class xEBC860010
     Inherits System.Windows.Forms.Form

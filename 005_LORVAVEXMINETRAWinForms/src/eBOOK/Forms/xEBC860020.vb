@@ -1,7 +1,6 @@
 ' xEBC860020: the viewer of an integrator configuration, opened by xEBC820020 (its AccionesMasivas button and a double
-' click on its list). It stood in no part; written for the build from its caller, which sets
-' CTRL_Integrator1.idConfigIntegrador and sizes the columns of its two views, so it is the plainest form that caller
-' can open: CTRL_Integrator filling it.
+' click on its list), which sets
+' CTRL_Integrator1.idConfigIntegrador and sizes the columns of its two views. A CTRL_Integrator fills it.
 Namespace eBook.Forms
 Public Class xEBC860020
     Inherits System.Windows.Forms.Form

@@ -258,8 +258,8 @@ Partial Public Class xEBC870011
   End Sub
 
   ''' <summary>
-  ''' Sets each system/permission pair as its checkbox stands. Written from its caller (LoadAdditionalConfig, after the
-  ''' checkboxes are set).
+  ''' Sets each system/permission pair as its checkbox stands. Called by LoadAdditionalConfig, after the
+  ''' checkboxes are set.
   ''' </summary>
   Private Sub UpdateControls()
     Permission1CheckEdit_CheckedChanged(Nothing, Nothing)
@@ -270,8 +270,8 @@ Partial Public Class xEBC870011
   End Sub
 
   ''' <summary>
-  ''' Writes the editors' values into AdditionalConfigBook before the save stores it. Written from its caller (the
-  ''' save); the automatic summary is kept as LoadAdditionalConfig reads it (checked is False).
+  ''' Writes the editors' values into AdditionalConfigBook before the save stores it. Called by the
+  ''' save; the automatic summary is kept as LoadAdditionalConfig reads it (checked is False).
   ''' </summary>
   Private Sub getAndSaveAdditionalData()
     For Each Editor As Control In New Control() {CodeEdit, NameEdit, DescriptionEdit, ViewLookUpEdit, BookLookUpEdit, ConfigValueEdit1, ScheduleLookUpEdit, ConfigValueEdit2, System1LookUpEdit, Permission1LookUpEdit, System2LookUpEdit, Permission2LookUpEdit, System3LookUpEdit, Permission3LookUpEdit, System4LookUpEdit, Permission4LookUpEdit, System5LookUpEdit, Permission5LookUpEdit}

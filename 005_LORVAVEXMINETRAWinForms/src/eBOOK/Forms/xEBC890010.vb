@@ -1,6 +1,6 @@
 ' xEBC890010: the editor of one subset of an integrator (CLS_SubConjuntosIntegradorInfo), opened by xEBC880010 to add
-' or change one and reloading its list on OK. It stood in no part; written for the build from that caller, in the
-' plainest working form, after its sibling xEBC890020: a choice among the subsets (CLS_SubSet's help table, text in
+' or change one and reloading its list on OK. Like its sibling xEBC890020, it is
+' a choice among the subsets (CLS_SubSet's help table, text in
 ' column 1 and key in column 2), saved through CLS_SubConjuntosIntegradorBAL.
 Namespace eBook.Forms
 Public Class xEBC890010

@@ -1,8 +1,8 @@
 Namespace eBook.Forms
 ''' <summary>
 ''' Audit wizard (router key AUD000010).
-''' Written from its caller, the back office's menu router (006 MenuCommandRouter), which creates
-''' it with no arguments and shows it; no file of the suite holds its data or its layout, so it
+''' Opened by the back office's menu router (006 MenuCommandRouter), which creates
+''' it with no arguments and shows it; its data and layout are in no part of the suite, so it
 ''' opens empty under its caption.
 ''' </summary>
 Public Class xEBD160010

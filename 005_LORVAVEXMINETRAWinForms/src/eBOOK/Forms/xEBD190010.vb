@@ -1,7 +1,7 @@
 
 Namespace eBook.Forms
 ''' <summary>
-''' Parameters of a stored procedure, written from its callers (the back office's entry generator and
+''' Parameters of a stored procedure, opened by its callers (the back office's entry generator and
 ''' the procedure runner xEBD140010): one row per ProgramParameters entry, captioned with its
 ''' description; "Ejecutar" runs ProcedureInfo's procedure on the system database with each typed
 ''' value under the parameter's name (an empty value is sent as NULL).

@@ -1,5 +1,5 @@
-' The names the fiscal period close (xEBD220010) compares with and reads, which stood in no part; written
-' from that form. TipoENTIDAD: the three kinds of process its TipoDeProceso takes (close the fiscal
+' The names the fiscal period close (xEBD220010) compares with and reads.
+' TipoENTIDAD: the three kinds of process its TipoDeProceso takes (close the fiscal
 ' year, opening balances of the next year, open the period), kept as their own names, since the
 ' back office (006) hands the form hidden strings. BooksConfig: the books the form opens by name, their
 ' Id the book's name.

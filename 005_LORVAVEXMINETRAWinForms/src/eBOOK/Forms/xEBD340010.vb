@@ -1,5 +1,5 @@
-' The account dialog of the fiscal year close (xEBD220010 shows it when the period closed is December),
-' which stood in no part; written from that caller: the account typed is SelectedAccount, OK goes on,
+' The account dialog of the fiscal year close (xEBD220010 shows it when the period closed is December):
+' the account typed is SelectedAccount, OK goes on,
 ' Cancel stops the close.
 Namespace eBook.Forms
     Public Class xEBD340010

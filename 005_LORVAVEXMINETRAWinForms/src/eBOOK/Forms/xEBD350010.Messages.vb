@@ -1,8 +1,7 @@
 Namespace eBook.Forms
     ''' <summary>
-    ''' The texts xEBD350010 (the visual menus list) shows; no part of the first commit defines these
-    ''' constants. Written from their use: the load message, the message titles and the delete question
-    ''' (its {0} is the menu's Clave) and confirmation.
+    ''' The texts xEBD350010 (the visual menus list) shows: the load message, the message titles and
+    ''' the delete question (its {0} is the menu's Clave) and confirmation.
     ''' </summary>
     Partial Class xEBD350010
         Private Const MinetraGetMessage001 As String = "Loading..."

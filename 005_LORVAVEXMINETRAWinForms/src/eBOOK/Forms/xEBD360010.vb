@@ -1,8 +1,8 @@
 Namespace eBook.Forms
     ''' <summary>
-    ''' Creates or edits one visual menu. In no part of the first commit; written from its caller
+    ''' Creates or edits one visual menu for its caller
     ''' (xEBD350010: "Crear" opens it empty, "Editar" with MenuVisualInfo set, and reloads its list on OK)
-    ''' and from CLS_MenuVisualInfo: key, name, description and background picture, saved through
+    ''' over CLS_MenuVisualInfo: key, name, description and background picture, saved through
     ''' CLS_MenuVisualBAL.
     ''' </summary>
     Public Class xEBD360010

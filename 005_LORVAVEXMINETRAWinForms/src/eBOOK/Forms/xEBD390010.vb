@@ -1,6 +1,6 @@
 Namespace eBook.Forms
     ''' <summary>
-    ''' Editor of one button of a visual menu. In no part of the first commit; written from its caller
+    ''' Editor of one button of a visual menu for its caller
     ''' (xEBD380010, which opens it on a double click with MenuVisualBotonInfo set and, on OK, shows the
     ''' button's new name or picture): the button's name, description, kind, colour and menu option.
     ''' </summary>

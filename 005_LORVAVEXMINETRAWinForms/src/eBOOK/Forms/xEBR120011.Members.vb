@@ -1,5 +1,5 @@
 ' xEBR120011.Members: what the three versions of the report wizard (xEBR120011.vb, .FieldSelection.vb, .UpdateAndTrf.vb) call and no part
-' holds, written from those callers: the constructor, the field panels, grids and pages that the code uses and
+' holds: the constructor, the field panels, grids and pages that the code uses and
 ' no designer declares, and the helper methods (books, relations, selected fields, questions, sources).
 Namespace eBook.Forms
     Partial Public Class xEBR120011

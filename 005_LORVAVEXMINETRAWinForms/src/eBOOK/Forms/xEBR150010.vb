@@ -93,7 +93,7 @@ Namespace eBook.Forms
         End Sub
 
         ''' <summary>
-        ''' Written from its one caller, Load. The form has no InitializeComponent, so the designer
+        ''' Its one caller is Load. The form has no InitializeComponent, so the designer
         ''' controller that Load opens the report in is created here, on this form.
         ''' </summary>
         Private Sub ConfigurarControles()

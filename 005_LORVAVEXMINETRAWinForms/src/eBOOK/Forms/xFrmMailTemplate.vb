@@ -1,6 +1,6 @@
 Namespace eBook.Forms
     ''' <summary>
-    ''' The e-mail template editor. In no part of the first commit; written from its caller (xEBC570011,
+    ''' The e-mail template editor used by its caller (xEBC570011,
     ''' which fills it from a CLS_EmailTemplateInfo, shows it and on OK reads the sender, display name,
     ''' subject, body, web-service flag and attached files back): one field each, an attach button, and
     ''' the web-service check box, hidden unless the caller shows it. The send button is hidden when

@@ -75,7 +75,7 @@ End Namespace
 Namespace eBook.DataLayer.DefaultBooks
     ''' <summary>
     ''' Data layer of the department (cost centre) book: what CLS_CuentaContableBAL's account-department
-    ''' relation fields call, written from that caller.
+    ''' relation fields call.
     ''' </summary>
     Public Class CLS_DepartamentoDAL
         Public Const BookName As String = "eDepartamentoContable"

@@ -1,4 +1,4 @@
-' Written for the build from its caller, CLS_ProductoSatelliteDAL: the column names of the satellite products book
+' Used by CLS_ProductoSatelliteDAL: the column names of the satellite products book
 ' (FN_PRODUCTOS, the names CLS_ProductoSatelliteInfo.Fieldnames gives), the SQL fragments the DAL joins into its
 ' statements (ModCommon) and its error texts (ModMensajesExceptions). A book's header table keys its documents by
 ' NUM_DOC; the copy in the DbMinetra database is a table named after the book that adds the project and the licence

@@ -1,8 +1,8 @@
 
 Namespace eBook.BusinessLayer.DefaultBooks
     ''' <summary>
-    ''' Business layer of the balances book (eSaldo) over CLS_SaldoDAL, which stood in no part; written
-    ''' from its caller, 005 xEBD220010 (the fiscal period close): a progress table the caller's
+    ''' Business layer of the balances book (eSaldo) over CLS_SaldoDAL, used by
+    ''' 005 xEBD220010 (the fiscal period close): a progress table the caller's
     ''' progress window shows, and the monthly close that turns a month's closing trial balance
     ''' (sp_BalanzaComprobacionCierre, as CLS_SaldoDAL reads it) into the next month's opening balances.
     ''' </summary>

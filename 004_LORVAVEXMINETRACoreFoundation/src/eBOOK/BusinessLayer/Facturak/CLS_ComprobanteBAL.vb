@@ -1,8 +1,8 @@
 
 Namespace eBook.BusinessLayer.Facturak
     ''' <summary>
-    ''' Business layer of the receipts (CON1.c_Comprobante, the table CLS_ComprobanteDAL reads), which
-    ''' stood in no part; written from its caller, 005 xEBD220010: before a period is closed, the
+    ''' Business layer of the receipts (CON1.c_Comprobante, the table CLS_ComprobanteDAL reads), used
+    ''' by 005 xEBD220010: before a period is closed, the
     ''' receipts of that month not yet posted to a journal entry (no IdPoliza), with the columns the
     ''' caller shows (Libro, FechaDePoliza, Concepto) and filters on (FECHA_CONTABLE).
     ''' </summary>

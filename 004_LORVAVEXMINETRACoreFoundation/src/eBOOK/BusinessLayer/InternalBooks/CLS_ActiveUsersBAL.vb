@@ -1,8 +1,8 @@
 
 Namespace eBook.BusinessLayer.InternalBooks
     ''' <summary>
-    ''' Business layer of the active-users book over CLS_ActiveUsersDAL, which stood in no part;
-    ''' written from its callers (005 xEBC790010 and xEBD220010).
+    ''' Business layer of the active-users book over CLS_ActiveUsersDAL,
+    ''' used by 005 xEBC790010 and xEBD220010.
     ''' </summary>
     Public Class CLS_ActiveUsersBAL
         Private ReadOnly _dal As New CLS_ActiveUsersDAL

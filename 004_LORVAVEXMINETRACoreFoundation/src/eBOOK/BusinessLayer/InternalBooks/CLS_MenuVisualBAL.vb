@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Namespace eBook.BusinessLayer.InternalBooks
     ''' <summary>
-    ''' Written from its callers (005 xEBD350010, xEBD370010, xEBD380010): the visual menus, kept in
+    ''' Used by 005 xEBD350010, xEBD370010 and xEBD380010: the visual menus, kept in
     ''' the header table of the book "MenuVisual" (columns of CLS_MenuVisualInfo.FieldName, the
     ''' background picture in Imagen), and their buttons, kept in the book "MenuVisualBoton".
     ''' Without a connection string the System database of GLOBAL.CONFIG is used.
@@ -87,7 +87,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     End Class
 
     ''' <summary>
-    ''' Written from its caller (005 xEBD380010): saves and deletes the buttons of a visual menu, kept in
+    ''' Used by 005 xEBD380010: saves and deletes the buttons of a visual menu, kept in
     ''' the header table of the book "MenuVisualBoton" (columns of CLS_MenuVisualBotonInfo.FieldName).
     ''' </summary>
     Public Class CLS_MenuVisualButtonBAL

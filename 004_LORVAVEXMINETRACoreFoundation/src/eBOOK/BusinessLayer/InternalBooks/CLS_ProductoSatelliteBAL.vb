@@ -1,4 +1,4 @@
-' Written for the build from its caller (007's MainMenuForm.VerifyProductsVersion): the business class over
+' Used by 007's MainMenuForm.VerifyProductsVersion: the business class over
 ' CLS_ProductoSatelliteDAL, with the members the console calls, the connection and the list of the local products.
 Namespace eBook.BusinessLayer.InternalBooks
 Public Class CLS_ProductoSatelliteBAL

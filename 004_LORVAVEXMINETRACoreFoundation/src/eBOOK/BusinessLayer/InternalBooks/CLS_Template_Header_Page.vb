@@ -2,7 +2,7 @@
 Namespace eBook.BusinessLayer.InternalBooks
     ''' <summary>
     ''' Business layer of a template's header pages, over the data layer's CLS_Template_HDR_Page
-    ''' (written from its callers, CLS_Template.Pages and Save).
+    ''' (used by CLS_Template.Pages and Save).
     ''' </summary>
     Public Class CLS_Template_Header_Page
         Public Shared Function FindBy(ByVal Page As CLS_TemplateHeaderPageInfo) As List(Of CLS_TemplateHeaderPageInfo)

@@ -1,7 +1,7 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.InternalBooks
 
-' Written for the build from its callers (005 CTRL_BookCapture's signing, xEBD440010): the signers of a signer group,
+' Used by 005 CTRL_BookCapture's signing and xEBD440010: the signers of a signer group,
 ' kept in the internal book iUsuariosFirmantes (name inferred from iGruposFirmantes) with the columns of
 ' CLS_UsuariosFirmantesInfo.FieldName.
 Namespace eBook.BusinessLayer.InternalBooks

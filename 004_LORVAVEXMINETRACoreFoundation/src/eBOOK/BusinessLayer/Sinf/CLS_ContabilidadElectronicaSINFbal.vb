@@ -2,7 +2,7 @@
 Namespace eBook.BusinessLayer.Sinf
     ''' <summary>
     ''' The electronic-accounting (SINF) settings that the policy capture (005 BookHeaderDetail_CapturaControl)
-    ''' asks for, which stood in no part: the Guardata project id, kept in the general configuration
+    ''' asks for: the Guardata project id, kept in the general configuration
     ''' (CLS_GeneralConfigInfo.idProyectoGuardata); 0 when none is set.
     ''' </summary>
     Public Class CLS_ContabilidadElectronicaSINFbal

@@ -1,5 +1,5 @@
-' Written for the build from its caller (005 CTRL_BookCapture, whose ButtonStatus names the stage the capture is in):
-' the stages of loading and editing a book document. Member names are the caller's; their order is inferred.
+' The stages of loading and editing a book document (005 CTRL_BookCapture's ButtonStatus names the stage the
+' capture is in); their order is inferred.
 Namespace eBook.EntityObjects.InternalBooks.Datasets
     Public Class CLS_BookDataset
         Public Enum ActionCodes
