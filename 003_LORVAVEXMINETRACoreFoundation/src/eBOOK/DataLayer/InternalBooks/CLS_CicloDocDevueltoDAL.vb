@@ -8,7 +8,7 @@ Namespace eBook.DataLayer.InternalBooks
     ''' </summary>
     Public Class CLS_CicloDocDevueltoDAL
         Public Const BookName As String = "iCicloDocDevuelto"
-        Private Const TriggersBookName As String = "iTriggersSQL"
+        Private Const TriggersBookName As String = CLS_TriggersSQL_DAL.BookName
         ''' <summary>Fields of the book's lines (section D) that older versions kept in the header table.</summary>
         Private Shared ReadOnly DetailOnlyFields As String() = {"TD_Comentarios", "TD_Observaciones", "TD_Valor", "TD_Referencia"}
         Private ReadOnly _Book As New CLS_BookTableAccess(BookName, CLS_CicloDocDevueltoInfo.FieldNames.Id)

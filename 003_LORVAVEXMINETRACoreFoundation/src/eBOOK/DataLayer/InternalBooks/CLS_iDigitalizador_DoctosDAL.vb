@@ -103,7 +103,7 @@ Namespace eBook.DataLayer.InternalBooks
 
         ''' <summary>True when the signer group of that cycle may delete attached files.</summary>
         Public Function GetDeleteRule(ByVal CicloId As Integer, ByVal GrupoFirmanteId As Integer) As Boolean
-            Dim Groups As New CLS_BookTableAccess("iGruposFirmantes", CLS_GruposFirmantesInfo.FieldName.Id) With {.ConnectionString = ConnectionString}
+            Dim Groups As New CLS_BookTableAccess(CLS_GruposFirmantesDAL.BookName, CLS_GruposFirmantesInfo.FieldName.Id) With {.ConnectionString = ConnectionString}
             Dim Row As DataRow = Groups.FirstRow(CLS_GruposFirmantesInfo.FieldName.Id, GrupoFirmanteId, CLS_GruposFirmantesInfo.FieldName.CicloId, CicloId)
             Return CLS_BookTableAccess.Number(Row, CLS_GruposFirmantesInfo.FieldName.DeleteDigiFile) <> 0
         End Function

@@ -94,7 +94,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Property
         Private ReadOnly Property Columns As String()()
             Get
-                Return {New String() {"Idice", "Numero"}, New String() {"Descripcion", "TX"}, New String() {"seltab", "TX"}}
+                Return {New String() {MesId, "Numero"}, New String() {Mesnombre, "TX"}, New String() {"seltab", "TX"}}
             End Get
         End Property
         Private ReadOnly Property DefaultRows As Object()()
@@ -108,7 +108,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Function
         ''' <summary>The months' help (number and name), which the accounting reports' month question shows.</summary>
         Public Shared Function GetHelp_Meses() As Integer
-            Return CatalogBooks.GetHelp(eBOOK.DataLayer.InternalBooks.CLS_MesesDAL.BookName, "Ayuda_Busca_Meses", "Idice", "Descripcion")
+            Return CatalogBooks.GetHelp(eBOOK.DataLayer.InternalBooks.CLS_MesesDAL.BookName, "Ayuda_Busca_Meses", MesId, Mesnombre)
         End Function
     End Class
 
@@ -146,7 +146,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Property
         Private ReadOnly Property Columns As String()()
             Get
-                Return {New String() {"Anio", "Numero"}}
+                Return {New String() {Anio, "Numero"}}
             End Get
         End Property
         Private ReadOnly Property DefaultRows As Object()()
@@ -159,7 +159,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Function
         ''' <summary>The years' help, which the accounting reports' year question shows.</summary>
         Public Shared Function GetHelp_Anios() As Integer
-            Return CatalogBooks.GetHelp(eBOOK.DataLayer.InternalBooks.CLS_AniosDAL.BookName, "Ayuda_Busca_Anios", "Anio", "Anio")
+            Return CatalogBooks.GetHelp(eBOOK.DataLayer.InternalBooks.CLS_AniosDAL.BookName, "Ayuda_Busca_Anios", Anio, Anio)
         End Function
     End Class
 
