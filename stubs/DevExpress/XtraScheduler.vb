@@ -814,7 +814,7 @@ Namespace DevExpress.XtraScheduler.UI
         End Sub
         Public ReadOnly Property Resource As DevExpress.XtraScheduler.Resource
         Public Overrides Function ToString() As String
-            Return Convert.ToString(Resource.Caption)
+            Return Resource.Caption
         End Function
     End Class
 
@@ -849,7 +849,7 @@ Namespace DevExpress.XtraScheduler.UI
             End If
             Items.Clear()
             For Each r As DevExpress.XtraScheduler.Resource In storage.Resources.Items
-                Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem(r), Convert.ToString(r.Caption)))
+                Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem(r), r.Caption))
             Next
         End Sub
     End Class
