@@ -1,4 +1,4 @@
-' xEBR120011.Members: what the three versions of the report wizard (xEBR120011.vb, .FieldSelection.vb, .UpdateAndTrf.vb) call and no part
+' xEBR120011.ConstructorAndPanels: what the three versions of the report wizard (xEBR120011.vb, .FieldSelection.vb, .UpdateAndTrf.vb) call and no part
 ' holds: the constructor, the field panels, grids and pages that the code uses and
 ' no designer declares, and the helper methods (books, relations, selected fields, questions, sources).
 Namespace eBook.Forms
