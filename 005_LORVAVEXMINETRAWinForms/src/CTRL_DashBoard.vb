@@ -109,7 +109,7 @@ Public Class CTRL_DashBoard
         Dim shown = TryCast(dgvDashBoard.DataSource, DataTable)
         If shown Is Nothing OrElse shown.Columns.Count = 0 Then Exit Sub
         Dim row = shown.Rows(e.RowIndex)
-        Dim result = m_DashBoard.GetDrillDownTable(CStr(row(0)), CStr(dgvDashBoard.Columns(e.ColumnIndex).Name), m_Principal, shown.Columns(0).ColumnName)
+        Dim result = m_DashBoard.GetDrillDownTable(CStr(row(0)), dgvDashBoard.Columns(e.ColumnIndex).Name, m_Principal, shown.Columns(0).ColumnName)
         Dim nextTable = TryCast(result, DataTable)
         If nextTable IsNot Nothing Then
             m_History.Push(shown)

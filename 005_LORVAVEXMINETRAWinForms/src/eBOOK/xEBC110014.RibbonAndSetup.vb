@@ -144,7 +144,7 @@ Partial Public Class xEBC110014
             Else
                 ctrl = New CTRL_BASE(fi, objDocumentUI)
             End If
-            ctrl.Location = New Point(CInt(fi.Coord_X), CInt(fi.Coord_Y))
+            ctrl.Location = New Point(fi.Coord_X, fi.Coord_Y)
             ctrl.CtrlBaseLoad()
             If tbcEncabezado IsNot Nothing AndAlso fi.PageIndex >= 0 AndAlso fi.PageIndex < tbcEncabezado.TabPages.Count Then
                 tbcEncabezado.TabPages(fi.PageIndex).Controls.Add(ctrl)

@@ -28,7 +28,7 @@ Public Class xCRC180010
     Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
         Dim Client = TryCast(DuplicateClientsGridView.GetFocusedRow(), CoreFoundation.eBOOK.EntityObjects.DefaultBooks.CLS_ClientInfo)
         If Client Is Nothing Then Return
-        ClientId = CInt(Client.Id)
+        ClientId = Client.Id
         DialogResult = DialogResult.OK
     End Sub
 
