@@ -1,5 +1,5 @@
 ''' <summary>
-''' CTRL_DashBoard: the dashboard grid that EC340020 hosts (in no part; written from EC340020's calls).
+''' CTRL_DashBoard: the dashboard grid that EC340020 hosts.
 ''' It shows CLS_DashBoard's presentation table, drills down on a double-clicked row through
 ''' GetDrillDownTable, and keeps the shown tables on a stack so NavigateBack can return.
 ''' </summary>

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' ReportsDataSet: the rest of the typed data set of the report wizard xEBR120011, whose generated file
-''' (ReportsDataSet.Designer.vb) holds only the filter table's columns, events' raising and rows. Written from
-''' those: the set with its two tables (the filters built in BuildFiltersXtraUserControl, the books whose
+''' (ReportsDataSet.Designer.vb) holds only the filter table's columns, events' raising and rows. This file
+''' holds the set with its two tables (the filters built in BuildFiltersXtraUserControl, the books whose
 ''' fields were chosen in BookFieldsXtraUserControl), the column fields and the row-change events.
 ''' </summary>
 Partial Public Class ReportsDataSet

@@ -1,6 +1,6 @@
 ' Names and texts the xBook routines read unqualified (or through the namespaces LORVAVEX.MINETRA.data,
-' .Herramientas, .Standarlib, LORVAVEX.EVRERA.CONSTANTS, which the checkout lacks). Written from their
-' callers: a column or field name holds that name; a status or type holds the word its name gives; the
+' .Herramientas, .Standarlib, LORVAVEX.EVRERA.CONSTANTS).
+' A column or field name holds that name; a status or type holds the word its name gives; the
 ' SQL texts are the plainest queries that fit how the callers complete and read them.
 Friend Module Mod_Constantes
 

@@ -1,5 +1,5 @@
-' Field functions that Funcion_Avanzada_ and the *EventoDuracPrecio chains call and the checkout lacks.
-' Written from their siblings in xBook.EventDurationRent, .SheetCellFunctions, .VillBanqDurationRent, .CustomerLookups and xBook_misc: each finds its fields the way its
+' Field functions that Funcion_Avanzada_ and the *EventoDuracPrecio chains call.
+' They follow their siblings in xBook.EventDurationRent, .SheetCellFunctions, .VillBanqDurationRent, .CustomerLookups and xBook_misc: each finds its fields the way its
 ' sibling does and writes the sum of the charges into the total.
 Partial Public Class xBook
 

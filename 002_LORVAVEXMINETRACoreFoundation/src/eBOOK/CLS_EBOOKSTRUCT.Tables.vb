@@ -2,8 +2,8 @@
 Namespace eBook
 
     ''' <summary>
-    ''' The table builders that getTableStruct reads besides Tbl_EBOOK_FILE, written from their names
-    ''' and laid out like Tbl_EBOOK_FILE: one row per field, every field nullable, no identity, no
+    ''' The table builders that getTableStruct reads besides Tbl_EBOOK_FILE, laid out
+    ''' like Tbl_EBOOK_FILE: one row per field, every field nullable, no identity, no
     ''' default and no initial query. The _STG (staging) and _ARC (archive) tables repeat the fields of
     ''' the table they copy.
     ''' </summary>

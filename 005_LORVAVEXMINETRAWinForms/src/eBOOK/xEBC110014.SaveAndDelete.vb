@@ -1,8 +1,8 @@
 
 Namespace eBook
 ''' <summary>
-''' The capture form's save and delete buttons (named by the owner; the form called SaveDocument and
-''' DeleteScreen, which no part held). Saving runs the book's integrity check, then stores a new
+''' The capture form's save and delete buttons, and the SaveDocument and DeleteScreen that the rest of
+''' the form calls. Saving runs the book's integrity check, then stores a new
 ''' document (Save gives its number) or updates the open one; deleting runs the book's pre- and
 ''' post-delete handlers around the document's Delete and clears the screen.
 ''' </summary>

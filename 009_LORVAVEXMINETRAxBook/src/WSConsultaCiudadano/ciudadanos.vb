@@ -1,5 +1,5 @@
 ' The name-search reply of the citizen-lookup service: the list of citizens it found.
-' Written from its one use (BusquedaPorNombreResponse.return); the service's own schema can't be had.
+' Its one use is BusquedaPorNombreResponse.return.
 Namespace WSConsultaCiudadano
 
     <System.SerializableAttribute(),

@@ -1,7 +1,7 @@
 Namespace Common
     ''' <summary>
-    ''' Custom types shared by the filter controls of 005 (BuildFilterXtraUserControl). No part held
-    ''' this class; its callers compare a book field's type, as text, with these names.
+    ''' Custom types shared by the filter controls of 005 (BuildFilterXtraUserControl); its callers
+    ''' compare a book field's type, as text, with these names.
     ''' </summary>
     Public NotInheritable Class CustomTypes
         ''' <summary>Book field types, by the names the book's fields carry (FieldBookType).</summary>

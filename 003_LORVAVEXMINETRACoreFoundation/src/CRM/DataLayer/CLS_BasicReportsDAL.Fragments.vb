@@ -2,7 +2,7 @@ Namespace CRM.DataLayer
 
     ''' <summary>
     ''' The SQL fragments, column names and messages that CLS_BasicReportsDAL joins into the CRM's
-    ''' base reports, written from that class: the activity book (alias A) with its status (TS) and
+    ''' base reports: the activity book (alias A) with its status (TS) and
     ''' the executive that controls it (EJ); the area phone view of the VITT schema over the
     ''' companies (CO, the client book), their contacts (CT) and contact types (CTT), states (ST)
     ''' and statuses (TS), under their executive (CL). Book rows are keyed on Num_Doc (CodeField);

@@ -5,7 +5,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 Namespace CRM.DataLayer
 
     ''' <summary>
-    ''' Las campañas del CRM (libro eCampain, campos Name y Description). Written for
+    ''' Las campañas del CRM (libro eCampain, campos Name y Description). Used by
     ''' CLS_CampainBAL, which the campaign list xCRC130010 calls.
     ''' </summary>
     Public Class CLS_CampainDAL

@@ -4,7 +4,7 @@ Namespace CRM.DataLayer
 
     ''' <summary>
     ''' The help table of a CRM catalogue book: its header key (CVE_ENC) and one text column, in
-    ''' that order, as the look-ups of the client forms read them. Written for CLS_CoreBusiness_BAL,
+    ''' that order, as the look-ups of the client forms read them. Used by CLS_CoreBusiness_BAL,
     ''' CLS_MarketSegmentBAL and CLS_StatusBAL.
     ''' </summary>
     Public Class CLS_CatalogHelpDAL

@@ -4,7 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 Namespace CRM.BusinessLayer
 
     ''' <summary>
-    ''' Las campañas del CRM; pasa a CLS_CampainDAL. Written for the campaign list xCRC130010.
+    ''' Las campañas del CRM; pasa a CLS_CampainDAL. Used by the campaign list xCRC130010.
     ''' </summary>
     Partial Public Class CLS_CampainBAL
 

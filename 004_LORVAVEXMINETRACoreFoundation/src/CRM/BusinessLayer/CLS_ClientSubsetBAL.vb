@@ -5,7 +5,7 @@ Namespace CRM.BusinessLayer
 
     ''' <summary>
     ''' Clase de negocio de los subconjuntos de clientes (libro iCRM_ClientSubset); pasa las
-    ''' operaciones a CLS_ClientSubsetDAL. Written for the CRM forms xCRC220010 and xCRC220012.
+    ''' operaciones a CLS_ClientSubsetDAL. Used by the CRM forms xCRC220010 and xCRC220012.
     ''' </summary>
     Partial Public Class CLS_ClientSubsetBAL
 

@@ -4,7 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 Namespace CRM.BusinessLayer
 
     ''' <summary>
-    ''' Las páginas adicionales de los clientes; pasa a CLS_CustomerAdditionalDAL. Written for the
+    ''' Las páginas adicionales de los clientes; pasa a CLS_CustomerAdditionalDAL. Used by the
     ''' CRM forms xCRC150011 and xCRC150410.
     ''' </summary>
     Partial Public Class CLS_CustomerAdditionalBAL

@@ -5,7 +5,7 @@ Namespace CRM.BusinessLayer
 
     ''' <summary>
     ''' La configuración general del CRM (libro iCRM_GeneralConfig); pasa a CLS_GeneralConfigDAL.
-    ''' Written for the CRM forms xCRC150011, xCRC150410 and xCRC150510.
+    ''' Used by the CRM forms xCRC150011, xCRC150410 and xCRC150510.
     ''' </summary>
     Partial Public Class CLS_GeneralConfigBAL
 

@@ -1,6 +1,6 @@
 Namespace eBook.BusinessLayer
     ''' <summary>
-    ''' Written from its implementer (005 eBook.xEBC790010, the policy editor): the policy's
+    ''' Implemented by the policy editor (005 eBook.xEBC790010): the policy's
     ''' configuration, group, accounting system and project, and the switch of its "new policy" permission.
     ''' </summary>
     Public Interface IPolicy

@@ -1,8 +1,8 @@
 Namespace DORVOVIK.Forms
 
     ''' <summary>
-    ''' Names and texts of the users menu (the resource class that the user form xPWC100012 reads), written
-    ''' from its callers: captions and error titles, the user look-up's table and column names, and the
+    ''' Names and texts of the users menu (the resource class that the user form xPWC100012 reads):
+    ''' captions and error titles, the user look-up's table and column names, and the
     ''' query that counts the users of the Pass database (table XP_USUARIOS).
     ''' </summary>
     Friend NotInheritable Class MenuUsuarios
@@ -25,8 +25,8 @@ Namespace DORVOVIK.Forms
     End Class
 
     ''' <summary>
-    ''' Texts of the user record (the resource class that the user form xPWC100012 reads), written from
-    ''' its callers: the messages of the required-field checks and the pattern of a valid e-mail address.
+    ''' Texts of the user record (the resource class that the user form xPWC100012 reads):
+    ''' the messages of the required-field checks and the pattern of a valid e-mail address.
     ''' </summary>
     Friend NotInheritable Class User
 

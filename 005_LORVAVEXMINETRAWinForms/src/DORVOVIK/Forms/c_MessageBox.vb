@@ -1,6 +1,6 @@
 Namespace DORVOVIK.Forms
     ''' <summary>
-    ''' Texts of the access-control messages the login window (xLogin) shows, written from their names and uses.
+    ''' Texts of the access-control messages the login window (xLogin) shows.
     ''' </summary>
     Public NotInheritable Class c_MessageBox
         Public Const msgAdministradorPermisos As String = "Se requieren permisos de administrador para ingresar al sistema."
@@ -15,7 +15,7 @@ Namespace DORVOVIK.Forms
     End Class
 
     ''' <summary>
-    ''' Error texts of the login window (xLogin), by code, written from their uses; those that a caller completes
+    ''' Error texts of the login window (xLogin), by code; those that a caller completes
     ''' with the exception's message end in a separator.
     ''' </summary>
     Public NotInheritable Class c_ErrorMessages

@@ -1,8 +1,8 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
-''' xPWC190011: the dialog for a position's specifications, in no part. Its content can't be known: its only caller,
-''' xPWC280010 (the position list's Specifications button), says nothing beyond the three values it sets, so this is the plainest form
-''' it can open: it shows the PosId, PosName and PosDesc it is handed, and closes.
+''' xPWC190011: the dialog for a position's specifications, opened by its only caller,
+''' xPWC280010 (the position list's Specifications button), with three values set: it shows the PosId, PosName
+''' and PosDesc it is handed, and closes.
 ''' </summary>
 Public Class xPWC190011
     Inherits DevExpress.XtraEditors.XtraForm

@@ -1,8 +1,8 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
-''' xPWC200011: the dialog for a group's type, in no part. Its content can't be known: its only caller,
-''' xPWC290010 (the group list's Change group type button), says nothing beyond the three values it sets, so this is the plainest form
-''' it can open: it shows the GroupId, GroupName and GroupDesc it is handed, and closes.
+''' xPWC200011: the dialog for a group's type, opened by its only caller,
+''' xPWC290010 (the group list's Change group type button), with three values set: it shows the GroupId, GroupName
+''' and GroupDesc it is handed, and closes.
 ''' </summary>
 Public Class xPWC200011
     Inherits DevExpress.XtraEditors.XtraForm

@@ -1,8 +1,8 @@
 Namespace Welravia.Forms
 ''' <summary>
 ''' Menu permissions per user: the user twin of xESC150011 (menu permissions per position), which the
-''' menu builder, the console's permissions option and the user forms open (written from those
-''' callers; suggestedUser preselects a user by initials). The tree shows every menu, checked where
+''' menu builder, the console's permissions option and the user forms open (suggestedUser
+''' preselects a user by initials). The tree shows every menu, checked where
 ''' the user holds a permission; saving stores the checked nodes for that user.
 ''' </summary>
 Public Class xESC120011

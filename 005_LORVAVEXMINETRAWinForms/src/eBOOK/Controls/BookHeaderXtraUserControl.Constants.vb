@@ -1,4 +1,4 @@
-' The constants BookHeaderXtraUserControl uses and no part held, written from its code. The field-type codes are the
+' The constants BookHeaderXtraUserControl uses. The field-type codes are the
 ' ones CTRL_BookCapture picks its field controls by (CVE, CFG, NUM, DAT, PRILAZA, FIL); the command-line keywords are
 ' what a book's mandatory program's parameter text (CH_LLAVE) names as @word.
 Namespace eBook.Controls

@@ -1,5 +1,5 @@
-' DirectoryXtraUser: the contact list of the contact directory window (eBook.Forms.xEBC950010), written from
-' that window's calls, since no file holds it. It lists the contacts of the loaded book's header table in a grid
+' DirectoryXtraUser: the contact list of the contact directory window (eBook.Forms.xEBC950010).
+' It lists the contacts of the loaded book's header table in a grid
 ' (GridControl1/GridView1) under its own ribbon group, adds, edits, cancels and deletes contacts, and saves a
 ' deletion through the book's dataset. objDocumentUI is the capture control of the contact: the window only
 ' sets its header fields read-only; the book capture control (CTRL_BookCapture) does not build yet, so it

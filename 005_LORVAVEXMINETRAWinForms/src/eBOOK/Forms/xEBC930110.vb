@@ -1,5 +1,5 @@
 ' xEBC930110: the editor of one contact directory configuration, which the directories list (xEBC930010) opens
-' for a new directory and for the focused one. No file holds it; it is written from that list's calls: it takes
+' for a new directory and for the focused one. It takes
 ' the configuration (ContactDirectoryConfigInfo), shows its code, name, description, contacts book (by name)
 ' and whether it is public, and its Save button stores it through CLS_ContactDirectoryConfigBAL.
 Namespace eBook.Forms

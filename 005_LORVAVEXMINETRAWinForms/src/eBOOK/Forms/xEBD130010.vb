@@ -1,6 +1,6 @@
 ' xEBD130010: the editor of one database procedure and its program parameters, which the procedure list
-' (xEBD140010) opens for a new procedure and for the focused one. No file holds it; it is written from that
-' list's calls: it takes the procedure (ProceduresDbInfo) and its parameters (ProgramParametersInfo), shows
+' (xEBD140010) opens for a new procedure and for the focused one. It takes the
+' procedure (ProceduresDbInfo) and its parameters (ProgramParametersInfo), shows
 ' them, and its Save button stores both through CLS_ProceduresDbBAL and CLS_ProgramParametersBAL.
 Namespace eBook.Forms
 

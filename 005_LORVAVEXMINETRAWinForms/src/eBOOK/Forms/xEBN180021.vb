@@ -2,8 +2,8 @@ Namespace eBook.Forms
     ''' <summary>
     ''' Notes of a book document: opened from a capture form's notes button on the header table and the document
     ''' number (0 for a document not saved yet); closed with OK, the capture form stamps the saved document's number
-    ''' and calls SaveNote, which writes the note to the notes table (CoreFoundation's CLS_NOTAS). Written from its
-    ''' callers (xEBC850010, xEBC110014, BookHeaderXtraUserControl).
+    ''' and calls SaveNote, which writes the note to the notes table (CoreFoundation's CLS_NOTAS). Its
+    ''' callers are xEBC850010, xEBC110014 and BookHeaderXtraUserControl.
     ''' </summary>
     Public Class xEBN180021
         Inherits DevExpress.XtraEditors.XtraForm

@@ -1,9 +1,8 @@
 Namespace eBook.Forms
 ''' <summary>
-''' xEBR210012: the question editor of an executive report (workspace), in no part. Its one caller,
+''' xEBR210012: the question editor of an executive report (workspace). Its one caller,
 ''' xEBR160011, hands it the report (Reportinfo) and its questions (ReportQuestionInfo) and reloads its
-''' list on OK; nothing else can be known, so this is the plainest form it can open: it lists the
-''' questions it is handed and closes with OK or Cancel.
+''' list on OK. It lists the questions it is handed and closes with OK or Cancel.
 ''' </summary>
 Public Class xEBR210012
     Inherits DevExpress.XtraEditors.XtraForm

@@ -1,5 +1,5 @@
 ' xEBT130010: the editor of one SQL trigger and its program parameters, which the trigger list (TriggersMinetra)
-' opens for a new trigger and for the focused one. No file holds it; it is written from that list's calls: it
+' opens for a new trigger and for the focused one. It
 ' takes the trigger (TriggersSQLInfo) and its parameters (ProgramParametersInfo), shows them, and its Save button
 ' stores the trigger through CLS_TriggersSQL_BAL, installs it in the database from its script (as the business
 ' layer's other callers do after saving one) and stores the parameters under the trigger's Id.

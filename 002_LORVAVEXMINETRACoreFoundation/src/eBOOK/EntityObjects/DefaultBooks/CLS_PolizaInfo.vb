@@ -1,7 +1,7 @@
 Namespace eBook.EntityObjects.DefaultBooks
     ''' <summary>
-    ''' One movement (line) of an accounting voucher of the ePoliza books, written from CLS_PolizaDAL's
-    ''' uses: each property is the column of the same name that the DAL inserts and updates.
+    ''' One movement (line) of an accounting voucher of the ePoliza books, as CLS_PolizaDAL uses
+    ''' it: each property is the column of the same name that the DAL inserts and updates.
     ''' </summary>
     Public Class CLS_PolizaInfo
         Public Property Id As Integer

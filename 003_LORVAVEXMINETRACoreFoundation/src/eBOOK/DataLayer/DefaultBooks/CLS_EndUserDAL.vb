@@ -1,7 +1,7 @@
 
 Namespace eBOOK.DataLayer.DefaultBooks
     ''' <summary>
-    ''' Data layer of the end-user (contact) book "eEndUser", written from the calls of
+    ''' Data layer of the end-user (contact) book "eEndUser", called by
     ''' BusinessLayer.DefaultBooks.EndUser. The columns are the names in CLS_ContactUserInfo.FieldName;
     ''' the table is the book's header table (tab_mc_blqs through CLS_MAESTRA), as in CLS_EndUserEmployeeDAL.
     ''' </summary>

@@ -1,7 +1,7 @@
 
 Namespace eBOOK.DataLayer.DefaultBooks
     ''' <summary>
-    ''' Data access of the suppliers book (eSupplier), written from CLS_SupplierBAL's calls; columns
+    ''' Data access of the suppliers book (eSupplier), called by CLS_SupplierBAL; columns
     ''' are CLS_SupplierInfo.FieldName. With Transaction set, FindBy reads inside that transaction.
     ''' </summary>
     Public Class CLS_SupplierDAO

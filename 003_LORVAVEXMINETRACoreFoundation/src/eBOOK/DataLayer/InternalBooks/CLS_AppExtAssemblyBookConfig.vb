@@ -1,7 +1,7 @@
 
 Namespace eBOOK.DataLayer
     ''' <summary>
-    ''' Data layer of the extended applications' book configuration (written from its business
+    ''' Data layer of the extended applications' book configuration (called by its business
     ''' layer, eBook.BusinessLayer.InternalBooks.CLS_AppExtAssemblyBookConfig): an internal book whose
     ''' header row is one book an application's assembly installs and whose detail rows pair the
     ''' assembly's fields with the book's fields. Rows are read and written through Functions.

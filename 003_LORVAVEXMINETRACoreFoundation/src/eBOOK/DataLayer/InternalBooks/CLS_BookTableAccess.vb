@@ -2,7 +2,7 @@
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
     ''' Shared access to one internal book's header table (resolved through CLS_MAESTRA), used by the
-    ''' internal-book data classes written from their business classes' calls. Values go as parameters;
+    ''' internal-book data classes. Values go as parameters;
     ''' rows are written through Functions.InsertinBook / UpdateinBook.
     ''' </summary>
     Friend Class CLS_BookTableAccess

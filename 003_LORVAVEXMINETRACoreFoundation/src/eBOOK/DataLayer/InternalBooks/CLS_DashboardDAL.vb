@@ -1,8 +1,8 @@
 
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
-    ''' Data access of the internal book Dashboard (the dashboards' XML definitions), written from
-    ''' CLS_DashboardBAL's calls; columns are CLS_DashboardInfo.FieldName, the key the header table's
+    ''' Data access of the internal book Dashboard (the dashboards' XML definitions), called by
+    ''' CLS_DashboardBAL; columns are CLS_DashboardInfo.FieldName, the key the header table's
     ''' CVE_ENC (as UpdateinBook finds a row).
     ''' </summary>
     Public Class CLS_DashboardDAL

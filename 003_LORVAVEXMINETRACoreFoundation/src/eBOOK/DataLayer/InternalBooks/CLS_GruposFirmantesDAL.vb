@@ -1,8 +1,8 @@
 
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
-    ''' Data access of the book iGruposFirmantes (the signer groups of a signature cycle), written from
-    ''' CLS_GruposFirmantesBAL's calls; columns are CLS_GruposFirmantesInfo.FieldName, the key the header
+    ''' Data access of the book iGruposFirmantes (the signer groups of a signature cycle), called by
+    ''' CLS_GruposFirmantesBAL; columns are CLS_GruposFirmantesInfo.FieldName, the key the header
     ''' table's CVE_ENC (as UpdateinBook finds a row), and Iniciales the signer's initials field of the
     ''' book's template (CLS_GruposFirmantesBAL.GetTemplateFieldStruct).
     ''' </summary>

@@ -1,8 +1,8 @@
 
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
-    ''' Data access of the book iHistorialDeFirmas (history of document signatures), written from
-    ''' CLS_HistorialDeFirmasBAL's calls; columns are CLS_HistorialDeFirmasInfo.FieldName.
+    ''' Data access of the book iHistorialDeFirmas (history of document signatures), called by
+    ''' CLS_HistorialDeFirmasBAL; columns are CLS_HistorialDeFirmasInfo.FieldName.
     ''' </summary>
     Public Class CLS_HistorialDeFirmasDAL
         Public Const BookName As String = "iHistorialDeFirmas"

@@ -1,7 +1,7 @@
 
 Namespace eBOOK.DataLayer.InternalBooks
     ''' <summary>
-    ''' Data layer of the project variables book ("Parametros_Proyecto"), written from its business
+    ''' Data layer of the project variables book ("Parametros_Proyecto"), called by its business
     ''' layer CLS_ProjectVariableBAL: one header row a variable, its columns named by
     ''' CLS_ProjectVariableInfo.DBFieldName, its key the book's CVE_ENC (as Functions writes it).
     ''' </summary>
@@ -99,7 +99,7 @@ Namespace eBOOK.DataLayer.InternalBooks
     End Class
 
     ''' <summary>
-    ''' Data layer of the schedule's activity types book ("TiposAct_Sistema"), written from its
+    ''' Data layer of the schedule's activity types book ("TiposAct_Sistema"), called by its
     ''' business layer CLS_ScheduleActivityTypes: one header row a type, its name in
     ''' CLS_ScheduleActivityTypeInfo.FieldName.Name, its key the book's CVE_ENC.
     ''' </summary>

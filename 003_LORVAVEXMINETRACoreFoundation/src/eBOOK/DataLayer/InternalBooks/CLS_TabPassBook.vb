@@ -1,7 +1,7 @@
 
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
-    ''' Data access of the passwords book (LBPasswords), written from CLS_PasswordsTable's calls:
+    ''' Data access of the passwords book (LBPasswords), called by CLS_PasswordsTable:
     ''' find a user by the filled fields of a probe, add a user, and the user look-up list.
     ''' </summary>
     Public Class CLS_TabPassBook

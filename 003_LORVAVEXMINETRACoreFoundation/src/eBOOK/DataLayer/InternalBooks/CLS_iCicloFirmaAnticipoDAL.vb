@@ -2,7 +2,7 @@
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
     ''' Data access of the book iCicloFirmaAnticipo (signature cycle advances): its header rows and
-    ''' their detail rows (CLS_iCicloFirmaAnticipoDETInfo). Written from CLS_iCicloFirmaAnticipoBAL's calls;
+    ''' their detail rows (CLS_iCicloFirmaAnticipoDETInfo). Called by CLS_iCicloFirmaAnticipoBAL;
     ''' columns are the FieldNames of the two Info classes.
     ''' </summary>
     Public Class CLS_iCicloFirmaAnticipoDAL

@@ -2,7 +2,7 @@
 Namespace eBook.DataLayer.InternalBooks
     ''' <summary>
     ''' Data access of the book iDigitalizador_Doctos (files attached to a document during its
-    ''' signature cycle), written from CLS_iDigitalizador_DoctosBAL's calls; columns are
+    ''' signature cycle), called by CLS_iDigitalizador_DoctosBAL; columns are
     ''' CLS_iDigitalizador_DoctosInfo.FieldNames. Whether a signer group may delete files is the
     ''' DigiFileDelete column of its iGruposFirmantes row.
     ''' </summary>

@@ -1,7 +1,7 @@
 
 Namespace eBook.DataLayer.Sinf
     ''' <summary>
-    ''' Reads the general configuration record of the book "eConfigGral" (written from the calls of
+    ''' Reads the general configuration record of the book "eConfigGral" (called by
     ''' BusinessLayer.Sinf.CLS_GeneralConfigBAL). Each property of CLS_GeneralConfigInfo is read from the
     ''' column its FieldNames constant of the same name gives.
     ''' </summary>

@@ -4,7 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks
 
 Namespace eBook.BusinessLayer.DefaultBooks
     ''' <summary>
-    ''' The banks catalogue (book CLS_BankDAL.BookName, columns of CLS_BankInfo.FieldName), written from its
+    ''' The banks catalogue (book CLS_BankDAL.BookName, columns of CLS_BankInfo.FieldName), used by its
     ''' caller (005 xEBD180010, the account editor): whether a bank key exists, and the banks' help table,
     ''' whose columns that help names Cve_Banco (the key), Cve_Formamex (the short name) and
     ''' Nombre_Completo_SAT (the full name).

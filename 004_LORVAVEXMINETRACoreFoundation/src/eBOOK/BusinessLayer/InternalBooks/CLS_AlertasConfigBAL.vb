@@ -1,8 +1,8 @@
 
 Namespace eBook.BusinessLayer.InternalBooks
     ''' <summary>
-    ''' Business layer of the alerts book ("eAviso") over CLS_AlertasConfigDAL, written from its
-    ''' callers (005 xEBC970010 and xEBD220010, CLS_ProjectVariableBAL).
+    ''' Business layer of the alerts book ("eAviso") over CLS_AlertasConfigDAL; its
+    ''' callers are 005 xEBC970010 and xEBD220010, and CLS_ProjectVariableBAL.
     ''' </summary>
     Public Class CLS_AlertasConfigBAL
         Private ReadOnly _dal As New CLS_AlertasConfigDAL
