@@ -336,6 +336,22 @@ Public Class WinFormsTests
         Assert.Equal("(Cliente IN(1,2))", LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TemplateFilters.GenerateFilterString(details, False))
     End Sub
 
+    ' eBOOK (filters, CLS_TemplateFilters.GenerateFilterString): a text answer goes between quotes, its own quote doubled.
+    <Fact>
+    Public Sub FilterString_TextAnswerIsQuoted()
+        Dim details As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail) From {
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail With {.FieldBookType = "TXT", .FieldName = "Apellido", .Operator = "=", .DefValue = "O'Brien"}}
+        Assert.Equal("([Apellido]='O''Brien')", LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TemplateFilters.GenerateFilterString(details))
+    End Sub
+
+    ' eBOOK (filters, CLS_TemplateFilters.GenerateFilterString): a date answer goes between quotes as yyyy.MM.dd.
+    <Fact>
+    Public Sub FilterString_DateAnswerIsQuoted()
+        Dim details As New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail) From {
+            New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail With {.FieldBookType = "FIELD_DATE", .FieldName = "Fecha", .Operator = ">=", .DefValue = "2024-03-01"}}
+        Assert.Equal("([Fecha]>=('2024.03.01'))", LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TemplateFilters.GenerateFilterString(details))
+    End Sub
+
     ' Common (export of a grid to Excel): a grid not bound to a DataTable, whose columns are named apart from their data
     ' property names, writes its cells' values.
     <Fact>

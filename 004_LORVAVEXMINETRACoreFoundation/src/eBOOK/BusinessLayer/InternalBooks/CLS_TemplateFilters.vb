@@ -474,10 +474,10 @@ Namespace eBook.BusinessLayer.InternalBooks
                 ElseIf (detailItem.FieldBookType = "FIELD_DATE") Then
 
                   If (IsDate(detailItem.DefValue)) Then
-                    strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", " ") & detailItem.Operator & "(" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim) & ")")
+                    strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", " ") & detailItem.Operator & "(" & IIf(detailItem.Ask = False, String.Format("'{0}'", Format(CDate(detailItem.DefValue), "yyyy.MM.dd")), detailItem.VariableName.Trim) & ")")
                   End If
                 Else
-                  strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", " ") & detailItem.Operator & "''" & IIf(detailItem.Ask = False, detailItem.DefValue, detailItem.VariableName.Trim))
+                  strFilterString = CStr(IIf(UseBrackets, "[", String.Empty) & detailItem.FieldName & IIf(UseBrackets, "]", " ") & detailItem.Operator & "'" & IIf(detailItem.Ask = False, detailItem.DefValue.Replace("'", "''"), detailItem.VariableName.Trim) & "'")
                 End If
               End If
             End If
