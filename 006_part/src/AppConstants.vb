@@ -100,10 +100,7 @@ Friend Module AppConstants
     Public Const STR_SQL_CEX As String = "]"
     Public Const STR_SQL_PA_ES As String = "."
     Public Const STR_SQL_NU As String = "USE ["
-    Public Const STR_SQL_LO As String = "]; EXEC sp_grantdbaccess '"
-    Public Const STR_SQL_CO As String = "'; EXEC sp_addlogin '"
-    Public Const STR_SQL_CM As String = "', '"
-    Public Const STR_SQL_CM2 As String = "'"
+    Public Const STR_SQL_LO As String = "]; EXEC sp_grantdbaccess @Usuario; EXEC sp_addlogin @Login, @Password"
     Public Const STR_SQL_PIG As String = "SELECT NOM_CAMP, TIP_CAMP, ETI_TAB FROM kernel_docperso_camp WHERE DES_DOC = '"
     Public Const STR_SQL_REL_VAL As String = "SELECT NOM_CAMP FROM kernel_docperso_camp WHERE LLAVE = 1 AND CVE_BLOQ = "
     ' Name of the DataSet table the review minutes are read into, and the version marker of

@@ -266,7 +266,7 @@ Public NotInheritable Class DatabaseSetupWizard
                 DtBD = New DataTable
                 AppGlobals.PrimaryData.DataAdapter.Fill(DtBD)
                 If DtBD.Rows.Count > 0 Then
-                    If DtBD.Select("Name='" & UserNameBox.Text.Trim & "'").Length = 0 Then
+                    If DtBD.Select("Name='" & UserNameBox.Text.Trim.Replace("'", "''") & "'").Length = 0 Then
                         bExiste = False
                     Else
                         bExiste = True
@@ -275,7 +275,7 @@ Public NotInheritable Class DatabaseSetupWizard
                 If Not bExiste AndAlso Not bExiste Then
                     Try
                         'Creando Estructura
-                        pbSql = STR_SQL_CE & UserNameBox.Text.Trim & STR_SQL_CEX
+                        pbSql = STR_SQL_CE & UserNameBox.Text.Trim.Replace("]", "]]") & STR_SQL_CEX
                         If SqlHelper.ExecuteNonQuery(pbSql, CONFIG.SystemConnectionString) < 0 Then
                             MessageBox.Show(MSG_EST_SET & UserNameBox.Text.Trim & STR_SQL_PA_ES, ERR_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             e.Valid = False
@@ -288,13 +288,19 @@ Public NotInheritable Class DatabaseSetupWizard
                             Exit Sub
                         End If
                         'DAR ACCESOS
-                        pbSql = STR_SQL_NU & UserNameBox.Text.Trim & STR_SQL_LO & CONFIG.Username & STR_SQL_CO & ServerNameBox.Text.Trim & STR_SQL_CM & PasswordBox.Text.Trim & STR_SQL_CM2
-                        If SqlHelper.ExecuteNonQuery(pbSql, CONFIG.SystemConnectionString) < 0 Then
-                            MessageBox.Show(MSG_ERR_DAR_ACCESO, ERR_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                            Cursor = Cursors.Default
-                            e.Valid = False
-                            Exit Sub
-                        End If
+                        Using cn As New SqlConnection(CONFIG.SystemConnectionString)
+                            cn.Open()
+                            Dim cmd As New SqlCommand(STR_SQL_NU & UserNameBox.Text.Trim.Replace("]", "]]") & STR_SQL_LO, cn)
+                            cmd.Parameters.AddWithValue("@Usuario", CONFIG.Username)
+                            cmd.Parameters.AddWithValue("@Login", ServerNameBox.Text.Trim)
+                            cmd.Parameters.AddWithValue("@Password", PasswordBox.Text.Trim)
+                            If SqlHelper.ExecuteNonQuery(cmd, CONFIG.SystemConnectionString) < 0 Then
+                                MessageBox.Show(MSG_ERR_DAR_ACCESO, ERR_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                Cursor = Cursors.Default
+                                e.Valid = False
+                                Exit Sub
+                            End If
+                        End Using
                     Catch ex As Exception
                         MessageBox.Show(MSG_ERR_CE & ex.Message, ERR_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
@@ -429,7 +435,7 @@ Public NotInheritable Class DatabaseSetupWizard
             Dim dt As New DataTable
             AppGlobals.PrimaryData.DataAdapter.Fill(dt)
             If dt.Rows.Count > 0 Then
-                If dt.Select("Name='" & UserNameBox.Text.Trim & "'").Length = 0 Then
+                If dt.Select("Name='" & UserNameBox.Text.Trim.Replace("'", "''") & "'").Length = 0 Then
                     bExiste = False
                 Else
                     bExiste = True
@@ -439,7 +445,7 @@ Public NotInheritable Class DatabaseSetupWizard
                 Try
                     'Creando Estructura
                     Try
-                        SqlHelper.ExecuteNonQuery(STR_SQL_CE & UserNameBox.Text.Trim & STR_SQL_CEX, CONFIG.SystemConnectionString)
+                        SqlHelper.ExecuteNonQuery(STR_SQL_CE & UserNameBox.Text.Trim.Replace("]", "]]") & STR_SQL_CEX, CONFIG.SystemConnectionString)
                     Catch ex As Exception
                         MessageBox.Show(MSG_EST_SET & UserNameBox.Text.Trim & STR_SQL_PA_ES & ex.Message, ERR_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return False
@@ -452,7 +458,14 @@ Public NotInheritable Class DatabaseSetupWizard
                     End Try
                     'DAR ACCESOS
                     Try
-                        SqlHelper.ExecuteNonQuery(STR_SQL_NU & UserNameBox.Text.Trim & STR_SQL_LO & CONFIG.Username & STR_SQL_CO & ServerNameBox.Text.Trim & STR_SQL_CM & PasswordBox.Text.Trim & STR_SQL_CM2, CONFIG.SystemConnectionString)
+                        Using cn As New SqlConnection(CONFIG.SystemConnectionString)
+                            cn.Open()
+                            Dim cmd As New SqlCommand(STR_SQL_NU & UserNameBox.Text.Trim.Replace("]", "]]") & STR_SQL_LO, cn)
+                            cmd.Parameters.AddWithValue("@Usuario", CONFIG.Username)
+                            cmd.Parameters.AddWithValue("@Login", ServerNameBox.Text.Trim)
+                            cmd.Parameters.AddWithValue("@Password", PasswordBox.Text.Trim)
+                            SqlHelper.ExecuteNonQuery(cmd, CONFIG.SystemConnectionString)
+                        End Using
                     Catch ex As Exception
                         MessageBox.Show(MSG_ERR_DAR_ACCESO & ex.Message, ERR_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Cursor = Cursors.Default
@@ -490,7 +503,7 @@ Public NotInheritable Class DatabaseSetupWizard
                 bTipoNoValido = False
                 'Extraer Campos
                 PRC_DATA_SQL = New CLS_DATA(cNombre_DSN)
-                PRC_DATA_SQL.SetDataAdapter_(STR_SQL_PIG & Trim(TemplateList.SelectedValue) & "'")
+                PRC_DATA_SQL.SetDataAdapter_(STR_SQL_PIG & Trim(TemplateList.SelectedValue).Replace("'", "''") & "'")
                 Dt_ = New DataTable("CAMPOS_SQL")
                 PRC_DATA_SQL.DataAdapter.Fill(Dt_)
                 If Dt_.Rows.Count > 0 Then
@@ -510,7 +523,7 @@ Public NotInheritable Class DatabaseSetupWizard
                 FieldsCheckedList.DataSource = Dt_
                 FieldsCheckedList.DisplayMember = "NOM_CAMP"
                 FieldsCheckedList.ValueMember = "NOM_CAMP"
-                PRC_DATA_SQL.SetDataAdapter_("select * from kernel_docperso_camp Where kernel_docperso_camp.DES_DOC ='" & Trim(TemplateList.SelectedValue) & "'")
+                PRC_DATA_SQL.SetDataAdapter_("select * from kernel_docperso_camp Where kernel_docperso_camp.DES_DOC ='" & Trim(TemplateList.SelectedValue).Replace("'", "''") & "'")
                 DtSel = New DataTable("CPOS")
                 PRC_DATA_SQL.DataAdapter.Fill(DtSel)
                 For Each Dr_ In DtSel.Rows
