@@ -122,6 +122,49 @@ Public Class CoreFoundationMoreTests
         Assert.Equal(1, bal.GetHelpTableLength(help, "CVE_BLOQ = 2"))
     End Sub
 
+    ' A satellite product (CLS_ProductoSatelliteDAL) is registered in the DbMinetra copy of its book for a project and
+    ' licence, changed there, and found by its name in that copy and in the book itself; a name with an apostrophe
+    ' is kept as typed. The DbMinetra database is the system one here.
+    <Fact>
+    Public Sub SatelliteProductIsRegisteredChangedAndFoundByItsName()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('ProductoSatelite') IS NULL CREATE TABLE ProductoSatelite (NUM_DOC INT, Name NVARCHAR(50), Version NVARCHAR(20), Description NVARCHAR(100), URL NVARCHAR(100), ExeFile NVARCHAR(50), Icon NVARCHAR(50), ExpirationDate DATETIME, InstallationDate DATETIME, PROJECT_ID NVARCHAR(20), LICENSE NVARCHAR(30), ProductLicense NVARCHAR(30))", _cs)
+        SqlServerFixture.Book(_cs, "ProductoSatelite")
+        Dim config = LORVAVEX.EVRERA.GLOBAL.CONFIG, corp = LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP
+        LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP = New LORVAVEX.EVRERA.BusinessLayer.CLS_ConfigCorp With {.DbMinetraServer = config.Server, .DbMinetraUser = config.Username, .DbMinetraPassword = config.Password, .DbRalriRaBase = config.DbSystem}
+        Try
+            Dim project = CStr(New Random().Next(1000, 1000000)), license = If(config.LicenseSerial, String.Empty)
+            Dim dal As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.InternalBooks.CLS_ProductoSatelliteDAL()
+            Dim info As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProductoSatelliteInfo With {.Name = "Nómina O'Brien " & project, .Version = "1.0", .Description = "Nómina", .License = "N-1", .ExpirationDate = New Date(2027, 1, 31)}
+            info.Id = dal.InsertInDbMinetra(info, project, license)
+            info.Version = "2.0" : info.Description = "Nómina de O'Brien"
+            dal.UpdateInDbMinetra(info, project, license)
+            Dim found = dal.GetEntityObjectByName(info.Name, project)
+            Assert.Equal({"2.0", "Nómina de O'Brien"}, {found.Version, found.Description})
+            Assert.Equal(New Date(2027, 1, 31), found.ExpirationDate)
+            Assert.Equal(info.Id, dal.GetEntityObjectByName(info.Name).Id)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP = corp
+        End Try
+    End Sub
+
+    ' A change (CLS_ProductoSatelliteDAL.SaveBitacora) is logged in the DbMinetra change log with its old and new value
+    ' as typed, apostrophes and all. The DbMinetra database is the system one here.
+    <Fact>
+    Public Sub ChangeIsLoggedWithItsOldAndNewValue()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('BITACORA_CAMBIOS') IS NULL CREATE TABLE BITACORA_CAMBIOS (ID INT IDENTITY(1,1), FECHA DATETIME, FECHA_INICIO DATETIME, FECHA_FIN DATETIME, USUARIO NVARCHAR(10), TIPO_OBJETO NVARCHAR(50), COLUMNA NVARCHAR(50), CAMPO NVARCHAR(50), VALOR_ANTERIOR NVARCHAR(100), VALOR NVARCHAR(100))", _cs)
+        Dim config = LORVAVEX.EVRERA.GLOBAL.CONFIG, corp = LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP
+        LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP = New LORVAVEX.EVRERA.BusinessLayer.CLS_ConfigCorp With {.DbMinetraServer = config.Server, .DbMinetraUser = config.Username, .DbMinetraPassword = config.Password, .DbRalriRaBase = config.DbSystem}
+        Try
+            Dim field = "Campo" & New Random().Next(1000, 1000000)
+            Dim change = New With {.FechaInicio = New Date(2026, 12, 1), .TipoObjeto = "Producto", .Column = "Description", .Campo = field, .ValorAnterior = "Nómina", .Valor = "Nómina de O'Brien"}
+            Assert.Equal(1, New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.InternalBooks.CLS_ProductoSatelliteDAL().SaveBitacora(change))
+            Dim logged = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT FECHA_INICIO, VALOR_ANTERIOR, VALOR FROM BITACORA_CAMBIOS WHERE CAMPO = @c", New Hashtable From {{"@c", field}}, _cs, 30).Rows(0)
+            Assert.Equal({"2026-12-01", "Nómina", "Nómina de O'Brien"}, {CDate(logged(0)).ToString("yyyy-MM-dd"), CStr(logged(1)), CStr(logged(2))})
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP = corp
+        End Try
+    End Sub
+
     ' A virtual book's column settings (CLS_VirtualBookField.FindBy over ebook_conf, one row per column) come back
     ' one per stored column.
     <Fact>

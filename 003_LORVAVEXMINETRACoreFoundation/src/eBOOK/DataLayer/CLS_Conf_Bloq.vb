@@ -24,8 +24,8 @@ Public Class CLS_Conf_Bloq
         Try
             If Not BookInfo Is Nothing Then
                 With BookInfo
-                    Dim headerTableName As String = CStr(IIf(Not String.IsNullOrEmpty(.HeaderTableName), String.Format("'{0}'", .HeaderTableName), "NULL"))
-                    Dim DetailTableName As String = CStr(IIf(Not String.IsNullOrEmpty(.DetailTableName), String.Format("'{0}'", .DetailTableName), "NULL"))
+                    Dim headerTableName As String = CStr(IIf(Not String.IsNullOrEmpty(.HeaderTableName), String.Format("'{0}'", sqlEscape(.HeaderTableName)), "NULL"))
+                    Dim DetailTableName As String = CStr(IIf(Not String.IsNullOrEmpty(.DetailTableName), String.Format("'{0}'", sqlEscape(.DetailTableName)), "NULL"))
 
                     rtn = "INSERT INTO eBOOK_CONF_BLOQ
                                     ([NAME], [DESCRIPTION], [FULL_DESCRIPTION], TEMPLATE_ID, INITIAL_FOLIO, ACTUAL_FOLIO, STATUS, LAST_USER, LAST_MODIFICATION, REPORT1, POSITION, IS_MONTHLY_BOOK, REPORT2, OPTIONAL_PROCESS, OPTIONAL_PARAMETERS, MANDATORY_PROCESS, MANDATORY_PARAMETERS, IS_VIRTUAL_BOOK, ISWORKSPACE, IS_INTERNAL_BOOK, IS_EXCEL_BOOK, PARTIAL_NAME_1, PARTIAL_NAME_2, PARTIAL_NAME_3, PARTIAL_NAME_4, PARTIAL_NAME_5, TASK_LIST_1, TASK_LIST_2, FOLDER, ISUSEDBYMODULE, MODULENAME, IdObjetoOblifatorio,projectId,HEADER_TABLE_NAME,DETAIL_TABLE_NAME)

@@ -75,7 +75,8 @@ Public Class CLS_ProductoSatelliteDAL
 
     Public Function GetEntityObjectByName(ByVal Name As String) As CLS_ProductoSatelliteInfo
         Try
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModCommon.CMD_ENTITY_OBJECT_BY_NAME, m_Table, FN_PRODUCTOS.NOMBRE, Name), ConnectionString)
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format(ModCommon.CMD_ENTITY_OBJECT_BY_NAME, m_Table, FN_PRODUCTOS.NOMBRE, "@Name"),
+                                                             New Hashtable From {{"@Name", If(Name, String.Empty)}}, ConnectionString, 90)
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
                     Dim BookInfo As CLS_ProductoSatelliteInfo = GetEntityObject(dt.Rows(0))
@@ -213,10 +214,11 @@ Public Class CLS_ProductoSatelliteDAL
         Try
             Dim sql As New StringBuilder
             sql.AppendFormat(ModCommon.CMD_SELECT_ROW_TABLE, BookName)
-            sql.AppendFormat(ModCommon.CMD_WHERE_VALUE, FN_PRODUCTOS.NOMBRE, Name)
-            sql.AppendFormat(ModCommon.CMD_WHERE_PROJECT_ID_VALUE, ProjectId)
-            sql.AppendFormat(ModCommon.CMD_WHERE_LICENSE_VALUE, LORVAVEX.EVRERA.GLOBAL.CONFIG.LicenseSerial)
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(sql.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            sql.AppendFormat(ModCommon.CMD_WHERE_VALUE, FN_PRODUCTOS.NOMBRE, "@Name")
+            sql.AppendFormat(ModCommon.CMD_WHERE_PROJECT_ID_VALUE, "@ProjectId")
+            sql.AppendFormat(ModCommon.CMD_WHERE_LICENSE_VALUE, "@License")
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable(sql.ToString(), New Hashtable From {{"@Name", If(Name, String.Empty)}, {"@ProjectId", If(ProjectId, String.Empty)},
+                                                             {"@License", If(LORVAVEX.EVRERA.GLOBAL.CONFIG.LicenseSerial, String.Empty)}}, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString, 90)
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
                     Dim BookInfo As CLS_ProductoSatelliteInfo = GetEntityObject(dt.Rows(0))
@@ -234,8 +236,11 @@ Public Class CLS_ProductoSatelliteDAL
                                       ByVal License As String) As Integer
         Try
             Dim sql As New StringBuilder
-            sql.AppendFormat(ModCommon.CMD_SELECT_MAXIMO_ID, BookName, License, LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode)
-            Dim id = SqlHelper.ExecuteScalar(sql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            sql.AppendFormat(ModCommon.CMD_SELECT_MAXIMO_ID, BookName, "@License", "@ProjectCode")
+            Dim cmd As New SqlCommand(sql.ToString)
+            cmd.Parameters.AddWithValue("@License", If(License, String.Empty))
+            cmd.Parameters.AddWithValue("@ProjectCode", If(LORVAVEX.EVRERA.GLOBAL.CONFIG.ProjectCode, String.Empty))
+            Dim id = SqlHelper.ExecuteScalar(cmd, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             Dim NewId
             If IsDBNull(id) Then
                 NewId = 1
@@ -262,24 +267,36 @@ Public Class CLS_ProductoSatelliteDAL
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_COL_ENTERPRISE_LAST, FN_PRODUCTOS.LICENCIA)
             sql.Append(ModCommon.CMD_INSERT_INTO_VALUES_ENTERPRISE_OPEN)
             sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_OPEN, NewId)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.Name)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.Version)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.Description)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.URL)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.ExeFile)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.Icon)
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@Name")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@Version")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@Description")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@URL")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@ExeFile")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@Icon")
             If SateliteInfo.ExpirationDate <> Nothing Then
-                sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.ExpirationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+                sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@ExpirationDate")
             End If
             If SateliteInfo.InstallationDate <> Nothing Then
-                sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, SateliteInfo.InstallationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+                sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@InstallationDate")
             End If
 
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_OPEN, ProjectId)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, License)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_LAST, SateliteInfo.License)
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_OPEN, "@ProjectId")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_CLOSE, "@License")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE_ENTERPRISE_LAST, "@ProductLicense")
             sql.Append(")"c)
-            SqlHelper.ExecuteScalar(sql.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+            cmd = New SqlCommand(sql.ToString())
+            cmd.Parameters.AddWithValue("@Name", If(SateliteInfo.Name, String.Empty))
+            cmd.Parameters.AddWithValue("@Version", If(SateliteInfo.Version, String.Empty))
+            cmd.Parameters.AddWithValue("@Description", If(SateliteInfo.Description, String.Empty))
+            cmd.Parameters.AddWithValue("@URL", If(SateliteInfo.URL, String.Empty))
+            cmd.Parameters.AddWithValue("@ExeFile", If(SateliteInfo.ExeFile, String.Empty))
+            cmd.Parameters.AddWithValue("@Icon", If(SateliteInfo.Icon, String.Empty))
+            cmd.Parameters.AddWithValue("@ExpirationDate", SateliteInfo.ExpirationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+            cmd.Parameters.AddWithValue("@InstallationDate", SateliteInfo.InstallationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+            cmd.Parameters.AddWithValue("@ProjectId", If(ProjectId, String.Empty))
+            cmd.Parameters.AddWithValue("@License", If(License, String.Empty))
+            cmd.Parameters.AddWithValue("@ProductLicense", If(SateliteInfo.License, String.Empty))
+            SqlHelper.ExecuteScalar(cmd, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
             Return NewId
         Catch ex As Exception
             Throw New Exception(String.Format(My.Resources.ERR_PRODUCTO_DAL_SAVE, ex.Message))
@@ -289,23 +306,35 @@ Public Class CLS_ProductoSatelliteDAL
         Try
             Dim sql As New StringBuilder
             sql.AppendFormat(ModCommon.CMD_UPDATE_TABLE, BookName)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.NOMBRE, SateliteInfo.Name)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.VERSION, SateliteInfo.Version)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.DESCRIPCION, SateliteInfo.Description)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.URL, SateliteInfo.URL)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.EXE, SateliteInfo.ExeFile)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.ICON, SateliteInfo.Icon)
+            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.NOMBRE, "@Name")
+            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.VERSION, "@Version")
+            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.DESCRIPCION, "@Description")
+            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.URL, "@URL")
+            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.EXE, "@ExeFile")
+            sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.ICON, "@Icon")
             If SateliteInfo.ExpirationDate <> Nothing Then
-                sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.FECHA_VENCIMIENTO, SateliteInfo.ExpirationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+                sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.FECHA_VENCIMIENTO, "@ExpirationDate")
             End If
             If SateliteInfo.InstallationDate <> Nothing Then
-                sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.FECHA_INSTALACION, SateliteInfo.InstallationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+                sql.AppendFormat(ModCommon.CMD_UPDATE_SET_COLUM, FN_PRODUCTOS.FECHA_INSTALACION, "@InstallationDate")
             End If
-            sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION, License)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION_EQUAL, FN_PRODUCTOS.LICENCIA, SateliteInfo.License)
-            sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION_EQUAL_AND, SateliteInfo.Id, License, ProjectId)
+            sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION, "@License")
+            sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION_EQUAL, FN_PRODUCTOS.LICENCIA, "@ProductLicense")
+            sql.AppendFormat(ModCommon.CMD_UPDATE_WHERE_CONDITION_EQUAL_AND, SateliteInfo.Id, "@License", "@ProjectId")
+            Dim cmd As New SqlCommand(sql.ToString())
+            cmd.Parameters.AddWithValue("@Name", If(SateliteInfo.Name, String.Empty))
+            cmd.Parameters.AddWithValue("@Version", If(SateliteInfo.Version, String.Empty))
+            cmd.Parameters.AddWithValue("@Description", If(SateliteInfo.Description, String.Empty))
+            cmd.Parameters.AddWithValue("@URL", If(SateliteInfo.URL, String.Empty))
+            cmd.Parameters.AddWithValue("@ExeFile", If(SateliteInfo.ExeFile, String.Empty))
+            cmd.Parameters.AddWithValue("@Icon", If(SateliteInfo.Icon, String.Empty))
+            cmd.Parameters.AddWithValue("@ExpirationDate", SateliteInfo.ExpirationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+            cmd.Parameters.AddWithValue("@InstallationDate", SateliteInfo.InstallationDate.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+            cmd.Parameters.AddWithValue("@License", If(License, String.Empty))
+            cmd.Parameters.AddWithValue("@ProductLicense", If(SateliteInfo.License, String.Empty))
+            cmd.Parameters.AddWithValue("@ProjectId", If(ProjectId, String.Empty))
 
-            Dim n As Integer = CInt(SqlHelper.ExecuteScalar(sql.ToString(), LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
+            Dim n As Integer = CInt(SqlHelper.ExecuteScalar(cmd, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
             Return n
         Catch ex As Exception
             Throw New Exception(String.Format(My.Resources.ERR_LICENSETYPE_DAL_INSERT, ex.Message))
@@ -343,18 +372,32 @@ Public Class CLS_ProductoSatelliteDAL
             Dim sql As New StringBuilder(ModCommon.CMD_INSERT_INTO)
             sql.Append(ModCommon.CMD_INSERT_INTO_TABLE_BITACORA)
             sql.Append(ModCommon.CMD_INSERT_CAMPOS_BITACORA)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Date.Now.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, CDate(Status.FechaInicio).ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, CDate(Date.Now).ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, If(Not LORVAVEX.EVRERA.GLOBAL.gUsuario Is Nothing, LORVAVEX.EVRERA.GLOBAL.gUsuario.Iniciales, String.Empty))
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.TipoObjeto)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.Column)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.Campo)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, Status.ValorAnterior)
-            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUES_CLOSE, Status.Valor)
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@Fecha")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@FechaInicio")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@FechaFin")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@Usuario")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@TipoObjeto")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@Columna")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@Campo")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUE, "@ValorAnterior")
+            sql.AppendFormat(ModCommon.CMD_INSERT_INTO_VALUES_CLOSE, "@Valor")
             sql.Append(ModCommon.CMD_INSERT_INTO_CLOSE)
-            Dim k As Integer = SqlHelper.ExecuteNonQuery(sql.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
-            Return k
+            ' SqlHelper.ExecuteNonQuery(cmd, ...) runs the command on the open connection it carries.
+            Using cn As New SqlConnection(LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+                cn.Open()
+                Dim cmd As New SqlCommand(sql.ToString, cn)
+                cmd.Parameters.AddWithValue("@Fecha", Date.Now.ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+                cmd.Parameters.AddWithValue("@FechaInicio", CDate(Status.FechaInicio).ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+                cmd.Parameters.AddWithValue("@FechaFin", CDate(Date.Now).ToString(ModCommon.FORMAT_DATE_YYYYMMDD))
+                cmd.Parameters.AddWithValue("@Usuario", If(LORVAVEX.EVRERA.GLOBAL.gUsuario?.Iniciales, String.Empty))
+                cmd.Parameters.AddWithValue("@TipoObjeto", Convert.ToString(Status.TipoObjeto))
+                cmd.Parameters.AddWithValue("@Columna", Convert.ToString(Status.Column))
+                cmd.Parameters.AddWithValue("@Campo", Convert.ToString(Status.Campo))
+                cmd.Parameters.AddWithValue("@ValorAnterior", Convert.ToString(Status.ValorAnterior))
+                cmd.Parameters.AddWithValue("@Valor", Convert.ToString(Status.Valor))
+                Dim k As Integer = SqlHelper.ExecuteNonQuery(cmd, LORVAVEX.EVRERA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString)
+                Return k
+            End Using
         Catch ex As Exception
             Throw New Exception(String.Format(ModMensajesExceptions.ENTERR_INSERTANDO_REGISTROS_BITACORA, ex.Message))
         End Try
