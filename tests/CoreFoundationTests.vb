@@ -17,6 +17,21 @@ Public Class CoreFoundationTests
         Assert.True(CBool(classes.Rows(1)("AllowNull")))
     End Sub
 
+    ' eBOOK (filters, CTRL_FILTRO.addControl): a row of an integer field takes the text box, one of a date field the
+    ' date picker.
+    <Fact>
+    Public Sub FilterRow_IntegerFieldTakesTheTextBoxDateFieldThePicker()
+        Using f As New Form(), pnl As New Panel()
+            f.Controls.Add(pnl)
+            f.Show()
+            Dim number As New LORVAVEX.MINETRA.CoreFoundation.eBook.CTRL_FILTRO(pnl, "Cantidad", "Cantidad", "Enc", "System.Int32", 0, 1)
+            Dim day As New LORVAVEX.MINETRA.CoreFoundation.eBook.CTRL_FILTRO(pnl, "Fecha", "Fecha", "Enc", "System.DateTime", 0, 2)
+            number.addControl()
+            day.addControl()
+            Assert.Equal({True, False, False, True}, {number.txtFiltro.Visible, number.dtpFiltro.Visible, day.txtFiltro.Visible, day.dtpFiltro.Visible})
+        End Using
+    End Sub
+
     ' Provisioning creates a project's eBook database from the structure that eBook.CLS_EBOOKSTRUCT.getTableStruct
     ' builds: every table or none, the EBOOK_FILE table last. (A failing builder shows a MessageBox, which
     ' waits under Xvfb: a broken build of the structure hangs this test instead of failing it.)

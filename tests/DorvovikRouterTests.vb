@@ -31,7 +31,7 @@ Public Class DorvovikRouterTests
 
     <Fact>
     Public Sub CommandLineKey_Unknown_SaysNotAvailable()
-        ' The labels that six ribbon buttons pass instead of keys end here too.
+        ' The labels that five ribbon buttons pass instead of keys end here too.
         Dim seen = ProgramRunner.Run(Sub() Call New LORVAVEX.DORVOVIK_NET.MenuOptionRouter("Pregunta 5").PerformOption())
         Assert.Equal({"Opcion no disponible"}, seen)
     End Sub

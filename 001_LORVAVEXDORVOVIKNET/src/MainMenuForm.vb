@@ -47,8 +47,8 @@ Public Class MainMenuForm
 
             Try
                 ' ParentForm is assigned before PerformOption so the router has this form when it
-                ' acts. The label is the only other input it gets.
-                Dim miOpcion As New MenuOptionRouter("Subida de Relaciones")
+                ' acts. The key is the only other input it gets.
+                Dim miOpcion As New MenuOptionRouter("PWC100012")
                 miOpcion.ParentForm = Me
                 miOpcion.PerformOption()
             Catch ex As Exception

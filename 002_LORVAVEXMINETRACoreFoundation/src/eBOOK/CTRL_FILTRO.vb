@@ -44,7 +44,7 @@ Public Class CTRL_FILTRO
                 txtCampo.Text = Des_Bloq & "-" & tipoSec & "-" & descCampos
                 ' The text box and the date picker sit at the same spot, so exactly one of them is
                 ' made visible.
-                If Me.tipoCampo = ConstantesDefault.IntegerTipoCampo Then
+                If Me.tipoCampo = SQL_DATETIME Then
                     txtFiltro.Visible = False
                     dtpFiltro.Visible = True
                 Else
