@@ -159,4 +159,24 @@ Public Class ScheduleCrmFormsTests
         Assert.DoesNotContain(moved.ToShortDateString(), note)
     End Sub
 
+    ' A message (DORVOVIK CLS_Message) is stored in 80-character parts (Message, Message2, Message3), beside its subject and
+    ' place; read back (GetMessage, as the messages viewer takes it) it is whole and its subject and place are as stored.
+    <Fact>
+    Public Sub MessageReadBack_IsWholeWithItsSubjectAndPlace()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.PassConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('Messages') IS NULL CREATE TABLE Messages (ID INT IDENTITY(1,1), MessageType INT, DestinationId INT, SenderId INT, SenderName NVARCHAR(50), CreationDate DATETIME, CreationHour NVARCHAR(10), InitialHour NVARCHAR(10), NeedReadConfirmation INT, Message NVARCHAR(80), Message2 NVARCHAR(80), Message3 NVARCHAR(80), InitialDate DATETIME, FinalDate DATETIME, Status INT, Asunto NVARCHAR(500), Ubicacion NVARCHAR(100), ScheduleCode NVARCHAR(20), ActivityId INT, HTMLField NVARCHAR(500), IdConfirmationMessage INT, DestinoMails NVARCHAR(100))", cs)
+        Dim text = String.Join(" ", Enumerable.Repeat("Revisar el contrato del cliente antes de la visita.", 3))
+        Dim id = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("INSERT INTO Messages (MessageType, Status, Message, Message2, Message3, Asunto, Ubicacion) VALUES (0, 0, '{0}', '{1}', '{2}', 'Contrato', 'Sala 2') SELECT CONVERT(NUMERIC, SCOPE_IDENTITY())", Mid(text, 1, 80), Mid(text, 81, 80), Mid(text, 161, 80)), cs))
+        Dim message = New LORVAVEX.MINETRA.CoreFoundation.DORVOVIK.BusinessLayer.CLS_Message() With {.ConnectionString = cs}.GetMessage(id)
+        Assert.Equal({text, "Contrato", "Sala 2"}, {message.Message, message.Asunto, message.Ubicacion})
+    End Sub
+
+    ' A company replicated to a hotel (CLS_HotelBAL.ReplicateCompany) goes first as the est message: each value, the
+    ' company's name among them (upper-cased as the company keeps it), follows its segment's second marker.
+    <Fact>
+    Public Sub HotelEstMessage_CarriesTheCompanyName()
+        Dim chain = LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_HotelCompanyBAL.GetTabEstChain(New LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects.CLS_HotelCompanyInfo With {.CveCia = "H01", .NomCia = "Hotel Sol", .TypTab = "E"c})
+        Assert.Contains("%*R" & ChrW(17) & "%*RHOTEL SOL%*X", chain)
+    End Sub
+
 End Class

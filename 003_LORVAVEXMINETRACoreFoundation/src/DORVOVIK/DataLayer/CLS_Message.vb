@@ -52,8 +52,8 @@ And (TO_DATE('{1} {2}','DD/MM/YYYY HH24:MI:SS') BETWEEN CreationDate AND FinalDa
                 Dim dt As DataTable = SqlHelper.ExecuteDatatable(String.Format("
 Select ID,MessageType,ReceiverCodes,SenderId,CreationDate RegisterDate,NeedReadConfirmation,
 CONCAT(MessagerUserName, CONCAT(' ', CONCAT(MessagerName, CONCAT(' ', MessagerLastName)))) SenderName,
-CONCAT(A.Message, A.Message2) Message,HTMLField,IsReaded,A.Status,A.CreationDate,
-CreationHour,InitialDate,FinalDate,A.ActivityId,A.DestinationId,A.IdConfirmationMessage,A.DestinoMails,A.Asunto,A.Ubicacion,A.ScheduleCode,A.IdHelp1,A.IdHelp2,A.IdHelp3,A.Ayuda1,A.Ayuda2,A.Ayuda3,
+A.Message,A.Message2,A.Message3,HTMLField,IsReaded,A.Status,A.CreationDate,
+CreationHour,A.InitialHour,InitialDate,FinalDate,A.ActivityId,A.DestinationId,A.IdConfirmationMessage,A.DestinoMails,A.Asunto,A.Ubicacion,A.ScheduleCode,A.IdHelp1,A.IdHelp2,A.IdHelp3,A.Ayuda1,A.Ayuda2,A.Ayuda3,
 CONCAT(B.FIELD,CONCAT('°',(CONCAT(B.ACTIVITY, CONCAT('°', (CONCAT(Nvl(DREL.DATE_REAL,DREL.DATE_FORECAST), CONCAT('°', Nvl(DREL.DATE_REAL_COMPROBATE,DREL.DATE_FORECAST_COMPROBATE)))))))))) MensajeHito
 From Messages A, 
 (SELECT TWBI000T.NAME_1 AS FIELD, BA.CODE AS ID, TWBI000T.NAME_1 AS ACTIVITY, BA.CO_RELATION, BA.DATE_FORECAST, BA.DATE_COMPROBATE, BA.DATE_REAL, BA.DATE_FORECAST_COMPROBATE,BA.DATE_REAL_COMPROBATE
@@ -114,14 +114,14 @@ And DREL.ID = A.ActivityId And B.FIELD = DREL.CO_RELATION(+)", UserId, Format(Da
                         If Not IsDBNull(dr("FinalDate")) Then .FinalDate = dr("FinalDate")
                         If Not IsDBNull(dr("InitialDate")) Then .InitialDate = dr("InitialDate")
                         If Not IsDBNull(dr("ID")) Then .Id = dr("ID")
-                        .Message = String.Format("{0}", dr("Message"))
+                        .Message = String.Format("{0}{1}{2}", dr("Message"), dr("Message2"), dr("Message3"))
                         .MessageType = GetMessageType(dr("MessageType").ToString)
                         If Not IsDBNull(dr("NeedReadConfirmation")) Then .NeedReadConfirmation = dr("NeedReadConfirmation")
                         If Not IsDBNull(dr("SenderId")) Then .SenderId = dr("SenderId")
                         .SenderName = dr("SenderName").ToString
                         .Status = GetStatus(dr("Status").ToString)
-                        .Asunto = dr("Asunto") + dr("Message2").ToString
-                        .Ubicacion = dr("Ubicacion") + dr("Message3").ToString
+                        .Asunto = dr("Asunto").ToString
+                        .Ubicacion = dr("Ubicacion").ToString
                         .ScheduleCode = dr("ScheduleCode").ToString
                         If Not IsDBNull(dr("HTMLField")) Then .HTMLField = dr("HTMLField")
                         If Not IsDBNull(dr("ActivityId")) Then .ActivityId = dr("ActivityId")

@@ -361,6 +361,7 @@ Namespace Welravia.DataLayer
                   TextSQL.AppendLine(String.Format("-- Grantizando acceso al usuario set_  {0}", _User.Initials, MenuCode.ToString))
                   TextSQL.AppendLine("BEGIN")
                   TextSQL.AppendLine(String.Format("Insert into NIVSEG00(NIVSEGC0, NIVSEGS0) values('{0}',{1});", _User.Initials, MenuCode.ToString))
+                  TextSQL.AppendLine("END")
                   SqlHelper.ExecuteNonQuery(TextSQL.ToString, Cnx, Trx, 0)
                 Next
               End If

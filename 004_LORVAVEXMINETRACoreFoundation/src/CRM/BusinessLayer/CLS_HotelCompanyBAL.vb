@@ -22,19 +22,19 @@ Namespace CRM.BusinessLayer
                     ' The order of these segments is the layout the remote side reads. Inserting,
                     ' removing or reordering a segment changes both the body and its checksum.
                     TabEstBuilder.Append(String.Format("%*T{0}%*R{1}%*X%*X%*X%*X%*X", "", .CveCia))
-                    TabEstBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .NomCia))
-                    TabEstBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .TypTab))
+                    TabEstBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .NomCia))
+                    TabEstBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .TypTab))
 
-                    TabEstBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .OriEmp))
+                    TabEstBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .OriEmp))
 
                     ' Otro19 and Otro20 each add a segment only when non-empty, so the est body
                     ' holds four to six segments.
                     If Not String.IsNullOrEmpty(.Otro19) Then
-                        TabEstBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Otro19))
+                        TabEstBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Otro19))
                     End If
 
                     If Not String.IsNullOrEmpty(.Otro20) Then
-                        TabEstBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Otro20))
+                        TabEstBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Otro20))
                     End If
 
                     ' ChrW(20) closes the body. It is appended before the checksum is taken, so it
@@ -68,36 +68,36 @@ Namespace CRM.BusinessLayer
                     ' This uses the same segment layout as the est body, but with no conditional
                     ' segments, so the segment count is fixed.
                     CiaTabBuilder.Append(String.Format("%*T{0}%*R{1}%*X%*X%*X%*X%*X", "", .CveCia))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .NomCia))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .TypTab))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Ciudad))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .CodPos))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Coloni))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Direcc))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Email))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Estado))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Fax))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Pais))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .RazonS))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .RFC))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Telefo))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .FolCed))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Conta1))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Conta2))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Conta3))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .PuesC1))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .PuesC2))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .PuesC3))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Email1))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Email2))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .Email3))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .ExtC1))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .ExtC2))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .ExtC3))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .TelC1))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .TelC2))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .TelC3))
-                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}%*X%*X%*X%*X%*X", ChrW(17), "", .CvSeme))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .NomCia))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .TypTab))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Ciudad))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .CodPos))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Coloni))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Direcc))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Email))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Estado))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Fax))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Pais))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .RazonS))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .RFC))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Telefo))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .FolCed))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Conta1))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Conta2))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Conta3))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .PuesC1))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .PuesC2))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .PuesC3))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Email1))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Email2))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .Email3))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .ExtC1))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .ExtC2))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .ExtC3))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .TelC1))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .TelC2))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .TelC3))
+                    CiaTabBuilder.Append(String.Format("%*R{0}%*R{1}{2}%*X%*X%*X%*X%*X", ChrW(17), "", .CvSeme))
 
                     CiaTabBuilder.Append(ChrW(20))
                 End With
