@@ -37,9 +37,8 @@ CREATE TABLE [dbo].[Configuration] (
     [BitacoraDays] INT NULL,
     [BitacoraStorage] INT NULL)
 GO
--- First run: one row with no client name. The starts read the first row without a null check (006's
--- MainCoverForm.DefaultCilent, the client setup xESC320010 it then opens); a blank Nombre is what makes 006 open
--- that setup. BackupFrecuency and OptionTypeId are the two columns GetConfig(Row) converts with CInt: 0 (Nunca).
+-- First run: one row with no client name. 006's start reads the first row without a null check
+-- (MainCoverForm.DefaultCilent); a blank Nombre is what makes 006 open the client setup xESC320010. BackupFrecuency and OptionTypeId are the two columns GetConfig(Row) converts with CInt: 0 (Nunca).
 IF NOT EXISTS (SELECT Id FROM [dbo].[Configuration])
 INSERT INTO [dbo].[Configuration] ([BackupFrecuency], [OptionTypeId]) VALUES (0, 0)
 GO

@@ -139,15 +139,16 @@ Public Class BackOfficeRouterMoreTests
         Return edit.Text
     End Function
 
-    ''' <summary>The menu permissions of a user (ESC120011), a group (ESC140011) and a position (ESC150011, whose menus load with
-    ''' its F4 help): the holder's code, once its field is left, is found and loaded (its description shows) and shows the menu
+    ''' <summary>The menu permissions of a user (ESC120011), a group (ESC140011) and a position (ESC150011, its code typed or
+    ''' taken from its F4 help): the holder's code, once its field is left, is found and loaded (its description shows) and shows the menu
     ''' tree (GetMenuAll, NIVMEN00) with a parent and its two children, a child checked where the holder has its permission row
     ''' (the business layer's one-item save).</summary>
     <Theory>
     <InlineData("ESC120011", "TEXTEDITclvUser", "Rosa Paz")>
     <InlineData("ESC140011", "TEXTEDITclvGroup", "Ventas")>
     <InlineData("ESC150011", "TEXTEDITclvPosition", "Vendedor")>
-    Public Sub Router_MenuPermissionWindow_ShowsTheMenuTreeWithTheHoldersPermission(ByVal key As String, ByVal field As String, ByVal description As String)
+    <InlineData("ESC150011", "TEXTEDITclvPosition", "Vendedor", True)>
+    Public Sub Router_MenuPermissionWindow_ShowsTheMenuTreeWithTheHoldersPermission(ByVal key As String, ByVal field As String, ByVal description As String, Optional ByVal withHelp As Boolean = False)
         Dim code = "M" & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
         ' CLS_MENU.CreateMenuItem writes its Permit into the menu's id column (NIVMENI0): the rows are added as plain rows.
         Dim add = Function(parentId As Integer, name As String) CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("INSERT INTO NIVMEN00 (NIVMENP0, NIVMENN0) VALUES ({0}, '{1}') SELECT CONVERT(NUMERIC, SCOPE_IDENTITY())", parentId, name), LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString))
@@ -181,7 +182,7 @@ Public Class BackOfficeRouterMoreTests
                                   Sub(s, e)
                                       If shown <> String.Empty Then Return
                                       shown = "?"
-                                      If key = "ESC150011" Then PressF4(f, field, code) Else SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field).Text = code
+                                      If withHelp Then PressF4(f, field, code) Else SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field).Text = code
                                       GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field), {EventArgs.Empty})
                                       Dim node = SubsetScreensTests.Member(Of TreeView)(f, "TREEVIEWmodules").Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Ventas " & code)
                                       shown = SubsetScreensTests.Member(Of DevExpress.XtraEditors.TextEdit)(f, field.Replace("clv", "des")).Text & " / " & node.Text & ": " &

@@ -115,6 +115,21 @@ Public Class BackOfficeRouterTests
         Assert.Contains("xESC320010", RunKey("ESC320010"))
     End Sub
 
+    ''' <summary>ESC320010 with no client configuration stored yet: the setup loads a new one (its backup frequency, 0, shows).</summary>
+    <Fact>
+    Public Sub Router_ESC320010_WithoutStoredConfiguration_LoadsANewOne()
+        Dim welravia = LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString
+        Dim caption As String = Nothing
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("DELETE FROM Configuration", welravia)
+        Try
+            Dim router = Activator.CreateInstance(BackOffice.GetType("MenuCommandRouter", True), "ESC320010")
+            ProgramRunner.Run(Sub() router.PerformOption(), onWindow:=Sub(f) caption = SubsetScreensTests.Member(Of DevExpress.XtraEditors.LabelControl)(f, "CboRadioButtonBackUps").Text)
+        Finally
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO Configuration (BackupFrecuency, OptionTypeId) VALUES (0, 0)", welravia)
+        End Try
+        Assert.Equal("Automático (Diario)", caption)
+    End Sub
+
     ''' <summary>Keys whose job ends in a message of its own (the texts are the code's).</summary>
     <Theory>
     <InlineData("OPCION_13", "TEXTO_42")>

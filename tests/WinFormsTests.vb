@@ -77,6 +77,27 @@ Public Class WinFormsTests
         End Using
     End Sub
 
+    ' eBOOK (text column of a book's grid): the F4 help's parent filter of a field with a parent and a filter field reads the
+    ' controls that hold the grid, with no error box.
+    <Fact>
+    Public Sub GridTextColumn_ParentFilterOfAFieldWithAParent_ShowsNoError()
+        Dim field As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields() With {.FieldName = "CIUDAD", .ParentField = "ESTADO", .FilterField = "ESTADO_ID"}
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New Form()
+                    Dim grid As New DataGrid()
+                    f.Controls.Add(grid)
+                    Dim column As New eBook.CLS_GRIDTEXTO(0, field)
+                    Dim style As New DataGridTableStyle()
+                    style.GridColumnStyles.Add(column)
+                    grid.TableStyles.Add(style)
+                    f.Show()
+                    GetType(eBook.CLS_GRIDFieldBaseColumn).GetMethod("Check_Validate_Filter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(column, Nothing)
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+    End Sub
+
     ' Schedule (production schedule card): a description longer than the card is cut to fit with "...".
     <Fact>
     Public Sub ActivityCard_LongDescriptionIsCutToTheLabelWidth()

@@ -57,8 +57,8 @@ Public Class CLS_DashboardReal
                         Catch ex As Exception
                         End Try
                     End If
-                    ' Empty answers are skipped, so later ones move up: if answer 2 is empty,
-                    ' answer 3 becomes the second entry.
+                    ' An empty answer keeps its place as Nothing, which LoadReportAnswers reads as
+                    ' unanswered, so answer 3 stays the third entry when answer 2 is empty.
                     For NroParameter = 1 To 9
                         StrAnswer = oSessVars.getVar(String.Format("", _InternalParameter, String.Format("", NroParameter)), False)
                         If StrAnswer.Length > 0 Then
@@ -66,6 +66,8 @@ Public Class CLS_DashboardReal
                                 DashboardAnswers.Add(StrAnswer)
                             Catch ex As Exception
                             End Try
+                        Else
+                            DashboardAnswers.Add(Nothing)
                         End If
                     Next
                     StrAnswer = oSessVars.getVar(String.Format("", _InternalParameter), False)

@@ -368,7 +368,7 @@ Public Class CLS_GRIDFieldBaseColumn
             If Not m_Field Is Nothing Then
                 With m_Field
                     If .ParentField <> String.Empty AndAlso .FilterField <> String.Empty Then
-                        For Each ochild In CType(Me.Container, TabPage).Controls
+                        For Each ochild In Me.DataGridTableStyle.DataGrid.Parent.Controls
                         Next
                     Else
                         Return String.Empty

@@ -73,6 +73,7 @@ Public Class xESC150011
                         TEXTEDITdesPosition.Text = puesto.Descripcion
                         puesto = Nothing
                         'add its menu permitions to the treeview
+                        If _dt_Menus Is Nothing Then PREPARA_SABANA()
                         AddCodePositionToTreeView(_PosicionSeleccionada.Clave)
                         Me.TREEVIEWmodules.Enabled = True
                     Else
@@ -209,9 +210,8 @@ Public Class xESC150011
             End If
 
 
-            ' This is the only place _dt_Menus is filled. Until a search has run,
-            ' SearchModuleByMenuModule returns an empty table and the tree shows just the root
-            ' node.
+            ' Each search reads the menus again; a code typed without a search has them read
+            ' when the field is left.
             PREPARA_SABANA()
         Catch ex As Exception
             MessageBox.Show(String.Concat("No se ha podido completar la operación solicitada, NO se lleva a cabo ninguna acción: ", ex.Message))

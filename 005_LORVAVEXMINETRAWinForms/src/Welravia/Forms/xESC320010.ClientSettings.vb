@@ -43,6 +43,7 @@ Namespace Welravia.Forms
                         FormNameBarStaticItem.Caption = Me.Name
                         Me.client = New CLS_ClientConfiguration
                         Me.configeInfo = client.GetConfig()
+                        If Me.configeInfo Is Nothing Then Me.configeInfo = New CLS_WelraviaConfigurationInfo
                         Dim values As String() = [Enum].GetNames(GetType(CLS_WelraviaConfigurationInfo.backupsFrecuency))
                         CboBackUps.Properties.Items.AddRange(values)
                         ' Enum.GetNames returns names in order of their underlying values, so this
