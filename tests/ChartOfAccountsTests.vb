@@ -42,4 +42,19 @@ Public Class ChartOfAccountsTests
         Assert.Equal("1120000000|" & description, listed(1))
     End Sub
 
+    ''' <summary>A custom account (TipoCuenta 1) of the accounting catalogue is deleted (DeleteCuentaCatalogo) while the
+    ''' account-department relation book (eRelacCuentaDepto) lists a department whose tables hold no account.</summary>
+    <Fact>
+    Public Sub CustomAccountIsDeletedWhileDepartmentRelationsExist()
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Dim cuenta = "6" & New Random().Next(100000000, 999999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eDeptoVentas') IS NULL CREATE TABLE eDeptoVentas (Desc_Depto VARCHAR(50))", cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eRelacCuentaDepto') IS NULL CREATE TABLE eRelacCuentaDepto (Id INT, CveCtaDeDepto VARCHAR(50), IdTabEst VARCHAR(50), IdTabEstMaster VARCHAR(50))", cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF NOT EXISTS (SELECT 1 FROM eRelacCuentaDepto) INSERT INTO eRelacCuentaDepto (Id, IdTabEst, IdTabEstMaster) VALUES (1, 'eDeptoVentas', 'eDeptoVentas')", cs)
+        SqlServerFixture.Book(cs, "eRelacCuentaDepto")
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO eCuentaContable (CveCtaContable, Descripcion, TipoCuenta) VALUES ('{0}', 'Gastos de venta', 1)", cuenta), cs)
+        Assert.Equal(1, New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CuentaContableBAL().DeleteCuentaCatalogo(cuenta, True))
+        Assert.Equal(0, CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("SELECT COUNT(*) FROM eCuentaContable WHERE CveCtaContable = '{0}'", cuenta), cs)))
+    End Sub
+
 End Class

@@ -13,7 +13,8 @@ Public Class CoreFoundationMoreTests
 
     ' OPCION_21 (006) makes the department's auxiliary reports, each saved with its questions through CLS_ReportBAL.Save:
     ' a question's texts go quoted into ebs_FilterCatalog. The job then builds
-    ' the report's base procedure, from the code's own SQL that no server takes; BasicReport leaves that step out.
+    ' the report's base procedure, which reads the server's usp_GET_Execution_NumUsu that database/ does not ship;
+    ' BasicReport leaves that step out.
     <Fact>
     Public Sub ReportIsSavedWithItsQuestions()
         Dim name = "Balanza " & New Random().Next(1000, 1000000)
@@ -22,6 +23,31 @@ Public Class CoreFoundationMoreTests
         bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = name, .Description = "Balanza mensual"}, New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) From {question})
         Dim saved = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable("SELECT FilterName, FieldType, CompareType, DefaultValue FROM ebs_FilterCatalog WHERE FilterPrompt = '" & name & "'", _cs).Rows
         Assert.Equal({"MesID", "TXT", "=", "12"}, saved.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) CStr(v)))
+    End Sub
+
+    ' The report's base procedure (CLS_Conf_ReportesDAL.UpdateBaseStoredProcedure) is made under the report's name from
+    ' its statement and the parameters that the server's usp_GET_Execution_NumUsu lists (stood in here, with the
+    ' procedure that checks it), and runs with them.
+    <Fact>
+    Public Sub ReportBaseProcedureRunsUnderTheReportsName()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('usp_GET_Execution_NumUsu') IS NULL EXEC('CREATE PROCEDURE usp_GET_Execution_NumUsu @Id INT AS SELECT ''Anio'' AS pars_Name, ''NUMERIC'' AS pars_Type')", _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('usp_DBO_ExistsSP_Rep') IS NULL EXEC('CREATE PROCEDURE usp_DBO_ExistsSP_Rep @Base NVARCHAR(50), @Name NVARCHAR(200), @Id INT AS SELECT 1')", _cs)
+        Dim name = "VENTAS" & New Random().Next(1000, 1000000)
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_Conf_ReportesDAL().UpdateBaseStoredProcedure(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Id = 1, .Name = name, .SQLStatement = "SELECT @Anio AS Anio"})
+        Assert.Equal(2024, CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("EXEC usp_RPT_" & name & " 2024", _cs)))
+    End Sub
+
+    ' A book read with its details (the tabular capture, 005 CTRL_TabularBookCapture) links each detail row to the header
+    ' row of its CODIGO_ADN, the code that saving a detail copies from its header.
+    <Fact>
+    Public Sub BookReadWithDetailsLinksEachDetailToItsHeader()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('H36_DOCS') IS NULL CREATE TABLE H36_DOCS (BLO_ID_ASOCIADO INT PRIMARY KEY, BLO_ID_BLOQ INT, BLO_FC_CREA INT, BLO_FC_PUBLICA INT, BLO_IN_STATUS INT, CODIGO_ADN INT)", _cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('D36_DOCS') IS NULL CREATE TABLE D36_DOCS (Id INT PRIMARY KEY, BLO_ID_BLOQ INT, BLO_DETA_INDICE INT, BLO_DETA_CONTADOR_USADO INT, CODIGO_ADN INT, Concepto VARCHAR(50))", _cs)
+        Dim bookId = SqlServerFixture.Book(_cs, "H36_DOCS", "D36_DOCS")
+        Dim adn = New Random().Next(1000, 1000000)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO H36_DOCS (BLO_ID_ASOCIADO, BLO_ID_BLOQ, CODIGO_ADN) VALUES ({0}, {1}, {0}), ({0} + 1, {1}, {0} + 1); INSERT INTO D36_DOCS (Id, BLO_ID_BLOQ, CODIGO_ADN, Concepto) VALUES ({0}, {1}, {0}, 'Renta'), ({0} + 1, {1}, {0} + 1, 'Luz')", adn, bookId), _cs)
+        Dim header = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookDataset(bookId, "CODIGO_ADN = " & adn, Nothing, True).HeaderTable.Rows(0)
+        Assert.Equal({"Renta"}, header.GetChildRows("Tab_BOOK_DETALLE").Select(Function(d) CStr(d("Concepto"))).ToArray())
     End Sub
 
     ' The signing window (005 xEBD440010) loads the signer groups of a cycle, all of them or those of the
@@ -230,6 +256,29 @@ Public Class CoreFoundationMoreTests
         LORVAVEX.EVRERA.GLOBAL.gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO() With {.Login = "adm"}
         Dim fields = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.Client.ClientsFieldCollection().Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)()
         Assert.Single(fields, Function(f) f.FieldName = "DocumentPathChecklist")
+    End Sub
+
+    ' The worker book's template (Trabajador.ClientsFieldCollection) names each header field, a column of its table, once.
+    <Fact>
+    Public Sub WorkerBookNamesEachHeaderFieldOnce()
+        Dim fields = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.Trabajador.ClientsFieldCollection().Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)()
+        Assert.Single(fields, Function(f) f.FieldName = "ExecutiveId")
+    End Sub
+
+    ' A client of the client book (eClient, keyed by M43_ID) is found by its id (Client.GetClient).
+    <Fact>
+    Public Sub ClientIsFoundByItsId()
+        Dim columns = {"M43_calle", "M43_clave", "M43_CP", "M43_colonia", "COM_ID", "M43_emailr", "M43_estd", "PST_ID", "TAS_ID", "MEG_ID", "M43_ENABLED", "M43_localidad", "TSE_ID",
+            "M43_mnpio", "M43_nroex", "M43_nroint", "M43_nombre_comercial", "M43_pais", "M43_razs", "M43_refer", "M43_RFC", "M43_RFC_Type", "MET_ID", "M43_www", "M43_obs",
+            "M43_CreditDays", "M43_PhoneNumber", "M43_FaxNumber", "PAI_ID", "M43_PhoneNumber2", "M43_InternalUserControl", "M43_DeptoDesc", "M43_depto", "M43_CTA_CNTBL_DESC",
+            "M43_CLAVECLIENTE", "M43_CLAVEPROVEEDOR", "CUE_GruptoCtaContbl", "M43_cxp_fpago", "M43_cta_dest_sat", "M43_banc_dest_nal_sat", "M43_banco_dest_ext_sat",
+            "M43_num_cta_pago", "M43_SNCTA_CNTBL_VAL", "M43_grupo", "SN_FLUJO_PAGOS_CLIENTE", "SN_FLUJO_PAGOS_PROV", "VAL_INTERNA", "CVE_EJECUTIVO", "M43_RegimenFiscalReceptor"}
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eClient') IS NULL CREATE TABLE eClient (M43_ID INT, " & String.Join(", ", columns.Select(Function(c) c & " VARCHAR(100)")) & ")", _cs)
+        SqlServerFixture.Book(_cs, "eClient")
+        Dim id As Integer = New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO eClient (M43_ID, M43_razs) VALUES ({0}, 'Comercial {0}')", id), _cs)
+        Dim client = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.DefaultBooks.Client().GetClient(CLng(id))
+        Assert.Equal({CStr(id), "Comercial " & id}, {CStr(client.Id), client.RazonSocial})
     End Sub
 
     ' A guest-book configuration (CLS_AppExtAssemblyBookConfig, the book Configuracione_Libros_Invitado) saved new and

@@ -136,8 +136,8 @@ Public Class CLS_Conf_Bloq
             sSql.AppendLine("UPDATE eBOOK_GESTION_CONCURRENCIA SET ELIMINADO = 1 WHERE LIBROID = " & BookId & "; ")
             sSql.AppendLine("UPDATE eBOOK_GESTION_ACCESO SET ELIMINADO = 1 WHERE LIBROID = " & BookId & "; ")
 
-            Dim headerTableName As String = Functions.GetHeaderTableName("BookId")
-            Dim detailTableName As String = Functions.GetDetailTableName("BookId")
+            Dim headerTableName As String = Functions.GetHeaderTableName(BookId)
+            Dim detailTableName As String = Functions.GetDetailTableName(BookId)
             sSql.AppendLine(String.Format("UPDATE eBOOK_CONF_BLOQ SET ELIMINADO = 1 WHERE ID = {1}", headerTableName, BookId))
 
             rtn = CInt(LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(sSql.ToString, ConnectionString))

@@ -68,19 +68,19 @@ Namespace eBOOK.DataLayer
                         Select Case Type
                             Case ParameterType.Numeric.ToString
 
-                                sParam.AppendFormat("{0}, @{1} bigint ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
+                                sParam.AppendFormat("{0}@{1} bigint ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
 
                             Case ParameterType.Date.ToString
 
-                                sParam.AppendFormat("{0}, @{1} datetime ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
+                                sParam.AppendFormat("{0}@{1} datetime ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
 
                             Case ParameterType.List.ToString
 
-                                sParam.AppendFormat("{0}, @{1} bigint ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
+                                sParam.AppendFormat("{0}@{1} bigint ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
 
                             Case ParameterType.CaracterDndType.ToString
 
-                                sParam.AppendFormat("{0}, @{1} DNDType readonly ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
+                                sParam.AppendFormat("{0}@{1} DNDType readonly ", IIf(sParam.ToString().Trim() <> String.Empty, ", ", String.Empty), Item(MODStoredProcedures.pars_Name).ToString().Trim())
 
                         End Select
 
@@ -103,14 +103,13 @@ Namespace eBOOK.DataLayer
                                                 Chr(13))
             sbBuilder.AppendLine()
             sbBuilder.AppendLine(String.Format("-- Archivo Reporte de {0} --------", Now()))
-            sbBuilder.AppendLine("Create PROCEDURE App.usp_RPT_")
-            sbBuilder.AppendLine("(")
             sbBuilder.AppendLine(spCRUD)
             If (sParam.ToString().Trim <> String.Empty) Then
+                sbBuilder.AppendLine("(")
                 sbBuilder.AppendLine(sParam.ToString())
+                sbBuilder.AppendLine(")")
             End If
 
-            sbBuilder.AppendLine(")")
             sbBuilder.AppendLine("AS")
             sbBuilder.Append(ReportInfo.SQLStatement)
 

@@ -545,7 +545,7 @@ Public Class CLS_BookDataset
             For Each drtT In HeaderTable.Rows
                 drtT("RowIndicator") = Guid.NewGuid.ToString
 
-                Dim drtds() As DataRow = DetailsTable.Select(String.Format("HeaderIndicator = '{0}'", drtT("RowIndicator")))
+                Dim drtds() As DataRow = DetailsTable.Select(String.Format("Convert(CODIGO_ADN, 'System.String') = '{0}'", drtT("CODIGO_ADN")))
                 For nm = 0 To drtds.Length - 1
                     With drtds(nm)
                         .Item("RowIndicator") = Guid.NewGuid.ToString

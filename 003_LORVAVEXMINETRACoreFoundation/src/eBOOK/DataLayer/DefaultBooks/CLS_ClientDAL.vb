@@ -53,7 +53,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
 
                 If Not String.IsNullOrEmpty(tableName) Then
 
-                    tableResult = SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE COID = {1}",
+                    tableResult = SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE M43_ID = {1}",
                                                                            tableName, Id), Me.ConnectionString)
 
                     ' Only the first row is mapped. An empty result is turned into an exception

@@ -293,7 +293,6 @@ Namespace eBook.DataLayer.DefaultBooks
             Dim strRelacCtasDepto As String
             Dim dtCuentaUsuario As DataTable
             Dim dtRelCtasDepto As DataTable
-            Dim dtCuentaRelacCtasDepto As DataTable = Nothing
             Dim dtCuentaRelacCtasDeptoBancaria As DataTable
             Dim dtMovimientosCtasDeptoMaster As DataTable
             Try
@@ -358,10 +357,13 @@ Namespace eBook.DataLayer.DefaultBooks
                         End If
                     End If
 
-                    'Ejecutar CONSULTA
-                    dtCuentaUsuario = SqlHelper.ExecuteDatatable(strSelect, CONFIG.SystemConnectionString)
-                    If Not String.IsNullOrEmpty(strRelacCtasDepto) Then
-                        dtCuentaRelacCtasDepto = SqlHelper.ExecuteDatatable(strRelacCtasDepto, CONFIG.SystemConnectionString)
+                    'Ejecutar CONSULTA (en el catálogo contable con relaciones, strSelect y strRelacCtasDepto traen ya los mensajes de los Departamentos en que está relacionada la Cuenta)
+                    If IsAccountingCatalog AndAlso dtRelCtasDepto IsNot Nothing AndAlso dtRelCtasDepto.Rows.Count > 0 Then
+                        If Not String.IsNullOrEmpty(strSelect) Then
+                            Throw New Exception(String.Format("{0}{1}", "No es posible eliminar la cuenta debido a que se encuentra relacionada en los Departamentos:" + vbNewLine, strSelect))
+                        End If
+                    Else
+                        dtCuentaUsuario = SqlHelper.ExecuteDatatable(strSelect, CONFIG.SystemConnectionString)
                     End If
 
                     If dtCuentaUsuario IsNot Nothing AndAlso dtCuentaUsuario.Rows.Count > 0 Then
@@ -383,9 +385,9 @@ Namespace eBook.DataLayer.DefaultBooks
 
                         End If
 
-                    ElseIf dtCuentaRelacCtasDepto IsNot Nothing AndAlso dtCuentaRelacCtasDepto.Rows.Count > 0 Then
+                    ElseIf Not String.IsNullOrEmpty(strRelacCtasDepto) Then
 
-                        Throw New Exception("No es posible eliminar la cuenta debido a que se encuentra relacionada una Relación de Cuentas Personalizada.")
+                        Throw New Exception("No es posible eliminar la cuenta debido a que se encuentra relacionada una Relación de Cuentas Personalizada." + vbNewLine + strRelacCtasDepto)
 
                     Else
 
@@ -593,7 +595,7 @@ Namespace eBook.DataLayer.DefaultBooks
 
         Public Function AltaCuentaBySCR(ByVal FoliosClientes As String, ByVal CuentaMayor As String) As Boolean
             Try
-                SqlHelper.ExecuteNonQuery(My.Resources.Script_AltaCuentaPlantillaCatCta.Replace("@CveCtaContablePadre", CuentaMayor).Replace("@FoliosClientes", FoliosClientes), ConnectionString, 999)
+                SqlHelper.ExecuteDatatable(My.Resources.Script_AltaCuentaPlantillaCatCta, New Hashtable From {{"@CveCtaContablePadre", If(CuentaMayor, String.Empty)}, {"@FoliosClientes", If(FoliosClientes, String.Empty)}}, ConnectionString, 999)
                 Return True
             Catch ex As Exception
                 Console.WriteLine($"AltaCuentaBySCR:{vbNewLine}{ex.Message}")

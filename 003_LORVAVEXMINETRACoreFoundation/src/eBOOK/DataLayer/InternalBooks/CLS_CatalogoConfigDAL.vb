@@ -241,8 +241,8 @@ Public Class CLS_CatalogoConfigDAL
     ''' Verifica que el codigo dado sea unico en la tabla iCatalogoConfig
     ''' </summary>
     ''' <param name="Code">Codigo a verificar</param>
-    ''' <returns>True si el codigo es nico, 
-    ''' False si al buscarlo se encuentra otro registro con el mismo codigo</returns>
+    ''' <returns>True si al buscarlo se encuentra otro registro con el mismo codigo,
+    ''' False si el codigo es unico</returns>
     ''' <remarks>Requiere de una conexion tipo SystemConnection</remarks>
     Public Function VerifyCodeField(ByVal Code As String) As Boolean
         Dim Result As String

@@ -894,7 +894,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
         Public Overrides Sub VerifyHelpinFields()
             Try
 
-                Dim EndUserHelpId As Integer = Client.GetOrCreateHelp()
+                Dim EndUserHelpId As Integer = GetOrCreateHelp()
                 Dim Book As New BusinessLayer.CLS_Book
                 Dim oEndUserBookInfo As CLS_BookInfo = Book.GetBook(ResourceStrings2.Lookup(889351836))
 

@@ -661,9 +661,9 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 TField = New CLS_Template_Fields
                 TField.Coord_X = 538
                 TField.Coord_Y = 20
-                TField.Description = "ExecutiveId"
+                TField.Description = "CoreBusinessId"
                 TField.Documentation = "Name"
-                TField.FieldName = "ExecutiveId"
+                TField.FieldName = "CoreBusinessId"
                 TField.FieldType = "String" 'FieldType
                 TField.isMandatory = False
                 TField.Length = 50 'Field length
