@@ -98,6 +98,27 @@ Public Class WinFormsTests
         Assert.Empty(seen)
     End Sub
 
+    ' eBOOK (text column of the template designer's grid): the menu item that removes the column is captioned Borrar.
+    <Fact>
+    Public Sub TemplateTextColumn_BorrarRemovesTheColumn()
+        Dim table As New DataTable()
+        table.Columns.Add("3")
+        Dim removed As Boolean = False
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using grid As New DataGrid() With {.DataSource = table}
+                    Dim column As New eBook.CLS_TextBoxColumn(False) With {.ID = 3}
+                    column.addColumn(grid, New Panel())
+                    AddHandler column.BorrarClick, Sub(s, e) removed = True
+                    Dim menu = DirectCast(GetType(eBook.CLS_TextBoxColumn).GetField("mnuContexto", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(column), ContextMenu)
+                    menu.MenuItems.Cast(Of MenuItem)().Single(Function(i) i.Text = "Borrar").PerformClick()
+                End Using
+            End Sub)
+        Assert.Empty(seen)
+        Assert.True(removed)
+        Assert.False(table.Columns.Contains("3"))
+    End Sub
+
     ' Schedule (production schedule card): a description longer than the card is cut to fit with "...".
     <Fact>
     Public Sub ActivityCard_LongDescriptionIsCutToTheLabelWidth()

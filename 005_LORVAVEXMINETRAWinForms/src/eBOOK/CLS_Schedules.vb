@@ -222,6 +222,7 @@ Namespace eBOOK
 
                 Dim _ListaConsultas As String = String.Empty
                 If (filter Is Nothing) Then Return _ListaConsultas
+                If (filter.TemplateFilters.ModifiedQuery) Then _ListaConsultas = filter.TemplateFilters.FilterSelection
                 If (filter.TemplateFilters.FilterCollection.Count > 0) Then
                     For Each OrderFilter As CLS_TemplateFilters_Detail In filter.TemplateFilters.FilterCollection
                         ' Asked fields are left to the dialog, so a value in them never reaches

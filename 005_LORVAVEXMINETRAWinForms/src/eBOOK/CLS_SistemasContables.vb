@@ -628,9 +628,7 @@ Public Class CLS_SistemasContables
 
         Try
 
-            ' This uses the same lookup as VerificaEstadoResultados, passing only a different
-            ' report name and the same four table names.
-            Dim ReportInfo As CLS_ReportInfo = New CLS_SaldoBAL().GetOrCreateEstadoResultadosReport(ReportName, CuentasTableName, DeptosTableName, SaldosTableName, PolizasTableName)
+            Dim ReportInfo As CLS_ReportInfo = New CLS_SaldoBAL().GetOrCreateEstadoResultadosDeptoReport(ReportName, CuentasTableName, DeptosTableName, SaldosTableName, PolizasTableName)
             SplashScreenManager.SetWaitFormDescription("Generando reporte...")
 
             'primero verifica si hay que actualizar datos

@@ -30,7 +30,7 @@ Public Class CLS_TextBoxColumn : Inherits CLS_GridColumnBase
     Me.mnuContexto.MenuItems.Add("Ocultar", AddressOf Me.OcultaColumnas)
     ' Ocultar was added first, so index 0 is always it; the default item is shown in bold.
     Me.mnuContexto.MenuItems(0).DefaultItem = True
-    If Not (Me.m_esVista) Then Me.mnuContexto.MenuItems.Add("-Agregar columna izq.", AddressOf Me.BorrarElemento)
+    If Not (Me.m_esVista) Then Me.mnuContexto.MenuItems.Add("Borrar", AddressOf Me.BorrarElemento)
     Me.mnuContexto.MenuItems.Add("-")
     Me.mnuContexto.MenuItems.Add("Propiedades", AddressOf Me.MenuClick_Propiedades)
   End Sub
