@@ -90,6 +90,22 @@ Public Class BookFormsTests
         End Try
     End Sub
 
+    ' eBook administrator and org chart (eBOOK/xEBC670010): a search on a tree with no columns configured shows its
+    ' message once, and the form stays up.
+    <Fact>
+    Public Sub OrgChart_SearchOnATreeWithNoColumnsWarnsOnce()
+        Dim seen = ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.xEBC670010 With {.TreeStructCfg = New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_BookTreeStructCfgInfo()}
+                    GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                    CType(f.GetType().GetProperty("BarButtonItemSearch", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DevExpress.XtraBars.BarItem).PerformClick()
+                End Using
+            End Sub)
+        ' One message from the load on activation, one from the search.
+        Assert.Equal(2, seen.Count)
+        Assert.All(seen, Sub(m) Assert.Contains("columnas del arbol", m))
+    End Sub
+
 End Class
 
 ''' <summary>

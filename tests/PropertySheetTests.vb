@@ -64,6 +64,32 @@ Public Class PropertySheetTests
         Assert.Equal(80, campo.Longitud)
     End Sub
 
+    ' The parent field picked on the sheet is the field's Campo_Padre after closing; a mouse wheel over the sheet neither
+    ' reloads the field over the pick nor adds its lists' items again.
+    <Fact>
+    Public Sub FieldSheet_KeepsThePickedParentAndItsListsOnAMouseWheel()
+        Dim campo As New eBook.CLS_Controles(False) With {.Nombre = "Campo_1", .Descripcion = "Importe", .ActualizaChecka = "Falso"}
+        Dim padre As New eBook.CLS_Controles(False) With {.Nombre = "Campo_2", .Descripcion = "Cliente", .ActualizaChecka = "Falso"}
+        Dim variables As New List(Of Integer)
+        Dim mensajes As List(Of String) = ProgramRunner.Run(
+            Sub()
+                Dim panel As New Panel()
+                panel.Controls.AddRange({campo, padre})
+                Using hoja As New eBook.FrmPropiedades(campo, panel, New DataGrid())
+                    hoja.Show()
+                    Dim lista = CType(hoja.Controls.Find("NavBarGroupItem1", True).Single(), DevExpress.XtraEditors.ComboBoxEdit)
+                    variables.Add(lista.Properties.Items.Count)
+                    CType(hoja.Controls.Find("NPCombo1m", True).Single(), ComboBox).SelectedValue = "Campo_2"
+                    GetType(Control).GetMethod("OnMouseWheel", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(hoja, {New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120)})
+                    variables.Add(lista.Properties.Items.Count)
+                    hoja.Close()
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+        Assert.Equal(variables(0), variables(1))
+        Assert.Equal("Campo_2", campo.Campo_Padre)
+    End Sub
+
     ' The validation-rule dialog (eBook/Forms/xEBC210012) that the sheet opens for a field.
     ' A range whose a is a lone period (its key filter lets one through) gets the dialog's warning and no rule, where
     ' it crashed; a pattern's trailing asterisks are dropped, where they stayed as NUL characters.

@@ -149,7 +149,7 @@ Partial Public Class FrmPropiedades
 
                             ' In Oracle, rownum = 0 never matches, so this returns only the column
                             ' layout used by the check below.
-                            objData.SetDataAdapter_("select * from " & book.HeaderTableName & "a where rownum = 0")
+                            objData.SetDataAdapter_("select * from " & book.HeaderTableName & " a where rownum = 0")
                             objData.DataAdapter.Fill(dtsFeature, "Datos")
 
 
@@ -183,9 +183,9 @@ Partial Public Class FrmPropiedades
 
 
                     Try
-                        ' exists is only set in the book branch, so the catalogue is written only
-                        ' for columns found on the header table.
-                        If exists AndAlso tableName.Trim <> String.Empty Then
+                        ' The catalogue is written once the link has a table: the book's header or
+                        ' detail table, or the schema's table.
+                        If tableName.Trim <> String.Empty Then
                             objCampo.DataAdapter.Fill(dtsFeature, "MINETRA_VIEW_FIELD")
 
                             ' A catalogue row is inserted only when no matching one exists;
@@ -238,8 +238,8 @@ Partial Public Class FrmPropiedades
 
 
                                     For Each dr In dtsFeature.Tables("MINETRA_VIEW_FIELD").Rows
-                                        csv.Tabla_BNG = dr.Item("FORM_ID")
-                                        csv.Nombre_Campo_BNG = txtCampoBng.Text
+                                        csw.Tabla_BNG = dr.Item("FORM_ID")
+                                        csw.Nombre_Campo_BNG = txtCampoBng.Text
 
                                     Next
                                 End If

@@ -45,7 +45,7 @@ Partial Public Class FrmPropiedades
                         End If
                         Dim DepenCampo As String = TextoSql(DsF4.Tables("SETEL").Rows(0).Item("DEPEN_CAMPO"))
                         'campo dependencia
-                        SqlF4.SetDataAdapter_("SELECT DECODE(COUNT(*),0,0,-1) TEXT FROM UCM_DEPENDENCIAS " & _
+                        SqlF4.SetDataAdapter_("SELECT ID_PLANTILLA, DEPEN_CAMPO TEXT FROM UCM_DEPENDENCIAS " & _
                                             "WHERE DEPEN_CAMPO ='TG" & DepenCampo & "' AND DEPEN_TIPO ='TG" & _
                                             DepenCampo & "'")
                         SqlF4.DataAdapter.Fill(DsF4, "SETP")
@@ -56,7 +56,7 @@ Partial Public Class FrmPropiedades
                             F4dtt.Rows.Add(MRw)
                         Next
                         'marca
-                        SqlF4.SetDataAdapter_("SELECT DECODE(COUNT(*),0,0,-1) MARCA" & _
+                        SqlF4.SetDataAdapter_("SELECT ID_PLANTILLA, DEPEN_MARCA MARCA" & _
                                                     " FROM UCM_DEPENDENCIAS1 " & _
                                                     "WHERE DEPEN_MARCA ='TG" & DepenCampo & "' AND DEPEN_TIPO ='TG" & _
                                                     DepenCampo & "'")
@@ -68,7 +68,7 @@ Partial Public Class FrmPropiedades
                             F4dtt.Rows.Add(MRw)
                         Next
                         'tipo 
-                        SqlF4.SetDataAdapter_("SELECT  DECODE(COUNT(*),0,0,-1) TIPO" & _
+                        SqlF4.SetDataAdapter_("SELECT  ID_PLANTILLA, DEPEN_TIPO TIPO" & _
                                                         " FROM UCM_DEPENDENCIAS2 " & _
                                                         "WHERE DEPEN_TIPO ='TG" & DepenCampo & "' AND DEPEN_TIPO ='TG" & _
                                                         DepenCampo & "'")

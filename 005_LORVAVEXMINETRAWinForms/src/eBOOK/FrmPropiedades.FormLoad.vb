@@ -40,15 +40,15 @@ Partial Public Class FrmPropiedades
 #Region "CODIGO OK"
 
     ''' <summary>
-    ''' Also runs on Closing and MouseWheel, so everything below is executed again on each of those
-    ''' events, not only when the form loads.
+    ''' Also runs on Closing, which writes the editors back to the field; the lists are filled only
+    ''' when the form loads.
     ''' </summary>
-    Private Sub FrmPropiedades_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.Closing, Me.MouseWheel
+    Private Sub FrmPropiedades_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.Closing
         Try
             ' Heights for each field type are set relative to the size captured here, before any
             ' adjustment in this run.
             Dim sizeDefault As Size = MyBase.Size
-            ' Load and MouseWheel read the field into the editors; Closing writes the editors back to it.
+            ' Load reads the field into the editors; Closing writes the editors back to it.
             Dim leer As Boolean = Not TypeOf e Is System.ComponentModel.CancelEventArgs
             Me.Xf = False
 
@@ -68,49 +68,26 @@ Partial Public Class FrmPropiedades
             dr("Descripcion") = String.Empty
             dt.Rows.Add(dr)
 
-            For Each varEnvVar As String In [Enum].GetNames(GetType(eVariable))
-                Me.NavBarGroupItem1.Properties.Items.Add(varEnvVar)
-                Me.NavBarGroupItem1g.Properties.Items.Add(varEnvVar)
-                Me.NavBarGroupItem1g1.Properties.Items.Add(varEnvVar)
-                Me.NavBarGroupItem1g2.Properties.Items.Add(varEnvVar)
-            Next
+            If leer Then
+                For Each varEnvVar As String In [Enum].GetNames(GetType(eVariable))
+                    Me.NavBarGroupItem1.Properties.Items.Add(varEnvVar)
+                    Me.NavBarGroupItem1g.Properties.Items.Add(varEnvVar)
+                    Me.NavBarGroupItem1g1.Properties.Items.Add(varEnvVar)
+                    Me.NavBarGroupItem1g2.Properties.Items.Add(varEnvVar)
+                Next
+            End If
 
             ' When csv is Nothing, csw is used instead and must be set. Otherwise reading its
             ' TipoCampo throws, and the error ends up in the message box.
             If Not Me.csv Is Nothing Then
                 Me.Text = String.Format("Propiedades de '{0}'", Me.csv.TipoCampo)
-                Me.NavBarGroupItem1o.Items.Add(String.Empty)
+                If leer Then
+                    Me.NavBarGroupItem1o.Items.Add(String.Empty)
 
-                'ESTO ES PARA PANEL(IS)
-                If GetType(Panel).Equals(Me.Qf.GetType) Then
-                    Dim ctrl As Windows.Forms.Control
-                    For Each ctrl In Me.Qf.Controls
-                        If GetType(CLS_Controles).Equals(ctrl.GetType) Then
-                            dr = dt.NewRow
-                            dr("Nombre") = CType(ctrl, CLS_Controles).Nombre
-                            dr("Descripcion") = CType(ctrl, CLS_Controles).Descripcion
-                            dt.Rows.Add(dr)
-                            Me.NavBarGroupItem1o.Items.Add(CType(ctrl, CLS_Controles).Descripcion)
-
-                            ' Only fields whose esCampoBase is numeric and between 1 and 5 are
-                            ' added to Yf. For example, "3" is kept, while "0", "6" or non-numeric
-                            ' text are skipped.
-                            If Not IsDBNull(CType(ctrl, CLS_Controles).esCampoBase) AndAlso IsNumeric(CType(ctrl, CLS_Controles).esCampoBase) Then
-                                If CInt(CType(ctrl, CLS_Controles).esCampoBase) > 0 AndAlso CInt(CType(ctrl, CLS_Controles).esCampoBase) < 6 Then
-                                    dr = Me.Yf.NewRow
-                                    dr("Nombre") = Trim(CType(ctrl, CLS_Controles).Nombre)
-                                    dr("OrdenDeCampo") = CType(ctrl, CLS_Controles).esCampoBase
-                                    Me.Yf.Rows.Add(dr)
-                                End If
-                            End If
-
-                        End If
-                    Next
-                ElseIf GetType(TabControl).Equals(Me.Qf.GetType) Then
-                    Dim o As System.Windows.Forms.TabPage
-                    Dim ctrl As Windows.Forms.Control
-                    For Each o In CType(Me.Qf, System.Windows.Forms.TabControl).TabPages
-                        For Each ctrl In o.Controls
+                    'ESTO ES PARA PANEL(IS)
+                    If GetType(Panel).Equals(Me.Qf.GetType) Then
+                        Dim ctrl As Windows.Forms.Control
+                        For Each ctrl In Me.Qf.Controls
                             If GetType(CLS_Controles).Equals(ctrl.GetType) Then
                                 dr = dt.NewRow
                                 dr("Nombre") = CType(ctrl, CLS_Controles).Nombre
@@ -118,6 +95,9 @@ Partial Public Class FrmPropiedades
                                 dt.Rows.Add(dr)
                                 Me.NavBarGroupItem1o.Items.Add(CType(ctrl, CLS_Controles).Descripcion)
 
+                                ' Only fields whose esCampoBase is numeric and between 1 and 5 are
+                                ' added to Yf. For example, "3" is kept, while "0", "6" or non-numeric
+                                ' text are skipped.
                                 If Not IsDBNull(CType(ctrl, CLS_Controles).esCampoBase) AndAlso IsNumeric(CType(ctrl, CLS_Controles).esCampoBase) Then
                                     If CInt(CType(ctrl, CLS_Controles).esCampoBase) > 0 AndAlso CInt(CType(ctrl, CLS_Controles).esCampoBase) < 6 Then
                                         dr = Me.Yf.NewRow
@@ -126,36 +106,60 @@ Partial Public Class FrmPropiedades
                                         Me.Yf.Rows.Add(dr)
                                     End If
                                 End If
+
                             End If
                         Next
+                    ElseIf GetType(TabControl).Equals(Me.Qf.GetType) Then
+                        Dim o As System.Windows.Forms.TabPage
+                        Dim ctrl As Windows.Forms.Control
+                        For Each o In CType(Me.Qf, System.Windows.Forms.TabControl).TabPages
+                            For Each ctrl In o.Controls
+                                If GetType(CLS_Controles).Equals(ctrl.GetType) Then
+                                    dr = dt.NewRow
+                                    dr("Nombre") = CType(ctrl, CLS_Controles).Nombre
+                                    dr("Descripcion") = CType(ctrl, CLS_Controles).Descripcion
+                                    dt.Rows.Add(dr)
+                                    Me.NavBarGroupItem1o.Items.Add(CType(ctrl, CLS_Controles).Descripcion)
+
+                                    If Not IsDBNull(CType(ctrl, CLS_Controles).esCampoBase) AndAlso IsNumeric(CType(ctrl, CLS_Controles).esCampoBase) Then
+                                        If CInt(CType(ctrl, CLS_Controles).esCampoBase) > 0 AndAlso CInt(CType(ctrl, CLS_Controles).esCampoBase) < 6 Then
+                                            dr = Me.Yf.NewRow
+                                            dr("Nombre") = Trim(CType(ctrl, CLS_Controles).Nombre)
+                                            dr("OrdenDeCampo") = CType(ctrl, CLS_Controles).esCampoBase
+                                            Me.Yf.Rows.Add(dr)
+                                        End If
+                                    End If
+                                End If
+                            Next
+                        Next
+                    End If
+                    ' The three combos share the same dt. They are bound after every row has been
+                    ' added.
+                    Me.NPCombo1m.DataSource = dt
+                    Me.NPCombo1m.DisplayMember = "Descripcion"
+                    Me.NPCombo1m.ValueMember = "Nombre"
+
+                    Me.NPCombo1g1.DataSource = dt
+                    Me.NPCombo1g1.DisplayMember = "Descripcion"
+                    Me.NPCombo1g1.ValueMember = "Nombre"
+
+                    Me.NPCombo1g2.DataSource = dt
+                    Me.NPCombo1g2.DisplayMember = "Descripcion"
+                    Me.NPCombo1g2.ValueMember = "Nombre"
+
+
+                    Me.NPCombo1CD.Enabled = False   'ESTO A SOLICITUD DEL USUARIO
+                    Dim i As Integer
+                    ' Adds six items, "0" through "5", to each of these lists. In the column branch
+                    ' the same lists get only strOpcionEncadenada and are disabled.
+                    For i = 0 To 5
+                        Me.NPCombo1l.Properties.Items.Add(i.ToString)
+                        Me.NPCombo1t.Properties.Items.Add(i.ToString)
+                        Me.NPCombo1i.Items.Add(i.ToString)
+                        Me.NPCombo1rb.Properties.Items.Add(i.ToString)
+                        Me.NPCombo1r.Properties.Items.Add(i.ToString)
                     Next
                 End If
-                ' The three combos share the same dt. They are bound after every row has been
-                ' added.
-                Me.NPCombo1m.DataSource = dt
-                Me.NPCombo1m.DisplayMember = "Descripcion"
-                Me.NPCombo1m.ValueMember = "Nombre"
-
-                Me.NPCombo1g1.DataSource = dt
-                Me.NPCombo1g1.DisplayMember = "Descripcion"
-                Me.NPCombo1g1.ValueMember = "Nombre"
-
-                Me.NPCombo1g2.DataSource = dt
-                Me.NPCombo1g2.DisplayMember = "Descripcion"
-                Me.NPCombo1g2.ValueMember = "Nombre"
-
-
-                Me.NPCombo1CD.Enabled = False   'ESTO A SOLICITUD DEL USUARIO
-                Dim i As Integer
-                ' Adds six items, "0" through "5", to each of these lists. In the column branch
-                ' the same lists get only strOpcionEncadenada and are disabled.
-                For i = 0 To 5
-                    Me.NPCombo1l.Properties.Items.Add(i.ToString)
-                    Me.NPCombo1t.Properties.Items.Add(i.ToString)
-                    Me.NPCombo1i.Items.Add(i.ToString)
-                    Me.NPCombo1rb.Properties.Items.Add(i.ToString)
-                    Me.NPCombo1r.Properties.Items.Add(i.ToString)
-                Next
 
                 ' Each field type shows its own group. Entero and CampoTemporal are 110 shorter
                 ' and Lista is 50 taller; Texto and Fecha keep the captured size. With a height of
@@ -198,45 +202,33 @@ Partial Public Class FrmPropiedades
 
             Else
                 Me.Text = String.Format("Propiedades de '{0}'", Me.csw.TipoCampo)
-                Me.NavBarGroupItem1o.Items.Add(String.Empty)
-                ' In the grid-column case the index lists offer only strOpcionEncadenada and stay
-                ' disabled, while NPCombo1CD is enabled instead.
-                Me.NPCombo1rb.Properties.Items.Add(strOpcionEncadenada)
-                Me.NPCombo1t.Properties.Items.Add(strOpcionEncadenada)
-                Me.NPCombo1i.Items.Add(strOpcionEncadenada)
-                Me.NPCombo1l.Properties.Items.Add(strOpcionEncadenada)
-                Me.NPCombo1r.Properties.Items.Add(strOpcionEncadenada)
-                Me.NPCombo1rb.Enabled = False
-                Me.NPCombo1t.Enabled = False
-                Me.NPCombo1i.Enabled = False
-                Me.NPCombo1l.Enabled = False
-                Me.NPCombo1r.Enabled = False
-                Me.NPCombo1lo.Enabled = False
-                Me.NPCombo1lr.Enabled = False
-                Me.NPCombo1b.Enabled = False
-                Me.NPCombo1CD.Enabled = True
-                ' Assumes NPCombo1CD already holds at least one item.
-                Me.NPCombo1CD.SelectedIndex = 0
+                If leer Then
+                    Me.NavBarGroupItem1o.Items.Add(String.Empty)
+                    ' In the grid-column case the index lists offer only strOpcionEncadenada and stay
+                    ' disabled, while NPCombo1CD is enabled instead.
+                    Me.NPCombo1rb.Properties.Items.Add(strOpcionEncadenada)
+                    Me.NPCombo1t.Properties.Items.Add(strOpcionEncadenada)
+                    Me.NPCombo1i.Items.Add(strOpcionEncadenada)
+                    Me.NPCombo1l.Properties.Items.Add(strOpcionEncadenada)
+                    Me.NPCombo1r.Properties.Items.Add(strOpcionEncadenada)
+                    Me.NPCombo1rb.Enabled = False
+                    Me.NPCombo1t.Enabled = False
+                    Me.NPCombo1i.Enabled = False
+                    Me.NPCombo1l.Enabled = False
+                    Me.NPCombo1r.Enabled = False
+                    Me.NPCombo1lo.Enabled = False
+                    Me.NPCombo1lr.Enabled = False
+                    Me.NPCombo1b.Enabled = False
+                    Me.NPCombo1CD.Enabled = True
+                    ' Assumes NPCombo1CD already holds at least one item.
+                    Me.NPCombo1CD.SelectedIndex = 0
 
-                ' PnlParaNumero must be set here, or GetType throws. Unlike the csv branch, no
-                ' rows are added to Yf.
-                Me.NavBarItem1tx.Visible = True
-                If GetType(Panel).Equals(Me.PnlParaNumero.GetType) Then
-                    Dim ctrl As Windows.Forms.Control
-                    For Each ctrl In Me.PnlParaNumero.Controls
-                        If GetType(CLS_Controles).Equals(ctrl.GetType) Then
-                            dr = dt.NewRow
-                            dr("Nombre") = CType(ctrl, CLS_Controles).Nombre
-                            dr("Descripcion") = CType(ctrl, CLS_Controles).Descripcion
-                            dt.Rows.Add(dr)
-                            Me.NavBarGroupItem1o.Items.Add(CType(ctrl, CLS_Controles).Descripcion)
-                        End If
-                    Next
-                ElseIf GetType(TabControl).Equals(Me.PnlParaNumero.GetType) Then
-                    Dim o As System.Windows.Forms.TabPage
-                    Dim ctrl As Windows.Forms.Control
-                    For Each o In CType(Me.PnlParaNumero, System.Windows.Forms.TabControl).TabPages
-                        For Each ctrl In o.Controls
+                    ' PnlParaNumero must be set here, or GetType throws. Unlike the csv branch, no
+                    ' rows are added to Yf.
+                    Me.NavBarItem1tx.Visible = True
+                    If GetType(Panel).Equals(Me.PnlParaNumero.GetType) Then
+                        Dim ctrl As Windows.Forms.Control
+                        For Each ctrl In Me.PnlParaNumero.Controls
                             If GetType(CLS_Controles).Equals(ctrl.GetType) Then
                                 dr = dt.NewRow
                                 dr("Nombre") = CType(ctrl, CLS_Controles).Nombre
@@ -245,32 +237,46 @@ Partial Public Class FrmPropiedades
                                 Me.NavBarGroupItem1o.Items.Add(CType(ctrl, CLS_Controles).Descripcion)
                             End If
                         Next
+                    ElseIf GetType(TabControl).Equals(Me.PnlParaNumero.GetType) Then
+                        Dim o As System.Windows.Forms.TabPage
+                        Dim ctrl As Windows.Forms.Control
+                        For Each o In CType(Me.PnlParaNumero, System.Windows.Forms.TabControl).TabPages
+                            For Each ctrl In o.Controls
+                                If GetType(CLS_Controles).Equals(ctrl.GetType) Then
+                                    dr = dt.NewRow
+                                    dr("Nombre") = CType(ctrl, CLS_Controles).Nombre
+                                    dr("Descripcion") = CType(ctrl, CLS_Controles).Descripcion
+                                    dt.Rows.Add(dr)
+                                    Me.NavBarGroupItem1o.Items.Add(CType(ctrl, CLS_Controles).Descripcion)
+                                End If
+                            Next
+                        Next
+                    End If
+
+                    ' Reads only the first table style, so Rf needs at least one. The typed loop
+                    ' variable casts each column style to CLS_TextBoxColumn and throws on any other
+                    ' type.
+                    For Each cse As CLS_TextBoxColumn In Me.Rf.TableStyles(0).GridColumnStyles
+                        dr = dt.NewRow
+                        dr("Nombre") = cse.Nombre
+                        dr("Descripcion") = cse.Descripcion
+                        dt.Rows.Add(dr)
+                        Me.NavBarGroupItem1o.Items.Add(cse.Descripcion)
                     Next
+                    ' dt now holds the blank row, then the container's fields, then the grid columns,
+                    ' in that order.
+                    Me.NPCombo1m.DataSource = dt
+                    Me.NPCombo1m.DisplayMember = "Descripcion"
+                    Me.NPCombo1m.ValueMember = "Nombre"
+
+                    Me.NPCombo1g1.DataSource = dt
+                    Me.NPCombo1g1.DisplayMember = "Descripcion"
+                    Me.NPCombo1g1.ValueMember = "Nombre"
+
+                    Me.NPCombo1g2.DataSource = dt
+                    Me.NPCombo1g2.DisplayMember = "Descripcion"
+                    Me.NPCombo1g2.ValueMember = "Nombre"
                 End If
-
-                ' Reads only the first table style, so Rf needs at least one. The typed loop
-                ' variable casts each column style to CLS_TextBoxColumn and throws on any other
-                ' type.
-                For Each cse As CLS_TextBoxColumn In Me.Rf.TableStyles(0).GridColumnStyles
-                    dr = dt.NewRow
-                    dr("Nombre") = cse.Nombre
-                    dr("Descripcion") = cse.Descripcion
-                    dt.Rows.Add(dr)
-                    Me.NavBarGroupItem1o.Items.Add(cse.Descripcion)
-                Next
-                ' dt now holds the blank row, then the container's fields, then the grid columns,
-                ' in that order.
-                Me.NPCombo1m.DataSource = dt
-                Me.NPCombo1m.DisplayMember = "Descripcion"
-                Me.NPCombo1m.ValueMember = "Nombre"
-
-                Me.NPCombo1g1.DataSource = dt
-                Me.NPCombo1g1.DisplayMember = "Descripcion"
-                Me.NPCombo1g1.ValueMember = "Nombre"
-
-                Me.NPCombo1g2.DataSource = dt
-                Me.NPCombo1g2.DisplayMember = "Descripcion"
-                Me.NPCombo1g2.ValueMember = "Nombre"
 
                 If Me.csw.TipoCampo = CLS_Controles.eTipoCampo.Texto Then
                     Me.NavBarGroup1k.Visible = True

@@ -151,7 +151,7 @@ Namespace eBook
                             If (txbTreePath.Tag IsNot Nothing AndAlso IsNumeric(txbTreePath.Tag) AndAlso CInt(txbTreePath.Tag) > 0) Then
 
                                 Dim _book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBook(CInt(txbTreePath.Tag))
-                                _CLSDataBanco.SetDataAdapter_(ctSQL_Select & EscapaSql(_book.HeaderTableName) & "')")
+                                _CLSDataBanco.SetDataAdapter_(ctSQL_Select & EscapaSql(_book.HeaderTableName))
                                 _CLSDataBanco.DataAdapter.Fill(_DSDetailNameTree, NombreTablasDS.Tabla3)
 
                                 ' Only the column names of this result are used: a name equal to
@@ -201,11 +201,10 @@ Namespace eBook
                         Try
 
 
-                            ' Registration only runs when the node's field was found among the
-                            ' header table's columns, which needs an empty value list and a
-                            ' positive book id; otherwise the column keeps its current link and
-                            ' only the plain properties below are saved.
-                            If _IsHeader AndAlso TableName.Trim <> String.Empty Then
+                            ' Registration runs once the entry has a table: the book's header or
+                            ' detail table, or the tree path of a value list; otherwise the column
+                            ' keeps its current link and only the plain properties below are saved.
+                            If TableName.Trim <> String.Empty Then
 
 
                                 _CLSDataBook.DataAdapter.Fill(_DSDetailNameTree, NombreTablasDS.Data)
@@ -268,8 +267,8 @@ Namespace eBook
 
                                         For Each Row_ As DataRow In _DSDetailNameTree.Tables(NombreTablasDS.Data).Rows
 
-                                            csv.Tabla_BNG = Row_.Item("ID_ROW")
-                                            csv.Nombre_Campo_BNG = txbTreeNodeName.Text
+                                            csw.Tabla_BNG = Row_.Item("ID_ROW")
+                                            csw.Nombre_Campo_BNG = txbTreeNodeName.Text
 
                                         Next
 

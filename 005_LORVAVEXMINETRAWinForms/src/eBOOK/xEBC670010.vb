@@ -137,7 +137,10 @@ Public Class xEBC670010
             MessageBox.Show(ex.Message, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
-    Private Sub BarButtonItemSearch_Click(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemSearch.ItemClick
+    ''' <summary>
+    ''' Has no Handles clause and runs only if attached at run time.
+    ''' </summary>
+    Private Sub BarButtonItemSearch_Click(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.CTRL_Organigrama1.SearchBarButtonItem_ItemClick()
     End Sub
     Private Sub BarButtonItemDelete_Click(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemDelete.ItemClick
