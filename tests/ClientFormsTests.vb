@@ -37,6 +37,23 @@ Public Class ClientFormsTests
         End Using
     End Sub
 
+    ' Campaign list (xCRC130010): Editar opens the focused campaign in the editor (xCRC140010), asking nothing.
+    <Fact>
+    Public Sub CampaignList_EditOpensTheFocusedCampaign()
+        Dim opened As String = Nothing
+        Dim seen As List(Of String) = ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.xCRC130010()
+                    f.Show()
+                    CType(Member(f, "GridControl1"), DevExpress.XtraGrid.GridControl).DataSource = New List(Of LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CampainInfo) From {
+                        New LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CampainInfo With {.Id = 12, .Name = "Verano"}}
+                    CType(Member(f, "btnEdit"), DevExpress.XtraBars.BarItem).PerformClick()
+                End Using
+            End Sub, onWindow:=Sub(w) opened = CType(Member(w, "txtName"), TextBox).Text)
+        Assert.Equal({"xCRC140010"}, seen.ToArray())
+        Assert.Equal("Verano", opened)
+    End Sub
+
     ' Menu and ribbon copy (xEBW100010, opened by the back office's router): Next with no target project chosen says so
     ' and stays on the project page.
     <Fact>

@@ -10,8 +10,7 @@ Imports LORVAVEX.MINETRA.Resources
 Imports DevExpress.XtraBars
 
 ''' <summary>
-''' Campaign catalogue screen. Each toolbar handler below is wired to the button named in its
-''' Handles clause, which is not always the one its own name suggests.
+''' Campaign catalogue screen: Adicionar adds a campaign, Editar edits the focused row and Eliminar annuls it.
 ''' </summary>
 Public Class xCRC130010
     Inherits MinetraGeneralXtraForm
@@ -52,17 +51,17 @@ Public Class xCRC130010
     End Sub
 
     ''' <summary>
-    ''' Bound to btnDelete, so this button closes the form.
+    ''' Closes the form; no toolbar button is bound to it.
     ''' </summary>
-    Private Sub btnCloseClient_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnDelete.ItemClick
+    Private Sub btnCloseClient_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.Close()
     End Sub
 
     ''' <summary>
-    ''' Bound to btnFilter. It opens the editor with a new, empty CLS_CampainInfo, which makes it an
+    ''' Bound to btnInsert. It opens the editor with a new, empty CLS_CampainInfo, which makes it an
     ''' add.
     ''' </summary>
-    Private Sub btnInsert_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnFilter.ItemClick
+    Private Sub btnInsert_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnInsert.ItemClick
         If bEnableEvents Then
             Try
                 bEnableEvents = False
@@ -84,9 +83,9 @@ Public Class xCRC130010
     End Sub
 
     ''' <summary>
-    ''' Bound to btnInsert, and double-click also runs it. It edits the focused row.
+    ''' Bound to btnEdit, and double-click also runs it. It edits the focused row.
     ''' </summary>
-    Private Sub btnChange_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnInsert.ItemClick
+    Private Sub btnChange_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnEdit.ItemClick
         If bEnableEvents Then
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
@@ -110,9 +109,9 @@ Public Class xCRC130010
     End Sub
 
     ''' <summary>
-    ''' Bound to btnEdit. It annuls the focused row after confirmation.
+    ''' Bound to btnDelete. It annuls the focused row after confirmation.
     ''' </summary>
-    Private Sub btnDelete_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnEdit.ItemClick
+    Private Sub btnDelete_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnDelete.ItemClick
         If bEnableEvents Then
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
@@ -148,7 +147,7 @@ Public Class xCRC130010
     End Sub
 
     Private Sub GridControl1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridControl1.DoubleClick
-        ' Runs the handler bound to btnInsert, which edits the focused row.
-        btnInsert.PerformClick()
+        ' Runs the handler bound to btnEdit, which edits the focused row.
+        btnEdit.PerformClick()
     End Sub
 End Class

@@ -132,7 +132,7 @@ Partial Public Class xCRC150510
 #End Region
 
 #Region "EVENT ValidateEmail handler"
-    Private Sub ValidateEmail(ByVal sender As Object, ByVal args As System.ComponentModel.CancelEventArgs) Handles Me.Activated, Me.FormClosing
+    Private Sub ValidateEmail(ByVal sender As Object, ByVal args As System.ComponentModel.CancelEventArgs)
         If Not LORVAVEX.EVRERA.BusinessLayer.CLS_Email.IsValidEmailAddress(CStr(sender.Text.Trim)) Then
             MessageBox.Show("Invalid sender eMail address")
             args.Cancel = True

@@ -71,7 +71,7 @@ Partial Public Class xfrm_Teclas
     ''' click that arrives while an action runs is dropped, not queued. The Finally always releases
     ''' the lock and restores the cursor, even when the action throws.
     ''' </summary>
-    Private Sub lnk_RespaldarPY_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lnk_RespaldarPY_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_RespaldarPY.Click
         If bEnableEvents Then
             bEnableEvents = False
             Cursor = Cursors.WaitCursor
@@ -135,7 +135,7 @@ Partial Public Class xfrm_Teclas
         End If
     End Sub
 
-    Private Sub lbl_PWC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_RespaldarPY.Click
+    Private Sub lbl_PWC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If bEnableEvents Then
             bEnableEvents = False
             Cursor = Cursors.WaitCursor

@@ -1,7 +1,7 @@
 Namespace DORVOVIK.Forms
 ''' <summary>
-''' Project backup, used by the quick-key panel's "respaldar proyecto" button
-''' (xfrm_Teclas.btn_RespaldarPY) and the main windows' toolbar. Backs up the project's databases
+''' Project backup, opened by the quick-key panel's lbl_PWC_Click (xfrm_Teclas) and the main
+''' windows' toolbar. Backs up the project's databases
 ''' through CLS_Backup, which asks for confirmation and reports where the backup went.
 ''' </summary>
 Public Class xPWC230011
