@@ -258,6 +258,36 @@ Public Class BackOfficeRouterMoreTests
         Assert.Equal(1, row)
     End Sub
 
+    ''' <summary>A template's panel in the book list (BookConfigGridControl, as BookListForm builds it) shows each book by its
+    ''' id and name, under check columns headed by the template's questions (the question book 'Consulta', its tiptablas
+    ''' less three letters).</summary>
+    <Fact>
+    Public Sub BookListPanel_ShowsEachBookUnderItsTemplatesQuestions()
+        Dim system = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        Dim table = "Preguntas" & New Random().Next(1000, 1000000)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE " & table & " (ID INT IDENTITY(1,1), helpid NVARCHAR(10), Prompt NVARCHAR(50), ListOrder INT, id_template INT)", system)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO " & table & " (helpid, Prompt, ListOrder, id_template) VALUES ('7', 'Mes', 1, 5)", system)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO PRB_BLOQUE (codigo, Desc_Bloque, tiptablas) VALUES (903, 'Consulta', '" & table & "ENC')", system)
+        Dim rows As String() = Nothing, headers As String() = Nothing
+        Try
+            Dim seen = ProgramRunner.Run(
+                Sub()
+                    Using holder As New System.Windows.Forms.Panel
+                        Dim panel As New BookConfigGridControl(5, holder)
+                        panel.ShowInParentPanel()
+                        panel.AddBookRow(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Id = 12, .Name = "Ventas", .TemplateId = 5})
+                        rows = SubsetScreensTests.Member(Of DataTable)(panel, "ConfigTable").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ID_Field") & " " & r("Name_Field"))).ToArray()
+                        headers = SubsetScreensTests.Member(Of DataGridTableStyle)(panel, "GridTableStyle").GridColumnStyles.Cast(Of DataGridColumnStyle).Select(Function(c) c.HeaderText).ToArray()
+                    End Using
+                End Sub)
+            Assert.Empty(seen)
+        Finally
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("DELETE FROM PRB_BLOQUE WHERE Desc_Bloque = 'Consulta'", system)
+        End Try
+        Assert.Equal({"12 Ventas"}, rows)
+        Assert.Equal("Mes", headers.Last())
+    End Sub
+
     ''' <summary>OPCION_09's ImportForm binds the chosen sheet of a workbook: its mapping grid lists each column by its letter.</summary>
     <Fact>
     Public Sub ImportForm_BindsTheChosenSheet_ListsItsColumnsByLetter()

@@ -44,9 +44,9 @@ Public NotInheritable Class BookConfigGridControl
             If ar_Row IsNot Nothing Then
                 Dim ar_NewRow As DataRow = Me.ConfigTable.NewRow
                 'Asignar el ID de la presentación generada.
-                ar_NewRow("ID_TemplatePresentation") = ar_Row.Id
-                ar_NewRow("Name_TemplatePresentation") = ar_Row.Name
-                ar_NewRow("Key_ConfigImportExcel") = String.Empty
+                ar_NewRow("ID_Field") = ar_Row.Id
+                ar_NewRow("Name_Field") = ar_Row.Name
+                ar_NewRow("Text_Field") = String.Empty
                 ar_NewRow("State_Field") = False
                 Me.ConfigTable.Rows.Add(ar_NewRow)
             Else
@@ -93,7 +93,7 @@ Public NotInheritable Class BookConfigGridControl
                             Dim ldcFields As New DataGridBoolColumn()
                             ldcFields.AllowNull = False
 
-                            ldcFields.HeaderText = lrRowConfig("Key_ConfigImportExcel").ToString.Trim
+                            ldcFields.HeaderText = lrRowConfig("Prompt").ToString.Trim
                             ' Must equal the data column name for the grid to bind it.
                             ldcFields.MappingName = "Key_ConfigImportExcel" & lrRowConfig("Id")
                             Me.GridTableStyle.GridColumnStyles.Add(ldcFields)

@@ -477,7 +477,7 @@ Public NotInheritable Class ExcelImportForm3
                         If i.Trim.Length > 0 Then
                             ' Single quotes are doubled so each name stays inside its SQL literal.
                             ' Every statement is appended to one batch that runs in a single call.
-                            campos = campos & "INSERT INTO minetra_hidden_fields  (CVE_BLOQ, DESCRIPTION, TABLE_NAME, DOC_NAME, WORKSHEET)  VALUES (" & CStr(IDBloq) & ",'" & i.Replace("'", "''") & "', '" & Me.NameEdit.Text.Trim.Replace("'", "''") & "', '" & Me.SheetList.Items(Me.SheetList.SelectedIndex).ToString.Replace("'", "''") & "');"
+                            campos = campos & "INSERT INTO minetra_hidden_fields  (CVE_BLOQ, DESCRIPTION, TABLE_NAME, DOC_NAME, WORKSHEET)  VALUES (" & CStr(IDBloq) & ",'" & i.Replace("'", "''") & "', 'ENC" & CStr(IDBloq) & "', '" & Me.NameEdit.Text.Trim.Replace("'", "''") & "', '" & Me.SheetList.Items(Me.SheetList.SelectedIndex).ToString.Replace("'", "''") & "');"
                         End If
                     Next
 

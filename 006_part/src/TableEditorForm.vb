@@ -855,7 +855,7 @@ Public NotInheritable Class TableEditorForm
                     For k = 0 To last_level.Length - 1
                         found_rows_str &= Trim(CStr(last_level(k).Item(StringResources.GetString(-439598860)))) & ","
                     Next
-                    found_rows_str = Mid(found_rows_str, 1, found_rows_str.Length() - 2)
+                    found_rows_str = Mid(found_rows_str, 1, found_rows_str.Length() - 1)
 
                     w_table = New DataTable("N_cuentas")
                     ' Clone copies only the schema. The rows are then imported one by one in the

@@ -141,8 +141,12 @@ Partial Public Class xBook
                 ' raises, and the Catch reports it.
                 usuario = registroCivilConsulta.BusquedaPorNui("INSTITUTION_NAME", "SERVICE_USER", "SERVICE_PASSWORD", "COL", cedula)
 
-                ' The fields are written before CodigoError is checked. A code other than "00"
-                ' only shows a message, and the fields are still overwritten.
+                ' A code other than "00" shows a message and rejects the number before any field
+                ' is written.
+                If usuario.CodigoError <> "00" Then
+                    MessageBox.Show("La cedula es incorrecta", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return False
+                End If
                 Book.Command.SetParameterValue("Pb_Nombre", usuario.Nombre)
                 Book.Command.SetParameterValue("Pb_Fecha_Nacimiento", usuario.FechaNacimiento)
                 ' Any Sexo other than "M", including blank, maps to "Femenino".
@@ -152,10 +156,6 @@ Partial Public Class xBook
                 Book.Command.SetParameterValue("Pb_Direccion_Origen", usuario.LugarNacimiento)
                 Book.Command.SetParameterValue("Pb_Estado_Civil", usuario.EstadoCivil)
                 Book.Command.SetParameterValue("Pb_Profesion", usuario.Profesion)
-
-                If usuario.CodigoError <> "00" Then
-                    MessageBox.Show("La cedula es incorrecta", String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                End If
             End If
 
             ' True is assigned only after everything above succeeds. An exception leaves the
