@@ -51,6 +51,24 @@ Public Class IntegratorSubsetTests
         Assert.Same(config, editorConfig)
     End Sub
 
+    ' Integrator wizard (xEBC870020): picking a first book reads the picked book, not the editor's empty old value, so
+    ' the view field is not disabled (the book's lookup itself is a hidden name, so its error is shown).
+    <Fact>
+    Public Sub IntegratorWizard_FirstBookPick_LeavesTheViewFieldEnabled()
+        Dim enabled As Boolean = False
+        ProgramRunner.Run(
+            Sub()
+                Using f As New LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBC870020 With {.IntegratorConfigInfo = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_IntegratorConfig_Info With {.Key = "CFG"}}
+                    f.Show()
+                    Dim view = SubsetScreensTests.Member(Of Control)(f, "ViewLookUpEdit")
+                    view.Enabled = True
+                    SubsetScreensTests.Member(Of DevExpress.XtraEditors.LookUpEdit)(f, "BookLookUpEdit").EditValue = "PassBook"
+                    enabled = view.Enabled
+                End Using
+            End Sub)
+        Assert.True(enabled)
+    End Sub
+
     ' Integrator configuration list (xEBC820020): its New button opens the integrator wizard.
     <Fact>
     Public Sub IntegratorList_NewOpensTheWizard()

@@ -111,4 +111,21 @@ Public Class PropertySheetTests
         Assert.Equal(avisos, mensajes.Count)
         Assert.Equal(regla, dialogo.Validacion)
     End Sub
+
+    ' Reemplazar with no value b shows its warning and leaves the dialog open for the value, where the button's own
+    ' result closed it as OK with no rule.
+    <Fact>
+    Public Sub ValidationDialog_WarningKeepsTheDialogOpen()
+        Dim resultado As DialogResult = DialogResult.None
+        Dim mensajes As List(Of String) = ProgramRunner.Run(
+            Sub()
+                Using dialogo As New eBook.Forms.xEBC210012()
+                    dialogo.Show()
+                    SubsetScreensTests.Member(Of Button)(dialogo, "SimpleButton1").PerformClick()
+                    resultado = dialogo.DialogResult
+                End Using
+            End Sub)
+        Assert.Equal({"Falta el valor de b: "}, mensajes)
+        Assert.Equal(DialogResult.None, resultado)
+    End Sub
 End Class

@@ -39,4 +39,27 @@ Public Class TemplateDesignerTests
         Assert.Equal(1, rows)
     End Sub
 
+    ' Saving an existing template puts every complementary grid of its pages into the template's list; each one
+    ' replaced the list, so only the last was kept.
+    <Fact>
+    Public Sub Designer_SavingATemplate_KeepsEveryComplementaryGrid()
+        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim t = GetType(eBook.Forms.xEBC100013)
+        Dim template As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Template() With {.ComplementaryControls = New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo)}
+        ProgramRunner.Run(
+            Sub()
+                Using f As New eBook.Forms.xEBC100013(1)
+                    t.GetField("bNuevoExcel", flags).SetValue(f, True)
+                    DirectCast(t.GetProperty("txt_nombre", flags).GetValue(f), Control).Text = "Plantilla"
+                    Dim pages = DirectCast(t.GetProperty("tab_pLayout", flags).GetValue(f), TabControl)
+                    If pages.TabPages.Count = 0 Then pages.TabPages.Add(New TabPage())
+                    pages.TabPages(0).Controls.Add(New eBook.CTRL_ComplementaryDataGridView(Nothing, True))
+                    pages.TabPages(0).Controls.Add(New eBook.CTRL_ComplementaryDataGridView(Nothing, True))
+                    t.GetProperty("CLS_Datos_Plantilla", flags).SetValue(f, template)
+                    t.GetMethod("guardarPlantilla", flags).Invoke(f, Nothing)
+                End Using
+            End Sub)
+        Assert.Equal(2, template.ComplementaryControls.Count)
+    End Sub
+
 End Class

@@ -78,7 +78,7 @@ Partial Public Class xEBC100013
                         For Each ctrX As Control In xExcelPage.Controls
                             If GetType(CTRL_ComplementaryDataGridView).Equals(ctrX.GetType) Then
                                 ' Fijando dimensiones del control complementario de desgata
-                                If CLS_Datos_Plantilla.ComplementaryControls IsNot Nothing Then CLS_Datos_Plantilla.ComplementaryControls = New List(Of EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo)
+                                If CLS_Datos_Plantilla.ComplementaryControls Is Nothing Then CLS_Datos_Plantilla.ComplementaryControls = New List(Of EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo)
                                 ' Ahora, fijando las propiedades del control
                                 With CType(ctrX, CTRL_ComplementaryDataGridView)
                                     CLS_Datos_Plantilla.ComplementaryControls.Add(.ControlConfig)

@@ -124,7 +124,7 @@ Partial Class xEBC210012
         '
         'SimpleButton1
         '
-        Me.SimpleButton1.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.SimpleButton1.DialogResult = System.Windows.Forms.DialogResult.None
         Me.SimpleButton1.Image = Global.LORVAVEX.MINETRA.WinForms.My.Resources.Resources.GenerarExcelHS
         Me.SimpleButton1.Location = New System.Drawing.Point(232, 70)
         Me.SimpleButton1.Name = "SimpleButton1"

@@ -161,7 +161,7 @@ Namespace eBook.Forms
         ''' Saves the subset. The control values are copied into m_gua before ValidateSubset runs,
         ''' so validation sees what is on screen. Nothing happens while m_gua is Nothing.
         ''' </summary>
-        Private Sub SaveBarButtonItem_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles Me.Activated
+        Private Sub SaveBarButtonItem_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles SaveBarButtonItem.ItemClick
             If bEnableEvents = False Then Exit Sub
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor

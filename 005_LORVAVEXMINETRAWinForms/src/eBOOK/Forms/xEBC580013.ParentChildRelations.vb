@@ -183,7 +183,7 @@ Namespace eBook.Forms
             End If
         End Sub
 
-        Private Sub ChangeColumnsSelected(ByVal sender As Object, ByVal e As CLS_SelectedHeaderChangedEventArgs) Handles Me.Activated
+        Private Sub ChangeColumnsSelected(ByVal sender As Object, ByVal e As CLS_SelectedHeaderChangedEventArgs)
             If Me.bEnableEvents Then
                 Me.bEnableEvents = False
                 Me.Cursor = Cursors.WaitCursor

@@ -21,12 +21,12 @@ Namespace eBOOK.Forms
         Private Sub BookLookUpEdit_EditValueChanging(sender As Object, e As DevExpress.XtraEditors.Controls.ChangingEventArgs) Handles BookLookUpEdit.EditValueChanging
             Try
                 SetProgramMessage(Global.y.a(183460687))
-                If Me.BookLookUpEdit.EditValue IsNot Nothing Then
-                    If Not String.IsNullOrWhiteSpace(Me.BookLookUpEdit.EditValue.ToString()) Then
+                If e.NewValue IsNot Nothing Then
+                    If Not String.IsNullOrWhiteSpace(e.NewValue.ToString()) Then
                         ' The book is found by calling a member on CLS_Book named at run time,
                         ' with the entered book value. The result must be a CLS_BookInfo, whose Id
                         ' filters the views.
-                        Dim myViewTable = CLS_View.GetSimpleHelpTable(CType(CallByName(New CLS_Book(), Global.y.a(183467687), CallType.Get, Me.BookLookUpEdit.EditValue), CLS_BookInfo).Id)
+                        Dim myViewTable = CLS_View.GetSimpleHelpTable(CType(CallByName(New CLS_Book(), Global.y.a(183467687), CallType.Get, e.NewValue), CLS_BookInfo).Id)
 
                         With Me.ViewLookUpEdit.Properties
                             .DataSource = myViewTable
