@@ -29,7 +29,7 @@ Public Class BookCaptureTests
     End Sub
 
     ' Back office, accounting systems (xEBC800010): a capture configuration saved through the policy business class, with
-    ' its group, charge, credit and capture-id fields, is listed with its code, name, book and the id its fields go by.
+    ' its group, charge, credit and capture-id fields, is listed with its code, name, book, status and the id its fields go by.
     <Fact>
     Public Sub PolicyConfigurations_ListASavedConfiguration()
         Dim code As String = "POL" & New Random().Next(100000, 999999)
@@ -38,11 +38,11 @@ Public Class BookCaptureTests
             New CLS_PolicyFieldConfigInfo With {.FieldName = "Cargo", .SectionType = "D", .IsCharge = True},
             New CLS_PolicyFieldConfigInfo With {.FieldName = "Abono", .SectionType = "D", .IsCredit = True},
             New CLS_PolicyFieldConfigInfo With {.FieldName = "IdCaptura", .SectionType = "H", .IsIdCaptura = True}}
-        Dim id As Integer = New CLS_PolicyBAL().Save(New CLS_PolicyConfigInfo With {.Code = code, .Name = "Ventas", .BookId = 7}, fields)
+        Dim id As Integer = New CLS_PolicyBAL().Save(New CLS_PolicyConfigInfo With {.Code = code, .Name = "Ventas", .BookId = 7, .Status = CLS_PolicyConfigInfo.eStatus.Published}, fields)
         Using f As New LORVAVEX.MINETRA.WinForms.eBook.xEBC800010()
             f.Show()
             Dim listed = CType(CType(f.Controls.Find("GridControl1", True).Single(), DevExpress.XtraGrid.GridControl).DataSource, List(Of CLS_PolicyConfigInfo)).Single(Function(p) p.Code = code)
-            Assert.Equal({code, "Ventas", "7", CStr(id), "4"}, {listed.Code, listed.Name, CStr(listed.BookId), CStr(listed.Id), CStr(New CLS_PolicyBAL().GetFieldsConfiguration(CStr(listed.Id)).Count)})
+            Assert.Equal({code, "Ventas", "7", "True", CStr(id), "4"}, {listed.Code, listed.Name, CStr(listed.BookId), CStr(listed.Status = CLS_PolicyConfigInfo.eStatus.Published), CStr(listed.Id), CStr(New CLS_PolicyBAL().GetFieldsConfiguration(CStr(listed.Id)).Count)})
         End Using
     End Sub
 

@@ -265,21 +265,59 @@ Public Class CoreFoundationMoreTests
         Assert.Single(fields, Function(f) f.FieldName = "ExecutiveId")
     End Sub
 
-    ' A client of the client book (eClient, keyed by M43_ID) is found by its id (Client.GetClient).
-    <Fact>
-    Public Sub ClientIsFoundByItsId()
-        Dim columns = {"M43_calle", "M43_clave", "M43_CP", "M43_colonia", "COM_ID", "M43_emailr", "M43_estd", "PST_ID", "TAS_ID", "MEG_ID", "M43_ENABLED", "M43_localidad", "TSE_ID",
+    ' The client book's columns (eClient, keyed by M43_ID), as the client data layer reads and writes them.
+    Private Shared ReadOnly ClientColumns As String() = {"M43_calle", "M43_clave", "M43_CP", "M43_colonia", "COM_ID", "M43_emailr", "M43_estd", "PST_ID", "TAS_ID", "MEG_ID", "M43_ENABLED", "M43_localidad", "TSE_ID",
             "M43_mnpio", "M43_nroex", "M43_nroint", "M43_nombre_comercial", "M43_pais", "M43_razs", "M43_refer", "M43_RFC", "M43_RFC_Type", "MET_ID", "M43_www", "M43_obs",
             "M43_CreditDays", "M43_PhoneNumber", "M43_FaxNumber", "PAI_ID", "M43_PhoneNumber2", "M43_InternalUserControl", "M43_DeptoDesc", "M43_depto", "M43_CTA_CNTBL_DESC",
             "M43_CLAVECLIENTE", "M43_CLAVEPROVEEDOR", "CUE_GruptoCtaContbl", "M43_cxp_fpago", "M43_cta_dest_sat", "M43_banc_dest_nal_sat", "M43_banco_dest_ext_sat",
             "M43_num_cta_pago", "M43_SNCTA_CNTBL_VAL", "M43_grupo", "SN_FLUJO_PAGOS_CLIENTE", "SN_FLUJO_PAGOS_PROV", "VAL_INTERNA", "CVE_EJECUTIVO", "M43_RegimenFiscalReceptor"}
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eClient') IS NULL CREATE TABLE eClient (M43_ID INT, " & String.Join(", ", columns.Select(Function(c) c & " VARCHAR(100)")) & ")", _cs)
+
+    ' A client of the client book (eClient, keyed by M43_ID) is found by its id (Client.GetClient).
+    <Fact>
+    Public Sub ClientIsFoundByItsId()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eClient') IS NULL CREATE TABLE eClient (M43_ID INT, " & String.Join(", ", ClientColumns.Select(Function(c) c & " VARCHAR(100)")) & ")", _cs)
         SqlServerFixture.Book(_cs, "eClient")
         Dim id As Integer = New Random().Next(100000, 999999)
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO eClient (M43_ID, M43_razs) VALUES ({0}, 'Comercial {0}')", id), _cs)
         Dim client = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.DefaultBooks.Client().GetClient(CLng(id))
         Assert.Equal({CStr(id), "Comercial " & id}, {CStr(client.Id), client.RazonSocial})
     End Sub
+
+    ' Whether a client exists (Client.ClientExists) is answered for the tax id (M43_RFC) asked about.
+    <Fact>
+    Public Sub ClientExistsOnlyForItsTaxId()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eClient') IS NULL CREATE TABLE eClient (M43_ID INT, " & String.Join(", ", ClientColumns.Select(Function(c) c & " VARCHAR(100)")) & ")", _cs)
+        Dim rfc = "RFC" & New Random().Next(100000, 999999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO eClient (M43_ID, M43_RFC, M43_ENABLED) VALUES (1, '" & rfc & "', 1)", _cs)
+        Dim bal As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.DefaultBooks.Client()
+        Assert.True(bal.ClientExists(rfc))
+        Assert.False(bal.ClientExists(rfc & "X"))
+    End Sub
+
+    ' A product category (CLS_ProductCategoryDAO.Delete) is deleted from its book's table by its id.
+    <Fact>
+    Public Sub ProductCategoryIsDeletedById()
+        Dim bookId = ProductCategoryBook(), id = New Random().Next(1000, 1000000)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO eProductCategory (eProductCategoryId, eProductCategoryName) VALUES ({0}, 'Bebidas'), ({0} + 1, 'Postres')", id), _cs)
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.DefaultBooks.CLS_ProductCategoryDAO().Delete(bookId, id)
+        Assert.Equal({"Postres"}, LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(String.Format("SELECT eProductCategoryName FROM eProductCategory WHERE eProductCategoryId IN ({0}, {0} + 1)", id), _cs).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+    End Sub
+
+    ' A product category is found (CLS_ProductCategoryDAO.FindBy) by part of its name.
+    <Fact>
+    Public Sub ProductCategoryIsFoundByPartOfItsName()
+        ProductCategoryBook()
+        Dim name = "Bebidas" & New Random().Next(1000, 1000000)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO eProductCategory (eProductCategoryId, eProductCategoryCode, eProductCategoryName) VALUES (1, 'BEB', '" & name & "')", _cs)
+        Dim found = New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.DefaultBooks.CLS_ProductCategoryDAO().FindBy(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_ProductCategoryInfo With {.Name = name.Substring(2)})
+        Assert.Equal({name}, found.Select(Function(c) c.Name))
+    End Sub
+
+    ' The product categories' book (eProductCategory), with the columns its data layer reads.
+    Private Function ProductCategoryBook() As Integer
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eProductCategory') IS NULL CREATE TABLE eProductCategory (eProductCategoryId INT, eProductCategoryCode VARCHAR(20), eProductCategoryDescription VARCHAR(50), eProductCategoryName VARCHAR(50), eProductCategoryParentId INT, eProductCategoryIsActive INT)", _cs)
+        Return SqlServerFixture.Book(_cs, "eProductCategory")
+    End Function
 
     ' A guest-book configuration (CLS_AppExtAssemblyBookConfig, the book Configuracione_Libros_Invitado) saved new and
     ' then saved again after an edit stays one configuration, with the edit.
@@ -292,6 +330,54 @@ Public Class CoreFoundationMoreTests
         cfg.Save()
         Dim found = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_AppExtAssemblyBookConfig.FindBy(New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_AppExtAssemblyBookConfig With {.AssemblyName = name})
         Assert.Equal("Editado", Assert.Single(found).AssemblyBookDescription)
+    End Sub
+
+    ' A project's Welravia database gets its CATEGORIES table from Welravia.CLS_TableStruct (CLS_Project's
+    ' verification); a category is named with text.
+    <Fact>
+    Public Sub CategoryTableTakesATextName()
+        Dim table = CType(LORVAVEX.MINETRA.CoreFoundation.Welravia.CLS_TableStruct.getTableStruct().Tables("CATEGORIES"), LORVAVEX.EVRERA.Data.GeneralTables.DatabaseSchemaDataTable)
+        table.TableName = "CATEGORIES" & Guid.NewGuid().ToString("N")
+        Dim cs = LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.CreateTable(table, cs)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO " & table.TableName & " (CATE_NAME) VALUES ('Novela')", cs)
+        Assert.Equal("Novela", CStr(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT CATE_NAME FROM " & table.TableName, cs)))
+    End Sub
+
+    ' A book registered through CLS_Conf_Bloq.Insert is read back by GetBook with its virtual-book flag.
+    <Fact>
+    Public Sub BookInsertedIsReadBackWithItsVirtualFlag()
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("IF OBJECT_ID('eBOOK_CREATE_BOOK_TABLES') IS NULL EXEC('CREATE PROCEDURE eBOOK_CREATE_BOOK_TABLES @Template INT, @Header VARCHAR(128), @Detail VARCHAR(128) AS SELECT 1')", _cs)
+        Dim dal As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_Conf_Bloq(_cs)
+        Dim id = dal.Insert(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "Libro" & Guid.NewGuid().ToString("N").Substring(0, 12), .IsVirtualBook = True})
+        Assert.True(dal.GetBook(id).IsVirtualBook)
+    End Sub
+
+    ' A dashboard business object made on a given database (CLS_DashboardBAL(ConnectionString)) keeps the dashboard's
+    ' questions on that database too, whatever the settings' default one is.
+    <Fact>
+    Public Sub DashboardOnAGivenDatabaseKeepsItsQuestionsThere()
+        LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.WelraviaConnectionString
+        Dim bal As LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_DashboardBAL
+        Try
+            bal = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_DashboardBAL(_cs)
+        Finally
+            LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = _cs
+        End Try
+        Dim id = bal.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo With {.Name = "Ventas" & Guid.NewGuid().ToString("N"), .XMLName = "ventas.xml", .XMLContent = "<Dashboard/>"},
+                          New List(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo) From {New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardQuestionInfo With {.FilterName = "Anio", .FieldType = "NMR"}})
+        Assert.Equal({"Anio"}, bal.GetDashboardsVariables(id).Select(Function(q) q.FilterName).ToArray())
+    End Sub
+
+    ' The employees' default integrator (CLS_EmployeeBAL.GetOrCreateDefaultIntegrador), made once the eEmployee book is
+    ' registered, uses a schedule that is stored: the system's default one.
+    <Fact>
+    Public Sub EmployeeDefaultIntegratorUsesAStoredSchedule()
+        SqlServerFixture.Book(_cs, "eEmployee")
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_EmployeeBAL().GetOrCreateDefaultIntegrador()
+        Dim stored = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_IntegradorConfigBAL().GetEntityObject(LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_EmployeeBAL.m_DefaultIntegradorCode)
+        Dim schedules As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ScheduleConfigBAL()
+        Assert.Equal(schedules.GetScheduleConfig(LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ScheduleConfigBAL.m_DefaultAgendaCode).Id, stored.ScheduleId)
     End Sub
 
 End Class

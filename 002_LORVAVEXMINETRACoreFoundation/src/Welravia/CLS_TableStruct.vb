@@ -33,7 +33,7 @@ Public Class CLS_TableStruct
 
             RowAdd = tblInventory.NewRow
             RowAdd.FieldName = "CATE_NAME"
-            RowAdd.SQLTypeName = "INT"
+            RowAdd.SQLTypeName = "NVARCHAR(200)"
             RowAdd.DefaultValue = String.Empty
             RowAdd.AllowNull = True
             RowAdd.IsIdentity = False

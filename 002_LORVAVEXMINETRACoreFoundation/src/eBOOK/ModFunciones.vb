@@ -64,7 +64,7 @@ Public Module ModFunciones
     Public Const comSelectAllFromBOOKCLIENTES As String = "SELECT * FROM eClient"
     Public Const comWhereClave As String = " WHERE M43_clave = '"
     Public Const comClaveBookAvailableTrue As String = "' AND M43_ENABLED = 1"
-    Public Const comSelectExistFromBOOKCLients As String = "SELECT CASE WHEN EXISTS (SELECT 1 FROM eClient WHERE M43_ENABLED = 1) THEN 1 ELSE 0 END"
+    Public Const comSelectExistFromBOOKCLients As String = "SELECT CASE WHEN EXISTS (SELECT 1 FROM eClient WHERE M43_ENABLED = 1 AND M43_RFC = @RFC) THEN 1 ELSE 0 END"
     Public Const comUpdateSET1Param As String = "UPDATE {0} SET {1} = NULLIF('{2}', '')"
     Public Const comUpdateSET1Param2 As String = " WHERE M43_ID = {0};"
 

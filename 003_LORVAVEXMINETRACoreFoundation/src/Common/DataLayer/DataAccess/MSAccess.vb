@@ -31,8 +31,8 @@ Namespace Common.DataLayer.DataAccess
 
         Public Shared Function AccessConnectionString(ByVal MdbFile As String, ByVal Password As String) As String
             Try
-                ' The password is inserted exactly as given, and the user is always admin.
-                Return String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};User Id=admin;Password={1};", MdbFile, Password)
+                ' The password is inserted exactly as given as the database password, and the user is always admin.
+                Return String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};User Id=admin;Jet OLEDB:Database Password={1};", MdbFile, Password)
             Catch Ex As Exception
                 Dim Message As String = String.Format("{0}", Ex.Message)
                 Console.WriteLine(Message)

@@ -982,7 +982,9 @@ Namespace eBOOK.DataLayer.DefaultBooks
         ''' </summary>
         Public Function ClientExists(ByVal RFC As String) As Boolean
 
-            Dim value = SqlHelper.ExecuteScalar(ModFunciones.comSelectExistFromBOOKCLients, Me.ConnectionString)
+            Dim cmd As New SqlCommand(ModFunciones.comSelectExistFromBOOKCLients)
+            cmd.Parameters.AddWithValue("@RFC", If(RFC, String.Empty))
+            Dim value = SqlHelper.ExecuteScalar(cmd, Me.ConnectionString)
             If Not value Is Nothing Then
                 If Not IsDBNull(value) AndAlso IsNumeric(value) AndAlso CInt(value) = 1 Then
                     Return True

@@ -154,7 +154,7 @@ Public Class CLS_ProductCategoryDAO
             ' Obtener la tabla de categorías desde la maestra.-
             Dim MaestraTable As String = (New CLS_MAESTRA() With {.ConnectionString = ConnectionString}).GetHeaderTableName(BookId)
             If (MaestraTable IsNot Nothing) AndAlso (MaestraTable.Trim() <> String.Empty) Then
-                Return SqlHelper.ExecuteScalar(String.Format("DELETE * FROM {0} WHERE eProductCategoryId = {1}", MaestraTable, CategoryId), ConnectionString)
+                Return SqlHelper.ExecuteScalar(String.Format("DELETE FROM {0} WHERE eProductCategoryId = {1}", MaestraTable, CategoryId), ConnectionString)
             End If
         Catch ex As Exception
             Dim StrException As String = ex.Message
@@ -234,9 +234,9 @@ Public Class CLS_ProductCategoryDAO
 
                     End With
                     If CombinatoriaString.ToString().Trim() <> String.Empty Then
-                        CombinatoriaString.Append(" AND")
+                        CombinatoriaString.Append(" AND 1 = 1")
                     Else
-                        CombinatoriaString.Append(" ")
+                        CombinatoriaString.Append(" 1 = 1")
 
                     End If
 

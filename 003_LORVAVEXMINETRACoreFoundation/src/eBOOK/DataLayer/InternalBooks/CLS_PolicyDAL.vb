@@ -193,8 +193,9 @@ Namespace eBook.DataLayer.InternalBooks
 #Region "Operaciones de inserción y actualización"
 
         ''' <summary>
-        ''' Numeric values go to the book as strings through CStr. CodSeq_t0 is not sent here,
-        ''' unlike in Update. Code is the only field tagged as Clave.
+        ''' Numeric values go to the book as strings through CStr; a published status goes as
+        ''' PUBLICADO, the text toInstance reads. CodSeq_t0 is not sent here, unlike in Update.
+        ''' Code is the only field tagged as Clave.
         ''' </summary>
         Public Function Insert(ByVal PolicyConfigInfo As CLS_PolicyConfigInfo) As Integer
             Dim Lista As New List(Of CLS_FieldValues)
@@ -203,7 +204,7 @@ Namespace eBook.DataLayer.InternalBooks
                 Lista.Add(New CLS_FieldValues("tabref", CStr(.BookId), eBOOK.DataLayer.ModEnums.FieldType.Texto))
                 Lista.Add(New CLS_FieldValues("f5_010_text", .Code, eBOOK.DataLayer.ModEnums.FieldType.Clave))
                 Lista.Add(New CLS_FieldValues("f5_020", .Name, eBOOK.DataLayer.ModEnums.FieldType.Texto))
-                Lista.Add(New CLS_FieldValues("icref", CStr(.Status), eBOOK.DataLayer.ModEnums.FieldType.Texto))
+                Lista.Add(New CLS_FieldValues("icref", IIf(.Status = CLS_PolicyConfigInfo.eStatus.Published, "PUBLICADO", CStr(.Status)), eBOOK.DataLayer.ModEnums.FieldType.Texto))
                 Lista.Add(New CLS_FieldValues("IdMasterF3", CStr(.TemplateId), eBOOK.DataLayer.ModEnums.FieldType.Texto))
                 Lista.Add(New CLS_FieldValues("f5_190", CStr(.AccountingSystemId), eBOOK.DataLayer.ModEnums.FieldType.Numero))
             End With
@@ -217,7 +218,7 @@ Namespace eBook.DataLayer.InternalBooks
                 Lista.Add(New CLS_FieldValues("tabref", CStr(.BookId), eBOOK.DataLayer.ModEnums.FieldType.Texto))
                 Lista.Add(New CLS_FieldValues("f5_010_text", .Code, eBOOK.DataLayer.ModEnums.FieldType.Clave))
                 Lista.Add(New CLS_FieldValues("f5_020", .Name, eBOOK.DataLayer.ModEnums.FieldType.Texto))
-                Lista.Add(New CLS_FieldValues("icref", CStr(.Status), eBOOK.DataLayer.ModEnums.FieldType.Texto))
+                Lista.Add(New CLS_FieldValues("icref", IIf(.Status = CLS_PolicyConfigInfo.eStatus.Published, "PUBLICADO", CStr(.Status)), eBOOK.DataLayer.ModEnums.FieldType.Texto))
                 Lista.Add(New CLS_FieldValues("IdMasterF3", CStr(.TemplateId), eBOOK.DataLayer.ModEnums.FieldType.Texto))
                 Lista.Add(New CLS_FieldValues("CodSeq_t0", CStr(.Id), eBOOK.DataLayer.ModEnums.FieldType.Numero))
                 Lista.Add(New CLS_FieldValues("f5_190", CStr(.AccountingSystemId), eBOOK.DataLayer.ModEnums.FieldType.Numero))

@@ -793,7 +793,7 @@ Public Class CLS_EmployeeBAL
         Dim idbook As Integer = obook.GetId("eEmployee")
 
         If idbook > 0 Then
-            Dim omyAgenda As New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo
+            Dim omyAgenda As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ScheduleConfigBAL
 
             If oIntegrador Is Nothing Then oIntegrador = New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo()
 
@@ -803,7 +803,7 @@ Public Class CLS_EmployeeBAL
             oIntegrador.Clave = m_DefaultIntegradorCode
             oIntegrador.Descripcion = "eIntegradorEmployee"
             oIntegrador.Nombre = "eEmployee"
-            oIntegrador.ScheduleId = omyAgenda.Id
+            oIntegrador.ScheduleId = omyAgenda.GetOrInstallDefaultSchedule()
             oIntegrador.UsarAgenda = True
             ' The integrador must be saved before the link row below is built, because the link
             ' needs the Id that Save returns.

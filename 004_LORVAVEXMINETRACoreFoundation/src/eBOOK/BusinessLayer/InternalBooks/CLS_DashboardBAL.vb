@@ -30,7 +30,7 @@ Public Class CLS_DashboardBAL
     Public Sub New(ByVal ConnectionString As String)
 
         oDataLayer = New CLS_DashboardDAL(ConnectionString)
-        oQuestionDataLayer = New CLS_DashboardQuestionDAL
+        oQuestionDataLayer = New CLS_DashboardQuestionDAL With {.ConnectionString = ConnectionString}
     End Sub
 
     Public Const m_FixedTableName As Boolean = True
@@ -57,9 +57,9 @@ Public Class CLS_DashboardBAL
             End If
         End Get
         Set(ByVal value As String)
-            ' Only the dashboard data layer receives the new value; the question data layer keeps
-            ' its own.
+            ' Both data layers receive the new value, so the questions stay with their dashboards.
             If Not oDataLayer Is Nothing Then oDataLayer.ConnectionString = value
+            If Not oQuestionDataLayer Is Nothing Then oQuestionDataLayer.ConnectionString = value
         End Set
     End Property
 
