@@ -44,6 +44,29 @@ Public Class EvreraTests
         Assert.Equal("menos un millón cien", CLS_Numeric.Num2Text(-1000100))
     End Sub
 
+    ' CLS_Image.ShrinkImage: a landscape picture wider than the wanted width is scaled down to that width.
+    <Fact>
+    Public Sub ShrinkImage_WideLandscape_ScalesToTheWidth()
+        Dim target As String = Path.Combine(Path.GetTempPath(), "shrink-" & Guid.NewGuid().ToString("N") & ".jpg")
+        Assert.True(CLS_Image.ShrinkImage(New Bitmap(800, 600), target, 400, 400))
+        Using saved As New Bitmap(target)
+            Assert.Equal({400, 300}, {saved.Width, saved.Height})
+        End Using
+        File.Delete(target)
+    End Sub
+
+    ' Agenda: the address box takes letters as well as digits. (Closing the unloaded form shows its save's error.)
+    <Fact>
+    Public Sub Agenda_AddressBox_TakesLetters()
+        Dim key As New KeyPressEventArgs("A"c)
+        ProgramRunner.Run(Sub()
+                              Using f As New LORVAVEX.EVRERA.Forms.Agenda()
+                                  GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.Controls.Find("txtDireccion", True)(0), {key})
+                              End Using
+                          End Sub)
+        Assert.False(key.Handled)
+    End Sub
+
     <Fact>
     Public Sub Config99_WritesItsFileAndReadsItBack()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "evrera-" & Guid.NewGuid().ToString("N"))

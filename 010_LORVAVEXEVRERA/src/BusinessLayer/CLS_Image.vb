@@ -53,13 +53,15 @@ Public Class CLS_Image
             Dim ScaleByAncho As Boolean = False
             Dim ScaleByAlto As Boolean = False
 
-            ' Only height ever drives scaling here. Portrait images taller than DesiredHeight scale to it,
-            ' and so do images narrower than DesiredWidth but taller than DesiredHeight. Any other
-            ' image keeps nPercent at 1. For example, 600x800 with DesiredHeight 400 gives 0.5 and
-            ' 300x400, while 800x600 stays 800x600.
+            ' Portrait images taller than DesiredHeight scale to it, and so do images narrower than
+            ' DesiredWidth but taller than DesiredHeight. Other images wider than DesiredWidth scale
+            ' to that width; any other image keeps nPercent at 1. For example, 600x800 with
+            ' DesiredHeight 400 gives 0.5 and 300x400, and 800x600 with DesiredWidth 400 gives 400x300.
             If ImageShrinked.Height > ImageShrinked.Width Then
                 ScaleByAncho = False
                 ScaleByAlto = ImageShrinked.Height > DesiredHeight
+            Else
+                ScaleByAncho = ImageShrinked.Width > DesiredWidth
             End If
 
             If ImageShrinked.Width < DesiredWidth Then

@@ -86,12 +86,6 @@ Partial Public Class Agenda
             LORVAVEX.EVRERA.Components.Keysend.Sendkey("{Tab}", 0)
         End If
 
-        ' Allows only digits and control keys such as Backspace. Other characters are dropped
-        ' before they reach the box, whose MaxLength is 13.
-        If Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then
-            e.Handled = True
-        End If
-
     End Sub
 
     Private Sub DirectaTelefono1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTelefono1.KeyPress
