@@ -18,8 +18,8 @@ Public Class HTMLEditor
 
     Public Sub New()
         InitializeComponent()
-        ' Runs from the constructor, so the font and size lists and the empty editable document
-        ' exist before the host sets any property.
+        ' Runs from the constructor, so the font and size lists exist and the empty document is
+        ' loading (editable once it completes) before the host sets any property.
         Me.HTMLEditor_Load()
     End Sub
 
@@ -129,12 +129,21 @@ Public Class HTMLEditor
 
     Private Sub CreateDocumentEmpty()
         Try
-            ' This replaces any existing content with an empty page.
+            ' This replaces any existing content with an empty page. The page loads
+            ' asynchronously; WVTB_DocumentCompleted makes it editable once it is there.
             Me.WVTB.DocumentText = "<html><head></head><body></body></html>"
+        Catch
+            ' Es un componente cuyo contenido no se puede manipular
+        End Try
+    End Sub
+
+    Private Sub WVTB_DocumentCompleted(ByVal sender As Object, ByVal e As WebBrowserDocumentCompletedEventArgs) Handles WVTB.DocumentCompleted
+        Try
             Me.Document = TryCast(Me.WVTB.Document.DomDocument, mshtml.IHTMLDocument2)
             ' Turns the whole document into an editable surface. If the TryCast above gives
-            ' Nothing, this line throws into the Catch.
-            Me.Document.designMode = "On"
+            ' Nothing, this line throws into the Catch. Only switched while off, so a completion
+            ' that follows the switch leaves it as it is.
+            If Me.Document.designMode <> "On" Then Me.Document.designMode = "On"
         Catch
             ' Es un componente cuyo contenido no se puede manipular
         End Try

@@ -205,7 +205,7 @@ Namespace DevExpress.XtraLayout
 
     ''' <summary>An item that holds one control; its caption is a Label placed left of the control.</summary>
     Public Class LayoutControlItem
-        Inherits BaseLayoutItem
+        Inherits LayoutItem
         Private fControl As Control
         Private fCaption As Label
         Public Sub New()
@@ -254,8 +254,9 @@ Namespace DevExpress.XtraLayout
         End Sub
     End Class
 
-    Public Class LayoutItem
-        Inherits LayoutControlItem
+    ''' <summary>The base of the items that stand for one control (LayoutControlItem).</summary>
+    Public MustInherit Class LayoutItem
+        Inherits BaseLayoutItem
     End Class
 
     Public Class EmptySpaceItem

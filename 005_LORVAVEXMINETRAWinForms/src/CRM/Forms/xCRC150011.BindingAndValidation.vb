@@ -283,10 +283,10 @@ Namespace CRM.Forms
                     ' save. Asterisks are stripped from the caption for the message, so "Nombre*"
                     ' gives "Ingrese un Nombre antes de guardar el documento".
                     For i As Integer = 0 To lciClient.Items.Count - 1
+                        ' A group or an empty space holds no control to check, and is skipped.
+                        If Not TypeOf lciClient(i) Is LayoutControlItem Then Continue For
                         Dim lci As LayoutItem = lciClient(i)
-                        ' Each item is read both as a LayoutItem and as a LayoutControlItem. An
-                        ' item that is not a LayoutControlItem throws, which ends in the catch
-                        ' with a False result.
+                        ' Each item is read both as a LayoutItem and as a LayoutControlItem.
                         Dim lciB As LayoutControlItem = lciClient(i)
                         If lci.AppearanceItemCaption.Font.Bold AndAlso String.IsNullOrEmpty(lciB.Control.Text) Then
                             MessageBox.Show(String.Format("Ingrese un {0} antes de guardar el documento", Replace(lci.Text, "*", String.Empty)))
