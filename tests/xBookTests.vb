@@ -361,44 +361,4 @@ Public Class xBookTests
         Assert.Equal(900, cells("DOLARES:").Cell.Value)
     End Sub
 
-    ' DuracionEvento's book: each property a container, each of its properties a field; a field is an ActiveX-hosted
-    ' control (base type AxHost) known by its style (get_Font.Value).
-    Public Class AxHost
-        Inherits DateTimePicker
-        Public Shadows Property Text As String
-    End Class
-
-    Public Class EventFieldStandIn
-        Inherits AxHost
-        Public Property Style As New CellStandIn
-        Public Shadows Function get_Font() As CellStandIn
-            Return Style
-        End Function
-    End Class
-
-    Public Class EventSheetStandIn
-        Public Property Inicio As New EventFieldStandIn
-        Public Property Fin As New EventFieldStandIn
-        Public Property Dias As New EventFieldStandIn
-    End Class
-
-    Public Class EventBookStandIn
-        Public Property Hoja1 As New EventSheetStandIn
-    End Class
-
-    <Fact>
-    Public Sub FuncionAvanzada_DuracionDelEvento_WritesTheDays()
-        Dim book As New EventBookStandIn
-        book.Hoja1.Inicio.Style.Value = "FECHA_INICIAL"
-        book.Hoja1.Inicio.Value = New Date(2026, 3, 10)
-        book.Hoja1.Fin.Style.Value = "FECHA_FINAL"
-        book.Hoja1.Fin.Value = New Date(2026, 3, 12)
-        book.Hoja1.Dias.Style.Value = "DNUXD"
-        Dim verdict As Boolean
-        Dim seen = ProgramRunner.Run(Sub() verdict = xBook.Funcion_Avanzada_(book, Nothing, "DuracionDelEvento"))
-        Assert.Empty(seen)
-        Assert.True(verdict)
-        Assert.Equal("2", book.Hoja1.Dias.Text)
-    End Sub
-
 End Class

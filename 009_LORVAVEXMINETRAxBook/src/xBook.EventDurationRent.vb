@@ -13,10 +13,10 @@ Partial Public Class xBook
             Dim FechaEvento As DateTime
             Dim FechaOcurrenciaEvento As DateTime 'Fecha inicial en la que se colocaría el evento.
             If Book IsNot Nothing Then
-                ' The value of each property of the book is a container whose property values are
-                ' scanned. Fields are recognised by the string in get_Font.Value, not by their names.
-                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties().Select(Function(p) p.GetValue(Book, Nothing))
-                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties().Select(Function(p) p.GetValue(contenedor, Nothing))
+                ' Each property of the book is a container whose properties are scanned. Fields
+                ' are recognised by the string in get_Font.Value, not by their names.
+                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties()
+                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties()
                         ' Only fields whose runtime base type is named "AxHost" are examined.
                         ' Anything else is skipped.
                         If CType(item, Object).GetType().BaseType.Name.ToString.Trim = "AxHost" Then
@@ -84,8 +84,8 @@ Partial Public Class xBook
         DoNothing("entrando en la funcion RentaSalones -")
         Try
             If Book IsNot Nothing Then
-                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties().Select(Function(p) p.GetValue(Book, Nothing))
-                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties().Select(Function(p) p.GetValue(contenedor, Nothing))
+                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties()
+                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties()
                         ' Each field has its own Try, so one failing field does not stop the scan
                         ' of the rest.
                         Try

@@ -16,8 +16,8 @@ Partial Public Class xBook
         Dim campoTotal As Object = Nothing
         Try
             If Book IsNot Nothing Then
-                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties().Select(Function(p) p.GetValue(Book, Nothing))
-                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties().Select(Function(p) p.GetValue(contenedor, Nothing))
+                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties()
+                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties()
                         If CType(item, Object).GetType().BaseType.Name.ToString.Trim = "AxHost" Then
                             Dim estilo As String = CStr(CType(item, Object).get_Font.Value)
                             If estilo = "TOTAL" Then
@@ -97,8 +97,8 @@ Partial Public Class xBook
         Dim dias As Object = Nothing
         Try
             If Book IsNot Nothing Then
-                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties().Select(Function(p) p.GetValue(Book, Nothing))
-                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties().Select(Function(p) p.GetValue(contenedor, Nothing))
+                For Each contenedor As Object In CType(Book, Object).GetType().GetProperties()
+                    For Each item As Object In CType(contenedor, Object).GetType().GetProperties()
                         If CType(item, Object).GetType().BaseType.Name.ToString.Trim = "AxHost" Then
                             Dim estilo As String = CStr(CType(item, Object).get_Font.Value)
                             If estilo = "LEADTIME_MESES" Then meses = item
